@@ -1,0 +1,6 @@
+Public Class frmProgress
+
+    Private Sub frmProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        My.Computer.Network.DownloadFile("http://www.talmevik.co.uk/liveUpdate/update0910/setup.exe", "C:\Bones\Upgrade 11.1.0\Setup.exe", "", True)
+    End Sub
+End Class

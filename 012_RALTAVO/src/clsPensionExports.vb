@@ -1,0 +1,182 @@
+Option Explicit On
+
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' Keyed wrapper around a Visual Basic Collection of clsPensionExport objects. Positions are
+''' 1-based and shift down after each removal.
+''' </summary>
+<ProgId("clsTempHolMaint_NET.clsPensionExports")> Public Class clsPensionExports
+	'------------------------------------------------------------------------------------------------------------
+	'   Constants
+	
+	Const mstr_MODULE_NAME As String = "clsPensionExports"
+	
+	'----------------------------------------------------------------------------------------
+	'module level variable declarations
+	
+	Private mcolPensionExport As Collection
+	'----------------------------------------------------------------------------------------
+	'class level property declarations
+	
+	Public ReadOnly Property CollectionObj() As Collection
+		Get
+			' Returns the live internal collection, not a copy. Changes made through it show here
+			' too, and items added there need not be clsPensionExport objects.
+			CollectionObj = mcolPensionExport
+		End Get
+	End Property
+	
+	Public Function Add(Optional ByVal vstrKey As String = "") As clsPensionExport
+		'----------------------------------------------------------------------------------------
+		' Procedure : Add
+		' DateTime  : 08/01/2002 09:41
+		' Purpose   : Add at an object to the collection
+		' Params    : (optional) create a key
+		' Returns   : Object to be added to the collection
+		' Dependencies : None
+		'----------------------------------------------------------------------------------------
+		
+		On Error GoTo ErrLabel
+		
+		Dim objPensionExport As clsPensionExport
+		
+		'create a new object
+		objPensionExport = New clsPensionExport
+		
+		' Len gives 0 for both an empty string and Nothing, so either one adds the item without a
+		' key. The item can then be reached only by position.
+		If Len(vstrKey) = 0 Then
+			mcolPensionExport.Add(objPensionExport)
+		Else
+			' A key already in the collection makes Add fail, and the handler below raises that
+			' error to the caller.
+			mcolPensionExport.Add(objPensionExport, vstrKey)
+		End If
+		
+		'return the object created
+		Add = objPensionExport
+		' This only clears the local reference. The collection and the caller still hold the
+		' object.
+		objPensionExport = Nothing
+		
+		Exit Function
+		
+ErrLabel: 
+		With Err 
+			' This comparison is case-sensitive and uses the assembly name. Errors raised by other
+			' components keep their own Source.
+			If .Source = My.Application.Info.AssemblyName Then .Source = "clsPensionExports.Add"
+			.Raise(.Number, .Source, .Description)
+		End With
+	End Function
+	
+	''' <summary>
+	''' An Integer is taken as a 1-based position and a String as a key. A missing key or an
+	''' out-of-range position raises an error.
+	''' </summary>
+	Default Public ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsPensionExport
+		Get
+			'----------------------------------------------------------------------------------------
+			' Procedure : Item
+			' DateTime  : 08/01/2002 09:41
+			' Purpose   : Bring an object out from the collection
+			' Params    : Index or key
+			' Returns   : Object
+			' Dependencies : None
+			'----------------------------------------------------------------------------------------
+			
+			Item = mcolPensionExport.Item(vvntIndexOrKey)
+		End Get
+	End Property
+	
+	Public ReadOnly Property Count() As Integer
+		Get
+			'----------------------------------------------------------------------------------------
+			' Procedure : Count
+			' DateTime  : 08/01/2002 09:41
+			' Purpose   : Bring out the number of items in the collection
+			' Params    : no params
+			' Returns   : Integer
+			' Dependencies : None
+			'----------------------------------------------------------------------------------------
+			
+			Count = mcolPensionExport.Count
+		End Get
+	End Property
+	
+	Public Sub Remove(ByVal vvntIndexOrKey As Object)
+		'----------------------------------------------------------------------------------------
+		' Procedure : Remove
+		' DateTime  : 08/01/2002 09:41
+		' Purpose   : Remove an item from the collection
+		' Params    : Index or key of item to be removed
+		' Returns   : Nothing
+		' Dependencies : None
+		'----------------------------------------------------------------------------------------
+		
+		
+		mcolPensionExport.Remove(vvntIndexOrKey)
+	End Sub
+	
+	Public Sub Clear()
+		'----------------------------------------------------------------------------------------
+		' Procedure : Clear
+		' DateTime  : 08/01/2002 09:41
+		' Purpose   : Clear out all the items in the collection
+		' Params    : None
+		' Returns   : None
+		' Dependencies : None
+		'----------------------------------------------------------------------------------------
+		
+		Dim lngLoop As Integer
+		
+		'loop through the collection and remove each member
+		For lngLoop = mcolPensionExport.Count To 1 Step -1
+			' Removing from the last position down keeps the remaining positions valid. Going
+			' upward with 3 items would fail at position 3, because only one item would be left by
+			' then. An empty collection skips the loop.
+			mcolPensionExport.Remove(lngLoop)
+		Next 
+	End Sub
+	
+	Private Sub Class_Initialize_Renamed()
+		'----------------------------------------------------------------------------------------
+		' Procedure : Class_Initialize
+		' DateTime  : 08/01/2002 09:41
+		' Purpose   : Class Initialise kludge
+		' Params    : None
+		' Returns   : None
+		' Dependencies : None
+		'----------------------------------------------------------------------------------------
+		
+		mcolPensionExport = New Collection
+	End Sub
+	Public Sub New()
+		MyBase.New()
+		' The collection must exist before any member is used, so it is created in the
+		' constructor.
+		Class_Initialize_Renamed()
+	End Sub
+	
+	''' <summary>
+	''' After this runs the collection is Nothing, so any later member call on the same instance
+	''' fails.
+	''' </summary>
+	Private Sub Class_Terminate_Renamed()
+		'----------------------------------------------------------------------------------------
+		' Procedure : Class_Terminate
+		' DateTime  : 08/01/2002 09:41
+		' Purpose   : Class Terminate kludge
+		' Params    : None
+		' Returns   : None
+		' Dependencies : None
+		'----------------------------------------------------------------------------------------
+		
+		'clean up collection by clearing it
+		Call Clear()
+		
+		'destroy the collections
+		mcolPensionExport = Nothing
+	End Sub
+End Class

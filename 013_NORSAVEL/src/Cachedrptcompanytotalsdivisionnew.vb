@@ -1,0 +1,72 @@
+Imports CrystalDecisions.ReportSource
+
+''' <summary>
+''' Lets a viewer reuse a loaded rptcompanytotalsdivisionnew. All setters in this class drop their
+''' value, so the settings below are fixed.
+''' </summary>
+<ToolboxBitmapAttribute(GetType(CrystalDecisions.Shared.ExportOptions), "report.bmp")> _
+Public Class Cachedrptcompanytotalsdivisionnew
+    Inherits System.ComponentModel.Component
+    Implements CrystalDecisions.ReportSource.ICachedReport
+
+    Public Overridable Property IsCacheable() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.IsCacheable
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+
+    Public Overridable Property ShareDBLogonInfo() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.ShareDBLogonInfo
+        Get
+            ' Always False. This wrapper never opts into sharing database logon info.
+            Return False
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+
+    Public Overridable Property CacheTimeOut() As System.TimeSpan Implements CrystalDecisions.ReportSource.ICachedReport.CacheTimeOut
+        Get
+            ' Uses the library default timeout. Assigning a different value has no effect.
+            Return CachedReportConstants.DEFAULT_TIMEOUT
+        End Get
+        Set(ByVal Value As System.TimeSpan)
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' Builds a new report on each call and passes on this component's Site, which may be Nothing
+    ''' outside a container.
+    ''' </summary>
+    Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport
+        Dim rptDoc As rptcompanytotalsdivisionnew
+
+
+        rptDoc = New rptcompanytotalsdivisionnew()
+
+        rptDoc.Site = Site
+        Return rptDoc
+
+    End Function
+
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
+        Dim key As String
+        ' The request is ignored, so viewers are cached by parameter values and locale alone.
+        key = Nothing
+
+        '   Optional: provide your own caching key for more control over how viewers are cached.  
+        '   The following code from the Configurationless Report Caching technique should be 
+        '   modified as necessary to build your own key to indicate uniqueness of the report.  
+        '   If the following code is kept intact, all viewers will be cached based on identical 
+        '   report parameters (not recommended).
+        '   Note that the custom key MUST be prefixed with the report name followed by a 
+        '   semicolon.  For example: "MyReport.rpt;CustomerReportFor:ALFKI;en-US;100;False;True"
+        '   If a non-null/empty key is not returned, caching will default to using report 
+        '   parameter values and locale to identify unique viewers.
+        Return key
+    End Function
+End Class

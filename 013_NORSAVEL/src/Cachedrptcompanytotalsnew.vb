@@ -1,0 +1,72 @@
+Imports CrystalDecisions.ReportSource
+
+''' <summary>
+''' Lets a viewer reuse a loaded rptcompanytotalsnew. All setters discard their value, so caching,
+''' logon sharing and timeout cannot be changed from outside.
+''' </summary>
+<ToolboxBitmapAttribute(GetType(CrystalDecisions.Shared.ExportOptions), "report.bmp")> _
+Public Class Cachedrptcompanytotalsnew
+    Inherits System.ComponentModel.Component
+    Implements CrystalDecisions.ReportSource.ICachedReport
+
+    Public Overridable Property IsCacheable() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.IsCacheable
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+
+    Public Overridable Property ShareDBLogonInfo() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.ShareDBLogonInfo
+        Get
+            ' Always False, so this report does not opt into a shared database logon.
+            Return False
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+
+    Public Overridable Property CacheTimeOut() As System.TimeSpan Implements CrystalDecisions.ReportSource.ICachedReport.CacheTimeOut
+        Get
+            Return CachedReportConstants.DEFAULT_TIMEOUT
+        End Get
+        Set(ByVal Value As System.TimeSpan)
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' Returns a new rptcompanytotalsnew on each call. The report gets this component's Site so it
+    ''' belongs to the same container.
+    ''' </summary>
+    Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport
+        Dim rptDoc As rptcompanytotalsnew
+
+
+        rptDoc = New rptcompanytotalsnew()
+
+        rptDoc.Site = Site
+        Return rptDoc
+
+    End Function
+
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
+        Dim key As String
+        ' The request is never inspected, so parameter values and locale decide which cached
+        ' viewer is reused.
+        key = Nothing
+
+        '   Optional: provide your own caching key for more control over how viewers are cached.  
+        '   The following code from the Configurationless Report Caching technique should be 
+        '   modified as necessary to build your own key to indicate uniqueness of the report.  
+        '   If the following code is kept intact, all viewers will be cached based on identical 
+        '   report parameters (not recommended).
+        '   Note that the custom key MUST be prefixed with the report name followed by a 
+        '   semicolon.  For example: "MyReport.rpt;CustomerReportFor:ALFKI;en-US;100;False;True"
+        '   If a non-null/empty key is not returned, caching will default to using report 
+        '   parameter values and locale to identify unique viewers.
+        Return key
+    End Function
+End Class

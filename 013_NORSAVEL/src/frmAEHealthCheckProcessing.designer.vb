@@ -1,0 +1,145 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmAEHealthCheckProcessing
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pnlFooter = New System.Windows.Forms.Panel()
+        Me.btnClose = New System.Windows.Forms.Button()
+        Me.pnlHR = New System.Windows.Forms.Panel()
+        Me.bgWorker = New System.ComponentModel.BackgroundWorker()
+        Me.lblHeaderTitle = New System.Windows.Forms.Label()
+        Me.pnlHeader = New System.Windows.Forms.Panel()
+        Me.pnlLoading = New NORSAVEL.LoadingPanel()
+        Me.pnlFooter.SuspendLayout()
+        Me.pnlHeader.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlFooter
+        '
+        Me.pnlFooter.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.pnlFooter.Controls.Add(Me.btnClose)
+        Me.pnlFooter.Controls.Add(Me.pnlHR)
+        Me.pnlFooter.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlFooter.Location = New System.Drawing.Point(0, 399)
+        Me.pnlFooter.Name = "pnlFooter"
+        Me.pnlFooter.Size = New System.Drawing.Size(553, 83)
+        Me.pnlFooter.TabIndex = 175
+        '
+        'btnClose
+        '
+        Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnClose.BackColor = System.Drawing.Color.White
+        Me.btnClose.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnClose.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnClose.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.btnClose.ForeColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.btnClose.Location = New System.Drawing.Point(377, 18)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(158, 42)
+        Me.btnClose.TabIndex = 14
+        Me.btnClose.Tag = "CancelAction"
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = False
+        '
+        'pnlHR
+        '
+        Me.pnlHR.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pnlHR.BackColor = System.Drawing.Color.LightGray
+        Me.pnlHR.Location = New System.Drawing.Point(-11, 5)
+        Me.pnlHR.Name = "pnlHR"
+        Me.pnlHR.Size = New System.Drawing.Size(585, 1)
+        Me.pnlHR.TabIndex = 13
+        Me.pnlHR.Tag = "horizontalrule"
+        '
+        'bgWorker
+        '
+        Me.bgWorker.WorkerReportsProgress = True
+        Me.bgWorker.WorkerSupportsCancellation = True
+        '
+        'lblHeaderTitle
+        '
+        Me.lblHeaderTitle.AutoSize = True
+        Me.lblHeaderTitle.BackColor = System.Drawing.Color.Transparent
+        Me.lblHeaderTitle.Font = New System.Drawing.Font("Segoe UI", 19.0!)
+        Me.lblHeaderTitle.ForeColor = System.Drawing.Color.White
+        Me.lblHeaderTitle.Location = New System.Drawing.Point(21, 16)
+        Me.lblHeaderTitle.Name = "lblHeaderTitle"
+        Me.lblHeaderTitle.Size = New System.Drawing.Size(334, 36)
+        Me.lblHeaderTitle.TabIndex = 25
+        Me.lblHeaderTitle.Tag = "headertitle"
+        Me.lblHeaderTitle.Text = "AE Health Check Processing"
+        '
+        'pnlHeader
+        '
+        Me.pnlHeader.AutoSize = True
+        Me.pnlHeader.BackColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.pnlHeader.Controls.Add(Me.lblHeaderTitle)
+        Me.pnlHeader.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlHeader.Location = New System.Drawing.Point(0, 0)
+        Me.pnlHeader.MinimumSize = New System.Drawing.Size(60, 70)
+        Me.pnlHeader.Name = "pnlHeader"
+        Me.pnlHeader.Size = New System.Drawing.Size(553, 70)
+        Me.pnlHeader.TabIndex = 174
+        '
+        'pnlLoading
+        '
+        Me.pnlLoading.BackColor = System.Drawing.Color.White
+        Me.pnlLoading.ErrorFormTitle = Nothing
+        Me.pnlLoading.ErrorList = Nothing
+        Me.pnlLoading.ErrorMessage = Nothing
+        Me.pnlLoading.ErrorPanelVisible = False
+        Me.pnlLoading.Location = New System.Drawing.Point(0, 76)
+        Me.pnlLoading.Message1 = "Requesting Access to Pension Sync Admin"
+        Me.pnlLoading.Message2 = Nothing
+        Me.pnlLoading.Message3 = Nothing
+        Me.pnlLoading.MessagePanelVisible = False
+        Me.pnlLoading.Name = "pnlLoading"
+        Me.pnlLoading.Size = New System.Drawing.Size(551, 306)
+        Me.pnlLoading.TabIndex = 176
+        '
+        'frmAEHealthCheckProcessing
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(553, 482)
+        Me.Controls.Add(Me.pnlFooter)
+        Me.Controls.Add(Me.pnlLoading)
+        Me.Controls.Add(Me.pnlHeader)
+        Me.Name = "frmAEHealthCheckProcessing"
+        Me.Text = "frmAEHealthCheckProcessing"
+        Me.pnlFooter.ResumeLayout(False)
+        Me.pnlHeader.ResumeLayout(False)
+        Me.pnlHeader.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Private WithEvents pnlFooter As System.Windows.Forms.Panel
+    Private WithEvents btnClose As System.Windows.Forms.Button
+    Private WithEvents pnlHR As System.Windows.Forms.Panel
+    Friend WithEvents bgWorker As System.ComponentModel.BackgroundWorker
+    Private WithEvents lblHeaderTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlLoading As NORSAVEL.LoadingPanel
+    Private WithEvents pnlHeader As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,60 @@
+Partial Friend Class frmAdditionsDeductions
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents txtAdditionShortDesc As System.Windows.Forms.TextBox
+    Public WithEvents chkHolCreditAddition As System.Windows.Forms.CheckBox
+    Public WithEvents chkHolAddition As System.Windows.Forms.CheckBox
+    Public WithEvents chkCISDedn As System.Windows.Forms.CheckBox
+    Public WithEvents lvwAddition As System.Windows.Forms.ListView
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents lblUmbrellaExpenses As System.Windows.Forms.Label
+    Public WithEvents lblDeptCosting As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_0 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_2 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_3 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_4 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_5 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_6 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_7 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_9 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_10 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_15 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_42 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_8 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_20 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_22 As System.Windows.Forms.Label
+    Public WithEvents lblCISMatl As System.Windows.Forms.Label
+    Public WithEvents fraAddition As System.Windows.Forms.Panel
+    Public WithEvents _tabAdditionDeduction_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents cboDedDepartment As System.Windows.Forms.ComboBox
+    Public WithEvents chkHolCreditDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents chkHolDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents chkBACSDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents txtDeductionShortDesc As System.Windows.Forms.TextBox
+    Public WithEvents txtDeduction As System.Windows.Forms.TextBox
+    Public WithEvents lvwDeduction As System.Windows.Forms.ListView
+    Public WithEvents chkNIDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents chkTaxDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents chkPensionDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents txtPayslipPriorityDeduction As System.Windows.Forms.TextBox
+    Public WithEvents cboGLCodeDeduction As System.Windows.Forms.ComboBox
+    Public WithEvents lblDedDepartment As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_25 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_24 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_23 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_21 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_12 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_11 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_19 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_18 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_17 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_16 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_14 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_13 As System.Windows.Forms.Label
+    Public WithEvents fraDeduction As System.Windows.Forms.Panel
+    Public WithEvents _tabAdditionDeduction_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents tabAdditionDeduction As System.Windows.Forms.TabControl
+    Public WithEvents Label1 As System.Windows.Forms.Label
+#End Region
+End Class

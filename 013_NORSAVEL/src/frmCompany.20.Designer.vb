@@ -1,0 +1,55 @@
+Partial Class frmCompany
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cboPayslipType As System.Windows.Forms.ComboBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents chkRTIEnabled As System.Windows.Forms.CheckBox
+    Public WithEvents chkBACSTEL As System.Windows.Forms.CheckBox
+    Public WithEvents PanDeclarations As System.Windows.Forms.Panel
+    Public WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents optP11DDue As System.Windows.Forms.RadioButton
+    Public WithEvents optP11DNotDue As System.Windows.Forms.RadioButton
+    Public WithEvents Label57 As System.Windows.Forms.Label
+    Public WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents optFreeOfTaxPaymentsNo As System.Windows.Forms.RadioButton
+    Public WithEvents optFreeOfTaxPaymentsYes As System.Windows.Forms.RadioButton
+    Public WithEvents _Label4_0 As System.Windows.Forms.Label
+    Public WithEvents Frame7 As System.Windows.Forms.GroupBox
+    Public WithEvents optExpensesorBenefitsNo As System.Windows.Forms.RadioButton
+    Public WithEvents optExpensesorBenefitsYes As System.Windows.Forms.RadioButton
+    Public WithEvents _Label5_0 As System.Windows.Forms.Label
+    Public WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Public WithEvents optEmpOutOfUKNo As System.Windows.Forms.RadioButton
+    Public WithEvents optEmpOutOfUKYes As System.Windows.Forms.RadioButton
+    Public WithEvents _Label6_0 As System.Windows.Forms.Label
+    Public WithEvents Frame12 As System.Windows.Forms.GroupBox
+    Public WithEvents optEmpPaidtoThirdPartyNo As System.Windows.Forms.RadioButton
+    Public WithEvents optEmpPaidtoThirdPartyYes As System.Windows.Forms.RadioButton
+    Public WithEvents _Label8_0 As System.Windows.Forms.Label
+    Public WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents optServiceYes As System.Windows.Forms.RadioButton
+    Public WithEvents optServicePaymentsNo As System.Windows.Forms.RadioButton
+    Public WithEvents panEmployee As System.Windows.Forms.Panel
+    Public WithEvents fraDefaultPayFrequency As System.Windows.Forms.GroupBox
+    Public WithEvents chkSalaried As System.Windows.Forms.CheckBox
+    Public WithEvents cboCoCalcMeth As System.Windows.Forms.ComboBox
+    Public WithEvents cboCoPayFreq As System.Windows.Forms.ComboBox
+    Public WithEvents lblFromLabel As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_25 As System.Windows.Forms.Label
+    Public WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Public WithEvents chkHolidayHours As System.Windows.Forms.CheckBox
+    Public WithEvents txtHolidayAllowance As System.Windows.Forms.TextBox
+    Public WithEvents _lblFormLabel_16 As System.Windows.Forms.Label
+    Public WithEvents cboPayMethod As System.Windows.Forms.ComboBox
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Public WithEvents radOther As System.Windows.Forms.RadioButton
+    Public WithEvents rad30More As System.Windows.Forms.RadioButton
+    Public WithEvents Rad16 As System.Windows.Forms.RadioButton
+    Public WithEvents rad16to23 As System.Windows.Forms.RadioButton
+    Public WithEvents chkIrregularPayments As System.Windows.Forms.CheckBox
+    Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+    Public WithEvents optSchemeTypeNormal As System.Windows.Forms.RadioButton
+    Public WithEvents optSchemeTypeEmployee As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmCreatePensionExport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdAddNewFile As System.Windows.Forms.Button
+    Friend WithEvents cmdDeleteFile As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveFile As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtPensionDefinitionFileName As System.Windows.Forms.TextBox
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cboPensionProvider As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdAddPensionProvider As System.Windows.Forms.Button
+    Friend WithEvents lst As System.Windows.Forms.ListBox
+    Friend WithEvents cmdUndo As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents fraPreview As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents fraSelectFields As System.Windows.Forms.GroupBox
+    Friend WithEvents fraSQL As System.Windows.Forms.GroupBox
+    Friend WithEvents txtSQLTrailer As System.Windows.Forms.TextBox
+    Friend WithEvents txtSQLDetail As System.Windows.Forms.TextBox
+    Friend WithEvents txtSQLHeader As System.Windows.Forms.TextBox
+    Friend WithEvents cmdRefresh As System.Windows.Forms.Button
+    Friend WithEvents cmdPreview As System.Windows.Forms.Button
+    Friend WithEvents cmdView As System.Windows.Forms.Button
+    Friend WithEvents cmdCreate As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents AddRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FormatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CurrencyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DdmmyyyyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents YyyymmddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents YyyymmddToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdViewSQL As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cmdInstructions As System.Windows.Forms.Button
+    Friend WithEvents lblFieldLongDescripion As System.Windows.Forms.Label
+    Friend WithEvents cmdAddStandardDefinitions As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmDefaultCompanyTemplate
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboTaxDistrict2 As System.Windows.Forms.ComboBox
+    Public WithEvents grpBasicPayAdjustment As System.Windows.Forms.GroupBox
+    Public WithEvents optBasicPayAdjustmentPayAsEntered As System.Windows.Forms.RadioButton
+    Public WithEvents optBasicPayAdjustmentNoPay As System.Windows.Forms.RadioButton
+    Public WithEvents optBasicPayAdjustmentStat As System.Windows.Forms.RadioButton
+    Public WithEvents chkThreePartP45 As System.Windows.Forms.CheckBox
+    Public WithEvents chkExcludeOnHold As System.Windows.Forms.CheckBox
+    Public WithEvents chkEmailPayslip As System.Windows.Forms.CheckBox
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents radXML As System.Windows.Forms.RadioButton
+    Public WithEvents radCSV As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents Panel1 As System.Windows.Forms.Panel
+    Public WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Public WithEvents cboNICodeLetter As System.Windows.Forms.ComboBox
+    Public WithEvents Label27 As System.Windows.Forms.Label
+    Public WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Public WithEvents chkIrregularPayments As System.Windows.Forms.CheckBox
+    Public WithEvents radOther As System.Windows.Forms.RadioButton
+    Public WithEvents rad30More As System.Windows.Forms.RadioButton
+    Public WithEvents Rad16 As System.Windows.Forms.RadioButton
+    Public WithEvents rad16to23 As System.Windows.Forms.RadioButton
+    Public WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Public WithEvents _lblFormLabel_87 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_86 As System.Windows.Forms.Label
+    Public WithEvents txtRatePerHour As System.Windows.Forms.TextBox
+    Public WithEvents txtStandardHours As System.Windows.Forms.TextBox
+    Public WithEvents cboPayMethod As System.Windows.Forms.ComboBox
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents chkSalaried As System.Windows.Forms.CheckBox
+    Public WithEvents cboCoCalcMeth As System.Windows.Forms.ComboBox
+    Public WithEvents cboCoPayFreq As System.Windows.Forms.ComboBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Public WithEvents chkHolidayHours As System.Windows.Forms.CheckBox
+    Public WithEvents txtHolidayAllowance As System.Windows.Forms.TextBox
+    Public WithEvents _lblFormLabel_16 As System.Windows.Forms.Label
+    Public WithEvents btnApplyToAllCompanies As System.Windows.Forms.Button
+    Public WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Public WithEvents optQuarterly As System.Windows.Forms.RadioButton
+    Public WithEvents optMonthly As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents txtQuarterlyTaxTextNotPayDirect As System.Windows.Forms.TextBox
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtQuarterlyTaxText As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,61 @@
+Partial Friend Class frmEmployeeBF
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents txtNetPay As System.Windows.Forms.TextBox
+    Public WithEvents txtTaxGrs As System.Windows.Forms.TextBox
+    Public WithEvents _lblFormLabel_2 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_74 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_75 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_93 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_114 As System.Windows.Forms.Label
+    Public WithEvents fraThisEmployment As System.Windows.Forms.GroupBox
+    Public WithEvents cboTaxPeriod As System.Windows.Forms.ComboBox
+    Public WithEvents txtAboveUEL2 As System.Windows.Forms.TextBox
+    Public WithEvents txtAboveUEL1 As System.Windows.Forms.TextBox
+    Public WithEvents txtAboveUEL0 As System.Windows.Forms.TextBox
+    Public WithEvents txtUptoLEL2 As System.Windows.Forms.TextBox
+    Public WithEvents cboNICode0 As System.Windows.Forms.ComboBox
+    Public WithEvents cboNICode1 As System.Windows.Forms.ComboBox
+    Public WithEvents cboNICode2 As System.Windows.Forms.ComboBox
+    Public WithEvents txtUptoLEL0 As System.Windows.Forms.TextBox
+    Public WithEvents txtUptoLEL1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtLELtoET_0 As System.Windows.Forms.TextBox
+    Public WithEvents _txtLELtoET_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtLELtoET_2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtETtoUAP_0 As System.Windows.Forms.TextBox
+    Public WithEvents _txtETtoUAP_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtETtoUAP_2 As System.Windows.Forms.TextBox
+    Public WithEvents txtTotalNI0 As System.Windows.Forms.TextBox
+    Public WithEvents txtTotalNI1 As System.Windows.Forms.TextBox
+    Public WithEvents txtTotalNI2 As System.Windows.Forms.TextBox
+    Public WithEvents txtEeNI0 As System.Windows.Forms.TextBox
+    Public WithEvents txtEeNI1 As System.Windows.Forms.TextBox
+    Public WithEvents txtEeNI2 As System.Windows.Forms.TextBox
+    Public WithEvents txtErNI0 As System.Windows.Forms.TextBox
+    Public WithEvents txtErNI1 As System.Windows.Forms.TextBox
+    Public WithEvents txtErNI2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtEmployerNI_0 As System.Windows.Forms.TextBox
+    Public WithEvents _txtEmployerNI_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtEmployerNI_2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtPKEmployeeBFNI_0 As System.Windows.Forms.TextBox
+    Public WithEvents _txtPKEmployeeBFNI_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtPKEmployeeBFNI_2 As System.Windows.Forms.TextBox
+    Public WithEvents fraNationalInsurance As System.Windows.Forms.GroupBox
+    Public WithEvents txtSMPPaid As System.Windows.Forms.TextBox
+    Public WithEvents txtSAPPaid As System.Windows.Forms.TextBox
+    Public WithEvents _lblFormLabel_103 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_104 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_105 As System.Windows.Forms.Label
+    Public WithEvents frmPaidRecaim As System.Windows.Forms.GroupBox
+    Public WithEvents txtRounding As System.Windows.Forms.TextBox
+    Public WithEvents txtStudentLoan As System.Windows.Forms.TextBox
+    Public WithEvents _lblFormLabel_82 As System.Windows.Forms.Label
+    Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Public WithEvents lblBFTaxWM As System.Windows.Forms.Label
+    Public WithEvents fraBF As System.Windows.Forms.Panel
+    Public WithEvents lblEmployee As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents cboNICode As Microsoft.VisualBasic.Compatibility.VB6.ComboBoxArray
+    Public WithEvents lblFormLabel As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+#End Region
+End Class

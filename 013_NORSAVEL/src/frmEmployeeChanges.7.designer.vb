@@ -1,0 +1,42 @@
+Partial Class frmEmployeeChanges
+    Inherits System.Windows.Forms.Form
+    Public WithEvents chkDeductionTax As System.Windows.Forms.CheckBox
+    Public WithEvents chkDeductionPension As System.Windows.Forms.CheckBox
+    Public WithEvents mecStartDate As System.Windows.Forms.MaskedTextBox
+    Public WithEvents _lblFormLabel_113 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_112 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_46 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_47 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_48 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_50 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_51 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_52 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_49 As System.Windows.Forms.Label
+    Public WithEvents fraDeduction As System.Windows.Forms.Panel
+    Public WithEvents _tabEmployee_TabPage6 As System.Windows.Forms.TabPage
+    Public WithEvents _lblFormLabel_100 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_101 As System.Windows.Forms.Label
+    Public WithEvents chkPaymentFinished As System.Windows.Forms.CheckBox
+    Public WithEvents chkCAOEARequired As System.Windows.Forms.CheckBox
+    Public WithEvents txtAOEIssuingBodyReference As System.Windows.Forms.TextBox
+    Public WithEvents chkApplyAdminCharge As System.Windows.Forms.CheckBox
+    Public WithEvents txtReference As System.Windows.Forms.TextBox
+    Public WithEvents txtProtectedEarnings As System.Windows.Forms.TextBox
+    Public WithEvents txtAEOStartingAmount As System.Windows.Forms.TextBox
+    Public WithEvents txtAEOAmount As System.Windows.Forms.TextBox
+    Public WithEvents cboOrderType As System.Windows.Forms.ComboBox
+    Public WithEvents cmdAddNewAEO As System.Windows.Forms.Button
+    Public WithEvents cmdDeleteAEO As System.Windows.Forms.Button
+    Public WithEvents cmdSaveAEO As System.Windows.Forms.Button
+    Public WithEvents cmdUndoAEO As System.Windows.Forms.Button
+    Public WithEvents cmdAEOMoveNext As System.Windows.Forms.Button
+    Public WithEvents txtAEOBalance As System.Windows.Forms.TextBox
+    Public WithEvents lvwAEO As System.Windows.Forms.ListView
+    Public WithEvents mecDateofIssue As System.Windows.Forms.MaskedTextBox
+    Public WithEvents mecAEOStartDate As System.Windows.Forms.MaskedTextBox
+    Public WithEvents mecFinishDate As System.Windows.Forms.MaskedTextBox
+    Public WithEvents mecAEODateReceived As System.Windows.Forms.MaskedTextBox
+    Public WithEvents Line1 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_110 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmFBIP35
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents _Label7_0 As System.Windows.Forms.Label
+	Public WithEvents _optEmpOutOfUK_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _optEmpOutOfUK_0 As System.Windows.Forms.RadioButton
+	Public WithEvents _Label6_0 As System.Windows.Forms.Label
+	Friend WithEvents grpTaxNI As System.Windows.Forms.GroupBox
+	Friend WithEvents lblTaxYear3 As System.Windows.Forms.Label
+	Public WithEvents Label1 As System.Windows.Forms.Label
+	Public WithEvents _Label2_1 As System.Windows.Forms.Label
+	Public WithEvents _Label3_1 As System.Windows.Forms.Label
+	Public WithEvents _Label5_1 As System.Windows.Forms.Label
+	Public WithEvents _Label6_1 As System.Windows.Forms.Label
+	Public WithEvents _Label7_1 As System.Windows.Forms.Label
+	Public WithEvents _Label8_1 As System.Windows.Forms.Label
+	Public WithEvents _Label9_1 As System.Windows.Forms.Label
+	Public WithEvents _Label10_1 As System.Windows.Forms.Label
+	Public WithEvents _Label11_1 As System.Windows.Forms.Label
+	Public WithEvents Label12 As System.Windows.Forms.Label
+	Public WithEvents Label13 As System.Windows.Forms.Label
+	Public WithEvents Label14 As System.Windows.Forms.Label
+	Public WithEvents Label15 As System.Windows.Forms.Label
+	Public WithEvents txtSLoanDed As System.Windows.Forms.TextBox
+	Public WithEvents txtTotalTaxandNic As System.Windows.Forms.TextBox
+	Public WithEvents txtTaxAdvance As System.Windows.Forms.TextBox
+	Public WithEvents txtTotalTax As System.Windows.Forms.TextBox
+	Public WithEvents txtTotalNICs As System.Windows.Forms.TextBox
+	Public WithEvents txtTotalTaxBox8 As System.Windows.Forms.TextBox
+	Public WithEvents txtTotalbox11 As System.Windows.Forms.TextBox
+	Friend WithEvents grpStatutory As System.Windows.Forms.GroupBox
+	Friend WithEvents lblTaxYear5 As System.Windows.Forms.Label
+	Public WithEvents Label17 As System.Windows.Forms.Label
+	Public WithEvents Label18 As System.Windows.Forms.Label
+	Public WithEvents Label19 As System.Windows.Forms.Label
+	Public WithEvents Label20 As System.Windows.Forms.Label
+	Public WithEvents Label21 As System.Windows.Forms.Label
+	Public WithEvents Label22 As System.Windows.Forms.Label
+	Public WithEvents Label23 As System.Windows.Forms.Label
+	Public WithEvents Label24 As System.Windows.Forms.Label
+	Public WithEvents Label25 As System.Windows.Forms.Label
+	Public WithEvents Label26 As System.Windows.Forms.Label
+	Public WithEvents Label27 As System.Windows.Forms.Label
+	Public WithEvents Label28 As System.Windows.Forms.Label
+	Public WithEvents Label29 As System.Windows.Forms.Label
+	Public WithEvents Label30 As System.Windows.Forms.Label
+	Public WithEvents Label31 As System.Windows.Forms.Label
+	Public WithEvents Label32 As System.Windows.Forms.Label
+	Public WithEvents Label33 As System.Windows.Forms.Label
+	Public WithEvents Label34 As System.Windows.Forms.Label
+	Public WithEvents Label35 As System.Windows.Forms.Label
+	Public WithEvents Label41 As System.Windows.Forms.Label
+	Public WithEvents Label16 As System.Windows.Forms.Label
+	Public WithEvents Label59 As System.Windows.Forms.Label
+	Public WithEvents txtSSPSMPFunding As System.Windows.Forms.TextBox
+	Public WithEvents txtSAPCompensation As System.Windows.Forms.TextBox
+	Public WithEvents txtSAPRecovered As System.Windows.Forms.TextBox
+	Public WithEvents txtOSPPCompensation As System.Windows.Forms.TextBox
+	Public WithEvents txtSMPCompensation As System.Windows.Forms.TextBox
+#End Region
+End Class

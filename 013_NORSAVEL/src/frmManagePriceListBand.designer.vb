@@ -1,0 +1,352 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmManagePriceListBand
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pnlHeader = New System.Windows.Forms.Panel()
+        Me.lblHeaderTitle = New System.Windows.Forms.Label()
+        Me.pnlFooter = New System.Windows.Forms.Panel()
+        Me.btnSave = New System.Windows.Forms.Button()
+        Me.pnlHR = New System.Windows.Forms.Panel()
+        Me.btnClose = New System.Windows.Forms.Button()
+        Me.pnlMain = New System.Windows.Forms.Panel()
+        Me.chkUnlimited = New System.Windows.Forms.CheckBox()
+        Me.txtTo = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.txtName = New System.Windows.Forms.TextBox()
+        Me.lblName = New System.Windows.Forms.Label()
+        Me.lblFirstElement = New System.Windows.Forms.Label()
+        Me.pnlNotification = New System.Windows.Forms.Panel()
+        Me.lnkNotificationClose = New System.Windows.Forms.LinkLabel()
+        Me.lnkNotificationDetails = New System.Windows.Forms.LinkLabel()
+        Me.lblNotificationDescription = New System.Windows.Forms.Label()
+        Me.txtFrom = New System.Windows.Forms.TextBox()
+        Me.txtRate = New System.Windows.Forms.TextBox()
+        Me.lblAmountRate = New System.Windows.Forms.Label()
+        Me.lblFrom = New System.Windows.Forms.Label()
+        Me.pnlHeader.SuspendLayout()
+        Me.pnlFooter.SuspendLayout()
+        Me.pnlMain.SuspendLayout()
+        Me.pnlNotification.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlHeader
+        '
+        Me.pnlHeader.AutoSize = True
+        Me.pnlHeader.BackColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.pnlHeader.Controls.Add(Me.lblHeaderTitle)
+        Me.pnlHeader.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlHeader.Location = New System.Drawing.Point(0, 0)
+        Me.pnlHeader.MinimumSize = New System.Drawing.Size(60, 70)
+        Me.pnlHeader.Name = "pnlHeader"
+        Me.pnlHeader.Size = New System.Drawing.Size(527, 70)
+        Me.pnlHeader.TabIndex = 71
+        '
+        'lblHeaderTitle
+        '
+        Me.lblHeaderTitle.AutoSize = True
+        Me.lblHeaderTitle.BackColor = System.Drawing.Color.Transparent
+        Me.lblHeaderTitle.Font = New System.Drawing.Font("Segoe UI", 19.0!)
+        Me.lblHeaderTitle.ForeColor = System.Drawing.Color.White
+        Me.lblHeaderTitle.Location = New System.Drawing.Point(11, 16)
+        Me.lblHeaderTitle.Name = "lblHeaderTitle"
+        Me.lblHeaderTitle.Size = New System.Drawing.Size(281, 36)
+        Me.lblHeaderTitle.TabIndex = 25
+        Me.lblHeaderTitle.Tag = "headertitle"
+        Me.lblHeaderTitle.Text = "Manage Price List Band"
+        '
+        'pnlFooter
+        '
+        Me.pnlFooter.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.pnlFooter.Controls.Add(Me.btnSave)
+        Me.pnlFooter.Controls.Add(Me.pnlHR)
+        Me.pnlFooter.Controls.Add(Me.btnClose)
+        Me.pnlFooter.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlFooter.Location = New System.Drawing.Point(0, 271)
+        Me.pnlFooter.Name = "pnlFooter"
+        Me.pnlFooter.Size = New System.Drawing.Size(527, 80)
+        Me.pnlFooter.TabIndex = 82
+        '
+        'btnSave
+        '
+        Me.btnSave.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSave.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(142, Byte), Integer), CType(CType(239, Byte), Integer))
+        Me.btnSave.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnSave.FlatAppearance.BorderSize = 0
+        Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnSave.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.btnSave.ForeColor = System.Drawing.Color.White
+        Me.btnSave.Location = New System.Drawing.Point(358, 18)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(158, 42)
+        Me.btnSave.TabIndex = 40
+        Me.btnSave.Tag = "MainAction"
+        Me.btnSave.Text = "Save && Close"
+        Me.btnSave.UseVisualStyleBackColor = False
+        '
+        'pnlHR
+        '
+        Me.pnlHR.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pnlHR.BackColor = System.Drawing.Color.LightGray
+        Me.pnlHR.Location = New System.Drawing.Point(-11, 2)
+        Me.pnlHR.Name = "pnlHR"
+        Me.pnlHR.Size = New System.Drawing.Size(559, 1)
+        Me.pnlHR.TabIndex = 13
+        Me.pnlHR.Tag = "horizontalrule"
+        '
+        'btnClose
+        '
+        Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnClose.BackColor = System.Drawing.Color.White
+        Me.btnClose.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnClose.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnClose.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.btnClose.ForeColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(45, Byte), Integer), CType(CType(145, Byte), Integer))
+        Me.btnClose.Location = New System.Drawing.Point(194, 18)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(158, 42)
+        Me.btnClose.TabIndex = 50
+        Me.btnClose.Tag = "CancelAction"
+        Me.btnClose.Text = "Cancel"
+        Me.btnClose.UseVisualStyleBackColor = False
+        '
+        'pnlMain
+        '
+        Me.pnlMain.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pnlMain.Controls.Add(Me.chkUnlimited)
+        Me.pnlMain.Controls.Add(Me.txtTo)
+        Me.pnlMain.Controls.Add(Me.Label1)
+        Me.pnlMain.Controls.Add(Me.txtName)
+        Me.pnlMain.Controls.Add(Me.lblName)
+        Me.pnlMain.Controls.Add(Me.lblFirstElement)
+        Me.pnlMain.Controls.Add(Me.pnlNotification)
+        Me.pnlMain.Controls.Add(Me.txtFrom)
+        Me.pnlMain.Controls.Add(Me.txtRate)
+        Me.pnlMain.Controls.Add(Me.lblAmountRate)
+        Me.pnlMain.Controls.Add(Me.lblFrom)
+        Me.pnlMain.Location = New System.Drawing.Point(0, 70)
+        Me.pnlMain.Name = "pnlMain"
+        Me.pnlMain.Size = New System.Drawing.Size(528, 195)
+        Me.pnlMain.TabIndex = 104
+        '
+        'chkUnlimited
+        '
+        Me.chkUnlimited.AutoSize = True
+        Me.chkUnlimited.Location = New System.Drawing.Point(301, 103)
+        Me.chkUnlimited.Name = "chkUnlimited"
+        Me.chkUnlimited.Size = New System.Drawing.Size(69, 17)
+        Me.chkUnlimited.TabIndex = 20
+        Me.chkUnlimited.Text = "Unlimited"
+        Me.chkUnlimited.UseVisualStyleBackColor = True
+        '
+        'txtTo
+        '
+        Me.txtTo.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.txtTo.Location = New System.Drawing.Point(181, 99)
+        Me.txtTo.Name = "txtTo"
+        Me.txtTo.Size = New System.Drawing.Size(112, 23)
+        Me.txtTo.TabIndex = 10
+        Me.txtTo.Tag = "!"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 11.0!)
+        Me.Label1.Location = New System.Drawing.Point(147, 102)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(28, 20)
+        Me.Label1.TabIndex = 133
+        Me.Label1.Tag = "controltitle"
+        Me.Label1.Text = "To:"
+        '
+        'txtName
+        '
+        Me.txtName.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.txtName.Location = New System.Drawing.Point(181, 28)
+        Me.txtName.Name = "txtName"
+        Me.txtName.Size = New System.Drawing.Size(206, 23)
+        Me.txtName.TabIndex = 1
+        Me.txtName.Tag = "!"
+        '
+        'lblName
+        '
+        Me.lblName.AutoSize = True
+        Me.lblName.Font = New System.Drawing.Font("Segoe UI", 11.0!)
+        Me.lblName.Location = New System.Drawing.Point(123, 28)
+        Me.lblName.Name = "lblName"
+        Me.lblName.Size = New System.Drawing.Size(52, 20)
+        Me.lblName.TabIndex = 131
+        Me.lblName.Tag = "controltitle"
+        Me.lblName.Text = "Name:"
+        '
+        'lblFirstElement
+        '
+        Me.lblFirstElement.AutoSize = True
+        Me.lblFirstElement.Location = New System.Drawing.Point(0, 0)
+        Me.lblFirstElement.Name = "lblFirstElement"
+        Me.lblFirstElement.Size = New System.Drawing.Size(0, 13)
+        Me.lblFirstElement.TabIndex = 129
+        '
+        'pnlNotification
+        '
+        Me.pnlNotification.BackColor = System.Drawing.Color.DodgerBlue
+        Me.pnlNotification.Controls.Add(Me.lnkNotificationClose)
+        Me.pnlNotification.Controls.Add(Me.lnkNotificationDetails)
+        Me.pnlNotification.Controls.Add(Me.lblNotificationDescription)
+        Me.pnlNotification.Location = New System.Drawing.Point(-31, 0)
+        Me.pnlNotification.Name = "pnlNotification"
+        Me.pnlNotification.Size = New System.Drawing.Size(619, 42)
+        Me.pnlNotification.TabIndex = 128
+        '
+        'lnkNotificationClose
+        '
+        Me.lnkNotificationClose.ActiveLinkColor = System.Drawing.Color.White
+        Me.lnkNotificationClose.AutoSize = True
+        Me.lnkNotificationClose.DisabledLinkColor = System.Drawing.Color.White
+        Me.lnkNotificationClose.Font = New System.Drawing.Font("Segoe UI", 11.0!, System.Drawing.FontStyle.Bold)
+        Me.lnkNotificationClose.ForeColor = System.Drawing.Color.White
+        Me.lnkNotificationClose.LinkColor = System.Drawing.Color.White
+        Me.lnkNotificationClose.Location = New System.Drawing.Point(501, 12)
+        Me.lnkNotificationClose.Name = "lnkNotificationClose"
+        Me.lnkNotificationClose.Size = New System.Drawing.Size(46, 20)
+        Me.lnkNotificationClose.TabIndex = 3
+        Me.lnkNotificationClose.TabStop = True
+        Me.lnkNotificationClose.Text = "Close"
+        '
+        'lnkNotificationDetails
+        '
+        Me.lnkNotificationDetails.ActiveLinkColor = System.Drawing.Color.White
+        Me.lnkNotificationDetails.AutoSize = True
+        Me.lnkNotificationDetails.DisabledLinkColor = System.Drawing.Color.White
+        Me.lnkNotificationDetails.Font = New System.Drawing.Font("Segoe UI", 11.0!, System.Drawing.FontStyle.Bold)
+        Me.lnkNotificationDetails.ForeColor = System.Drawing.Color.White
+        Me.lnkNotificationDetails.LinkColor = System.Drawing.Color.White
+        Me.lnkNotificationDetails.Location = New System.Drawing.Point(235, 12)
+        Me.lnkNotificationDetails.Name = "lnkNotificationDetails"
+        Me.lnkNotificationDetails.Size = New System.Drawing.Size(89, 20)
+        Me.lnkNotificationDetails.TabIndex = 2
+        Me.lnkNotificationDetails.TabStop = True
+        Me.lnkNotificationDetails.Text = "View Errors"
+        '
+        'lblNotificationDescription
+        '
+        Me.lblNotificationDescription.AutoSize = True
+        Me.lblNotificationDescription.Font = New System.Drawing.Font("Segoe UI", 11.0!, System.Drawing.FontStyle.Bold)
+        Me.lblNotificationDescription.ForeColor = System.Drawing.Color.White
+        Me.lblNotificationDescription.Location = New System.Drawing.Point(44, 12)
+        Me.lblNotificationDescription.Name = "lblNotificationDescription"
+        Me.lblNotificationDescription.Size = New System.Drawing.Size(190, 20)
+        Me.lblNotificationDescription.TabIndex = 1
+        Me.lblNotificationDescription.Tag = "nostyle"
+        Me.lblNotificationDescription.Text = "lblNotificationDescription"
+        '
+        'txtFrom
+        '
+        Me.txtFrom.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.txtFrom.Location = New System.Drawing.Point(181, 63)
+        Me.txtFrom.Name = "txtFrom"
+        Me.txtFrom.Size = New System.Drawing.Size(112, 23)
+        Me.txtFrom.TabIndex = 5
+        Me.txtFrom.Tag = "!"
+        '
+        'txtRate
+        '
+        Me.txtRate.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.txtRate.Location = New System.Drawing.Point(181, 137)
+        Me.txtRate.Name = "txtRate"
+        Me.txtRate.Size = New System.Drawing.Size(134, 23)
+        Me.txtRate.TabIndex = 30
+        Me.txtRate.Tag = "!"
+        '
+        'lblAmountRate
+        '
+        Me.lblAmountRate.Font = New System.Drawing.Font("Segoe UI", 11.0!)
+        Me.lblAmountRate.Location = New System.Drawing.Point(104, 138)
+        Me.lblAmountRate.Name = "lblAmountRate"
+        Me.lblAmountRate.Size = New System.Drawing.Size(71, 20)
+        Me.lblAmountRate.TabIndex = 88
+        Me.lblAmountRate.Tag = "controltitle"
+        Me.lblAmountRate.Text = "Rate:"
+        Me.lblAmountRate.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'lblFrom
+        '
+        Me.lblFrom.AutoSize = True
+        Me.lblFrom.Font = New System.Drawing.Font("Segoe UI", 11.0!)
+        Me.lblFrom.Location = New System.Drawing.Point(129, 66)
+        Me.lblFrom.Name = "lblFrom"
+        Me.lblFrom.Size = New System.Drawing.Size(46, 20)
+        Me.lblFrom.TabIndex = 86
+        Me.lblFrom.Tag = "controltitle"
+        Me.lblFrom.Text = "From:"
+        '
+        'frmManagePriceListBand
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(527, 351)
+        Me.Controls.Add(Me.pnlMain)
+        Me.Controls.Add(Me.pnlFooter)
+        Me.Controls.Add(Me.pnlHeader)
+        Me.MaximumSize = New System.Drawing.Size(543, 390)
+        Me.MinimumSize = New System.Drawing.Size(543, 390)
+        Me.Name = "frmManagePriceListBand"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Manage Price List Band"
+        Me.pnlHeader.ResumeLayout(False)
+        Me.pnlHeader.PerformLayout()
+        Me.pnlFooter.ResumeLayout(False)
+        Me.pnlMain.ResumeLayout(False)
+        Me.pnlMain.PerformLayout()
+        Me.pnlNotification.ResumeLayout(False)
+        Me.pnlNotification.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Private WithEvents pnlHeader As System.Windows.Forms.Panel
+    Private WithEvents lblHeaderTitle As System.Windows.Forms.Label
+    Private WithEvents pnlFooter As System.Windows.Forms.Panel
+    Private WithEvents btnClose As System.Windows.Forms.Button
+    Private WithEvents pnlHR As System.Windows.Forms.Panel
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Private WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents lblAmountRate As System.Windows.Forms.Label
+    Friend WithEvents lblFrom As System.Windows.Forms.Label
+    Friend WithEvents txtFrom As System.Windows.Forms.TextBox
+    Friend WithEvents txtRate As System.Windows.Forms.TextBox
+    Friend WithEvents lblFirstElement As System.Windows.Forms.Label
+    Friend WithEvents pnlNotification As System.Windows.Forms.Panel
+    Friend WithEvents lnkNotificationClose As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkNotificationDetails As System.Windows.Forms.LinkLabel
+    Private WithEvents lblNotificationDescription As System.Windows.Forms.Label
+    Friend WithEvents txtName As System.Windows.Forms.TextBox
+    Friend WithEvents lblName As System.Windows.Forms.Label
+    Friend WithEvents txtTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents chkUnlimited As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,41 @@
+using System;
+using System.Collections.Generic;
+using QUAVOLIX.Datasets.Standard;
+
+namespace OBROTOR
+{
+    /// <summary>
+    /// Validation rules for tblBankAccount rows. No field checks are made yet, so every row passes.
+    /// </summary>
+    public class clsBankAccountValidate
+    {
+        /// <summary>
+        /// Validates all fields on a row of tblBankAccount before allowing an Insert or Update.
+        /// </summary>
+        /// <param name="vdrBankAccount">Row of data in tblBankAccount</param>
+        /// <param name="rlsBLLMessage">BLL Messages</param>
+        /// <returns>True or False</returns>
+        public bool ValidateBankAccount(dstBankAccount.tblBankAccountRow vdrBankAccount, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnValidate = true;
+
+            try
+            {
+            }
+            catch (System.Data.SqlClient.SqlException ex)
+            {
+                blnValidate = false;
+                throw ex;
+            }
+            catch (System.Exception ex)
+            {
+                blnValidate = false;
+                throw ex;
+            }
+
+            // Always true, because the try block holds no checks. A false result would block the
+            // caller's insert or update.
+            return blnValidate;
+        }
+    }
+}

@@ -1,0 +1,35 @@
+using System;
+using System.Collections.Generic;
+using QUAVOLIX;
+using QUAVOLIX.Datasets.Standard;
+using System.Data.SqlClient;
+
+namespace OBROTOR
+{
+    /// <summary>
+    /// Validator for company four-week rows; it has no checks and always returns true.
+    /// </summary>
+    public class clsCompanyFourWeekValidate
+    {
+        public bool ValidateCompanyFourWeek(dstCompanyFourWeek.tblCompanyFourWeekRow vdrCompanyFourWeek,
+            ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnRowValidated = true;
+
+            try
+            {
+            }
+            catch (SqlException vsqlexSQLException)
+            {
+                blnRowValidated = false;
+                throw vsqlexSQLException;
+            }
+            catch (Exception vexGenException)
+            {
+                blnRowValidated = false;
+                throw vexGenException;
+            }
+            return blnRowValidated;
+        }
+    }
+}

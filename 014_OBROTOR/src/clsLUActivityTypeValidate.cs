@@ -1,0 +1,42 @@
+using System;
+using System.Collections.Generic;
+
+using QUAVOLIX;
+using QUAVOLIX.Datasets.Standard;
+using System.Data.SqlClient;
+
+using DraleRix;
+
+
+namespace OBROTOR {
+    /// <summary>
+    /// Validation hook for activity-type rows.
+    /// </summary>
+    public class clsLUActivityTypeValidate {
+
+        /// <summary>
+        /// The try block is empty, so every row passes and the method returns true. Nothing is ever
+        /// added to rlsBLLMessage.
+        /// </summary>
+        public bool ValidateLUActivityType(dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType, ref List<clsBLLMessage> rlsBLLMessage) {
+            bool blnSuccess = true;
+
+            try
+            {
+
+            }
+            catch (SqlException exc)
+            {
+                blnSuccess = false;
+                throw exc;
+            }
+            catch (Exception exc)
+            {
+                blnSuccess = false;
+                throw exc;
+            }
+
+            return blnSuccess;
+        }
+    }
+}

@@ -1,0 +1,44 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using OBROTOR;
+using QUAVOLIX;
+using QUAVOLIX.Datasets.Standard;
+using DraleRix;
+using QPAYE1617;
+using QPAYE1617.Datasets.Extended;
+using QPAYE1617.Datasets.Standard;
+
+namespace OBROTOR
+{
+    public class clsPaySharedPLValidate
+    {
+        /// <summary>
+        /// No checks run in the try block, so every shared parental leave row validates and no
+        /// messages are added to rlsBLLMessage.
+        /// </summary>
+        public bool ValidatePaySharedPL(dstPaySharedPL.tblPaySharedPLRow vdrPaySharedPL,
+                                           ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnRowValidates = true;
+
+            try
+            {
+
+            }
+            catch (SqlException exc)
+            {
+                blnRowValidates = false;
+                throw exc;
+            }
+            catch (Exception ec)
+            {
+                blnRowValidates = false;
+                throw ec;
+            }
+
+            return blnRowValidates;
+
+        }
+    }
+}

@@ -1,0 +1,49 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using DraleRix;
+using QUAVOLIX;
+
+
+namespace OBROTOR
+{
+	/// <summary>
+	/// Validation hook for ReportIRRemittance rows. The try block is empty, so every row is
+	/// accepted.
+	/// </summary>
+	public class clsReportIRRemittanceValidate
+	{
+		#region Validate Functions
+
+		/// <summary>
+		/// Always returns true and adds no messages to rlsBLLMessage.
+		/// </summary>
+		public bool ValidateReportIRRemittance(QUAVOLIX.Datasets.Standard.dstReportIRRemittance.tblReportIRRemittanceRow vdrReportIRRemittance, ref List<clsBLLMessage> rlsBLLMessage)
+		{
+			var ysuccess = true;
+
+			try
+			{
+
+			}
+			catch (SqlException SQLex)
+			{
+				ysuccess = false;
+				throw SQLex;
+			}
+			catch (Exception Ex)
+			{
+				ysuccess = false;
+				throw Ex;
+			}
+
+
+			return ysuccess;
+
+		}
+
+
+		#endregion
+		
+	}
+}

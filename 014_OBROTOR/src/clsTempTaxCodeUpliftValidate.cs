@@ -1,0 +1,49 @@
+using System;
+using System.Collections.Generic;
+using QUAVOLIX;
+using QUAVOLIX.Datasets.Standard;
+using System.Data.SqlClient;
+using DraleRix;
+using CyteFenDAL;
+
+namespace OBROTOR
+{
+	/// <summary>
+	/// The validator for temporary tax code uplift rows.
+	/// </summary>
+	public class clsTempTaxCodeUpliftValidate
+	{
+		/// <summary>
+		/// Function to validate Temporary Tax Code Uplift table for Overtime.
+		/// Requires: A dstTempTaxCodeUplift.tblTempTaxCodeUpliftRow object containing the row to validate and a List of type clsBLLMessage to store errors.
+		/// Ensures: Returns True if all is valid, or False if the data is invalid.
+		/// </summary>
+		/// <param name="vdrTempTaxCodeUplift"></param>
+		/// <param name="rlsBLLMessage"></param>
+		/// <returns></returns>
+		public bool ValidateTempTaxCodeUplift(dstTempTaxCodeUplift.tblTempTaxCodeUpliftRow vdrTempTaxCodeUplift, ref List<clsBLLMessage> rlsBLLMessage)
+		{
+			// The try block is empty, so this method always returns true and never adds anything
+			// to rlsBLLMessage.
+			bool blnValid = true;
+
+			try
+			{
+			}
+			catch (SqlException exceptSQL)
+			{
+				blnValid = false;
+				// Writing "throw exceptSQL" resets the exception's stack trace to this point, so
+				// the place where it was first thrown is lost.
+				throw exceptSQL;
+			}
+			catch (Exception exceptGeneral)
+			{
+				blnValid = false;
+				throw exceptGeneral;
+			}
+
+			return blnValid;
+		}
+	}
+}

@@ -1,0 +1,13 @@
+namespace BRASAVEL.Classes.WebAPI.Responses
+{
+    /// <summary>
+    /// Submission status codes.
+    /// </summary>
+    public enum SubmissionStatus
+    {
+        None,
+        Successful,
+        Partial,
+        Failed
+    }
+}

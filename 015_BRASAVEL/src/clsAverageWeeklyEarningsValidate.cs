@@ -1,0 +1,39 @@
+using System;
+using System.Data.SqlTypes;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using DORVAVO;
+using DORVAVO.Datasets;
+using DORVAVO.Datasets.Standard;
+using BELDAVO.Classes;
+using BELDAVO;
+using System.Web;
+/*GENERATED INFORMATION 03/11/2020 10:57:28*/
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Validator for an average weekly earnings row. With no checks it returns true and adds no
+    /// messages.
+    /// </summary>
+    public class clsAverageWeeklyEarningsValidate
+    {
+        public bool ValidateAverageWeeklyEarnings(dstAverageWeeklyEarnings.tblAverageWeeklyEarningsRow vdrAverageWeeklyEarnings, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool bln = true;
+            try
+            {
+            }
+            catch (SqlException ex)
+            {
+                bln = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                bln = false;
+                throw ex;
+            }
+            return bln;
+        }
+    }
+}

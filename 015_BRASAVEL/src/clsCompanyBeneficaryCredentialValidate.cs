@@ -1,0 +1,50 @@
+using System;
+using System.Collections.Generic;
+using DORVAVO;
+using DORVAVO.Datasets;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Views;
+using DORVAVO.StoredProcedures;
+using DORVAVO.Crystals;
+using DORVAVO.Lists;
+using System.Data.SqlClient;
+
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Holds no rules, so every beneficiary credential row is accepted.
+    /// </summary>
+    public class clsCompanyBeneficaryCredentialValidate
+    {
+        /// <summary>
+        /// Both parameters are ignored. With an empty try, the method always returns true.
+        /// </summary>
+        public bool ValidateCompanyBeneficaryCredential(dstCompanyBeneficaryCredential.tblCompanyBeneficaryCredentialRow vdrCompanyBeneficaryCredential, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnReturn = true;
+
+            try
+            {
+
+            }
+            catch (SqlException exc)
+            {
+                blnReturn = false;
+
+                throw exc;
+            }
+            catch (Exception exc)
+            {
+                blnReturn = false;
+
+                throw exc;
+            }
+            finally
+            {
+
+            }
+
+            return blnReturn;
+        }
+    }
+}

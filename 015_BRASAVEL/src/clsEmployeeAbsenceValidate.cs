@@ -1,0 +1,45 @@
+namespace BRASAVEL {
+    using System;
+    using System.Collections.Generic;
+    using System.Data.SqlClient;
+    using DORVAVO.Datasets.Standard;
+    using DORVAVO.Queries.Standard.SelectOne;
+    using GalneRen1718.Classes.Globals;
+    using GalneRen1718.Enumerators.Standard;
+    using GalneRen1718.Helpers;
+    
+    
+    /// <summary>
+    /// clsEmployeeAbsenceValidate
+    /// Table: tblEmployeeAbsence
+    /// </summary>
+    public class clsEmployeeAbsenceValidate {
+        
+        /// <summary>
+        /// ValidateEmployeeAbsence
+        /// </summary>
+        /// <param name="vdrEmployeeAbsence">DORVAVO.Datasets.Standard.dstEmployeeAbsence.tblEmployeeAbsenceRow</param>
+        /// <param name="rlsBLLMessage">Reference Collection BLLMessage</param>
+        /// <returns>bool</returns>
+        public bool ValidateEmployeeAbsence(dstEmployeeAbsence.tblEmployeeAbsenceRow vdrEmployeeAbsence, ref List<clsBLLMessage> rlsBLLMessage) {
+            // Nothing executes inside try, so the catch blocks are unreachable and the method
+            // always returns true.
+            bool lblnSuccess = true;
+            
+            try {
+                
+            }
+            catch (SqlException ex) {
+                lblnSuccess = false;
+                throw ex;
+            }
+            catch (Exception ex) {
+                lblnSuccess = false;
+                throw ex;
+            }
+            
+            // RETURN boolean value
+            return lblnSuccess;
+        }
+    }
+}

@@ -1,0 +1,51 @@
+using System;
+using System.Collections.Generic;
+
+using DORVAVO.Datasets.Standard.dstLUActivityGroupTableAdapters;
+using DORVAVO.Lists.TableAdapters;
+using DORVAVO.Lists.Table;
+
+using static DORVAVO.Datasets.Standard.dstLUActivityGroup;
+
+using System.Data.SqlClient;
+
+using BRASAVEL.Classes.Validate.List;
+
+using GalneRen.Generic.Constants;
+using GalneRen.Generic;
+
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Checks one activity group lookup row before it is saved.
+    /// </summary>
+    public class clsLUActivityGroupValidate
+    {
+        /// <summary>
+        /// Returns true and adds nothing to rlsBLLMessage. Exceptions are rethrown to the caller.
+        /// </summary>
+        public bool ValidateLUActivityGroup(tblLUActivityGroupRow vdrLUActivityGroup, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnReturnValue = true;
+
+            try
+            {
+
+
+            }
+            catch (SqlException ex)
+            {
+                blnReturnValue = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnReturnValue = false;
+                throw ex;
+            }
+
+            return blnReturnValue;
+        }
+
+    }
+}

@@ -1,0 +1,36 @@
+using System;
+using System.Collections.Generic;
+using DORVAVO.Datasets.Standard;
+
+namespace BRASAVEL
+{
+    public class clsPayNIValidate
+    {
+        #region Validation Methods
+
+        /// <summary>
+        /// Contains no checks, so every row passes and true is always returned. The message list
+        /// stays untouched.
+        /// </summary>
+        public bool ValidatePayNI(dstPayNI.tblPayNIRow vdrPayNI, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool isSuccess = true;
+
+            try
+            {
+            }
+            catch (System.Data.SqlClient.SqlException ex)
+            {
+                isSuccess = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                isSuccess = false;
+                throw ex;
+            }
+            return isSuccess;
+        }
+        #endregion
+    }
+}

@@ -1,0 +1,52 @@
+using System;
+using System.Collections.Generic;
+
+using DORVAVO.Datasets.Standard.dstPayPensionFundTableAdapters;
+using DORVAVO.Lists.TableAdapters;
+using DORVAVO.Lists.Table;
+using DORVAVO;
+
+using static DORVAVO.Datasets.Standard.dstPayPensionFund;
+
+using System.Data.SqlClient;
+
+using BRASAVEL.Classes.Validate.List;
+
+using GalneRen.Generic.Constants;
+using GalneRen.Generic;
+
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Checks one pay pension fund row before it is saved.
+    /// </summary>
+    public class clsPayPensionFundValidate
+    {
+        /// <summary>
+        /// Returns true and adds nothing to rlsBLLMessage. Exceptions are rethrown to the caller.
+        /// </summary>
+        public bool ValidatePayPensionFund(tblPayPensionFundRow vdrPayPensionFund, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnReturnValue = true;
+
+            try
+            {
+
+
+            }
+            catch (SqlException ex)
+            {
+                blnReturnValue = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnReturnValue = false;
+                throw ex;
+            }
+
+            return blnReturnValue;
+        }
+
+    }
+}

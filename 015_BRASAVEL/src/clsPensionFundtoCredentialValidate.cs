@@ -1,0 +1,41 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using DORVAVO;
+using DORVAVO.Datasets.Standard.dstPensionFundtoCredentialTableAdapters;
+using System.Windows.Forms;
+
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Validation hook for pension-fund-to-credential rows, called before the row is written.
+    /// </summary>
+    public class clsPensionFundtoCredentialValidate
+    {
+        /// <summary>
+        /// The try block is empty, so this always returns true and adds nothing to rlsBLLMessage
+        /// for any row.
+        /// </summary>
+        public bool ValidatePensionFundtoCredential(DORVAVO.Datasets.Standard.dstPensionFundtoCredential.tblPensionFundtoCredentialRow vdrPensionFundtoCredential, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnResult = true;
+
+            try
+            {
+
+            }
+            catch (SqlException exc)
+            {
+                blnResult = false;
+                throw exc;
+            }
+            catch (Exception ex)
+            {
+                blnResult = false;
+                throw ex;
+            }
+
+            return blnResult;
+        }
+    }
+}

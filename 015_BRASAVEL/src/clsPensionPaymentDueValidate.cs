@@ -1,0 +1,39 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using DORVAVO.Datasets.Standard;
+
+namespace BRASAVEL
+{
+    public class clsPensionPaymentDueValidate
+    {
+
+        /// <summary>
+        /// No rules are checked yet, so this always returns true and leaves the row and the message
+        /// list untouched, whatever the payment row holds.
+        /// </summary>
+        public Boolean ValidatePensionPaymentDue(dstPensionPaymentDue.tblPensionPaymentDueRow vdrPensionPaymentDue, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            Boolean blnRecordStatus = true;
+
+            try
+            {
+            }
+            catch (SqlException ex)
+            {
+
+                blnRecordStatus = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+
+                blnRecordStatus = false;
+                throw ex;
+            }
+
+            return blnRecordStatus;
+
+        }
+    }
+}

@@ -1,0 +1,9 @@
+namespace DraleRix.Payroll.Constants
+{
+    /// <summary>
+    /// Internal class with no members and no behaviour.
+    /// </summary>
+    class clsConst
+    {
+    }
+}

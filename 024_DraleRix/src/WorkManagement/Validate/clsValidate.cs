@@ -1,0 +1,9 @@
+namespace DraleRix.WorkManagement.Validate
+{
+    /// <summary>
+    /// Internal class with no members and no behaviour.
+    /// </summary>
+    class clsValidate
+    {
+    }
+}

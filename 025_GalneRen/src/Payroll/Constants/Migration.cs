@@ -1,0 +1,10 @@
+namespace GalneRen.Payroll.Constants
+{
+    /// <summary>
+    /// Message text used when a company has been migrated.
+    /// </summary>
+    public class Migration
+    {
+        public const string strMigrationMessage = "Company Migrated.";
+    }
+}

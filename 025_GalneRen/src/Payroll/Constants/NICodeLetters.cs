@@ -1,0 +1,26 @@
+namespace GalneRen.Payroll.Constants
+{
+    /// <summary>
+    /// Single-letter NI category codes. The members are not in alphabetical order; the order shown
+    /// has no effect, since each is a separate constant.
+    /// </summary>
+    public class NICodeLetters
+    {
+        public const string strNICodeA = "A";
+        public const string strNICodeB = "B";
+        public const string strNICodeC = "C";
+        public const string strNICodeD = "D";
+        public const string strNICodeE = "E";
+        public const string strNICodeF = "F";
+        public const string strNICodeG = "G";
+        public const string strNICodeS = "S";
+        public const string strNICodeX = "X";
+        public const string strNICodeJ = "J";
+        public const string strNICodeL = "L";
+        public const string strNICodeM = "M";
+        public const string strNICodeZ = "Z";
+        public const string strNICodeI = "I";
+        public const string strNICodeK = "K";
+        public const string strNICodeH = "H";
+    }
+}

@@ -1,0 +1,9 @@
+namespace GalneRen.Payroll.Constants
+{
+    /// <summary>
+    /// Has no members and is internal to this assembly.
+    /// </summary>
+    class clsConst
+    {
+    }
+}

@@ -1,0 +1,7 @@
+namespace GalneRen.Portal.Constants
+{
+     public class SessionVariable
+     {
+          public const string strUSER_SESSION = "USER_SESSION";
+     }
+}

@@ -1,0 +1,7 @@
+namespace GalneRen.Portal.Constants
+{
+     public class WebProducts
+     {
+          public const string strPortal = "TALMEVIK Portal";
+     }
+}
