@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.BackupAndRestore1718EXE.frmBackupAndRestore
+            Me.MainForm = New Global.BackupAndRestore1718.frmBackupAndRestore
         End Sub
     End Class
 End Namespace
