@@ -82,4 +82,62 @@ Module modEnums
 				GovMsgRoleInter = 1
 				GovMsgRoleWitness = 2
 		End Enum
+
+		''' <summary>
+		''' The fields ConvertEnumToString can spell, numbered as GovEnumTypes.
+		''' </summary>
+		Public Enum qgDetailsType
+				qgQualifier = 0
+				qgFunctionType = 1
+				qgTransformation = 2
+				qgGatewayTest = 3
+				qgAuthMethod = 5
+				qgAuthRole = 6
+		End Enum
+
+		''' <summary>
+		''' The qg* value enums below take the numbers of the GovMsg* enums that callers set on the
+		''' data object, so that each value is spelt as the caller meant.
+		''' </summary>
+		Public Enum qgMessageQualifier
+				qgQualifierRequest = 0
+				qgQualifierAcknowledgement = 1
+				qgQualifierResponse = 2
+				qgQualifierPoll = 3
+				qgQualifierError = 4
+		End Enum
+
+		Public Enum qgMessageFunction
+				qgFunctionList = 0
+				qgFunctionRead = 1
+				qgFunctionDelete = 2
+				qgFunctionAdd = 3
+				qgFunctionSubmit = 4
+		End Enum
+
+		Public Enum qgTransformationType
+				qgTransformationXML = 0
+				qgTransformationHTML = 1
+				qgTransformationText = 2
+		End Enum
+
+		''' <summary>
+		''' Callers set GatewayTest to 1 for a test submission and 0 for a live one.
+		''' </summary>
+		Public Enum qgGatewayTestType
+				qgGatewayTestNo = 0
+				qgGatewayTestYes = 1
+		End Enum
+
+		Public Enum qgAuthMethodType
+				qgAuthMethodW3C = 0
+				qgAuthMethodClear = 1
+				qgAuthMethodMD5 = 2
+		End Enum
+
+		Public Enum qgAuthRoleType
+				qgAuthRolePrincipal = 0
+				qgAuthRoleIntermediary = 1
+				qgAuthRoleWitness = 2
+		End Enum
 End Module
