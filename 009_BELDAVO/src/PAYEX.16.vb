@@ -37,6 +37,13 @@ Partial Public Class PAYEX
         Yr_2011_2012_To_2014_2015_Band5_UEL
     End Enum
 
+    ''' <summary>
+    ''' Picks the table that taxrates reads.
+    ''' </summary>
+    Public Enum qtRateType
+        qbasicrate
+    End Enum
+
     Private Enum qgPayFrequencyEnum
         'We control the assignment so that it directly aligns to the Banding Period text in the spreadsheet.
         'This allows us to easily match / order on fields in listviews, etc.

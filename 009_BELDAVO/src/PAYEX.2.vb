@@ -537,6 +537,16 @@ Partial Public Class PAYEX
     End Property
 
     ''' <summary>
+    ''' The year's rate for a band as Tax() left it, as a percentage. qbasicrate reads the main table,
+    ''' the one TaxRate exposes, so band 1 (Gpointer) gives the basic rate.
+    ''' </summary>
+    Public ReadOnly Property taxrates(ByVal vintRateType As qtRateType, ByVal vintBand As Integer) As Double
+        Get
+            taxrates = mdblTaxRate(vintBand)
+        End Get
+    End Property
+
+    ''' <summary>
     ''' The index is unchecked and the value is stored as given, as in TaxRate.
     ''' </summary>
     Public Property STaxRate(ByVal intIndex As Integer) As Double

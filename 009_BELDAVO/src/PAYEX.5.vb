@@ -140,7 +140,7 @@ Partial Public Class PAYEX
 
         'Sum of all tables
 
-        NetPay = BasicPay + PayTaxNIC + PayTaxNoNIC + PayNoTaxNIC + PayNoTaxNoNIC + EePens1 + EePens2 + EePens3 + EePens4 - DedTaxNIC - DedTaxNoNIC - DedNoTaxNIC - DedNoTaxNoNIC + N2GPayAdj - TaxTP - NIEEPaid - BFNIEE - SLoanDedn
+        NetPay = BasicPay + PayTaxNIC + PayTaxNoNIC + PayNoTaxNIC + PayNoTaxNoNIC - EePens1 - EePens2 - EePens3 - EePens4 - DedTaxNIC - DedTaxNoNIC - DedNoTaxNIC - DedNoTaxNoNIC + N2GPayAdj - TaxTP - NIEEPaid + BFNIEE - SLoanDedn
 
         Exit Sub
 

@@ -239,7 +239,7 @@ NICERR:
                 End If
         End Select
 
-        If NetPayArrangementPens3 = qgPensionCalculationOperation.isAddToNetPay Then
+        If NetPayArrangementPens3 = qgPensionCalculationOperation.qgPensionCalculationOperationNetPayArrangement Then
             If Pens3EePerc = 0 Then
                 'Pence fiddle - this will ensure precise pence amount
                 EePens3 = (PensPay * Pens3EeCont) / 100

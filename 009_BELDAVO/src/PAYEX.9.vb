@@ -443,7 +443,7 @@ PENSION_Err:
         PAYErr = 32767
         Tax()
         If PAYErr = 0 Then
-            Dim dblBasicTaxRate As Double = BELDAVO.PAYEX.taxrates(qtRateType.qbasicrate, 1)
+            Dim dblBasicTaxRate As Double = taxrates(qtRateType.qbasicrate, 1)
             ' The rate is a percentage. For example, 1000.00 at a basic rate of 20 gives 800.00.
             Return vdblPensionablePay - (vdblPensionablePay * (dblBasicTaxRate / 100))
         End If
