@@ -257,9 +257,9 @@ Public Class clsConfiguration
         End Set
     End Property
 
-    Public Property GlasgowCouncil() As Boolean
+    Public Property RenretroCouncil() As Boolean
         Get
-            GlasgowCouncil = mblnGlasgowCouncil
+            RenretroCouncil = mblnGlasgowCouncil
         End Get
         Set(vblnGlasgowCouncil As Boolean)
             mblnGlasgowCouncil = vblnGlasgowCouncil

@@ -53,6 +53,15 @@ Public Class clsInvoice
   Private mdtmCancelled As Date
   Private mlngFKUserPaid As Long
   Private mdtmDateCreated As Date
+  ''' <summary>
+  ''' The older invoice's customer, amendment, draft and pay-period fields, which clsQTACBL's invoice
+  ''' query parameters and recordset copy still read and write.
+  ''' </summary>
+  Private mlngFKCustomer As Long
+  Private mblnInvoiceAmended As Boolean
+  Private mlngDraftType As Long
+  Private mlngPayPeriod As Long
+  Private mlngPayPeriodEnd As Long
 
   Property PKInvoice() As Long
     Get
@@ -294,6 +303,51 @@ Public Class clsInvoice
     End Get
     Set(ByVal Value As Date)
       mdtmDateCreated = Value
+    End Set
+  End Property
+
+  Property FKCustomer() As Long
+    Get
+      FKCustomer = mlngFKCustomer
+    End Get
+    Set(ByVal Value As Long)
+      mlngFKCustomer = Value
+    End Set
+  End Property
+
+  Property InvoiceAmended() As Boolean
+    Get
+      InvoiceAmended = mblnInvoiceAmended
+    End Get
+    Set(ByVal Value As Boolean)
+      mblnInvoiceAmended = Value
+    End Set
+  End Property
+
+  Property DraftType() As Long
+    Get
+      DraftType = mlngDraftType
+    End Get
+    Set(ByVal Value As Long)
+      mlngDraftType = Value
+    End Set
+  End Property
+
+  Property PayPeriod() As Long
+    Get
+      PayPeriod = mlngPayPeriod
+    End Get
+    Set(ByVal Value As Long)
+      mlngPayPeriod = Value
+    End Set
+  End Property
+
+  Property PayPeriodEnd() As Long
+    Get
+      PayPeriodEnd = mlngPayPeriodEnd
+    End Get
+    Set(ByVal Value As Long)
+      mlngPayPeriodEnd = Value
     End Set
   End Property
 End Class

@@ -1842,25 +1842,25 @@ ErrorHandler:
 		' IdentifyLUPaymentMethodRecord compares case-sensitively, so these spellings must match
 		' the stored descriptions exactly when passed there.
 		Select Case vlngPayMethod
-			Case enmPayMethod.enmPayMethodCash
+			Case qgPayMethod.qgCash
 				rstrPayMethod = "Cash"
-			Case enmPayMethod.enmPayMEthodCheque
+			Case qgPayMethod.qgCheque
 				rstrPayMethod = "Cheque"
-			Case enmPayMethod.enmPayMethodGiro
+			Case qgPayMethod.qgGiro
 				rstrPayMethod = "Giro"
-			Case enmPayMethod.enmPayMethodBOBS
+			Case qgPayMethod.qgBobs
 				rstrPayMethod = "BOBS"
-			Case enmPayMethod.enmPayMethodAutopay
+			Case qgPayMethod.qgAutopay
 				rstrPayMethod = "Autopay"
-			Case enmPayMethod.enmPayMethodBACS
+			Case qgPayMethod.qgBacs
 				rstrPayMethod = "BACS"
-			Case enmPayMethod.enmPayMethodFaxpay
+			Case qgPayMethod.qgFaxPay
 				rstrPayMethod = "Faxpay"
-			Case enmPayMethod.enmPayMethodTelepay
+			Case qgPayMethod.qgTelepay
 				rstrPayMethod = "Telepay"
-			Case enmPayMethod.enmPayMethodPayFlo
+			Case qgPayMethod.qgPayflow
 				rstrPayMethod = "Pay Flow"
-			Case enmPayMethod.enmPayMethodNA
+			Case qgPayMethod.qgNA
 				rstrPayMethod = "N/A"
 			' An unknown value clears the output to an empty string and returns False.
 			Case Else
@@ -1893,19 +1893,19 @@ ErrorHandler:
 		' These upper-case texts match the Select in ReturnEffectiveDate directly, and
 		' IdentifyLUPayFrequencyRecord compares case-insensitively.
 		Select Case vlngPayFreq
-			Case enmPayFreq.enmPayFrequencyWeekly
+			Case qgPayFrequencyEnum.qgPayFrequencyWeekly
 				rstrPayFreq = "WEEKLY"
-			Case enmPayFreq.enmPayFrequencyTwoWeekly
+			Case qgPayFrequencyEnum.qgPayFrequency2Weekly
 				rstrPayFreq = "2-WEEKLY"
-			Case enmPayFreq.enmPayFrequencyFourWeekly
+			Case qgPayFrequencyEnum.qgPayFrequency4Weekly
 				rstrPayFreq = "4-WEEKLY"
-            Case enmPayFreq.enmPayFrequencyMonthly
+            Case qgPayFrequencyEnum.qgPayFrequencyMonthly
                 rstrPayFreq = "MONTHLY"
-			Case enmPayFreq.enmPayFrequencyQuarterly
+			Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
 				rstrPayFreq = "QUARTERLY"
-			Case enmPayFreq.enmPayFrequencyHalfYearly
+			Case qgPayFrequencyEnum.qgPayFrequencyHalfYearly
 				rstrPayFreq = "HALF-YEARLY"
-			Case enmPayFreq.enmPayFrequencyAnnual
+			Case qgPayFrequencyEnum.qgPayFrequencyAnnually
 				rstrPayFreq = "ANNUAL"
 			' An unknown value leaves rstrPayFreq as passed in and returns False.
 			Case Else

@@ -44,7 +44,7 @@ Partial Public Class clsQTACBL
             Case "cismonthlyreturn" : ReturnCollectionOfEntities = CopyRstToCollForCISMonthlyReturn(rstTorteTec, rcolEntities)
             Case "company" : ReturnCollectionOfEntities = CopyRstToCollForCompany(rstTorteTec, rcolEntities)
             Case "companyaeletters" : ReturnCollectionOfEntities = CopyRstToCollForCompanyAELetters(rstTorteTec, rcolEntities)
-            Case "automatedreport" : ReturnCollectionOfEntities = CopyRstToCollForAutomatedReport(rstTorteTec, rcolEntities)
+            Case "companyautomatedreport" : ReturnCollectionOfEntities = CopyRstToCollForCompanyAutomatedReport(rstTorteTec, rcolEntities)
             Case "companyextension" : ReturnCollectionOfEntities = CopyRstToCollForCompanyExtension(rstTorteTec, rcolEntities)
             Case "companyfourweek" : ReturnCollectionOfEntities = CopyRstToCollForCompanyFourWeek(rstTorteTec, rcolEntities)
             Case "companyindex" : ReturnCollectionOfEntities = CopyRstToCollForCompanyIndex(rstTorteTec, rcolEntities)

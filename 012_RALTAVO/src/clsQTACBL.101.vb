@@ -9,7 +9,7 @@ Partial Public Class clsQTACBL
     ''' </summary>
     Private Function CopyRstToCollForPay( _
          ByRef rst As ADODB.Recordset, _
-         ByRef rcol As RALTAVO.clsPays) As Boolean
+         ByRef rcol As VELRERIX.clsPays) As Boolean
 
         ' This handler covers the whole function, including every field read in the loop. The
         ' handler below decides which errors are skipped and which reach the caller.

@@ -26,11 +26,11 @@ Partial Public Class clsQTACBL
 
 		' A new collection is built on every call, so results from an earlier call are never
 		' merged into this one.
-		col = New RALTAVO.clsTempP14P60NIs
+		col = New VELRERIX.clsTempP14P60NIs
 
-		Dim obj As QTAC1617DAEOY.clsTempP14P60NI
+		Dim obj As clsTempP14P60NI
 
-		obj = New QTAC1617DAEOY.clsTempP14P60NI
+		obj = New clsTempP14P60NI
 
 		With rst
 

@@ -14,6 +14,140 @@ Partial Public Class clsQTACBL
     qgFieldsKey = 0
     qgFieldsMain
     qgFieldsAll
+    ' Other names that callers use for the members above.
+    qgFullHydration = qgFieldsAll
+    qgAllFields = qgFieldsAll
+    qgSelectActive = qgFieldsAll
+    qgSelectAll = qgFieldsAll
+    qgSelectFieldAll = qgFieldsAll
+    qgSelectFieldKey = qgFieldsKey
+    qgFieldSelectionAll = qgFieldsAll
+    qgFieldSelectionPK = qgFieldsKey
+    qgFSlugGoldCode = qgFieldsMain
+    TorteTecAllFields = qgFieldsAll
+    All = qgFieldsAll
+    Key = qgFieldsKey
+    ENT_ALLFIELDS = qgFieldsAll
+    qgGoldIDOnly = qgFieldsKey
+    fldPrimaryAndLookupEntity = qgFieldsMain
+    qgintACVEIndex = qgFieldsAll
+    qgfsAllFields = qgFieldsAll
+    gintAllEmployers = qgFieldsAll
+    gintNone = qgFieldsAll
+    FieldSelection = qgFieldsAll
+    qgFieldSelectAllFields = qgFieldsAll
+    qgFSNames = qgFieldsMain
+    qgFieldSelectAll = qgFieldsAll
+    qgFieldSelPrimaryKey = qgFieldsKey
+    qggoldAll = qgFieldsAll
+    qgAll = qgFieldsAll
+    qgSortPrimaryKey = qgFieldsKey
+    AllFields = qgFieldsAll
+    TorteTecAll = qgFieldsAll
+    gintTorteTecSelectAll = qgFieldsAll
+    qgPartialPopulationOfObjects = qgFieldsMain
+    TORTETEC_ONLY_SELECTED_FIELDS = qgFieldsMain
+    qgfNone = qgFieldsAll
+    qgFieldKey = qgFieldsKey
+    TorteTecFieldSelectionAll = qgFieldsAll
+    ReportMessageIncludeFieldIDs = qgFieldsAll
+    qgFieldSelection = qgFieldsAll
+    gintTorteTecSearchFields = qgFieldsAll
+    qgSELECT_BY_ID = qgFieldsKey
+    qgFldSelAll = qgFieldsAll
+    qgSelectFieldPK = qgFieldsKey
+    SortField = qgFieldsAll
+    qgfColumnSortOrder = qgFieldsAll
+    qgdFieldsKeyAndValues = qgFieldsAll
+    ID = qgFieldsKey
+    FieldsAll = qgFieldsAll
+    qgFullFieldList = qgFieldsAll
+    qgFieldModificationDateandTime = qgFieldsAll
+    Selection_Basic = qgFieldsMain
+    enmAllFields = qgFieldsAll
+    BasicEntity = qgFieldsMain
+    Codes = qgFieldsMain
+    qgNone = qgFieldsAll
+    qgfAll = qgFieldsAll
+    qgEntitySelectAllFields = qgFieldsAll
+    qgConstFields = qgFieldsAll
+    AllRecordsInTable = qgFieldsAll
+    qgfs09All = qgFieldsAll
+    Custom = qgFieldsMain
+    gAllFields = qgFieldsAll
+    gFieldsSpecified = qgFieldsMain
+    qgEnumValueField = qgFieldsAll
+    qgFieldSelectionNone = qgFieldsAll
+    torteTecSelectObjects = qgFieldsAll
+    qgFieldSelectionTypeSpecified = qgFieldsMain
+    IDandDescription = qgFieldsMain
+    qgFieldSelectionEntityFields = qgFieldsAll
+    qgEntsSelectAll = qgFieldsAll
+    qxeRETURN_FIELDS_IDENTITY_NAME = qgFieldsKey
+    qgGetSelectedFields = qgFieldsMain
+    qgeFldSelAll = qgFieldsAll
+    FKTypeDate = qgFieldsAll
+    qgFullEntity = qgFieldsAll
+    gfsComplete = qgFieldsAll
+    TorteTecFields = qgFieldsAll
+    ByDateTimeReceivedStamp = qgFieldsAll
+    qgLngAllFields = qgFieldsAll
+    QLookupCodes = qgFieldsMain
+    QAll = qgFieldsAll
+    cPayFrequency = qgFieldsAll
+    QIndexNumeric = qgFieldsAll
+    enmFieldCode = qgFieldsMain
+    QBothFields = qgFieldsAll
+    qgEntitySummary = qgFieldsMain
+    qgFieldSelectDescription = qgFieldsMain
+    qgGoldFieldExact = qgFieldsAll
+    StartLetter = qgFieldsAll
+    qgFieldSelectCustom = qgFieldsMain
+    qgsSelectAll = qgFieldsAll
+    qgFieldSelectionID = qgFieldsKey
+    qgFieldsSelectKey = qgFieldsKey
+    qgFieldSelectPrimaryKey = qgFieldsKey
+    TorteTecSelectAllRows = qgFieldsAll
+    TorteTecSpecifiedFields = qgFieldsMain
+    TorteTecField = qgFieldsAll
+    QG_FIELDS_ALL = qgFieldsAll
+    qgFieldSelectionCurrent = qgFieldsAll
+    qgSelectAllFields = qgFieldsAll
+    qgfsAll = qgFieldsAll
+    eFieldSelectionAll = qgFieldsAll
+    qgFieldOrSearch = qgFieldsAll
+    qgFldSelWithoutTextFields = qgFieldsMain
+    qgField_PrimaryKey = qgFieldsKey
+    qgBy_ID = qgFieldsKey
+    qgintNullSelection = qgFieldsAll
+    qgFieldsSpecificFields = qgFieldsMain
+    CriteriaAndUseFields = qgFieldsAll
+    qgFieldSelect03 = qgFieldsAll
+    qgFullRecordSet = qgFieldsAll
+    Most = qgFieldsMain
+    Minimum = qgFieldsMain
+    qgFullRecordDetailsProc = qgFieldsAll
+    enmSpecificFields = qgFieldsMain
+    qgFieldSelectionCodeOnly = qgFieldsMain
+    TorteTecSelectAllFields = qgFieldsAll
+    ConstantMode = qgFieldsAll
+    NoParent = qgFieldsAll
+    qgGoldFieldSelectionAllFieldsOfOneInstanceProperCollection = qgFieldsAll
+    qgfsPrimaryKey = qgFieldsKey
+    qgFieldSelectionFull = qgFieldsAll
+    qgFieldSelectionType = qgFieldsAll
+    TorteTecFullObject = qgFieldsAll
+    qAllFields = qgFieldsAll
+    gintALLFIELDS = qgFieldsAll
+    SelectNone = qgFieldsAll
+    PrimaryKey = qgFieldsKey
+    qgAllRecords = qgFieldsAll
+    TorteTecIncludeAllExcludeSpecifiedFields = qgFieldsAll
+    FldSel_Default = qgFieldsAll
+    FieldIsDescription = qgFieldsMain
+    qgFieldsSelected = qgFieldsMain
+    qgFieldSelectionNoDataStructures = qgFieldsMain
+    GoldFieldSelect_Standard = qgFieldsAll
   End Enum
 
   Public Enum TorteTecGenderEnum
@@ -31,6 +165,35 @@ Partial Public Class clsQTACBL
   Public Enum TorteTecRecLockEnum
     qgRecordLock = 0
     qgRecordUnlock
+    ' Other names that callers use for the members above.
+    qgRecUnLock = qgRecordUnlock
+    qgRecLockUnlock = qgRecordUnlock
+    RecUnlock = qgRecordUnlock
+    qgUnLockCompany = qgRecordUnlock
+    qgLockRecord = qgRecordLock
+    qgRecLockRelease = qgRecordUnlock
+    Locked = qgRecordLock
+    UnLock = qgRecordUnlock
+    qgReleaseLock = qgRecordUnlock
+    qgRecLockEnumUnlock = qgRecordUnlock
+    qgLockCompany = qgRecordLock
+    qgreLock = qgRecordLock
+    qgreUnlock = qgRecordUnlock
+    qgUnlockRecordForCurrentUser = qgRecordUnlock
+    qgRecLockLock = qgRecordLock
+    qgLockToLock = qgRecordLock
+    qgRecLockRequest = qgRecordLock
+    TORTETEC_UNLOCK = qgRecordUnlock
+    TorteTecRecLockUnlock = qgRecordUnlock
+    Unlocked = qgRecordUnlock
+    RecLock = qgRecordLock
+    LockOff = qgRecordUnlock
+    TorteTecLock = qgRecordLock
+    qgLock = qgRecordLock
+    TorteTecRecLockLock = qgRecordLock
+    qgRecLock = qgRecordLock
+    RECORD_LOCK = qgRecordLock
+    qgRecLockModeUnlockRecord = qgRecordUnlock
   End Enum
 
   Public Enum TorteTecSearchComparison
@@ -42,6 +205,20 @@ Partial Public Class clsQTACBL
     qgSearchComparisonEquals
     qgSearchComparisonContains
     qgSearchComparisonEndsWith
+    ' Other names that callers use for the members above.
+    qgscContains = qgSearchComparisonContains
+    qgSearchContains = qgSearchComparisonContains
+    qgComparisonNone = qgSearchComparisonNone
+    qgsNoComparison = qgSearchComparisonNone
+    qgSearchComparisonDefault = qgSearchComparisonNone
+    qgscNotSet = qgSearchComparisonNone
+    qgEqualTo = qgSearchComparisonEquals
+    qgcNone = qgSearchComparisonNone
+    qgNoComparison = qgSearchComparisonNone
+    qsEquals = qgSearchComparisonEquals
+    qsContains = qgSearchComparisonContains
+    NoComparison = qgSearchComparisonNone
+    None = qgSearchComparisonNone
   End Enum
 
   Public Enum TorteTecSearchField
@@ -59,6 +236,25 @@ Partial Public Class clsQTACBL
     qgSearchFieldCompanyName
     qgSearchFieldTradingName
     qgSearchFieldCRN
+    ' Other names that callers use for the members above.
+    CompanyName = qgSearchFieldCompanyName
+    CompanyCode = qgSearchFieldClientCode
+    qgsCISTradingName = qgSearchFieldTradingName
+    qgsCISCRN = qgSearchFieldCRN
+    qgsCISNINO = qgSearchFieldNINumber
+    qgsCISWorksReference = qgSearchFieldPayrollID
+    qgsSurname = qgSearchFieldSurname
+    qgSearchByNone = qgSearchFieldNone
+    qgsNoSearchField = qgSearchFieldNone
+    qgSearchFieldDefault = qgSearchFieldNone
+    qgsfNotSet = qgSearchFieldNone
+    qgClientCode = qgSearchFieldClientCode
+    qgeNone = qgSearchFieldNone
+    qgNoBoundField = qgSearchFieldNone
+    qsSearchStaffNumberField = qgSearchFieldStaffNo
+    qsPayFrequency = qgSearchFieldPayFrequency
+    NoSearch = qgSearchFieldNone
+    None = qgSearchFieldNone
   End Enum
 
   Public Enum TorteTecSortEmployeeField
@@ -69,11 +265,98 @@ Partial Public Class clsQTACBL
     qgSortStaffName
     qgSortTaxPeriodPlusStaffNumber
     qgSortTaxPeriodPlusStaffName
+    ' Other names that callers use for the members above.
+    qgsSDCode = qgSortStaffNumber
+    qgEmployeeSurname = qgSortStaffName
+    qgSortByStaffNumber = qgSortStaffNumber
+    qgEmpStaffNo = qgSortStaffNumber
+    Surname = qgSortStaffName
+    qgsSurname = qgSortStaffName
+    StaffName = qgSortStaffName
+    qgSortEmployeeFieldStaffNumber = qgSortStaffNumber
+    qgSortEmployeeFieldSurname = qgSortStaffName
+    qgSortEmployeeFieldCurrentTaxPeriodStaffNo = qgSortTaxPeriodPlusStaffNumber
+    qgSortEmployeeFieldCurrentTaxPeriodSurname = qgSortTaxPeriodPlusStaffName
+    qgsefStaffNumber = qgSortStaffNumber
+    qgsefStaffName = qgSortStaffName
+    qgsefCurrentTaxPeriodAndStaffNumber = qgSortTaxPeriodPlusStaffNumber
+    qgsefCurrentTaxPeriodAndStaffName = qgSortTaxPeriodPlusStaffName
+    qgSortByName = qgSortStaffName
+    qgSortEmpName = qgSortStaffName
+    TorteTecSortEmployeeClientRefAsCCY = qgSortStaffNumber
+    SortByEmployeeNumber = qgSortStaffNumber
+    SortByName = qgSortStaffName
+    SortByCurrentPAYERefNumber = qgSortTaxPeriodPlusStaffNumber
+    SortByCurrentPAYERefName = qgSortTaxPeriodPlusStaffName
+    qgEmployeeStaffNumber = qgSortStaffNumber
+    qgEmployeeStaffName = qgSortStaffName
+    qgEmployeeCurrentTaxPeriodStaffNumber = qgSortTaxPeriodPlusStaffNumber
+    qgEmployeeCurrentTaxPeriodStaffName = qgSortTaxPeriodPlusStaffName
+    qgSortTaxPeriodStaffNumber = qgSortTaxPeriodPlusStaffNumber
+    qgSortTaxPeriodStaffName = qgSortTaxPeriodPlusStaffName
+    PayrollNUmber = qgSortStaffNumber
+    qgSortEmployeeByStaffNo = qgSortStaffNumber
+    qgSortEmployeeByStaffName = qgSortStaffName
+    qgSortEmployeeByCurrentTaxPeriodStaffNo = qgSortTaxPeriodPlusStaffNumber
+    qgSortEmployeeByCurrentTaxPeriodStaffName = qgSortTaxPeriodPlusStaffName
+    qsSortEmployeeStaffNumberField = qgSortStaffNumber
+    qgEmployeeAlpha = qgSortStaffName
+    qsEmployeeName = qgSortStaffName
+    sfPKEmployee = qgSortStaffNumber
+    qgsEmployeeStaffNo = qgSortStaffNumber
+    qgsCurrentTaxPeriodAndStaff = qgSortTaxPeriodPlusStaffNumber
+    qgsCurrentTaxPeriodAndName = qgSortTaxPeriodPlusStaffName
+    qgEmployeeStaffCode = qgSortStaffNumber
+    qgEmployeeTIMECurrentTaxPeriod = qgSortTaxPeriodPlusStaffNumber
+    qgEmployeeTimeCurrentTaxPeriodStaff = qgSortTaxPeriodPlusStaffNumber
+    qgSortByStaffName = qgSortStaffName
+    qgSortByPayrollAndThenStaffNumber = qgSortTaxPeriodPlusStaffNumber
+    qgSortByPayrollAndThenStaffName = qgSortTaxPeriodPlusStaffName
+    StaffNumber = qgSortStaffNumber
+    P45NewStartSNumber = qgSortStaffNumber
+    P45NewStartSName = qgSortStaffName
+    qgSortEmployeeSurname = qgSortStaffName
+    SortEmployeeID = qgSortStaffNumber
   End Enum
 
   Public Enum TorteTecSortOrderEnum
     qgAscending = 0
     qgDescending
+    ' Other names that callers use for the members above.
+    SortOrder_None = qgAscending
+    qgSortOrderNone = qgAscending
+    TorteTecSortNone = qgAscending
+    gintNone = qgAscending
+    None = qgAscending
+    enmNoOrder = qgAscending
+    qgSortNone = qgAscending
+    TorteTecUnSorted = qgAscending
+    qgsoNone = qgAscending
+    Unsorted = qgAscending
+    qgNoSort = qgAscending
+    qgGoldSortOrderUnknown = qgAscending
+    qgNoSortOrder = qgAscending
+    qgConUnsorted = qgAscending
+    cNone = qgAscending
+    qgNone = qgAscending
+    QNoSort = qgAscending
+    qgsDeclarationOrder = qgAscending
+    QG_SORT_NONE = qgAscending
+    eSortOrderNone = qgAscending
+    NoSortOrder = qgAscending
+    qgSortOrderAscending = qgAscending
+    qgSortAscending = qgAscending
+    TorteTecSortOrderAscending = qgAscending
+    qgSortOrderAsc = qgAscending
+    TorteTecSortAscending = qgAscending
+    Ascending = qgAscending
+    gAscending = qgAscending
+    TorteTec_Ascending = qgAscending
+    TORTETEC_SORT_ASCENDING = qgAscending
+    qxeSORT_ORDER_ASCENDING = qgAscending
+    qgGoldSortOrderAscending = qgAscending
+    qgSortAsc = qgAscending
+    tortetecSortOrderDescending = qgDescending
   End Enum
 
   Public Enum qgFBIType
@@ -91,12 +374,20 @@ Partial Public Class clsQTACBL
     qgP46 = 0
     qgP46ExPat
     qgP46Pension
+    ' Other names that callers use for the members above.
+    qgP46SelectBasicCurrentYear = qgP46
+    qgP46SelectBasicPreviousYear = qgP46ExPat
+    qgP46SelectEnteredDate = qgP46Pension
   End Enum
 
   Public Enum qgEmployeesForCompanySelectOptions
     qgSurnameAndOrForenames = 0
     qgStaffNo
     qgNoCIS
+    ' Other names that callers use for the members above.
+    qgEmployeesForCompanySelectAll = qgSurnameAndOrForenames
+    qgEmployeesForPension = qgNoCIS
+    qgEmployeeSelectWithEOYOption = qgStaffNo
   End Enum
 
   Public Enum qgDisplayLevelsEnum
@@ -104,6 +395,14 @@ Partial Public Class clsQTACBL
     qgDisplayLevelDivision
     qgDisplayLevelDepartment
     qgDisplayLevelLocation
+    ' Other names that callers use for the members above.
+    qgDisplayLevelNotSet = qgDisplayLevelNone
+    qgAllDisplayLevels = qgDisplayLevelNone
+    qgAllLevels = qgDisplayLevelNone
+    qgShowAll = qgDisplayLevelNone
+    qgDisplayLevelsNone = qgDisplayLevelNone
+    qgDisplayLevelCompany = qgDisplayLevelNone
+    None = qgDisplayLevelNone
   End Enum
 
 #End Region

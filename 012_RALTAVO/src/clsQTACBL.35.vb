@@ -388,6 +388,7 @@ PROC_ERR:
   Private Sub Class_Initialize_Renamed()
 
     mobjTalmevikDA = New clsQTACDA
+    mobjQtacDA = mobjTalmevikDA
 
   End Sub
 

@@ -214,7 +214,7 @@ ErrLabel:
             ' sum is rounded again. This keeps binary floating point noise from failing the check.
             ' For example, 100.10 + 50.20 can come out as 150.29999999999998 as a Double, but it
             ' formats to "150.30" and then equals a total of 150.30.
-            If CDbl(Format(CDbl(Format(.NIEr, "0.00")) + CDbl(Format(.NIEe, "0.00")), "0.00")) <> CDbl(Format(.NITotal, "0.00")) Then
+            If CDbl(Strings.Format(CDbl(Strings.Format(.NIEr, "0.00")) + CDbl(Strings.Format(.NIEe, "0.00")), "0.00")) <> CDbl(Strings.Format(.NITotal, "0.00")) Then
                 vstrError = "Employer's and Employee's NI doesn't equal Total NI."
                 ' Only one error is ever added here, under property name "TotalNI" and marked
                 ' critical.

@@ -55,7 +55,7 @@ Partial Public Class clsQTACBL
         ' Format pads short fractions with zeros, so "1.5" with 2 places returns "1.50". With 0
         ' places, Left keeps the trailing ".", as in "12.", and CDbl still reads it as 12. A
         ' string CDbl cannot read, including an empty one, raises an error that goes to PROC_ERR.
-        strTemp = Format(CDbl(strTemp), strFormat)
+        strTemp = Strings.Format(CDbl(strTemp), strFormat)
         TruncateDecimalPlaces = strTemp
         Exit Function
 PROC_ERR:

@@ -34,7 +34,7 @@ Partial Public Class clsQTACBL
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
 			' Size is ignored for a fixed-length adInteger, so 0 is enough here.
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
 				Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngPKEmployee))
 
 		End With
@@ -97,7 +97,7 @@ TorteTecSelectPaySPPForEmployee_Error:
 			.CommandText = "qrySelectPayShPPForEmployee"
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngPKEmployee))
 
 		End With
@@ -153,7 +153,7 @@ TorteTecSelectPayshPPforEmployee_Error:
 			.CommandText = "qrySelectPayASPPForEmployee"
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngPKEmployee))
 
 		End With
@@ -209,7 +209,7 @@ TorteTecSelectPayASPPForEmployee_Error:
 			.CommandText = "qrySelectPayAbsenceForEmployee"
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKEmployee:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngPKEmployee))
 
 		End With
@@ -267,7 +267,7 @@ TorteTecSelectPayAbsenceForEmployee_Error:
 
 			' The value passed is the pay key. This differs from the employee key used by the
 			' queries above.
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngFKPay))
 
 		End With
@@ -322,7 +322,7 @@ TorteTecSelectPayPensionFunds_Error:
 			.CommandText = "qrySelectPayTaxCredits"
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngFKPay))
 
 		End With
@@ -377,7 +377,7 @@ TorteTecSelectPayTaxCredits_Error:
 			.CommandText = "qrySelectPayHolidays"
 			.CommandType = ADODB.CommandTypeEnum.adCmdStoredProc
 
-			.Parameters.Append(.CreateParameter(ParameterName:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
+			.Parameters.Append(.CreateParameter(Name:="lngFKPay:", Type:=ADODB.DataTypeEnum.adInteger, _
 					Direction:=ADODB.ParameterDirectionEnum.adParamInput, Size:=0, Value:=vlngFKPay))
 
 		End With

@@ -12,17 +12,17 @@ Partial Public Class clsQTACBL
     ''' error other than 3265 is raised again to the caller. On return from a non-empty recordset,
     ''' rst is left positioned at EOF.
     ''' </summary>
-    Private Function CopyRstToCollForDefaultCompany(ByRef rst As Recordset, ByRef rcol As RALTAVO.clsDefaultCompanys) As Boolean
+    Private Function CopyRstToCollForDefaultCompany(ByRef rst As Recordset, ByRef rcol As VELRERIX.clsDefaultCompanys) As Boolean
         ' All errors, including failed conversions of field values, come to modError. A missing
         ' column (3265) is resumed, so one absent field does not stop the whole copy.
         On Error GoTo modError
 
-        Dim rcolDefaultCompanys As RALTAVO.clsDefaultCompanys
+        Dim rcolDefaultCompanys As VELRERIX.clsDefaultCompanys
 
-        rcolDefaultCompanys = New RALTAVO.clsDefaultCompanys
-        Dim pobjDefaultCompany As RALTAVO.clsDefaultCompany
+        rcolDefaultCompanys = New VELRERIX.clsDefaultCompanys
+        Dim pobjDefaultCompany As VELRERIX.clsDefaultCompany
 
-        pobjDefaultCompany = New RALTAVO.clsDefaultCompany
+        pobjDefaultCompany = New VELRERIX.clsDefaultCompany
 
         ' An empty recordset has both BOF and EOF True, so this test alone decides between copying
         ' rows and returning False.

@@ -325,16 +325,16 @@ ErrorHandler:
 						Invoice.TotalNet = .Fields("dblTotalNet").Value
 					End If
 					If IsDBNull(.Fields("dblTotalVAT").Value) Then
-						Invoice.TotalVAT = 0
+						Invoice.VAT = 0
 					Else
-						Invoice.TotalVAT = .Fields("dblTotalVAT").Value
+						Invoice.VAT = .Fields("dblTotalVAT").Value
 					End If
 					' Each total is defaulted on its own and never derived from the others. With
 					' net 100, VAT 20 and a null total, InvoiceTotal is 0, not 120.
 					If IsDBNull(.Fields("dblInvoiceTotal").Value) Then
-						Invoice.InvoiceTotal = 0
+						Invoice.TotalGross = 0
 					Else
-						Invoice.InvoiceTotal = .Fields("dblInvoiceTotal").Value
+						Invoice.TotalGross = .Fields("dblInvoiceTotal").Value
 					End If
 					If IsDBNull(.Fields("lngPayPeriod").Value) Then
 						Invoice.PayPeriod = -1

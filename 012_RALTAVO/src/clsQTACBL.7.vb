@@ -13,7 +13,7 @@ Partial Public Class clsQTACBL
     ''' rate, priority and Holiday checks run independently, so several critical errors can come
     ''' back together. Returns False when rcolErrors holds any entry.
     ''' </summary>
-    Public Function TorteTecValidateAdditionDeduction(ByVal vobjAdditionDeduction As clsAdditionDeduction, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateAdditionDeduction(ByVal vobjAdditionDeduction As clsAdditionDeduction, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Procedure : TorteTecValidateAdditionDeduction
@@ -23,7 +23,7 @@ Partial Public Class clsQTACBL
         '                                 function;
         '---------------------------------------------------------------------------------
 
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         On Error GoTo TorteTecValidateAdditionDeduction_Error
 
         Dim strErrorDescription As String
@@ -45,7 +45,7 @@ Partial Public Class clsQTACBL
                         .ErrorPropertyName = "DeductionDescription"
                     End If
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             ElseIf .Addition Then
@@ -61,7 +61,7 @@ Partial Public Class clsQTACBL
                     With objError
                         .ErrorPropertyName = "AdditionDescription"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
                 End If
             Else
@@ -74,7 +74,7 @@ Partial Public Class clsQTACBL
                     With objError
                         .ErrorPropertyName = "DeductionDescription"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
                 End If
             End If
@@ -93,7 +93,7 @@ Partial Public Class clsQTACBL
 
                     strErrorDescription = "If Gross up has been selected then both Tax and NI must also be selected"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
             End If
 
@@ -103,7 +103,7 @@ Partial Public Class clsQTACBL
                 With objError
                     strErrorDescription = "A Rate Factor must be entered when a Rate has been specified"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     .ErrorPropertyName = "AdditionDescription"
                 End With
             End If
@@ -117,7 +117,7 @@ Partial Public Class clsQTACBL
                     .ErrorPropertyName = "PayslipPriority"
                     strErrorDescription = "Payslip Priority must be entered"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
             End If
 
@@ -130,7 +130,7 @@ Partial Public Class clsQTACBL
                     .ErrorPropertyName = "Addition Description"
                     strErrorDescription = "Holiday is a reserved word for additions"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -169,7 +169,7 @@ TorteTecValidateAdditionDeduction_Error:
     ''' address lines. The tax district is looked up first because the Tax Reference rule depends on
     ''' it.
     ''' </summary>
-    Public Function TorteTecValidateCompany(ByVal vobjCompany As clsCompany, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateCompany(ByVal vobjCompany As clsCompany, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming company object for
@@ -183,9 +183,9 @@ TorteTecValidateAdditionDeduction_Error:
         ' Returns   : True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         Dim strTaxDistrict As String
 
         Dim strErrorDescription As String
@@ -203,7 +203,7 @@ TorteTecValidateAdditionDeduction_Error:
         ' rcolErrors is ByRef the caller receives it. The other validators call rcolErrors.Add
         ' straight away, so for them rcolErrors must already exist.
         If rcolErrors Is Nothing Then
-            rcolErrors = New clsQTACErrors
+            rcolErrors = New clsTALMEVIKErrors
         End If
 
         With vobjCompany
@@ -229,7 +229,7 @@ TorteTecValidateAdditionDeduction_Error:
                 With objError
                     .ErrorPropertyName = "CompanyName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
             End If
 
@@ -245,7 +245,7 @@ TorteTecValidateAdditionDeduction_Error:
                 With objError
                     .ErrorPropertyName = "TaxDistrictRef"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
             End If
 
@@ -261,7 +261,7 @@ TorteTecValidateAdditionDeduction_Error:
                 With objError
                     .ErrorPropertyName = "StaffNoLength"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
             End If
 
@@ -274,7 +274,7 @@ TorteTecValidateAdditionDeduction_Error:
                 With objError
                     .ErrorPropertyName = "Rounding"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 
                 End With
 
@@ -294,7 +294,7 @@ TorteTecValidateAdditionDeduction_Error:
                         strErrorDescription = "An ECON number has been defined without an ECON suffix"
                     End If
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             ElseIf VB.Trim(.ECON) <> vbNullString Then
@@ -307,7 +307,7 @@ TorteTecValidateAdditionDeduction_Error:
                         .ErrorPropertyName = "ECONNumber"
                         strErrorDescription = "The ECON number or ECON suffix is invalid"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
                 End If
             End If
@@ -322,7 +322,7 @@ TorteTecValidateAdditionDeduction_Error:
                         .ErrorPropertyName = "AccountOfficeRef"
                         strErrorDescription = "The Account Office Reference is invalid"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
 
                 End If
@@ -341,7 +341,7 @@ TorteTecValidateAdditionDeduction_Error:
                     With objError
                         .ErrorPropertyName = "Address1"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
                 End If
             End If
@@ -362,7 +362,7 @@ TorteTecValidateAdditionDeduction_Error:
                     With objError
                         .ErrorPropertyName = "Address1"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceWarning
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceWarning
                     End With
                 End If
             End If
@@ -391,7 +391,7 @@ TorteTecValidateCompany_Error:
         End With
 
     End Function
-    Public Function TorteTecValidateDivision(ByVal vobjDivision As clsDivision, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateDivision(ByVal vobjDivision As clsDivision, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming Division object for
@@ -404,10 +404,10 @@ TorteTecValidateCompany_Error:
         ' Returns   : Boolean - True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
 
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
 
         Dim strErrorDescription As String
 
@@ -428,7 +428,7 @@ TorteTecValidateCompany_Error:
                 With objError
                     .ErrorPropertyName = "DivisionName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             ElseIf Trim(.DivisionName) = mstr_NONE_EXPLICIT Then
@@ -440,7 +440,7 @@ TorteTecValidateCompany_Error:
                 With objError
                     .ErrorPropertyName = "DivisionName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             Else
@@ -454,7 +454,7 @@ TorteTecValidateCompany_Error:
                     With objError
                         .ErrorPropertyName = "DivisionName"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
                 End If
 
@@ -482,7 +482,7 @@ TorteTecValidateDivision_Error:
 
     End Function
 
-    Public Function TorteTecValidateLUBank(ByVal vobjLUBank As clsLUBank, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateLUBank(ByVal vobjLUBank As clsLUBank, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming LUBank object for
@@ -493,9 +493,9 @@ TorteTecValidateDivision_Error:
         ' Returns   : Boolean - True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         Dim strErrorDescription As String
 
         On Error GoTo TorteTecValidateLUBank_Error
@@ -509,7 +509,7 @@ TorteTecValidateDivision_Error:
                 With objError
                     .ErrorPropertyName = ".BankSortCode"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -531,14 +531,14 @@ TorteTecValidateLUBank_Error:
             .Raise(.Number, .Source, .Description)
         End With
     End Function
-    Public Function TorteTecValidateP38A(ByVal vobjP38A As clsP38A, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateP38A(ByVal vobjP38A As clsP38A, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Procedure : TorteTecValidateP38A
         ' Purpose   : Only the employee name, address, worktype and total pay are mandatory.
         '             All other fields are optional.
         '---------------------------------------------------------------------------------
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         Dim strErrorDescription As String
 
         On Error GoTo TorteTecValidateP38A_Error
@@ -557,7 +557,7 @@ TorteTecValidateLUBank_Error:
                 With objError
                     .ErrorPropertyName = "Surname"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -572,7 +572,7 @@ TorteTecValidateLUBank_Error:
                 With objError
                     .ErrorPropertyName = "Forename"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -587,7 +587,7 @@ TorteTecValidateLUBank_Error:
                 With objError
                     .ErrorPropertyName = "EmployeeAddress"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -601,7 +601,7 @@ TorteTecValidateLUBank_Error:
                 With objError
                     .ErrorPropertyName = "Worktype"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -616,7 +616,7 @@ TorteTecValidateLUBank_Error:
                 With objError
                     .ErrorPropertyName = "TotalPay"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             End If
@@ -644,7 +644,7 @@ TorteTecValidateP38A_Error:
 
     End Function
 
-    Public Function TorteTecValidateDepartment(ByVal vobjDepartment As clsDepartment, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateDepartment(ByVal vobjDepartment As clsDepartment, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming Department object for
@@ -655,9 +655,9 @@ TorteTecValidateP38A_Error:
         ' Returns   : Boolean - True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
 
 
         Dim strErrorDescription As String
@@ -679,7 +679,7 @@ TorteTecValidateP38A_Error:
                 With objError
                     .ErrorPropertyName = "DepartmentName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
                 ' Bad Name
@@ -692,7 +692,7 @@ TorteTecValidateP38A_Error:
                 With objError
                     .ErrorPropertyName = "DepartmentName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             Else
@@ -706,7 +706,7 @@ TorteTecValidateP38A_Error:
                     With objError
                         .ErrorPropertyName = "DepartmentName"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
 
                 End If
@@ -733,7 +733,7 @@ TorteTecValidateDepartment_Error:
         End With
 
     End Function
-    Public Function TorteTecValidateLocation(ByVal vobjLocation As clsLocation, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateLocation(ByVal vobjLocation As clsLocation, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming location object for
@@ -744,11 +744,11 @@ TorteTecValidateDepartment_Error:
         ' Returns   : True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
 
 
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         Dim strErrorDescription As String
 
         On Error GoTo TorteTecValidateLocation_Error
@@ -769,7 +769,7 @@ TorteTecValidateDepartment_Error:
                 With objError
                     .ErrorPropertyName = "LocationName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
                 ' Bad Name
@@ -783,7 +783,7 @@ TorteTecValidateDepartment_Error:
                 With objError
                     .ErrorPropertyName = "LocationName"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
             Else
@@ -799,7 +799,7 @@ TorteTecValidateDepartment_Error:
                     With objError
                         .ErrorPropertyName = "LocationName"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
 
                 End If
@@ -828,7 +828,7 @@ TorteTecValidateLocation_Error:
 
     End Function
 
-    Public Function TorteTecValidateGeneralLedger(ByVal vobjGeneralLedger As clsGeneralLedger, ByRef rcolErrors As clsQTACErrors) As Boolean
+    Public Function TorteTecValidateGeneralLedger(ByVal vobjGeneralLedger As clsGeneralLedger, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 
         '---------------------------------------------------------------------------------
         ' Purpose   : Validates the incoming General Ledger object for
@@ -839,10 +839,10 @@ TorteTecValidateLocation_Error:
         ' Returns   : Boolean - True if valid.
         ' Errors    : All errors generated will be returned through the
         '             rcolErrors.   It is expected that this will contain
-        '             a NEW (empty) instance of clsQTACErrors.
+        '             a NEW (empty) instance of clsTALMEVIKErrors.
         '---------------------------------------------------------------------------------
 
-        Dim objError As clsQTACError
+        Dim objError As clsTALMEVIKError
         Dim strErrorDescription As String
 
         On Error GoTo TorteTecValidateGeneralLedger_Error
@@ -864,7 +864,7 @@ TorteTecValidateLocation_Error:
                 With objError
                     .ErrorPropertyName = "GLCode"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
 
@@ -877,7 +877,7 @@ TorteTecValidateLocation_Error:
                 With objError
                     .ErrorPropertyName = "GLDescription"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
 
@@ -890,7 +890,7 @@ TorteTecValidateLocation_Error:
                 With objError
                     .ErrorPropertyName = "GLCode"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
 
@@ -903,7 +903,7 @@ TorteTecValidateLocation_Error:
                 With objError
                     .ErrorPropertyName = "GLCode"
                     .ErrorDescription = strErrorDescription
-                    .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
 
 
@@ -919,7 +919,7 @@ TorteTecValidateLocation_Error:
                     With objError
                         .ErrorPropertyName = "GLCode"
                         .ErrorDescription = strErrorDescription
-                        .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
                     End With
 
                 End If

@@ -15,20 +15,20 @@ Partial Public Class clsQTACBL
 	''' errors already in a collection the caller passed in, so earlier failures also make this
 	''' return False.
 	''' </summary>
-	Public Function TorteTecValidateCompanyMonth(ByVal vobjCompanyMonth As clsCompanyMonth, ByRef rcolErrors As clsQTACErrors) As Boolean
+	Public Function TorteTecValidateCompanyMonth(ByVal vobjCompanyMonth As clsCompanyMonth, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 		' Set before any conversion, so a failed conversion of a record value goes to PROC_ERR and
 		' is raised to the caller instead of giving a result.
 		On Error GoTo PROC_ERR
 		
 		Dim lstrDescription As String
-		Dim lobjError As clsQTACError
+		Dim lobjError As clsTALMEVIKError
 		'set the return value
 		TorteTecValidateCompanyMonth = True
 		'check if the error collection was passed
 		If rcolErrors Is Nothing Then
 			' rcolErrors is ByRef, so the caller gets this new collection back and can read the
 			' errors added below.
-			rcolErrors = New clsQTACErrors
+			rcolErrors = New clsTALMEVIKErrors
 		End If
 		' Missing values are marked by -1 for the period number and 1 Jan 1800 for the dates. Each
 		' check runs on its own, so all missing fields are reported in one call rather than only
@@ -44,7 +44,7 @@ Partial Public Class clsQTACBL
 				With lobjError
 					.ErrorPropertyName = "MonthNumber"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'PayDate
@@ -55,7 +55,7 @@ Partial Public Class clsQTACBL
 				With lobjError
 					.ErrorPropertyName = "PayDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			
@@ -67,7 +67,7 @@ Partial Public Class clsQTACBL
 				With lobjError
 					.ErrorPropertyName = "MonthEndDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			
@@ -110,17 +110,17 @@ PROC_ERR:
 	''' Makes the same three checks as TorteTecValidateCompanyMonth for a weekly record, with the same
 	''' return rule.
 	''' </summary>
-	Public Function TorteTecValidateCompanyWeek(ByVal vobjCompanyWeek As clsCompanyWeek, ByRef rcolErrors As clsQTACErrors) As Boolean
+	Public Function TorteTecValidateCompanyWeek(ByVal vobjCompanyWeek As clsCompanyWeek, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 		
 		On Error GoTo PROC_ERR
 		
 		Dim lstrDescription As String
-		Dim lobjError As clsQTACError
+		Dim lobjError As clsTALMEVIKError
 		'set the return value
 		TorteTecValidateCompanyWeek = True
 		'check if the error collection was passed
 		If rcolErrors Is Nothing Then
-			rcolErrors = New clsQTACErrors
+			rcolErrors = New clsTALMEVIKErrors
 		End If
 		
 		With vobjCompanyWeek
@@ -132,7 +132,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "WeekNumber"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'PayDate
@@ -143,7 +143,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "PayDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'WeekEndDate
@@ -154,7 +154,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "WeekEndDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			
@@ -193,16 +193,16 @@ PROC_ERR:
 	''' Makes the same three checks for a two-weekly record. It reads WeekNumber and WeekEndDate but
 	''' reports them under the property names TwoWeekNumber and TwoWeekEndDate.
 	''' </summary>
-	Public Function TorteTecValidateCompanyTwoWeek(ByVal vobjCompanyTwoWeek As clsCompanyTwoWeek, ByRef rcolErrors As clsQTACErrors) As Boolean
+	Public Function TorteTecValidateCompanyTwoWeek(ByVal vobjCompanyTwoWeek As clsCompanyTwoWeek, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 		On Error GoTo PROC_ERR
 		
 		Dim lstrDescription As String
-		Dim lobjError As clsQTACError
+		Dim lobjError As clsTALMEVIKError
 		'set the return value
 		TorteTecValidateCompanyTwoWeek = True
 		'check if the error collection was passed
 		If rcolErrors Is Nothing Then
-			rcolErrors = New clsQTACErrors
+			rcolErrors = New clsTALMEVIKErrors
 		End If
 		
 		With vobjCompanyTwoWeek
@@ -214,7 +214,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "TwoWeekNumber"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'PayDate
@@ -225,7 +225,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "PayDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'WeekEndDate
@@ -236,7 +236,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "TwoWeekEndDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			
@@ -275,16 +275,16 @@ PROC_ERR:
 	''' Makes the same three checks for a four-weekly record. It reads WeekNumber and WeekEndDate
 	''' but reports them under the property names FourWeekNumber and FourWeekEndDate.
 	''' </summary>
-	Public Function TorteTecValidateCompanyFourWeek(ByVal vobjCompanyFourWeek As clsCompanyFourWeek, ByRef rcolErrors As clsQTACErrors) As Boolean
+	Public Function TorteTecValidateCompanyFourWeek(ByVal vobjCompanyFourWeek As clsCompanyFourWeek, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 		On Error GoTo PROC_ERR
 		
 		Dim lstrDescription As String
-		Dim lobjError As clsQTACError
+		Dim lobjError As clsTALMEVIKError
 		'set the return value
 		TorteTecValidateCompanyFourWeek = True
 		'check if the error collection was passed
 		If rcolErrors Is Nothing Then
-			rcolErrors = New clsQTACErrors
+			rcolErrors = New clsTALMEVIKErrors
 		End If
 		
 		With vobjCompanyFourWeek
@@ -296,7 +296,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "FourWeekNumber"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'PayDate
@@ -307,7 +307,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "PayDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			'WeekEndDate
@@ -318,7 +318,7 @@ PROC_ERR:
 				With lobjError
 					.ErrorPropertyName = "FourWeekEndDate"
 					.ErrorDescription = lstrDescription
-					.ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
+					.ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
 				End With
 			End If
 			
@@ -357,16 +357,16 @@ PROC_ERR:
 	''' Adds no errors of its own. It returns False only when a collection passed in already holds
 	''' errors, and otherwise returns True.
 	''' </summary>
-	Public Function TorteTecValidateBankAccount(ByVal vobjBankAccount As clsBankAccount, ByRef rcolErrors As clsQTACErrors) As Boolean
+	Public Function TorteTecValidateBankAccount(ByVal vobjBankAccount As clsBankAccount, ByRef rcolErrors As clsTALMEVIKErrors) As Boolean
 		On Error GoTo PROC_ERR
 		
 		Dim lstrDescription As String
-		Dim lobjError As clsQTACError
+		Dim lobjError As clsTALMEVIKError
 		'set the return value
 		TorteTecValidateBankAccount = True
 		'check if the error collection was passed
 		If rcolErrors Is Nothing Then
-			rcolErrors = New clsQTACErrors
+			rcolErrors = New clsTALMEVIKErrors
 		End If
 		
 		With vobjBankAccount

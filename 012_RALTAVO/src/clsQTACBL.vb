@@ -30,7 +30,7 @@ Partial Public Class clsQTACBL
   Private mlngDatabaseType As Long
   Private mlngTimeDelay As Long
 
-  Private mobjQtacDA As QTAC1617DAEOY.clsQTACDA
+  Private mobjQtacDA As TALMEVIK1617DAEOY.clsQTACDA
   Private mlngCursorLocationProperty As Long
 
   Private Const mstr_QUERY_PREFIX_INSERT As String = "qryInsert"
@@ -69,8 +69,7 @@ Partial Public Class clsQTACBL
     Set(ByVal Value As Long)
       mlngDatabaseType = Value
 
-      ' The type is passed straight on to the data-access object, so mobjQtacDA must already exist
-      ' or this setter raises.
+      ' The type is passed straight on to the data-access object, which Sub New creates.
       mobjQtacDA.QtacDatabaseType = mlngDatabaseType
     End Set
   End Property

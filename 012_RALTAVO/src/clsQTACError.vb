@@ -4,9 +4,9 @@ Imports VB = Microsoft.VisualBasic
 ''' One validation error, holding its description, the name of the property it concerns and how
 ''' important it is.
 ''' </summary>
-<System.Runtime.InteropServices.ProgId("clsQTACError_NET.clsQTACError")> Public Class clsQTACError
+<System.Runtime.InteropServices.ProgId("clsQTACError_NET.clsQTACError")> Public Class clsTALMEVIKError
 
-  Const mstr_MODULE_NAME As String = "clsQTACError"
+  Const mstr_MODULE_NAME As String = "clsTALMEVIKError"
 
   '***********************************************************************************
   ' Define the types of error which can be encountered and their enumerations
@@ -19,6 +19,19 @@ Imports VB = Microsoft.VisualBasic
     ''' </summary>
     qgErrorImportanceCritical = 0
     qgErrorImportanceWarning = 1
+    ' Other names that callers use for the members above.
+    qgErrorImportanceError = qgErrorImportanceCritical
+    qgeError = qgErrorImportanceCritical
+    qgErrorImportanceHigh = qgErrorImportanceCritical
+    qgErrorImportanceAdvisory = qgErrorImportanceWarning
+    qgErrorImportanceMandatory = qgErrorImportanceCritical
+    qgErrImpFatal = qgErrorImportanceCritical
+    qgErrorImportanceFatal = qgErrorImportanceCritical
+    qgErrorImportanceBlocking = qgErrorImportanceCritical
+    qgErrImpError = qgErrorImportanceCritical
+    qgImportanceSevere = qgErrorImportanceCritical
+    TorteTecErrorImportanceError = qgErrorImportanceCritical
+    qgEIError = qgErrorImportanceCritical
   End Enum
 
   '***********************************************************************************

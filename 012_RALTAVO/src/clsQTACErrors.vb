@@ -1,12 +1,12 @@
 Imports VB = Microsoft.VisualBasic
 
 ''' <summary>
-''' Collection of clsQTACError objects, which may be keyed. Positions start at 1, as in the Visual
+''' Collection of clsTALMEVIKError objects, which may be keyed. Positions start at 1, as in the Visual
 ''' Basic Collection.
 ''' </summary>
-<System.Runtime.InteropServices.ProgId("clsQTACErrors_NET.clsQTACErrors")> Public Class clsQTACErrors
+<System.Runtime.InteropServices.ProgId("clsQTACErrors_NET.clsQTACErrors")> Public Class clsTALMEVIKErrors
 
-  Const mstr_MODULE_NAME As String = "clsQTACErrors"
+  Const mstr_MODULE_NAME As String = "clsTALMEVIKErrors"
 
   '***********************************************************************************
   'Declare Variables for QTAC Errors Object
@@ -28,13 +28,13 @@ Imports VB = Microsoft.VisualBasic
   'Collection Methods for Qtac Errors Object
   '***********************************************************************************
 
-  Public Function Add(Optional ByVal vstrKey As String = "") As clsQTACError
+  Public Function Add(Optional ByVal vstrKey As String = "") As clsTALMEVIKError
 
     On Error GoTo Add_Error
 
-    Dim lobjQTACError As clsQTACError
+    Dim lobjQTACError As clsTALMEVIKError
 
-    lobjQTACError = New clsQTACError
+    lobjQTACError = New clsTALMEVIKError
 
     ' An empty key adds the error without a key. A key already in the collection makes Add fail,
     ' and that error is raised to the caller.
@@ -59,7 +59,7 @@ Add_Error:
 
     With Err
       If UCase(.Source) = UCase(My.Application.Info.Title) Then
-        .Source = "clsQTACErrors.Add"
+        .Source = "clsTALMEVIKErrors.Add"
       End If
       .Raise(Number:=.Number, Source:=.Source, Description:=.Description)
     End With
@@ -70,7 +70,7 @@ Add_Error:
   ''' <summary>
   ''' Takes either a 1-based position or a key string.
   ''' </summary>
-  Public Default ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsQTACError
+  Public Default ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsTALMEVIKError
 
     Get
 

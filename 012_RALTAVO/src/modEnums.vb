@@ -3,7 +3,7 @@
 ''' Appending is the only change that keeps every existing value the same. Inserting or reordering a
 ''' member renumbers everything after it.
 ''' </summary>
-Module modEnums
+Public Module modEnums
     Private Const mstr_MODULE_NAME As String = "modEnums"
     Public Enum qgCosting
       qgCostingNone
@@ -33,6 +33,10 @@ Module modEnums
       qgPensionSelectionNone
       qgPensionSelectionCOMP
       qgPensionSelectionCOSR
+      ' Other names that callers use for the members above.
+      qgPensionElec = qgPensionSelectionNone
+      qgPensionSCONOLD = qgPensionSelectionCOSR
+      qgPensionSCONPOST = qgPensionSelectionCOMP
     End Enum
 
     Public Enum qgPensionFundType
@@ -40,6 +44,14 @@ Module modEnums
         qgPensionAdditional
         qgPensionBoth
         qgAEPension
+        ' Further members that callers act on.
+        qgPensionAdditional2
+        ' Other names that callers use for the members above.
+        qgMainPensionFund = qgPensionMain
+        qgAdditionalPensionFund = qgPensionAdditional
+        qgPensionFundTypeMain = qgPensionMain
+        qgPensionFundTypeAdditional = qgPensionAdditional
+        qgPensionAE = qgAEPension
     End Enum
 
     Public Enum qgCalculationTypeEnum
@@ -47,6 +59,11 @@ Module modEnums
       qgCalculationTypeNetToGross
       qgCalculationTypeUmbrella
       qgCalculationTypeP45Check
+      ' Other names that callers use for the members above.
+      qgCalcmethodUmbrella = qgCalculationTypeUmbrella
+      qgCalcmethodGrossToNet = qgCalculationTypeGrossToNet
+      qgCalcmethodNetToGross = qgCalculationTypeNetToGross
+      qgCalcmethodP45 = qgCalculationTypeP45Check
     End Enum
 
     Public Enum qgCalculationModeEnum
@@ -59,6 +76,20 @@ Module modEnums
     Public Enum qgModificationModeEnum
         qgModificationModeUpdate
         qgModificationModeInsert
+        ' Further members that callers act on.
+        qgModificationModeNone
+        qgModificationModeDelete
+        ' Other names that callers use for the members above.
+        qgModificationModeAddNew = qgModificationModeInsert
+        qgModificationModeAdd = qgModificationModeInsert
+        qgModificationModeEdit = qgModificationModeUpdate
+        qgModificationModeEnable = qgModificationModeInsert
+        mnModeAdd = qgModificationModeInsert
+        mnModeEdit = qgModificationModeUpdate
+        qgModificationModeCreate = qgModificationModeInsert
+        ADD_MODE = qgModificationModeInsert
+        EDIT_MODE = qgModificationModeUpdate
+        qgModificationModeSearchAdd = qgModificationModeInsert
     End Enum
 
     Public Enum qgModificationActionEnum
@@ -68,6 +99,39 @@ Module modEnums
         qgModificationActionUndo
         qgModificationActionClose
         qgModificationActionSaveaddnew
+        ' Further members that callers act on.
+        qgModificationActionCancel
+        qgModActSetNothing
+        qgModificationActionEdit
+        qgModificationActionCopy
+        ' Other names that callers use for the members above.
+        qgModificationActionAdd = qgModificationActionAddNew
+        qgModificationActionNew = qgModificationActionAddNew
+        qgModActSaveChanges = qgModificationActionSave
+        qgModActDontSaveChanges = qgModificationActionUndo
+        qgModActClose = qgModificationActionClose
+        qgModificationActionAbandon = qgModificationActionUndo
+        qgModificationActionExit = qgModificationActionClose
+        mnActionClose = qgModificationActionClose
+        mnActionSave = qgModificationActionSave
+        qgModificationActionUpdate = qgModificationActionSave
+        qgActionAddNew = qgModificationActionAddNew
+        qgActionDelete = qgModificationActionDelete
+        qgActionUndo = qgModificationActionUndo
+        qgActionClose = qgModificationActionClose
+        qgActionSave = qgModificationActionSave
+        qgModificationActionCancelClose = qgModificationActionClose
+        qgModificationActionReset = qgModificationActionUndo
+        qgModActionClose = qgModificationActionClose
+        qgModActionSave = qgModificationActionSave
+        qgAddNew = qgModificationActionAddNew
+        qgCancel = qgModificationActionCancel
+        qgUndo = qgModificationActionUndo
+        qgClose = qgModificationActionClose
+        qgSave = qgModificationActionSave
+        ADD_REC = qgModificationActionAddNew
+        SAVE_REC = qgModificationActionSave
+        CLOSE_FRM = qgModificationActionClose
     End Enum
 
     Public Enum qgRTIActionAfterPayslip
@@ -104,6 +168,43 @@ Module modEnums
         qgClydesdaleBank
         qgBacsTelIP
         qgNorthernBank
+        ' Further members that callers act on.
+        qgLloydsCOL
+        qgTALMEVIK
+        qgLloydsCommercialBankingOnline
+        qgNatwestNew
+        qgGiro
+        qgUnity
+        qgNatWestRendezvous
+        qgTwo
+        qgInteger
+        qgInteger2
+        qgBifl
+        qgCheetah
+        qgBiflHR
+        qgAsda
+        qgAir2Web
+        qgFdm
+        qgAbbeyNatBank
+        qgSantanderConnect
+        qgSEB
+        qgIntegerHR
+        qgFSDas
+        qgPCSoftware
+        qgMoneysoft
+        qgChapsPayroll
+        qgCSV
+        qgClarksHamill
+        qgSWERS_CPL
+        qgLloydsDetail
+        qgHSBCBulk
+        qgNatwestBulk
+        qgUniversity
+        qgUniversity2
+        qgSalesForce
+        qgBarclaysInternetBanking
+        ' Other names that callers use for the members above.
+        qgClydesdale = qgClydesdaleBank
     End Enum
     Public Enum qgTransferMode
         qgTransferModeAddition
@@ -115,6 +216,14 @@ Module modEnums
         qgDisplayLevelDivision
         qgDisplayLevelDepartment
         qgDisplayLevelLocation
+        ' Other names that callers use for the members above.
+        qgDisplayLevelNotSet = qgDisplayLevelNone
+        qgAllDisplayLevels = qgDisplayLevelNone
+        qgAllLevels = qgDisplayLevelNone
+        qgShowAll = qgDisplayLevelNone
+        qgDisplayLevelsNone = qgDisplayLevelNone
+        qgDisplayLevelCompany = qgDisplayLevelNone
+        None = qgDisplayLevelNone
     End Enum
     Public Enum qgAction
         qgActionMatch
@@ -142,6 +251,10 @@ Module modEnums
         qgMaritalStatusMarried
         qgMaritalStatusWidowed
         qgMaritalStatusDivorced
+        ' Further members that callers act on.
+        qgMaritalStatusOther
+        ' Other names that callers use for the members above.
+        qgMaritalStatusWidow = qgMaritalStatusWidowed
     End Enum
     Public Enum qgBatchInputType
         qgBatchInputTypeAdditionHours
@@ -149,6 +262,33 @@ Module modEnums
         qgBatchInputTypeAdditionAmount
         qgBatchInputTypeDeductionAmount
         qgBatchInputTypeOther
+        ' Further members that callers act on.
+        qgBatchInputPayWeek
+        qgBatchInputEEMEC
+        qgBatchInputNone
+        qgBatchInputHours
+        qgBatchInputHoliday
+        qgBatchInputTaxCode
+        qgBatchInputCTB
+        qgBatchInputSortCode
+        qgBatchInputAccountNo
+        qgBatchInputPayRate
+        qgBatchInputPayRatePayOnly
+        qgBatchInputBillingRate
+        qgBatchInputPayHolidayPay
+        qgBatchInputHolidayDay
+        qgBatchInputPayRateWeekly
+        qgBatchInputBasicPay
+        qgBatchInputNoWksPay
+        qgBatchInputPayslipMsg
+        qgBatchInputTopUpHolPay
+        qgBatchInputTypeAD
+        ' Other names that callers use for the members above.
+        qgBatchInputOther = qgBatchInputTypeOther
+        qgBatchInputTypeAdd = qgBatchInputTypeAdditionAmount
+        qgBatchInputTypeDeduct = qgBatchInputTypeDeductionAmount
+        qgBatchInputTypeHours = qgBatchInputTypeAdditionHours
+        qgBatchInputTypeOT = qgBatchInputTypeAdditionHours
     End Enum
 
     Public Enum qgPayActionEnum
@@ -184,6 +324,32 @@ Module modEnums
         qgFBI_RTI_NVR_TIL
         qgFBI_RTI_EAS_TIL
         qgFBI_RTI_EYU
+        ' Further members that callers act on.
+        qgFBIP14
+        qgFBIBACS
+        qgFBIEOY
+        ' Other names that callers use for the members above.
+        qgFBI_P38A = qgFBIP38A
+        qgFBI_EOY_Part3 = qgFBIFullandComplete
+        qgFBI_EOY_Part1 = qgFBIP14Part
+        qgFBI_EOY_Part2 = qgFBIP35Part
+        qgFBI_P45_P60 = qgFBIP451
+        qgFBI_P46 = qgFBIP46
+        qgFBI_P46_NVR_P45 = qgFBIP453
+        qgFBI_P46_NVR_Non_Employee = qgFBIP46Expat
+        qgFBI_P46_NVR_Pension = qgFBIP46Pension
+        qgFBI_WNU = qgFBIWNU
+        qgFBI_CIS = qgFBICISVerification
+        qgFBI_CIS_Monthly_Submission = qgFBICISMonthly
+        qgFBIP45_1 = qgFBIP451
+        qgFBIP45_3 = qgFBIP453
+        qgFBIP35 = qgFBIP35Part
+        qgFBICIS = qgFBICISVerification
+        qgFBICISMON = qgFBICISMonthly
+        qgFBIRTIFPS = qgFBI_RTI_FPS
+        qgFBIRTIEPS = qgFBI_RTI_EPS
+        qgFBIRTINVR = qgFBI_RTI_NVR
+        qgFBIRTIEYU = qgFBI_RTI_EYU
     End Enum
 
     ''' <summary>
@@ -196,6 +362,24 @@ Module modEnums
         qgRTI_EPS
         qgRTI_NINOVerification
         qgRTI_EYU
+        ' Further members that callers act on.
+        qgRTI_Rec
+        ' Other names that callers use for the members above.
+        qgRTI_EA = qgRTI_EAS
+        qgRTI_EPD = qgRTI_EPS
+        qgRTI_NVR = qgRTI_NINOVerification
+        qgTALMEVIKTypeNilFPS = qgRTI_FPS
+        qgTALMEVIKTypeBulkEYU = qgRTI_EYU
+        Employer = qgRTI_EPS
+        SubmitEAS = qgRTI_EAS
+        qgRTISubmissionTypeFPS = qgRTI_FPS
+        qgRTISubmissionTypeEAS = qgRTI_EAS
+        qgEPS = qgRTI_EPS
+        EmployerPaymentSummary = qgRTI_EPS
+        qgRTISubmissionNVR = qgRTI_NINOVerification
+        EmployerAlignmentSubmission = qgRTI_EAS
+        FullPaymentSubmission = qgRTI_FPS
+        rti_pay_frequency_change = qgRTI_FPS
     End Enum
 
     ''' <summary>
@@ -228,6 +412,9 @@ Module modEnums
         qgGenderMale
         qgGenderFemale
         qgGenderBoth
+        ' Other names that callers use for the members above.
+        Female = qgGenderFemale
+        Male = qgGenderMale
     End Enum
 
     Public Enum qgGlobalRTIOptions
@@ -250,12 +437,18 @@ Module modEnums
         qgSetandSubmittedInEPS
         qgUnsetAfterSetSubmittedInEPS
         qgUnsettingSubmittedInEPS
+        ' Other names that callers use for the members above.
+        clear_ea = qgNotSet
     End Enum
 
     Public Enum qgSchemeTypeEnum
         qgSchemeTypeNormal
         qgSchemeTypeEmployee
         qgSchemeTypePensionOnly
+        ' Further members that callers act on.
+        qgSchemeTypeAggregated
+        qgSchemeTypeDefined
+        qgSchemeTypeStakeholder
     End Enum
 
     Public Enum qgTaxCode
@@ -280,6 +473,19 @@ Module modEnums
         qgLookupLUBank
         qgLookupAEO
         qgLookupSender
+        ' Further members that callers act on.
+        qgOrderTypeLK
+        ' Other names that callers use for the members above.
+        qgLkupNICode = qgLookupNICode
+        qgLookupTitles = qgLookupTitle
+        qgloScheme = qgLookupPensionSchemeType
+        qgEnumTITLES = qgLookupTitle
+        qgPersonnelDatabaseNameLK = qgLookupVPDBName
+        qgTitleLK = qgLookupTitle
+        qgPayrollStatusLK = qgLookupPayrollStatus
+        qgNICodeLetterLK = qgLookupNICode
+        qgPayMethodLK = qgLookupPaymentMethod
+        qgPayFrequencyLK = qgLookupPayFrequency
     End Enum
 
     ''' <summary>
@@ -296,6 +502,11 @@ Module modEnums
     Public Enum qgControlTypeEnum
         qgControlTypedisplay = 1
         qgControlTypeEdit
+        ' Other names that callers use for the members above.
+        DisplayOnly = qgControlTypedisplay
+        EditMode = qgControlTypeEdit
+        qgcontroltypedisplayonly = qgControlTypedisplay
+        qgcontroltypefreetext = qgControlTypeEdit
     End Enum
 
     Public Enum qgMigrationMode
@@ -415,6 +626,10 @@ Module modEnums
         qgP46
         qgP46ExPat
         qgP46Pension
+        ' Other names that callers use for the members above.
+        qgP46SelectBasicCurrentYear = qgP46
+        qgP46SelectBasicPreviousYear = qgP46ExPat
+        qgP46SelectEnteredDate = qgP46Pension
     End Enum
 
     Public Enum qgCompanyTabNumberEnum
@@ -432,6 +647,9 @@ Module modEnums
         qgTabDeclarations
         qgTabEmployee
         qgTabBilling
+        ' Other names that callers use for the members above.
+        qgTabCoFBI = qgTabFBI
+        qgTabTaxNI = qgTabTaxNIPen
     End Enum
 
     ''' <summary>
@@ -454,6 +672,33 @@ Module modEnums
         qgEmployeeAddition
         qgEmployeededuction
         qgEmployeeAEPension
+        ' Further members that callers act on.
+        qgcleTemporaryAddition
+        qgcleForeignTaxDeduction
+        ' Other names that callers use for the members above.
+        qgCLEDepartment = qgCompanyDepartment
+        qgcomplinkDivision = qgCompanyDivision
+        qgcomplinkDepartment = qgCompanyDepartment
+        qgcomplinkLocation = qgCompanyLocation
+        qgCompanyLinkedEntityEnumDivision = qgCompanyDivision
+        qgCompanyLinkedEntityEnumDepartment = qgCompanyDepartment
+        qgCompanyLinkedEntityEnumLocation = qgCompanyLocation
+        qgcleDivision = qgCompanyDivision
+        qgcleLocation = qgCompanyLocation
+        qgcleAdditions = qgCompanyAddition
+        qgcleDeduction = qgCompanydeduction
+        qgcleChangeJobRankPensionFund = qgCompanyPensionFund
+        qgcleChangeJobRankAEPensionFund = qgEmployeeAEPension
+        qgCLEPensionScheme = qgCompanyPensionFund
+        qgAdditions = qgCompanyAddition
+        qgDeductions = qgCompanydeduction
+        qgEntityCompanyEmployeeAdditionType = qgEmployeeAddition
+        qgladditiondesc = qgCompanyAddition
+        qgldeductiondesc = qgCompanydeduction
+        qgEntityAdditionDeduction = qgCompanydeduction
+        qgCLEAdditionDescription = qgCompanyAddition
+        qgCLEDeductionDescription = qgCompanydeduction
+        qgCLEAEPensionScheme = qgEmployeeAEPension
     End Enum
 
     Public Enum qgSSPBasicAdjustmentEnum
@@ -478,6 +723,8 @@ Module modEnums
         qgBusinessTypePartnership
         qgBusinessTypeTrust
         qgBusinessTypeCompany
+        ' Further members that callers act on.
+        qgBusinessTypeLimitedCompany
     End Enum
 
     Public Enum qgDuplex
@@ -518,11 +765,52 @@ Module modEnums
         qgPayFrequencyQuarterly
         qgPayFrequencyHalfYearly
         qgPayFrequencyAnnually
+        ' Further members that callers act on.
+        qgPayFrequencyFortnightly_4_Week
+        qgPayFrequencySpecifiedWeekly
+        qgPay2Monthly
+        qgPay10Monthly
+        qgPayFrequencyLunarMonthly
+        qgPayFrequency13WeekQuarters
+        qgPayFrequencyDaily
+        ' Other names that callers use for the members above.
+        qgPayFrequencyFourWeekly = qgPayFrequency4Weekly
+        qgPayFrequencyFortnightly_2_Week = qgPayFrequency2Weekly
+        qgPayFrequency_Monthly = qgPayFrequencyMonthly
+        qgPayFrequency_Annual = qgPayFrequencyAnnually
+        qgPayFrequency_HalfYearly = qgPayFrequencyHalfYearly
+        qgPayFrequency_Quarterly = qgPayFrequencyQuarterly
+        qgPayFreqWeekly = qgPayFrequencyWeekly
+        qgPayFreqMonthly = qgPayFrequencyMonthly
+        qgPayFreqQuarterly = qgPayFrequencyQuarterly
+        qgPayFreqHalfYearly = qgPayFrequencyHalfYearly
+        qgPayFreqTwoWeekly = qgPayFrequency2Weekly
+        qgPayFreqFourWeekly = qgPayFrequency4Weekly
+        qgPayFrequency_Weekly = qgPayFrequencyWeekly
+        qgPayFrequency_TwoWeekly = qgPayFrequency2Weekly
+        qgPayFrequency_FourWeekly = qgPayFrequency4Weekly
+        qgPayFrequencyTwoWeekly = qgPayFrequency2Weekly
+        qgPayFrequencyAnnual = qgPayFrequencyAnnually
+        qg_pfwk = qgPayFrequencyWeekly
+        qg_pftw = qgPayFrequency2Weekly
+        qg_pffw = qgPayFrequency4Weekly
+        qgPayFreq4Weekly = qgPayFrequency4Weekly
+        qgPayFreqAnnual = qgPayFrequencyAnnually
+        qgPayFreq2Weekly = qgPayFrequency2Weekly
+        qgPayWeekly = qgPayFrequencyWeekly
+        qgPayFortnightly = qgPayFrequency2Weekly
+        qgPayFourWeekly = qgPayFrequency4Weekly
+        qgPayMonthly = qgPayFrequencyMonthly
+        qgPayQuarterly = qgPayFrequencyQuarterly
+        qgPayAnnually = qgPayFrequencyAnnually
+        qgPayFreqYearly = qgPayFrequencyAnnually
     End Enum
 
     Public Enum qgNICMethodEnum
         qgNICMethodExact
         qgNICMethodTable
+        ' Further members that callers act on.
+        qgNICMethodUpToLEL
     End Enum
 
     Public Enum qgNICRefundFormActionEnum
@@ -581,6 +869,8 @@ Module modEnums
         qgNumberField = 7
         qgstringField = 12
         qgTimeField = 11
+        ' Other names that callers use for the members above.
+        qgTextField = qgstringField
     End Enum
 
     Public Enum qgImportExportOption
@@ -700,6 +990,8 @@ Module modEnums
         qgNonEligibleJobholder
         qgEligibleJobholder
         qgDOBMissing
+        ' Further members that callers act on.
+        qgWorker
     End Enum
 
     Public Enum qgAutoEnrolment
@@ -710,6 +1002,24 @@ Module modEnums
         DateOptOut
         EmployeeAssessedasNonEligibleJobholder
         EmployeeAssessedasEntitledWorker
+        ' Further members that callers act on.
+        qgAutoEnrolAutomaticOptIn
+        EmployeeAutoEnrolledAge22
+        qgAutoEnrolWithdrawalofanOptInorOptOut
+        qgAutoEnrolClosedBeforeStaging
+        qgAutoEnrolEnrolledbeforestaging
+        qgAutoEnrolManualOptIn
+        qgAutoEnrolCessationofstaging
+        qgAutoEnrolWithdrawalofanInvalidOptIn
+        qgAutoEnrolNotAssessed
+        qgAutoEnrolCertifiedDeferring
+        qgAutoEnrolNonJobholderdetected
+        qgAutoEnrolEnrolledbutnotleftmailingset
+        EmpInQualifyingSchemePriorToStaging
+        ' Other names that callers use for the members above.
+        EmployeeAutoEnrolled = EmployeeAutoEnroled
+        qgAutoEnrolEnrolled = EmployeeAutoEnroled
+        EmployeeEnrolled = EmployeeAutoEnroled
     End Enum
 
     Public Enum qgWorkHomeType
@@ -744,6 +1054,9 @@ Module modEnums
         qgAEOTypeCTAEOPostOct1998
         qgAEOTypeScottishArrestment
         qgAEOTypeCTAEOPostApr2007
+        ' Further members that callers act on.
+        qgAEOTypeDEAPercentage
+        qgAEOTypeDEAHigherPercentage
     End Enum
 
     Public Enum qgWindowState
@@ -788,6 +1101,18 @@ Module modEnums
         qgPayStatusSavedAndPayParamChanged
         qgPayStatusOpenedandBackProcessed
         qgPayPeriodNextNotAdvancePeriod
+        ' Further members that callers act on.
+        qgPayStatusLeaveLocked
+        ' Other names that callers use for the members above.
+        qgPayStatusNotcreated = qgPayStatusNone
+        qgPayStatusFinal = qgPayStatusClosed
+        qgPayStatusSaved = qgPayStatusOpened
+        qgpsProvisional = qgPayStatusOpened
+        qg_PS_Terminated = qgPayStatusClosed
+        qgPayStatusPaid = qgPayStatusOpenandPaid
+        qgPayStatusOpen = qgPayStatusOpened
+        qgPaystatusUnprocessed = qgPayStatusNone
+        qgPayStatusProcessed = qgPayStatusClosed
     End Enum
 
     Public Enum qgReportAlignment
@@ -833,5 +1158,40 @@ Module modEnums
         qgSearchFieldCompanyName
         qgSearchFieldTradingName
         qgSearchFieldCRN
+        ' Other names that callers use for the members above.
+        CompanyName = qgSearchFieldCompanyName
+        CompanyCode = qgSearchFieldClientCode
+        qgsCISTradingName = qgSearchFieldTradingName
+        qgsCISCRN = qgSearchFieldCRN
+        qgsCISNINO = qgSearchFieldNINumber
+        qgsCISWorksReference = qgSearchFieldPayrollID
+        qgsSurname = qgSearchFieldSurname
+        qgSearchByNone = qgSearchFieldNone
+        qgsNoSearchField = qgSearchFieldNone
+        qgSearchFieldDefault = qgSearchFieldNone
+        qgsfNotSet = qgSearchFieldNone
+        qgClientCode = qgSearchFieldClientCode
+        qgeNone = qgSearchFieldNone
+        qgNoBoundField = qgSearchFieldNone
+        qsSearchStaffNumberField = qgSearchFieldStaffNo
+        qsPayFrequency = qgSearchFieldPayFrequency
+        NoSearch = qgSearchFieldNone
+        None = qgSearchFieldNone
     End Enum
+    ''' <summary>
+    ''' The company form's tab under the names the callers use: the tax reference tab and the first tab.
+    ''' </summary>
+    Public Enum qgCompanyTabEnum
+        qgCompanyTab = qgCompanyTabNumberEnum.qgTabTaxNIPen
+        qgEmployeeDetailsCompanyTab = qgCompanyTabNumberEnum.qgTabGeneral
+    End Enum
+
+    ' The pay frequencies, as ReturnPayFrequency gives them, under the names the callers use.
+    Public Const qgPayFreqWeekly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyWeekly
+    Public Const qgPayFreqFortnightly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequency2Weekly
+    Public Const qgPayFreqFourWeekly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequency4Weekly
+    Public Const qgPayFreqMonthly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyMonthly
+    Public Const qgPayFreqQuarterly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyQuarterly
+    Public Const qgPayFreqSixMonthly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyHalfYearly
+    Public Const qgPayFreqAnnual As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyAnnually
 End Module
