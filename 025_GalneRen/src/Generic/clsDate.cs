@@ -5,7 +5,6 @@ using enumDayOfWeek = GalneRen.Payroll.Calendar.Enums.DayOfWeek;
 using enumWeekInMonth = GalneRen.Payroll.Calendar.Enums.WeekInMonth;
 using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 using GalneRen.Payroll.Calendar.Constants;
-using GalneRen.Payroll.Generic.DataRetrieval;
 using System.Data.SqlClient;
 
 namespace GalneRen.Generic

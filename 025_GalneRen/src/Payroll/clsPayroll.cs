@@ -1,6 +1,6 @@
 using System;
 using System.Linq;
-using GalneRen.Payroll.Constants.TALMEVIK;
+using GalneRen.TALMEVIK.Constants;
 
 namespace GalneRen.Payroll
 {

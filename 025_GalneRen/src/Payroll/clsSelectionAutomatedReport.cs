@@ -1,6 +1,4 @@
-using GalneRen.Payroll.Constants.CommonValues;
 using GalneRen.Payroll.Enums;
-using GalneRen.Payroll.ReportOutput;
 using System;
 using System.Data.SqlClient;
 using System.Windows.Forms;

@@ -1,5 +1,4 @@
 using GalneRen.Payroll.Enums;
-using GalneRen.Payroll.ReportOutput;
 using System.Data.SqlClient;
 using System.Windows.Forms;
 

@@ -953,6 +953,10 @@ namespace GalneRen.Generic
                         rstrFileExtension = "csv";
                         break;
 
+                    case Enums.FileExtension.XLS:
+                        rstrFileExtension = "xls";
+                        break;
+
 
                     // Unlike the other conversions, an unknown value clears the ref string to
                     // empty as well as returning false.
@@ -1018,17 +1022,17 @@ namespace GalneRen.Generic
         /// <param name="venm">The venm.</param>
         /// <returns></returns>
         /// <exception cref="System.Exception"></exception>
-        public static GalneRen.Generic.clsGeneric.clsGenericKeyDataAlphaID CastEnumToKeyGenericDataAlpha(System.Enum venm)
+        public static GalneRen.clsGeneric.clsGenericKeyDataAlphaID CastEnumToKeyGenericDataAlpha(System.Enum venm)
         {
             Boolean blnConverted = true;
-            GalneRen.Generic.clsGeneric.clsGenericKeyDataAlphaID pobjGenericKeyDataAlphaID;
+            GalneRen.clsGeneric.clsGenericKeyDataAlphaID pobjGenericKeyDataAlphaID;
 
             try
             {
                 // Convert.ToInt32 gives the enum's underlying numeric value, which is paired with
                 // its member name. A value outside the Int32 range throws, and the catch rethrows
                 // it.
-                pobjGenericKeyDataAlphaID = new GalneRen.Generic.clsGeneric.clsGenericKeyDataAlphaID(Convert.ToInt32(venm), venm.ToString());
+                pobjGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(Convert.ToInt32(venm), venm.ToString());
             }
             catch (Exception e)
             {

@@ -146,4 +146,14 @@ namespace GalneRen.Generic.Constants
           public const string strString = "System.String";
           public const string strDateTime = "System.DateTime";
      }
+
+     /// <summary>
+     /// Where a change to an employee takes effect from (the company's lngEffectiveDateOption).
+     /// </summary>
+     public enum colEffectiveDateOptions
+     {
+          Start_Of_Tax_Year = 0,
+          Join_Date = 1,
+          Start_Of_Pay_Period = 2
+     }
 }

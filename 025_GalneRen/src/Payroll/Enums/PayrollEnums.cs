@@ -292,4 +292,146 @@ namespace GalneRen.Payroll.Enums
         AllRows
 
     }
+
+    /// <summary>
+    /// The male titles of Title, with Title's numbers.
+    /// </summary>
+    public enum MaleTitle
+    {
+        Mr = 1,
+        Dr = 5,
+        Prof = 6,
+        Sir = 7,
+        Rev = 8,
+        Lord = 9,
+        Earl = 11,
+        Duke = 12,
+        Prince = 14,
+        RtHon = 16,
+        Cllr = 17
+    }
+
+    /// <summary>
+    /// The female titles of Title, with Title's numbers.
+    /// </summary>
+    public enum FemaleTitle
+    {
+        Mrs = 2,
+        Miss = 3,
+        Ms = 4,
+        Dr = 5,
+        Prof = 6,
+        Rev = 8,
+        Lady = 10,
+        Duchess = 13,
+        Princess = 15,
+        RtHon = 16,
+        Cllr = 17,
+        Dame = 18,
+        Madam = 21
+    }
+
+    /// <summary>
+    /// The e-mail features; the texts are in Payroll.Constants.EmailFunction. InvoiceForJob (4) is
+    /// not offered as a choice.
+    /// </summary>
+    public enum EmailFunction
+    {
+        NotSet = 0,
+        AllFunctions = 1,
+        Payslip = 2,
+        P60 = 3,
+        InvoiceForJob = 4,
+        P45 = 5,
+        GlobalAutomatedReports = 6,
+        AELetters = 7
+    }
+
+    /// <summary>
+    /// Benefit in kind types, A to N as in Payroll.Constants.BenefitInKindType, then the types the
+    /// benefit in kind screen sets up.
+    /// </summary>
+    public enum BenefitsInKindType
+    {
+        None,
+        A_AssetsTransferred,
+        B_PaymentsMadeOnBehalfOfEmployee,
+        C_VouchersAndCreditCards,
+        D_LivingAccomodation,
+        E_MileageAllowanceAndPassengerPayments,
+        F_CarsAndCarFuel,
+        G_VansAndVanFuel,
+        H_InterestFreeAndLowInterestLoans,
+        I_PrivateMedicalTreatmentOrInsurance,
+        J_QualifyingRelocationExpensesPaymentsAndBenefits,
+        K_ServicesSupplied,
+        L_AssetsPlacedAtTheEmployeesDisposal,
+        M_OtherItemsClass1A,
+        M_OtherItemsNonClass1A,
+        M_OtherItemsIncomeTaxPaidForDirector,
+        N_TravellingAndSubsistencePayments,
+        N_Entertainment,
+        N_GeneralExpensesAllowanceForBusinessTravel,
+        N_PaymentsForUseOfHomeTelephone,
+        N_NonQualifyingRelocationExpenses,
+        N_OtherExpenses,
+        Accommodation,
+        AssetLoaned,
+        CarFuel,
+        CarFuelBenefit,
+        CarNew,
+        CarUsed,
+        ChildcareNursery,
+        GuaranteeAsset,
+        LoanCheaper,
+        MobileTelephone,
+        Other,
+        ParkingPlace,
+        PaymentOnBehalf,
+        PrivateTaxPaidbyEE,
+        RelocationExpense,
+        Representative,
+        SubsidisedMeal,
+        Travel,
+        TravelSubsistence,
+        VoucherCredit
+    }
+
+    /// <summary>
+    /// The texts are in Payroll.Constants.BenefitInKindFuelType.
+    /// </summary>
+    public enum BenefitsInKindFuelType
+    {
+        None,
+        Diesel,
+        Electric,
+        Hybrid,
+        AllOther
+    }
+
+    /// <summary>
+    /// Absence type keys that clsPayroll.Absence lists for the employer pension.
+    /// </summary>
+    public enum Absence
+    {
+        AbsenceTypeMagsSMP = 1,
+        AbsenceTypeSPPSMP = 2,
+        AbsenceTypeUnpaidMaternity = 3,
+        AbsenceTypeOtherMaternity = 4
+    }
+
+    /// <summary>
+    /// The NI category letters in use in 2017-18, with NICodeLetter's numbers.
+    /// </summary>
+    public enum NICodeLetter1718
+    {
+        A = 0,
+        B = 1,
+        C = 3,
+        X = 9,
+        J = 10,
+        M = 13,
+        Z = 14,
+        H = 19
+    }
 }

@@ -80,7 +80,8 @@ namespace GalneRen.Pensions.Enums
         RetrieveSetupdetails,
         RetrieveStoppedContributions,
         RetrieveRefuns,
-        RetrieveResponses 
+        RetrieveResponses,
+        AccountLocked
 
     }
 
@@ -104,7 +105,8 @@ namespace GalneRen.Pensions.Enums
         LettersDue ,
         SyncsDue ,
         Reenrolment,
-        Redeclaration 
+        Redeclaration,
+        All
 
     }
 

@@ -20,7 +20,7 @@ namespace GalneRen.Portal.EnumConversion
             switch (strWebResponseStatus)
             {
                 case "SUCCESS":
-                    return (int)PortalSubmissionStatus.Success;
+                    return (int)PortalSubmissionStatus.Successful;
                 case "PARTIAL":
                     return (int)PortalSubmissionStatus.Partial;
                 case "FAILED":

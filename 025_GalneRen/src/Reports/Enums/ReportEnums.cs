@@ -304,6 +304,15 @@ namespace GalneRen.Reports.Enums
         /// Implicit 218, one after Invoice (217).
         /// </summary>
         PaySpreadsheet , //1496 Output a summary of pay in a csv file ready to be used in excel
+        PressureSealPayslipHZ35,
+        P45PayrollStatus2021,
+        P46PayrollStatus2021,
+        P60AbbreviateScheme,
+        SageStyleSecurityWindowSE330,
+        SageStyleSecurityWindowNoCompany,
+        SageStyleAddressDotMatrixSE370,
+        StartupEmployeeHoldingList,
+        ElectronicMailerMonthly,
 
         MeritPayslip = 207,
 

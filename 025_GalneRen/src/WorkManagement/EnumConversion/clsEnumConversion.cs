@@ -20,49 +20,49 @@ namespace GalneRen.WorkManagement.EnumConversion
                 case (int)Enums.ActivityAction.None:
                     rstrActivityAction = "None";
                     break;
-                case (int)Enums.ActivityAction.Email_Payslips:
+                case (int)Enums.ActivityAction.EmailPayslips:
                     rstrActivityAction = "Email Payslips";
                     break;
-                case (int)Enums.ActivityAction.Import_Pay_From_CSV:
+                case (int)Enums.ActivityAction.ImportPayFromCSVTimesheet:
                     rstrActivityAction = "Import Pay from CSV Timesheet";
                     break;
-                case (int)Enums.ActivityAction.Print_Payslips:
+                case (int)Enums.ActivityAction.PrintPayslips:
                     rstrActivityAction = "Print Payslips";
                     break;
-                case (int)Enums.ActivityAction.Process_BACS:
+                case (int)Enums.ActivityAction.ProcessBACSExport:
                     rstrActivityAction = "Process BACS Export";
                     break;
-                case (int)Enums.ActivityAction.Process_Payroll:
+                case (int)Enums.ActivityAction.ProcessPayroll:
                     rstrActivityAction = "Process Payroll";
                     break;
-                case (int)Enums.ActivityAction.Publish_On_Portal:
+                case (int)Enums.ActivityAction.PublishPayrollOnPortal:
                     rstrActivityAction = "Publish Payroll on Portal";
                     break;
-                case (int)Enums.ActivityAction.Retrieve_Pension_Updates:
+                case (int)Enums.ActivityAction.RetrievePensionUpdates:
                     rstrActivityAction = "Retrieve Pension Updates";
                     break;
-                case (int)Enums.ActivityAction.Retrieve_Portal_Updates:
+                case (int)Enums.ActivityAction.RetrievePortalUpdates:
                     rstrActivityAction = "Retrieve Portal Updates";
                     break;
-                case (int)Enums.ActivityAction.Run_Automated_Reports:
+                case (int)Enums.ActivityAction.RunAutomatedReports:
                     rstrActivityAction = "Run Automated Reports";
                     break;
                 case (int)Enums.ActivityAction.Submit_Contributions:
                     rstrActivityAction = "Submit Pension Contributions";
                     break;
-                case (int)Enums.ActivityAction.Submit_New_Pension_Members:
+                case (int)Enums.ActivityAction.Submit_New_Members:
                     rstrActivityAction = "Submit New Pension Members";
                     break;
-                case (int)Enums.ActivityAction.Submit_EPS:
+                case (int)Enums.ActivityAction.SubmitEPS:
                     rstrActivityAction = "Submit EPS";
                     break;
-                case (int)Enums.ActivityAction.Submit_FPS:
+                case (int)Enums.ActivityAction.SubmitFPS:
                     rstrActivityAction = "Submit FPS";
                     break;
-                case (int)Enums.ActivityAction.Build_Invoice:
+                case (int)Enums.ActivityAction.BuildInvoice:
                     rstrActivityAction = "Build Invoice";
                     break;
-                case (int)Enums.ActivityAction.Close_Payroll:
+                case (int)Enums.ActivityAction.ClosePayroll:
                     rstrActivityAction = "Close Payroll";
                     break;
             }
@@ -82,49 +82,49 @@ namespace GalneRen.WorkManagement.EnumConversion
                     venmActivityAction = (int)Enums.ActivityAction.None;
                     break;
                 case "Email Payslips":
-                    venmActivityAction = (int)Enums.ActivityAction.Email_Payslips;
+                    venmActivityAction = (int)Enums.ActivityAction.EmailPayslips;
                     break;
                 case "Import Pay from CSV Timesheet":
-                    venmActivityAction = (int)Enums.ActivityAction.Import_Pay_From_CSV;
+                    venmActivityAction = (int)Enums.ActivityAction.ImportPayFromCSVTimesheet;
                     break;
                 case "Print Payslips":
-                    venmActivityAction = (int)Enums.ActivityAction.Print_Payslips;
+                    venmActivityAction = (int)Enums.ActivityAction.PrintPayslips;
                     break;
                 case "Process BACS Export":
-                    venmActivityAction = (int)Enums.ActivityAction.Process_BACS;
+                    venmActivityAction = (int)Enums.ActivityAction.ProcessBACSExport;
                     break;
                 case "Process Payroll":
-                    venmActivityAction = (int)Enums.ActivityAction.Process_Payroll;
+                    venmActivityAction = (int)Enums.ActivityAction.ProcessPayroll;
                     break;
                 case "Publish Payroll on Portal":
-                    venmActivityAction = (int)Enums.ActivityAction.Publish_On_Portal;
+                    venmActivityAction = (int)Enums.ActivityAction.PublishPayrollOnPortal;
                     break;
                 case "Retrieve Pension Updates":
-                    venmActivityAction = (int)Enums.ActivityAction.Retrieve_Pension_Updates;
+                    venmActivityAction = (int)Enums.ActivityAction.RetrievePensionUpdates;
                     break;
                 case "Retrieve Portal Updates":
-                    venmActivityAction = (int)Enums.ActivityAction.Retrieve_Portal_Updates;
+                    venmActivityAction = (int)Enums.ActivityAction.RetrievePortalUpdates;
                     break;
                 case "Run Automated Reports":
-                    venmActivityAction = (int)Enums.ActivityAction.Run_Automated_Reports;
+                    venmActivityAction = (int)Enums.ActivityAction.RunAutomatedReports;
                     break;
                 case "Submit Pension Contributions":
                     venmActivityAction = (int)Enums.ActivityAction.Submit_Contributions;
                     break;
                 case "Submit New Pension Members":
-                    venmActivityAction = (int)Enums.ActivityAction.Submit_New_Pension_Members;
+                    venmActivityAction = (int)Enums.ActivityAction.Submit_New_Members;
                     break;
                 case "Submit EPS":
-                    venmActivityAction = (int)Enums.ActivityAction.Submit_EPS;
+                    venmActivityAction = (int)Enums.ActivityAction.SubmitEPS;
                     break;
                 case "Submit FPS":
-                    venmActivityAction = (int)Enums.ActivityAction.Submit_FPS;
+                    venmActivityAction = (int)Enums.ActivityAction.SubmitFPS;
                     break;
                 case "Build Invoice":
-                    venmActivityAction = (int)Enums.ActivityAction.Build_Invoice;
+                    venmActivityAction = (int)Enums.ActivityAction.BuildInvoice;
                     break;
                 case "Close Payroll":
-                    venmActivityAction = (int)Enums.ActivityAction.Close_Payroll;
+                    venmActivityAction = (int)Enums.ActivityAction.ClosePayroll;
                     break;
             }
             return true;

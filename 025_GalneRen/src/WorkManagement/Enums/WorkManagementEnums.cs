@@ -14,13 +14,16 @@ namespace GalneRen.WorkManagement.Enums
 
     }
     /// <summary>
-    /// Explicit values from 1. 0 has no name here.
+    /// Explicit values; All (0) and ActiveWarning are filters of the activity list, not stored states.
     /// </summary>
     public enum ActivityState
     {
-        Active = 1
+        All = 0
+        , Active = 1
         , Complete = 2
         , Warning = 3
+        , ActiveWarning = 4
+        , Archived = 5
 
     }
 
@@ -67,5 +70,29 @@ namespace GalneRen.WorkManagement.Enums
         , Bring_Forward
         , Move_Back
         , Move_Relative_To_Payslip_Date
+    }
+
+    /// <summary>
+    /// An activity's action (lngenmAction) as the activity list opens it; where the two meet the
+    /// numbers are ActivityAction's.
+    /// </summary>
+    public enum Action
+    {
+        None = 0,
+        PortalUpdates = 1,
+        PensionUpdates = 2,
+        PayImport = 3,
+        ProcessCompany = 4,
+        BACS = 5,
+        EmailPayslips = 7,
+        AutomatedReport = 8,
+        PortalSync = 9,
+        RTIs = 10,
+        EPSRTI = 11,
+        SubmitNewJoiners = 12,
+        SubmitContributions = 13,
+        Invoice = 14,
+        SyncCompany = 16,
+        PayAll = 17
     }
 }

@@ -1,4 +1,4 @@
-namespace DraleRix.PL.DataGridView.Enums
+namespace GalneRen.PL.DataGridView.Enums
 {
     public enum DataGridViewType
     {

@@ -1,7 +1,8 @@
 using System;
-using DraleRix.Pensions.Constants;
+using GalneRen.Pensions.Constants;
+using GalneRen.AutoEnrolment.Enums;
 
-namespace DraleRix.Pensions.Functions
+namespace GalneRen.Pensions.Functions
 {
     /// <summary>
     /// Maps a date to auto-enrolment contribution rates using the AEPhasingDates boundaries.
@@ -13,14 +14,15 @@ namespace DraleRix.Pensions.Functions
         /// returns true. Each relief-at-source employee rate is the other employee rate times 0.8,
         /// e.g. 3.0 * 0.8 = 2.4.
         /// </summary>
-        public bool GetContributionRates(DateTime dtmDate, bool blnReliefAtSource, ref double rdblEE, ref double rdblER)
+        public bool GetContributionRates(DateTime dtmDate, PensionCalculationOperation venmPensionCalculationOperation, ref double rdblEE, ref double rdblER)
         {
             bool blnReturn = true;
+            bool blnReliefAtSource = venmPensionCalculationOperation == PensionCalculationOperation.BasicRateTaxRelief;
             try
             {
                 // A date equal to a phasing date takes the newer rates, because each range
                 // includes its start.
-                if (dtmDate < AEPhasingDates.dtmFIRST_PHASING_PERIOD)
+                if (dtmDate < AEPhasingDates.dtmPhase2Start)
                 {
                     if (blnReliefAtSource)
                     {
@@ -35,7 +37,7 @@ namespace DraleRix.Pensions.Functions
                 }
                 else
                 {
-                    if (dtmDate >= AEPhasingDates.dtmFIRST_PHASING_PERIOD && dtmDate < AEPhasingDates.dtmSECOND_PHASING_PERIOD)
+                    if (dtmDate >= AEPhasingDates.dtmPhase2Start && dtmDate < AEPhasingDates.dtmPhase3Start)
                     {
                         if (blnReliefAtSource)
                         {
@@ -50,7 +52,7 @@ namespace DraleRix.Pensions.Functions
                     }
                     else
                     {
-                        if (dtmDate >= AEPhasingDates.dtmSECOND_PHASING_PERIOD)
+                        if (dtmDate >= AEPhasingDates.dtmPhase3Start)
                         {
                             if (blnReliefAtSource)
                             {

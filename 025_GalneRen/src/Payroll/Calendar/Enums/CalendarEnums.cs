@@ -1,6 +1,6 @@
-using DraleRix.Reports.Enums;
+using GalneRen.Reports.Enums;
 
-namespace DraleRix.Payroll.Calendar.Enums
+namespace GalneRen.Payroll.Calendar.Enums
 {
     /// <summary>
     /// Specifies the day of the week.
@@ -65,4 +65,15 @@ namespace DraleRix.Payroll.Calendar.Enums
         UpdateAndDelete
     }
 
+    /// <summary>
+    /// How well the re-enrolment dates of a company's pay frequencies line up; the texts are in
+    /// Calendar.EnumConversion.GetReenrolmentDateStatusStringFromEnum.
+    /// </summary>
+    public enum ReenrolmentDateStatus
+    {
+        None,
+        NoDateAlignment,
+        AlignmentForSinglePayFrequency,
+        AlignmentForMultiplePayFrequencies
+    }
 }

@@ -1,4 +1,4 @@
-namespace DraleRix.Portal.Constants
+namespace GalneRen.Portal.Constants
 {
     /// <summary>
     /// Absolute log file paths; verbatim strings keep the backslashes literal.

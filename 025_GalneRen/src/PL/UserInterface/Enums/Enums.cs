@@ -1,4 +1,4 @@
-namespace DraleRix.PL.UserInterface.Enums
+namespace GalneRen.PL.UserInterface.Enums
 {
     public enum UIStyle
     {

@@ -6,9 +6,9 @@ using System.IO;
 using Microsoft.Win32;
 using System.Xml;
 using System.Xml.Serialization;
-using DraleRix.Generic;
+using GalneRen.Generic;
 
-namespace DraleRix
+namespace GalneRen
 {
 	public class clsWeb
 	{

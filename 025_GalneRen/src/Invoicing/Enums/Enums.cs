@@ -1,6 +1,6 @@
 ////////////////////  ENUMS  ////////////////////
 
-namespace DraleRix.Invoicing.Enums
+namespace GalneRen.Invoicing.Enums
 {
     /// <summary>
     /// This information will be stored to described the specified Invoicing status of a company.
@@ -68,7 +68,8 @@ namespace DraleRix.Invoicing.Enums
         /// Inserting a member above them would renumber them.
         /// </summary>
         CashWithOrder,
-        PaymentOnAccount
+        PaymentOnAccount,
+        DirectDebit
     }
 
     /// <summary>
@@ -77,7 +78,7 @@ namespace DraleRix.Invoicing.Enums
     public enum PaymentMethod
     {
         /// <summary>
-        /// This enum shares its name with DraleRix.Payroll.Enums.PaymentMethod but is a different
+        /// This enum shares its name with GalneRen.Payroll.Enums.PaymentMethod but is a different
         /// type. Cash, Cheque and BACS share numbers in both, but 3 to 5 mean different methods, so
         /// casting between the two by number is only valid for those shared values.
         /// </summary>
@@ -97,7 +98,9 @@ namespace DraleRix.Invoicing.Enums
         /// </summary>
         None = 0,
         PayrollProcessing = 1,
-        Discount = 2
+        Discount = 2,
+        Reprocessing = 3,
+        NilReturn = 4
     }
 
     public enum SendMethod
@@ -110,5 +113,55 @@ namespace DraleRix.Invoicing.Enums
         Print = 1,
         Email = 2,
         Portal = 3
+    }
+
+    /// <summary>
+    /// The texts are in Invoicing.Constants.AccountingIntegration.
+    /// </summary>
+    public enum AccountingIntegration
+    {
+        None = 0,
+        MicrosoftDynamicsCRMCSV = 1,
+        EncoreCSV = 2
+    }
+
+    /// <summary>
+    /// The texts are in Invoicing.Constants.AutoChaseLevel.
+    /// </summary>
+    public enum AutoChaseLevel
+    {
+        None = 0,
+        DoNotChase = 1,
+        ApprovalRequired = 2,
+        Automatic = 3
+    }
+
+    /// <summary>
+    /// The texts are in Invoicing.Constants.BillingModel.
+    /// </summary>
+    public enum BillingModel
+    {
+        FixedFee = 0,
+        SinglePriceList = 1,
+        MultiPriceList = 2
+    }
+
+    /// <summary>
+    /// The texts are in Invoicing.Constants.InvoiceDateOption.
+    /// </summary>
+    public enum InvoiceDateOption
+    {
+        GenerationDate = 0,
+        LastDayOfPeriod = 1,
+        LastDayOfPeriodUnlessWithinPeriod = 2
+    }
+
+    /// <summary>
+    /// Whether a reprocessed payslip is charged for.
+    /// </summary>
+    public enum ReprocessingChargable
+    {
+        NotChargeable = 0,
+        Chargeable = 1
     }
 }
