@@ -57,11 +57,6 @@ Public Class frmVersionResponder
             strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
 
             lngStartPos = strCommand.IndexOf(",", 0)
-            str_Domain = strCommand.Substring(0, lngStartPos)
-
-            strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
-
-            lngStartPos = strCommand.IndexOf(",", 0)
             str_UserName = strCommand.Substring(0, lngStartPos)
 
             strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
@@ -72,18 +67,23 @@ Public Class frmVersionResponder
             strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
 
             lngStartPos = strCommand.IndexOf(",", 0)
+            str_Domain = strCommand.Substring(0, lngStartPos)
+
+            strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
+
+            lngStartPos = strCommand.IndexOf(",", 0)
             str_Proxy = strCommand.Substring(0, lngStartPos)
 
             strCommand = strCommand.Substring(lngStartPos + 1, strCommand.Length - lngStartPos - 1)
 
             If str_Domain.Length > 0 Then
-                myCredential = New Net.NetworkCredential(str_Domain, str_UserName, str_Password)
+                myCredential = New Net.NetworkCredential(str_UserName, str_Password, str_Domain)
                 myProxy = New Net.WebProxy(str_Proxy, 80)
                 myProxy.Credentials = myCredential
             Else
-                Dim str_ValidationURL As String = "http:\\updates.example/payroll/liveupdate/versionresponse/versionresponder.asmx"
+                Dim str_ValidationURL As String = My.Settings.VersionResponder1718_qtacserver_VersionResponse_VersionResponse
                 Dim webReq As Net.HttpWebRequest = Net.HttpWebRequest.Create(str_ValidationURL)
-                webReq.Credentials = New Net.NetworkCredential(str_Domain, str_UserName, str_Password)
+                webReq.Credentials = New Net.NetworkCredential(str_UserName, str_Password, str_Domain)
                 webReq.Credentials = Net.CredentialCache.DefaultCredentials
                 Dim respCheck As Net.HttpWebResponse = webReq.GetResponse
                 myProxy.Credentials = webReq.Credentials
@@ -112,7 +112,7 @@ Public Class frmVersionResponder
             Dim strCoName As String
             Dim str_Bulletin As String = ""
             If strNear.IndexOf("TIN", 0) > 0 Then
-                Dim lngLastIndexOf As Integer = strNear.IndexOf(",", alngLen + 1)
+                Dim lngLastIndexOf As Integer = strNear.IndexOf(",", 0)
                 strCoName = strNear.Substring(0, lngLastIndexOf)
                 lng_USERPK = CLng(strNear.Substring(lngLastIndexOf + 1))
             Else

@@ -63,8 +63,13 @@ Module modUNC
     Dim p As System.IntPtr
     Dim q As System.IntPtr
 
-    i = WNetOpenEnum(RESOURCE_CONNECTED, RESOURCETYPE_ANY, 0, nr(0), hEnum)
     r = "Drive Letter Not Found"
+    Try
+      i = WNetOpenEnum(RESOURCE_CONNECTED, RESOURCETYPE_ANY, 0, nr(0), hEnum)
+    Catch ex As DllNotFoundException
+      ' No mpr.dll (not Windows): there are no mapped network drives to look up.
+      Return r
+    End Try
     If i = 0 And hEnum <> 0 Then
       count = 1024
       i = WNetEnumResource(hEnum, count, nr(0), Len(nr(0)) * 1024)
