@@ -2,7 +2,7 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 
-namespace QUAVOLIX
+namespace DORVAVO
 {
     /// <summary>
     /// Holds the parameter mapping for the user table command. The parameter names must match the

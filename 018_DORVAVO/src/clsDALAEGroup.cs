@@ -1110,5 +1110,44 @@ namespace DORVAVO
 
         #endregion
 
-    }
+    
+
+        /// <summary>
+        /// Selects the rows whose lngenmPortalStatus equals venm; false when there are none.
+        /// </summary>
+        public bool SelectByEnumPortalStatus(int venm, ref DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable rdtAEGroup)
+        {
+            bool blnRowFound = true;
+            string strConnection = "";
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnRowFound = objConnection.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                cmd.CommandText = "spSelectByEnumForAEGroupByPortalStatus";
+                cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtAEGroup.Load(cmd.ExecuteReader());
+                if (rdtAEGroup.Rows.Count == 0)
+                {
+                    blnRowFound = false;
+                }
+                cnn.Close();
+            }
+            catch (SqlException err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            catch (Exception err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            return blnRowFound;
+        }
+}
 }

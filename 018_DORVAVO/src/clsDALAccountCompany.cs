@@ -1,5 +1,5 @@
 using System;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 using System.Data;
 using System.Data.SqlClient;

@@ -1,7 +1,6 @@
 using System.Data.SqlClient;
 using System.Data;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstAccountCompanyTableAdapters;
 
 namespace DORVAVO
 {

@@ -834,6 +834,43 @@ public class clsDALBeneficiary
 		return blnSuccess;
 	}
 
+        /// <summary>
+        /// Selects the rows whose lngenmPortalRowStatus equals venm; false when there are none.
+        /// </summary>
+        public bool SelectByEnumPortalRowStatus(int venm, ref DORVAVO.Datasets.Standard.dstBeneficiary.tblBeneficiaryDataTable rdtBeneficiary)
+        {
+            bool blnRowFound = true;
+            string strConnection = "";
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnRowFound = objConnection.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                cmd.CommandText = "spSelectByEnumForBeneficiaryByPortalRowStatus";
+                cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtBeneficiary.Load(cmd.ExecuteReader());
+                if (rdtBeneficiary.Rows.Count == 0)
+                {
+                    blnRowFound = false;
+                }
+                cnn.Close();
+            }
+            catch (SqlException err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            catch (Exception err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            return blnRowFound;
+        }
 }
 
 }

@@ -296,7 +296,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, GalneRen1718.clsEnum.enmSQLOperation.Insert );
+				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, DORVAVO.clsEnum.enmSQLOperation.Insert );
 
 				cmd.Connection = cnn;
 				
@@ -351,7 +351,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, GalneRen1718.clsEnum.enmSQLOperation.Insert );
+				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, DORVAVO.clsEnum.enmSQLOperation.Insert );
 
 				cmd.Connection = rcnn;
 				
@@ -415,7 +415,7 @@ namespace DORVAVO
 
 				// The Update mode sends @lngPK from the row, so the row needs a valid existing
 				// key.
-				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, GalneRen1718.clsEnum.enmSQLOperation.Update  );
+				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, DORVAVO.clsEnum.enmSQLOperation.Update  );
 
 				cmd.Connection = cnn;
 				
@@ -473,7 +473,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, GalneRen1718.clsEnum.enmSQLOperation.Update  );
+				objClsBeneficiaryTypeParameter.SetParameter( ref cmd, vdrBeneficiaryType, DORVAVO.clsEnum.enmSQLOperation.Update  );
 
 				cmd.Connection = rcnn;
 				

@@ -1,7 +1,7 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

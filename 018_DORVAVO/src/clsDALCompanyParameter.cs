@@ -554,7 +554,7 @@ namespace DORVAVO
                     // dtm_DEFAULT_VALUE and every row date must lie in that range, or execution
                     // throws. A null date is written as this default rather than NULL, so readers
                     // have to treat the default value as "no date".
-                    rcmd.Parameters.Add("@dtmLockedDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmLockedDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -573,7 +573,7 @@ namespace DORVAVO
                     // Creation and modification dates follow the same rule as the other dates. A
                     // null becomes dtm_DEFAULT_VALUE, and nothing in this method stamps the
                     // current time.
-                    rcmd.Parameters.Add("@dtmCreationDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmCreationDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -583,7 +583,7 @@ namespace DORVAVO
                 {
                     // This method does not update the modification date. The row must already
                     // carry the value to be written.
-                    rcmd.Parameters.Add("@dtmModificationDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmModificationDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -727,7 +727,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmGoLiveDate"))
                 {
-                    rcmd.Parameters.Add("@dtmGoLiveDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmGoLiveDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -908,7 +908,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmCessationDate"))
                 {
-                    rcmd.Parameters.Add("@dtmCessationDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmCessationDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -1786,7 +1786,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmDutyStart"))
                 {
-                    rcmd.Parameters.Add("@dtmDutyStart", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmDutyStart", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -1794,7 +1794,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmDBPasingEnd"))
                 {
-                    rcmd.Parameters.Add("@dtmDBPasingEnd", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmDBPasingEnd", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -1853,7 +1853,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmEPSInactivityDate"))
                 {
-                    rcmd.Parameters.Add("@dtmEPSInactivityDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmEPSInactivityDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -1929,7 +1929,7 @@ namespace DORVAVO
                 {
                     // Anniversary and assessment dates, when null, are also written as the default
                     // date, which must stay within the SQL datetime range.
-                    rcmd.Parameters.Add("@dtmThreeYearAnniversary", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmThreeYearAnniversary", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -1993,7 +1993,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmEmpAllowSubmissionDate"))
                 {
-                    rcmd.Parameters.Add("@dtmEmpAllowSubmissionDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmEmpAllowSubmissionDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -2049,7 +2049,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmDelayAssessmentDate"))
                 {
-                    rcmd.Parameters.Add("@dtmDelayAssessmentDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmDelayAssessmentDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -2257,7 +2257,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmLastDateOfReportedInactivity"))
                 {
-                    rcmd.Parameters.Add("@dtmLastDateOfReportedInactivity", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmLastDateOfReportedInactivity", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -2431,7 +2431,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmNextThreeYearAnniversary"))
                 {
-                    rcmd.Parameters.Add("@dtmNextThreeYearAnniversary", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmNextThreeYearAnniversary", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -2555,7 +2555,7 @@ namespace DORVAVO
                 {
                     // A never-synced company gets dtm_DEFAULT_VALUE here, not NULL. A comparison
                     // against this date has to exclude the default value explicitly.
-                    rcmd.Parameters.Add("@dtmLastSyncedWithPensionProvider", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmLastSyncedWithPensionProvider", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {
@@ -2563,7 +2563,7 @@ namespace DORVAVO
                 }
                 if (vdrCompany.IsNull("dtmReEnrolmentDate"))
                 {
-                    rcmd.Parameters.Add("@dtmReEnrolmentDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                    rcmd.Parameters.Add("@dtmReEnrolmentDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 }
                 else
                 {

@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstCompanyRegularChargeTableAdapters;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
 

@@ -16,14 +16,14 @@ namespace DORVAVO
 				
 		// PARAMETERS, ADD PARAMETERS AND VALUES TO STORED PROCEDURE
 		
-		public bool SetParameter( ref SqlCommand rcmd, dstCompanyRegularCharge.tblCompanyRegularChargeRow vdrCompanyRegularCharge, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation ) 
+		public bool SetParameter( ref SqlCommand rcmd, dstCompanyRegularCharge.tblCompanyRegularChargeRow vdrCompanyRegularCharge, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation ) 
 		{
 			bool blnSuccess = true;
 						
 			try
 			{
 				// Only the update procedure takes @lngPK, so insert calls must not add it.
-				if( venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update )
+				if( venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update )
 				{
 				    rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrCompanyRegularCharge.lngPKCompanyRegularCharge; 
 				}

@@ -1,6 +1,6 @@
 using System;
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

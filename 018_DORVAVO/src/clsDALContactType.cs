@@ -1,7 +1,7 @@
  using System;
 using System.Data.SqlClient; // NEEDED FOR @CONN - ETC
 using System.Data; // NEEDED FOR SQLDBTYPE
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

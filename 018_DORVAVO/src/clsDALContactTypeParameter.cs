@@ -15,7 +15,7 @@ namespace DORVAVO
 				
 		// PARAMETERS, ADD PARAMETERS AND VALUES TO STORED PROCEDURE
 		
-		public bool SetParameter( ref SqlCommand rcmd, dstContactType.tblContactTypeRow vdrContactType, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation ) 
+		public bool SetParameter( ref SqlCommand rcmd, dstContactType.tblContactTypeRow vdrContactType, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation ) 
 		{
 			bool blnSuccess = true;
 						
@@ -23,7 +23,7 @@ namespace DORVAVO
 			{
 				// @lngPK is added only for updates, matching the insert and update procedure
 				// signatures.
-				if( venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update )
+				if( venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update )
 				{
 				    rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrContactType.lngPKContactType; 
 				}

@@ -2,7 +2,7 @@
 
 using System.Data; // NEEDED FOR SQLDBTYPE
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

@@ -1,8 +1,6 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using TALMEVIK.Data.Standard;
-using TALMEVIK.Shared;
 using System.Security.Cryptography;
 
 namespace DORVAVO

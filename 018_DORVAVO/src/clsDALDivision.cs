@@ -662,5 +662,44 @@ namespace DORVAVO
 
             return lblnSuccess;
         }
-    }
+    
+
+        /// <summary>
+        /// Selects the rows whose lngenmPortalStatus equals venm; false when there are none.
+        /// </summary>
+        public bool SelectByEnumPortalStatus(int venm, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        {
+            bool blnRowFound = true;
+            string strConnection = "";
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnRowFound = objConnection.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                cmd.CommandText = "spSelectByEnumForDivisionByPortalStatus";
+                cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtDivision.Load(cmd.ExecuteReader());
+                if (rdtDivision.Rows.Count == 0)
+                {
+                    blnRowFound = false;
+                }
+                cnn.Close();
+            }
+            catch (SqlException err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            catch (Exception err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            return blnRowFound;
+        }
+}
 }

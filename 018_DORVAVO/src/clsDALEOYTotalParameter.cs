@@ -7,7 +7,6 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using QTACUT1718;
 
 namespace DORVAVO
 {

@@ -2,10 +2,8 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 
-using DORVAVO.Datasets.Standard.dstEmailMessageTableAdapters;
 using DORVAVO.Datasets.Standard;
 
-using DORVAVO.Datasets.Extended.dstxEmailMessageByFeatureAndRecipientTableAdapters;
 using DORVAVO.Datasets.Extended;
 
 namespace DORVAVO

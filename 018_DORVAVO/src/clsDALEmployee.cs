@@ -3,7 +3,7 @@ using System.Data.SqlClient;
 using System.Data;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
-using GalneRen1718;
+using DORVAVO;
 namespace DORVAVO
 {
     /// <summary>

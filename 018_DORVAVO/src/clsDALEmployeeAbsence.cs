@@ -7,8 +7,6 @@ using System.Data.SqlClient;
 using GalneRen.Payroll;
 using DORVAVO.Datasets;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.DataProvider;
-using DORVAVO.Datasets.Standard.dstEmployeeAbsenceTableAdapters;
 
 #endregion
 

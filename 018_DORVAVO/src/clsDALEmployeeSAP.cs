@@ -3,7 +3,7 @@ using System.Data.SqlClient;
 using System.Data;
 
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

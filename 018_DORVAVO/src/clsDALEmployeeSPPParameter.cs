@@ -1,8 +1,7 @@
 using System;
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstEmployeeSPPTableAdapters;
 
 namespace DORVAVO
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using DORVAVO.Datasets.Standard.dstEmployeeSharedPLTableAdapters;
 using DORVAVO.Datasets.Standard;
 
 

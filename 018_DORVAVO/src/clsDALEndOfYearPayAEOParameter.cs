@@ -9,7 +9,7 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

@@ -16,14 +16,14 @@ namespace DORVAVO
 				
 		// PARAMETERS, ADD PARAMETERS AND VALUES TO STORED PROCEDURE
 		
-		public bool SetParameter( ref SqlCommand rcmd, dstExecutionLog.tblExecutionLogRow vdrExecutionLog, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation ) 
+		public bool SetParameter( ref SqlCommand rcmd, dstExecutionLog.tblExecutionLogRow vdrExecutionLog, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation ) 
 		{
 			bool blnSuccess = true;
 						
 			try
 			{
 				// Only updates send @lngPK. On insert, the procedure must not expect a key.
-				if( venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update )
+				if( venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update )
 				{
 				    rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrExecutionLog.lngPKExecutionLog; 
 				}

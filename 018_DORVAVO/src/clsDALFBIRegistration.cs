@@ -304,7 +304,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, GalneRen1718.clsEnum.enmSQLOperation.Insert );
+				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, DORVAVO.clsEnum.enmSQLOperation.Insert );
 
 				cmd.Connection = cnn;
 				
@@ -360,7 +360,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, GalneRen1718.clsEnum.enmSQLOperation.Insert );
+				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, DORVAVO.clsEnum.enmSQLOperation.Insert );
 
 				cmd.Connection = rcnn;
 				
@@ -424,7 +424,7 @@ namespace DORVAVO
 
 				// The Update mode adds @lngPK from the row, so the row must carry the key of an
 				// existing record.
-				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, GalneRen1718.clsEnum.enmSQLOperation.Update  );
+				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, DORVAVO.clsEnum.enmSQLOperation.Update  );
 
 				cmd.Connection = cnn;
 				
@@ -483,7 +483,7 @@ namespace DORVAVO
 
 				cmd.CommandText = strStoredProcedure;
 
-				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, GalneRen1718.clsEnum.enmSQLOperation.Update  );
+				objClsFBIRegistrationParameter.SetParameter( ref cmd, vdrFBIRegistration, DORVAVO.clsEnum.enmSQLOperation.Update  );
 
 				cmd.Connection = rcnn;
 				

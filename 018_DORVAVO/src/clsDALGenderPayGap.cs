@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Data;
-using TALMEVIKServices;
 using DORVAVO.Lists.StoredProcedure;
 
 namespace DORVAVO

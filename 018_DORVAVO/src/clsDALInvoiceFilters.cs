@@ -1,5 +1,5 @@
 using System;
-using GalneRen.Invoicing;
+using Enums = GalneRen.Invoicing.Enums;
 
 namespace DORVAVO
 {

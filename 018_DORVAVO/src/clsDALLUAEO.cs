@@ -1,7 +1,6 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using DORVAVO.Datasets.Standard.dstLUAEOTableAdapters;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

@@ -1,10 +1,8 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using DORVAVO.Datasets.Standard.dstLUActivityTypeTableAdapters;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
-using DORVAVO.Datasets.Extended.dstxLUActivityTypeKeyFieldsTableAdapters;
 
 namespace DORVAVO
 {

@@ -2,7 +2,7 @@
 
 using System;
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 
 #endregion
 

@@ -3,8 +3,6 @@ using System.Data;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Extended.dstxNESTTransactionByStatusTableAdapters;
-using DORVAVO.Datasets.Standard.dstNestTransactionTableAdapters;
 using GalneRen.Pensions.Enums;
 
 namespace DORVAVO

@@ -1,5 +1,5 @@
 using System;
-using GalneRen1718;
+using DORVAVO;
 using System.Linq;
 using System.Security;
 using System.Data.SqlClient;

@@ -1,9 +1,8 @@
 using System;
 using System.Data;
-using DORVAVO.Datasets.Standard.dstP46DeclarationTableAdapters;
 using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 
 
 namespace DORVAVO

@@ -1,7 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

@@ -1,6 +1,6 @@
 using System;
 using System.Data.SqlClient;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

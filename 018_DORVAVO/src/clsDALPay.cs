@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using GalneRen.Configuration;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Payroll;
 using GalneRen.Generic.Constants;

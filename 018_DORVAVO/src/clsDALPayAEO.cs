@@ -634,5 +634,44 @@ namespace DORVAVO
             return blnSuccess;
         }
 
-    }
+    
+
+        /// <summary>
+        /// Selects the rows whose lngenmAEO equals venm; false when there are none.
+        /// </summary>
+        public bool SelectByEnumAEO(int venm, ref DORVAVO.Datasets.Standard.dstPayAEO.tblPayAEODataTable rdtPayAEO)
+        {
+            bool blnRowFound = true;
+            string strConnection = "";
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnRowFound = objConnection.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                cmd.CommandText = "spSelectByEnumForPayAEOByAEO";
+                cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtPayAEO.Load(cmd.ExecuteReader());
+                if (rdtPayAEO.Rows.Count == 0)
+                {
+                    blnRowFound = false;
+                }
+                cnn.Close();
+            }
+            catch (SqlException err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            catch (Exception err)
+            {
+                blnRowFound = false;
+                throw err;
+            }
+            return blnRowFound;
+        }
+}
 }

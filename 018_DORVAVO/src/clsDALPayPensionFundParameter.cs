@@ -2,7 +2,7 @@ using System;
 using System.Linq;
 using System.Data.SqlClient;
 using System.Data;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

@@ -1,6 +1,6 @@
 using System.Data.SqlClient;
 using System;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

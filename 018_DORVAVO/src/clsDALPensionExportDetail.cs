@@ -3,7 +3,6 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstPensionExportDetailTableAdapters;
 using DORVAVO.Datasets.Standard;
 
 #endregion

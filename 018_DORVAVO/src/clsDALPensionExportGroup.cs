@@ -3,7 +3,6 @@ using System.Data;
 using System.Diagnostics;
 using System.Data.SqlClient;
 using System.Data.SqlTypes;
-using DORVAVO.Datasets.Standard.dstPensionExportGroupTableAdapters;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO

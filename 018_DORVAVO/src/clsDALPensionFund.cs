@@ -2385,7 +2385,7 @@ namespace DORVAVO
                 {
                     strSQL = "spxSelectAEPostStagingSummaryFilterBySectionAndSubmissionsDue";
                 }
-                else if (vobjFilters.enmCompanyAEStatus == GalneRen.Pensions.Enums.CompanyAEStatus.CommsDue)
+                else if (vobjFilters.enmCompanyAEStatus == GalneRen.Pensions.Enums.CompanyAEStatus.LettersDue)
                 {
                     strSQL = "spxSelectAEPostStagingSummaryFilterBySectionAndCommsDue";
                 }
@@ -2393,7 +2393,7 @@ namespace DORVAVO
                 {
                     strSQL = "spxSelectAEPostStagingSummaryFilterBySectionAndSyncsDue";
                 }
-                // If the status matched none of All, SubmissionsDue, CommsDue or SyncsDue, strSQL
+                // If the status matched none of All, SubmissionsDue, LettersDue or SyncsDue, strSQL
                 // is still empty and ExecuteReader throws. This is a different subset of the same
                 // enum from the one SelectCompanyAutoEnrolmentStatusRows accepts.
                 cmd.CommandText = strSQL;

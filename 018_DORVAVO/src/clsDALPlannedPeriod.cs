@@ -1,8 +1,6 @@
     using System;
     using System.Data;
     using System.Data.SqlClient;
-    using GalneRen.Classes;
-    using GalneRen.Classes.Project;
 
     namespace DORVAVO
     {

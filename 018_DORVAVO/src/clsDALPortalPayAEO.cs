@@ -1,5 +1,4 @@
 using System;
-using DORVAVO.Datasets.Extended.dstxPortalPayAEOTableAdapters;
 using DORVAVO.Datasets.Extended;
 using System.Data.SqlClient;
 using System.Data;

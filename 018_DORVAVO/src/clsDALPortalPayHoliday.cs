@@ -1,5 +1,4 @@
-using DORVAVO.Datasets.Extended.dstxPortalPayHolidayTableAdapters;
-using GalneRen1718;
+using DORVAVO;
 using System;
 using System.Data;
 using System.Data.SqlClient;

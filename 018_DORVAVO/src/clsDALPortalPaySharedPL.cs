@@ -2,7 +2,6 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Extended;
-using GalneRen.SharedFunctions.Classes;
 
 namespace DORVAVO
 {

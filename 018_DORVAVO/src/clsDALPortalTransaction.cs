@@ -1,5 +1,4 @@
 using System;
-using DORVAVO.Datasets.Standard.dstPortalTransactionTableAdapters;
 using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 using System.Data;

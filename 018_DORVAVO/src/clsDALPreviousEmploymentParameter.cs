@@ -1,4 +1,4 @@
-using GalneRen1718;
+using DORVAVO;
 using System;
 using System.Data;
 using System.Data.SqlClient;

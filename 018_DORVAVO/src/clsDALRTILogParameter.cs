@@ -1,7 +1,7 @@
 using System;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {

@@ -1,8 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstReportDeptDivLocTableAdapters;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {
@@ -12,13 +11,13 @@ namespace DORVAVO
 		/// Fills rcmd for a report department, division and location filter row. Every null column
 		/// is sent as 0, so the procedure always receives a value.
 		/// </summary>
-		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstReportDeptDivLoc.tblReportDeptDivLocRow vdrReportDeptDivLoc, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation )
+		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstReportDeptDivLoc.tblReportDeptDivLocRow vdrReportDeptDivLoc, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation )
 		{
 			bool vboolRetCode = true;
 			try
 			{
 				// Only Update sends @lngPK.
-				if (venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update)
+				if (venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update)
 				{
 					rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrReportDeptDivLoc.lngPKReportDeptDivLoc;
 				}

@@ -1,7 +1,7 @@
 using System;
 using System.Data.SqlClient;
 using System.Data;
-using GalneRen1718;
+using DORVAVO;
 using DORVAVO.Datasets.Standard;
 
 namespace DORVAVO
@@ -223,7 +223,7 @@ namespace DORVAVO
                 {
                     // The shared default date is sent in place of null. Readers of this column
                     // must compare against that same constant to know the date was never set.
-                    rcmd.Parameters.Add("@dtmEPSInactivityDate", SqlDbType.DateTime).Value = GalneRen1718.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
+                    rcmd.Parameters.Add("@dtmEPSInactivityDate", SqlDbType.DateTime).Value = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
                 }
                 else
                 {

@@ -1,6 +1,4 @@
 using System;
-using ZENVIVOLibrary;
-using QTACUI1718;
 using System.Data.SqlClient;
 
 namespace DORVAVO

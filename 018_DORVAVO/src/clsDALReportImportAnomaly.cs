@@ -1,7 +1,6 @@
 using DORVAVO.Datasets.Standard;
 using System.Data;
 using DORVAVO;
-using ZENVIVOLibrary;
 using System.Data.SqlClient;
 using System;
 

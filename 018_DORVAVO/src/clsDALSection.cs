@@ -1,9 +1,9 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstSection;
-using DORVAVO.Datasets.Extended.dstxSectionKeyFields;
-using DORVAVO.Datasets.Standard.dstCompany;
+using static DORVAVO.Datasets.Standard.dstSection;
+using static DORVAVO.Datasets.Extended.dstxSectionKeyFields;
+using static DORVAVO.Datasets.Standard.dstCompany;
 
 namespace DORVAVO
 {

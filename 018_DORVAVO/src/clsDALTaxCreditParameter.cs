@@ -1,8 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstTaxCreditTableAdapters;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {
@@ -12,13 +11,13 @@ namespace DORVAVO
 		/// Fills rcmd for a tax-credit row. Null ints become 0, null dates become the shared
 		/// default date and null amounts become 0d, so the procedure always receives a value.
 		/// </summary>
-		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstTaxCredit.tblTaxCreditRow vdrTaxCredit, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation )
+		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstTaxCredit.tblTaxCreditRow vdrTaxCredit, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation )
 		{
 			bool vboolRetCode = true;
 			try
 			{
 				// Only Update sends @lngPK; the insert call has no key parameter.
-				if (venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update)
+				if (venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update)
 				{
 					rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrTaxCredit.lngPKTaxCredit;
 				}

@@ -1,7 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstTaxDistrict;
+using static DORVAVO.Datasets.Standard.dstTaxDistrict;
 
 namespace DORVAVO
 {

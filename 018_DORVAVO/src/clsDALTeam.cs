@@ -1,7 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstTeam;
+using static DORVAVO.Datasets.Standard.dstTeam;
 
 namespace DORVAVO
 {

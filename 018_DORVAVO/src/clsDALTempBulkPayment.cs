@@ -1,8 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstTempBulkPaymentTableAdapters;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {
@@ -208,7 +207,7 @@ namespace DORVAVO
 				vcmd.CommandText = vstrsql;
 				// The Insert operation leaves out @lngPK, so the key comes only from the
 				// procedure's result.
-				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, GalneRen1718.clsEnum.enmSQLOperation.Insert);
+				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, DORVAVO.clsEnum.enmSQLOperation.Insert);
 				vcmd.Connection = vcnn;
 				vcnn.Open();
 				// The procedure must return the new key as an int in the first column of the first
@@ -244,7 +243,7 @@ namespace DORVAVO
 				vcmd.CommandType = System.Data.CommandType.StoredProcedure;
 				vstrsql = "spInsertTempBulkPayment";
 				vcmd.CommandText = vstrsql;
-				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, GalneRen1718.clsEnum.enmSQLOperation.Insert);
+				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, DORVAVO.clsEnum.enmSQLOperation.Insert);
 				vcmd.Connection = rcnn;
 				// SqlClient refuses to run a command on a connection with a pending transaction
 				// unless the command is enlisted in that transaction.
@@ -285,7 +284,7 @@ namespace DORVAVO
 				vcmd.CommandType = System.Data.CommandType.StoredProcedure;
 				vstrsql = "spUpdateTempBulkPayment";
 				vcmd.CommandText = vstrsql;
-				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, GalneRen1718.clsEnum.enmSQLOperation.Update);
+				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, DORVAVO.clsEnum.enmSQLOperation.Update);
 				vcmd.Connection = vcnn;
 				vcnn.Open();
 				vintRowsAffected = vcmd.ExecuteNonQuery();
@@ -323,7 +322,7 @@ namespace DORVAVO
 				vcmd.CommandType = System.Data.CommandType.StoredProcedure;
 				vstrsql = "spUpdateTempBulkPayment";
 				vcmd.CommandText = vstrsql;
-				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, GalneRen1718.clsEnum.enmSQLOperation.Update);
+				oclsDALParameter.SetParameter(ref vcmd, vdrTempBulkPayment, DORVAVO.clsEnum.enmSQLOperation.Update);
 				vcmd.Connection = rcnn;
 				vcmd.Transaction = rtrn;
 				vintRowsAffected = vcmd.ExecuteNonQuery();

@@ -1,8 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstTempCompanyTableAdapters;
-using GalneRen1718;
+using DORVAVO;
 
 namespace DORVAVO
 {
@@ -14,14 +13,14 @@ namespace DORVAVO
 		/// procedure never receives DBNull. A stored value therefore cannot tell a missing value
 		/// from an empty one. The method returns true or throws; it never returns false.
 		/// </summary>
-		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstTempCompany.tblTempCompanyRow vdrTempCompany, GalneRen1718.clsEnum.enmSQLOperation venmSQLOperation )
+		public bool SetParameter(ref System.Data.SqlClient.SqlCommand rcmd, DORVAVO.Datasets.Standard.dstTempCompany.tblTempCompanyRow vdrTempCompany, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation )
 		{
 			bool vboolRetCode = true;
 			try
 			{
 				// Only Update sends @lngPK, so the insert procedure must not declare a key
 				// parameter without a default.
-				if (venmSQLOperation == GalneRen1718.clsEnum.enmSQLOperation.Update)
+				if (venmSQLOperation == DORVAVO.clsEnum.enmSQLOperation.Update)
 				{
 					rcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vdrTempCompany.lngPKTempCompany;
 				}

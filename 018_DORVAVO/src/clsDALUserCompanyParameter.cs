@@ -1,5 +1,5 @@
 using System;
-using clsEnum = GalneRen1718.clsEnum;
+using clsEnum = DORVAVO.clsEnum;
 using System.Data;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Standard;

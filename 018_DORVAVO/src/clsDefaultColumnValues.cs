@@ -14,5 +14,7 @@ namespace DORVAVO
         /// </summary>
         public const string str_DEFAULT_NONE_VALUE = "(None)";
         public static readonly System.DateTime dtm_DEFAULT_VALUE = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_OLD;
+        public static readonly System.DateTime dtm_DEFAULT_VALUE_OLD = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_OLD;
+        public static readonly System.DateTime dtm_DEFAULT_VALUE_1800 = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_OLD;
     }
 }

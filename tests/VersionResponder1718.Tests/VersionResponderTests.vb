@@ -20,7 +20,7 @@ Public Class VersionResponderTests
     Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal ptrDisplay As IntPtr) As Integer
     Private Declare Function XTestFakeKeyEvent Lib "libXtst.so.6" (ByVal ptrDisplay As IntPtr, ByVal intKeycode As UInteger, ByVal intPress As Integer, ByVal ptrDelay As UIntPtr) As Integer
 
-    Private ReadOnly mstrFolder As String = Path.GetDirectoryName(GetType(VersionResponderTests).Assembly.Location)
+    Private ReadOnly mstrFolder As String = AppDomain.CurrentDomain.BaseDirectory
     Private ReadOnly mobjService As HttpListener
     Private ReadOnly mprcXvfb As Process
     Private ReadOnly mstrDisplay As String

@@ -21,7 +21,7 @@ namespace DORVAVO.Properties
         [global::System.Configuration.ApplicationScopedSettingAttribute()]
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
         [global::System.Configuration.SpecialSettingAttribute(global::System.Configuration.SpecialSetting.ConnectionString)]
-        [global::System.Configuration.DefaultSettingValueAttribute("Data Source=dbhost1.example\\TALMEVIK;Initial Catalog=norsavel;Integrated Security=True")]
+        [global::System.Configuration.DefaultSettingValueAttribute("Data Source=localhost\\TALMEVIK;Initial Catalog=norsavel;Integrated Security=True")]
         public string TALMEVIKConnectionString
         {
             get

@@ -11,8 +11,6 @@ namespace DORVAVO.Datasets.Standard {
         /// <summary>
         ///Represents the strongly named DataTable class.
         ///</summary>
-        [global::System.Serializable()]
-        [global::System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")]
         public partial class tblCompanyDataTable : global::System.Data.TypedTableBase<tblCompanyRow> {
             
             /// <summary>

@@ -343,7 +343,6 @@ namespace DORVAVO.Datasets.Standard {
                 this.columnlngenmMonthlyPayslipDateSetting = base.Columns["lngenmMonthlyPayslipDateSetting"];
             }
             
-            [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             public event tblDefaultCompanyRowChangeEventHandler tblDefaultCompanyRowDeleted;
             
