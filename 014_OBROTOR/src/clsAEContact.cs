@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using DraleRix;
+using DORVAVO;
+using GalneRen;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALAEContact for pension auto-enrolment contacts. Each method
@@ -16,10 +16,10 @@ namespace OBROTOR
         /// Fills rdtAEContact with the contact whose key is vintPK. The return value comes from the
         /// data layer; failures surface as rethrown exceptions rather than as false.
         /// </summary>
-        public bool GetAEContactRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
+        public bool GetAEContactRow(int vintPK, ref DORVAVO.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -43,10 +43,10 @@ namespace OBROTOR
         /// Fills rdtAEContact with every contact row. The filter is chosen by the data layer, not
         /// here.
         /// </summary>
-        public bool GetAEContactRows(ref QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
+        public bool GetAEContactRows(ref DORVAVO.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -72,7 +72,7 @@ namespace OBROTOR
         public bool DeleteAEContactRow(int vintPK)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -99,7 +99,7 @@ namespace OBROTOR
         public bool DeleteAEContactRows()
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -124,11 +124,11 @@ namespace OBROTOR
         /// written, false is returned and the validator may add entries to rlsBLLMessage.
         /// rintPKRowJustInserted is set only when the insert runs.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact,
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact,
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
             clsAEContactValidate objAEContactValidate = new clsAEContactValidate();
 
             try
@@ -159,11 +159,11 @@ namespace OBROTOR
         /// Same as the InsertRow above, but enlists in the caller's connection and transaction.
         /// Commit, rollback and closing stay with the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
             clsAEContactValidate objAEContactValidate = new clsAEContactValidate();
 
             try
@@ -193,10 +193,10 @@ namespace OBROTOR
         /// Updates a contact only if ValidateAEContact accepts it. Otherwise it returns false with
         /// the reasons added to rlsBLLMessage.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
             clsAEContactValidate objAEContactValidate = new clsAEContactValidate();
 
             try
@@ -226,11 +226,11 @@ namespace OBROTOR
         /// Validated update inside the caller's connection and transaction. The caller owns commit
         /// and rollback.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
             ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
             clsAEContactValidate objAEContactValidate = new clsAEContactValidate();
 
             try
@@ -262,11 +262,11 @@ namespace OBROTOR
         /// rintPKRowJustInserted. This path calls the data layer directly and no validator runs, so
         /// rlsBLLMessage is left as passed in.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -297,12 +297,12 @@ namespace OBROTOR
         /// Insert-or-update as above, run on the caller's connection and transaction. The caller
         /// commits or rolls back.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAEContact.tblAEContactRow vdrAEContact,
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, 
             ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -330,10 +330,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtAEContact with the contacts whose title foreign key equals vintFK.
         /// </summary>
-        public bool GetRowsByFKLUTitle(int vintFK, ref QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
+        public bool GetRowsByFKLUTitle(int vintFK, ref DORVAVO.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -356,10 +356,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtAEContact with the contacts belonging to company vintFK.
         /// </summary>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstAEContact.tblAEContactDataTable rdtAEContact)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -385,7 +385,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKLUTitle(int vintFK)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -411,7 +411,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALAEContact objDALAEContact = new QUAVOLIX.clsDALAEContact();
+            DORVAVO.clsDALAEContact objDALAEContact = new DORVAVO.clsDALAEContact();
 
             try
             {
@@ -433,4 +433,4 @@ namespace OBROTOR
         }//DeleteRowsByFKCompany
 
     }//public class clsAEContact
-}//namespace OBROTOR
+}//namespace BRASAVEL

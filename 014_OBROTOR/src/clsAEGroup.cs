@@ -1,12 +1,12 @@
 using System;
 using System.Collections.Generic;
-using OBROTOR;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using BRASAVEL;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 using Newtonsoft.Json;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer for tblAEGroup. Each method wraps one clsDALAEGroup call. Exceptions are
@@ -360,7 +360,7 @@ namespace OBROTOR
         /// <returns>    True:    Insert completed successfully
         ///    False:   Insert unsuccessful
         /// </returns>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage)
         {
             bool blnAllWentWell = true;
             clsDALAEGroup ldalAEGroup = new clsDALAEGroup();
@@ -397,7 +397,7 @@ namespace OBROTOR
         /// Same as InsertRow, but it uses the caller's connection and transaction so several writes
         /// commit or roll back together.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnAllWentWell = true;
             clsDALAEGroup ldalAEGroup = new clsDALAEGroup();
@@ -436,7 +436,7 @@ namespace OBROTOR
         /// <returns>    True:    Update completed successfully
         ///    False:   Update unsuccessful
         /// </returns>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage)
         {
             bool blnAllWentWell = true;
             clsDALAEGroup ldalAEGroup = new clsDALAEGroup();
@@ -471,7 +471,7 @@ namespace OBROTOR
         /// Transaction overload of UpdateRow. The caller owns rcnn and rtrn and their commit or
         /// rollback.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnAllWentWell = true;
             clsDALAEGroup ldalAEGroup = new clsDALAEGroup();
@@ -511,7 +511,7 @@ namespace OBROTOR
         /// <returns>    True:    Save completed successfully
         ///    False:   Save unsuccessful
         /// </returns>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage)
         {
             bool blnAllWentWell = true;
 
@@ -547,7 +547,7 @@ namespace OBROTOR
         /// Same insert-or-update rule as SaveRow, but both paths run inside the caller's
         /// transaction.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<OBROTOR.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow vdrAEGroup, ref int rintPKRowJustInserted, ref List<BRASAVEL.clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnAllWentWell = true;
 
@@ -645,7 +645,7 @@ namespace OBROTOR
         /// <summary>
         /// Gets zero or many rows from the tblAEGroup by foreign key enmPortalStatus
         /// </summary>
-        /// <param name="venm">enum: enmPortalStatus - QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable.PortalStatusEnum</param>
+        /// <param name="venm">enum: enmPortalStatus - DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable.PortalStatusEnum</param>
         /// <param name="rdtAEGroup">ref: tblAEGroup containing 0 or more rows</param>
         /// <returns>    True:    Received row(s) of data
         ///    False:   Data not received

@@ -1,8 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
+using Datasets = DORVAVO.Datasets;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer front for account database records. Each method creates its own
@@ -122,7 +123,7 @@ namespace OBROTOR
         /// rlsBLLMessage holds the validator's messages, and rintPKRowJustInserted is left as
         /// passed in.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();
@@ -157,7 +158,7 @@ namespace OBROTOR
         /// Same as the plain InsertRow, but the insert runs on the caller's connection and
         /// transaction. Committing or rolling back is left to the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();
@@ -192,7 +193,7 @@ namespace OBROTOR
         /// Validates before updating. When validation fails no update is sent and false is returned
         /// with the messages in rlsBLLMessage.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();
@@ -227,7 +228,7 @@ namespace OBROTOR
         /// Same as the plain UpdateRow, but runs on the caller's connection and transaction, which
         /// the caller must commit or roll back.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();
@@ -262,7 +263,7 @@ namespace OBROTOR
         /// Inserts or updates depending on the key. Unlike InsertRow and UpdateRow, this does not
         /// call the validator, so rlsBLLMessage is never filled here.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();
@@ -298,7 +299,7 @@ namespace OBROTOR
         /// <summary>
         /// Transaction form of SaveRow. It uses the same key test and also skips validation.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstAccountDB.tblAccountDBRow vdrAccountDB, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool returnBool = true;
             clsDALAccountDB lAccountDB = new clsDALAccountDB();

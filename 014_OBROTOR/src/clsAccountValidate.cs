@@ -1,10 +1,10 @@
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for account rows. It contains no rules, so it always returns true and never adds

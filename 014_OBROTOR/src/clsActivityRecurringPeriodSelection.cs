@@ -1,10 +1,10 @@
 using System;
 using Newtonsoft.Json;
-using DraleRix.Payroll.Calendar.Enums;
-using DraleRix.WorkManagement.Enums;
+using GalneRen.Payroll.Calendar.Enums;
+using GalneRen.WorkManagement.Enums;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Describes how a recurring activity's due date is chosen for a company. It is serialisable
@@ -41,7 +41,7 @@ namespace OBROTOR
         /// <summary>
         /// This is the calendar enum from the payroll calendar library, not System.DayOfWeek.
         /// </summary>
-        public DraleRix.Payroll.Calendar.Enums.DayOfWeek enmDayOfWeekInMonth { get; set; }
+        public GalneRen.Payroll.Calendar.Enums.DayOfWeek enmDayOfWeekInMonth { get; set; }
         public ActivityRecurringType enmRecurringType { get; set; }
     }
 }

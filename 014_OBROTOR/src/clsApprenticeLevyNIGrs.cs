@@ -1,11 +1,11 @@
 using System;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
 /// <summary>
 /// Summary description for ApprenticeshipLevy
 /// </summary>
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Reads NI gross pay totals per company and checks them against the apprenticeship levy
@@ -16,10 +16,10 @@ namespace OBROTOR
         // ***************************************************************
 
         public Boolean GetRowsForApprenticeLevyNIGrsByCompany(int vlngPKCompany,
-            ref QUAVOLIX.Datasets.Extended.dstxApprenticeLevyNIGrsByCompany.vwApprenticeLevyNIGrsByCompanyDataTable rdstApprenticeLevyNIGrs)
+            ref DORVAVO.Datasets.Extended.dstxApprenticeLevyNIGrsByCompany.vwApprenticeLevyNIGrsByCompanyDataTable rdstApprenticeLevyNIGrs)
         {
             bool blnSuccess = true;
-            clsDALApprenticeLevyNIGrs clsData = new clsDALApprenticeLevyNIGrs();
+            clsDALApprenticeLevy clsData = new clsDALApprenticeLevy();
 
             try
             {

@@ -2,12 +2,11 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Linq;
-using QUAVOLIX;
-using QUAVOLIX.Datasets;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Standard.dstAverageWeeklyEarningsTableAdapters;  
+using DORVAVO;
+using DORVAVO.Datasets;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALAverageWeeklyEarnings. Rows can be selected or deleted by

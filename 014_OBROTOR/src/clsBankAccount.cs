@@ -2,11 +2,11 @@ using System ;
 using System.Collections.Generic ;
 using System.Data.SqlClient ;
 
-using OBROTOR ;
-using QUAVOLIX ;
-using QUAVOLIX.Datasets.Standard ;
+using BRASAVEL ;
+using DORVAVO ;
+using DORVAVO.Datasets.Standard ;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
   /// <summary>
   /// This is the BankAccount base class including adds, deletes, selects and updates.

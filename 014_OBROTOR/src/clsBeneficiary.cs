@@ -1,11 +1,11 @@
 using System;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using OBROTOR;
+using BRASAVEL;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALBeneficiary. Each method builds its own data-layer object,
@@ -99,7 +99,7 @@ namespace OBROTOR
             // Unlike the other wrappers, this one names the data-layer class through its full
             // namespace. It is the same clsDALBeneficiary type imported by the using directive.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALBeneficiary clsDALBeneficiary = new QUAVOLIX.clsDALBeneficiary();
+            DORVAVO.clsDALBeneficiary clsDALBeneficiary = new DORVAVO.clsDALBeneficiary();
 
             try
             {

@@ -2,12 +2,11 @@ using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix;
-using QUAVOLIX;
-using QUAVOLIX.clsEnum;
+using DORVAVO.Datasets.Standard;
+using GalneRen;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
   /// <summary>
   /// Business wrapper over clsDALBureauBankAccount, which links bureaus to bank accounts. Each
@@ -23,7 +22,7 @@ namespace OBROTOR
     public bool GetBureauBankAccountRow(int vintPK, ref dstBureauBankAccount.tblBureauBankAccountDataTable rdtBureauBankAccount)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.SelectRow(vintPK, ref rdtBureauBankAccount);
@@ -47,7 +46,7 @@ namespace OBROTOR
     public bool GetBureauBankAccountRows(ref dstBureauBankAccount.tblBureauBankAccountDataTable rdtBureauBankAccount)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.SelectRows(ref rdtBureauBankAccount);
@@ -70,7 +69,7 @@ namespace OBROTOR
     public bool DeleteBureauBankAccountRow(int vintPK)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.DeleteRow(vintPK);
@@ -93,7 +92,7 @@ namespace OBROTOR
     public bool DeleteBureauBankAccountRows()
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.DeleteRows();
@@ -118,7 +117,7 @@ namespace OBROTOR
     public bool InsertRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       clsBureauBankAccountValidate objBLLBureauBankAccountValidation = new clsBureauBankAccountValidate();
       try
       {
@@ -152,7 +151,7 @@ namespace OBROTOR
     public bool InsertRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       clsBureauBankAccountValidate objBLLBureauBankAccountValidation = new clsBureauBankAccountValidate();
       try
       {
@@ -185,7 +184,7 @@ namespace OBROTOR
     public bool UpdateRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref List<clsBLLMessage> rlsBLLMessage)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       clsBureauBankAccountValidate objBLLBureauBankAccountValidation = new clsBureauBankAccountValidate();
       try
       {
@@ -217,7 +216,7 @@ namespace OBROTOR
     public bool UpdateRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       clsBureauBankAccountValidate objBLLBureauBankAccountValidation = new clsBureauBankAccountValidate();
       try
       {
@@ -250,7 +249,7 @@ namespace OBROTOR
     public bool SaveRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         // A DBNull key on the typed row throws here, so the key column must hold a value before
@@ -286,7 +285,7 @@ namespace OBROTOR
     public bool SaveRow(dstBureauBankAccount.tblBureauBankAccountRow vdrBureauBankAccount, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount objDAL = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount objDAL = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         if (vdrBureauBankAccount.lngPKBureauBankAccount > 0)
@@ -317,7 +316,7 @@ namespace OBROTOR
     public bool GetRowsByFKBureau(int vintFK, ref dstBureauBankAccount.tblBureauBankAccountDataTable rdtBureauBankAccount)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.SelectByFKBureau(vintFK, ref rdtBureauBankAccount);
@@ -341,7 +340,7 @@ namespace OBROTOR
     public bool GetRowsByFKBankAccount(int vintFK, ref dstBureauBankAccount.tblBureauBankAccountDataTable rdtBureauBankAccount)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.SelectByFKBankAccount(vintFK, ref rdtBureauBankAccount);
@@ -365,7 +364,7 @@ namespace OBROTOR
     public bool DeleteRowsByFKBureau(int vintFK)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.DeleteByFKBureau(vintFK);
@@ -389,7 +388,7 @@ namespace OBROTOR
     public bool DeleteRowsByFKBankAccount(int vintFK)
     {
       bool functionReturnValue = true;
-      QUAVOLIX.clsDALBureauBankAccount obj = new QUAVOLIX.clsDALBureauBankAccount();
+      DORVAVO.clsDALBureauBankAccount obj = new DORVAVO.clsDALBureauBankAccount();
       try
       {
         functionReturnValue = obj.DeleteByFKBankAccount(vintFK);

@@ -2,14 +2,11 @@ using System;
 using System.Collections.Generic;
 using Microsoft.VisualBasic;
 using System.Data.SqlClient;
-using DraleRix.Standard;
-using DraleRix.Portal;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended;
-using QUAVOLIX;
-using OBROTOR.Classes.DateMethods;
-using OBROTOR.Classes.Statistics.Components;
-namespace OBROTOR
+using GalneRen.Portal;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
+using DORVAVO;
+namespace BRASAVEL
 {
     public class clsBureauBankAccountValidate
     {

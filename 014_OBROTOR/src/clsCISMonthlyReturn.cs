@@ -1,12 +1,12 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix;
-using DraleRix.Generic;
-using DraleRix.WorkManagement;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using GalneRen;
+using GalneRen.Generic;
+using GalneRen.WorkManagement;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALCISMonthlyReturn. Every method returns the data layer's

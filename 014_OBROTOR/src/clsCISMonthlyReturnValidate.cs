@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for monthly subcontractor returns; it checks nothing and adds no messages.
@@ -12,7 +12,7 @@ namespace OBROTOR
         /// Always returns true, because the try block is empty.
         /// </summary>
         public bool ValidateCISMonthlyReturn(
-            QUAVOLIX.Datasets.Standard.dstCISMonthlyReturn.tblCISMonthlyReturnRow vdrCISMonthlyReturn,
+            DORVAVO.Datasets.Standard.dstCISMonthlyReturn.tblCISMonthlyReturnRow vdrCISMonthlyReturn,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;

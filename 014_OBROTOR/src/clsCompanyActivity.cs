@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Business rules for the links between companies and activities. Each method creates its own

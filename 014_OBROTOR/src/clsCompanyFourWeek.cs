@@ -2,15 +2,16 @@ using System;
 using System.Data.SqlClient;
 using System.Data;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstCompanyFourWeek;
-using QUAVOLIX;
-using DraleRix.Payroll.EnumConversion;
-using DraleRix.AutoEnrolment;
-using DraleRix.Payroll;
-using DraleRix.Generic;
+using static DORVAVO.Datasets.Standard.dstCompanyFourWeek;
+using DORVAVO;
+using GalneRen.Payroll.EnumConversion;
+using GalneRen.AutoEnrolment;
+using GalneRen.Payroll;
+using GalneRen.Generic;
 using System.Linq;
+using clsEnumConversion = GalneRen.Payroll.EnumConversion.clsEnumConversion;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business logic for a company's four-weekly pay periods. Each row holds a company key, a week
@@ -537,7 +538,7 @@ namespace OBROTOR
 
                 // For dates from one year after clsConstTaxYear.dtmTaxYearStart onward, the table
                 // is not used. The pay date is simply the given date plus 28 days.
-                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.dtmTaxYearStart.AddYears(1)))
+                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1)))
                 {
                     dtmPayslipDate = dtmDateInPeriod.AddDays(7 * 4);
                 }
@@ -621,7 +622,7 @@ namespace OBROTOR
         /// <param name="venmPayFrequency">The Pay Frequency (Week / Month)</param>
         /// <param name="rdtmPayslipDate">Return: The date for the payment of the 4 week period</param>
         /// <returns></returns>
-        public bool GetPayslipDateForPreviousFourWeekFromPayPeriod(int vlngPKCompany, int vintPayPeriod, DraleRix.Payroll.Enums.PayFrequency venmPayFrequency, ref DateTime rdtmPayslipDate)
+        public bool GetPayslipDateForPreviousFourWeekFromPayPeriod(int vlngPKCompany, int vintPayPeriod, GalneRen.Payroll.Enums.PayFrequency venmPayFrequency, ref DateTime rdtmPayslipDate)
         {
             bool blnOK = true;
             try
@@ -635,7 +636,7 @@ namespace OBROTOR
                 intTemp = vintPayPeriod - 4;
                 // Any frequency other than weekly makes the method return false. The date lookup
                 // still runs and may still set rdtmPayslipDate.
-                if (venmPayFrequency != DraleRix.Payroll.Enums.PayFrequency.intWeekly)
+                if (venmPayFrequency != GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly)
                 {
                     blnOK = false;
                 }
@@ -757,7 +758,7 @@ namespace OBROTOR
         /// <param name="vdtmDate">datetime: The pay date</param>
         /// <param name="rintPeriod">ref int: The period for the pay date</param>
         /// <returns>true/false</returns>
-        public bool GetPeriodFromDate(int vlngPKCompany, DraleRix.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType, DateTime vdtmDate, ref int rintPeriod)
+        public bool GetPeriodFromDate(int vlngPKCompany, GalneRen.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType, DateTime vdtmDate, ref int rintPeriod)
         {
             // Starts as false, so it only becomes true when a row matches, or when
             // GetTaxWMFromPayslipDate reports success for other period types. If nothing matches,
@@ -774,7 +775,7 @@ namespace OBROTOR
                 {
                     foreach (tblCompanyFourWeekRow row in rdtCompanyFourWeek.Rows)
                     {
-                        if (vlngenmPayPeriodPRPType == DraleRix.AutoEnrolment.Enums.PayPeriodPRPType.enmTaxPeriodRegular)
+                        if (vlngenmPayPeriodPRPType == GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.TaxPeriod)
                         {
                             // Tax periods match on the period's start and end dates, both
                             // inclusive.
@@ -785,7 +786,7 @@ namespace OBROTOR
                                 break;
                             }
                         }
-                        else if (vlngenmPayPeriodPRPType == DraleRix.AutoEnrolment.Enums.PayPeriodPRPType.enmPayPeriodRegular)
+                        else if (vlngenmPayPeriodPRPType == GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod)
                         {
                             // Pay periods match the seven days ending on the pay date: after
                             // payDate - 7, up to and including payDate. For example, a pay date of
@@ -802,7 +803,7 @@ namespace OBROTOR
                             // For any other type, the period comes from the pay date alone. This
                             // branch runs on the first row and then leaves the loop, so it needs
                             // the company to have at least one row, or blnOK stays false.
-                            blnOK = objclsPay.GetTaxWMFromPayslipDate(vdtmDate, DraleRix.Payroll.Enums.PayFrequency.intWeekly, ref rintPeriod);
+                            blnOK = objclsPay.GetTaxWMFromPayslipDate(vdtmDate, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, ref rintPeriod);
                             break;
                         }
                     }
@@ -835,7 +836,7 @@ namespace OBROTOR
                 {
                     // For dates on or after clsConstTaxYear.dtmTaxYearEnd, the result is the last
                     // row's end date plus 7 days.
-                    if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.dtmTaxYearEnd))
+                    if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearEnd))
                     {
                         rdtmPayPeriodEndDate = dtCompanyFourWeek.AsEnumerable().LastOrDefault().dtmWeekEndDate.AddDays(7);
                     }

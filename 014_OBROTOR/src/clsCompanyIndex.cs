@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer entry point for company-index records. Each method builds a fresh data-access
@@ -15,10 +15,10 @@ namespace OBROTOR
         /// Fills rdtCompanyIndex with the row keyed by vintPK. Exceptions from the data layer
         /// propagate to the caller.
         /// </summary>
-        public bool GetCompanyIndexRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
+        public bool GetCompanyIndexRow(int vintPK, ref DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {
@@ -39,10 +39,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads all company-index rows into the caller's table, which is passed by ref.
         /// </summary>
-        public bool GetCompanyIndexRows(ref QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
+        public bool GetCompanyIndexRows(ref DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {
@@ -66,7 +66,7 @@ namespace OBROTOR
         public bool DeleteCompanyIndexRow(int vintPK)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {
@@ -90,7 +90,7 @@ namespace OBROTOR
         public bool DeleteCompanyIndexRows()
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {
@@ -112,10 +112,10 @@ namespace OBROTOR
         /// Validates first. If validation fails, it returns false, the database is not touched, and
         /// the messages are in rlsBLLMessage.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
             clsCompanyIndexValidate validate = new clsCompanyIndexValidate();
 
             try
@@ -147,10 +147,10 @@ namespace OBROTOR
         /// Transactional insert. It uses the caller's connection and transaction, and the caller
         /// decides the commit or rollback.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             clsCompanyIndexValidate validate = new clsCompanyIndexValidate();
 
@@ -180,10 +180,10 @@ namespace OBROTOR
         /// <summary>
         /// Validates before the update. An invalid row returns false without any write.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             clsCompanyIndexValidate validate = new clsCompanyIndexValidate();
 
@@ -213,10 +213,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update inside the caller's transaction.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             clsCompanyIndexValidate validate = new clsCompanyIndexValidate();
 
@@ -246,10 +246,10 @@ namespace OBROTOR
         /// <summary>
         /// A key above zero means update; zero or less means insert.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
             try
             {
                 if (vdrCompanyIndex.lngPKCompanyIndex > 0)
@@ -277,10 +277,10 @@ namespace OBROTOR
         /// <summary>
         /// Insert-or-update chosen by key, run within the caller's connection and transaction.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexRow vdrCompanyIndex, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
             try
             {
                 if (vdrCompanyIndex.lngPKCompanyIndex > 0)
@@ -305,10 +305,10 @@ namespace OBROTOR
             return bln;
         }
         // Foreign Key: FKCompany
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstCompanyIndex.tblCompanyIndexDataTable rdtCompanyIndex)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {
@@ -333,7 +333,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool bln = true;
-            QUAVOLIX.clsDALCompanyIndex dal = new QUAVOLIX.clsDALCompanyIndex();
+            DORVAVO.clsDALCompanyIndex dal = new DORVAVO.clsDALCompanyIndex();
 
             try
             {

@@ -1,12 +1,12 @@
 using System.Collections.Generic;
 using System;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
-using OBROTOR.Classes.WebAPI.Responses;
-using Enums = DraleRix.Portal.Enums;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
+using BRASAVEL.Classes.WebAPI.Responses;
+using Enums = GalneRen.Portal.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer for company price list rows. Each method wraps one call to the data layer and
@@ -22,7 +22,7 @@ namespace OBROTOR
         /// still assign a real company before saving, because these zeros are only placeholders for
         /// the typed row.
         /// </summary>
-        public bool SetRowDefaults(ref QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow rdrCompanyPriceList)
+        public bool SetRowDefaults(ref DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow rdrCompanyPriceList)
         {
             bool pblnDefaultingSuccessful = true;
             try
@@ -53,7 +53,7 @@ namespace OBROTOR
         /// owns the table and should check its row count, since the return value only reflects what
         /// the data layer reports.
         /// </summary>
-        public bool GetCompanyPriceListRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
+        public bool GetCompanyPriceListRow(int vintPK, ref DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
         {
             bool pblnGetDataSuccesfull = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -78,7 +78,7 @@ namespace OBROTOR
         /// <summary>
         /// Loads every price list row into the caller's table without any filter.
         /// </summary>
-        public bool GetCompanyPriceListRows(ref QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
+        public bool GetCompanyPriceListRows(ref DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
         {
             bool pblnGetDataSuccesfull = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -156,7 +156,7 @@ namespace OBROTOR
         /// list, and the new key is written back through rintPKRowJustInserted only when the insert
         /// runs.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool pblnValidationSuccess = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -195,7 +195,7 @@ namespace OBROTOR
         /// commit or roll back together with other writes. Opening and closing both stays with the
         /// caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool pblnValidationSuccess = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -232,7 +232,7 @@ namespace OBROTOR
         /// <summary>
         /// Updates a row only after the same validation used for inserts. No new key is produced.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool pblnValidationSuccess = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -268,7 +268,7 @@ namespace OBROTOR
         /// Transactional form of UpdateRow; the caller's connection and transaction are passed
         /// straight through to the data layer.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool pblnValidationSuccess = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -304,7 +304,7 @@ namespace OBROTOR
         /// Chooses update or insert from the primary key: a key above zero means the row already
         /// exists. A key of zero or below, including the default value, leads to an insert.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool pblnSaveSuccesfull = true;
             try
@@ -339,7 +339,7 @@ namespace OBROTOR
         /// Transactional form of SaveRow with the same rule: a key above zero updates and anything
         /// else inserts.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListRow vdrCompanyPriceList, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool pblnSaveSuccesfull = true;
             try
@@ -371,7 +371,7 @@ namespace OBROTOR
         /// <summary>
         /// Loads the price lists for one company by its foreign key.
         /// </summary>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
         {
             bool pblnGetDataSuccesfull = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();
@@ -427,7 +427,7 @@ namespace OBROTOR
         /// Loads the price lists that match both a company and a frequency value. The frequency
         /// value is the same one stored in lngenmPriceListFrequency.
         /// </summary>
-        public bool GetCompanyPriceListByCompanyandFrequency(Int32 vlngFKCompany, Int32 vlngenmFrequency, ref QUAVOLIX.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
+        public bool GetCompanyPriceListByCompanyandFrequency(Int32 vlngFKCompany, Int32 vlngenmFrequency, ref DORVAVO.Datasets.Standard.dstCompanyPriceList.tblCompanyPriceListDataTable rdtCompanyPriceList)
         {
             bool pblnGetDataSuccesfull = true;
             clsDALCompanyPriceList dalCompanyPriceList = new clsDALCompanyPriceList();

@@ -1,11 +1,11 @@
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     //--------------------------------------------------------------------------------
     //--------------------------------------------------------------------------------

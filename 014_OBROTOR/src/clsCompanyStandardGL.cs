@@ -1,11 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using System.Data.SqlDataAccess;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper for company standard GL mapping rows. It holds no fields, so every

@@ -1,8 +1,8 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validation rules for tblCompanyStandardGL rows. No field checks are made yet, so every row

@@ -4,15 +4,14 @@ using System.Linq;
 
 using System.Data.SqlClient;
 
-using QUAVOLIX;
-using Datasets = QUAVOLIX.Datasets;
+using DORVAVO;
+using Datasets = DORVAVO.Datasets;
 
-using DraleRix.Generic;
-using DraleRix.Payroll;
-using DraleRix.AutoEnrolment;
-using DraleRix.Interfaces;
+using GalneRen.Generic;
+using GalneRen.Payroll;
+using GalneRen.AutoEnrolment;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business rules for a company's two-weekly pay periods. Each row holds a company key, an even
@@ -549,7 +548,7 @@ namespace OBROTOR
 
                 // A date on or after next year's tax year start gets no table lookup. It simply
                 // gets a pay date 14 days later.
-                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.dtmTaxYearStart.AddYears(1)))
+                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1)))
                 {
                     //If tax year has just ended
                     dtmPayslipDate = dtmDateInPeriod.AddDays(14);
@@ -650,7 +649,7 @@ namespace OBROTOR
         public bool GetPayslipDateForPreviousTwoWeekFromPayPeriod(
             int vlngPKCompany, 
             int vintPayPeriod, 
-            DraleRix.Payroll.Enums.PayFrequency venmPayFrequency, 
+            GalneRen.Payroll.Enums.PayFrequency venmPayFrequency, 
             ref DateTime rdtmPayslipDate
             )
         {
@@ -663,14 +662,14 @@ namespace OBROTOR
                 clsCompanyTwoWeek objClsCompanyTwoWeek = new clsCompanyTwoWeek();
                 Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable dtCompanyTwoWeek = new Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable();
                 Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekRow drCompanyTwoWeek;
-                DraleRix.Payroll.EnumConversion.clsEnumConversion objClsEnumConversion = new DraleRix.Payroll.EnumConversion.clsEnumConversion();
+                GalneRen.Payroll.EnumConversion.clsEnumConversion objClsEnumConversion = new GalneRen.Payroll.EnumConversion.clsEnumConversion();
                 int intPayFrequencyIncrement = 0;
 
                 intPayPeriod = vintPayPeriod - 2;
 
                 // A pay frequency other than biweekly makes the result false. The lookups still
                 // run, and rdtmPayslipDate may still be set.
-                if (venmPayFrequency != DraleRix.Payroll.Enums.PayFrequency.Biweekly)
+                if (venmPayFrequency != GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly)
                 {
                     flgSuccessfullyProcessed = false;
                 }
@@ -788,7 +787,7 @@ namespace OBROTOR
         /// </summary>
         public bool GetPeriodFromDate(
             int vlngPKCompany,
-            DraleRix.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType,
+            GalneRen.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType,
             DateTime vdtmDate,
             ref int rintPeriod)
         {
@@ -801,13 +800,13 @@ namespace OBROTOR
                 clsPay objClsPay = new clsPay();
                 clsCompanyTwoWeek objClsCompanyTwoWeek = new clsCompanyTwoWeek();
                 Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable dtCompanyTwoWeek = new Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable();
-                DraleRix.Payroll.EnumConversion.clsEnumConversion objClsEnumConversion = new DraleRix.Payroll.EnumConversion.clsEnumConversion();
+                GalneRen.Payroll.EnumConversion.clsEnumConversion objClsEnumConversion = new GalneRen.Payroll.EnumConversion.clsEnumConversion();
 
                 if (objClsCompanyTwoWeek.GetRowsByFKCompany(vlngPKCompany, ref dtCompanyTwoWeek))
                 {
                     foreach (Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekRow drCompanyTwoWeek in dtCompanyTwoWeek.Rows)
                     {
-                        if (vlngenmPayPeriodPRPType == DraleRix.AutoEnrolment.Enums.PayPeriodPRPType.Daily)
+                        if (vlngenmPayPeriodPRPType == GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.TaxPeriod)
                         {
                             // Daily matching includes both ends of the 14-day span.
                             if (vdtmDate >= drCompanyTwoWeek.dtmWeekStartDate && vdtmDate <= drCompanyTwoWeek.dtmWeekEndDate)
@@ -817,7 +816,7 @@ namespace OBROTOR
                                 break;
                             }
                         }
-                        else if (vlngenmPayPeriodPRPType == DraleRix.AutoEnrolment.Enums.PayPeriodPRPType.Calculation)
+                        else if (vlngenmPayPeriodPRPType == GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod)
                         {
                             // Calculation matching uses the 7 days up to and including the pay
                             // date. For example, a pay date of the 20th matches the 14th through
@@ -834,7 +833,7 @@ namespace OBROTOR
                         {
                             //In the future other period types may be supported
 
-                            flgSuccessfullyProcessed = objClsPay.GetTaxWMFromPayslipDate(vdtmDate, DraleRix.Payroll.Enums.PayFrequency.Biweekly, ref rintPeriod);
+                            flgSuccessfullyProcessed = objClsPay.GetTaxWMFromPayslipDate(vdtmDate, GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly, ref rintPeriod);
                             // Other PRP types do not depend on the rows. They are worked out once
                             // from the date, and the loop stops after the first row.
                             break;
@@ -866,7 +865,7 @@ namespace OBROTOR
                 {
                     // Dates on or after the tax year end get a period end 7 days after the last
                     // row's end date.
-                    if(dtmDateInPeriod>=Convert.ToDateTime(clsConstTaxYear.dtmTaxYearEnd))
+                    if(dtmDateInPeriod>=Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearEnd))
                     {
                         rdtmPayPeriodEndDate = dtCompanyTwoWeek.AsEnumerable().LastOrDefault().dtmWeekEndDate.AddDays(7);
                     } else if (dtmDateInPeriod>=Convert.ToDateTime(dtCompanyTwoWeek.AsEnumerable().LastOrDefault().dtmWeekEndDate))

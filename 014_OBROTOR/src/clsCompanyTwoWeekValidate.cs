@@ -1,12 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Standard.dstCompanyTwoWeekTableAdapters;  
+using DORVAVO;
+using DORVAVO.Datasets;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for company fortnight rows. It has no checks, so every row passes.

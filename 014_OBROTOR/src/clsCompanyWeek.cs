@@ -2,17 +2,18 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using System.Transactions;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard.dstCompanyWeek;
+using DORVAVO;
+using static DORVAVO.Datasets.Standard.dstCompanyWeek;
+using DORVAVO.Datasets.Standard;
 using System.Collections.Generic;
-using DraleRix.Payroll;
-using DraleRix.AutoEnrolment;
-using DraleRix.Generic;
+using GalneRen.Payroll;
+using GalneRen.AutoEnrolment;
+using GalneRen.Generic;
 using System.Linq;
-using DraleRix.AutoEnrolment.Enums;
-using DraleRix.Payroll.EnumConversion;
+using GalneRen.AutoEnrolment.Enums;
+using GalneRen.Payroll.EnumConversion;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsCompanyWeek
     {
@@ -469,7 +470,7 @@ namespace OBROTOR
 
                 // Dates on or after the start of the following tax year have no row in this
                 // calendar, so the payslip date is taken as one week after the given date.
-                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.dtmTaxYearStart.AddYears(1)))
+                if (dtmDateInPeriod >= Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1)))
                 {
                     //next tax year - just add a week
                     dtmPayslipDate = dtmDateInPeriod.AddDays(7);
@@ -530,7 +531,7 @@ namespace OBROTOR
             return blnRtn;
         }
 
-        public bool GetPayslipDateForPreviousWeekFromPayPeriod(int vlngPKCompany, int vintPayPeriod, DraleRix.Payroll.Enums.PayFrequency venmPayFrequency, ref DateTime rdtmPayslipDate)
+        public bool GetPayslipDateForPreviousWeekFromPayPeriod(int vlngPKCompany, int vintPayPeriod, GalneRen.Payroll.Enums.PayFrequency venmPayFrequency, ref DateTime rdtmPayslipDate)
         {
             bool blnRtn = true;
 
@@ -540,7 +541,7 @@ namespace OBROTOR
                 clsCompanyWeek cBLLCompanyWeek = new clsCompanyWeek();
                 dstCompanyWeek.tblCompanyWeekDataTable dtCompanyWeek = new dstCompanyWeek.tblCompanyWeekDataTable();
                 dstCompanyWeek.tblCompanyWeekRow drCompanyWeek;
-                DraleRix.Payroll.EnumConversion.clsEnumConversion cConvert = new DraleRix.Payroll.EnumConversion.clsEnumConversion();
+                GalneRen.Payroll.EnumConversion.clsEnumConversion cConvert = new GalneRen.Payroll.EnumConversion.clsEnumConversion();
                 int intIncrement = 0;
 
                 // Period N is looked up as week N - 1, one tax week earlier.
@@ -549,7 +550,7 @@ namespace OBROTOR
                 // blnRtn is set to false for any frequency other than Monthly, but the lookups
                 // below still run and can still set rdtmPayslipDate. Callers must check the return
                 // value, not just the date.
-                if (venmPayFrequency != DraleRix.Payroll.Enums.PayFrequency.Monthly)
+                if (venmPayFrequency != GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly)
                 {
                     blnRtn = false;
                 }
@@ -650,13 +651,13 @@ namespace OBROTOR
         /// or no week matches. Rows are scanned in the order the data layer returns them, and the
         /// first match wins.
         /// </summary>
-        public bool GetPeriodFromDate(int vlngPKCompany, DraleRix.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType, DateTime vdtmDate, ref int rintPeriod)
+        public bool GetPeriodFromDate(int vlngPKCompany, GalneRen.AutoEnrolment.Enums.PayPeriodPRPType vlngenmPayPeriodPRPType, DateTime vdtmDate, ref int rintPeriod)
         {
             bool blnRtn = false;
             clsPay cBLLPay = new clsPay();
             clsCompanyWeek cBLLCW = new clsCompanyWeek();
             dstCompanyWeek.tblCompanyWeekDataTable dt = new dstCompanyWeek.tblCompanyWeekDataTable();
-            DraleRix.Payroll.EnumConversion.clsEnumConversion cConvert = new DraleRix.Payroll.EnumConversion.clsEnumConversion();
+            GalneRen.Payroll.EnumConversion.clsEnumConversion cConvert = new GalneRen.Payroll.EnumConversion.clsEnumConversion();
 
             try
             {
@@ -664,7 +665,7 @@ namespace OBROTOR
                 {
                     foreach (dstCompanyWeek.tblCompanyWeekRow drFindPayPeriodRow in dt.Rows)    
                     {
-                        if (vlngenmPayPeriodPRPType == PayPeriodPRPType.Weekly)
+                        if (vlngenmPayPeriodPRPType == PayPeriodPRPType.TaxPeriod)
                         {
                             // Weekly periods match on the week's start and end dates, both
                             // inclusive.
@@ -676,7 +677,7 @@ namespace OBROTOR
                                 
                             }
                         }
-                        else if (vlngenmPayPeriodPRPType == PayPeriodPRPType.Monthly)
+                        else if (vlngenmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                         {
                             // Monthly periods match on the seven days up to and including the pay
                             // date. For a pay date of 14/04 the range is after 07/04 up to 14/04.
@@ -693,7 +694,7 @@ namespace OBROTOR
                             // Any other type is worked out from the date alone with monthly
                             // frequency. The loop stops after one row, so it runs only if the
                             // company has at least one row.
-                            blnRtn = cBLLPay.GetTaxWMFromPayslipDate(vdtmDate, DraleRix.Payroll.Enums.PayFrequency.Monthly, ref rintPeriod);
+                            blnRtn = cBLLPay.GetTaxWMFromPayslipDate(vdtmDate, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, ref rintPeriod);
                             break;
                         }
                     }
@@ -726,7 +727,7 @@ namespace OBROTOR
                 {
                     // On or after the tax year end, the result is taken as one week after the last
                     // row's end date. This relies on the rows being in week order.
-                    if(dtmDateInPeriod >= System.Convert.ToDateTime(clsConstTaxYear.dtmTaxYearEnd))
+                    if(dtmDateInPeriod >= System.Convert.ToDateTime(clsConstTaxYear.clsDates.dtmTaxYearEnd))
                     {
                         rdtmPayPeriodEndDate = dtCompanyWeek.AsEnumerable().LastOrDefault().dtmWeekEndDate.AddDays(7);
                     }

@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validation for default-company rows.
@@ -14,7 +14,7 @@ namespace OBROTOR
         /// <summary>
         /// No checks are made on the row, so this returns true unless an exception occurs.
         /// </summary>
-        public bool ValidateDefaultCompany(QUAVOLIX.Datasets.Standard.dstDefaultCompany.tblDefaultCompanyRow vdrDefaultCompany, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool ValidateDefaultCompany(DORVAVO.Datasets.Standard.dstDefaultCompany.tblDefaultCompanyRow vdrDefaultCompany, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bolReturn = true;
 

@@ -3,10 +3,10 @@ using System.Collections.Generic;
 
 using System.Windows.Forms;
 
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer for the default user permission row. It follows the same pattern as

@@ -2,8 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
-using QUAVOLIX;
-namespace OBROTOR
+using DORVAVO;
+namespace BRASAVEL
 {
     /// <summary>
     /// Set of methods relating to the Division datatable.
@@ -19,12 +19,12 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetDivisionRowsForKeyFields(ref QUAVOLIX.Datasets.Standard.dstDivisionKeyFields.vwDivisionKeyFieldsDataTable rdtDivision, QUAVOLIX.clsEnum.enmDivisionKeyFieldsOrder enmOrder)
+        public bool GetDivisionRowsForKeyFields(ref DORVAVO.Datasets.Standard.dstDivisionKeyFields.vwDivisionKeyFieldsDataTable rdtDivision, DORVAVO.clsEnum.enmDivisionKeyFieldsOrder enmOrder)
         {
             // The enmOrder value is passed to the DAL unchanged and sets the order of the returned
             // key-field rows.
             bool bolReturn = true;
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             try
             {
                 bolReturn = objclsDALDivision.SelectRowsForKeyFields(ref rdtDivision, enmOrder);
@@ -58,18 +58,18 @@ namespace OBROTOR
             // Every company needs one system-generated division named "(None)". This method builds
             // that row for vintFKCompany and inserts it.
             bool bolReturn = true;
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable();
 
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow drDivision;
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow drDivision;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
 
             try
             {
                 // NewRow only creates a detached row with the table's schema. The row is never
                 // added to dtDivision; it is just the carrier for the DAL insert.
-                drDivision = (QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
+                drDivision = (DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
                 drDivision.lngFKCompany = vintFKCompany;
                 // GetNoneByFKCompany and the DAL look up this division by this exact literal name.
                 // Changing the text here means changing it there too.
@@ -113,18 +113,18 @@ namespace OBROTOR
             // Transactional form of InsertNoneRow. The caller commits or rolls back the insert
             // together with its other company-setup changes.
             bool bolReturn = true;
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable();
 
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow drDivision;
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow drDivision;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
 
             try
             {
                 // Same detached-row construction as the non-transactional overload. The two must
                 // keep setting the same fields.
-                drDivision = (QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
+                drDivision = (DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
                 drDivision.lngFKCompany = vintFKCompany;
                 drDivision.strDivisionName = "(None)";
 
@@ -155,14 +155,14 @@ namespace OBROTOR
         /// <param name="vintFK">FKCompany Value</param>
         /// <param name="rdtDivision">DataRow contianing the matching row</param>
         /// <returns>True if success, false otherwise</returns>
-        public bool GetNoneByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetNoneByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
 
             // Returns the "(None)" division for the given company. Whether the table ends up
             // empty, holding one row or several depends on the DAL.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {
@@ -194,7 +194,7 @@ namespace OBROTOR
             // Zero is returned when no matching row is found, which callers can tell apart from
             // any positive key.
             int intReturn = 0;
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dt = new QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dt = new DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable();
             clsDivision objDivision = new clsDivision();
             try
             {
@@ -227,7 +227,7 @@ namespace OBROTOR
         /// <returns>true if all goes well; false otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool SetRowDefaults(ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow rdrDivision)
+        public bool SetRowDefaults(ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow rdrDivision)
         {
             // Gives a new row its starting values. Text fields are set to empty strings and the
             // logo to a zero-length byte array, so no column is left DBNull.
@@ -248,7 +248,7 @@ namespace OBROTOR
                 // Zero here means the division has no WPK link yet. GetDivisionPKFromWPK also uses
                 // 0 to mean not found.
                 rdrDivision.lngWPKDivision = 0;
-                rdrDivision.lngenmPortalStatus = (int)QUAVOLIX.clsEnum.enmPortalStatus.None;
+                rdrDivision.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.None;
             }
             catch (SqlException sqe)
             {
@@ -272,11 +272,11 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetDivisionRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetDivisionRow(int vintPK, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
             // Fills rdtDivision with the row whose key is vintPK.
             bool bolReturn = true;
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             try
             {
                 bolReturn = objclsDALDivision.SelectRow(vintPK, ref rdtDivision);
@@ -303,11 +303,11 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetDivisionRows(ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetDivisionRows(ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
             // Fills rdtDivision with every division row.
             bool bolReturn = true;
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             try
             {
                 bolReturn = objclsDALDivision.SelectRows(ref rdtDivision);
@@ -340,7 +340,7 @@ namespace OBROTOR
             // division or for rows that refer to it.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {
@@ -371,7 +371,7 @@ namespace OBROTOR
         {
             // Deletes every division for every company, without any filter.
             bool bolReturn = true;
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             try
             {
 
@@ -400,14 +400,14 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
 
             // Validation runs before any database work, so a row that fails never reaches the DAL.
             // The messages are returned in rlsBLLMessage.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             clsDivisionValidate objclsDivisionValidate = new clsDivisionValidate();
 
 
@@ -454,14 +454,14 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
 
             // Transactional insert. A validation failure returns false without touching rtrn, so
             // the caller decides whether to roll back.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             clsDivisionValidate objclsDivisionValidate = new clsDivisionValidate();
 
 
@@ -504,13 +504,13 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref List<clsBLLMessage> rlsBLLMessage)
         {
             // Validated update on its own connection. The row's key must identify an existing
             // division.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             clsDivisionValidate objclsDivisionValidate = new clsDivisionValidate();
 
 
@@ -556,13 +556,13 @@ namespace OBROTOR
         /// <returns>true if the method executes without incident; false otherwise (application error, not SQL error)</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // Transactional update. As with the insert, a validation failure leaves the
             // transaction open for the caller to handle.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
             clsDivisionValidate objclsDivisionValidate = new clsDivisionValidate();
 
 
@@ -607,7 +607,7 @@ namespace OBROTOR
         /// <returns>True if update is successful, False otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
 
             // Unlike the activity-group SaveRow, this one goes through UpdateRow and InsertRow, so
@@ -657,7 +657,7 @@ namespace OBROTOR
         /// <returns>True if update is successful, False otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow vdrDivision, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
 
             // Transactional save. It uses the same key test and passes the caller's connection and
@@ -701,14 +701,14 @@ namespace OBROTOR
         /// <returns>True if successful method, false otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
 
             // Returns all divisions for the company, including its "(None)" division, since no
             // filter is applied here.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {
@@ -739,14 +739,14 @@ namespace OBROTOR
         /// <returns>True if successful method, false otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetRowsByEnumPortalStatus(int venm, ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetRowsByEnumPortalStatus(int venm, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
 
             // venm is the integer value of enmPortalStatus, the same form SetRowDefaults stores in
             // lngenmPortalStatus.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {
@@ -777,14 +777,14 @@ namespace OBROTOR
         /// <returns>True if successful method, false otherwise</returns>
         /// <exception cref="System.Data.SqlClient.SqlException">this gets thrown if a SQL error occurs</exception>
         /// <exception cref="System.Exception">this gets thrown for all other errors</exception>
-        public bool GetRowsByWPKDivision(int vlngWPK, ref QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
+        public bool GetRowsByWPKDivision(int vlngWPK, ref DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable rdtDivision)
         {
 
             // Any number of rows can match. GetDivisionPKFromWPK relies on this method and uses
             // only the first one.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {
@@ -820,7 +820,7 @@ namespace OBROTOR
             // is meant for use when the whole company is removed.
             bool bolReturn = true;
 
-            QUAVOLIX.clsDALDivision objclsDALDivision = new QUAVOLIX.clsDALDivision();
+            DORVAVO.clsDALDivision objclsDALDivision = new DORVAVO.clsDALDivision();
 
             try
             {

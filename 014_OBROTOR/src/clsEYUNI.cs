@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over the data class for EYUNI rows; it follows the same pattern as the
@@ -12,10 +12,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills the caller's table with the row for vintPK and rethrows any database error.
         /// </summary>
-        public bool GetEYUNIRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
+        public bool GetEYUNIRow(int vintPK, ref DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -37,10 +37,10 @@ namespace OBROTOR
             }
         }//End of GetEYUNIRow
 
-        public bool GetEYUNIRows(ref QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
+        public bool GetEYUNIRows(ref DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -68,7 +68,7 @@ namespace OBROTOR
         public bool DeleteEYUNIRow(int vintPK)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -96,7 +96,7 @@ namespace OBROTOR
         public bool DeleteEYUNIRows()
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -123,13 +123,13 @@ namespace OBROTOR
         /// stay in rlsBLLMessage.
         /// </summary>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+            DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             clsEYUNIValidate clsEYUNIValidate = new clsEYUNIValidate();
 
@@ -167,7 +167,7 @@ namespace OBROTOR
         /// Transactional insert; commit and rollback belong to whoever owns rcnn and rtrn.
         /// </summary>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+            DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
@@ -175,7 +175,7 @@ namespace OBROTOR
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             clsEYUNIValidate clsEYUNIValidate = new clsEYUNIValidate();
 
@@ -214,12 +214,12 @@ namespace OBROTOR
         /// Validates and then updates; a failed validation returns false and does nothing in the
         /// database.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
             clsEYUNIValidate clsEYUNIValidate = new clsEYUNIValidate();
 
             try
@@ -251,14 +251,14 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update, validated the same way as the non-transactional form.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
             ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
             clsEYUNIValidate clsEYUNIValidate = new clsEYUNIValidate();
 
             try
@@ -291,13 +291,13 @@ namespace OBROTOR
         /// Chooses update when lngPKEYUNI is above zero and insert otherwise; this path does not
         /// run the validator.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -330,7 +330,7 @@ namespace OBROTOR
         /// <summary>
         /// Transactional SaveRow with the same key test and no validation.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
@@ -338,7 +338,7 @@ namespace OBROTOR
         {
             bool blnRtn = true;
 
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -373,10 +373,10 @@ namespace OBROTOR
         /// Fills the caller's table with the rows for the given EYU key.
         /// </summary>
         public bool GetRowsByFKEYU(int vintFK,
-            ref QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
+            ref DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -402,10 +402,10 @@ namespace OBROTOR
         /// Fills the caller's table with the rows for the given NI code key.
         /// </summary>
         public bool GetRowsByFKLUNICode(int vintFK,
-            ref QUAVOLIX.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
+            ref DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIDataTable rdtEYUNI)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -433,7 +433,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKEYU(int vintFK)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {
@@ -461,7 +461,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKLUNICode(int vintFK)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALEYUNI clsDALEYUNI = new QUAVOLIX.clsDALEYUNI();
+            DORVAVO.clsDALEYUNI clsDALEYUNI = new DORVAVO.clsDALEYUNI();
 
             try
             {

@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over the employee AEO data-layer class. Each public method returns
@@ -31,11 +31,11 @@ namespace OBROTOR
                 rdrEmployeeAEO.dblBFLoanAmount = 0;
                 rdrEmployeeAEO.dblLoanDeduction = 0;
                 rdrEmployeeAEO.dblBFLoanDeduction = 0;
-                rdrEmployeeAEO.dtmRBStartDate = QUAVOLIX.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrEmployeeAEO.dtmRBStartDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 rdrEmployeeAEO.strAEOReferenceNumber = "";
-                rdrEmployeeAEO.dtmAEODateOfIssue = QUAVOLIX.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
-                rdrEmployeeAEO.dtmAEODateReceived = QUAVOLIX.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
-                rdrEmployeeAEO.dtmFinishDate = QUAVOLIX.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrEmployeeAEO.dtmAEODateOfIssue = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrEmployeeAEO.dtmAEODateReceived = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrEmployeeAEO.dtmFinishDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 rdrEmployeeAEO.strAOEIssuingBodyReference = "";
                 rdrEmployeeAEO.blnAEOApplyAdminCharge = false;
                 rdrEmployeeAEO.dblProtectedEarnings = 0;
@@ -67,7 +67,7 @@ namespace OBROTOR
         public bool GetEmployeeAEORow(int vintPK, ref dstEmployeeAEO.tblEmployeeAEODataTable rdtEmployeeAEO)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -89,7 +89,7 @@ namespace OBROTOR
         public bool GetEmployeeAEORows(ref dstEmployeeAEO.tblEmployeeAEODataTable rdtEmployeeAEO)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -115,7 +115,7 @@ namespace OBROTOR
         public bool DeleteEmployeeAEORow(int vintPK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -140,7 +140,7 @@ namespace OBROTOR
         public bool DeleteEmployeeAEORows()
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -168,7 +168,7 @@ namespace OBROTOR
                               ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
             clsEmployeeAEOValidate objValidateEmployeeAEO = new clsEmployeeAEOValidate();
 
             try
@@ -203,7 +203,7 @@ namespace OBROTOR
                               ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
             clsEmployeeAEOValidate objValidateEmployeeAEO = new clsEmployeeAEOValidate();
 
             try
@@ -238,7 +238,7 @@ namespace OBROTOR
         public bool UpdateRow(dstEmployeeAEO.tblEmployeeAEORow vdrEmployeeAEO, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
             clsEmployeeAEOValidate objValidateEmployeeAEO = new clsEmployeeAEOValidate();
 
             try
@@ -269,7 +269,7 @@ namespace OBROTOR
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
             clsEmployeeAEOValidate objValidateEmployeeAEO = new clsEmployeeAEOValidate();
 
             try
@@ -372,7 +372,7 @@ namespace OBROTOR
                             ref dstEmployeeAEO.tblEmployeeAEODataTable rdtEmployeeAEO)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -395,7 +395,7 @@ namespace OBROTOR
                             ref dstEmployeeAEO.tblEmployeeAEODataTable rdtEmployeeAEO)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -422,7 +422,7 @@ namespace OBROTOR
                             ref dstEmployeeAEO.tblEmployeeAEODataTable rdtEmployeeAEO)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -448,7 +448,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKEmployee(int vintFK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {
@@ -470,7 +470,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKLUAEO(int vintFK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALEmployeeAEO objEmployeeAEO = new QUAVOLIX.clsDALEmployeeAEO();
+            DORVAVO.clsDALEmployeeAEO objEmployeeAEO = new DORVAVO.clsDALEmployeeAEO();
 
             try
             {

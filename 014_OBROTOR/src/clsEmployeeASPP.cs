@@ -1,13 +1,10 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Datasets.InterchangeDatasets;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlTypes;
-using QUAVOLIX.Datasets.Types;
-using QUAVOLIX.Datasets.Exports;
 
-namespace  OBROTOR
+namespace  BRASAVEL
 {
     /// <summary>
     /// Business layer for employee statutory paternity pay rows. It follows the same pattern as the
@@ -17,7 +14,7 @@ namespace  OBROTOR
     {
         /// <summary>
         /// Reads one row by primary key. The caller's table reference is replaced by the data
-        /// layer's out value.
+        /// layer's ref value.
         /// </summary>
         public bool GetEmployeeASPPRow(int vintPK, ref dstEmployeeASPP.tblEmployeeASPPDataTable rdtEmployeeASPP)
         {
@@ -28,7 +25,7 @@ namespace  OBROTOR
             {
                 // The data layer's flag is returned unchanged, so this method adds nothing of its
                 // own to not-found handling.
-                blnSuccess = objDALEmployeeASPP.SelectRow(vintPK, out rdtEmployeeASPP);
+                blnSuccess = objDALEmployeeASPP.SelectRow(vintPK, ref rdtEmployeeASPP);
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -56,7 +53,7 @@ namespace  OBROTOR
 
             try
             {
-                blnSuccess = objDALEmployeeASPP.SelectRows(out rdtEmployeeASPP);
+                blnSuccess = objDALEmployeeASPP.SelectRows(ref rdtEmployeeASPP);
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -141,7 +138,7 @@ namespace  OBROTOR
                 // written.
                 if (objValidate.ValidateEmployeeASPP(vdrEmployeeASPP, ref rlsBLLMessage))
                 {
-                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, out rintPKRowJustInserted);
+                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, ref rintPKRowJustInserted);
                 }
                 else
                 {
@@ -177,7 +174,7 @@ namespace  OBROTOR
             {
                 if (objValidate.ValidateEmployeeASPP(vdrEmployeeASPP, ref rlsBLLMessage))
                 {
-                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, out rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
                 else
                 {
@@ -286,7 +283,7 @@ namespace  OBROTOR
                 }
                 else
                 {
-                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, out rintPKRowJustInserted);
+                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, ref rintPKRowJustInserted);
                 }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
@@ -319,7 +316,7 @@ namespace  OBROTOR
                 }
                 else
                 {
-                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, out rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = objDALEmployeeASPP.InsertRow(vdrEmployeeASPP, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }                
             }
             catch (System.Data.SqlClient.SqlException errSQL)
@@ -346,7 +343,7 @@ namespace  OBROTOR
 
             try
             {
-                blnSuccess = objDALEmployeeASPP.SelectByFKEmployee(vintFK, out rdtEmployeeASPP);
+                blnSuccess = objDALEmployeeASPP.SelectByFKEmployee(vintFK, ref rdtEmployeeASPP);
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -375,7 +372,7 @@ namespace  OBROTOR
             {
                 // Whatever this returns for a log with no rows is passed straight back to the
                 // caller.
-                blnSuccess = objDALEmployeeASPP.SelectByFKRTILog(vintFK, out rdtEmployeeASPP);
+                blnSuccess = objDALEmployeeASPP.SelectByFKRTILog(vintFK, ref rdtEmployeeASPP);
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {

@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for ASPP rows; it has no checks and always returns true.

@@ -2,14 +2,14 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// The try block is empty, so this always returns true and never adds a message.
     /// </summary>
     public class clsEmployeeAdditionDeductionValidate
     {
-        public Boolean ValidateEmployeeAdditionDeduction(QUAVOLIX.Datasets.Standard.dstEmployeeAdditionDeduction.tblEmployeeAdditionDeductionRow vdrEmployeeAdditionDeduction, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean ValidateEmployeeAdditionDeduction(DORVAVO.Datasets.Standard.dstEmployeeAdditionDeduction.tblEmployeeAdditionDeductionRow vdrEmployeeAdditionDeduction, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean blnReturn = true;
 

@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Validation hook for employee brought-forward rows. Every row passes and no message is added
@@ -19,7 +19,7 @@ namespace OBROTOR
         /// <param name="rlsBLLMessage">List<clsBLLMessage>, holds messages back to the screens</param>
         /// <returns>bool, true = validates, false = doesn't validate</returns>
         /// <seealso cref="List<clsBLLMessage>"/>
-        public bool ValidateEmployeeBF(QUAVOLIX.Datasets.Standard.dstEmployeeBF.tblEmployeeBFRow vdrEmployeeBF,
+        public bool ValidateEmployeeBF(DORVAVO.Datasets.Standard.dstEmployeeBF.tblEmployeeBFRow vdrEmployeeBF,
                 ref List<clsBLLMessage> rlsBLLMessage)
         {
             //Variables

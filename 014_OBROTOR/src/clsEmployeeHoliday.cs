@@ -2,11 +2,10 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-using QUAVOLIX.Datasets.Standard.dstEmployeeHolidayTableAdapters;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsEmployeeHoliday
     {

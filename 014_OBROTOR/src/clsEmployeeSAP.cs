@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper for the employee-to-external-HR link rows. Each method builds a new
@@ -20,7 +20,7 @@ namespace OBROTOR
             // false return.
             bool getEmployeeSAP = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
 
             { getEmployeeSAP = objDALEmployeeSAP.SelectRow(vintPK, ref rdtEmployeeSAP); }
@@ -47,7 +47,7 @@ namespace OBROTOR
         {
             bool getEmployeeSAPRows = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
             {
                 getEmployeeSAPRows = objDALEmployeeSAP.SelectRows(ref rdtEmployeeSAP);
@@ -72,7 +72,7 @@ namespace OBROTOR
         {
             bool deleteEmployeeSAP = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
 
             { deleteEmployeeSAP = objDALEmployeeSAP.DeleteRow(vintPK); }
@@ -98,7 +98,7 @@ namespace OBROTOR
         {
             bool deleteEmployeeSAP = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try { deleteEmployeeSAP = objDALEmployeeSAP.DeleteRows(); }
             catch (SqlException sqlEx)
             {
@@ -121,7 +121,7 @@ namespace OBROTOR
             // The insert runs only after clsEmployeeSAPValidate accepts the row. On rejection it
             // returns false, and the messages go back through rlsBLLMessage.
             bool insertEmployeeSAP = true;
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             var objValidEmployeeSAP = new clsEmployeeSAPValidate();
             try
             {
@@ -159,7 +159,7 @@ namespace OBROTOR
             // Overloaded for use with transactioning
             bool insertEmployeeSAP = true;
             var objDALEmployeeSAP =
-                        new QUAVOLIX.clsDALEmployeeSAP();
+                        new DORVAVO.clsDALEmployeeSAP();
             var objValidEmployeeSAP = new clsEmployeeSAPValidate();
             try
             {
@@ -192,7 +192,7 @@ namespace OBROTOR
             // The update is gated on validation the same way insert is. A rejected row never
             // reaches the database.
             bool updateEmployeeSAP = true;
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             var objValidEmployeeSAP = new clsEmployeeSAPValidate();
             try
             {
@@ -226,7 +226,7 @@ namespace OBROTOR
         {
             // overloaded for transactioning
             bool updateEmployeeSAP = true;
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             var objValidEmployeeSAP = new clsEmployeeSAPValidate();
             try
             {
@@ -261,7 +261,7 @@ namespace OBROTOR
         ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool saveEmployeeSAP = true;
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
             {
                 // A positive lngPKEmployeeSAP means the row is updated. Zero or below means it is
@@ -299,7 +299,7 @@ namespace OBROTOR
                 ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool saveEmployeeSAP = true;
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
             {
                 if (vdrEmployeeSAP.lngPKEmployeeSAP > 0)
@@ -338,7 +338,7 @@ namespace OBROTOR
         {
             bool getEmployeeSAP = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
 
             { getEmployeeSAP = objDALEmployeeSAP.SelectByFKEmployee(vintFK, ref rdtEmployeeSAP); }
@@ -364,7 +364,7 @@ namespace OBROTOR
         {
             bool deleteEmployeeSAP = true;
 
-            var objDALEmployeeSAP = new QUAVOLIX.clsDALEmployeeSAP();
+            var objDALEmployeeSAP = new DORVAVO.clsDALEmployeeSAP();
             try
 
             { deleteEmployeeSAP = objDALEmployeeSAP.DeleteByFKEmployee(vintFK); }

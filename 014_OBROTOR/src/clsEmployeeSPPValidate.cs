@@ -1,11 +1,12 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
-using DraleRix.Generic.Constants;
+using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Checks paternity leave dates before a row is saved.

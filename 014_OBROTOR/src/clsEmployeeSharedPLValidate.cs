@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for shared leave rows called before a save; it adds no messages and passes every
@@ -13,7 +13,7 @@ namespace OBROTOR
         /// Always returns true, because the try block is empty and neither catch branch can run.
         /// </summary>
         public bool ValidateEmployeeSharedPL(
-            QUAVOLIX.Datasets.Standard.dstEmployeeSharedPL.tblEmployeeSharedPLRow vdrEmployeeSharedPL,
+            DORVAVO.Datasets.Standard.dstEmployeeSharedPL.tblEmployeeSharedPLRow vdrEmployeeSharedPL,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;

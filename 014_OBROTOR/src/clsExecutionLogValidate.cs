@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validation for execution-log rows.
@@ -15,7 +15,7 @@ namespace OBROTOR
         /// Passes only when the incoming message list is empty. Messages already in the list from
         /// earlier checks make this return false even when the row itself has no problem.
         /// </summary>
-        public bool ValidateExecutionLog(QUAVOLIX.Datasets.Standard.dstExecutionLog.tblExecutionLogRow vdrExecutionLog, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool ValidateExecutionLog(DORVAVO.Datasets.Standard.dstExecutionLog.tblExecutionLogRow vdrExecutionLog, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bolReturn = true;
 

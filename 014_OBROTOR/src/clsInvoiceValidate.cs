@@ -1,9 +1,9 @@
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Generic.Constants;
+using DORVAVO.Datasets.Standard;
+using GalneRen.Generic.Constants;
 using System;
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Checks invoice rows before they are saved and checks the arguments for a status change.
@@ -32,13 +32,13 @@ namespace OBROTOR
                         // same number, if it comes later in the table, is not looked at.
                         dstInvoice.tblInvoiceRow dr = (dstInvoice.tblInvoiceRow)dtInvoice.Rows[0];
                         // Matching its own key allows an existing invoice to be re-saved with an
-                        // unchanged number. A match on a Deleted invoice frees the number for
+                        // unchanged number. A match on a Cancelled invoice frees the number for
                         // reuse.
                         if (dr.lngPKInvoice == vdrInvoice.lngPKInvoice) { blnResult = true; }
-                        else { if (dr.lngenmStatus == ((long)(clsEnum.enmInvoiceStatus.Deleted))) { blnResult = true; } else { blnResult = false; rlsBLLMessage.Add(new clsBLLMessage("Invoice Number (" + vdrInvoice.strInvoiceNumber + ") already exists.", clsEnum.enmMessageType.Critical)); } }
+                        else { if (dr.lngenmStatus == ((long)(GalneRen.Invoicing.Enums.InvoiceStatus.Cancelled))) { blnResult = true; } else { blnResult = false; rlsBLLMessage.Add(new clsBLLMessage("Invoice Number (" + vdrInvoice.strInvoiceNumber + ") already exists.", clsEnum.enmMessageType.Critical)); } }
                     }
                 }
-                else if (vdrInvoice.lngenmStatus != ((long)clsEnum.enmInvoiceStatus.Deleted)) { blnResult = false; rlsBLLMessage.Add(new clsBLLMessage("An invoice number must be provided.", clsEnum.enmMessageType.Critical)); }
+                else if (vdrInvoice.lngenmStatus != ((long)GalneRen.Invoicing.Enums.InvoiceStatus.Cancelled)) { blnResult = false; rlsBLLMessage.Add(new clsBLLMessage("An invoice number must be provided.", clsEnum.enmMessageType.Critical)); }
                 // Any message already in the list makes the result false, including messages the
                 // caller added before this call.
                 if (rlsBLLMessage.Count > 0) { blnResult = false; }

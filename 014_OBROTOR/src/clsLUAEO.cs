@@ -1,10 +1,10 @@
-using DraleRix.Payroll.Enums;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using GalneRen.Payroll.Enums;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over clsDALLUAEO. Every method builds a fresh DAL object per call, so no
@@ -50,7 +50,7 @@ namespace OBROTOR
         /// Maps a primary key to its AEO enum value. If the key matches no row, or the select
         /// reports failure, the result is the enum's zero value rather than an error.
         /// </summary>
-        public DraleRix.Payroll.Enums.AEO GetEnumFromPK(int lngPKLUAEO)
+        public GalneRen.Payroll.Enums.AEO GetEnumFromPK(int lngPKLUAEO)
         {
             dstLUAEO.tblLUAEODataTable dtLUAEO = new dstLUAEO.tblLUAEODataTable();
             // A second instance is created here, though the lookup needs no state, so calling

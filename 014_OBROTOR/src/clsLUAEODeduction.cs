@@ -1,10 +1,10 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Provides business logic for the LUAEODeduction table.

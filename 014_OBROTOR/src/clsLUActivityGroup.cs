@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-logic wrapper over the activity-group lookup table. Each method builds its own DAL
@@ -16,10 +16,10 @@ namespace OBROTOR
         /// Fills the caller's table with the row whose key is vintPK. It returns the DAL result;
         /// any exception is rethrown rather than turned into false.
         /// </summary>
-        public bool GetLUActivityGroupRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupDataTable rdtLUActivityGroup)
+        public bool GetLUActivityGroupRow(int vintPK, ref DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupDataTable rdtLUActivityGroup)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             try
             {
@@ -42,10 +42,10 @@ namespace OBROTOR
         /// Fills the caller's table with every activity-group row. The result comes straight from
         /// the DAL.
         /// </summary>
-        public bool GetLUActivityGroupRows(ref QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupDataTable rdtLUActivityGroup)
+        public bool GetLUActivityGroupRows(ref DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupDataTable rdtLUActivityGroup)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
             try
             {
                 bolReturn = objclsDALLUActivityGroup.SelectRows(ref rdtLUActivityGroup);
@@ -70,7 +70,7 @@ namespace OBROTOR
         public bool DeleteLUActivityGroupRow(int vintPK)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             try
             {
@@ -96,7 +96,7 @@ namespace OBROTOR
         public bool DeleteLUActivityGroupRows()
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             try
             {
@@ -119,10 +119,10 @@ namespace OBROTOR
         /// Validates the row first and inserts it only when validation passes. On failure the
         /// messages are left in rlsBLLMessage and the PK out-value is not touched.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             clsLUActivityGroupValidate objclsLUActivityGroupValidate = new clsLUActivityGroupValidate();
 
@@ -154,10 +154,10 @@ namespace OBROTOR
         /// Same as the plain insert, but it runs on the caller's connection and transaction.
         /// Committing or rolling back stays with the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             clsLUActivityGroupValidate objclsLUActivityGroupValidate = new clsLUActivityGroupValidate();
 
@@ -188,10 +188,10 @@ namespace OBROTOR
         /// Validates the row and updates it only when validation passes. Otherwise it returns false
         /// with the messages in rlsBLLMessage.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             clsLUActivityGroupValidate objclsLUActivityGroupValidate = new clsLUActivityGroupValidate();
 
@@ -222,10 +222,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional form of UpdateRow. The caller owns the connection and the transaction.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
 
             clsLUActivityGroupValidate objclsLUActivityGroupValidate = new clsLUActivityGroupValidate();
 
@@ -258,10 +258,10 @@ namespace OBROTOR
         /// means a new row, so it is inserted. This path calls the DAL directly and never runs
         /// ValidateLUActivityGroup, unlike InsertRow and UpdateRow.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
             try
             {
                 if (vdrLUActivityGroup.lngPKLUActivityGroup > 0)
@@ -290,10 +290,10 @@ namespace OBROTOR
         /// Transactional form of SaveRow, with the same key test. It also goes straight to the DAL
         /// without validation.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstLUActivityGroup.tblLUActivityGroupRow vdrLUActivityGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bolReturn = true;
-            QUAVOLIX.clsDALLUActivityGroup objclsDALLUActivityGroup = new QUAVOLIX.clsDALLUActivityGroup();
+            DORVAVO.clsDALLUActivityGroup objclsDALLUActivityGroup = new DORVAVO.clsDALLUActivityGroup();
             try
             {
                 if (vdrLUActivityGroup.lngPKLUActivityGroup > 0)

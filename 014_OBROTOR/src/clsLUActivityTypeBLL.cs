@@ -1,4 +1,4 @@
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Description :   Looks after all methods for LUActivityType business layer of the application (for tblLUActivityType of the database).
@@ -12,10 +12,10 @@ namespace OBROTOR
         /// Reads the single activity type whose key is vintPK into the caller's table. The data
         /// layer's result is passed back unchanged.
         /// </summary>
-        public bool GetLUActivityTypeRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeDataTable rdtLUActivityType)
+        public bool GetLUActivityTypeRow(int vintPK, ref DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeDataTable rdtLUActivityType)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -43,10 +43,10 @@ namespace OBROTOR
         /// Fills the caller's table with all activity type rows, with no filter and no validation
         /// at this level.
         /// </summary>
-        public bool GetLUActivityTypeRows(ref QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeDataTable rdtLUActivityType)
+        public bool GetLUActivityTypeRows(ref DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeDataTable rdtLUActivityType)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -73,7 +73,7 @@ namespace OBROTOR
         public bool DeleteLUActivityTypeRow(int vintPK)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -99,7 +99,7 @@ namespace OBROTOR
         public bool DeleteLUActivityTypeRows()
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -124,12 +124,12 @@ namespace OBROTOR
         /// messages explain why, and rintPKRowJustInserted is left as the caller passed it.
         /// </summary>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref int rintPKRowJustInserted,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
             clsLUActivityTypeValidate clsValidate = new clsLUActivityTypeValidate();
             
             try
@@ -164,14 +164,14 @@ namespace OBROTOR
         /// and this method never commits, rolls back or closes them.
         /// </summary>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref int rintPKRowJustInserted,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
             ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
             clsLUActivityTypeValidate clsValidate = new clsLUActivityTypeValidate();
 
             try
@@ -204,11 +204,11 @@ namespace OBROTOR
         /// database.
         /// </summary>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
             clsLUActivityTypeValidate clsValidate = new clsLUActivityTypeValidate();
 
             try
@@ -241,13 +241,13 @@ namespace OBROTOR
         /// for the caller to resolve.
         /// </summary>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
             ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
             clsLUActivityTypeValidate clsValidate = new clsLUActivityTypeValidate();
 
             try
@@ -281,12 +281,12 @@ namespace OBROTOR
         /// goes straight to the data layer.
         /// </summary>
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref int rintPKRowJustInserted,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -320,14 +320,14 @@ namespace OBROTOR
         /// no validation and no commit here.
         /// </summary>
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
+            DORVAVO.Datasets.Standard.dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType,
             ref int rintPKRowJustInserted,
             ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn,
             ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {
@@ -359,10 +359,10 @@ namespace OBROTOR
         /// Reads activity types into a view-based table from the extended dataset, not the standard
         /// table type used by the other methods.
         /// </summary>
-        public bool GetLUActivityTypeRowsForKeyFields(ref QUAVOLIX.Datasets.Extended.dstxLUActivityTypeKeyFields.vwLUActivityTypeKeyFieldsDataTable rdtLUActivityType)
+        public bool GetLUActivityTypeRowsForKeyFields(ref DORVAVO.Datasets.Extended.dstxLUActivityTypeKeyFields.vwLUActivityTypeKeyFieldsDataTable rdtLUActivityType)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUActivityType DALObj = new QUAVOLIX.clsDALLUActivityType();
+            DORVAVO.clsDALLUActivityType DALObj = new DORVAVO.clsDALLUActivityType();
 
             try
             {

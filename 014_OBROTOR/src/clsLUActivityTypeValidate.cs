@@ -1,14 +1,14 @@
 using System;
 using System.Collections.Generic;
 
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 
-using DraleRix;
+using GalneRen;
 
 
-namespace OBROTOR {
+namespace BRASAVEL {
     /// <summary>
     /// Validation hook for activity-type rows.
     /// </summary>

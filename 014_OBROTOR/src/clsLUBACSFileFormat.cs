@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over the data-access class for this lookup table. Each call creates
@@ -19,7 +19,7 @@ namespace OBROTOR
             // rethrown, so a false return never stands for a caught error.
             bool getLUBACSFileFormat = true;
 
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try
 
             { getLUBACSFileFormat = objDALLUBACSFileFormat.SelectRow(vintPK, ref rdtLUBACSFileFormat); }
@@ -47,7 +47,7 @@ namespace OBROTOR
         {
             bool getLUBACSFileFormatRows = true;
 
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try
             {
                 getLUBACSFileFormatRows = objDALLUBACSFileFormat.SelectRows(ref rdtLUBACSFileFormat);
@@ -72,7 +72,7 @@ namespace OBROTOR
         {
             bool deleteLUBACSFileFormat = true;
 
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try
 
             { deleteLUBACSFileFormat = objDALLUBACSFileFormat.DeleteRow(vintPK); }
@@ -98,7 +98,7 @@ namespace OBROTOR
         {
             bool deleteLUBACSFileFormat = true;
 
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try { deleteLUBACSFileFormat = objDALLUBACSFileFormat.DeleteRows(); }
             catch (SqlException sqlEx)
             {
@@ -121,7 +121,7 @@ namespace OBROTOR
             // Insert goes ahead only when validation passes. Any messages added by the validator
             // stay in rlsBLLMessage for the caller.
             bool insertLUBACSFileFormat = true;
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             var objValidLUBACSFileFormat = new clsLUBACSFileFormatValidate();
             try
             {
@@ -161,7 +161,7 @@ namespace OBROTOR
             // Overloaded for use with transactioning
             bool insertLUBACSFileFormat = true;
             var objDALLUBACSFileFormat =
-                        new QUAVOLIX.clsDALLUBACSFileFormat();
+                        new DORVAVO.clsDALLUBACSFileFormat();
             var objValidLUBACSFileFormat = new clsLUBACSFileFormatValidate();
             try
             {
@@ -196,7 +196,7 @@ namespace OBROTOR
             // The update runs after validation, the same as insert. A rejected row returns false
             // without touching the database.
             bool updateLUBACSFileFormat = true;
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             var objValidLUBACSFileFormat = new clsLUBACSFileFormatValidate();
             try
             {
@@ -229,7 +229,7 @@ namespace OBROTOR
         {
             // overloaded for transactioning
             bool updateLUBACSFileFormat = true;
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             var objValidLUBACSFileFormat = new clsLUBACSFileFormatValidate();
             try
             {
@@ -264,7 +264,7 @@ namespace OBROTOR
         ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool saveLUBACSFileFormat = true;
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try
             {
                 // A key above zero means the row already exists and gets updated. Zero or a
@@ -302,7 +302,7 @@ namespace OBROTOR
                 ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool saveLUBACSFileFormat = true;
-            var objDALLUBACSFileFormat = new QUAVOLIX.clsDALLUBACSFileFormat();
+            var objDALLUBACSFileFormat = new DORVAVO.clsDALLUBACSFileFormat();
             try
             {
                 if (vdrLUBACSFileFormat.lngPKLUBACSFileFormat > 0)

@@ -1,10 +1,10 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Provides business logic for the LUPaymentMethod table.
@@ -28,7 +28,7 @@ namespace OBROTOR
             // The result starts as true and is overwritten by the data layer call, so a false from
             // the lookup is passed straight back to the caller.
             bool success = true;
-            clsDALLUPaymentMethod objclsDALLUPaymentMethod = new QUAVOLIX.clsDALLUPaymentMethod();
+            clsDALLUPaymentMethod objclsDALLUPaymentMethod = new DORVAVO.clsDALLUPaymentMethod();
             try
             {
                 // The data layer fills rdtLUPaymentMethod with the row or rows that match

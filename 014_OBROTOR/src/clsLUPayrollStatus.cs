@@ -1,11 +1,11 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 /// <summary>
 /// Summary description for clsLUPayrollStatus

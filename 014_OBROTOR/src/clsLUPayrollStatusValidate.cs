@@ -1,10 +1,9 @@
 using System;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard.dstLUPayrollStatusTableAdapters;
+using DORVAVO;
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for payroll status lookup rows. It applies no rules to the row.
@@ -17,7 +16,7 @@ namespace OBROTOR
         /// <param name="vdrLUPayrollStatus">Row to validate</param>
         /// <param name="rlsBLLMessage">Validation messages</param>
         /// <returns>Boolean</returns>
-        public bool ValidateLUPayrollStatus(QUAVOLIX.Datasets.Standard.dstLUPayrollStatus.tblLUPayrollStatusRow vdrLUPayrollStatus, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool ValidateLUPayrollStatus(DORVAVO.Datasets.Standard.dstLUPayrollStatus.tblLUPayrollStatusRow vdrLUPayrollStatus, ref List<clsBLLMessage> rlsBLLMessage)
         {
             // Always returns true, and rlsBLLMessage is left exactly as passed in. Any row,
             // including null, passes.

@@ -1,10 +1,10 @@
-using DraleRix.Payroll.Enums;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using GalneRen.Payroll.Enums;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over clsDALLURegularCharge. Each call creates its own DAL object, and no

@@ -2,11 +2,10 @@ using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Enumeration;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
   /// <summary>
   /// Business rules for the sender lookup list. Each call creates a new data-layer object, so

@@ -1,12 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Common;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Passes lookup list reads, writes and deletes to the data layer; insert and update validate

@@ -1,8 +1,8 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over the data-layer class for company locations. It also creates the
@@ -15,7 +15,7 @@ namespace OBROTOR
         /// not fail on unset non-null columns. lngFKCompany is left at 0 and must be set by the
         /// caller before saving.
         /// </summary>
-        public bool SetRowDefaults(ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow rdrLocation)
+        public bool SetRowDefaults(ref DORVAVO.Datasets.Standard.dstLocation.tblLocationRow rdrLocation)
         {
             bool blnRetVal = true;
             try
@@ -47,10 +47,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtLocation with the location keyed by vintPK.
         /// </summary>
-        public bool GetLocationRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetLocationRow(int vintPK, ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectRow(vintPK, ref rdtLocation);
@@ -71,10 +71,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads every location for all companies into rdtLocation.
         /// </summary>
-        public bool GetLocationRows(ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetLocationRows(ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectRows(ref rdtLocation);
@@ -98,7 +98,7 @@ namespace OBROTOR
         public bool DeleteLocationRow(int vintPK)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.DeleteRow(vintPK);
@@ -122,7 +122,7 @@ namespace OBROTOR
         public bool DeleteLocationRows()
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.DeleteRows();
@@ -144,11 +144,11 @@ namespace OBROTOR
         /// Validates, then inserts the location. It returns false with messages in rlsBLLMessage
         /// when the row is rejected; otherwise rintPKRowJustInserted receives the new key.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             clsLocationValidate clsValidate = new clsLocationValidate();
             try
             {
@@ -178,11 +178,11 @@ namespace OBROTOR
         /// Transactional insert. The caller owns the connection and transaction, and a validation
         /// failure leaves both untouched.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             clsLocationValidate clsValidate = new clsLocationValidate();
             try
             {
@@ -211,10 +211,10 @@ namespace OBROTOR
         /// <summary>
         /// Validates, then updates the location.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             clsLocationValidate clsValidate = new clsLocationValidate();
             try
             {
@@ -243,11 +243,11 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update on the caller's connection and transaction.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref List<clsBLLMessage> rlsBLLMessage,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             clsLocationValidate clsValidate = new clsLocationValidate();
             try
             {
@@ -278,7 +278,7 @@ namespace OBROTOR
         /// InsertRow, so validation always runs. A key above 0 updates; otherwise the row is
         /// inserted.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
@@ -310,7 +310,7 @@ namespace OBROTOR
         /// Transactional SaveRow with validation. It follows the same key rule, and the connection
         /// and transaction stay with the caller.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstLocation.tblLocationRow vdrLocation, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
@@ -341,10 +341,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtLocation with the locations belonging to company vintFK.
         /// </summary>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectByFKCompany(vintFK, ref rdtLocation);
@@ -365,10 +365,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtLocation with the locations whose lngenmPortalStatus equals venm.
         /// </summary>
-        public bool GetRowsByEnumPortalStatus(int venm, ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetRowsByEnumPortalStatus(int venm, ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectByEnumPortalStatus(venm, ref rdtLocation);
@@ -390,10 +390,10 @@ namespace OBROTOR
         /// Fills rdtLocation with the locations whose lngWPKLocation equals vlngWPK.
         /// GetLocationPKFromWPK uses this to map a portal number to a local key.
         /// </summary>
-        public bool GetRowsByWPKLocation(int vlngWPK, ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetRowsByWPKLocation(int vlngWPK, ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectByWPKLocation(vlngWPK, ref rdtLocation);
@@ -417,7 +417,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.DeleteByFKCompany(vintFK);
@@ -443,14 +443,14 @@ namespace OBROTOR
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable();
-            QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow drLocation;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable();
+            DORVAVO.Datasets.Standard.dstLocation.tblLocationRow drLocation;
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 // The row is created from a throwaway table and never added to it. It only carries
                 // the values to the data layer.
-                drLocation = (QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow)dtLocation.NewRow();
+                drLocation = (DORVAVO.Datasets.Standard.dstLocation.tblLocationRow)dtLocation.NewRow();
                 drLocation.lngFKCompany = vintFKCompany;
                 // GetNoneByFKCompany finds the placeholder later through the data layer, so the
                 // text "(None)" must stay the same in both places.
@@ -477,12 +477,12 @@ namespace OBROTOR
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable();
-            QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow drLocation;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable();
+            DORVAVO.Datasets.Standard.dstLocation.tblLocationRow drLocation;
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
-                drLocation = (QUAVOLIX.Datasets.Standard.dstLocation.tblLocationRow)dtLocation.NewRow();
+                drLocation = (DORVAVO.Datasets.Standard.dstLocation.tblLocationRow)dtLocation.NewRow();
                 drLocation.lngFKCompany = vintFKCompany;
                 drLocation.strLocationName = "(None)";
                 blnRetVal = clsLocation.InsertRow(drLocation, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
@@ -504,10 +504,10 @@ namespace OBROTOR
         /// Fills rdtLocation with the "(None)" placeholder row of company vintFK, as the data layer
         /// selects it.
         /// </summary>
-        public bool GetNoneByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
+        public bool GetNoneByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable rdtLocation)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALLocation clsLocation = new QUAVOLIX.clsDALLocation();
+            DORVAVO.clsDALLocation clsLocation = new DORVAVO.clsDALLocation();
             try
             {
                 blnRetVal = clsLocation.SelectNoneByFKCompany(vintFK, ref rdtLocation);
@@ -533,7 +533,7 @@ namespace OBROTOR
         public static int GetLocationPKFromWPK(int lngWPKLocation)
         {
             int lngRetVal = 0;
-            QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new QUAVOLIX.Datasets.Standard.dstLocation.tblLocationDataTable();
+            DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable dtLocation = new DORVAVO.Datasets.Standard.dstLocation.tblLocationDataTable();
             clsLocation clsLocations = new clsLocation();
             try
             {

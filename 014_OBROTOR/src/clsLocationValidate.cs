@@ -1,15 +1,12 @@
 using System;
 using System.Data.SqlClient;
-using QUAVOLIX;
+using DORVAVO;
 using System.Xml.Serialization;
 using System.Collections.Generic;
 using Newtonsoft.Json;
-using DraleRix.Resources;
-using DraleRix.Objects;
-using QUAVOLIX.Datasets.DataConstraints;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for location rows. There are no checks in it.

@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business Logic class for NESTContributionSchedule
@@ -18,7 +18,7 @@ namespace OBROTOR
         /// <param name="vintPK">NESTContributionSchedule table primary key.</param>
         /// <param name="rdtNESTContributionSchedule">A NESTContributionSchedule dataset taken by reference. </param>
         /// <returns>Returns true/false depending on the success of selecting the row.</returns>
-        public bool GetNESTContributionScheduleRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetNESTContributionScheduleRow(int vintPK, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             // Each call builds its own data-layer object, so this class holds no state between
             // calls.
@@ -55,7 +55,7 @@ namespace OBROTOR
         /// </summary>
         /// <param name="rdtNESTContributionSchedule">A NESTContributionSchedule dataset taken by reference. </param>
         /// <returns>Returns true/false depending on the success of the selecting rows for the NESTContributionSchedule dataset</returns>
-        public bool GetNESTContributionScheduleRows(ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetNESTContributionScheduleRows(ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             // No filter is applied, so every contribution schedule row is requested into the
             // caller's table.
@@ -159,7 +159,7 @@ namespace OBROTOR
         /// <param name="rintPKRowJustInserted">An NESTContributionSchedule primary key passed by reference.</param>
         /// <param name="rlsBLLMessage">A list of error or status messages passed by reference.</param>
         /// <returns>Returns true/false depending on success of inserting the NESTContributionSchedule record.</returns>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             // Validation always comes first. If it fails, nothing is written, false is returned,
             // and the reasons are left in rlsBLLMessage.
@@ -209,7 +209,7 @@ namespace OBROTOR
         /// <param name="rcnn">A connection object passed by reference.</param>
         /// <param name="rtrn">A transaction object passed by reference.</param>
         /// <returns>Returns true/false depending on success of inserting the NESTContributionSchedule record.</returns>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This overload joins the caller's connection and transaction. It never commits or
             // rolls back, so the caller owning rtrn must do both.
@@ -254,7 +254,7 @@ namespace OBROTOR
         /// <param name="vdrNESTContributionSchedule">An NESTContributionSchedule datarow.</param>
         /// <param name="rlsBLLMessage">A list of error or status messages passed by reference.</param>
         /// <returns>Returns true/false depending on the success of updating the NESTContributionSchedule record.</returns>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref List<clsBLLMessage> rlsBLLMessage)
         {
             // A row that fails validation is never sent to the data layer. The record to change is
             // the one identified by the key inside the row.
@@ -299,7 +299,7 @@ namespace OBROTOR
         /// <param name="rcnn">A connection object passed by reference.</param>
         /// <param name="rtrn">A transaction object passed by reference.</param>
         /// <returns>Returns true/false depending on the success of updating the NESTContributionSchedule record.</returns>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This is the transactional form of UpdateRow. The write takes part in rtrn, and its
             // outcome is settled by the caller's commit or rollback.
@@ -345,7 +345,7 @@ namespace OBROTOR
         /// <param name="rintPKRowJustInserted">An NESTContributionSchedule primary key passed by reference.</param>
         /// <param name="rlsBLLMessage">A list of error or status messages passed by reference.</param>
         /// <returns>Returns true/false depending on the success of saving the NESTContributionSchedule record.</returns>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             // No validation runs on this path, and rlsBLLMessage is neither read nor written.
             // Callers that need the checks must validate before calling SaveRow.
@@ -393,7 +393,7 @@ namespace OBROTOR
         /// <param name="rcnn">A connection object passed by reference.</param>
         /// <param name="rtrn">A transaction object passed by reference.</param>
         /// <returns>Returns true/false depending on the success of saving the NESTContributionSchedule record.</returns>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow vdrNESTContributionSchedule, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This is the transactional save. It uses the same key rule as the other SaveRow, runs
             // no validation, and leaves commit and rollback to the caller.
@@ -436,7 +436,7 @@ namespace OBROTOR
         /// <param name="vintFK">Foreign key</param>
         /// <param name="rdtNESTContributionSchedule">Passed by reference, a dataset to populate</param>
         /// <returns>True or false depending on the success of the selects.</returns>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             //Calls the datalogic
             bool blnAns = true;
@@ -469,7 +469,7 @@ namespace OBROTOR
         /// <param name="vintFK">Foreign key</param>
         /// <param name="rdtNESTContributionSchedule">Passed by reference, a dataset to populate</param>
         /// <returns>True or false depending on the success of the selects.</returns>
-        public bool GetRowsByFKBeneficiary(int vintFK, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetRowsByFKBeneficiary(int vintFK, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             //Calls the datalogic
             bool blnAns = true;
@@ -502,7 +502,7 @@ namespace OBROTOR
         /// <param name="vintFK">Foreign key</param>
         /// <param name="rdtNESTContributionSchedule">Passed by reference, a dataset to populate</param>
         /// <returns>True or false depending on the success of the selects.</returns>
-        public bool GetRowsByFKPaymentSource(int vintFK, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetRowsByFKPaymentSource(int vintFK, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             //Calls the datalogic
             bool blnAns = true;
@@ -539,7 +539,7 @@ namespace OBROTOR
         /// <param name="vstrScheduleReference">The ScheduleReference to search for</param>
         /// <param name="rdtNESTContributionSchedule">Passed by reference, a dataset of rows</param>
         /// <returns>True or false depending on the success of the selects.</returns>
-        public bool GetNESTContributionScheduleRowByScheduleReference(string vstrScheduleReference, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+        public bool GetNESTContributionScheduleRowByScheduleReference(string vstrScheduleReference, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             //Calls the datalogic
             bool blnAns = true;
@@ -578,7 +578,7 @@ namespace OBROTOR
         /// <param name="rdtNESTContributionSchedule">Passed by reference dataset</param>
         /// <returns>True or false depending on the success of the selects.</returns>
         public bool GetContributionScheduleByPRPAndCompany(int vlngFKCompany, DateTime vdtmPRPStart,
-                                        DateTime vdtmPRPEnd, ref QUAVOLIX.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
+                                        DateTime vdtmPRPEnd, ref DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleDataTable rdtNESTContributionSchedule)
         {
             //Calls the datalogic
             bool blnAns = true;

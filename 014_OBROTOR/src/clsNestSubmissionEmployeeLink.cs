@@ -2,10 +2,10 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Linq;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALNestSubmissionEmployeeLink. It holds no state, builds a
@@ -25,7 +25,7 @@ namespace OBROTOR
             // Stays true only if the data-layer call reports success. Any exception leaves the
             // method before the return.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -57,7 +57,7 @@ namespace OBROTOR
         public bool GetNestSubmissionEmployeeLinkRows(ref dstNestSubmissionEmployeeLink.tblNestSubmissionEmployeeLinkDataTable rdtNestSubmissionEmployeeLink)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -87,7 +87,7 @@ namespace OBROTOR
         public bool DeleteNestSubmissionEmployeeLinkRow(int vintPK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -115,7 +115,7 @@ namespace OBROTOR
         public bool DeleteNestSubmissionEmployeeLinkRows()
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -148,7 +148,7 @@ namespace OBROTOR
             // Insert validates first. On failure it returns false with messages and no database
             // call.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
             clsNestSubmissionEmployeeLinkValidate objclsNestSubmissionEmployeeLinkValidate = new clsNestSubmissionEmployeeLinkValidate();
 
             try
@@ -195,7 +195,7 @@ namespace OBROTOR
             // Transactional insert. The caller owns rcnn and rtrn and must commit or roll back;
             // this method does neither.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
             clsNestSubmissionEmployeeLinkValidate objclsNestSubmissionEmployeeLinkValidate = new clsNestSubmissionEmployeeLinkValidate();
 
             try
@@ -236,7 +236,7 @@ namespace OBROTOR
         {
             // Update runs the same validator as insert, so both paths share one set of rules.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
             clsNestSubmissionEmployeeLinkValidate objclsNestSubmissionEmployeeLinkValidate = new clsNestSubmissionEmployeeLinkValidate();
 
             try
@@ -277,7 +277,7 @@ namespace OBROTOR
             // Transactional update. It validates first and leaves commit or rollback to the
             // caller.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
             clsNestSubmissionEmployeeLinkValidate objclsNestSubmissionEmployeeLinkValidate = new clsNestSubmissionEmployeeLinkValidate();
 
             try
@@ -318,7 +318,7 @@ namespace OBROTOR
             // SaveRow skips clsNestSubmissionEmployeeLinkValidate and writes the row as given.
             // rlsBLLMessage is never filled on this path.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -362,7 +362,7 @@ namespace OBROTOR
             // Transactional SaveRow. It splits insert or update on the key with no validation, and
             // the caller owns the transaction.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -403,7 +403,7 @@ namespace OBROTOR
         {
             // Loads the employee links for one NestTransaction foreign key value.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -435,7 +435,7 @@ namespace OBROTOR
         {
             // Loads the submission links for one employee, selected by foreign key.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -465,7 +465,7 @@ namespace OBROTOR
         {
             // Removes every link row for one NestTransaction value, not just a single row.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {
@@ -495,7 +495,7 @@ namespace OBROTOR
         {
             // Removes every link row for one employee across all submissions.
             bool blnSuccess = true;
-            QUAVOLIX.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new QUAVOLIX.clsDALNestSubmissionEmployeeLink();
+            DORVAVO.clsDALNestSubmissionEmployeeLink objclsDALNestSubmissionEmployeeLink = new DORVAVO.clsDALNestSubmissionEmployeeLink();
 
             try
             {

@@ -1,8 +1,8 @@
  using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for tblNestSubmissionPayLink rows. Any rule added must set the flag to false and

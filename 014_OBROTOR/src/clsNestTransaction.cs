@@ -1,14 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended;
-using DraleRix;
-using DraleRix.Pensions;
-using DraleRix.Pensions.Enums;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
+using GalneRen;
+using GalneRen.Pensions;
+using GalneRen.Pensions.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALNestTransaction. Each method makes a new data-access
@@ -183,7 +183,7 @@ namespace OBROTOR
                 // Row 0 is read without checking Rows.Count, so this relies on the lookup
                 // returning true only when it found at least one row. An empty table with a true
                 // result would throw IndexOutOfRange.
-                if (lobjNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vlngPKCompany, vintenmSubmissionType, NESTSubmissionStatus.AUTHORISED, ref ldtbNestTransaction))
+                if (lobjNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vlngPKCompany, vintenmSubmissionType, NESTSubmissionStatus.Successful, ref ldtbNestTransaction))
                 {
                     // "Last" depends on the order the data layer returns rows in. Nothing here
                     // sorts them.

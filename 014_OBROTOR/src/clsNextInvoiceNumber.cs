@@ -1,16 +1,13 @@
 using System;
 using System.Data.SqlClient;
-using QUAVOLIX;
+using DORVAVO;
 using System.Xml.Serialization;
 using System.Collections.Generic;
 using Newtonsoft.Json;
-using QUAVOLIX.Datasets;
-using QUAVOLIX.Datasets.DataConstraints;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Resources;
-using DraleRix.Objects;
+using DORVAVO.Datasets;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALNextInvoiceNumber. It follows the same pattern as

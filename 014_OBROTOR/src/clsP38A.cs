@@ -1,4 +1,4 @@
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper for benefit-expense form rows. It has the same shape as the
@@ -9,10 +9,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads the form with key vintPK into rdtP38A.
         /// </summary>
-        public bool GetP38ARow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
+        public bool GetP38ARow(int vintPK, ref DORVAVO.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.SelectRow(vintPK, ref rdtP38A);
@@ -32,10 +32,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads every form row, with no filter.
         /// </summary>
-        public bool GetP38ARows(ref QUAVOLIX.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
+        public bool GetP38ARows(ref DORVAVO.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.SelectRows(ref rdtP38A);
@@ -58,7 +58,7 @@ namespace OBROTOR
         public bool DeleteP38ARow(int vintPK)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.DeleteRow(vintPK);
@@ -81,7 +81,7 @@ namespace OBROTOR
         public bool DeleteP38ARows()
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.DeleteRows();
@@ -102,10 +102,10 @@ namespace OBROTOR
         /// Inserts only when ValidateP38A passes. If it does not, the method returns false and
         /// rintPKRowJustInserted is left untouched.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             clsP38AValidate clsP38AValidate = new clsP38AValidate();
 
             try
@@ -136,10 +136,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional insert. Committing or rolling back rtrn is left to the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             clsP38AValidate clsP38AValidate = new clsP38AValidate();
 
             try
@@ -168,10 +168,10 @@ namespace OBROTOR
         /// <summary>
         /// Updates only when validation passes.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             clsP38AValidate clsP38AValidate = new clsP38AValidate();
 
             try
@@ -200,10 +200,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update, run on the caller's rcnn and rtrn.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             clsP38AValidate clsP38AValidate = new clsP38AValidate();
 
             try
@@ -233,10 +233,10 @@ namespace OBROTOR
         /// Saves without calling the validator, and rlsBLLMessage is never touched. The key decides
         /// whether to insert or update.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
 
             try
             {
@@ -267,10 +267,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional form of SaveRow. It also skips validation.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstP38A.tblP38ARow vdrP38A, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
 
             try
             {
@@ -298,10 +298,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads every form for company vintFK. The table may come back empty.
         /// </summary>
-        public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
+        public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.SelectByFKCompany(vintFK, ref rdtP38A);
@@ -321,10 +321,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads the forms that share correlation value vintFK.
         /// </summary>
-        public bool GetRowsByFKP38ACorrelationID(int vintFK, ref QUAVOLIX.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
+        public bool GetRowsByFKP38ACorrelationID(int vintFK, ref DORVAVO.Datasets.Standard.dstP38A.tblP38ADataTable rdtP38A)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.SelectByFKP38ACorrelationID(vintFK, ref rdtP38A);
@@ -347,7 +347,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.DeleteByFKCompany(vintFK);
@@ -370,7 +370,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKP38ACorrelationID(int vintFK)
         {
             bool blnSuccessfull = true;
-            QUAVOLIX.clsDALP38A clsDALP38A = new QUAVOLIX.clsDALP38A();
+            DORVAVO.clsDALP38A clsDALP38A = new DORVAVO.clsDALP38A();
             try
             {
                 blnSuccessfull = clsDALP38A.DeleteByFKP38ACorrelationID(vintFK);

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QPAYE1617;
-using QUAVOLIX.Datasets;
-using QUAVOLIX;
+using BELDAVO;
+using DORVAVO.Datasets;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over the correlation-ID data access class: every method builds a fresh DAL
@@ -17,10 +17,10 @@ namespace OBROTOR
         /// Fills the caller's table with the row whose key is vintPK; the returned flag is whatever
         /// SelectRow reports.
         /// </summary>
-        public bool GetP38ACorrelationIDRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDDataTable rdtP38ACorrelationID)
+        public bool GetP38ACorrelationIDRow(int vintPK, ref DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDDataTable rdtP38ACorrelationID)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {
@@ -46,10 +46,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads every correlation-ID row into the caller's table through the DAL.
         /// </summary>
-        public bool GetP38ACorrelationIDRows(ref QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDDataTable rdtP38ACorrelationID)
+        public bool GetP38ACorrelationIDRows(ref DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDDataTable rdtP38ACorrelationID)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {
@@ -75,7 +75,7 @@ namespace OBROTOR
         public bool DeleteP38ACorrelationIDRow(int vintPK)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {
@@ -101,7 +101,7 @@ namespace OBROTOR
         public bool DeleteP38ACorrelationIDRows()
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {
@@ -125,10 +125,10 @@ namespace OBROTOR
         /// Validates the row before inserting it; validation messages are appended to rlsBLLMessage
         /// and the DAL is never called when validation fails.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
             clsP38ACorrelationIDValidate objP38ACorrelationIDValidate = new clsP38ACorrelationIDValidate();
 
             try
@@ -162,10 +162,10 @@ namespace OBROTOR
         /// Same as the other InsertRow, but the insert runs on the caller's connection and
         /// transaction, so commit or rollback stays with the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
             clsP38ACorrelationIDValidate objP38ACorrelationIDValidate = new clsP38ACorrelationIDValidate();
 
             try
@@ -197,10 +197,10 @@ namespace OBROTOR
         /// Validates first and only updates when validation passes; otherwise returns false with
         /// messages in rlsBLLMessage.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
             clsP38ACorrelationIDValidate objP38ACorrelationIDValidate = new clsP38ACorrelationIDValidate();
 
             try
@@ -231,10 +231,10 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update: the caller owns rcnn and rtrn and must commit or roll back.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
             clsP38ACorrelationIDValidate objP38ACorrelationIDValidate = new clsP38ACorrelationIDValidate();
 
             try
@@ -266,10 +266,10 @@ namespace OBROTOR
         /// Chooses update or insert by key, and does not call the validator, unlike InsertRow and
         /// UpdateRow; rlsBLLMessage is never written here.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {
@@ -302,10 +302,10 @@ namespace OBROTOR
         /// Transactional form of SaveRow: same key rule, same lack of validation, and the
         /// connection and transaction stay with the caller.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstP38ACorrelationID.tblP38ACorrelationIDRow vdrP38ACorrelationID, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnReturnValue = true;
-            QUAVOLIX.clsDALP38ACorrelationID objDALP38ACorrelationID = new QUAVOLIX.clsDALP38ACorrelationID();
+            DORVAVO.clsDALP38ACorrelationID objDALP38ACorrelationID = new DORVAVO.clsDALP38ACorrelationID();
 
             try
             {

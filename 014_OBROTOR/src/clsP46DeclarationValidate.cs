@@ -1,11 +1,10 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Common;
+using DORVAVO.Datasets.Standard;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	public class clsP46DeclarationValidate
 	{

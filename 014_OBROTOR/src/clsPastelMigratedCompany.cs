@@ -1,14 +1,12 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Standard.dstPastelMigratedCompanyTableAdapters;
-using QUAVOLIX.Queries.Standard.qryPastelMigratedCompanyTableAdapters;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using System.Transactions;
-using DraleRix;
+using GalneRen;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business Logic Layer

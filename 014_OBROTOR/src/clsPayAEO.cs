@@ -1,7 +1,7 @@
-namespace OBROTOR
+namespace BRASAVEL
 {
-    using QUAVOLIX;
-    using QUAVOLIX.Datasets.Standard;
+    using DORVAVO;
+    using DORVAVO.Datasets.Standard;
     using System;
     using System.Collections.Generic;
     using System.Data.SqlClient;

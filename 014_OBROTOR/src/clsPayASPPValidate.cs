@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using OBROTOR;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Generic;
-using QUAVOLIX;
+using BRASAVEL;
+using DORVAVO.Datasets.Standard;
+using GalneRen.Generic;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsPayASPPValidate
     {

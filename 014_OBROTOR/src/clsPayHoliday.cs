@@ -1,13 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstPayHolidayTableAdapters;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 using System.Windows.Forms;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Portal;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Wraps clsDALPayHoliday for holiday pay rows, along the same lines as the pension export

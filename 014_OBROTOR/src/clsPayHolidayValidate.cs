@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for holiday pay rows. The try block is empty, so the result is always true and no

@@ -1,11 +1,10 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
-using DraleRix.Messages;
-using QUAVOLIX;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     #region Class clsPaySick
     /// <summary>

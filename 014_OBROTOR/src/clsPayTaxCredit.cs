@@ -6,13 +6,13 @@
 
 using System.Data.SqlClient;
 
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
 #endregion "Using Directives"
 #region "Class Definition"
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// The business logic layer for the PayTaxCredit table

@@ -1,8 +1,8 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validation hook for pay tax credit rows.
@@ -13,7 +13,7 @@ namespace OBROTOR
         /// The try block contains no checks, so this always returns true and never adds to
         /// rlsBLLMessage.
         /// </summary>
-        public bool ValidatePayTaxCredit(QUAVOLIX.Datasets.Standard.dstPayTaxCredit.tblPayTaxCreditRow vdrPayTaxCredit, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool ValidatePayTaxCredit(DORVAVO.Datasets.Standard.dstPayTaxCredit.tblPayTaxCreditRow vdrPayTaxCredit, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
             try

@@ -1,10 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
-using DraleRix.Messages;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     #region Class clsPensionExportFieldValidate
     /// <summary>

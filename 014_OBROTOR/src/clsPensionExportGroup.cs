@@ -1,6 +1,6 @@
 using System.Collections.Generic;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 
 	/// <summary>
@@ -10,11 +10,11 @@ namespace OBROTOR
 	public class clsPensionExportGroup
 	{
 
-		public bool GetPensionExportGroupRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupDataTable rdtPensionExportGroup)
+		public bool GetPensionExportGroupRow(int vintPK, ref DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupDataTable rdtPensionExportGroup)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			functionReturnValue = acxDALPensionExportGroup.SelectRow(vintPK, ref rdtPensionExportGroup);
 
@@ -22,11 +22,11 @@ namespace OBROTOR
 			return functionReturnValue;
 
 		}
-		public bool GetPensionExportGroupRows(ref QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupDataTable rdtPensionExportGroup)
+		public bool GetPensionExportGroupRows(ref DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupDataTable rdtPensionExportGroup)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			functionReturnValue = acxDALPensionExportGroup.SelectRows(ref rdtPensionExportGroup);
 
@@ -39,7 +39,7 @@ namespace OBROTOR
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			functionReturnValue = acxDALPensionExportGroup.DeleteRow(vintPK);
 
@@ -54,7 +54,7 @@ namespace OBROTOR
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			functionReturnValue = acxDALPensionExportGroup.DeleteRows();
 
@@ -63,11 +63,11 @@ namespace OBROTOR
 
 		}
 
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 			clsPensionExportGroupValidate acxPensionExportGroupValidate = new clsPensionExportGroupValidate();
 
 			// The database is reached only after validation passes. On failure the result is false
@@ -93,11 +93,11 @@ namespace OBROTOR
 		/// Transactional insert. The caller owns rcnn and rtrn and decides whether to commit or
 		/// roll back.
 		/// </summary>
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 			clsPensionExportGroupValidate acxPensionExportGroupValidate = new clsPensionExportGroupValidate();
 
 			if (acxPensionExportGroupValidate.ValidatePensionExportGroup(vdrPensionExportGroup, ref rlsBLLMessage) == true)
@@ -118,11 +118,11 @@ namespace OBROTOR
 
 		}
 
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 			clsPensionExportGroupValidate acxPensionExportGroupValidate = new clsPensionExportGroupValidate();
 
 			if (acxPensionExportGroupValidate.ValidatePensionExportGroup(vdrPensionExportGroup, ref rlsBLLMessage) == true)
@@ -145,11 +145,11 @@ namespace OBROTOR
 		/// <summary>
 		/// Validated update on the caller's connection and transaction.
 		/// </summary>
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 			clsPensionExportGroupValidate acxPensionExportGroupValidate = new clsPensionExportGroupValidate();
 
 			if (acxPensionExportGroupValidate.ValidatePensionExportGroup(vdrPensionExportGroup, ref rlsBLLMessage) == true)
@@ -170,11 +170,11 @@ namespace OBROTOR
 
 		}
 
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			// A key above zero updates the row; zero or less inserts it and fills
 			// rintPKRowJustInserted. ValidatePensionExportGroup is bypassed on this path, and
@@ -195,11 +195,11 @@ namespace OBROTOR
 			return functionReturnValue;
 
 		}
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionExportGroup.tblPensionExportGroupRow vdrPensionExportGroup, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
 		{
 
 			bool functionReturnValue = true;
-			QUAVOLIX.clsDALPensionExportGroup acxDALPensionExportGroup = new QUAVOLIX.clsDALPensionExportGroup();
+			DORVAVO.clsDALPensionExportGroup acxDALPensionExportGroup = new DORVAVO.clsDALPensionExportGroup();
 
 			// Same update-or-insert split inside the caller's transaction. No validation runs
 			// here.

@@ -1,9 +1,9 @@
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for company link rows. It holds no checks, so every row passes and no message is

@@ -2,16 +2,13 @@ using System;
 using System.Collections.Generic;
 using Microsoft.VisualBasic;
 using System.Data.SqlClient;
-using DraleRix.Standard;
-using DraleRix.Portal;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended;
-using OBROTOR.Classes.DateMethods;
-using OBROTOR.Classes.Statistics.Components;
+using GalneRen.Portal;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
 
-using QUAVOLIX;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over clsDALPensionSyncSubmissionPayLink for rows that link a pension sync

@@ -1,12 +1,12 @@
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Extended;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Extended;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Linq;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALPensionSyncTransaction. Every method makes a new DAL

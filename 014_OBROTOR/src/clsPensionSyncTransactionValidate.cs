@@ -1,12 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstPensionSyncTransactionTableAdapters;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 using System.Windows.Forms;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     //The class to verify valid business critieria within the business logic layer
     public class clsPensionSyncTransactionValidate

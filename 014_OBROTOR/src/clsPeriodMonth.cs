@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using Datasets = QUAVOLIX.Datasets;
+using DORVAVO;
+using Datasets = DORVAVO.Datasets;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALPeriodMonth for the monthly periods of a tax year. It

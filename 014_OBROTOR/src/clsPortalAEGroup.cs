@@ -1,19 +1,13 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using DraleRix.Portal.Enums;
-using OBROTOR.Classes.WebAPI.Responses;
-using QUAVOLIX.Datasets.Standard.dstDivisionTableAdapters;
-using CyteFenDAL.Datasets.Extended.dstxPortalDivisionTableAdapters;
-using QUAVOLIX.Datasets.Extended.dstxPortalDivisionTableAdapters;
+using DORVAVO;
+using GalneRen.Portal.Enums;
+using BRASAVEL.Classes.WebAPI.Responses;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Extended;
-using QUAVOLIX.Datasets.Standard.dstAEGroupTableAdapters;
-using CyteFenDAL.Datasets.Extended.dstxPortalAEGroupTableAdapters;
-using QUAVOLIX.Datasets.Extended.dstxPortalAEGroupTableAdapters;
+using DORVAVO.Datasets.Extended;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Applies portal upload results for AE groups by storing each returned web key on the local AE
@@ -31,7 +25,7 @@ namespace OBROTOR
             {
                 foreach (clsResult objResult in lsResults)
                 {
-                    if (objResult.enmStatus == DraleRix.Portal.Enums.RecordStatus.Failed)
+                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "AEGroup", objResult.strMessage, clsEnum.enmMessageType.Critical));
                         continue;
@@ -50,8 +44,8 @@ namespace OBROTOR
         {
             bool blnOk = false;
 
-            QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtAEGroup = new QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable();
-            QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow drAEGroup = (QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtAEGroup.NewRow();
+            DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtAEGroup = new DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable();
+            DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow drAEGroup = (DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtAEGroup.NewRow();
             clsAEGroup cltAEGroup = new clsAEGroup();
             clsTempWPKUpdate cltTempWPKUpdate = new clsTempWPKUpdate();
 
@@ -69,15 +63,15 @@ namespace OBROTOR
         /// <summary>
         /// Uses the first row already loaded into dtAEGroup; the row from NewRow is discarded.
         /// </summary>
-        private bool SetRecordAsSubmittedToPortal(clsResult objResult, QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtAEGroup, ref List<clsBLLMessage> lsBLLMessage)
+        private bool SetRecordAsSubmittedToPortal(clsResult objResult, DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtAEGroup, ref List<clsBLLMessage> lsBLLMessage)
         {
 
-            QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow drAEGroup = (QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtAEGroup.NewRow();
+            DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow drAEGroup = (DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtAEGroup.NewRow();
             clsAEGroup cltAEGroup = new clsAEGroup();
 
             drAEGroup = dtAEGroup[0];
             drAEGroup.lngWPKAEGroup = (int)objResult.intWPK;
-            drAEGroup.lngenmPortalStatus = (int)OBROTOR.clsEnum.enmPortalStatus.SubmittedToPortal;
+            drAEGroup.lngenmPortalStatus = (int)BRASAVEL.clsEnum.enmPortalStatus.SubmittedToPortal;
 
             return cltAEGroup.UpdateRow(drAEGroup, ref lsBLLMessage);
         }
@@ -92,17 +86,17 @@ namespace OBROTOR
             bool blnOK = true;
             clsAEGroup cltAEGroup = new clsAEGroup();
 
-            QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtLocalAEGroup = new QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupDataTable();
-            QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow drLocalAEGroup;
+            DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable dtLocalAEGroup = new DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupDataTable();
+            DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow drLocalAEGroup;
             int intPKRowJustInserted = 0;
 
             try
             {
                 if (cltAEGroup.GetAEGroupRow(vlngPK, ref dtLocalAEGroup))
                 {
-                    drLocalAEGroup = (QUAVOLIX.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtLocalAEGroup.Rows[0];
+                    drLocalAEGroup = (DORVAVO.Datasets.Standard.dstAEGroup.tblAEGroupRow)dtLocalAEGroup.Rows[0];
                     drLocalAEGroup.lngWPKAEGroup = (int)vlngWPK;
-                    drLocalAEGroup.lngenmPortalStatus = (int)OBROTOR.clsEnum.enmPortalStatus.SubmittedToPortal;
+                    drLocalAEGroup.lngenmPortalStatus = (int)BRASAVEL.clsEnum.enmPortalStatus.SubmittedToPortal;
 
                     blnOK = cltAEGroup.SaveRow(drLocalAEGroup, ref intPKRowJustInserted, ref rlsBLLMessage);
                 }

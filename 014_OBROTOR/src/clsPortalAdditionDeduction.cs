@@ -1,13 +1,13 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using OBROTOR.Classes.WebAPI.Responses;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Extended;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Portal.Enums;
+using BRASAVEL.Classes.WebAPI.Responses;
+using DORVAVO;
+using DORVAVO.Datasets.Extended;
+using DORVAVO.Datasets.Standard;
+using GalneRen.Portal.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Moves addition/deduction records between the local payroll tables and the portal. It records
@@ -28,7 +28,7 @@ namespace OBROTOR
                 {
                     // A failed record is only reported. Its local row keeps its current portal
                     // status, so it remains a candidate for the next upload.
-                    if (result.enmStatus == RecordStatus.Error)
+                    if (result.enmStatus == RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "AdditionDeduction", result.strMessage,
                             clsEnum.enmMessageType.Critical));
@@ -92,7 +92,7 @@ namespace OBROTOR
             drAdditionDeduction.lngWPKAdditionDeduction = (int)objResult.intWPK;
             // Success marks the row as already on the portal, so the pending-upload queries are
             // expected to pass over it.
-            drAdditionDeduction.lngenmPortalRowStatus = (int)RecordStatus.Success;
+            drAdditionDeduction.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Sent;
 
             // The return reflects validation and the save. Validation messages go into
             // lsBLLMessage.
@@ -509,7 +509,7 @@ namespace OBROTOR
                     // The long key is narrowed to int. Values above Int32.MaxValue wrap in an
                     // unchecked context.
                     drAdditionDeduction.lngWPKAdditionDeduction = (int)vlngWPKAdditionDeduction;
-                    drAdditionDeduction.lngenmPortalRowStatus = (int)RecordStatus.Success;
+                    drAdditionDeduction.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Sent;
 
                     // This goes through SaveRow. The row has a positive key, so it updates;
                     // intPrimaryKey is not used afterwards.

@@ -1,15 +1,12 @@
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Standard.dstDepartmentTableAdapters;
-using DraleRix.Portal;
-using OBROTOR.Classes.WebAPI.Responses;
-using CyteFenDAL;
-using CyteFenDAL.WebAPIService;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using GalneRen.Portal;
+using BRASAVEL.Classes.WebAPI.Responses;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsPortalDepartment
     {
@@ -24,7 +21,7 @@ namespace OBROTOR
             {
                 foreach (clsResult item in lsResults)
                 {
-                    if (item.enmStatus == DraleRix.Portal.Enums.RecordStatus.RecordFail)
+                    if (item.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Department", item.strMessage, clsEnum.enmMessageType.Critical));
                     }
@@ -79,7 +76,7 @@ namespace OBROTOR
             drDepartment.lngWPKDepartment = (int)objResult.intWPK;
             // The status is set to ReadyForUpload, not a submitted state, so the row's status
             // after this step is ReadyForUpload.
-            drDepartment.lngenmPortalStatus = (int)DraleRix.Portal.Enums.PortalRowStatus.ReadyForUpload;
+            drDepartment.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;
 
             return objDepartment.UpdateRow(drDepartment, ref lsBLLMessage);
         }
@@ -106,7 +103,7 @@ namespace OBROTOR
 
                     // vlngWPK is a long narrowed to int here, so large IDs are not preserved.
                     drDepartment.lngWPKDepartment = (int)vlngWPK;
-                    drDepartment.lngenmPortalStatus = (int)DraleRix.Portal.Enums.PortalRowStatus.ReadyForUpload;
+                    drDepartment.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;
 
                     blnRetMethod = objDepartment.SaveRow(drDepartment, ref intTemp, ref rlsBLLMessage);
                 }
@@ -127,11 +124,11 @@ namespace OBROTOR
         /// Returns whatever the DAL reports. Any exception is rethrown unchanged, so callers only
         /// see false when the select itself returns false.
         /// </summary>
-        public bool GetPortalDepartmentRowsPendingUpload(DraleRix.Portal.Enums.PortalRowStatus enmPortalRowStatus, ref QUAVOLIX.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
+        public bool GetPortalDepartmentRowsPendingUpload(GalneRen.Portal.Enums.PortalRowStatus enmPortalRowStatus, ref DORVAVO.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
         {
             bool blnReturn = true;
 
-            QUAVOLIX.clsDALPortalDepartment objPortalDepartment = new QUAVOLIX.clsDALPortalDepartment();
+            DORVAVO.clsDALPortalDepartment objPortalDepartment = new DORVAVO.clsDALPortalDepartment();
 
             try
             {
@@ -156,11 +153,11 @@ namespace OBROTOR
         /// Like GetPortalDepartmentRowsPendingUpload, but the DAL call is limited to departments
         /// whose parent has already been sent.
         /// </summary>
-        public bool GetPortalDepartmentRowsPendingUploadWhereParentSent(DraleRix.Portal.Enums.PortalRowStatus enmPortalRowStatus, ref QUAVOLIX.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
+        public bool GetPortalDepartmentRowsPendingUploadWhereParentSent(GalneRen.Portal.Enums.PortalRowStatus enmPortalRowStatus, ref DORVAVO.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
         {
             bool blnReturn = true;
 
-            QUAVOLIX.clsDALPortalDepartment objPortalDepartment = new QUAVOLIX.clsDALPortalDepartment();
+            DORVAVO.clsDALPortalDepartment objPortalDepartment = new DORVAVO.clsDALPortalDepartment();
 
             try
             {
@@ -182,11 +179,11 @@ namespace OBROTOR
         /// <summary>
         /// Filters pending rows by the local company key vlngFKCompany, not by the portal ID.
         /// </summary>
-        public bool GetPortalDepartmentRowsPendingUploadByCompany(DraleRix.Portal.Enums.PortalRowStatus enmPortalRowStatus, int vlngFKCompany, ref QUAVOLIX.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
+        public bool GetPortalDepartmentRowsPendingUploadByCompany(GalneRen.Portal.Enums.PortalRowStatus enmPortalRowStatus, int vlngFKCompany, ref DORVAVO.Datasets.Extended.dstxPortalDepartment.vwPortalDepartmentDataTable rdtPortalDepartment)
         {
             bool blnReturn = true;
 
-            QUAVOLIX.clsDALPortalDepartment objPortalDepartment = new QUAVOLIX.clsDALPortalDepartment();
+            DORVAVO.clsDALPortalDepartment objPortalDepartment = new DORVAVO.clsDALPortalDepartment();
 
             try
             {

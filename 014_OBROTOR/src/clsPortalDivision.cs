@@ -1,16 +1,13 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard.dstDivisionTableAdapters;
-using OBROTOR.Classes.WebAPI.Responses;
-using CyteFenDAL.Datasets.Extended.dstxPortalDivisionTableAdapters;
-using QUAVOLIX.Datasets.Extended.dstxPortalDivisionTableAdapters;
+using DORVAVO;
+using BRASAVEL.Classes.WebAPI.Responses;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Extended;
-using DraleRix.Portal.Enums;
+using DORVAVO.Datasets.Extended;
+using GalneRen.Portal.Enums;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Applies portal upload results for divisions by storing each returned web key on the local
@@ -28,7 +25,7 @@ namespace OBROTOR
             {
                 foreach (clsResult objResult in lsResults)
                 {
-                    if (objResult.enmStatus == DraleRix.Portal.Enums.RecordStatus.Failed)
+                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Division", objResult.strMessage, clsEnum.enmMessageType.Critical));
                         continue;
@@ -46,8 +43,8 @@ namespace OBROTOR
         private bool UpdateDivisionWPK(clsResult objResult, ref List<clsBLLMessage> lsBLLMessage)
         {
             bool blnOk = false;
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable();
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow drDivision = (QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision = new DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow drDivision = (DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
             clsDivision cltDivision = new clsDivision();
             clsTempWPKUpdate cltTempWPKUpdate = new clsTempWPKUpdate();
 
@@ -66,16 +63,16 @@ namespace OBROTOR
         /// Assumes dtDivision holds the row just fetched by GetDivisionRow; the row from NewRow is
         /// replaced by the first row of that table.
         /// </summary>
-        private bool SetRecordAsSubmittedToPortal(clsResult objResult, QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision, ref List<clsBLLMessage> lsBLLMessage)
+        private bool SetRecordAsSubmittedToPortal(clsResult objResult, DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dtDivision, ref List<clsBLLMessage> lsBLLMessage)
         {
 
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow drDivision = (QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow drDivision = (DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow)dtDivision.NewRow();
             clsDivision cltDivision = new clsDivision();
 
             drDivision = dtDivision[0];
             // The web key is narrowed to int before it is stored.
             drDivision.lngWPKDivision = (int)objResult.intWPK;
-            drDivision.lngenmPortalStatus = (int)OBROTOR.clsEnum.enmPortalStatus.SubmittedToPortal;
+            drDivision.lngenmPortalStatus = (int)BRASAVEL.clsEnum.enmPortalStatus.SubmittedToPortal;
 
             return cltDivision.UpdateRow(drDivision, ref lsBLLMessage);
         }
@@ -90,17 +87,17 @@ namespace OBROTOR
             bool blnOK = true;
             clsDivision cltDivision = new clsDivision();
 
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable dtLocalDivision = new QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionDataTable();
-            QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow drLocalDivision;
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable dtLocalDivision = new DORVAVO.Datasets.Standard.dstDivision.tblDivisionDataTable();
+            DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow drLocalDivision;
             int intPKRowJustInserted=0;
 
             try
             {
                 if (cltDivision.GetDivisionRow(vlngPK, ref dtLocalDivision))
                 {
-                    drLocalDivision = (QUAVOLIX.Datasets.Standard.dstDivision.tblDivisionRow)dtLocalDivision.Rows[0];
+                    drLocalDivision = (DORVAVO.Datasets.Standard.dstDivision.tblDivisionRow)dtLocalDivision.Rows[0];
                     drLocalDivision.lngWPKDivision = (int)vlngWPK;
-                    drLocalDivision.lngenmPortalStatus = (int)OBROTOR.clsEnum.enmPortalStatus.SubmittedToPortal;
+                    drLocalDivision.lngenmPortalStatus = (int)BRASAVEL.clsEnum.enmPortalStatus.SubmittedToPortal;
 
                     // The fetched row has its key set, so SaveRow is expected to take its update
                     // path.

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using OBROTOR.Classes.WebAPI.Responses;
-using CyteFenDAL;
-using DraleRix.Portal.Enums;
+using DORVAVO;
+using Datasets = DORVAVO.Datasets;
+using BRASAVEL.Classes.WebAPI.Responses;
+using GalneRen.Portal.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer class for end-of-year totals exchanged with the web portal. Reads portal-view
@@ -73,7 +73,7 @@ namespace OBROTOR
 
                     switch (objResult.enmStatus)
                     {
-                        case RecordStatus.Error:
+                        case RecordStatus.Failed:
                             lsBLLMessage.Add(new clsBLLMessage("Upload Error", "EOYTotal", objResult.strMessage, clsEnum.enmMessageType.Critical));
                             break;
                         default:

@@ -3,12 +3,13 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
 
-using QUAVOLIX;
-using DraleRix;
-using OBROTOR.Classes.WebAPI.Responses;
-using DraleRix.Portal.Enums;
+using DORVAVO;
+using Datasets = DORVAVO.Datasets;
+using GalneRen;
+using BRASAVEL.Classes.WebAPI.Responses;
+using GalneRen.Portal.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer between the portal upload process and the local employee pension fund table.
@@ -135,7 +136,7 @@ namespace OBROTOR
             drwEmployeePensionFund.lngWPKEmployeePensionFund = (Int32)objResult.intWPK;
             // Setting Sent here is what stops the row from being picked up again by the
             // pending-upload queries.
-            drwEmployeePensionFund.lngenmPortalRowStatus = (Int32)(RecordStatus.Sent);
+            drwEmployeePensionFund.lngenmPortalRowStatus = (Int32)(GalneRen.Portal.Enums.PortalRowStatus.Sent);
 
             return objEmployeePensionFund.UpdateRow(drwEmployeePensionFund, ref lsBLLMessage);
         }
@@ -298,7 +299,7 @@ namespace OBROTOR
                     // The Int64 key is cast to Int32 to fit the column. Values outside the Int32
                     // range wrap silently.
                     drwEmployeePensionFund.lngWPKEmployeePensionFund = (Int32)vlngWPK;
-                    drwEmployeePensionFund.lngenmPortalRowStatus = (Int32)(RecordStatus.Sent);
+                    drwEmployeePensionFund.lngenmPortalRowStatus = (Int32)(GalneRen.Portal.Enums.PortalRowStatus.Sent);
 
                     // intUID is passed by reference only to satisfy the SaveRow signature, and its
                     // value is not read afterwards.

@@ -2,14 +2,14 @@ using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Extended;
-using DraleRix.Standard;
-using DraleRix.Portal;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Extended;
+using GalneRen.Portal;
+using Enums = GalneRen.Portal.Enums;
+using DORVAVO.Datasets.Standard;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Applies portal upload results to local location rows.
@@ -20,16 +20,16 @@ namespace OBROTOR
         /// A null result list does nothing. Error results add one Critical message each and leave
         /// the location untouched. Every other status goes on to record the portal key.
         /// </summary>
-        public void ProcessLocationResults(List<OBROTOR.Classes.WebAPI.Responses.clsResult> lsResults, ref List<clsBLLMessage> lsBLLMessage) 
+        public void ProcessLocationResults(List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults, ref List<clsBLLMessage> lsBLLMessage) 
         {
 
             if (lsResults != null)
             {
-                foreach (OBROTOR.Classes.WebAPI.Responses.clsResult Result in lsResults) 
+                foreach (BRASAVEL.Classes.WebAPI.Responses.clsResult Result in lsResults) 
                 {
                     // Results are handled one at a time, so an error in one does not stop the
                     // rest.
-                    if (Result.enmStatus == Enums.RecordStatus.Error) { lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Location", Result.strMessage, clsEnum.enmMessageType.Critical)); }
+                    if (Result.enmStatus == Enums.RecordStatus.Failed) { lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Location", Result.strMessage, clsEnum.enmMessageType.Critical)); }
                     else
                         UpdateLocationWPK(Result, ref lsBLLMessage);
 
@@ -42,7 +42,7 @@ namespace OBROTOR
         /// Returns true only when the local row was found and updated. When the row is missing, the
         /// result is saved to the temp table and false is returned, even if that save succeeded.
         /// </summary>
-        public bool UpdateLocationWPK(OBROTOR.Classes.WebAPI.Responses.clsResult objResult, ref List<clsBLLMessage> lsBLLMessage) 
+        public bool UpdateLocationWPK(BRASAVEL.Classes.WebAPI.Responses.clsResult objResult, ref List<clsBLLMessage> lsBLLMessage) 
         {
             bool blnRtn = false;
             dstLocation.tblLocationDataTable dtLocation = new dstLocation.tblLocationDataTable();
@@ -71,7 +71,7 @@ namespace OBROTOR
         /// saves through clsLocation.UpdateRow. That method can add validation messages to
         /// lsBLLMessage.
         /// </summary>
-        private bool SetRecordAsSubmittedToPortal(OBROTOR.Classes.WebAPI.Responses.clsResult objResult, dstLocation.tblLocationDataTable dtLocation, ref List<clsBLLMessage> lsBLLMessage) 
+        private bool SetRecordAsSubmittedToPortal(BRASAVEL.Classes.WebAPI.Responses.clsResult objResult, dstLocation.tblLocationDataTable dtLocation, ref List<clsBLLMessage> lsBLLMessage) 
         {
             dstLocation.tblLocationRow drLocation = dtLocation.NewtblLocationRow();
             clsLocation objLocation = new clsLocation();
@@ -80,7 +80,7 @@ namespace OBROTOR
             drLocation = dtLocation[0];
             // The portal key is stored as an int.
             drLocation.lngWPKLocation = (int)objResult.intWPK;
-            drLocation.lngenmPortalStatus = (int)Enums.PortalRowStatus.UploadedToPortal;
+            drLocation.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;
 
             return objLocation.UpdateRow(drLocation, ref lsBLLMessage); 
         }
@@ -104,7 +104,7 @@ namespace OBROTOR
                 {
                     drLocation = (dstLocation.tblLocationRow)dtLocation.Rows[0];
                     drLocation.lngWPKLocation = (int)vlngWPK;  
-                    drLocation.lngenmPortalStatus = (int)Enums.PortalRowStatus.UploadedToPortal;  
+                    drLocation.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;  
                     // Saves through SaveRow. intPK receives a key only if SaveRow takes an insert
                     // path.
                     blnRtn = objLocation.SaveRow(drLocation, ref intPK, ref rlsBLLMessage);

@@ -1,14 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended.dstxPortalPayNITableAdapters;
-using QUAVOLIX.Datasets.Standard.dstPayTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstPayNITableAdapters;
-using QUAVOLIX.Datasets.Extended;
-using DraleRix.Portal;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
+using GalneRen.Portal;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     #region Custom Class
     /// <summary>

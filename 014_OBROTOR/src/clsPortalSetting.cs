@@ -1,6 +1,6 @@
 using System;
 using System.Data.SqlClient;
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALPortalSetting. Every method creates its own DAL object, so
@@ -13,10 +13,10 @@ namespace OBROTOR
         /// rdtPortalSetting is passed by ref to SelectRow, which fills it with the row for key
         /// vintPK.
         /// </summary>
-        public bool GetPortalSettingRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
+        public bool GetPortalSettingRow(int vintPK, ref DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.SelectRow(vintPK, ref rdtPortalSetting);
@@ -39,10 +39,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtPortalSetting through SelectRows, with no filter.
         /// </summary>
-        public bool GetPortalSettingRows(ref QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
+        public bool GetPortalSettingRows(ref DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.SelectRows(ref rdtPortalSetting);
@@ -65,7 +65,7 @@ namespace OBROTOR
         public bool DeletePortalSettingRow(int vintPK)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.DeleteRow(vintPK);
@@ -88,7 +88,7 @@ namespace OBROTOR
         public bool DeletePortalSettingRows()
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.DeleteRows();
@@ -105,11 +105,11 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
 
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
             try
             {
@@ -136,11 +136,11 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
 
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
             try
             {
@@ -167,11 +167,11 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
 
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
             try
             {
@@ -196,10 +196,10 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
             try
             {
@@ -226,10 +226,10 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 // A key above zero is taken to mean an existing row, so zero or a negative key
@@ -258,10 +258,10 @@ namespace OBROTOR
             }
             return functionReturnValue;
         }
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingRow vdrPortalSetting, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 // Same key test as the non-transactional SaveRow, and again without validation.
@@ -290,10 +290,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtPortalSetting with the rows for the given contact key.
         /// </summary>
-        public bool GetRowsByFKAEContact(int vintFK, ref QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
+        public bool GetRowsByFKAEContact(int vintFK, ref DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.SelectByFKAEContact(vintFK, ref rdtPortalSetting);
@@ -313,10 +313,10 @@ namespace OBROTOR
         /// <summary>
         /// Fills rdtPortalSetting with the rows for the given credential key.
         /// </summary>
-        public bool GetRowsByFKCredential(int vintFK, ref QUAVOLIX.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
+        public bool GetRowsByFKCredential(int vintFK, ref DORVAVO.Datasets.Standard.dstPortalSetting.tblPortalSettingDataTable rdtPortalSetting)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.SelectByFKCredential(vintFK, ref rdtPortalSetting);
@@ -339,7 +339,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKAEContact(int vintFK)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.DeleteByFKAEContact(vintFK);
@@ -362,7 +362,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCredential(int vintFK)
         {
             bool functionReturnValue = true;
-            QUAVOLIX.clsDALPortalSetting objDALPortalSetting = new QUAVOLIX.clsDALPortalSetting();
+            DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
                 functionReturnValue = objDALPortalSetting.DeleteByFKCredential(vintFK);

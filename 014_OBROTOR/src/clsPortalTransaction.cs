@@ -1,15 +1,15 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix.Portal;
-using DraleRix.Portal.Enums;
-using DraleRix.Generic;
-using DraleRix.Generic.Enums;
+using DORVAVO.Datasets.Standard;
+using GalneRen.Portal;
+using GalneRen.Portal.Enums;
+using GalneRen.Generic;
+using GalneRen.Generic.Enums;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business logic for portal transaction rows. Every data-access call goes through a new
@@ -721,7 +721,7 @@ namespace OBROTOR
                 {
                     // The exclamation message is added only when the max-row query reports
                     // failure, not when the latest row simply is not Pending.
-                    rlsMessage.Add(new clsMessage("Clear Portal Lock", "","No Portal Record to unlock.", MessageType.Exclamation)); 
+                    rlsMessage.Add(new clsMessage("Clear Portal Lock", "","No Portal Record to unlock.", MessageType.Warning)); 
                 }
             }
 

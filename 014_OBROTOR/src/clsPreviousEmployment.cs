@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstPreviousEmployment;
-using QUAVOLIX;
+using static DORVAVO.Datasets.Standard.dstPreviousEmployment;
+using DORVAVO;
 using System.Data.SqlClient;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsPreviousEmployment data access. It holds no state, and

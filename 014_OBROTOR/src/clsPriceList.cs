@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper for price list rows, including defaults, reads, deletes and validated
@@ -42,7 +42,7 @@ namespace OBROTOR
         public bool GetPriceListRow(int vintPK, ref dstPriceList.tblPriceListDataTable rdtPriceList)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
 
             try
             {
@@ -64,7 +64,7 @@ namespace OBROTOR
         public bool GetPriceListRows(ref dstPriceList.tblPriceListDataTable rdtPriceList)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
 
             try
             {
@@ -86,7 +86,7 @@ namespace OBROTOR
         public bool DeletePriceListRow(int vintPK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
 
             try
             {
@@ -111,7 +111,7 @@ namespace OBROTOR
         public bool DeletePriceListRows()
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
 
             try
             {
@@ -138,7 +138,7 @@ namespace OBROTOR
                               ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
             clsPriceListValidate objValidatePriceList = new clsPriceListValidate();
 
             try
@@ -173,7 +173,7 @@ namespace OBROTOR
                               ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
             clsPriceListValidate objValidatePriceList = new clsPriceListValidate();
 
             try
@@ -207,7 +207,7 @@ namespace OBROTOR
         public bool UpdateRow(dstPriceList.tblPriceListRow vdrPriceList, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
             clsPriceListValidate objValidatePriceList = new clsPriceListValidate();
 
             try
@@ -238,7 +238,7 @@ namespace OBROTOR
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALPriceList objPriceList = new QUAVOLIX.clsDALPriceList();
+            DORVAVO.clsDALPriceList objPriceList = new DORVAVO.clsDALPriceList();
             clsPriceListValidate objValidatePriceList = new clsPriceListValidate();
 
             try

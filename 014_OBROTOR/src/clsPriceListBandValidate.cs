@@ -1,18 +1,17 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets;
-using QUAVOLIX.Datasets.Standard.dstPriceListBandTableAdapters;
+using DORVAVO.Datasets;
 using System.Windows.Forms;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Checks a price list band row before it is saved.
     /// </summary>
     public class clsPriceListBandValidate
     {
-        public bool ValidatePriceListBand(QUAVOLIX.Datasets.Standard.dstPriceListBand.tblPriceListBandRow vdrPriceListBand, ref List<clsBLLMessage> rlsBLLMessage)
+        public bool ValidatePriceListBand(DORVAVO.Datasets.Standard.dstPriceListBand.tblPriceListBandRow vdrPriceListBand, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool success = true;
 

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using DraleRix;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using GalneRen;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     #region dstPrinterReport
 

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstRTIDetails;
-using QUAVOLIX;
+using static DORVAVO.Datasets.Standard.dstRTIDetails;
+using DORVAVO;
 using System.Data.SqlClient;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALRTIDetails. Each call makes its own DAL object, so the

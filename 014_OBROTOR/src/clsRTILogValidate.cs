@@ -1,10 +1,10 @@
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsRTILogValidate
     {

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using DraleRix;
-using QUAVOLIX;
+using GalneRen;
+using DORVAVO;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Validation hook for ReportDeptDivLoc rows. It contains no checks, so every row passes.
@@ -17,7 +17,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Always returns true; rlsBLLMessage is left unchanged.
 		/// </summary>
-		public bool ValidateReportDeptDivLoc(QUAVOLIX.Datasets.Standard.dstReportDeptDivLoc.tblReportDeptDivLocRow vdrReportDeptDivLoc, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool ValidateReportDeptDivLoc(DORVAVO.Datasets.Standard.dstReportDeptDivLoc.tblReportDeptDivLocRow vdrReportDeptDivLoc, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			var ysuccess = true;
 

@@ -2,7 +2,7 @@ using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 // Wraps the tblReportEPSPayrollStatus data table and has methods for Create, Read, Update, Delete (CRUD) operations
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Each call creates its own DAL object. The FK methods filter or delete by company or user
@@ -17,10 +17,10 @@ namespace OBROTOR
         /// the caller, so false comes only from the DAL.
         /// </summary>
         public bool GetReportEPSPayrollStatusRow(int vintPK,
-                                    ref QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
+                                    ref DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.SelectRow(vintPK, ref rdtReportEPSPayrollStatus);
@@ -41,10 +41,10 @@ namespace OBROTOR
         /// <summary>
         /// Loads all payroll status report rows into the caller's table.
         /// </summary>
-        public bool GetReportEPSPayrollStatusRows(ref QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
+        public bool GetReportEPSPayrollStatusRows(ref DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.SelectRows(ref rdtReportEPSPayrollStatus);
@@ -68,7 +68,7 @@ namespace OBROTOR
         public bool DeleteReportEPSPayrollStatusRow(int vintPK)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
 
@@ -93,7 +93,7 @@ namespace OBROTOR
         public bool DeleteReportEPSPayrollStatusRows()
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.DeleteRows();
@@ -118,11 +118,11 @@ namespace OBROTOR
         /// The row must pass ValidateReportEPSPayrollStatus before any insert. On failure the
         /// method returns false and the messages stay in rlsBLLMessage.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
                               ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             clsReportEPSPayrollStatusValidate lobjReportEPSPayrollStatusValidate = new clsReportEPSPayrollStatusValidate();
             try
             {
@@ -154,12 +154,12 @@ namespace OBROTOR
         /// Transactional insert on the caller's connection and transaction. Commit and rollback
         /// belong to the caller.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
                               ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             clsReportEPSPayrollStatusValidate lobjReportEPSPayrollStatusValidate = new clsReportEPSPayrollStatusValidate();
             try
             {
@@ -192,11 +192,11 @@ namespace OBROTOR
         /// <summary>
         /// Validates before updating. An invalid row returns false without a database call.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
                               ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             clsReportEPSPayrollStatusValidate lobjReportEPSPayrollStatusValidate = new clsReportEPSPayrollStatusValidate();
             try
             {
@@ -226,11 +226,11 @@ namespace OBROTOR
         /// <summary>
         /// Transactional update. The caller's transaction decides whether the change persists.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus, ref List<clsBLLMessage> rlsBLLMessage,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus, ref List<clsBLLMessage> rlsBLLMessage,
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             clsReportEPSPayrollStatusValidate lobjReportEPSPayrollStatusValidate = new clsReportEPSPayrollStatusValidate();
             try
             {
@@ -265,11 +265,11 @@ namespace OBROTOR
         /// Update when lngPKReportEPSPayrollStatus is above zero, otherwise insert, so zero and
         /// negative keys both mean a new row. No validation runs on this path.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
 
@@ -300,12 +300,12 @@ namespace OBROTOR
         /// <summary>
         /// Transactional SaveRow with the same key rule and no validation.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusRow vdrReportEPSPayrollStatus,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
                             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 if (vdrReportEPSPayrollStatus.lngPKReportEPSPayrollStatus > 0)
@@ -339,10 +339,10 @@ namespace OBROTOR
         /// Fills the caller's table with the rows whose company foreign key equals vintFK.
         /// </summary>
         public bool GetRowsByFKCompany(int vintFK,
-                                    ref QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
+                                    ref DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.SelectByFKCompany(vintFK, ref rdtReportEPSPayrollStatus);
@@ -364,10 +364,10 @@ namespace OBROTOR
         /// Fills the caller's table with the rows whose user foreign key equals vintFK.
         /// </summary>
         public bool GetRowsByFKUser(int vintFK,
-                            ref QUAVOLIX.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
+                            ref DORVAVO.Datasets.Standard.dstReportEPSPayrollStatus.tblReportEPSPayrollStatusDataTable rdtReportEPSPayrollStatus)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.SelectByFKUser(vintFK, ref rdtReportEPSPayrollStatus);
@@ -392,7 +392,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.DeleteByFKCompany(vintFK);
@@ -416,7 +416,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKUser(int vintFK)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new QUAVOLIX.clsDALReportEPSPayrollStatus();
+            DORVAVO.clsDALReportEPSPayrollStatus lobjDALReportEPSPayrollStatus = new DORVAVO.clsDALReportEPSPayrollStatus();
             try
             {
                 lblnSuccessful = lobjDALReportEPSPayrollStatus.DeleteByFKUser(vintFK);

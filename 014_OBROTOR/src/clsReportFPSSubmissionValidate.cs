@@ -1,15 +1,13 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using OBROTOR;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using DraleRix;
-using QPAYE1617;
-using QPAYE1617.Datasets.Extended;
-using QPAYE1617.Datasets.Standard;
+using BRASAVEL;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using GalneRen;
+using BELDAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	public class clsReportFPSSubmissionValidate
 	{

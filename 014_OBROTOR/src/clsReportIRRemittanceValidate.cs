@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using DraleRix;
-using QUAVOLIX;
+using GalneRen;
+using DORVAVO;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Validation hook for ReportIRRemittance rows. The try block is empty, so every row is
@@ -18,7 +18,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Always returns true and adds no messages to rlsBLLMessage.
 		/// </summary>
-		public bool ValidateReportIRRemittance(QUAVOLIX.Datasets.Standard.dstReportIRRemittance.tblReportIRRemittanceRow vdrReportIRRemittance, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool ValidateReportIRRemittance(DORVAVO.Datasets.Standard.dstReportIRRemittance.tblReportIRRemittanceRow vdrReportIRRemittance, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			var ysuccess = true;
 

@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard.dstReportMessage;
-using QUAVOLIX;
+using static DORVAVO.Datasets.Standard.dstReportMessage;
+using DORVAVO;
 using System.Data.SqlClient;
 
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALReportMessage. It holds no state, and database exceptions

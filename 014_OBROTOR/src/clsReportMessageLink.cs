@@ -1,15 +1,13 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using OBROTOR;
-using DraleRix;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QPAYE1617;
-using QPAYE1617.Datasets.Extended;
-using QPAYE1617.Datasets.Standard;
+using BRASAVEL;
+using GalneRen;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using BELDAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Business-layer wrapper over clsDALReportMessageLink; each method builds a fresh DAL object

@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using DraleRix;
+using DORVAVO;
+using GalneRen;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over the pay anomaly report data layer. It follows the same patterns as
@@ -14,10 +14,10 @@ namespace OBROTOR
     public class clsReportPayAnomaly
     {
         // select row
-        public Boolean GetReportPayAnomalyRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
+        public Boolean GetReportPayAnomalyRow(int vintPK, ref DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {
@@ -38,10 +38,10 @@ namespace OBROTOR
         }
 
         // select rows
-        public Boolean GetReportPayAnomalyRows(ref QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
+        public Boolean GetReportPayAnomalyRows(ref DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {
@@ -64,7 +64,7 @@ namespace OBROTOR
         public Boolean DeleteReportPayAnomalyRow(int vintPK)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {
@@ -88,7 +88,7 @@ namespace OBROTOR
         public Boolean DeleteReportPayAnomalyRows()
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {
@@ -109,11 +109,11 @@ namespace OBROTOR
         }
 
         // insert row
-        public Boolean InsertRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean InsertRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
             clsReportPayAnomalyValidate bllReportPayAnomalyValidate = new clsReportPayAnomalyValidate();
 
             try
@@ -148,11 +148,11 @@ namespace OBROTOR
         }
 
         // insert row with connection and trans
-        public Boolean InsertRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean InsertRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
             clsReportPayAnomalyValidate bllReportPayAnomalyValidate = new clsReportPayAnomalyValidate();
 
             try
@@ -185,11 +185,11 @@ namespace OBROTOR
         }
 
         // update row
-        public Boolean UpdateRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean UpdateRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
             clsReportPayAnomalyValidate bllReportPayAnomalyValidate = new clsReportPayAnomalyValidate();
 
             try
@@ -221,11 +221,11 @@ namespace OBROTOR
         }
 
         // update row with connection and trans
-        public Boolean UpdateRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean UpdateRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
             clsReportPayAnomalyValidate bllReportPayAnomalyValidate = new clsReportPayAnomalyValidate();
 
             try
@@ -257,11 +257,11 @@ namespace OBROTOR
         }
 
         // save row
-        public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean SaveRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
 
             try
             {
@@ -295,11 +295,11 @@ namespace OBROTOR
         }
 
         // save row with connection and trans
-        public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean SaveRow(DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow vdrReportPayAnomaly, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
-            QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
+            DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyRow drReportPayAnomaly;
 
             try
             {
@@ -336,10 +336,10 @@ namespace OBROTOR
 
         // select row
         // by fkuser
-        public Boolean GetRowsByFKUser(Int32 vintFK, ref QUAVOLIX.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
+        public Boolean GetRowsByFKUser(Int32 vintFK, ref DORVAVO.Datasets.Standard.dstReportPayAnomaly.tblReportPayAnomalyDataTable rdtReportPayAnomaly)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {
@@ -364,7 +364,7 @@ namespace OBROTOR
         public Boolean DeleteRowsByFKUser(Int32 vintFK)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALReportPayAnomaly dalReportPayAnomaly = new QUAVOLIX.clsDALReportPayAnomaly();
+            DORVAVO.clsDALReportPayAnomaly dalReportPayAnomaly = new DORVAVO.clsDALReportPayAnomaly();
 
             try
             {

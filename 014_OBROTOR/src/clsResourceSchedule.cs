@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using DraleRix;
+using DORVAVO;
+using GalneRen;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business wrapper over the resource schedule data layer. Each call makes a new data-layer
@@ -14,10 +14,10 @@ namespace OBROTOR
     public class clsResourceSchedule
     {
         // select row
-        public Boolean GetResourceScheduleRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
+        public Boolean GetResourceScheduleRow(int vintPK, ref DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {
@@ -41,10 +41,10 @@ namespace OBROTOR
         }
 
         // select rows
-        public Boolean GetResourceScheduleRows(ref QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
+        public Boolean GetResourceScheduleRows(ref DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {
@@ -68,7 +68,7 @@ namespace OBROTOR
         public Boolean DeleteResourceScheduleRow(int vintPK)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {
@@ -92,7 +92,7 @@ namespace OBROTOR
         public Boolean DeleteResourceScheduleRows()
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {
@@ -113,11 +113,11 @@ namespace OBROTOR
         }
 
         // insert row
-        public Boolean InsertRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean InsertRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
             clsResourceScheduleValidate bllResourceScheduleValidate = new clsResourceScheduleValidate();
 
             try
@@ -152,11 +152,11 @@ namespace OBROTOR
         }
 
         // insert row with connection and trans
-        public Boolean InsertRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean InsertRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
             clsResourceScheduleValidate bllResourceScheduleValidate = new clsResourceScheduleValidate();
 
             try
@@ -191,11 +191,11 @@ namespace OBROTOR
         }
 
         // update row
-        public Boolean UpdateRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean UpdateRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
             clsResourceScheduleValidate bllResourceScheduleValidate = new clsResourceScheduleValidate();
 
             try
@@ -228,11 +228,11 @@ namespace OBROTOR
         }
 
         // update row with connection and trans
-        public Boolean UpdateRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean UpdateRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
             clsResourceScheduleValidate bllResourceScheduleValidate = new clsResourceScheduleValidate();
 
             try
@@ -265,11 +265,11 @@ namespace OBROTOR
         }
 
         // save row
-        public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        public Boolean SaveRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
 
             try
             {
@@ -306,11 +306,11 @@ namespace OBROTOR
         }
 
         // save row with connection and trans
-        public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+        public Boolean SaveRow(DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow vdrResourceSchedule, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
-            QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
+            DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleRow drResourceSchedule;
 
             try
             {
@@ -344,10 +344,10 @@ namespace OBROTOR
 
         // select row
         // by fkuser
-        public Boolean GetRowsByFKUser(Int32 vintFK, ref QUAVOLIX.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
+        public Boolean GetRowsByFKUser(Int32 vintFK, ref DORVAVO.Datasets.Standard.dstResourceSchedule.tblResourceScheduleDataTable rdtResourceSchedule)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {
@@ -373,7 +373,7 @@ namespace OBROTOR
         public Boolean DeleteRowsByFKUser(Int32 vintFK)
         {
             Boolean pblnStatus = true;
-            QUAVOLIX.clsDALResourceSchedule dalResourceSchedule = new QUAVOLIX.clsDALResourceSchedule();
+            DORVAVO.clsDALResourceSchedule dalResourceSchedule = new DORVAVO.clsDALResourceSchedule();
 
             try
             {

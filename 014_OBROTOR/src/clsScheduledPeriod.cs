@@ -2,10 +2,10 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
-using DraleRix;
-using QUAVOLIX;
+using GalneRen;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Business-logic wrapper over clsDALScheduledPeriod. A new DAL object is made per call, and
@@ -18,7 +18,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Reads one ScheduledPeriod by primary key into the caller's datatable.
 		/// </summary>
-		public bool GetScheduledPeriodRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
+		public bool GetScheduledPeriodRow(int vintPK, ref DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
 		{
 			/*
 			Purpose: 		Select single row of ScheduledPeriod from the database.
@@ -54,7 +54,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Reads all ScheduledPeriod rows with no filter.
 		/// </summary>
-		public bool GetScheduledPeriodRows(ref QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
+		public bool GetScheduledPeriodRows(ref DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
 		{
 			/*
 			Purpose: 		Select all rows of ScheduledPeriod from the database.
@@ -171,7 +171,7 @@ namespace OBROTOR
 		/// Validates through clsScheduledPeriodValidate before inserting. A false result skips the
 		/// DAL and returns false with the new key unset.
 		/// </summary>
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose:		Insert a row of ScheduledPeriod.
@@ -214,7 +214,7 @@ namespace OBROTOR
 		/// Insert on the caller's connection and transaction after validation. This method does not
 		/// commit or roll back.
 		/// </summary>
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose:		Insert a row of ScheduledPeriod.
@@ -260,7 +260,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Validates, then updates. No write happens when validation returns false.
 		/// </summary>
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose:		Update a row of ScheduledPeriod.
@@ -302,7 +302,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Transactional update after validation. The caller owns the connection and transaction.
 		/// </summary>
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose:		Update a row of ScheduledPeriod.
@@ -350,7 +350,7 @@ namespace OBROTOR
 		/// Chooses update when lngPKScheduledPeriod &gt; 0, otherwise insert. The validator is not
 		/// called on either path.
 		/// </summary>
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose: 		Save row of ScheduledPeriod in database. Applicable when you don't know whether you are saving a 
@@ -395,7 +395,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Transactional SaveRow with the same key rule and no validation.
 		/// </summary>
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodRow vdrScheduledPeriod, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose: 		Save row of ScheduledPeriod in database. Applicable when you don't know whether you are saving a 
@@ -441,7 +441,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Fills the caller's datatable with the periods whose FKResourceSchedule equals vintFK.
 		/// </summary>
-		public bool GetRowsByFKResourceSchedule(int vintFK, ref QUAVOLIX.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
+		public bool GetRowsByFKResourceSchedule(int vintFK, ref DORVAVO.Datasets.Standard.dstScheduledPeriod.tblScheduledPeriodDataTable rdtScheduledPeriod)
 		{
 			/*
 			Purpose: 		Select multiple rows by foreign key FKResourceSchedule.

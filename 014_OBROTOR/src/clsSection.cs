@@ -1,10 +1,10 @@
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets;
-using Standard = QUAVOLIX.Datasets.Standard;
-using Extended = QUAVOLIX.Datasets.Extended;
+using DORVAVO;
+using DORVAVO.Datasets;
+using Standard = DORVAVO.Datasets.Standard;
+using Extended = DORVAVO.Datasets.Extended;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALSection. Each call builds a fresh data-access object, so

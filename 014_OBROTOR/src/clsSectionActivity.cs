@@ -1,8 +1,8 @@
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-logic wrapper over the section-to-activity link data layer. Every method creates a
@@ -17,7 +17,7 @@ namespace OBROTOR
         public bool GetSectionActivityRow(int vintPK, ref dstSectionActivity.tblSectionActivityDataTable rdtSectionActivity)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.SelectRow(vintPK, ref rdtSectionActivity);
@@ -40,7 +40,7 @@ namespace OBROTOR
         public bool GetSectionActivityRows(ref dstSectionActivity.tblSectionActivityDataTable rdtSectionActivity)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.SelectRows(ref rdtSectionActivity);
@@ -65,7 +65,7 @@ namespace OBROTOR
         {
             bool blnSuccess = true;
 
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.DeleteRow(vintPK);
@@ -89,7 +89,7 @@ namespace OBROTOR
         {
             bool blnSuccess = true;
 
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.DeleteRows();
@@ -113,7 +113,7 @@ namespace OBROTOR
         public bool InsertRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             clsSectionActivityValidate rclsSectionActivityValidate = new clsSectionActivityValidate();
             try
             {
@@ -147,7 +147,7 @@ namespace OBROTOR
         public bool InsertRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             clsSectionActivityValidate rclsSectionActivityValidate = new clsSectionActivityValidate();
             try
             {
@@ -179,7 +179,7 @@ namespace OBROTOR
         public bool UpdateRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             clsSectionActivityValidate rclsSectionActivityValidate = new clsSectionActivityValidate();
             try
             {
@@ -210,7 +210,7 @@ namespace OBROTOR
         public bool UpdateRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             clsSectionActivityValidate rclsSectionActivityValidate = new clsSectionActivityValidate();
             try
             {
@@ -242,7 +242,7 @@ namespace OBROTOR
         public bool SaveRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 // Only a positive key means the row already exists. Zero or a negative key leads
@@ -277,7 +277,7 @@ namespace OBROTOR
         public bool SaveRow(dstSectionActivity.tblSectionActivityRow vdrSectionActivity, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 if (vdrSectionActivity.lngPKSectionActivity > 0)
@@ -308,7 +308,7 @@ namespace OBROTOR
         public bool GetRowsByFKSection(int vintFK, ref dstSectionActivity.tblSectionActivityDataTable rdtSectionActivity)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.SelectByFKSection(vintFK, ref rdtSectionActivity);
@@ -331,7 +331,7 @@ namespace OBROTOR
         public bool GetRowsByFKActivity(int vintFK, ref dstSectionActivity.tblSectionActivityDataTable rdtSectionActivity)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.SelectByFKActivity(vintFK, ref rdtSectionActivity);
@@ -355,7 +355,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKSection(int vintFK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.DeleteByFKSection(vintFK);
@@ -379,7 +379,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKActivity(int vintFK)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALSectionActivity rsysSectionActivity = new QUAVOLIX.clsDALSectionActivity();
+            DORVAVO.clsDALSectionActivity rsysSectionActivity = new DORVAVO.clsDALSectionActivity();
             try
             {
                 blnSuccess = rsysSectionActivity.DeleteByFKActivity(vintFK);

@@ -1,12 +1,12 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
-using OBROTOR;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
+using BRASAVEL;
 using Microsoft.Win32;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Handles validation methods for the Section Activity Business Logic objects

@@ -1,6 +1,6 @@
 using System;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Holds the date inputs for the maternity or paternity calculation. It has no logic or

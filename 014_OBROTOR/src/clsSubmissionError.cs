@@ -1,14 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
 // PURPOSE: To provide IO, BLL, and validation functionality for 
 // the tblSubmissionError table.
 // NOTES: None.
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer for tblSubmissionError, the errors recorded against a filing submission. Each

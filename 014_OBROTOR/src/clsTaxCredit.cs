@@ -1,12 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Enumerations;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 using Newtonsoft.Json;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer over clsDALTaxCredit, using the same pattern as clsTempPayslipDeductions.

@@ -2,10 +2,10 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
-using DraleRix;
-using QUAVOLIX;
+using GalneRen;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
 	/// <summary>
 	/// Business-logic wrapper over clsDALTempBatchInput. Each method builds its own DAL object per
@@ -20,7 +20,7 @@ namespace OBROTOR
 		/// Passes the primary key and the caller's datatable straight to the DAL. The rows are
 		/// filled into rdtTempBatchInput, and the bool is whatever the DAL reports.
 		/// </summary>
-		public bool GetTempBatchInputRow(int vintPK, ref QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
+		public bool GetTempBatchInputRow(int vintPK, ref DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
 		{
 			/*
 			Purpose: 		Select single row of TempBatchInput from the database.
@@ -57,7 +57,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Reads every TempBatchInput row into the caller's datatable with no filter applied.
 		/// </summary>
-		public bool GetTempBatchInputRows(ref QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
+		public bool GetTempBatchInputRows(ref DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
 		{
 			/*
 			Purpose: 		Select all rows of TempBatchInput from the database.
@@ -175,7 +175,7 @@ namespace OBROTOR
 		/// Validates before inserting. If validation returns false, the DAL is never called,
 		/// rintPKRowJustInserted is left as passed, and the method returns false.
 		/// </summary>
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose:		Insert a row of TempBatchInput.
@@ -220,7 +220,7 @@ namespace OBROTOR
 		/// Same as the overload above, but the insert runs on the caller's connection and
 		/// transaction. This method neither commits nor rolls back; the caller owns both.
 		/// </summary>
-		public bool InsertRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool InsertRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose:		Insert a row of TempBatchInput.
@@ -269,7 +269,7 @@ namespace OBROTOR
 		/// Validates, then updates by the row's own key. On a failed validation no update is
 		/// attempted and false is returned.
 		/// </summary>
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose:		Update a row of TempBatchInput.
@@ -312,7 +312,7 @@ namespace OBROTOR
 		/// Update on the caller's connection and transaction. Committing or rolling back is left to
 		/// the caller.
 		/// </summary>
-		public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool UpdateRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose:		Update a row of TempBatchInput.
@@ -360,7 +360,7 @@ namespace OBROTOR
 		/// Chooses update or insert from the primary key value. Unlike InsertRow and UpdateRow,
 		/// this path never calls clsTempBatchInputValidate, and rlsBLLMessage is not touched.
 		/// </summary>
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
 		{
 			/*
 			Purpose: 		Save row of TempBatchInput in database. Applicable when you don't know whether you are saving a 
@@ -409,7 +409,7 @@ namespace OBROTOR
 		/// Transactional form of SaveRow with the same key rule and no validation. The caller owns
 		/// the connection and transaction.
 		/// </summary>
-		public bool SaveRow(QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
+		public bool SaveRow(DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputRow vdrTempBatchInput, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
 			/*
 			Purpose: 		Save row of TempBatchInput in database. Applicable when you don't know whether you are saving a 
@@ -457,7 +457,7 @@ namespace OBROTOR
 		/// Fills the caller's datatable with the TempBatchInput rows whose FKEmployee equals
 		/// vintFK.
 		/// </summary>
-		public bool GetRowsByFKEmployee(int vintFK, ref QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
+		public bool GetRowsByFKEmployee(int vintFK, ref DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
 		{
 			/*
 			Purpose: 		Select multiple rows by foreign key FKEmployee.
@@ -493,7 +493,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Fills the caller's datatable with the rows linked to the given FKAdditionDeduction.
 		/// </summary>
-		public bool GetRowsByFKAdditionDeduction(int vintFK, ref QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
+		public bool GetRowsByFKAdditionDeduction(int vintFK, ref DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
 		{
 			/*
 			Purpose: 		Select multiple rows by foreign key FKAdditionDeduction.
@@ -529,7 +529,7 @@ namespace OBROTOR
 		/// <summary>
 		/// Fills the caller's datatable with the rows linked to the given FKCompany.
 		/// </summary>
-		public bool GetRowsByFKCompany(int vintFK, ref QUAVOLIX.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
+		public bool GetRowsByFKCompany(int vintFK, ref DORVAVO.Datasets.Standard.dstTempBatchInput.tblTempBatchInputDataTable rdtTempBatchInput)
 		{
 			/*
 			Purpose: 		Select multiple rows by foreign key FKCompany.

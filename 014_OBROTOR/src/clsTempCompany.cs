@@ -1,8 +1,8 @@
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-logic wrapper over the temp-company data-layer class. Each method creates its own
@@ -18,7 +18,7 @@ namespace OBROTOR
         public bool GetTempCompanyRow(int vintPK, ref dstTempCompany.tblTempCompanyDataTable rdtTempCompany)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 blnSuccess = rsysTempCompany.SelectRow(vintPK, ref rdtTempCompany);
@@ -42,7 +42,7 @@ namespace OBROTOR
         public bool GetTempCompanyRows(ref dstTempCompany.tblTempCompanyDataTable rdtTempCompany)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 blnSuccess = rsysTempCompany.SelectRows(ref rdtTempCompany);
@@ -67,7 +67,7 @@ namespace OBROTOR
         {
             bool blnSuccess = true;
 
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 blnSuccess = rsysTempCompany.DeleteRow(vintPK);
@@ -91,7 +91,7 @@ namespace OBROTOR
         {
             bool blnSuccess = true;
 
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 blnSuccess = rsysTempCompany.DeleteRows();
@@ -116,7 +116,7 @@ namespace OBROTOR
         public bool InsertRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             clsTempCompanyValidate rclsTempCompanyValidate = new clsTempCompanyValidate();
             try
             {
@@ -153,7 +153,7 @@ namespace OBROTOR
         public bool InsertRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             clsTempCompanyValidate rclsTempCompanyValidate = new clsTempCompanyValidate();
             try
             {
@@ -187,7 +187,7 @@ namespace OBROTOR
         public bool UpdateRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             clsTempCompanyValidate rclsTempCompanyValidate = new clsTempCompanyValidate();
             try
             {
@@ -219,7 +219,7 @@ namespace OBROTOR
         public bool UpdateRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             clsTempCompanyValidate rclsTempCompanyValidate = new clsTempCompanyValidate();
             try
             {
@@ -251,7 +251,7 @@ namespace OBROTOR
         public bool SaveRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 // A key above zero counts as an existing row. Zero or a negative key is sent to
@@ -287,7 +287,7 @@ namespace OBROTOR
         public bool SaveRow(dstTempCompany.tblTempCompanyRow vdrTempCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            QUAVOLIX.clsDALTempCompany rsysTempCompany = new QUAVOLIX.clsDALTempCompany();
+            DORVAVO.clsDALTempCompany rsysTempCompany = new DORVAVO.clsDALTempCompany();
             try
             {
                 // Same rule as the non-transactional SaveRow: only a key greater than zero is

@@ -2,7 +2,7 @@ using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 // Wraps the tblTempEmployee data table and has methods for Create, Read, Update, Delete (CRUD) operations
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Each public method builds a new DAL object per call, so no connection or state is kept
@@ -18,10 +18,10 @@ namespace OBROTOR
         /// false.
         /// </summary>
         public bool GetTempEmployeeRow(int vintPK,
-                                    ref QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeDataTable rdtTempEmployee)
+                                    ref DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeDataTable rdtTempEmployee)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
                 // The table is passed by ref so the DAL can fill or replace the caller's table.
@@ -44,10 +44,10 @@ namespace OBROTOR
         /// Loads every temp employee row into rdtTempEmployee. A false return comes only from the
         /// DAL, because exceptions propagate.
         /// </summary>
-        public bool GetTempEmployeeRows(ref QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeDataTable rdtTempEmployee)
+        public bool GetTempEmployeeRows(ref DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeDataTable rdtTempEmployee)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
                 lblnSuccessful = lobjDALTempEmployee.SelectRows(ref rdtTempEmployee);
@@ -72,7 +72,7 @@ namespace OBROTOR
         public bool DeleteTempEmployeeRow(int vintPK)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
 
@@ -97,7 +97,7 @@ namespace OBROTOR
         public bool DeleteTempEmployeeRows()
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
                 lblnSuccessful = lobjDALTempEmployee.DeleteRows();
@@ -123,11 +123,11 @@ namespace OBROTOR
         /// reaches the database, the method returns false, and the reasons are left in
         /// rlsBLLMessage.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
                               ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             clsTempEmployeeValidate lobjTempEmployeeValidate = new clsTempEmployeeValidate();
             try
             {
@@ -162,12 +162,12 @@ namespace OBROTOR
         /// Commit, rollback and closing are left to the caller, so several writes can share one
         /// transaction.
         /// </summary>
-        public bool InsertRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
+        public bool InsertRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
                               ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             clsTempEmployeeValidate lobjTempEmployeeValidate = new clsTempEmployeeValidate();
             try
             {
@@ -200,11 +200,11 @@ namespace OBROTOR
         /// <summary>
         /// Validates before updating. An invalid row returns false without touching the database.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
                               ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             clsTempEmployeeValidate lobjTempEmployeeValidate = new clsTempEmployeeValidate();
             try
             {
@@ -235,11 +235,11 @@ namespace OBROTOR
         /// Transactional form of UpdateRow. The caller owns rcnn and rtrn and decides whether to
         /// commit.
         /// </summary>
-        public bool UpdateRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee, ref List<clsBLLMessage> rlsBLLMessage,
+        public bool UpdateRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee, ref List<clsBLLMessage> rlsBLLMessage,
                               ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             clsTempEmployeeValidate lobjTempEmployeeValidate = new clsTempEmployeeValidate();
             try
             {
@@ -275,11 +275,11 @@ namespace OBROTOR
         /// negative key inserts it. This path calls the DAL directly without running
         /// ValidateTempEmployee, and rlsBLLMessage is not touched.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
 
@@ -314,12 +314,12 @@ namespace OBROTOR
         /// Transactional form of SaveRow, with the same key rule and also without validation. The
         /// caller owns the connection and transaction.
         /// </summary>
-        public bool SaveRow(QUAVOLIX.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
+        public bool SaveRow(DORVAVO.Datasets.Standard.dstTempEmployee.tblTempEmployeeRow vdrTempEmployee,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
                             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALTempEmployee lobjDALTempEmployee = new QUAVOLIX.clsDALTempEmployee();
+            DORVAVO.clsDALTempEmployee lobjDALTempEmployee = new DORVAVO.clsDALTempEmployee();
             try
             {
                 if (vdrTempEmployee.lngPKTempEmployee > 0)

@@ -1,8 +1,8 @@
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO.Datasets.Standard;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Accepts every row. The body is empty, so this always returns true and never adds messages.

@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer over clsDALTempHolMaint, with the same pattern as the payslip additions
@@ -19,7 +19,7 @@ namespace OBROTOR
         /// <returns></returns>
         public bool GetTempHolMaintRow(
             int vintPK,
-            ref QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintDataTable rdtTempHolMaint)
+            ref DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintDataTable rdtTempHolMaint)
         {
             bool blnReturn = true;
             clsDALTempHolMaint clsDALTempHolMaint = new clsDALTempHolMaint();
@@ -45,7 +45,7 @@ namespace OBROTOR
         }
 
         public bool GetTempHolMaintRows(
-            ref QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintDataTable rdtTempHolMaint)
+            ref DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintDataTable rdtTempHolMaint)
         {
             bool blnReturn = true;
             clsDALTempHolMaint clsDALTempHolMaint = new clsDALTempHolMaint();
@@ -119,7 +119,7 @@ namespace OBROTOR
         /// <param name="vdrTempHolMaint"></param>
         /// <returns></returns>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -166,7 +166,7 @@ namespace OBROTOR
         /// <param name="rtrn">the sql transaction the update will be involved in</param>
         /// <returns></returns>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,
@@ -215,7 +215,7 @@ namespace OBROTOR
         /// <param name="vdrTempHolMaint"></param>
         /// <returns></returns>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturn = true;
@@ -257,7 +257,7 @@ namespace OBROTOR
         /// <param name="rtrn">the sql transaction the update will be involved in</param>
         /// <returns></returns>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,
             ref SqlTransaction rtrn)
@@ -295,7 +295,7 @@ namespace OBROTOR
         }
 
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -331,7 +331,7 @@ namespace OBROTOR
         }
 
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
+            DORVAVO.Datasets.Standard.dstTempHolMaint.tblTempHolMaintRow vdrTempHolMaint,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,

@@ -1,9 +1,9 @@
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets;
-using Standard = QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets;
+using Standard = DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validator for holiday maintenance rows. It has no checks yet, so it always returns true and

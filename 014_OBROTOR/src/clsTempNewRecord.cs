@@ -1,5 +1,5 @@
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;
+using DORVAVO.Datasets.Standard;
+using DORVAVO;
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
@@ -8,7 +8,7 @@ using System.Data.SqlClient;
 /// <summary>
 /// Summary description for clsTempNewRecord
 /// </summary>
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business rules wrapper over clsDALTempNewRecord for records downloaded from the web portal.
@@ -417,7 +417,7 @@ namespace OBROTOR
             clsTempNewRecord clsTempNewRecord = new clsTempNewRecord();
             dstTempNewRecord.tblTempNewRecordDataTable dtTempNewRecord = new dstTempNewRecord.tblTempNewRecordDataTable();
             clsCompany clsCompany = new clsCompany();
-            QUAVOLIX.Datasets.Standard.dstCompany.tblCompanyDataTable dtCompany = new QUAVOLIX.Datasets.Standard.dstCompany.tblCompanyDataTable();
+            DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable dtCompany = new DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable();
             string strCompanyRelatedEntityDescription = "";
             try
             {
@@ -457,7 +457,7 @@ namespace OBROTOR
             clsTempNewRecord clsTempNewRecord = new clsTempNewRecord();
             dstTempNewRecord.tblTempNewRecordDataTable dtTempNewRecord = new dstTempNewRecord.tblTempNewRecordDataTable();
             clsEmployee clsEmployee = new clsEmployee();
-            QUAVOLIX.Datasets.Standard.dstEmployee.tblEmployeeDataTable dtEmployee = new QUAVOLIX.Datasets.Standard.dstEmployee.tblEmployeeDataTable();
+            DORVAVO.Datasets.Standard.dstEmployee.tblEmployeeDataTable dtEmployee = new DORVAVO.Datasets.Standard.dstEmployee.tblEmployeeDataTable();
             string strEmployeeRelatedEntityDescription = "";
             try
             {
@@ -542,7 +542,7 @@ namespace OBROTOR
         // ***************************************************************
 
         public bool UpdateTempNewRecordProcessState(int vlngPKTempNewRecord,
-                                                    DraleRix.Payroll.Enums.SyncProcessState vlngenmProcessState)
+                                                    GalneRen.Payroll.Enums.SyncProcessState vlngenmProcessState)
         {
             bool blnSuccess = true;
             clsDALTempNewRecord clsDALTempNewRecord = new clsDALTempNewRecord();
@@ -566,7 +566,7 @@ namespace OBROTOR
 
         // ***************************************************************
         public bool UpdateNewRecordUpdateState(int vlngPKTempNewRecord,
-                                                    DraleRix.Payroll.Enums.SyncState vlngenmState)
+                                                    GalneRen.Payroll.Enums.SyncState vlngenmState)
         {
             bool blnSuccess = true;
             clsDALTempNewRecord clsDALTempNewRecord = new clsDALTempNewRecord();

@@ -1,9 +1,9 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX;
+using DORVAVO;
 using System.Data.SqlClient;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business layer over clsDALTempPayslipAdditions; each method creates a fresh DAL object and
@@ -19,7 +19,7 @@ namespace OBROTOR
         /// <returns></returns>
         public bool GetTempPayslipAdditionsRow(
             int vintPK,
-            ref QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
+            ref DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
         {
             bool blnReturn = true;
             clsDALTempPayslipAdditions clsDALTempPayslipAdditions = new clsDALTempPayslipAdditions();
@@ -49,7 +49,7 @@ namespace OBROTOR
         }
 
         public bool GetTempPayslipAdditionsRows(
-            ref QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
+            ref DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
         {
             bool blnReturn = true;
             clsDALTempPayslipAdditions clsDALTempPayslipAdditions = new clsDALTempPayslipAdditions();
@@ -128,7 +128,7 @@ namespace OBROTOR
         /// <param name="vdrTempPayslipAdditions"></param>
         /// <returns></returns>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -179,7 +179,7 @@ namespace OBROTOR
         /// <param name="rtrn">the sql transaction the update will be involved in</param>
         /// <returns></returns>
         public bool InsertRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,
@@ -230,7 +230,7 @@ namespace OBROTOR
         /// <param name="vdrTempPayslipAdditions"></param>
         /// <returns></returns>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturn = true;
@@ -272,7 +272,7 @@ namespace OBROTOR
         /// <param name="rtrn">the sql transaction the update will be involved in</param>
         /// <returns></returns>
         public bool UpdateRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,
             ref SqlTransaction rtrn)
@@ -311,7 +311,7 @@ namespace OBROTOR
         }
 
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -350,7 +350,7 @@ namespace OBROTOR
         }
 
         public bool SaveRow(
-            QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
+            DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsRow vdrTempPayslipAdditions,
             ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn,
@@ -400,7 +400,7 @@ namespace OBROTOR
         /// <returns></returns>
         public bool GetRowsByFKUser(
             int vintFK,
-            ref QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
+            ref DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
         {
             bool blnReturn = true;
             clsDALTempPayslipAdditions clsDALTempPayslipAdditions = new clsDALTempPayslipAdditions();
@@ -432,7 +432,7 @@ namespace OBROTOR
         /// <returns></returns>
         public bool GetRowsByFKPay(
             int vintFK,
-            ref QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
+            ref DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
         {
             bool blnReturn = true;
             clsDALTempPayslipAdditions clsDALTempPayslipAdditions = new clsDALTempPayslipAdditions();
@@ -464,7 +464,7 @@ namespace OBROTOR
         /// <returns></returns>
         public bool GetRowsByFKEmployee(
             int vintFK,
-            ref QUAVOLIX.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
+            ref DORVAVO.Datasets.Standard.dstTempPayslipAdditions.tblTempPayslipAdditionsDataTable rdtTempPayslipAdditions)
         {
             bool blnReturn = true;
             clsDALTempPayslipAdditions clsDALTempPayslipAdditions = new clsDALTempPayslipAdditions();

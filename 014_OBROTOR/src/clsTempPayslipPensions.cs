@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX;  //This is needed to allow manipulation of the dataset types that the DAL and BLL employ
+using DORVAVO.Datasets.Standard;
+using DORVAVO;  //This is needed to allow manipulation of the dataset types that the DAL and BLL employ
 using System.Data.SqlClient;
-using OBROTOR;
+using BRASAVEL;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Handles CRUD methods for dealing with Temp Payslip Pensions items

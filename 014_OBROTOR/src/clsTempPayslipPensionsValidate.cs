@@ -1,14 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
 // PURPOSE: To provide IO, BLL, and validation functionality for 
 // the tblTempPayslipPensions table.
 // NOTES: None.
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Validation rules for a tblTempPayslipPensions row before it is written; it holds no state,

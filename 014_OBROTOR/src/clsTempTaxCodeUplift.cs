@@ -1,9 +1,9 @@
 using System.Collections.Generic;
-using QUAVOLIX;
-using QUAVOLIX.Datasets;
-using Standard = QUAVOLIX.Datasets.Standard;
+using DORVAVO;
+using DORVAVO.Datasets;
+using Standard = DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business-layer wrapper over clsDALTempTaxCodeUplift. Each method creates its own data-access

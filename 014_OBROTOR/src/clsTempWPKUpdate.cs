@@ -4,18 +4,11 @@ using System.Linq;
 
 using System.Data.SqlClient;
 
-using OBROTOR.Classes.WebAPI.Responses;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Standard.dstTempWPKUpdateTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstAEGroupTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstDivisionTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstAETableAdapters;
-using QUAVOLIX.Datasets.Standard.dstCompanyTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstEmployeeTableAdapters;
-using QUAVOLIX.Datasets.Standard.dstStampTableAdapters;
+using BRASAVEL.Classes.WebAPI.Responses;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Holds web-assigned keys for records that were uploaded but not yet found locally, and
@@ -32,8 +25,8 @@ namespace OBROTOR
         {
             int intPKRowJustInserted = 0;
             clsTempWPKUpdate cltWPKUpdate = new clsTempWPKUpdate();
-            QUAVOLIX.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateDataTable dtTempWPKUpdate = new QUAVOLIX.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateDataTable();
-            QUAVOLIX.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow drTempWPKUpdate = (QUAVOLIX.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow)dtTempWPKUpdate.NewRow();
+            DORVAVO.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateDataTable dtTempWPKUpdate = new DORVAVO.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateDataTable();
+            DORVAVO.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow drTempWPKUpdate = (DORVAVO.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow)dtTempWPKUpdate.NewRow();
             
             drTempWPKUpdate .lngLocalPrimaryKey = objResult.intLocalID;
             // The web key arrives as intWPK and is narrowed to int here, so a key above
@@ -41,7 +34,7 @@ namespace OBROTOR
             drTempWPKUpdate.lngWebPrimaryKey = (int)objResult.intWPK;
             // New rows always start as NotProcessed, which GetRowsByEnumProcessState can select on
             // when the queue is replayed.
-            drTempWPKUpdate.lngenmProcessState = (int)OBROTOR.clsEnum.enmTempWPKUpdateProcessState.NotProcessed;
+            drTempWPKUpdate.lngenmProcessState = (int)BRASAVEL.clsEnum.enmTempWPKUpdateProcessState.NotProcessed;
             drTempWPKUpdate.strEntityName = strEntityName;
 
             // The new row has no lngPKTempWPKUpdate above zero, so SaveRow takes the insert path
@@ -56,7 +49,7 @@ namespace OBROTOR
         /// lngPK&lt;Entity&gt; = &lt;local&gt;"; for example entity "Division", web 50 and local 7
         /// gives "UPDATE tblDivision SET lngWPKDivision = 50 WHERE lngPKDivision = 7".
         /// </summary>
-        public bool ProcessTempWPKUpdate(QUAVOLIX.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow drTempWPKUpdate, ref List<clsBLLMessage> lsBLLMessage)
+        public bool ProcessTempWPKUpdate(DORVAVO.Datasets.Standard.dstTempWPKUpdate.tblTempWPKUpdateRow drTempWPKUpdate, ref List<clsBLLMessage> lsBLLMessage)
         //Updates one entity (table) in local DB setting the Web PK as the local PK for faster access from mobile units and also to maintain consistency of PKs between client and Portal DB.
         //If updated if false and no exception occured then lsBLLMessage contains error message.    
         {

@@ -2,13 +2,11 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Data;
-using QUAVOLIX.Datasets.Standard;
-using QUAVOLIX.Datasets.Extended;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard.dstUserTableAdapters;
-using QUAVOLIX.Datasets.Extended.dstxUserKeyFieldsTableAdapters;
+using DORVAVO.Datasets.Standard;
+using DORVAVO.Datasets.Extended;
+using DORVAVO;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     //30/04/2014
     /// <summary>
@@ -22,7 +20,7 @@ namespace OBROTOR
         /// <param name="rdtUser">Whole table passed to be filled, fill a null table for all rows</param>
         /// <param name="enmOrder">Order by</param>
         /// <returns>True if successfull</returns>
-        public bool GetUserRowsForKeyFields(ref dstxUserKeyFields.vwUserKeyFieldsDataTable rdtUser, clsEnum.enmUserKeyFieldsOrder enmOrder)
+        public bool GetUserRowsForKeyFields(ref dstxUserKeyFields.vwUserKeyFieldsDataTable rdtUser, DORVAVO.clsEnum.enmUserKeyFieldsOrder enmOrder)
         {
             bool blnReturn = true;
             clsDALUser clsUserObject = new clsDALUser();
@@ -577,4 +575,4 @@ namespace OBROTOR
 
     } //end of clsUser class
 
-} //end of namespace OBROTOR
+} //end of namespace BRASAVEL

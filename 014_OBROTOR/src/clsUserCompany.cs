@@ -3,12 +3,11 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Windows.Forms;
 
-using DraleRix;
-using DraleRix.Utilities;
-using QUAVOLIX;
-using QUAVOLIX.Datasets.Standard;
+using GalneRen;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// Business logic class for the User-Company link table dbo.tblUserCompany
@@ -28,7 +27,7 @@ namespace OBROTOR
             // catch blocks rethrow, so a failure reaches the caller as an exception, not as a
             // false return.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -59,7 +58,7 @@ namespace OBROTOR
             // Returns every UserCompany link for all users and companies. The caller's table is
             // filled in place.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -88,7 +87,7 @@ namespace OBROTOR
             // Deletes a single link by its PK. The result comes straight from the data layer, and
             // any exception is passed on to the caller.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -116,7 +115,7 @@ namespace OBROTOR
             // Removes every link for every user and company. Afterwards no user has a UserCompany
             // row, and the permission checks below return false for all of them.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -149,7 +148,7 @@ namespace OBROTOR
             // Validation runs before any database call. If validation fails, nothing is inserted,
             // false is returned and the reasons are added to rlsBLLMessage.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
             clsUserCompanyValidate objUserCompanyValidate = new clsUserCompanyValidate();
 
             try
@@ -197,7 +196,7 @@ namespace OBROTOR
             // Same as the plain InsertRow, but the insert runs on the caller's connection and
             // transaction. Committing or rolling back is left to the caller.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
             clsUserCompanyValidate objUserCompanyValidate = new clsUserCompanyValidate();
 
             try
@@ -239,7 +238,7 @@ namespace OBROTOR
             // Validation runs before the update. If the row fails validation, the database is not
             // touched and the messages explain why.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
             clsUserCompanyValidate objUserCompanyValidate = new clsUserCompanyValidate();
 
             try
@@ -282,7 +281,7 @@ namespace OBROTOR
             // Transactional update. It uses the caller's open connection and transaction and
             // neither commits nor rolls back.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
             clsUserCompanyValidate objUserCompanyValidate = new clsUserCompanyValidate();
 
             try
@@ -324,7 +323,7 @@ namespace OBROTOR
             // Unlike InsertRow and UpdateRow, SaveRow goes straight to the data layer without
             // running clsUserCompanyValidate. rlsBLLMessage is never written to here.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -373,7 +372,7 @@ namespace OBROTOR
             // Transactional form of SaveRow. It uses the same update-or-insert rule on the PK and
             // also skips validation.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -412,7 +411,7 @@ namespace OBROTOR
             // Fills the table with every company link held by the given user. The key passed is
             // the user's PK.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -442,7 +441,7 @@ namespace OBROTOR
             // Fills the table with every user link for the given company. The key passed is the
             // company's PK.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -468,7 +467,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKUser(int vintFK)
         {
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -494,7 +493,7 @@ namespace OBROTOR
         public bool DeleteRowsByFKCompany(int vintFK)
         {
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {
@@ -678,7 +677,7 @@ namespace OBROTOR
             // Expects at most one link per user and company pair. The caller's table is filled
             // with the match.
             bool blnReturn = true;
-            clsDALUserCompany objDALUserCompany = new QUAVOLIX.clsDALUserCompany();
+            clsDALUserCompany objDALUserCompany = new DORVAVO.clsDALUserCompany();
 
             try
             {

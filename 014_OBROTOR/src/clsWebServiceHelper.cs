@@ -9,7 +9,7 @@ using System.Security.Cryptography.X509Certificates;
 using Newtonsoft.Json;
 using System.Xml.Serialization;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     public class clsWebServiceHelper
     {
@@ -21,8 +21,8 @@ namespace OBROTOR
         public bool SubmitWebServiceRequest(string vstrURL,
                                             string vstrRequestMethod, 
                                             string vstrContent,
-                                            DraleRix.WebService.Enums.RequestContentType venmContentType,
-                                            DraleRix.WebService.Enums.ResponseAcceptType venmAcceptType,
+                                            GalneRen.WebService.Enums.RequestContentType venmContentType,
+                                            GalneRen.WebService.Enums.ResponseAcceptType venmAcceptType,
                                             NameValueCollection vnvcHeaders,
                                             ref string vstrStringResponse, 
                                             ref List<clsBLLMessage> rlsBLLErrors)
@@ -73,16 +73,16 @@ namespace OBROTOR
 
         private HttpWebRequest GetWebServiceRequest(string vstrURL,
                                                    string vstrRequestMethod,  
-                                                   DraleRix.WebService.Enums.RequestContentType venmContentType,
-                                                   DraleRix.WebService.Enums.ResponseAcceptType venmAcceptType)
+                                                   GalneRen.WebService.Enums.RequestContentType venmContentType,
+                                                   GalneRen.WebService.Enums.ResponseAcceptType venmAcceptType)
         {
             string strAcceptType = "";
             string strContentType = "";
 
             HttpWebRequest objWR;
 
-            DraleRix.WebService.EnumConversion.clsEnumConversion objEnumConversion
-                = new DraleRix.WebService.EnumConversion.clsEnumConversion();
+            GalneRen.WebService.EnumConversion.clsEnumConversion objEnumConversion
+                = new GalneRen.WebService.EnumConversion.clsEnumConversion();
 
             try
             {

@@ -1,12 +1,12 @@
-using DraleRix;
-using DraleRix.WebService;
-using DraleRix.WebService.Enums;
+using GalneRen;
+using GalneRen.WebService;
+using GalneRen.WebService.Enums;
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Xml.Serialization;
 
-namespace OBROTOR
+namespace BRASAVEL
 {
     /// <summary>
     /// This class holds one blog or knowledge-base post. It also provides the methods that fetch a
@@ -81,8 +81,8 @@ namespace OBROTOR
                 blnResult = objWebServiceHelper.SubmitWebServiceRequest(
                     strURL,
                     "GET", "",
-                    RequestContentType.Null_Type,
-                    ResponseAcceptType.Null_Type,
+                    RequestContentType.Default,
+                    ResponseAcceptType.Default,
                     null,
                     ref strXMLResult,
                     ref rlsMessage
@@ -121,8 +121,8 @@ namespace OBROTOR
                 blnResult = objWebServiceHelper.SubmitWebServiceRequest(
                     strURL,
                     "GET", "",
-                    RequestContentType.Null_Type,
-                    ResponseAcceptType.Null_Type,
+                    RequestContentType.Default,
+                    ResponseAcceptType.Default,
                     null,
                     ref strXMLResult,
                     ref rlsMessage

@@ -7,11 +7,9 @@ using System.Data.SqlClient;
 using GalneRen.AutoEnrolment;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
-using GalneRen.Report;
-using GalneRen.Report.Enums;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.Payroll;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Converters;
 
 namespace BRASAVEL
 {
@@ -100,7 +98,7 @@ namespace BRASAVEL
                 // case here changes nothing and returns true.
                 switch (venmAEHealthCheckArea)
                 {
-                    case AEHealthCheckArea.AEActiveFlag:
+                    case AEHealthCheckArea.AEPensionActive:
                         blnSuccess = objEmployee.ExecuteUpdateActiveAEPensionForEmployee(vobjSelectionAEHealthCheck.intPKEmployee, ref intReturn);
                         // The audit records the flag moving from "0" to "1". The audit call may
                         // itself replace robjMessage and return false, and its result becomes the
@@ -128,13 +126,13 @@ namespace BRASAVEL
                             blnSuccess = false;
                         }
                         break;
-                    case AEHealthCheckArea.ConEnrolment:
+                    case AEHealthCheckArea.ContractualEnrolment:
                         // The contractual enrolment entry is dated from the selection's
                         // contractual enrolment date and is recorded under the override activity.
                         blnSuccess = this.CreateAutoEnrolHistory(
                             vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.dtmContractualEnrolment,
                             clsDefaultColumnValues.dtm_DEFAULT_VALUE,
-                            Activities.OverrideContractualEnrolment, ref robjMessage);
+                            Activities.EmployeeContractuallyEnrolled, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -156,13 +154,13 @@ namespace BRASAVEL
                         }
 
                         break;
-                    case AEHealthCheckArea.DBTransitional:
+                    case AEHealthCheckArea.DBTransitionalPeriod:
                         // The transitional period entry is dated from the duty start and is
                         // recorded as a Transition activity.
                         blnSuccess = this.CreateAutoEnrolHistory(
                             vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.dtmDutyStart,
                             clsDefaultColumnValues.dtm_DEFAULT_VALUE,
-                            Activities.Transition, ref robjMessage);
+                            Activities.DBTransitionalPeriodApplied, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -205,7 +203,7 @@ namespace BRASAVEL
                             dtmEnrolmentDate = vobjSelectionAEHealthCheck.dtmDutyStart;
                         }
                         blnSuccess = this.CreateAutoEnrolHistory(
-                           vobjSelectionAEHealthCheck.intPKEmployee, dtmEnrolmentDate, clsDefaultColumnValues.dtm_DEFAULT_VALUE, Activities.Enrolment, ref robjMessage);
+                           vobjSelectionAEHealthCheck.intPKEmployee, dtmEnrolmentDate, clsDefaultColumnValues.dtm_DEFAULT_VALUE, Activities.EmployeeAutoEnrolled, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -226,7 +224,7 @@ namespace BRASAVEL
                             blnSuccess = false;
                         }
                         break;
-                    case AEHealthCheckArea.JobholderOptOut:
+                    case AEHealthCheckArea.OptingOut:
                         // Opt-out, pension end date and postponement entries use the same date for
                         // both the type date and the pertinent date. Enrolment, contractual
                         // enrolment and transition entries leave the pertinent date at the default
@@ -234,7 +232,7 @@ namespace BRASAVEL
                         blnSuccess = this.CreateAutoEnrolHistory(
                             vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.dtmJobholderOptOut,
                             vobjSelectionAEHealthCheck.dtmJobholderOptOut,
-                            Activities.OptingOut, ref robjMessage);
+                            Activities.EmployeeOptedOutofAutoEnrolment, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -259,7 +257,7 @@ namespace BRASAVEL
                         blnSuccess = this.CreateAutoEnrolHistory(
                             vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.dtmPensionEndDate,
                             vobjSelectionAEHealthCheck.dtmPensionEndDate,
-                            Activities.PensionEndDate, ref robjMessage);
+                            Activities.PensionContributionsEnded, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -285,7 +283,7 @@ namespace BRASAVEL
                         blnSuccess = this.CreateAutoEnrolHistory(
                             vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.dtmWorkerPostponeDate,
                             vobjSelectionAEHealthCheck.dtmWorkerPostponeDate,
-                            Activities.Postponement, ref robjMessage);
+                            Activities.PostponementApplied, ref robjMessage);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -307,12 +305,12 @@ namespace BRASAVEL
                             blnSuccess = false;
                         }
                         break;
-                    case AEHealthCheckArea.RemovePostponement:
+                    case AEHealthCheckArea.PostponementAfterEnrolment:
                         // Every Postponement history entry for the employee is removed, not just
                         // one, before the stored postponement date is cleared.
                         blnSuccess = objAutoEnrolHistory.DeleteRowsByFKEmployeeAndEnrolmentType(
                             vobjSelectionAEHealthCheck.intPKEmployee,
-                            Activities.Postponement);
+                            Activities.PostponementApplied);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record
@@ -341,13 +339,13 @@ namespace BRASAVEL
                             blnSuccess = false;
                         }
                         break;
-                    case AEHealthCheckArea.RemoveDuplicateHistory:
+                    case AEHealthCheckArea.DuplicateEnrolment:
                         // Only Enrolment entries are passed here, so duplicates of other history
                         // types are left in place even though the failure message below speaks of
                         // postponement.
                         blnSuccess = objAutoEnrolHistory.DeleteAutoEnrolHistoryDuplicatesByFKEmployee(
                             vobjSelectionAEHealthCheck.intPKEmployee,
-                            Activities.Enrolment);
+                            Activities.EmployeeAutoEnrolled);
                         if (blnSuccess)
                         {
                             //Generate the Audit Record

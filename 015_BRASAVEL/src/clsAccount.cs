@@ -921,7 +921,7 @@ namespace BRASAVEL
             clsConfiguration blConfiguration = new clsConfiguration();
             try
             {
-                if (generic.IsTalmevikDeveloper() && blConfiguration.GetFeatureSet() == FeatureSet.AcquisitionRefactoring)
+                if (generic.IsTalmevikDeveloper() && blConfiguration.GetFeatureSet() == FeatureSet.Development)
                 {
                     // Hard code internal UAT
                     rintIntermediaryID = "YOUR_INTERMEDIARY_ID";

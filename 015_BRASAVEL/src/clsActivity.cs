@@ -13,6 +13,7 @@ using GalneRen.Payroll.Calendar.Enums;
 using GalneRen.Payroll.Calendar.EnumConversion;
 using SectionDAL = DORVAVO;
 using DayOfWeek = GalneRen.Payroll.Calendar.Enums.DayOfWeek;
+using clsEnumConversion = GalneRen.Payroll.Calendar.EnumConversion.clsEnumConversion;
 
 namespace BRASAVEL
 {
@@ -1771,13 +1772,13 @@ namespace BRASAVEL
         case 2: //Weekly
           // Week-based frequencies pass the period length in days; the loop turns it into a
           // pay-week step.
-          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.Weekly, 7, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
+          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.PayFrequencyWeekly, 7, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
           break;
         case 3: //2-weekly
-          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.TwoWeekly, 14, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
+          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.PayFrequency2Weekly, 14, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
           break;
         case 4://4-weekly
-          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.FourWeekly, 28, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
+          blnSuccess = createWeeklyActivities(dtmSeedDate, PayFrequency.PayFrequency4Weekly, 28, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
           break;
         case 5://Quarterly
           // Quarterly, semi-monthly and annually reuse the monthly planner with a month step of 3,
@@ -1968,7 +1969,7 @@ namespace BRASAVEL
           dtmActivityDueDate = dtmActivityDueDate.AddMonths(vintMonthlyIncrement);
           dtmPayslipDate = dtmPayslipDate.AddMonths(vintMonthlyIncrement);
           intMonthCounter = intMonthCounter + vintMonthlyIncrement;
-          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.Monthly, vintMonthlyIncrement);
+          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.PayFrequencyMonthly, vintMonthlyIncrement);
           vdrActivity.lngPayWM = intPayWM;
 
 
@@ -2036,7 +2037,7 @@ namespace BRASAVEL
           dtmActivityDueDate = dtmActivityDueDate.AddMonths(vintMonthlyIncrement);
           dtmPayslipDate = dtmPayslipDate.AddMonths(vintMonthlyIncrement);
           intMonthCounter = intMonthCounter + vintMonthlyIncrement;
-          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.Monthly, vintMonthlyIncrement);
+          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.PayFrequencyMonthly, vintMonthlyIncrement);
           vdrActivity.lngPayWM = intPayWM;
         }
       }
@@ -2099,7 +2100,7 @@ namespace BRASAVEL
           dtmActivityDueDate = dtmActivityDueDate.AddMonths(vintMonthlyIncrement);
           dtmPayslipDate = dtmPayslipDate.AddMonths(vintMonthlyIncrement);
           intMonthCounter = intMonthCounter + vintMonthlyIncrement;
-          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.Monthly, vintMonthlyIncrement);
+          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.PayFrequencyMonthly, vintMonthlyIncrement);
           vdrActivity.lngPayWM = intPayWM;
         }
       }
@@ -2163,7 +2164,7 @@ namespace BRASAVEL
           // date is moved only by the lookup at the top of the next pass.
           dtmActivityDueDate = dtmActivityDueDate.AddMonths(vintMonthlyIncrement);
           intMonthCounter = intMonthCounter + vintMonthlyIncrement;
-          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.Monthly, vintMonthlyIncrement);
+          intPayWM = IncrementPayWM(intPayWM, dtmPayslipDate, PayFrequency.PayFrequencyMonthly, vintMonthlyIncrement);
           vdrActivity.lngPayWM = intPayWM;
         }
       }
@@ -2194,7 +2195,7 @@ namespace BRASAVEL
 
       switch (venmPayFrequency)
       {
-        case PayFrequency.TwoWeekly:
+        case PayFrequency.PayFrequency2Weekly:
           if (intPayWM < 52)
           {
             intPayWM = intPayWM + vintIncrement;
@@ -2208,7 +2209,7 @@ namespace BRASAVEL
             intPayWM = intPayWM + vintIncrement;
           }
           break;
-        case PayFrequency.FourWeekly:
+        case PayFrequency.PayFrequency4Weekly:
           if (intPayWM < 52)
           {
             intPayWM = intPayWM + vintIncrement;
@@ -2222,7 +2223,7 @@ namespace BRASAVEL
             intPayWM = intPayWM + vintIncrement;
           }
           break;
-        case PayFrequency.Monthly:
+        case PayFrequency.PayFrequencyMonthly:
           // Monthly numbers below 12 are incremented. Month 12 restarts at the increment, so 12 +
           // 1 gives 1 and 12 + 3 gives 3.
           if (intPayWM < 12)
@@ -2234,7 +2235,7 @@ namespace BRASAVEL
             intPayWM = vintIncrement;
           }
           break;
-        case PayFrequency.Weekly:
+        case PayFrequency.PayFrequencyWeekly:
           if (intPayWM < 52)
           {
             intPayWM = intPayWM + vintIncrement;
@@ -2482,26 +2483,26 @@ namespace BRASAVEL
         {
           switch (enmPayFrequency)
           {
-            case GalneRen.Payroll.Enums.PayFrequency.TwoWeekly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
               intIncrement = 2;
               break;
 
-            case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
               intIncrement = 4;
               break;
-            case GalneRen.Payroll.Enums.PayFrequency.Annually:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
               intIncrement = 12;
               break;
-            case GalneRen.Payroll.Enums.PayFrequency.SemiMonthly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
               intIncrement = 6;
               break;
-            case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
               intIncrement = 1;
               break;
-            case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
               intIncrement = 3;
               break;
-            case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
               intIncrement = 1;
               break;
           }

@@ -5,6 +5,7 @@ using DORVAVO.Datasets.Standard;
 using DORVAVO;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.WorkManagement.Enums;
 
 namespace BRASAVEL
@@ -56,7 +57,7 @@ namespace BRASAVEL
 
                 // This runs even when the fetch or the close failed, and then its result replaces
                 // the earlier flag.
-                if (venmNewActivityProgress == ActivityProgress.INPROGRESS)
+                if (venmNewActivityProgress == ActivityProgress.In_Progress)
                 {
                     // Create new status
                     drActivityDetail = (dstActivityDetail.tblActivityDetailRow)dtActivityDetail.NewRow();

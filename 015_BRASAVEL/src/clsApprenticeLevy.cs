@@ -7,6 +7,7 @@ using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using System.Data.SqlClient;
 
 namespace BRASAVEL
@@ -19,6 +20,15 @@ namespace BRASAVEL
     /// </summary>
     public class clsApprenticeLevy
     {
+        /// <summary>
+        /// tblCompany.lngenmApprenticeLevyClaimStatus: whether the company claims the levy allowance.
+        /// </summary>
+        public enum enumApprenticeLevyClaimStatus
+        {
+            Claiming = 1,
+            ClaimingAndPaying = 2
+        }
+
         public bool GetRowsForApprenticeLevyNIGrsByCompany(int vlngPKCompany, ref dstxApprenticeLevyNIGrsByCompany.vwApprenticeLevyNIGrsByCompanyDataTable rdstApprenticeLevyNIGrs)
         {
             bool blnResult = true;

@@ -3,8 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
 using System.Data.Common;
-using GalneRen1718;
-using DORVAVO.Tools;
 using DORVAVO.Datasets.Standard;
 using DORVAVO;
 using System.Xml.Serialization;

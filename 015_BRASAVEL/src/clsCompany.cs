@@ -353,7 +353,7 @@ namespace BRASAVEL
             try
             {
                 //Insert none records in the below tables
-                blnReturn = objAEGroup.InsertNoneRow(vintPKCompany, ref intTargetPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturn = objAEGroup.InsertNoneRow(vintPKCompany, 0, ref intTargetPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
                 blnReturn = objPaymentSource.InsertNoneRow(vintPKCompany, ref intTargetPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
                 blnReturn = objDepartment.InsertNoneRow(vintPKCompany, ref intTargetPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
                 blnReturn = objDivision.InsertNoneRow(vintPKCompany, ref intTargetPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
@@ -613,7 +613,7 @@ namespace BRASAVEL
             return blnReturn;
         }
 
-        public bool GetCompanyEmailDeliveryMethod(int vintPKCompany, ref GalneRen.Email.Enums.EmailDeliveryMethod renmEmailDeliveryMethod)
+        public bool GetCompanyEmailDeliveryMethod(int vintPKCompany, ref clsEnum.enmEmailDeliveryMethod renmEmailDeliveryMethod)
         {
             bool blnReturn = false;
             clsCompany clsCompany = new clsCompany();
@@ -629,7 +629,7 @@ namespace BRASAVEL
                 DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow drwCompany = (DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow)dtblCompany.Rows[0];
                 // The stored integer is cast straight to the enum. An out-of-range value still
                 // casts without error and yields an undefined member.
-                renmEmailDeliveryMethod = (GalneRen.Email.Enums.EmailDeliveryMethod)drwCompany.lngEmailDeliveryMethodEnum;
+                renmEmailDeliveryMethod = (clsEnum.enmEmailDeliveryMethod)drwCompany.lngEmailDeliveryMethodEnum;
             }
             catch (Exception ex)
             {
@@ -645,11 +645,11 @@ namespace BRASAVEL
             {
                 if (vblnPRPalignedToTaxperiod == true)
                 {
-                    rlngenmPRPDefinition = (int)GalneRen.Payroll.Enums.PayPeriodPRPDefinition.BasedOnTaxYear;
+                    rlngenmPRPDefinition = (int)GalneRen.AutoEnrolment.Enums.PRPDefinition.TaxPeriod;
                 }
                 else
                 {
-                    rlngenmPRPDefinition = (int)GalneRen.Payroll.Enums.PayPeriodPRPDefinition.BasedOnPayFrequency;
+                    rlngenmPRPDefinition = (int)GalneRen.AutoEnrolment.Enums.PRPDefinition.PayPeriod;
                 }
             }
             catch (Exception ex)
@@ -827,7 +827,7 @@ namespace BRASAVEL
 
                 // Only current employees count. A company that has only leavers reports no
                 // employees.
-                if (objclsEmployee.EmployeeCount(dtblEmployee, GalneRen.Payroll.Enums.EmployeeType.Current) > 0)
+                if (objclsEmployee.EmployeeCount(dtblEmployee, GalneRen.Payroll.Enums.EmployeeType.All) > 0)
                 {
                     blnReturn = true;
                 }
@@ -926,7 +926,7 @@ namespace BRASAVEL
             {
                 objclsEmployee.GetRowsByFKCompany(vdrCompany.lngPKCompany, ref dtblEmployee);
 
-                if (objclsEmployee.EmployeeCount(dtblEmployee, GalneRen.Payroll.Enums.EmployeeType.Current) > 0)
+                if (objclsEmployee.EmployeeCount(dtblEmployee, GalneRen.Payroll.Enums.EmployeeType.All) > 0)
                 {
                     blnReturn = true;
                 }
@@ -1209,7 +1209,7 @@ namespace BRASAVEL
 
             clsPortalCompany objPortalCompany = new clsPortalCompany();
             clsCompany new_objCompany = new clsCompany();
-            BRASAVEL.Functions.clsConnection objClsConnection = new BRASAVEL.Functions.clsConnection();
+            BRASAVEL.clsConnection objClsConnection = new BRASAVEL.clsConnection();
             DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable dtblCompany = new DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable();
 
             // Open Connection string
@@ -1333,7 +1333,7 @@ namespace BRASAVEL
 
             clsPortalCompany objPortalCompany = new clsPortalCompany();
             clsCompany new_objCompany = new clsCompany();
-            BRASAVEL.Functions.clsConnection objClsConnection = new BRASAVEL.Functions.clsConnection();
+            BRASAVEL.clsConnection objClsConnection = new BRASAVEL.clsConnection();
             DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable dtblCompany = new DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable();
 
             // Open Connection string

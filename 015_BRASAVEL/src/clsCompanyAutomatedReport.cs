@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using DORVAVO;
 using System.Data;
 using System.Data.SqlClient;
-using BRASAVEL.Datasets.Validation;
 using GalneRen.Payroll.EnumConversion;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
@@ -52,9 +51,9 @@ namespace BRASAVEL
 					objEnumConversion.GetGlobalAutomatedReportActionFromEnum((Int32)drwRow["lngEnumAction"], ref strActionName);
 					drwRow["strActionName"] = strActionName;
 					// if the action is not view, print or email then a Recipient is not valid
-					if ((int)drwRow["lngEnumAction"] == (Int32)GalneRen.Payroll.Enums.clsStandardEnums.GlobalAutomatedReportAction.view ||
-					(int)drwRow["lngEnumAction"] == (Int32)GalneRen.Payroll.Enums.clsStandardEnums.GlobalAutomatedReportAction.print ||
-					(int)drwRow["lngEnumAction"] == (Int32)GalneRen.Payroll.Enums.clsStandardEnums.GlobalAutomatedReportAction.email)
+					if ((int)drwRow["lngEnumAction"] == (Int32)GalneRen.Reports.Enums.ReportAction.PrintPreview ||
+					(int)drwRow["lngEnumAction"] == (Int32)GalneRen.Reports.Enums.ReportAction.Print ||
+					(int)drwRow["lngEnumAction"] == (Int32)GalneRen.Reports.Enums.ReportAction.Email)
 					{
 						// Only view, print and email rows get a recipient. Other rows keep a
 						// DBNull strRecipient, and the stored recipient is cast to ReportType

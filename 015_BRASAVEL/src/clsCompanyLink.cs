@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using DORVAVO;
-using DORVAVO.Datasets.Standard.dstCompanyLink;
+using static DORVAVO.Datasets.Standard.dstCompanyLink;
 
 namespace BRASAVEL
 {

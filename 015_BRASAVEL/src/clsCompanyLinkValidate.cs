@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.DataSetPerReport;
 using System.Data.SqlClient;
 
 

@@ -218,8 +218,8 @@ namespace BRASAVEL
                 intPreviousPeriod = vintPayPeriod - 1;
 
                 //only support monthly and higher frequencies
-                if (venmPayFrequency == PayFrequency.Annually || venmPayFrequency == PayFrequency.Quarterly || 
-                    venmPayFrequency == PayFrequency.SixMonthly || venmPayFrequency == PayFrequency.AnnuallyDec)
+                if (venmPayFrequency == PayFrequency.PayFrequencyAnnually || venmPayFrequency == PayFrequency.PayFrequencyQuarterly || 
+                    venmPayFrequency == PayFrequency.PayFrequencyHalfYearly || venmPayFrequency == PayFrequency.PayFrequencyAnnually)
                 {
                     blnSuccess = false;
                 }
@@ -298,7 +298,7 @@ namespace BRASAVEL
                 {
                     foreach (dstCompanyMonth.tblCompanyMonthRow dr in dtPeriodDateInfo.Rows)
                     {
-                        if (vlngenmPayPeriodPRPType == PayPeriodPRPType.Period)
+                        if (vlngenmPayPeriodPRPType == PayPeriodPRPType.TaxPeriod)
                         {
                             // For the Period type, both month boundary dates count as inside the
                             // month here. This differs from the payslip and end date lookups,
@@ -310,7 +310,7 @@ namespace BRASAVEL
                                 break;
                             }
                         }
-                        else if (vlngenmPayPeriodPRPType == PayPeriodPRPType.Week)
+                        else if (vlngenmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                         {
                             // For the Week type, a month matches on the window from one calendar
                             // month before its pay date (exclusive) up to its pay date
@@ -329,7 +329,7 @@ namespace BRASAVEL
                             // Any other type is worked out from the date alone with the Annually
                             // frequency. The loop stops after the first row, because the rows are
                             // not used.
-                            blnReturn = clspay.GetTaxWMFromPayslipDate(vdtmDate, PayFrequency.Annually, ref rintPeriod);
+                            blnReturn = clspay.GetTaxWMFromPayslipDate(vdtmDate, PayFrequency.PayFrequencyAnnually, ref rintPeriod);
                             break;
                         }
 

@@ -1,10 +1,8 @@
 using DORVAVO;
-using DORVAVO.Datasets.Validation;
 using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 using System.Text.RegularExpressions;
-using BRASAVEL.Datasets.Extended;
 using GalneRen.Payroll.Enums;
 using GalneRen.Generic;
 using GalneRen.Generic.Enums;

@@ -429,7 +429,7 @@ namespace BRASAVEL
             }
 
             return (dtConfiguration[0].lngenmPortalActivationStatus == 
-                (int)GalneRen.Generic.Enums.enmPortalActivationStatus.Activated);
+                (int)GalneRen.Portal.Enums.PortalActivationStatus.Active);
         }
         /// <summary>
         /// Sets every column to a neutral value so that a new row can be inserted without null

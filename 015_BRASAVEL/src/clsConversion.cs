@@ -5,8 +5,6 @@ using System.Linq;
 using System.Reflection;
 using System.Data;
 
-using BRASAVEL.Interfaces.Finance.T;
-using BRASAVEL.Classes.Finance.T;
 using BRASAVEL.Classes;
 
 using GalneRen.Payroll.EnumConversion;
@@ -41,13 +39,13 @@ namespace BRASAVEL
                 if (clsDynamicSQL.DoesFieldExistInTable(strTableName, strFieldName))
                 {
                     blnReturn = true;
-                    lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.FieldExistsInLocalDBWithSameName; // so True as the field exists and we can proceed as normal
+                    lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.Exists; // so True as the field exists and we can proceed as normal
                     // A "dtm" field found under the same name is still marked
                     // FieldDoesNotExistWithConversion. Callers then send it through the date
                     // handling in GetLocalDBFieldNameAndValue rather than copying it as it is.
                     if (strFieldName.Substring(0, 3) == "dtm")
                     {
-                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.FieldDoesNotExistWithConversion;
+                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.RequiresConversion;
                         blnReturn = true;
 
                     }
@@ -61,13 +59,13 @@ namespace BRASAVEL
                     if (clsDynamicSQL.DoesFieldExistInTable(strTableName, "dbl" + strFieldName.Substring(3)))
                     {
                         blnReturn = true;
-                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.FieldDoesNotExistWithConversion;// as it has got "dbl" instead of "dec" the value needs converting
+                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.RequiresConversion;// as it has got "dbl" instead of "dec" the value needs converting
                     }
                     else
                     {
                         // A "dec" field with no "dbl" partner still returns true, but with
                         // FieldExistsInLocalDBWithDifferentName rather than the conversion state.
-                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.FieldExistsInLocalDBWithDifferentName;
+                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.NotPresent;
                         blnReturn = true;
                     }
                 }
@@ -78,7 +76,7 @@ namespace BRASAVEL
                     if (DoesFieldRequireConversionForLocalDB(strTableName, strFieldName))
                     {
                         blnReturn = true;
-                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.FieldDoesNotExistWithConversion;
+                        lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.RequiresConversion;
 
                     }
                 }

@@ -3,7 +3,6 @@ using System;
 using System.Collections.Generic;
 
 using GalneRen;
-using GalneRen.Enums;
 
 using DORVAVO.Datasets.Standard;
 #endregion

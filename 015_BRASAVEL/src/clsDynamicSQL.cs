@@ -4,10 +4,8 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 
-using GalneRen.Enums;
 
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstDynamicSQLTableAdapters;
 
 #endregion
 

@@ -4,9 +4,9 @@ using System.Windows.Forms;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Payroll.Enums;
-using GalneRen.Person;
 using GalneRen.Generic.Constants;
 using GalneRen.Pensions.Enums;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 
 namespace BRASAVEL
 {
@@ -809,17 +809,17 @@ namespace BRASAVEL
                         // postponement.
                         if (dtCompany[0].dtmDutyStart > vdrEmployee.dtmJoinDate)
                         {
-                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.Selected;    
+                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.StagingPostponement;    
                         }
                         else
                         {
-                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.DutyStart; //Duty Start default
+                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.StarterPostponement; //Duty Start default
                         }
                     }
                     else if (vdrEmployee.dtmEJPostponementDate > DateTime.Parse("01/01/1900") &&
                              (vdrEmployee.dtmEJPostponementDate > vdrEmployee.dtmWorkerPostponeDate))
                     {
-                        renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.EmployerJustification;
+                        renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.EligibleJobholderPostponement;
                     }
                     else
                     {
@@ -841,17 +841,17 @@ namespace BRASAVEL
                     {
                         if (vdrEmployee.dtmEJPostponementDate > DateTime.Parse("01/01/1900"))
                         {
-                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.EmployerJustification;
+                            renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.EligibleJobholderPostponement;
                         }
                         else
                         {
                             if (dtCompany[0].dtmDutyStart > vdrEmployee.dtmJoinDate)
                             {
-                                renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.Selected;    
+                                renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.StagingPostponement;    
                             }
                             else
                             {
-                                renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.DutyStart; //Duty Start default
+                                renmAutoEnrolPostponementType = AutoEnrolmentPostponementType.StarterPostponement; //Duty Start default
                             }
                         }
 
@@ -1109,7 +1109,7 @@ namespace BRASAVEL
             clsBLLMessage blsMessage = new clsBLLMessage();
 
             //Get the pay frequency
-            PayFrequency enmPayFrequency = PayFrequency.None;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyNone;
             clsLUPayFrequency objLUPayFrequency = new clsLUPayFrequency();
 
             dstCompany.tblCompanyDataTable dtCompany = new dstCompany.tblCompanyDataTable();

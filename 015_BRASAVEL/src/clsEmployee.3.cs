@@ -1,13 +1,14 @@
 using System;
-using BRASAVEL.Generic;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using DORVAVO;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Payroll.Enums;
 using GalneRen.Pensions.Enums;
 using GalneRen.Payroll;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 
 namespace BRASAVEL
 {
@@ -24,20 +25,20 @@ namespace BRASAVEL
             dstCompany.tblCompanyDataTable dtCompany = new dstCompany.tblCompanyDataTable();
             clsCompany classCompany = new clsCompany();
             clsLUPayFrequency classLUPayFrequency = new clsLUPayFrequency();
-            PayFrequency enmPayFrequency = PayFrequency.Weekly;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyWeekly;
             bool Valid = false;
             try
             {
-                if (venmPostponementType == AutoEnrolmentPostponementType.Staging)
+                if (venmPostponementType == AutoEnrolmentPostponementType.StagingPostponement)
                 {
                     // For staging, the start is the company duty start date.
                     blnRV = GetStagingDate(vdrEmployee.lngFKCompany, ref rdtmStartOfPostponementPeriod);
                 }
-                else if (venmPostponementType == AutoEnrolmentPostponementType.NewEmployee)
+                else if (venmPostponementType == AutoEnrolmentPostponementType.StarterPostponement)
                 {
                     rdtmStartOfPostponementPeriod = vdrEmployee.dtmJoinDate;
                 }
-                else if (venmPostponementType == AutoEnrolmentPostponementType.EligibleJobholder)
+                else if (venmPostponementType == AutoEnrolmentPostponementType.EligibleJobholderPostponement)
                 {
                     
                     drAutoEnrolHistory = (dstAutoEnrolHistory.tblAutoEnrolHistoryRow)dtAutoEnrolHistory.NewRow();
@@ -56,7 +57,7 @@ namespace BRASAVEL
                                 {
                                     // The start is worked back from the stored eligible jobholder
                                     // postponement end, using the employee's pay frequency.
-                                    if (GetPostponementStartDateFromPostponementEndDate(enmPayFrequency, AutoEnrolmentPostponementType.EligibleJobholder, dtCompany, vdrEmployee.dtmEJPostponementDate, ref rdtmStartOfPostponementPeriod))
+                                    if (GetPostponementStartDateFromPostponementEndDate(enmPayFrequency, AutoEnrolmentPostponementType.EligibleJobholderPostponement, dtCompany, vdrEmployee.dtmEJPostponementDate, ref rdtmStartOfPostponementPeriod))
                                     {
                                         Valid = true;
                                     }
@@ -323,13 +324,13 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case PayFrequency.TwoWeekly:
+                    case PayFrequency.PayFrequency2Weekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 14);
                         break;
-                    case PayFrequency.FourWeekly:
+                    case PayFrequency.PayFrequency4Weekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 28);
                         break;
-                    case PayFrequency.Weekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 7);
                         break;
                     default:
@@ -408,7 +409,7 @@ namespace BRASAVEL
                     // start itself. Past uses a 6 April worked out below.
                     if (vdtCompany[0].dtmDutyStart > GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearEnd)
                     {
-                        enmTaxYear = TaxYear.Future;
+                        enmTaxYear = TaxYear.Next;
                         dtmPayslipDate = new DateTime(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearEnd.Year, 4, 6);
                         blnRV = classPay.GetTaxWMFromPayslipDate(dtmPayslipDate, venmPayFrequency, ref intTaxWM);
                     }
@@ -420,7 +421,7 @@ namespace BRASAVEL
                     else
                     {
                         //other tax year
-                        enmTaxYear = TaxYear.Past;
+                        enmTaxYear = TaxYear.Previous;
                         // This is true only for a day before the 6th in a month up to April. For
                         // example, 10 Mar fails the day test and takes the later 6 April.
                         if ((vdtCompany[0].dtmDutyStart.Month <= 4) && (vdtCompany[0].dtmDutyStart.Day < 6))
@@ -445,14 +446,14 @@ namespace BRASAVEL
                     if (vdtCompany[0].blnPRPalignedToTaxperiod)
                     {
                         blnRV = classPay.GetStartAndEndOfTaxPeriod(intTaxWM, strLUPayFrequency, ref dtmStart, ref dtmEnd);
-                        if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                        if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                         {
                             // A first end date taken from a Future or Past year is moved into the
                             // duty start's own period. This happens only when the lookup before it
                             // succeeded.
                             dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtCompany[0].dtmDutyStart);
                         }
-                        else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                        else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                         {
                             dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtCompany[0].dtmDutyStart, dtmEnd, venmPayFrequency);
                         }
@@ -462,11 +463,11 @@ namespace BRASAVEL
                         if (vdtCompany[0].lngenmPayPeriodPRPType == 0) //wm
                         {
                             blnRV = classPay.GetPayslipDateFromPayPeriod(strLUPayFrequency, intTaxWM, vdtCompany[0].lngPKCompany, ref dtmEnd);
-                            if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                            if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                             {
                                 dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtCompany[0].dtmDutyStart);
                             }
-                            else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                            else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                             {
                                 dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtCompany[0].dtmDutyStart, dtmEnd, venmPayFrequency);
                             }
@@ -474,11 +475,11 @@ namespace BRASAVEL
                         else if (vdtCompany[0].lngenmPayPeriodPRPType == 1) //calendar
                         {
                             blnRV = classPay.GetStartAndEndOfPayPeriod(vdtCompany[0].lngPKCompany, intTaxWM, strLUPayFrequency, ref dtmPayPeriodStart, ref dtmEnd);
-                            if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                            if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                             {
                                 dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtCompany[0].dtmDutyStart);
                             }
-                            else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                            else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                             {
                                 dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtCompany[0].dtmDutyStart, dtmEnd, venmPayFrequency);
                             }
@@ -487,7 +488,7 @@ namespace BRASAVEL
                     //staging case
                     switch (venmPayFrequency)
                     {
-                        case PayFrequency.TwoWeekly:
+                        case PayFrequency.PayFrequency2Weekly:
                             // With <=, an end on the duty start day itself also moves to the next
                             // period. The new employee path uses <, which keeps a period ending on
                             // the join day.
@@ -499,14 +500,14 @@ namespace BRASAVEL
                             // 2 gives 14 days after the period end.
                             rdtmPostponementEndDate = dtmEnd.AddDays((int)vdtCompany[0].lngTwoWeeklyPostponement * 7);
                             break;
-                        case PayFrequency.FourWeekly:
+                        case PayFrequency.PayFrequency4Weekly:
                             if (dtmEnd <= vdtCompany[0].dtmDutyStart)
                             {
                                 dtmEnd = dtmEnd.AddDays(28);
                             }
                             rdtmPostponementEndDate = dtmEnd.AddDays((int)vdtCompany[0].lngFourWeeklyPostponement * 7);
                             break;
-                        case PayFrequency.Weekly:
+                        case PayFrequency.PayFrequencyWeekly:
                             if (dtmEnd <= vdtCompany[0].dtmDutyStart)
                             {
                                 dtmEnd = dtmEnd.AddDays(7);
@@ -576,13 +577,13 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case PayFrequency.TwoWeekly:
+                    case PayFrequency.PayFrequency2Weekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 14);
                         break;
-                    case PayFrequency.FourWeekly:
+                    case PayFrequency.PayFrequency4Weekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 28);
                         break;
-                    case PayFrequency.Weekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         RetVal = this.DeriveFutureWeeklyPostponementEndDate(vdtmSeed, vdtmPostponementPeriodStart, vdtCompany, 7);
                         break;
                     default:
@@ -641,7 +642,7 @@ namespace BRASAVEL
                 classLUPayFrequency.GetNumberOfWeeksFromEnum(venmPayFrequency, ref intTaxWM);
                 if (vdtmJoinDate > clsConstTaxYear.clsDates.dtmTaxYearEnd)
                 {
-                    enmTaxYear = TaxYear.Future;
+                    enmTaxYear = TaxYear.Next;
                     dtmPayslipDate = new DateTime(clsConstTaxYear.clsDates.dtmTaxYearEnd.Year, 4, 6);
                     blnRV = classPay.GetTaxWMFromPayslipDate(dtmPayslipDate, venmPayFrequency, ref intTaxWM);
                 }
@@ -652,7 +653,7 @@ namespace BRASAVEL
                 }
                 else
                 {
-                    enmTaxYear = TaxYear.Past;
+                    enmTaxYear = TaxYear.Previous;
                     // In the Past case the period number is not looked up from the join date. The
                     // end date found is walked back to the join date further on.
                     dtmPayslipDate = vdtmJoinDate;
@@ -663,11 +664,11 @@ namespace BRASAVEL
                 if (vdtCompany[0].blnPRPalignedToTaxperiod)
                 {
                     blnRV = classPay.GetStartAndEndOfTaxPeriod(intTaxWM, strLUPayFrequency, ref dtmStart, ref dtmEnd);
-                    if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                    if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                     {
                         dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtmJoinDate);
                     }
-                    else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                    else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                     {
                         dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtmJoinDate, dtmEnd, venmPayFrequency);
                     }
@@ -677,11 +678,11 @@ namespace BRASAVEL
                     if (vdtCompany[0].lngenmPayPeriodPRPType == 0) //wm
                     {
                         blnRV = classPay.GetPayslipDateFromPayPeriod(strLUPayFrequency, intTaxWM, vdtCompany[0].lngPKCompany, ref dtmEnd);
-                        if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                        if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                         {
                             dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtmJoinDate);
                         }
-                        else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                        else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                         {
                             dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtmJoinDate, dtmEnd, venmPayFrequency);
                         }
@@ -689,11 +690,11 @@ namespace BRASAVEL
                     else if (vdtCompany[0].lngenmPayPeriodPRPType == 1) //calendar
                     {
                         blnRV = classPay.GetStartAndEndOfPayPeriod(vdtCompany[0].lngPKCompany, intTaxWM, strLUPayFrequency, ref dtmPayPeriodStart, ref dtmEnd);
-                        if ((enmTaxYear == TaxYear.Future) && (blnRV == true))
+                        if ((enmTaxYear == TaxYear.Next) && (blnRV == true))
                         {
                             dtmEnd = GetFirstOtherTaxYearDateAfterDutyStart(vdtCompany, dtmEnd, venmPayFrequency, vdtmJoinDate);
                         }
-                        else if ((enmTaxYear == TaxYear.Past) && (blnRV == true))
+                        else if ((enmTaxYear == TaxYear.Previous) && (blnRV == true))
                         {
                             dtmEnd = this.GetPostponementEndDateInPreviousTaxYearByPayFrequency(vdtmJoinDate, dtmEnd, venmPayFrequency);
                         }
@@ -702,7 +703,7 @@ namespace BRASAVEL
                 // New employee case
                 switch (venmPayFrequency)
                 {
-                    case PayFrequency.TwoWeekly:
+                    case PayFrequency.PayFrequency2Weekly:
                         // A strict < means a period ending on the join day counts as the first
                         // period.
                         if (dtmEnd < vdtmJoinDate)
@@ -711,14 +712,14 @@ namespace BRASAVEL
                         }
                         rdtmPostponementEndDate = dtmEnd.AddDays((int)vdtCompany[0].lngTwoWeeklyPostponementNewEmp * 7);
                         break;
-                    case PayFrequency.FourWeekly:
+                    case PayFrequency.PayFrequency4Weekly:
                         if (dtmEnd < vdtmJoinDate)
                         {
                             dtmEnd = dtmEnd.AddDays(28);
                         }
                         rdtmPostponementEndDate = dtmEnd.AddDays((int)vdtCompany[0].lngFourWeeklyPostponementNewEmp * 7);
                         break;
-                    case PayFrequency.Weekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         if (dtmEnd < vdtmJoinDate)
                         {
                             dtmEnd = dtmEnd.AddDays(7);
@@ -775,13 +776,13 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case PayFrequency.TwoWeekly:
+                    case PayFrequency.PayFrequency2Weekly:
                         intIncrement = 14;
                         break;
-                    case PayFrequency.FourWeekly:
+                    case PayFrequency.PayFrequency4Weekly:
                         intIncrement = 28;
                         break;
-                    case PayFrequency.Weekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         intIncrement = 7;
                         break;
                     default:

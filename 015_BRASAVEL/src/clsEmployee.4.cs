@@ -1,7 +1,5 @@
-using DORVAVO.Tables.FPSReturn;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Generic;
-using GalneRen.Generic.Messages;
 using GalneRen.Pensions.Enums;
 using GalneRen.Payroll.Constants;
 using GalneRen.Payroll.Enums;
@@ -45,12 +43,12 @@ namespace BRASAVEL
                 switch (venmPayFrequency)
                 {
 
-                    case PayFrequency.eCalculationTypeTwoWeekly:
+                    case PayFrequency.PayFrequency2Weekly:
 
                         switch (venmAutoEnrolmentPostponementType)
                         {
 
-                            case AutoEnrolmentPostponementType.eNewEmployee:
+                            case AutoEnrolmentPostponementType.StarterPostponement:
 
                                 // The stored count is always multiplied by 7, whatever the pay
                                 // frequency. Example: lngTwoWeeklyPostponementNewEmp = 6 gives 42
@@ -65,7 +63,7 @@ namespace BRASAVEL
                             // not the standard one. Every frequency below pairs the columns the
                             // same way, so a change to one pairing should be made in all four
                             // blocks.
-                            case AutoEnrolmentPostponementType.eDeferredEntryAutoEnrolment:
+                            case AutoEnrolmentPostponementType.EligibleJobholderPostponement:
                                 {
                                     rdtmPostponementStartDate =
                                         vdtmPostponementEndDate.AddDays((vdtCompany[0].lngTwoWeeklyPostponementNewEmp * 7) * -1);
@@ -73,7 +71,7 @@ namespace BRASAVEL
                                     break;
                                 }
 
-                            case AutoEnrolmentPostponementType.eStandardPostponement:
+                            case AutoEnrolmentPostponementType.StagingPostponement:
                                 {
 
                                     rdtmPostponementStartDate =
@@ -87,19 +85,19 @@ namespace BRASAVEL
 
                         break;
 
-                    case PayFrequency.eCalculationTypeFourWeekly:
+                    case PayFrequency.PayFrequency4Weekly:
 
                         switch (venmAutoEnrolmentPostponementType)
                         {
 
-                            case AutoEnrolmentPostponementType.eNewEmployee:
+                            case AutoEnrolmentPostponementType.StarterPostponement:
 
                                 rdtmPostponementStartDate =
                                     vdtmPostponementEndDate.AddDays((vdtCompany[0].lngFourWeeklyPostponementNewEmp * 7) * -1);
 
                                 break;
 
-                            case AutoEnrolmentPostponementType.eDeferredEntryAutoEnrolment:
+                            case AutoEnrolmentPostponementType.EligibleJobholderPostponement:
                                 {
                                     rdtmPostponementStartDate =
                                         vdtmPostponementEndDate.AddDays((vdtCompany[0].lngFourWeeklyPostponementNewEmp * 7) * -1);
@@ -107,7 +105,7 @@ namespace BRASAVEL
                                     break;
                                 }
 
-                            case AutoEnrolmentPostponementType.eStandardPostponement:
+                            case AutoEnrolmentPostponementType.StagingPostponement:
                                 {
 
                                     rdtmPostponementStartDate =
@@ -121,19 +119,19 @@ namespace BRASAVEL
 
                         break;
 
-                    case PayFrequency.eCalculationTypeWeekly:
+                    case PayFrequency.PayFrequencyWeekly:
 
                         switch (venmAutoEnrolmentPostponementType)
                         {
 
-                            case AutoEnrolmentPostponementType.eNewEmployee:
+                            case AutoEnrolmentPostponementType.StarterPostponement:
 
                                 rdtmPostponementStartDate =
                                     vdtmPostponementEndDate.AddDays((vdtCompany[0].lngWeeklyPostponementNewEmp * 7) * -1);
 
                                 break;
 
-                            case AutoEnrolmentPostponementType.eDeferredEntryAutoEnrolment:
+                            case AutoEnrolmentPostponementType.EligibleJobholderPostponement:
                                 {
                                     rdtmPostponementStartDate =
                                         vdtmPostponementEndDate.AddDays((vdtCompany[0].lngWeeklyPostponementNewEmp * 7) * -1);
@@ -141,7 +139,7 @@ namespace BRASAVEL
                                     break;
                                 }
 
-                            case AutoEnrolmentPostponementType.eStandardPostponement:
+                            case AutoEnrolmentPostponementType.StagingPostponement:
                                 {
 
                                     rdtmPostponementStartDate =
@@ -166,14 +164,14 @@ namespace BRASAVEL
                         switch (venmAutoEnrolmentPostponementType)
                         {
 
-                            case AutoEnrolmentPostponementType.eNewEmployee:
+                            case AutoEnrolmentPostponementType.StarterPostponement:
 
                                 rdtmPostponementStartDate =
                                    dt.GetDateOfLastDayOfTheMonth(vdtmPostponementEndDate.AddMonths(vdtCompany[0].lngMonthlyPostponementNewEmp * -1));
 
                                 break;
 
-                            case AutoEnrolmentPostponementType.eDeferredEntryAutoEnrolment:
+                            case AutoEnrolmentPostponementType.EligibleJobholderPostponement:
                                 {
                                     rdtmPostponementStartDate =
                                         dt.GetDateOfLastDayOfTheMonth(vdtmPostponementEndDate.AddMonths(vdtCompany[0].lngMonthlyPostponementNewEmp * -1));
@@ -181,7 +179,7 @@ namespace BRASAVEL
                                     break;
                                 }
 
-                            case AutoEnrolmentPostponementType.eStandardPostponement:
+                            case AutoEnrolmentPostponementType.StagingPostponement:
                                 {
 
                                     rdtmPostponementStartDate =

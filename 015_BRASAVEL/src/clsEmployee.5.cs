@@ -447,7 +447,7 @@ namespace BRASAVEL
                 // FirstOrDefault returns null when no lookup row has this key, and reading
                 // strPayFrequency from null then throws NullReferenceException, which the catch
                 // rethrows. An unknown frequency key therefore never returns false.
-                strPayFrequency = ldtPayFrequencyType.FirstOrDefault(e => e.PKLUPayFrequency == vdrEmployee.FKLUPayFrequency).strPayFrequency;
+                strPayFrequency = ldtPayFrequencyType.FirstOrDefault(e => e.lngPKLUPayFrequency == vdrEmployee.lngFKLUPayFrequency).strPayFrequency;
 
                 if (strPayFrequency == "Weekly")
                 {
@@ -491,7 +491,7 @@ namespace BRASAVEL
 
                 // As in the row overload, an id with no lookup row throws NullReferenceException
                 // instead of returning false.
-                strPayFrequency = ldtPayFrequencyType.FirstOrDefault(e => e.PKLUPayFrequency == vintFKLUPayFrequency).strPayFrequency;
+                strPayFrequency = ldtPayFrequencyType.FirstOrDefault(e => e.lngPKLUPayFrequency == vintFKLUPayFrequency).strPayFrequency;
 
                 if (strPayFrequency == "Weekly")
                 {
@@ -673,10 +673,10 @@ namespace BRASAVEL
                     case GalneRen.Payroll.Enums.EmployeeType.All:
                         intReturn = vdtEmployee.Count;
                         break;
-                    case GalneRen.Payroll.Enums.EmployeeType.SubcontractorOnly:
+                    case GalneRen.Payroll.Enums.EmployeeType.CIS:
                         intReturn = vdtEmployee.Where(e => e.blnSubcontractor == true).Count();
                         break;
-                    case GalneRen.Payroll.Enums.EmployeeType.EmployeeOnly:
+                    case GalneRen.Payroll.Enums.EmployeeType.PAYE:
                         intReturn = vdtEmployee.Where(e => e.blnSubcontractor == false).Count();
                         break;
                     default:

@@ -14,6 +14,7 @@ using GalneRen.Payroll;
 using GalneRen.Generic;
 using GalneRen.AutoEnrolment;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.AutoEnrolment.Enums;
 
 using DORVAVO;
@@ -211,11 +212,11 @@ namespace BRASAVEL
                 #region Evaluate
 
                 // for AutEnrlJMThreEarning
-                if (vdrEmployee.lngAECategory ==  (int)AutoEnrolmentCategory.AutEnrlJMThreEarning)
+                if (vdrEmployee.lngAECategory ==  (int)AutoEnrolmentCategory.EligibleJobholder)
                 {
                     vdrEmployee.lngenm3YearReenromentStatus = (int)enm3YearReenromentStatus.ExclDoNotAutoEnrol;
                 }
-                else if (vdrEmployee.lngAECategory == (int)AutoEnrolmentCategory.ExcluedempLNA)
+                else if (vdrEmployee.lngAECategory == (int)AutoEnrolmentCategory.Worker)
                 {
                     vdrEmployee.lngenm3YearReenromentStatus =  (int)enm3YearReenromentStatus.NotInAE ;
                 }
@@ -275,13 +276,13 @@ namespace BRASAVEL
                 switch (lngenmActivity)
                 {
                     case Activities.SystemProcessingOptedOut:
-                        lenmReturn = AutoEnrolmentCategory.EligblJLWEarning;
+                        lenmReturn = AutoEnrolmentCategory.EntitledWorker;
                         break;
                     case Activities.PostponementPeriodCompleted:
-                        lenmReturn = AutoEnrolmentCategory.NtEligblJLesPEThrEarning;
+                        lenmReturn = AutoEnrolmentCategory.NonEligibleJobholder;
                         break;
                     case Activities.OptInRefused:
-                        lenmReturn = AutoEnrolmentCategory.ExcluedempLNA;
+                        lenmReturn = AutoEnrolmentCategory.Worker;
                         break;
                 } // switch (current)
                 if (lenmReturn == 0)
@@ -682,19 +683,19 @@ namespace BRASAVEL
             // ExcDoNotAutoEnrol.
             if (vdtmDOB <= clsDefaultColumnValues.dtm_DEFAULT_VALUE)
             {
-                lenmReturn = AutoEnrolmentCategory.ExcDoNotAutoEnrol;
+                lenmReturn = AutoEnrolmentCategory.DOBMissing;
             }
             else if (lobjDate.Age(vdtmDOB, DateTime.Now, 0) < 16 | lobjDate.Age(vdtmDOB, DateTime.Now, 0) >= 75)
             {
-                lenmReturn = AutoEnrolmentCategory.ExcluedempLNA; 
+                lenmReturn = AutoEnrolmentCategory.Worker; 
             }
             else if (vdblEarnings < ldblWMLThreshhold)
             {
-                lenmReturn = AutoEnrolmentCategory.EligblJLWEarning;
+                lenmReturn = AutoEnrolmentCategory.EntitledWorker;
             }
             else if (vdblEarnings >= ldblWMLThreshhold & vdblEarnings <= ldblPensionEarningTH)
             {
-                lenmReturn = AutoEnrolmentCategory.NtEligblJLesPEThrEarning;
+                lenmReturn = AutoEnrolmentCategory.NonEligibleJobholder;
             }
             else if (vdblEarnings > ldblPensionEarningTH)
             {
@@ -704,11 +705,11 @@ namespace BRASAVEL
                 // NtEligblJLesPEThrEarning, and the same earnings at 22 give AutEnrlJMThreEarning.
                 if (lobjDate.Age(vdtmDOB, DateTime.Now, 0) >= 16 & lobjDate.Age(vdtmDOB, DateTime.Now, 0) <= 21)
                 {
-                    lenmReturn = AutoEnrolmentCategory.NtEligblJLesPEThrEarning;
+                    lenmReturn = AutoEnrolmentCategory.NonEligibleJobholder;
                 }
                 else if (lobjDate.Age(vdtmDOB, DateTime.Now, 0) >= 22 & lobjDate.Age(vdtmDOB, DateTime.Now, 0) < 75)
                 {
-                    lenmReturn = AutoEnrolmentCategory.AutEnrlJMThreEarning;
+                    lenmReturn = AutoEnrolmentCategory.EligibleJobholder;
                 }
             }
             // If no branch matched, for example when the earnings are NaN, this returns 0, which

@@ -1,9 +1,7 @@
 using System;
 using System.Collections.Generic;
 
-using rs = GalneRen.Generic.clsSharedBLL;
 using DORVAVO.Datasets;
-using DORVAVO.Datasets.StandardTableAdapters;
 using DL = DORVAVO.Datasets.Standard.dstEmployee;
 using DORVAVO.Datasets.Standard;
 

@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
-using DORVAVO.Datasets.Standard.dstEmployeeAEOTableAdapters;
 using DORVAVO.Datasets.Standard;
 
 namespace BRASAVEL

@@ -7,7 +7,6 @@ using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
 using BRASAVEL;
 using GalneRen.Generic.Constants;
-using GalneRen.Generic.Statics;
 using GalneRen.Generic;
 using Enums = GalneRen.Payroll.Enums;
 
@@ -38,12 +37,8 @@ namespace BRASAVEL
                 //proceed with only half day and day of as all dates can be obtained from inputpay table
                 switch (venmAbsenceType)
                 {
-                    // These types take their dates from the input pay table, so no lookup is made
-                    // here.
-                    case Enums.AbsenceType.blnPartWeek:
-                        break;
-                    case Enums.AbsenceType.blnAdditionalLeave:
-                    case Enums.AbsenceType.blnUnPaid:                    
+                    case Enums.AbsenceType.AuthorisedHoliday:
+                    case Enums.AbsenceType.UnauthorisedHoliday:                    
                     if (clsEmployeeAbsence.GetEmployeeAbsenceRow(intPKAbsence, ref dtEmployeeAbsence))
                         {
                             //set
@@ -52,9 +47,9 @@ namespace BRASAVEL
                             blnPass = true;
                         }
                         break;
-                    case Enums.AbsenceType.enumHolidayPaid:
-                    case Enums.AbsenceType.enumHolidaysAccrued:
-                    case Enums.AbsenceType.blnHoliday:
+                    case Enums.AbsenceType.HolidayHours:
+                    case Enums.AbsenceType.HolidayCredits:
+                    case Enums.AbsenceType.HolidayDays:
                         if (clsEmployeeHoliday.GetEmployeeHolidayRow(intPKAbsence, ref dtEmployeeHoliday))
                         {
                             //set
@@ -63,15 +58,13 @@ namespace BRASAVEL
                             blnPass = true;
                         }
                         break;
-                    case Enums.AbsenceType.enmSSPDayOFF:
+                    // These types take their dates from the input pay table, so no lookup is made
+                    // here.
+                    case Enums.AbsenceType.SickPay:
                         break;
-                    case Enums.AbsenceType.enmSSPHalfDay:
+                    case Enums.AbsenceType.MaternityPay:
                         break;
-                    case Enums.AbsenceType.enmSSP:
-                        break;
-                    case Enums.AbsenceType.enmSMP:
-                        break;
-                    case Enums.AbsenceType.none:
+                    case Enums.AbsenceType.None:
                         break;
                 }
             }
@@ -314,7 +307,7 @@ namespace BRASAVEL
 
                     // A stored type of none means no statutory leave ran in the final period, so
                     // there is nothing to compare.
-                    if(lngenmAbsenceType != Enums.AbsenceType.none)
+                    if(lngenmAbsenceType != Enums.AbsenceType.None)
                     {
                         //get the start and end dates of the last period
                         clsPay.GetStartAndEndForPeriodInPreviousTaxYear(lngPKCompany, 1, drLast.lngFKLUPayFrequency, ref dtmPreviousPeriodStartDate, ref dtmPreviousPeriodEndDate);
@@ -358,28 +351,28 @@ namespace BRASAVEL
                 //see if SMP has expired
                 if (cslPaySMP.DoesPreviousPayHavePaySMPRecord(lngPKEmployee))
                 {
-                    lngenmAbsenceType = Enums.AbsenceType.enmSMP;
+                    lngenmAbsenceType = Enums.AbsenceType.MaternityPay;
                     blnFound = true;
                 }
 
                 //see if SAP has expired
                 if (clsPaySAP.DoesPreviousPayHavePaySAPRecord(lngPKEmployee))
                 {
-                    lngenmAbsenceType = Enums.AbsenceType.enmSAP;
+                    lngenmAbsenceType = Enums.AbsenceType.AdoptionPay;
                     blnFound = true;
                 }
 
                 //see if SHPP has expired
                 if (clsPaySHPL.DoesPreviousPayHavePaySharedPLRecord(lngPKEmployee))
                 {
-                    lngenmAbsenceType = Enums.AbsenceType.enmSAP;
+                    lngenmAbsenceType = Enums.AbsenceType.AdoptionPay;
                     blnFound = true;
                 }
 
                 //see if SPP has expired
                 if (clsPaySPP.DoesPreviousPayHavePaySPPRecord(lngPKEmployee))
                 {
-                    lngenmAbsenceType = Enums.AbsenceType.blnSPPCompleteCalculation;
+                    lngenmAbsenceType = Enums.AbsenceType.PaternityPay;
                     blnFound = true;
                 }
             }

@@ -9,7 +9,6 @@ using System.Windows.Forms;
 
 using DORVAVO;
 
-using GalneRen1718;
 
 namespace BRASAVEL
 {

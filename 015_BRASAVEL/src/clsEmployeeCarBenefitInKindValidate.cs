@@ -2,8 +2,6 @@ using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 using System.Linq;
-using GalneRen.Generic.Constants.Tables;
-using GalneRen.BLLHelper.PayLinkLite.My_Project;
 using GalneRen.Generic;
 
 namespace BRASAVEL

@@ -8,7 +8,6 @@ using DORVAVO.Datasets.Standard;
 using GalneRen.AutoEnrolment.Enums;
 using GalneRen.Payroll.Enums;
 using BRASAVEL;
-using BRASAVEL.Generic;
 using BELDAVO;
 
 #endregion

@@ -2,8 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-using DORVAVO.Datasets.Standard.dstEmployeeTableAdapters;
-using DORVAVO.Lists.TableAdapters;
 using DORVAVO.Lists.Table;
 using DORVAVO;
 
@@ -13,9 +11,9 @@ using static DORVAVO.Datasets.Standard.dstEmployee;
 using System.Data;
 using System.Data.SqlClient;
 
-using BRASAVEL.Classes.Validate.List;
 
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.Generic;
 
 namespace BRASAVEL

@@ -423,17 +423,17 @@ namespace BRASAVEL
             return blnSucessfull;
         }
         /// <summary>
-        /// Makes sure the path ends with a backslash, for example "C:\Out" becomes "C:\Out\".
+        /// Makes sure the path ends with the directory separator, for example "C:\Out" becomes "C:\Out\".
         /// </summary>
         private string ParseDirectoryName(string strDirectory)
         {
-            if (strDirectory.EndsWith(@"\"))
+            if (strDirectory.EndsWith(Path.DirectorySeparatorChar.ToString()))
             {
                 return strDirectory;
             }
             else
             {
-                return strDirectory + @"\";
+                return strDirectory + Path.DirectorySeparatorChar;
             }
         }
         /// <summary>
@@ -504,8 +504,8 @@ namespace BRASAVEL
                 ExcelPackage ExcelPkg = new ExcelPackage(newFile);
                 ExcelTextFormat format = new ExcelTextFormat();
                 format.Delimiter = Convert.ToChar(",");
-                // Lines are split on carriage return only.
-                format.EOL = "\r";
+                // Lines are split on the line ending the CSV writers above use.
+                format.EOL = Environment.NewLine;
 
                 ExcelPkg.Workbook.Properties.Author = "TALMEVIK Solutions Ltd";
                 ExcelPkg.Workbook.Properties.Title = "Pay Spreadsheet";

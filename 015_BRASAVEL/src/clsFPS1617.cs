@@ -4,6 +4,7 @@ using System.IO;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using Enums = GalneRen.Generic.Enums;
 using GalneRen.Payroll;
 using BRASAVEL.Functions.FPS1617;
 using System.Xml.Serialization;

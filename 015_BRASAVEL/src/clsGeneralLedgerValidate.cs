@@ -2,8 +2,6 @@ using System;
 using System.Collections.Generic;
 
 
-using DORVAVO.Datasets.Standard.dstGeneralLedgerTableAdapters;
-using DORVAVO.Lists.TableAdapters;
 using DORVAVO.Lists.Table;
 using DORVAVO;
 
@@ -11,7 +9,6 @@ using static DORVAVO.Datasets.Standard.dstGeneralLedger;
 
 using System.Data.SqlClient;
 
-using BRASAVEL.Classes.Validate.List;
 
 using GalneRen.Generic.Constants;
 using GalneRen.Generic;

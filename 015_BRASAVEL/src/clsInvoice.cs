@@ -1218,28 +1218,28 @@ namespace BRASAVEL
                     {
                         switch (enmPayFrequency)
                         {
-                            case GalneRen.Payroll.Enums.PayFrequency.BiWeekly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                                 // Week-based frequencies add a fixed number of days. Month-based
                                 // ones use AddMonths, which clamps to the end of shorter months:
                                 // 31 January plus one month gives the last day of February.
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddDays(14);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddDays(28);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddYears(1);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddMonths(6);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddMonths(1);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddMonths(3);
                                 break;
-                            case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                            case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                                 rdtmNextInvoiceDate = vdtmLastInvoiceDate.AddDays(7);
                                 break;
                         }
@@ -1622,25 +1622,25 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.BiWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         strChargeName += " (Two Weekly)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         strChargeName += " (Four Weekly)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                         strChargeName += " (Annual)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                         strChargeName += " (Half Yearly)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                         strChargeName += " (Monthly)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                         strChargeName += " (Quarterly)";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         strChargeName += " (Weekly)";
                         break;
                 }
@@ -1731,7 +1731,7 @@ namespace BRASAVEL
 
             try
             {
-                if (clsLURegularCharge.GetLURegularChargeBySystemID(Convert.ToInt32(GalneRen.Invoicing.Enums.RegularChargeSystemID.Payroll), ref drLURegularCharge))
+                if (clsLURegularCharge.GetLURegularChargeBySystemID(Convert.ToInt32(GalneRen.Invoicing.Enums.RegularChargeSystemID.PayrollProcessing), ref drLURegularCharge))
                 {
                     // The rate comes from the company's price list band for this frequency and
                     // quantity. When no band matches, no item is written and the method still
@@ -1752,7 +1752,7 @@ namespace BRASAVEL
                         // The automatic items are tagged with this amount type, which keeps them
                         // apart from the company regular charges.
                         // DeleteInvoiceItemRowsByFKInvoiceAndAmountType deletes by this type.
-                        drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.hasnodefault;
+                        drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.None;
                         drInvoiceItemInsert.blnDiscountable = drLURegularChargeRow.blnDiscountable;
 
                         blnTaskSuccessful = clsInvoiceItem.SaveRow(drInvoiceItemInsert, ref intFKInvoiceItemJustInserted, ref rlsBLLMessage);
@@ -1867,7 +1867,7 @@ namespace BRASAVEL
                         }
                         drInvoiceItemInsert.lngFKInvoice = vintFKInvoice;
                         drInvoiceItemInsert.strName = CreateInvoiceItemName(strChargeName, vintPeriodNumber, venmPayFrequency);
-                        drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.hasnodefault;
+                        drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.None;
                         drInvoiceItemInsert.blnDiscountable = drLURegularChargeRow.blnDiscountable;
                         blnTaskSuccessful = clsInvoiceItem.SaveRow(drInvoiceItemInsert, ref intFKInvoiceItemJustInserted, ref rlsBLLMessage);
                     }
@@ -1954,8 +1954,8 @@ namespace BRASAVEL
                     drInvoiceItemInsert.lngFKInvoice = vintFKInvoice;
                     // The name always uses the monthly wording ("- Month n"), whatever the
                     // company's pay frequency.
-                    drInvoiceItemInsert.strName = CreateInvoiceItemName(strChargeName, vintPeriodNumber, GalneRen.Payroll.Enums.PayFrequency.Monthly);
-                    drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.hasnodefault;
+                    drInvoiceItemInsert.strName = CreateInvoiceItemName(strChargeName, vintPeriodNumber, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly);
+                    drInvoiceItemInsert.lngenmAmountType = (int)GalneRen.Generic.Enums.AmountType.None;
                     drInvoiceItemInsert.blnDiscountable = drLURegularChargeRow.blnDiscountable;
                     blnTaskSuccessful = clsInvoiceItem.SaveRow(drInvoiceItemInsert, ref intFKInvoiceItemJustInserted, ref rlsBLLMessage);
                 }
@@ -2006,7 +2006,7 @@ namespace BRASAVEL
         {
             bool blnSuccess = true;
             string strChargeName = "";
-            GalneRen.Payroll.Enums.PayFrequency venmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Monthly;
+            GalneRen.Payroll.Enums.PayFrequency venmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly;
             DORVAVO.Datasets.Extended.dstxCompanyPayFrequencyCount.spxSelectCompanyPayFrequencyCountDataTable vdtCompanyPayFrequencyCount = new DORVAVO.Datasets.Extended.dstxCompanyPayFrequencyCount.spxSelectCompanyPayFrequencyCountDataTable();
             DORVAVO.Datasets.Extended.dstxCompanyRegularChargesByCompanyAndName.spxSelectCompanyRegularChargesByCompanyAndNameDataTable vdtCompanyRegularChargeCharges = new DORVAVO.Datasets.Extended.dstxCompanyRegularChargesByCompanyAndName.spxSelectCompanyRegularChargesByCompanyAndNameDataTable();
             clsLURegularCharge clsLURegularCharge = new clsLURegularCharge();
@@ -2074,27 +2074,27 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.BiWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         strChargeName = vstrChargeName + " - Two Weekly " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         strChargeName = vstrChargeName + " - Four Weekly " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                         strChargeName = vstrChargeName + " - Annual " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                         strChargeName = vstrChargeName + " - Half Yearly " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                         // Example: "Payroll Processing", period 3, Monthly gives "Payroll
                         // Processing - Month 3".
                         strChargeName = vstrChargeName + " - Month " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                         strChargeName = vstrChargeName + " - Quarter " + vintPeriodNumber;
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         strChargeName = vstrChargeName + " - Week " + vintPeriodNumber;
                         break;
                 }
@@ -2685,7 +2685,7 @@ namespace BRASAVEL
                 // inside SaveRow is what can stop it.
                 if (!(lngFKCompany > 0))
                 {
-                    lsMessage.Add(new GalneRen.Generic.clsMessage("A company must be provided.", GalneRen.Generic.Enums.MessageType.validation));
+                    lsMessage.Add(new GalneRen.Generic.clsMessage("A company must be provided.", GalneRen.Generic.Enums.MessageType.Validation));
                     blnSuccess = false;
                 }
 
@@ -2810,7 +2810,7 @@ namespace BRASAVEL
                 /////////////////////////////////
                 if (!(objDALInvoiceQueryFilters.intFKCompany > 0))
                 {
-                    lsMessage.Add(new GalneRen.Generic.clsMessage("A company must be provided.", GalneRen.Generic.Enums.MessageType.validation));
+                    lsMessage.Add(new GalneRen.Generic.clsMessage("A company must be provided.", GalneRen.Generic.Enums.MessageType.Validation));
                     blnSuccess = false;
                 }
 
@@ -2818,13 +2818,13 @@ namespace BRASAVEL
                 // passes.
                 if (objDALInvoiceQueryFilters.dtmDateToAutoPopulateFrom < GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE)
                 {
-                    lsMessage.Add(new GalneRen.Generic.clsMessage("A valid population date must be provided.", GalneRen.Generic.Enums.MessageType.validation));
+                    lsMessage.Add(new GalneRen.Generic.clsMessage("A valid population date must be provided.", GalneRen.Generic.Enums.MessageType.Validation));
                     blnSuccess = false;
                 }
 
-                if (objDALInvoiceQueryFilters.intenmInvoiceStatus == InvoiceStatus.NotSet)
+                if (objDALInvoiceQueryFilters.intenmInvoiceStatus == InvoiceStatus.None)
                 {
-                    lsMessage.Add(new GalneRen.Generic.clsMessage("You must set a invoice status.", GalneRen.Generic.Enums.MessageType.validation));
+                    lsMessage.Add(new GalneRen.Generic.clsMessage("You must set a invoice status.", GalneRen.Generic.Enums.MessageType.Validation));
                     blnSuccess = false;
                 }
 
@@ -2853,7 +2853,7 @@ namespace BRASAVEL
                             drCompanyRow = (dstCompany.tblCompanyRow)drCompany.Rows[0];
 
                             drInvoiceRow.lngenmStatus = (int)objDALInvoiceQueryFilters.intenmInvoiceStatus;
-                            drInvoiceRow.lngenmInvoiceType = (int)GalneRen.Invoicing.Enums.InvoiceType.Normal;
+                            drInvoiceRow.lngenmInvoiceType = (int)GalneRen.Invoicing.Enums.InvoiceType.Invoice;
 
                             // Numbering happens only at this point, so a build that is abandoned
                             // uses up no number. The return value is ignored, and if no number is
@@ -2879,7 +2879,7 @@ namespace BRASAVEL
                             // instead of being saved.
                             if (!clsInvoice.GetInvoiceItemsSumByInvoice(objDALInvoiceQueryFilters.intPKInvoice, ref dblTotalGross, ref dblSumDiscountableAmounts))
                             {
-                                lsMessage.Add(new GalneRen.Generic.clsMessage("No invoice items for this invoice could be found. Check the payroll has been ran and the company invoice configuration is correct.", GalneRen.Generic.Enums.MessageType.validation));
+                                lsMessage.Add(new GalneRen.Generic.clsMessage("No invoice items for this invoice could be found. Check the payroll has been ran and the company invoice configuration is correct.", GalneRen.Generic.Enums.MessageType.Validation));
                                 blnSuccess = false;
                             }
 
@@ -2915,7 +2915,7 @@ namespace BRASAVEL
                         }
                         else
                         {
-                            lsMessage.Add(new GalneRen.Generic.clsMessage("Unable to retrieve company", GalneRen.Generic.Enums.MessageType.validation));
+                            lsMessage.Add(new GalneRen.Generic.clsMessage("Unable to retrieve company", GalneRen.Generic.Enums.MessageType.Validation));
                             blnSuccess = false;
                         }
                     }
@@ -2975,17 +2975,17 @@ namespace BRASAVEL
 
                     // The options are checked one after another, not exclusively. An option value
                     // not listed here leaves the default date, which is then replaced by now.
-                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.CurrentDate)
+                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.GenerationDate)
                     {
                         dtmInvoiceDate = DateTime.Now;
                     }
 
-                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.LastDayOfFrequencyPeriod)
+                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.LastDayOfPeriod)
                     {
                         dtmInvoiceDate = SetInvoiceDateToLastDayOfPeriodBasedOnPayFrequency(lngFKCompany, drCompanyRow.lngFKLUInvoiceFrequency);
                     }
 
-                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.LessOfLastDayOfFrequencyAndCurrentDate)
+                    if (drCompanyRow.lngenmInvoiceDateOption == (int)GalneRen.Invoicing.Enums.InvoiceDateOption.LastDayOfPeriodUnlessWithinPeriod)
                     {
                         dtmInvoiceDate = SetInvoiceDateToLastDayOfPeriodBasedOnPayFrequency(lngFKCompany, drCompanyRow.lngFKLUInvoiceFrequency);
 

@@ -1,15 +1,12 @@
 using System;
 using System.Collections.Generic;
 
-using DORVAVO.Datasets.Standard.dstLUActivityGroupTableAdapters;
-using DORVAVO.Lists.TableAdapters;
 using DORVAVO.Lists.Table;
 
 using static DORVAVO.Datasets.Standard.dstLUActivityGroup;
 
 using System.Data.SqlClient;
 
-using BRASAVEL.Classes.Validate.List;
 
 using GalneRen.Generic.Constants;
 using GalneRen.Generic;

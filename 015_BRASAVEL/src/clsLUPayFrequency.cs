@@ -424,13 +424,13 @@ namespace BRASAVEL
             bool blnResult = true;
             switch (venmPayFrequency)
             {
-                case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                     GetNumberOfWeeksFromEnum(venmPayFrequency, ref rintNumberOfPeriods);
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                     GetNumberOfWeeksFromEnum(venmPayFrequency, ref rintNumberOfPeriods);
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                     GetNumberOfWeeksFromEnum(venmPayFrequency, ref rintNumberOfPeriods);
                     break;
                 default:
@@ -449,13 +449,13 @@ namespace BRASAVEL
             bool blnResult = true;
             switch (venmPayFrequency)
             {
-                case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                     rintNumberOfWeeks = 2;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                     rintNumberOfWeeks = 4;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                     rintNumberOfWeeks = 1;
                     break;
             }
@@ -470,11 +470,11 @@ namespace BRASAVEL
         {
             switch (venmPayFrequency)
             {
-                case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                     return 2;
-                case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                     return 4;
-                case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                     return 1;
                 default:
                     throw new ArgumentException("Weekly pay frequency not supplied.");
@@ -490,16 +490,16 @@ namespace BRASAVEL
             bool blnResult = true;
             switch (venmPayFrequency)
             {
-                case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                     rintNumberOfMonths = 12;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                     rintNumberOfMonths = 6;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                     rintNumberOfMonths = 1;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                     rintNumberOfMonths = 3;
                     break;
             }
@@ -509,35 +509,35 @@ namespace BRASAVEL
         public bool GetNumberOfAnnualPeriodsFromPK(int vintPKPayFrequency, ref int rintNumberOfPeriods)
         {
             bool blnResult = true;
-            GalneRen.Payroll.Enums.PayFrequency enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Unknown;
+            GalneRen.Payroll.Enums.PayFrequency enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone;
             // A missing key leaves enmPayFrequency at Unknown, which the switch below turns into 0
             // periods.
             GetEnumFromPK(ref enmPayFrequency, vintPKPayFrequency);
 
             switch (enmPayFrequency)
             {
-                case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                     rintNumberOfPeriods = 26;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                     rintNumberOfPeriods = 13;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                     rintNumberOfPeriods = 1;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                     rintNumberOfPeriods = 2;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                     rintNumberOfPeriods = 12;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Unknown:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone:
                     rintNumberOfPeriods = 0;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                     rintNumberOfPeriods = 4;
                     break;
-                case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                     rintNumberOfPeriods = 52;
                     break;
             }
@@ -748,25 +748,25 @@ namespace BRASAVEL
                     switch (rowFrequency.Field<String>("strPayFrequency"))
                     {
                         case "Monthly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Monthly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly;
                             break;
                         case "Weekly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Weekly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly;
                             break;
                         case "2-weekly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.FortNightly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly;
                             break;
                         case "4-weekly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.FourWeekly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly;
                             break;
                         case "Quarterly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Quarterly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly;
                             break;
                         case "Half-Yearly":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.HalfYearly;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly;
                             break;
                         case "Annual":
-                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Annual;
+                            renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually;
                             break;
                     }
                 }
@@ -803,25 +803,25 @@ namespace BRASAVEL
                 switch (vstrDescription)
                 {
                     case "Monthly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Monthly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly;
                         break;
                     case "Weekly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Weekly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly;
                         break;
                     case "2-weekly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.FortNightly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly;
                         break;
                     case "4-weekly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.FourWeekly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly;
                         break;
                     case "Quarterly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Quarterly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly;
                         break;
                     case "Half-Yearly":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.HalfYearly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly;
                         break;
                     case "Annual":
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Annual;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually;
                         break;
                 }
 
@@ -830,9 +830,9 @@ namespace BRASAVEL
                 // description matched.
                 if (vblnSimplifiedMonthly == true)
                 {
-                    if (renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Annual || renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.HalfYearly || renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Quarterly)
+                    if (renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually || renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly || renmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly)
                     {
-                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Monthly;
+                        renmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly;
                     }
                 }
             }
@@ -924,25 +924,25 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         rstrPayFrequencyShort = "Week";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         rstrPayFrequencyShort = "Week";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                         rstrPayFrequencyShort = "Month";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                         rstrPayFrequencyShort = "Month";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                         rstrPayFrequencyShort = "Month";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                         rstrPayFrequencyShort = "Month";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         rstrPayFrequencyShort = "Week";
                         break;
                 }
@@ -994,16 +994,16 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.FortNightly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         rstrPayFrequencyAbbreviation = "T";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         rstrPayFrequencyAbbreviation = "F";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         rstrPayFrequencyAbbreviation = "W";
                         break;
-                    case GalneRen.Payroll.Enums.PayFrequency.Unknown:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone:
                         rstrPayFrequencyAbbreviation = "";
                         break;
                     default:

@@ -3,10 +3,6 @@ namespace BRASAVEL {
     using System.Collections.Generic;
     using System.Data.SqlClient;
     using DORVAVO.Datasets.Standard;
-    using DORVAVO.Queries.Standard.SelectOne;
-    using GalneRen1718.Classes.Globals;
-    using GalneRen1718.Enumerators.Standard;
-    using GalneRen1718.Helpers;
     
     
     /// <summary>

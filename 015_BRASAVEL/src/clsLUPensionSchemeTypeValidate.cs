@@ -5,7 +5,6 @@ using System.Data.SqlClient;
 using DORVAVO;
 using DORVAVO.Datasets;
 using DORVAVO.Datasets.Standard;
-using BELDAVO.Classes;
 using BELDAVO;
 using System.Web;
 /*GENERATED INFORMATION 03/11/2020 10:57:28*/

@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using DORVAVO;
-using DORVAVO.Datasets.Standard.dstLastYearPay;
+using static DORVAVO.Datasets.Standard.dstLastYearPay;
 
 namespace BRASAVEL
 {

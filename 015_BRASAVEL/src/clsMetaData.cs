@@ -3,6 +3,7 @@ using System.Data;
 using System.Data.SqlClient;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using DORVAVO;
 using System.Collections.Generic;
 

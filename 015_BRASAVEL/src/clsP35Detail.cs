@@ -1,15 +1,10 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using DORVAVO.Windows;
 using DORVAVO;
 using DORVAVO.Datasets;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Views;
-using DORVAVO.StoredProcedures;
-using DORVAVO.Crystals;
 using DORVAVO.Lists;
-using GalneRen1718;
 
 namespace BRASAVEL
 {

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using DORVAVO;
-using DORVAVO.Datasets.Standard.dstP38ACorrelationIDTableAdapters;
 using System.Windows.Forms;
 
 namespace BRASAVEL

@@ -3,6 +3,7 @@ using DORVAVO.Datasets.Standard;
 using DORVAVO;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Payroll;
+using Enums = GalneRen.Payroll.Enums;
 using GalneRen.Generic;
 
 namespace BRASAVEL

@@ -5,7 +5,7 @@ using GalneRen.Payroll;
 
 namespace BRASAVEL
 {
-    public class clsPay
+    public partial class clsPay
     {
         #region Get Dates
 
@@ -665,7 +665,7 @@ namespace BRASAVEL
                         // Under the PayMonth definition the period is the tax period itself, and
                         // both dates come from GetStartAndEndOfTaxPeriod. The break leaves the
                         // outer switch, so the end is not overwritten with the pay date.
-                        if (lngenmPRPDefinition == (int)enmPayReferencePeriod.PayMonth)
+                        if (lngenmPRPDefinition == (int)GalneRen.AutoEnrolment.Enums.PRPDefinition.TaxPeriod)
                         {
                             GetStartAndEndOfTaxPeriod(vlngTaxPeriod, strPayFrequency, ref rdtmPayReferencePeriodStart, ref rdtmPayReferencePeriodEnd);
                             blnReturnValue = true;
@@ -698,7 +698,7 @@ namespace BRASAVEL
                     case "Half-Yearly":
                     case "Annual":
 
-                        if (lngenmPRPDefinition == (int)enmPayReferencePeriod.PayMonth)
+                        if (lngenmPRPDefinition == (int)GalneRen.AutoEnrolment.Enums.PRPDefinition.TaxPeriod)
                         {
                             GetStartAndEndOfTaxPeriod(vlngTaxPeriod, strPayFrequency, ref rdtmPayReferencePeriodStart, ref rdtmPayReferencePeriodEnd);
                             blnReturnValue = true;

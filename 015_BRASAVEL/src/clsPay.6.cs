@@ -2,6 +2,7 @@ using DORVAVO.Datasets.Standard;
 using GalneRen;
 using GalneRen.Generic;
 using GalneRen.Payroll;
+using Enums = GalneRen.Payroll.Enums;
 using System;
 using System.Collections.Generic;
 using DORVAVO;
@@ -22,7 +23,7 @@ namespace BRASAVEL
             bool blnResult = true;
             try
             {
-                if ( venmPayFrequency == Enums.PayFrequency.Weekly || venmPayFrequency == Enums.PayFrequency.FourWeekly || venmPayFrequency == Enums.PayFrequency.TwoWeekly )
+                if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyWeekly || venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly || venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly )
                 {
                     // Whole weeks since the base date, counted from 1. With a base of 6 April, a
                     // date 14 days later gives 14 / 7 = 2, plus 1, so week 3. A date 6 days later
@@ -31,11 +32,11 @@ namespace BRASAVEL
 
                     // A two-weekly period is named after the even week that ends it. So weeks 3
                     // and 4 both give 4.
-                    if ( venmPayFrequency == Enums.PayFrequency.TwoWeekly && rlngTaxPeriod % 2 != 0 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly && rlngTaxPeriod % 2 != 0 )
                     {
                         rlngTaxPeriod = rlngTaxPeriod + 1;
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.FourWeekly && rlngTaxPeriod % 4 != 0 )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly && rlngTaxPeriod % 4 != 0 )
                     {
                         // A four-weekly period is named after the week that is a multiple of 4 and
                         // ends it. Remainder 3 adds 1, 2 adds 2, and 1 adds 3, so weeks 5 to 8 all
@@ -56,11 +57,11 @@ namespace BRASAVEL
 
                     // Week 53 is set to 54 for two-weekly and to 56 for four-weekly, the same
                     // values the rounding above gives for 53.
-                    if ( venmPayFrequency == Enums.PayFrequency.TwoWeekly && rlngTaxPeriod == 53 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly && rlngTaxPeriod == 53 )
                     {
                         rlngTaxPeriod = 54;
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.FourWeekly && rlngTaxPeriod == 53 )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly && rlngTaxPeriod == 53 )
                     {
                         rlngTaxPeriod = 56;
                     }
@@ -87,7 +88,7 @@ namespace BRASAVEL
 
                     // Quarterly periods are moved up from the month number according to whether it
                     // is odd or even, and months already divisible by 3 are kept.
-                    if ( venmPayFrequency == Enums.PayFrequency.Quarterly && rlngTaxPeriod % 3 != 0 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyQuarterly && rlngTaxPeriod % 3 != 0 )
                     {
                         if (rlngTaxPeriod % 2 == 0)
                         {
@@ -98,7 +99,7 @@ namespace BRASAVEL
                             rlngTaxPeriod = rlngTaxPeriod + 2;
                         }
                     }
-                    else if (venmPayFrequency == Enums.PayFrequency.HalfYearly && rlngTaxPeriod % 6 != 0)
+                    else if (venmPayFrequency == Enums.PayFrequency.PayFrequencyHalfYearly && rlngTaxPeriod % 6 != 0)
                     {
                         // Half-yearly dates before 6 October of the base year are period 6, and
                         // later dates are period 12.
@@ -111,7 +112,7 @@ namespace BRASAVEL
                             rlngTaxPeriod = 12;
                         }
                     }
-                    else if(venmPayFrequency == Enums.PayFrequency.Annually)
+                    else if(venmPayFrequency == Enums.PayFrequency.PayFrequencyAnnually)
                     {
                         // Annual pay always falls in period 12.
                         rlngTaxPeriod = 12;
@@ -139,7 +140,7 @@ namespace BRASAVEL
             bool blnResult = true;
             try
             {
-                if ( venmPayFrequency == Enums.PayFrequency.Weekly || venmPayFrequency == Enums.PayFrequency.FourWeekly || venmPayFrequency == Enums.PayFrequency.TwoWeekly )
+                if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyWeekly || venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly || venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly )
                 {
                     // A date on or before the next year's start is still counted from the fixed
                     // base date, so it can reach week 53.
@@ -155,11 +156,11 @@ namespace BRASAVEL
                     }
                     
 
-                    if ( venmPayFrequency == Enums.PayFrequency.TwoWeekly && rlngTaxPeriod % 2 != 0 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly && rlngTaxPeriod % 2 != 0 )
                     {
                         rlngTaxPeriod = rlngTaxPeriod + 1;
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.FourWeekly && rlngTaxPeriod % 4 != 0 )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly && rlngTaxPeriod % 4 != 0 )
                     {
                         if ( rlngTaxPeriod % 4 == 3 )
                         {
@@ -175,11 +176,11 @@ namespace BRASAVEL
                         }
                     }
 
-                    if ( venmPayFrequency == Enums.PayFrequency.TwoWeekly && rlngTaxPeriod == 53 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly && rlngTaxPeriod == 53 )
                     {
                         rlngTaxPeriod = 54;
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.FourWeekly && rlngTaxPeriod == 53 )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly && rlngTaxPeriod == 53 )
                     {
                         rlngTaxPeriod = 56;
                     }
@@ -197,7 +198,7 @@ namespace BRASAVEL
                     if ( vdtmDateToCheck.Day < 6 )
                         rlngTaxPeriod = rlngTaxPeriod - 1;
 
-                    if ( venmPayFrequency == Enums.PayFrequency.Quarterly && rlngTaxPeriod % 3 != 0 )
+                    if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyQuarterly && rlngTaxPeriod % 3 != 0 )
                     {
                         if ( rlngTaxPeriod % 2 == 0 )
                         {
@@ -208,7 +209,7 @@ namespace BRASAVEL
                             rlngTaxPeriod = rlngTaxPeriod + 2;
                         }
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.HalfYearly && rlngTaxPeriod % 6 != 0 )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyHalfYearly && rlngTaxPeriod % 6 != 0 )
                     {
                         // The 6 October cut-off uses the year of the next tax year start, not the
                         // fixed base year.
@@ -221,7 +222,7 @@ namespace BRASAVEL
                             rlngTaxPeriod = 12;
                         }
                     }
-                    else if ( venmPayFrequency == Enums.PayFrequency.Annually )
+                    else if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyAnnually )
                     {
                         rlngTaxPeriod = 12;
                     }
@@ -256,31 +257,31 @@ namespace BRASAVEL
             {
                 switch ( venmPayFrequency )
                 {
-                    case Enums.PayFrequency.TwoWeekly:
+                    case Enums.PayFrequency.PayFrequency2Weekly:
                         blnResult = clsBLLCompanyTwoWeek.GetPayslipDateForPreviousTwoWeekFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.FourWeekly:
+                    case Enums.PayFrequency.PayFrequency4Weekly:
                         blnResult = clsBLLCompanyFourWeek.GetPayslipDateForPreviousFourWeekFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.Monthly:
+                    case Enums.PayFrequency.PayFrequencyMonthly:
                         blnResult = clsBLLCompanyMonth.GetPayslipDateForPreviousMonthFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.Annually:
+                    case Enums.PayFrequency.PayFrequencyAnnually:
                         blnResult = clsBLLCompanyMonth.GetPayslipDateForPreviousMonthFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.HalfYearly:
+                    case Enums.PayFrequency.PayFrequencyHalfYearly:
                         blnResult = clsBLLCompanyMonth.GetPayslipDateForPreviousMonthFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.Quarterly:
+                    case Enums.PayFrequency.PayFrequencyQuarterly:
                         blnResult = clsBLLCompanyMonth.GetPayslipDateForPreviousMonthFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
-                    case Enums.PayFrequency.Weekly:
+                    case Enums.PayFrequency.PayFrequencyWeekly:
                         blnResult = clsBLLCompanyWeek.GetPayslipDateForPreviousWeekFromPayPeriod( vlngPKCompany, vintPayPeriod, venmPayFrequency, ref rdtmPayslipDate );
                         break;
 
@@ -464,17 +465,17 @@ namespace BRASAVEL
                     dstCompany.tblCompanyRow drwCompanyRow = this.GetCompanyRow(vlngPKCompany);
                     if (dtmPeriodDate > clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1))
                     {
-                        if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)Enums.enmGetDayType.dayOfWeek)
+                        if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth)
                         {
                             dtmPayDate = clsBLLDate.GetDateOfSpecifiedWeekAndDayInTheWeekOfThatMonth((GalneRen.Payroll.Calendar.Enums.WeekInMonth)drwCompanyRow.lngenmWeekInMonth, (GalneRen.Payroll.Calendar.Enums.DayOfWeek)drwCompanyRow.lngenmDayOfWeek, dtmPeriodDate);
                         }
-                        else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)Enums.enmGetDayType.dayOfMonth)
+                        else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth)
                         {
                             // This throws if lngDayOfMonth is past the end of the month, for
                             // example 31 in a 30-day month.
                             dtmPayDate = new DateTime(dtmPeriodDate.Year, dtmPeriodDate.Month, (int)drwCompanyRow.lngDayOfMonth);
                         }
-                        else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)Enums.enmGetDayType.LastDayofMonth)
+                        else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth)
                         {
                             dtmPayDate = clsBLLDate.GetDateOfLastDayOfTheMonth(dtmPeriodDate);
                         }
@@ -573,7 +574,7 @@ namespace BRASAVEL
                     // This result is overwritten by the next line, and dtbCompanyWeek[0] is read
                     // without checking for rows.
                     blnResult = clsBLLCompanyWeek.GetLastCompanyWeekRowByDate( intPKCompany, vdtmDate, ref dtbCompanyWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.Weekly, ref lngTaxPeriod);
+                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequencyWeekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The last calendar date moves on by one week per tax week of vdtmDate in
@@ -593,7 +594,7 @@ namespace BRASAVEL
                         } //end-if
                     }
                     blnResult = clsBLLCompanyTwo.GetLastCompanyTwoWeekRowByDate( intPKCompany , vdtmDate , ref dtbCompanyTwoWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.TwoWeekly, ref lngTaxPeriod);
+                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency2Weekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The shift is 7 days times the rounded two-weekly week number, for
@@ -613,7 +614,7 @@ namespace BRASAVEL
                         } //end-if
                     }
                     blnResult = clsBLLCompanyFour.GetLastCompanyFourWeekRowByDate( intPKCompany , vdtmDate , ref dtbCompanyFourWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.FourWeekly, ref lngTaxPeriod);
+                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency4Weekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The shift is 7 days times the rounded four-weekly week number, for

@@ -4,13 +4,14 @@ using System.Linq;
 
 using DORVAVO;
 using DORVAVO.Datasets;
-using BRASAVEL.Enums;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Payroll;
 using BELDAVO;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.Payroll.Enums;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 
 namespace BRASAVEL
 {
@@ -356,7 +357,7 @@ namespace BRASAVEL
                         blnSuccess = objCompanyWeek.GetLastCompanyWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.enmWeekly, ref intTaxWM);
+                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequencyWeekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // For example, a date in week 3 of the next year gives the last stored
@@ -383,7 +384,7 @@ namespace BRASAVEL
                         blnSuccess = objComapanyTwoWeek.GetLastCompanyTwoWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyTwoWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.enm2WEEKLY, ref intTaxWM);
+                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency2Weekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // The step is still 7 days per counted period, the same as for weekly
@@ -410,7 +411,7 @@ namespace BRASAVEL
                         blnSuccess = objCompanyFourWeek.GetLastCompanyFourWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyFourWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.enm4WEEKLY, ref intTaxWM);
+                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency4Weekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // The step is still 7 days per counted period, the same as for weekly
@@ -559,10 +560,10 @@ namespace BRASAVEL
                 // object.
                 objPAYE.SMPRATES();
 
-                rdblSMPSERReclaim = objPAYE.SMPSERReclaim;
-                rdblSMPSERNIComp = objPAYE.SMPSERNIComp;
-                rdblSMPNoSERReclaim = objPAYE.SMPNoSERReclaim;
-                rdblSMPNoSERNIComp = objPAYE.SMPNoSERNIComp;
+                rdblSMPSERReclaim = (float)objPAYE.SMPSERReclaim;
+                rdblSMPSERNIComp = (float)objPAYE.SMPSERNIComp;
+                rdblSMPNoSERReclaim = (float)objPAYE.SMPNoSERReclaim;
+                rdblSMPNoSERNIComp = (float)objPAYE.SMPNoSERNIComp;
 
             }
             catch (Exception ex)
@@ -592,17 +593,17 @@ namespace BRASAVEL
             {
                 switch (venmPayFrequency)
                 {
-                    case PayFrequency.enmWeekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         // Weekly pay keeps the week count as is. Other frequencies not listed,
                         // such as monthly, return 1.
                         intNumberofPayWeekMultiple = vintNumberOfWeeksPay;
                         break;
-                    case PayFrequency.enm2WEEKLY:
+                    case PayFrequency.PayFrequency2Weekly:
                         // Integer division drops any remainder. For example, 52 weeks gives 26
                         // two-weekly pays and 53 weeks also gives 26.
                         intNumberofPayWeekMultiple = vintNumberOfWeeksPay / 2;
                         break;
-                    case PayFrequency.enm4WEEKLY:
+                    case PayFrequency.PayFrequency4Weekly:
                         // For example, 52 weeks gives 13 four-weekly pays and 55 weeks also gives
                         // 13.
                         intNumberofPayWeekMultiple = vintNumberOfWeeksPay / 4;
@@ -771,7 +772,7 @@ namespace BRASAVEL
                         // one row matches.
                         drPay = (dstPay.tblPayRow)dtPay.Rows[0];
                         // Unselected was unchecked by payroll operative
-                        drPay.lngenmReprocessingCharge = (long)DofE_ReprocessingCharge.Unselected;
+                        drPay.lngenmReprocessingCharge = (int)GalneRen.Invoicing.Enums.ReprocessingChargable.NotChargeable;
                         blnSuccess = UpdateRow(drPay, ref lstMessages);
                     }
                     else
@@ -891,7 +892,7 @@ namespace BRASAVEL
                 // latest end date across all frequencies is kept.
                 foreach (PayFrequency VARENMVALUE in Enum.GetValues(typeof(PayFrequency)))
                 {
-                    if (VARENMVALUE != PayFrequency.enmNULL_VALUE)
+                    if (VARENMVALUE != PayFrequency.PayFrequencyNone)
                     {
 
                         // Get latest pay by pay frequency
@@ -900,7 +901,7 @@ namespace BRASAVEL
                             // Get pay prioiod end date based on frequency
                             switch (VARENMVALUE)
                             {
-                                case PayFrequency.enm2WEEKLY:
+                                case PayFrequency.PayFrequency2Weekly:
 
                                     if (objCompByTwoWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmLatestPayPeriodEndDateTemp))
                                     {
@@ -912,7 +913,7 @@ namespace BRASAVEL
                                         }
                                     }
                                     break;
-                                case PayFrequency.enm4WEEKLY:
+                                case PayFrequency.PayFrequency4Weekly:
 
                                     if (objCompByFourWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmLatestPayPeriodEndDateTemp))
                                     {
@@ -926,10 +927,10 @@ namespace BRASAVEL
                                 // Annual, half-yearly, quarterly and monthly pays all map to
                                 // company months. So their end date is the end of the company
                                 // month holding the payslip date.
-                                case PayFrequency.enmANNUAL:
-                                case PayFrequency.enmHALF_YEARLY:
-                                case PayFrequency.enmQUARTERLY:
-                                case PayFrequency.enmMONTHLY:
+                                case PayFrequency.PayFrequencyAnnually:
+                                case PayFrequency.PayFrequencyHalfYearly:
+                                case PayFrequency.PayFrequencyQuarterly:
+                                case PayFrequency.PayFrequencyMonthly:
 
                                     if (objCompByMonth.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmLatestPayPeriodEndDateTemp))
                                     {
@@ -940,7 +941,7 @@ namespace BRASAVEL
                                     }
 
                                     break;
-                                case PayFrequency.enmWeekly:
+                                case PayFrequency.PayFrequencyWeekly:
                                  
                                     if (objCompByWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmLatestPayPeriodEndDateTemp))
                                     {
@@ -1063,7 +1064,7 @@ namespace BRASAVEL
                             {
                                 break;
                             }
-                        } while (dtPay[intTotalPayrecords].lngPayStatus != (long)enm_PayStatus.ClosedPay);
+                        } while (dtPay[intTotalPayrecords].lngPayStatus != (long)GalneRen.Payroll.Enums.PayStatus.Closed);
                     }
                 }
 

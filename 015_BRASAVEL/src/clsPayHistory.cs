@@ -690,13 +690,10 @@ namespace BRASAVEL
         /// </summary>
         private bool IsPayFrequencyChangeFromWeeklyToMonthly(Payroll.Enums.PayFrequency enmOldPayFrequency, Payroll.Enums.PayFrequency enmNewPayFrequency)
         {
-            if ((enmOldPayFrequency == Payroll.Enums.PayFrequency.Weekly ||
-                 enmOldPayFrequency == Payroll.Enums.PayFrequency.Fortnightly ||
-                 enmOldPayFrequency == Payroll.Enums.PayFrequency.FourWeekly) &&
-                (enmNewPayFrequency == Payroll.Enums.PayFrequency.Monthly ||
-                  enmNewPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy12 ||
-                  enmNewPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy13 ||
-                  enmNewPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy14))
+            if ((enmOldPayFrequency == Payroll.Enums.PayFrequency.PayFrequencyWeekly ||
+                 enmOldPayFrequency == Payroll.Enums.PayFrequency.PayFrequency2Weekly ||
+                 enmOldPayFrequency == Payroll.Enums.PayFrequency.PayFrequency4Weekly) &&
+                (enmNewPayFrequency == Payroll.Enums.PayFrequency.PayFrequencyMonthly))
             {
                 return true;
             }
@@ -710,13 +707,10 @@ namespace BRASAVEL
         /// </summary>
         private bool IsPayFrequencyChangeFromMonthlyToWeekly(Payroll.Enums.PayFrequency enmOldPayFrequency, Payroll.Enums.PayFrequency enmNewPayFrequency)
         {
-            if ((enmOldPayFrequency == Payroll.Enums.PayFrequency.Monthly ||
-                 enmOldPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy12 ||
-                 enmOldPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy13 ||
-                 enmOldPayFrequency == Payroll.Enums.PayFrequency.MonthlyBy14) &&
-                (enmNewPayFrequency == Payroll.Enums.PayFrequency.Weekly ||
-                  enmNewPayFrequency == Payroll.Enums.PayFrequency.Fortnightly ||
-                  enmNewPayFrequency == Payroll.Enums.PayFrequency.FourWeekly))
+            if ((enmOldPayFrequency == Payroll.Enums.PayFrequency.PayFrequencyMonthly) &&
+                (enmNewPayFrequency == Payroll.Enums.PayFrequency.PayFrequencyWeekly ||
+                  enmNewPayFrequency == Payroll.Enums.PayFrequency.PayFrequency2Weekly ||
+                  enmNewPayFrequency == Payroll.Enums.PayFrequency.PayFrequency4Weekly))
             {
                 return true;
             }
@@ -730,9 +724,9 @@ namespace BRASAVEL
         /// </summary>
         private bool IsPayFrequencyWeekly(Payroll.Enums.PayFrequency enmPayFrequency)
         {
-            if (enmPayFrequency == Payroll.Enums.PayFrequency.Weekly ||
-                 enmPayFrequency == Payroll.Enums.PayFrequency.Fortnightly ||
-                 enmPayFrequency == Payroll.Enums.PayFrequency.FourWeekly)
+            if (enmPayFrequency == Payroll.Enums.PayFrequency.PayFrequencyWeekly ||
+                 enmPayFrequency == Payroll.Enums.PayFrequency.PayFrequency2Weekly ||
+                 enmPayFrequency == Payroll.Enums.PayFrequency.PayFrequency4Weekly)
             {
                 return true;
             }
@@ -870,16 +864,13 @@ namespace BRASAVEL
                     {
                         switch (enmPayFrequency)
                         {
-                            case Payroll.Enums.PayFrequency.Monthly:
-                            case Payroll.Enums.PayFrequency.MonthlyBy12:
-                            case Payroll.Enums.PayFrequency.MonthlyBy13:
-                            case Payroll.Enums.PayFrequency.MonthlyBy14:
+                            case Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                                 // For monthly frequencies the salary is treated as annual and
                                 // divided by 12. For example, 30000 gives 2500.
                                 pay = dr.dblSalary / 12;
                                 break;
-                            case Payroll.Enums.PayFrequency.Weekly:
-                            case Payroll.Enums.PayFrequency.FourWeekly:
+                            case Payroll.Enums.PayFrequency.PayFrequencyWeekly:
+                            case Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                             // For weekly, four-weekly and any other frequency the stored salary is
                             // returned as it is, without division.
                             default:
@@ -895,10 +886,7 @@ namespace BRASAVEL
                         pay = dr.dblPayRate * dr.dblStdHours;
                         switch (enmPayFrequency)
                         {
-                            case Payroll.Enums.PayFrequency.Monthly:
-                            case Payroll.Enums.PayFrequency.MonthlyBy12:
-                            case Payroll.Enums.PayFrequency.MonthlyBy13:
-                            case Payroll.Enums.PayFrequency.MonthlyBy14:
+                            case Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                                 pay = pay / 12;
                                 break;
                         }
@@ -916,5 +904,39 @@ namespace BRASAVEL
             return pay;
         }
         #endregion
+
+        /// <summary>
+        /// Writes one text value into the typed column. blnSalaried is true only for "1" or any
+        /// casing of "True"; every other text, including "0", gives false. Other field names go
+        /// through ChangeType on the column's type, and names the table does not have are ignored.
+        /// </summary>
+        private static void ApplyPayHistoryValue(dstPayHistory.tblPayHistoryRow rdrPayHistory, string strFieldName, string strNewValue)
+        {
+            switch (strFieldName)
+            {
+                case "lngFKPayFrequency":
+                    rdrPayHistory.lngFKPayFrequency = Int32.Parse(strNewValue);
+                    break;
+                case "blnSalaried":
+                    rdrPayHistory.blnSalaried = (strNewValue == "1" || strNewValue.Equals("True", StringComparison.OrdinalIgnoreCase));
+                    break;
+                case "dblPayRate":
+                    rdrPayHistory.dblPayRate = System.Convert.ToDouble(strNewValue);
+                    break;
+                case "dblStdHours":
+                    rdrPayHistory.dblStdHours = System.Convert.ToDouble(strNewValue);
+                    break;
+                case "dblSalary":
+                    rdrPayHistory.dblSalary = System.Convert.ToDouble(strNewValue);
+                    break;
+                default:
+                    System.Data.DataColumn dcField = rdrPayHistory.Table.Columns[strFieldName];
+                    if (dcField != null)
+                    {
+                        rdrPayHistory[dcField] = System.Convert.ChangeType(strNewValue, dcField.DataType);
+                    }
+                    break;
+            }
+        }
     }
 }

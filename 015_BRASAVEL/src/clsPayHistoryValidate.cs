@@ -4,7 +4,6 @@ using System.Data.SqlClient;
 using System.Windows.Forms;
 
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstPayHistoryTableAdapters;
 
 namespace BRASAVEL
 {

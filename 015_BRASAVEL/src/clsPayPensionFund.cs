@@ -271,11 +271,11 @@ namespace BRASAVEL
 
             try
             {
-                if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.FortnightlyIrregular)
+                if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly)
                 {
                     intPensionWeeks /= 2;
                 }
-                else if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.FourWeek)
+                else if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly)
                 {
                     intPensionWeeks /= 4;
                 }

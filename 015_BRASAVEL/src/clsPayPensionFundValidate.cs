@@ -1,8 +1,6 @@
 using System;
 using System.Collections.Generic;
 
-using DORVAVO.Datasets.Standard.dstPayPensionFundTableAdapters;
-using DORVAVO.Lists.TableAdapters;
 using DORVAVO.Lists.Table;
 using DORVAVO;
 
@@ -10,7 +8,6 @@ using static DORVAVO.Datasets.Standard.dstPayPensionFund;
 
 using System.Data.SqlClient;
 
-using BRASAVEL.Classes.Validate.List;
 
 using GalneRen.Generic.Constants;
 using GalneRen.Generic;

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
 using System.Data.SqlClient;
 
 namespace BRASAVEL

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
 using DORVAVO;
 
 namespace BRASAVEL

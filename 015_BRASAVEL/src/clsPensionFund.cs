@@ -10,6 +10,7 @@ using BELDAVO;
 using GalneRen.AutoEnrolment.Enums;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Payroll;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 
 namespace BRASAVEL
 {
@@ -1410,7 +1411,7 @@ namespace BRASAVEL
                         switch (strLUPayFrequencyDescription)
                         {
                             case "Weekly":
-                                if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                 {
                                     // Counting back 6 days gives 7 days inclusive. For example, a
                                     // pay date of Friday 14 Apr gives a start of Saturday 8 Apr.
@@ -1434,7 +1435,7 @@ namespace BRASAVEL
 
                             case "2-weekly":
                                 {
-                                    if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                    if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                     {
                                         // 13 days back gives 14 days inclusive.
                                         rdtmPayReferencePeriodStart = vdtmPayDate.AddDays(-13);
@@ -1461,7 +1462,7 @@ namespace BRASAVEL
                                 }
                             case "4-weekly":
                                 {
-                                    if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                    if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                     {
                                         // 27 days back gives 28 days inclusive.
                                         rdtmPayReferencePeriodStart = vdtmPayDate.AddDays(-27);
@@ -1489,7 +1490,7 @@ namespace BRASAVEL
                         }
                         // In the pay-date mode only the start was set inside the switch, so the
                         // end is set here to the pay date itself for all three weekly frequencies.
-                        if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                        if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                         {
                             rdtmPayReferencePeriodEnd = vdtmPayDate;
                         }
@@ -1506,7 +1507,7 @@ namespace BRASAVEL
                         }
                         else
                         {
-                            if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                            if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                             {
                                 switch (strLUPayFrequencyDescription)
                                 {
@@ -1641,7 +1642,7 @@ namespace BRASAVEL
             clsPay objPay = new clsPay();
             DateTime dtmStartDate = clsConstTaxYear.clsDates.dtmTaxYearStart;
             DateTime dtmEndDate = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart;
-            PayFrequency enmPayFrequency = PayFrequency.Monthly;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyMonthly;
             int intCompanyWM = 0;
             bool blnNextTaxYear = false;
             DateTime rdtmPayslipDateStart = clsConstTaxYear.clsDates.dtmTaxYearStart;
@@ -1730,7 +1731,7 @@ namespace BRASAVEL
                                 blnNextTaxYear = true;
                             }
                             objPay.GetStartAndEndOfPayPeriodMultiTaxYear(blnNextTaxYear, vlngFKCompany, vlngTaxPeriod, strLUPayFrequencyDescription, ref dtmStartDate, ref dtmEndDate, ref rdtmPayslipDateStart, ref dtmPayslipDate);
-                            if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                            if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                             {
                                 // Pay-date mode takes the span ending on the pay date. Calendar
                                 // mode takes the company week start and end.
@@ -1776,7 +1777,7 @@ namespace BRASAVEL
                         }
                         else
                         {
-                            if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                            if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                             {
                                 // A period past 12 cannot use the pay-date arithmetic below,
                                 // because vdtmPayDate belongs to the current year's periods. The
@@ -2597,42 +2598,42 @@ namespace BRASAVEL
                 objPAYEX.Pension();
                 switch (vlngenmPayFrequency)
                 {
-                    case PayFrequency.Biweekly:
+                    case PayFrequency.PayFrequency2Weekly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUET2Weekly;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTrigger2Weekly;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLET2Weekly;
                         break;
-                    case PayFrequency.Four_Weekly:
+                    case PayFrequency.PayFrequency4Weekly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUET4Weekly;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTrigger4Weekly;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLET4Weekly;
                         break;
-                    case PayFrequency.Annually:
+                    case PayFrequency.PayFrequencyAnnually:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUETAnnually;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTriggerAnnually;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLETAnnually;
                         break;
-                    case PayFrequency.Biannually:
+                    case PayFrequency.PayFrequencyHalfYearly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUETBiannually;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTriggerBiannually;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLETBiannually;
                         break;
-                    case PayFrequency.Monthly:
+                    case PayFrequency.PayFrequencyMonthly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUETMonthly;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTriggerMonthly;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLETMonthly;
                         break;
-                    case PayFrequency.None:
+                    case PayFrequency.PayFrequencyNone:
                         rdblAutoEnroleUET = 0.0;
                         rdblAutoEnroleTrigger = 0.0;
                         rdblPensionQualEarnLET = 0.0;
                         break;
-                    case PayFrequency.Quarterly:
+                    case PayFrequency.PayFrequencyQuarterly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUETQuarterly;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTriggerQuarterly;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLETQuarterly;
                         break;
-                    case PayFrequency.Weekly:
+                    case PayFrequency.PayFrequencyWeekly:
                         rdblAutoEnroleUET = objPAYEX.WorkplacePensionQualEarnUETWeekly;
                         rdblAutoEnroleTrigger = objPAYEX.WorkplacePensionAutoEnroleTriggerWeekly;
                         rdblPensionQualEarnLET = objPAYEX.WorkplacePensionQualEarnLETWeekly;
@@ -3046,7 +3047,7 @@ namespace BRASAVEL
                             {
 
                                 case "Weekly":
-                                    if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                    if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                     {
                                         blnReturn = objCompanyWeek.GetCompanyWeekByCompanyWeekNumber(ref dtCompanyWeek, vlngFKCompany, vlngTaxPeriod);
                                         if (blnReturn)
@@ -3070,7 +3071,7 @@ namespace BRASAVEL
 
                                 case "2-weekly":
                                     {
-                                        if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                        if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                         {
                                             // Unlike the first overload, the period number is not
                                             // rounded up to even here, so it must already be the
@@ -3098,7 +3099,7 @@ namespace BRASAVEL
                                         // The lookup is done once for both modes. A failure leaves
                                         // both ref dates unchanged and returns false.
                                         blnReturn = objCompanyFourWeek.GetCompanyFourWeekByCompanyWeekNumber(ref dtCompanyFourWeek, vlngFKCompany, vlngTaxPeriod);
-                                        if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                                        if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                                         {
                                             if (blnReturn)
                                             {
@@ -3132,7 +3133,7 @@ namespace BRASAVEL
                         }
                         else
                         {
-                            if (venmPayPeriodPRPType == PayPeriodPRPType.ParameterPeriodToEndOfThePayPeriod)
+                            if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                             {
                                 // If this lookup fails, the end keeps the caller's value and the
                                 // start is still worked out from it, with blnReturn set to true
@@ -3552,8 +3553,13 @@ namespace BRASAVEL
                     objPAYEX.EECalcAELowerAndUpper3 = drPensionFund.blnEmployeeCalcBetweenAELowerAndUpper;
                     objPAYEX.ERCalcAELowerAndUpper3 = drPensionFund.blnErCalcBetweenAELowerAndUpper;
                     // The fund row is read a second time here, through
-                    // GetPensionCalculationOperation, which opens its own DAL call.
-                    objPAYEX.NetPayArrangementPens3 = clsPensionFund.GetPensionCalculationOperation(drPensionFund.lngPKPensionFund);
+                    // GetPensionCalculationOperation, which opens its own DAL call. PAYEX numbers its
+                    // operations its own way, so each is handed over by name.
+                    PensionCalculationOperation enmOperation = clsPensionFund.GetPensionCalculationOperation(drPensionFund.lngPKPensionFund);
+                    objPAYEX.NetPayArrangementPens3 = enmOperation == PensionCalculationOperation.NetPay ? PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationNetPayArrangement
+                        : enmOperation == PensionCalculationOperation.SalaryExchange ? PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationSalaryExchange
+                        : enmOperation == PensionCalculationOperation.BasicRateTaxRelief ? PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationReliefAtSource
+                        : PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationUnknown;
 
                 }
             }

@@ -1,8 +1,6 @@
 using System;
 using System.Data.SqlClient;
 using System.Collections.Generic;
-using GalneRen.Generic.Constants.Tables;
-using GalneRen.BLLHelper.PayLinkLite.My_Project;
 using GalneRen.Generic;
 
 namespace BRASAVEL

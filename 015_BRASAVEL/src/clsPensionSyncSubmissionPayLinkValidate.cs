@@ -6,7 +6,6 @@ using Microsoft.Win32;
 using Microsoft.VisualBasic;
 
 using DORVAVO.Datasets.Standard;
-using BRASAVEL.Datasets.Standard;
 
 namespace BRASAVEL
 {

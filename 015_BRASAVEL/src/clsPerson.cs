@@ -7,6 +7,7 @@ namespace BRASAVEL
     using DORVAVO.Datasets.Extended;
     using DORVAVO;
     using GalneRen.Generic;
+    using Enums = GalneRen.Generic.Enums;
 
     /// <summary>
     /// Business-layer access to person rows. It also handles company contacts, where a person row

@@ -3,14 +3,6 @@ using System.Collections.Generic;
 using System.Data.SqlClient; 
 using System.Windows.Forms; 
 using DORVAVO; 
-using BRASAVEL.BusinessObject; 
-using BRASAVEL.Datasets; 
-using BRASAVEL.Execution; 
-using BRASAVEL.Interface; 
-using BRASAVEL.Miscellaneous; 
-using BRASAVEL.Queries; 
-using BRASAVEL.Report; 
-using static BRASAVEL.Miscellaneous.clsEnums; 
 
  
 

@@ -77,7 +77,7 @@ namespace BRASAVEL
             {
                 foreach (Classes.WebAPI.Responses.clsResult objResult in lsResults)
                 {
-                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Blocked) //Block Processing Record 
+                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed) //Block Processing Record 
                     {
                         //' SEND WARNING MESSAGE TO UI SAYING WHAT DIDN'T WORK
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Beneficiary", objResult.strMessage, clsEnum.enmMessageType.Critical));

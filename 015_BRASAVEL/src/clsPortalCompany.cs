@@ -119,8 +119,8 @@ namespace BRASAVEL
             // int.
             dr.lngWPKCompany = (long)(int)objResult.intWPK; //Set Server Key
 
-            dr.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Submitted;
-            dr.lngenmPortalStatus = (int)GalneRen.Portal.Enums.PortalStatus.Ok;
+            dr.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Sent;
+            dr.lngenmPortalStatus = (int)GalneRen.Portal.Enums.PortalStatus.Active;
 
             // This update runs outside any transaction, so a failure leaves the row unchanged in
             // the database even though the in-memory row has already been altered.
@@ -352,8 +352,8 @@ namespace BRASAVEL
                     // int range don't keep their value.
                     dr.lngWPKCompany = (long)(int)vlngWPKCompany; //Set Server Key
                     dr.lngWFKPortalRegistration = vlngWFKPortalRegistration; //Set Server Key
-                    dr.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Submitted;
-                    dr.lngenmPortalStatus = (int)GalneRen.Portal.Enums.PortalStatus.Ok;
+                    dr.lngenmPortalRowStatus = (int)GalneRen.Portal.Enums.PortalRowStatus.Sent;
+                    dr.lngenmPortalStatus = (int)GalneRen.Portal.Enums.PortalStatus.Active;
                     
 
                     blnRtn = objBLCompany.SaveRow(dr, ref intAffectedRows, ref rlsBLLMessage);

@@ -7,8 +7,6 @@ using System.Linq;
 using DORVAVO.Datasets.Standard;
 using BRASAVEL.Classes.WebAPI.Responses;
 using GalneRen.Portal;
-using DORVAVO.Datasets.Extended.dstxPortalEmployeeTableAdapters;
-using DORVAVO.Datasets.Standard.dstEmployeeTableAdapters;
 using System.Data.SqlClient;
 
 
@@ -147,9 +145,9 @@ namespace BRASAVEL
             // SavePortalEmployee later compares.
             drEmployee.lngWPKEmployee = objResult.intWPK;
 
-            long lngPortalRowStatus = (long)GalneRen.Portal.Enums.PortalRowStatus.PreviouslyUploaded;
+            long lngPortalRowStatus = (long)GalneRen.Portal.Enums.PortalRowStatus.Sent;
             // The status is stored as a long because the column holds the enum's numeric value.
-            drEmployee.lngenmPortalRowStatus = lngPortalRowStatus;
+            drEmployee.lngenmPortalRowStatus = (int)lngPortalRowStatus;
 
             // The update result is the method's result; messages from the update are appended to
             // lsBLLMessage.
@@ -1187,6 +1185,71 @@ namespace BRASAVEL
                 throw exc;
             }
             return Success;
+        }
+
+        /// <summary>Sets a corresponding payroll employee record for the
+        /// headline employee tab on the employee portal.</summary>
+        /// <param name="vlngPKEmployee">The local primary key of
+        /// the corresponding payroll employee, so the data can be 
+        /// transferred from the portal employee to the main dstEmployees
+        /// payroll dataset.</param>
+        /// <param name="vlngWPKEmployee">The WPK of this payroll and portal
+        /// employee.</param>
+        /// <param name="vlngWFKCompany">The portal foreign key of the
+        /// company associated with this employee.</param>
+        /// <param name="vlngWFKPortalRegistration">The WPK of the portal
+        /// registration record associated with this company.</param>
+        /// <param name="rlsBLLMessage">A generic List of clsBLLMessage.
+        /// This object will have an BLL message appended to it by
+        /// a method in the same class or any of the classes which are
+        /// executed.</param>
+        /// <returns>Boolean value indicating if the main update and all
+        /// supplementary updates succeeded or if there is a business
+        /// rule validation error.  False values imply failure for whatever
+        /// reason.</returns>
+        public bool SetPortalEmployeeAsSubmitted(int vlngPKEmployee,
+            long vlngWPKEmployee, long vlngWFKCompany,
+            long vlngWFKPortalRegistration,
+            ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            // False is returned without adding any message when the local employee row does not
+            // exist. Callers must not rely on rlsBLLMessage to explain that case.
+            bool blnResult = true;
+            clsEmployee objEmployee = new clsEmployee();
+            dstEmployee.tblEmployeeDataTable dtEmployee
+                = new dstEmployee.tblEmployeeDataTable();
+            dstEmployee.tblEmployeeRow rdrEmployee;
+            int intAffectedRows = 0;
+            try
+            {
+                if (objEmployee.GetEmployeeRow(vlngPKEmployee, ref dtEmployee))
+                {
+                    // Only the first returned row is used. The lookup is by primary key, so at
+                    // most one row is expected.
+                    rdrEmployee = (dstEmployee.tblEmployeeRow)dtEmployee.Rows[0];
+                    //    The local primary key already exists as a foreign key
+                    //    in the portal table, but make sure it is updated anyway,
+                    //    one less opportunity for the value to become misaligned.
+                    rdrEmployee.lngWPKEmployee = (int)vlngWPKEmployee;
+                    // The portal company key is narrowed to int. The registration key is stored as
+                    // a long without narrowing.
+                    rdrEmployee.lngWFKCompany = (int)vlngWFKCompany;
+                    rdrEmployee.lngWFKPortalRegistration = vlngWFKPortalRegistration;
+                    rdrEmployee.lngenmPortalRowStatus
+                        = (int)GalneRen.Portal.Enums.PortalRowStatus.Sent;
+                    // The save here runs on its own, outside any caller's transaction, unlike the
+                    // overload used in SavePortalEmployee.
+                    blnResult = objEmployee.SaveRow(rdrEmployee,
+                        ref intAffectedRows, ref rlsBLLMessage);
+                }
+                else
+                    blnResult = false;
+            }
+            catch (Exception x)
+            {
+                throw x;
+            }
+            return blnResult;
         }
     }
 }

@@ -102,7 +102,7 @@ namespace BRASAVEL
 
             row = dtPay[0];
             row.lngWPKPay = objResult.intWPK;
-            row.lngenmPortalRowStatus = (int)PortalRowStatus.Uploaded;
+            row.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
             return pay.UpdateRow(row, ref lsBLLMessage);
         }
 
@@ -117,7 +117,7 @@ namespace BRASAVEL
             {
                 foreach (BRASAVEL.Classes.WebAPI.Responses.clsResult res in lsResults)
                 {
-                    if (res.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+                    if (res.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Addition/Deduction", res.strMessage, clsEnum.enmMessageType.Critical));
                     }
@@ -163,7 +163,7 @@ namespace BRASAVEL
 
             row = dtAdditionDeduction[0];
             row.lngWPKAdditionDeduction = objResult.intWPK;
-            row.lngenmPortalRowStatus = (int)PortalRowStatus.Uploaded;
+            row.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
             return additionDeduction.UpdateRow(row, ref lsBLLMessage);
         }
 
@@ -189,7 +189,7 @@ namespace BRASAVEL
                     row.lngWPKPay = vlngWPKPay;
                     row.lngWFKPortalRegistration = vlngWFKPortalRegistration;
                     row.lngWFKEmployee = vlngWFKEmployee;
-                    row.lngenmPortalRowStatus = (int)PortalRowStatus.Uploaded;
+                    row.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
                     flag = pay.SaveRow(row, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
                 else

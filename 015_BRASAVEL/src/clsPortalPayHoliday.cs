@@ -2,10 +2,8 @@ using System;
 using System.Collections.Generic;
 using DORVAVO;
 using BELDAVO;
-using DORVAVO.Datasets.Extended.dstxPortalPayHolidayTableAdapters;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstPayHolidayTableAdapters;
 using BRASAVEL;
 namespace BRASAVEL
 {

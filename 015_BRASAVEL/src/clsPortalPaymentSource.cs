@@ -24,7 +24,7 @@ namespace BRASAVEL
             {
                 foreach (clsResult objResult in lsResults)
                 {
-                    if (objResult.enmStatus == RecordStatus.Fail)
+                    if (objResult.enmStatus == RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "PaymentSource", objResult.strMessage, clsEnum.enmMessageType.Critical));
                     }
@@ -76,7 +76,7 @@ namespace BRASAVEL
             // The WPK is narrowed to Int32 by Convert.ToInt32, which throws OverflowException for
             // values outside the Int32 range.
             drPaymentSource.lngWPKPaymentSource = Convert.ToInt32(objResult.intWPK);
-            drPaymentSource.lngenmPortalStatus = (long)enmPortalStatus.UploadSuccessful;
+            drPaymentSource.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;
             
             // Goes through UpdateRow, so validation runs and a validation failure leaves the
             // record unmarked.
@@ -105,7 +105,7 @@ namespace BRASAVEL
                     // Convert.ToInt32 on a long WPK throws OverflowException above Int32.MaxValue,
                     // for example 2147483648.
                     drPaymentSource.lngWPKPaymentSource = Convert.ToInt32(vlngWPK);
-                    drPaymentSource.lngenmPortalStatus = (long)enmPortalStatus.UploadSuccessful;
+                    drPaymentSource.lngenmPortalStatus = (int)clsEnum.enmPortalStatus.SubmittedToPortal;
                     // SaveRow updates because the loaded row has a positive key. That path skips
                     // validation, so vintPKPaymentSource stays at zero.
                     blnSuccess = clsPaymentSource.SaveRow(drPaymentSource, ref vintPKPaymentSource, ref rlsBLLMessage);

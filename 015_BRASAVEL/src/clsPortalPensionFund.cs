@@ -70,7 +70,7 @@ namespace BRASAVEL
             {
                 foreach (var objResult in lsResults)
                 {
-                    if (objResult.enmStatus == RecordStatus.Error)
+                    if (objResult.enmStatus == RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "PensionFund", objResult.strMessage
                             , clsEnum.enmMessageType.Critical));
@@ -116,8 +116,8 @@ namespace BRASAVEL
             thePensionFundRow = dtPensionFund[0];
             // The portal key (WPK) is saved on the local row so later syncs can match it; the
             // status change then keeps it out of the pending-upload queries.
-            thePensionFundRow.lngWPKPensionFund = objResult.intWPK;
-            thePensionFundRow.lngenmPortalRowStatus = (long)PortalRowStatus.Submitted;
+            thePensionFundRow.lngWPKPensionFund = (int)objResult.intWPK;
+            thePensionFundRow.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
 
             // Goes through the validating UpdateRow, so a row that fails validation stays
             // unsubmitted and the reasons are added to lsBLLMessage.
@@ -248,8 +248,8 @@ namespace BRASAVEL
                 if (objPensionFund.GetPensionFundRow(vlngPK, ref tdtPensionFund))
                 {
                     thePensionFund = (dstPensionFund.tblPensionFundRow)tdtPensionFund.Rows[0];
-                    thePensionFund.lngWPKPensionFund =  vlngWPK;
-                    thePensionFund.lngenmPortalRowStatus = (long)PortalRowStatus.Submitted;
+                    thePensionFund.lngWPKPensionFund = (int)vlngWPK;
+                    thePensionFund.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
                     // SaveRow sees a positive key here and updates. The insert-key output is not
                     // used on this path.
                     blnSuccess = objPensionFund.SaveRow(thePensionFund, ref intRowsAffected, ref rlsBLLMessage);

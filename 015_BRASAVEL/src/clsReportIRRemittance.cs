@@ -5,7 +5,6 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using DORVAVO.Datasets.Standard;
 using DORVAVO;
-using GalneRen1718;
 using BELDAVO;
 
 #endregion Using

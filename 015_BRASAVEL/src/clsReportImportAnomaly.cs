@@ -1,10 +1,8 @@
 using System;
 using System.Collections.Generic;
-using DORVAVO.Datasets.Standard.dstReportImportAnomalyTableAdapters;
 using System.Data.SqlClient;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using BRASAVEL.Reports;
 using BRASAVEL;
 namespace BRASAVEL
 {

@@ -3,9 +3,6 @@ using System.Collections.Generic;
 using DORVAVO;
 using DORVAVO.Datasets;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Views;
-using DORVAVO.StoredProcedures;
-using DORVAVO.Crystals;
 using DORVAVO.Lists;
 using System.Data.SqlClient;
 

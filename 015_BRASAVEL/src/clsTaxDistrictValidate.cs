@@ -9,7 +9,6 @@ using GalneRen.Generic;
 using BELDAVO;
 using Newtonsoft.Json;
 using System.Windows.Forms;
-using clsExport;
 
 namespace BRASAVEL
 {

@@ -5,7 +5,6 @@ using System.Data.SqlClient;
 
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstTempSyncTableAdapters;
 
 namespace BRASAVEL
 {

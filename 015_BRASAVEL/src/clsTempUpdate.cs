@@ -5,7 +5,6 @@ using GalneRen.Generic;
 using GalneRen.Payroll.Enums;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.DML;
 
 namespace BRASAVEL
 {

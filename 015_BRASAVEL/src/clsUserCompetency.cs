@@ -4,10 +4,8 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 
-using GalneRen.Enums;
 
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstUserCompetencyTableAdapters;
 
 #endregion
 

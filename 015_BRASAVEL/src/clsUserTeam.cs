@@ -4,7 +4,6 @@ using System.Data.SqlClient;
 
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstUserTeamTableAdapters;
 
 namespace BRASAVEL
 {

@@ -1,6 +1,5 @@
 using System;
 using System.Linq;
-using GalneRen.BLLHelper.PayLinkLite.My_Project;
 using GalneRen.Generic;
 
 namespace BRASAVEL

@@ -784,7 +784,7 @@ namespace BRASAVEL
             DORVAVO.Datasets.Standard.dstVariant.tblVariantRow rdrVariant;
 
             GalneRen.Payroll.Enums.VariantType enmVariantType =
-                GalneRen.Payroll.Enums.VariantType.Null;
+                GalneRen.Payroll.Enums.VariantType.TALMEVIK;
 
             try
             {

@@ -7,7 +7,6 @@ using GalneRen.Generic;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Lists.Table;
-using clsExport;
 
 namespace BRASAVEL
 {

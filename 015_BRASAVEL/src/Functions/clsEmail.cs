@@ -520,7 +520,6 @@ namespace BRASAVEL.Functions
                 securitySettings.UserPassword = vstrPDFPassword;
                 securitySettings.OwnerPassword = vstrPDFPassword;
 
-                securitySettings.PermitAccessibilityExtractContent = true;
                 securitySettings.PermitAnnotations = true;
                 securitySettings.PermitAssembleDocument = true;
                 securitySettings.PermitExtractContent = true;
@@ -563,5 +562,205 @@ namespace BRASAVEL.Functions
         }
 
         #endregion
+
+        /// <summary>
+        /// Get the email and subject from the database and replace any email message placeholders
+        /// This message will then be posted to the email sending routine.
+        /// </summary>
+        /// <param name="vblnCompany"></param>
+        /// <param name="vobjEmailReport"></param>
+        /// <param name="rstrSubject"></param>
+        /// <param name="rstrBody"></param>
+        /// <returns></returns>
+        public bool GetEmailSubjectAndBody(bool vblnCompany,
+            GalneRen.Payroll.clsSelectionEmailReport vobjEmailReport,
+            ref string rstrSubject,
+            ref string rstrBody)
+        {
+            bool blnSuccess = true;
+            clsCompany lclsCompany = new clsCompany();
+            dstCompany.tblCompanyDataTable ldtbCompany = new dstCompany.tblCompanyDataTable();
+            dstCompany.tblCompanyRow lrowCompany;
+            string lstrSubject = "";
+            string lstrBody = "";
+
+            try
+            {
+                lclsCompany.GetCompanyRow(vobjEmailReport.intFKCompany, ref ldtbCompany);
+                if (ldtbCompany.Rows.Count > 0)
+                {
+                    lrowCompany = (dstCompany.tblCompanyRow)ldtbCompany.Rows[0];
+                    if (!vblnCompany)
+                    {
+                        // vblnCompany false selects the employee template columns strEmailSubject
+                        // and strEmailMessage. True selects strCompanyEmailSubject and
+                        // strCompanyEmailMessage.
+                        this.ProcessEmailPlaceholders(false, vobjEmailReport, lrowCompany.strEmailSubject, lrowCompany.strEmailMessage, ref lstrSubject, ref lstrBody);
+                        // The result of ProcessEmailPlaceholders is ignored. If it finds no
+                        // employee, lstrSubject and lstrBody are still empty and are copied out as
+                        // empty strings, while this method returns true.
+                        rstrSubject = lstrSubject;
+                        rstrBody = lstrBody;
+                    }
+                    else
+                    {
+                        this.ProcessEmailPlaceholders(true, vobjEmailReport, lrowCompany.strCompanyEmailSubject, lrowCompany.strCompanyEmailMessage, ref lstrSubject, ref lstrBody);
+                        rstrSubject = lstrSubject;
+                        rstrBody = lstrBody;
+                    }
+                }
+                else
+                {
+                    // No company row: false is returned and rstrSubject and rstrBody keep the
+                    // caller's values.
+                    blnSuccess = false;
+                }
+            }
+            catch (Exception vobjException)
+            {
+                throw vobjException;
+            }
+            return blnSuccess;
+        }
+
+        /// <summary>
+        /// Place holders
+        /// [@Title] - Employee's Title
+        /// [@Forenames] - Employee's Forenames
+        /// [@Surname] - Employee's Surname
+        /// [@UserDisplayName] - User's Display Name
+        /// [@CompanyName] - Name of Company sending the e-mail
+        /// [@PayPeriodDescription] - e.g. Week 3
+        /// [@TaxYear] - Tax Year e.g 2016-2017
+        /// [@ReportName] - Name of report sent
+        /// </summary>
+        /// <param name="vblnCompany"></param>
+        /// <param name="vobjEmailReport"></param>
+        /// <param name="vstrSubject"></param>
+        /// <param name="vstrBody"></param>
+        /// <param name="rstrSubject"></param>
+        /// <param name="rstrBody"></param>
+        /// <returns></returns>
+        private bool ProcessEmailPlaceholders(bool vblnCompany,
+            GalneRen.Payroll.clsSelectionEmailReport vobjEmailReport,
+            string vstrSubject,
+            string vstrBody,
+            ref string rstrSubject,
+            ref string rstrBody)
+        {
+            bool blnSuccess = true;
+            clsCompany lclsCompany = new clsCompany();
+            dstCompany.tblCompanyDataTable ldtbCompany = new dstCompany.tblCompanyDataTable();
+            dstCompany.tblCompanyRow lrowCompany;
+            clsEmployee lclsEmployee = new clsEmployee();
+            dstEmployee.tblEmployeeDataTable ldtbEmployee = new dstEmployee.tblEmployeeDataTable();
+            dstEmployee.tblEmployeeRow lrowEmployee;
+            clsLUTitle lclsLUTitle = new clsLUTitle();
+            dstLUTitle.tblLUTitleDataTable ldtbLUTitle = new dstLUTitle.tblLUTitleDataTable();
+            dstLUTitle.tblLUTitleRow lrowLUTitle;
+            clsLUPayFrequency lclsLUPayFrequency = new clsLUPayFrequency();
+            string lstrPayFrequency = "";
+
+            try
+            {
+                // Without a company row no placeholder is replaced, both outputs are left as the
+                // caller passed them, and false is returned.
+                lclsCompany.GetCompanyRow(vobjEmailReport.intFKCompany, ref ldtbCompany);
+                if (ldtbCompany.Rows.Count > 0)
+                {
+                    lrowCompany = (dstCompany.tblCompanyRow)ldtbCompany.Rows[0];
+
+                    // Company mode has no employee, so [@Title], [@Forenames] and [@Surname] are
+                    // not replaced and stay in the text literally.
+                    if (vblnCompany)
+                    {
+                        rstrSubject = vstrSubject;
+                        rstrBody = vstrBody;
+
+                        // Replace is case-sensitive and ordinal, so a placeholder must match
+                        // exactly, brackets and case included. Replacements run in sequence, so a
+                        // substituted value that itself contains a later placeholder is expanded
+                        // too.
+                        rstrSubject = rstrSubject.Replace("[@UserDisplayName]", vobjEmailReport.strUserDisplayName);
+                        rstrBody = rstrBody.Replace("[@UserDisplayName]", vobjEmailReport.strUserDisplayName);
+
+                        rstrSubject = rstrSubject.Replace("[@CompanyName]", lrowCompany.strCompanyName);
+                        rstrBody = rstrBody.Replace("[@CompanyName]", lrowCompany.strCompanyName);
+
+                        lclsLUPayFrequency.GetPayFrequencyShortByEnum(vobjEmailReport.enmPayFrequency, ref lstrPayFrequency);
+
+                        // The short frequency name, a space, then the start period. For a short
+                        // name of Week and intStartPeriod 3 this gives "Week 3". Only the start
+                        // period is used.
+                        rstrSubject = rstrSubject.Replace("[@PayPeriodDescription]", lstrPayFrequency + " " + vobjEmailReport.intStartPeriod);
+                        rstrBody = rstrBody.Replace("[@PayPeriodDescription]", lstrPayFrequency + " " + vobjEmailReport.intStartPeriod);
+
+                        // [@TaxYear] is filled from a fixed string, not from vobjEmailReport.
+                        rstrSubject = rstrSubject.Replace("[@TaxYear]", "2016-2017");
+                        rstrBody = rstrBody.Replace("[@TaxYear]", "2016-2017");
+
+                        rstrSubject = rstrSubject.Replace("[@ReportName]", vobjEmailReport.strReportName);
+                        rstrBody = rstrBody.Replace("[@ReportName]", vobjEmailReport.strReportName);
+                    }
+                    else
+                    {
+                        lclsEmployee.GetEmployeeRow(vobjEmailReport.intPKEmployee, ref ldtbEmployee);
+                        if (ldtbEmployee.Rows.Count > 0)
+                        {
+                            // Outputs are assigned only once the employee row is found. Otherwise
+                            // the caller's values are untouched and false is returned.
+                            rstrSubject = vstrSubject;
+                            rstrBody = vstrBody;
+
+                            lrowEmployee = (dstEmployee.tblEmployeeRow)ldtbEmployee.Rows[0];
+                            // When no title row is found, [@Title] is left in the text as is.
+                            if (lclsLUTitle.GetLUTitleRow(lrowEmployee.lngFKLUTitle, ref ldtbLUTitle))
+                            {
+                                lrowLUTitle = (dstLUTitle.tblLUTitleRow)ldtbLUTitle.Rows[0];
+                                rstrSubject = rstrSubject.Replace("[@Title]", lrowLUTitle.strTitle);
+                                rstrBody = rstrBody.Replace("[@Title]", lrowLUTitle.strTitle);
+                            }
+                            rstrSubject = rstrSubject.Replace("[@Forenames]", lrowEmployee.strForenames);
+                            rstrBody = rstrBody.Replace("[@Forenames]", lrowEmployee.strForenames);
+
+                            rstrSubject = rstrSubject.Replace("[@Surname]", lrowEmployee.strSurname);
+                            rstrBody = rstrBody.Replace("[@Surname]", lrowEmployee.strSurname);
+
+                            rstrSubject = rstrSubject.Replace("[@UserDisplayName]", vobjEmailReport.strUserDisplayName);
+                            rstrBody = rstrBody.Replace("[@UserDisplayName]", vobjEmailReport.strUserDisplayName);
+
+                            rstrSubject = rstrSubject.Replace("[@CompanyName]", lrowCompany.strCompanyName);
+                            rstrBody = rstrBody.Replace("[@CompanyName]", lrowCompany.strCompanyName);
+
+                            lclsLUPayFrequency.GetPayFrequencyShortByEnum(vobjEmailReport.enmPayFrequency, ref lstrPayFrequency);
+
+                            rstrSubject = rstrSubject.Replace("[@PayPeriodDescription]", lstrPayFrequency + " " + vobjEmailReport.intStartPeriod);
+                            rstrBody = rstrBody.Replace("[@PayPeriodDescription]", lstrPayFrequency + " " + vobjEmailReport.intStartPeriod);
+
+                            rstrSubject = rstrSubject.Replace("[@TaxYear]", "2016-2017");
+                            rstrBody = rstrBody.Replace("[@TaxYear]", "2016-2017");
+
+                            rstrSubject = rstrSubject.Replace("[@ReportName]", vobjEmailReport.strReportName);
+                            rstrBody = rstrBody.Replace("[@ReportName]", vobjEmailReport.strReportName);
+                        }
+                        else
+                        {
+                            // Employee not found: false, and the template is not copied to the
+                            // outputs.
+                            blnSuccess = false;
+                        }
+                    }
+                }
+                else
+                {
+                    blnSuccess = false;
+                }
+            }
+            catch (Exception vobjException)
+            {
+                throw vobjException;
+            }
+            return blnSuccess;
+        }
     }
 }

@@ -30,8 +30,8 @@ namespace BRASAVEL.Functions
 
             try
             {
-                if ((venmPayFrequency == PayFrequency.twoweekly) || (venmPayFrequency == PayFrequency.fourweekly) ||
-                    (venmPayFrequency == PayFrequency.weekly))
+                if ((venmPayFrequency == PayFrequency.PayFrequency2Weekly) || (venmPayFrequency == PayFrequency.PayFrequency4Weekly) ||
+                    (venmPayFrequency == PayFrequency.PayFrequencyWeekly))
                 {
                     if (vblnPRPAlignedToPP)
                     {

@@ -1,6 +1,6 @@
 using System;
 
-namespace OBROTOR.Classes.WebAPI
+namespace BRASAVEL.Classes.WebAPI
 {
     namespace Standard
     {
@@ -8,7 +8,7 @@ namespace OBROTOR.Classes.WebAPI
         /// Plain data holder for a field-level change record from the web API. Each record names a
         /// table, a field, and its old and new values.
         /// </summary>
-        internal class clsTempUpdate
+        public class clsTempUpdate
         {
             public System.DateTime dtmCreated { get; set; }
             public System.DateTime dtmDownloaded { get; set; }
@@ -18,7 +18,8 @@ namespace OBROTOR.Classes.WebAPI
             /// The key is a long, but lngWFKCompany is an int.
             /// </summary>
             public long lngWPKTempUpdate { get; set; }
-            public long lngWPKWebPrimaryKey { get; set; }
+            public long lngWebPrimaryKey { get; set; }
+            public int lngenmProcessState { get; set; }
             public string strCreatedByUser { get; set; }
             public string strDataType { get; set; }
             public string strFieldName { get; set; }

@@ -388,6 +388,8 @@ namespace DORVAVO.Datasets.Standard {
                 set { this[this.tabletblLastYearPay.dblQualifyingEarningsColumn] = value; }
             }
 
+            public bool IsdblQualifyingEarningsNull() { return this.IsNull(this.tabletblLastYearPay.dblQualifyingEarningsColumn); }
+
             public int lngLastYearsFKCompany {
                 get {
                     try { return ((int)(this[this.tabletblLastYearPay.lngLastYearsFKCompanyColumn])); }

@@ -101,7 +101,35 @@ namespace GalneRen.AutoEnrolment.Enums
         EmployeeAssessedAsWorker,
         EmployeeReenrolled,
         RemovedActiveMember,
-        TerminatedMember
+        TerminatedMember,
+        Opt_Out,
+        Opt_In,
+        Failed,
+        Not_SSAS_Relevant,
+        First_Declaration_Of_Compliance,
+        Re_Declaration_Of_Compliance,
+        Cease,
+        Triggered,
+        Re_Triggered,
+        Contacted,
+        Error,
+        Discrepancy,
+        SystemProcessingOptedOut,
+        PostponementPeriodCompleted,
+        OptInRefused,
+        UncheckedRA
+    }
+
+    /// <summary>
+    /// tblEmployee.lngenm3YearReenromentStatus: what the three-yearly re-enrolment does with the employee.
+    /// </summary>
+    public enum enm3YearReenromentStatus
+    {
+        NoAction,
+        InPension,
+        OptedOut,
+        NotInAE,
+        ExclDoNotAutoEnrol
     }
 
     /// <summary>

@@ -32,7 +32,8 @@ namespace GalneRen.Invoicing.Enums
         /// </summary>
         Cancelled = 7,
         Credited = 8,
-        Interim = 9
+        Interim = 9,
+        GeneratedForCorrectionOnly = 10
     }
 
     /// <summary>

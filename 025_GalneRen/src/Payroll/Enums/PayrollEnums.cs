@@ -1,6 +1,14 @@
 namespace GalneRen.Payroll.Enums
 {
     /// <summary>
+    /// A yes/no flag stored as a number, such as tblCompany.lngMigrationToNextTaxYear.
+    /// </summary>
+    public enum YesNo
+    {
+        Yes = 1
+    }
+
+    /// <summary>
     /// None is 0, so a default or unset PaymentType reads as None rather than Ordinary.
     /// </summary>
     public enum PaymentType

@@ -85,7 +85,19 @@ namespace GalneRen.Payroll.Enums
         UnauthorisedHoliday = 10,
         PartnerSharedParentalPay = 11,
         KITDays = 12,
-        Charity = 13
+        Charity = 13,
+        /// <summary>
+        /// Further absence kinds that the absence calendar (NORMEVEX clsDesign.ReturnCalendarColour)
+        /// gives their own colours.
+        /// </summary>
+        Sickness_SSP = 14,
+        StatutoryMaternity = 15,
+        EnhancedMaternity = 16,
+        CompanyMaternity = 17,
+        OccupationalPension = 18,
+        RoadTrafficAccident = 19,
+        IndustrialAccident = 20,
+        DomesFatality = 21
     }
 
     /// <summary>

@@ -127,11 +127,13 @@ namespace GalneRen.Pensions.Enums
          JobError,
          WorkerInstruction,
          Membership,
-         Contribution
+         Contribution,
+         LeaversAndBenefits
      }
 
      /// <summary>
-     /// Destinations take implicit values 1 to 7 in the order shown. Add new providers at the end.
+     /// Destinations take implicit values (None 0 to End_User_PensionPlan 14) in the order shown.
+     /// Add new providers at the end.
      /// </summary>
      public enum PensionSyncDestination
      {
@@ -142,7 +144,14 @@ namespace GalneRen.Pensions.Enums
          PensionSyncAdmin,
          SmartPension,      
          NOW,
-         Aviva
+         Aviva,
+         NEST,
+         Scottish_Widows,
+         NOW_BACS,
+         PensionPlayEarningsBasedRule,
+         Employer,
+         PensionProvider,
+         End_User_PensionPlan
      }
 
     public enum OptOutViaAPI
@@ -157,7 +166,8 @@ namespace GalneRen.Pensions.Enums
         Printed ,
         Emailed,
         Portaled,
-        Pending
+        Pending,
+        Actioned
     }
 
     /// <summary>

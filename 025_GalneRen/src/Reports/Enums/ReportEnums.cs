@@ -347,7 +347,31 @@ namespace GalneRen.Reports.Enums
          AutoEnrolmentLetter = 1001,
          AutoEnrolmentInsert = 1002,
          NonEnrolmentLetter = 1003,
-         PostponementLetter = 1004
+         PostponementLetter = 1004,
+         PayslipStaffBasicV2 = 3001,
+         PayslipStaffStandardV2 = 3002,
+         PayslipStaffStandardSplitV2 = 3003,
+         PayslipStaffEnhancedV2 = 3004,
+         PayslipStaffEnhancedSplitV2 = 3005,
+         PayslipStaffContractV2 = 3006,
+         PayslipAdvisorBasicV2 = 3007,
+         PayslipAdvisorStandardV2 = 3008,
+         PayslipAdvisorStandardSplitV2 = 3009,
+         PayslipAdvisorEnhancedV2 = 3010,
+         PayslipAdvisorEnhancedSplitV2 = 3011,
+         PayslipAdvisorContractV2 = 3012,
+         PayslipAdvisorContractLightV2 = 3013,
+         PayslipTerminatedStaffBasicV2 = 3014,
+         PayslipTerminatedStaffStandardV2 = 3015,
+         PayslipTerminatedStaffStandardSplitV2 = 3016,
+         PayslipTerminatedStaffEnhancedV2 = 3017,
+         PayslipTerminatedStaffEnhancedSplitV2 = 3018,
+         PayslipTerminatedStaffContractV2 = 3019,
+         PayslipTerminatedAdvisorBasicV2 = 3020,
+         PayslipTerminatedAdvisorStandardV2 = 3021,
+         PayslipTerminatedAdvisorStandardSplitV2 = 3022,
+         PayslipTerminatedAdvisorEnhancedV2 = 3023,
+         PayslipTerminatedAdvisorEnhancedSplitV2 = 3024
        
 
     }
@@ -366,7 +390,7 @@ namespace GalneRen.Reports.Enums
     }
 
     /// <summary>
-    /// Every value is explicit (0 to 23), so reordering lines doesn't change numbers.
+    /// Every value is explicit, so reordering lines doesn't change numbers.
     /// </summary>
     public enum ReportPayslipType 
     {
@@ -393,6 +417,30 @@ namespace GalneRen.Reports.Enums
         SageSelfSeal  =20,
         BoxedSageSelfSeal = 21,
         Umbrella2 = 22,
-        Merit = 23
+        Merit = 23,
+        NotSet = -1,
+        StaffBasic = 24,
+        StaffStandard = 25,
+        StaffStandardSplit = 26,
+        StaffEnhanced = 27,
+        StaffEnhancedSplit = 28,
+        StaffContract = 29,
+        AdvisorBasic = 30,
+        AdvisorStandard = 31,
+        AdvisorStandardSplit = 32,
+        AdvisorEnhanced = 33,
+        AdvisorEnhancedSplit = 34,
+        AdvisorContract = 35,
+        AdvisorContractLight = 36,
+        TerminatedStaffBasic = 37,
+        TerminatedStaffStandard = 38,
+        TerminatedStaffStandardSplit = 39,
+        TerminatedStaffEnhanced = 40,
+        TerminatedStaffEnhancedSplit = 41,
+        TerminatedAdvisorBasic = 42,
+        TerminatedAdvisorStandard = 43,
+        TerminatedAdvisorStandardSplit = 44,
+        TerminatedAdvisorEnhanced = 45,
+        TerminatedAdvisorEnhancedSplit = 46
     }
 }

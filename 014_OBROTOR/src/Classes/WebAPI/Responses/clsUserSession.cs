@@ -1,4 +1,4 @@
-namespace OBROTOR.Classes.WebAPI.Responses
+namespace BRASAVEL.Classes.WebAPI.Responses
 {
 	/// <summary>
 	/// Response data for a logged-in portal user. The tokens are only carried here. This class

@@ -1,10 +1,7 @@
 using System.Data.SqlClient;
 using System.Xml.Serialization;
-using OBROTOR.Classes.PayrollProcessing.Shared.Enumeration;
-using OBROTOR.Classes.PayrollProcessing.Shared.Persisting;
-using OBROTOR.PR;
 
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
     /// <summary>
     /// Employer totals for one company, tax year and month. Amounts are decimal, so pence stay

@@ -1,7 +1,7 @@
 using System;
-using DraleRix.Generic.Constants;
+using GalneRen.Generic.Constants;
 
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
     /// <summary>
     /// A property-bag record for exchange with the web service, serialised through Newtonsoft.Json.
@@ -19,6 +19,7 @@ namespace OBROTOR.Classes.WebAPI.Standard
         public bool blnExludedFromAE { get; set; }
         public bool blnHolidayHours { get; set; }
         public bool blnIrregularPayment { get; set; }
+        public bool blnIsUkResident { get; set; }
         public bool blnOldPayrollIDUnknown { get; set; }
         public bool blnPostponementLetterReceived { get; set; }
         public bool blnSalaried { get; set; }

@@ -1,6 +1,6 @@
 using System;
 
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
     /// <summary>
     /// Plain property bag exchanged with the web portal; it has no logic, so every rule about these

@@ -1,4 +1,4 @@
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
 	/// <summary>
 	/// Plain data class for exchanging pay attachment records over the web API. The class adds no

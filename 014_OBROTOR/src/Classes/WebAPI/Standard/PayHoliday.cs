@@ -1,7 +1,7 @@
-using QUAVOLIX;
+using DORVAVO;
 using System;
 
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
     /// <summary>
     /// Carries one set of holiday pay figures for a pay record during sync with the web service. It

@@ -1,8 +1,8 @@
 using System;
-using OBROTOR;
-using QUAVOLIX.Datasets.Standard;
+using BRASAVEL;
+using DORVAVO.Datasets.Standard;
 
-namespace OBROTOR.Classes.WebAPI.Standard
+namespace BRASAVEL.Classes.WebAPI.Standard
 {
     /// <summary>
     /// Plain data object for carrying one report through the web service. It has no logic, and

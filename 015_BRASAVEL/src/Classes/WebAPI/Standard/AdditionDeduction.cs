@@ -3,7 +3,6 @@
 using System.Data.SqlClient;
 
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstAdditionDeductionTableAdapters;
 
 #endregion
 

@@ -23,6 +23,11 @@ namespace GalneRen.PL.DataGridView.Enums
         AEHealthCheck,
         CompanyInvoiceStatus,
         PensionProviderAPISubmissions,
-        TempUpdate
+        TempUpdate,
+        PayrollPayCheck,
+        PayrollEmployee,
+        LinkedUsers,
+        RedeclarationOfCompliance,
+        AEUpliftPensionsByPensionFund
     }
 }
