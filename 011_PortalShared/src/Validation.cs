@@ -36,12 +36,12 @@ namespace PortalShared
                         objMessage.MessageTitle = "BAD TOKEN";
                         objMessage.MessageDescription = strMessage;
                         objMessage.MessageLocation = "SyncCompany";
-                        objMessage.MessageType = GalneRen.Generic.Enums.MessageType.ERROR;
+                        objMessage.MessageType = GalneRen.Generic.Enums.MessageType.Error;
                         rlsBLLError.Add(objMessage);
                     }
                     else
                     {
-                        rlsBLLError.Add(new clsMessage(strMessage, GalneRen.Generic.Enums.MessageType.ERROR));
+                        rlsBLLError.Add(new clsMessage(strMessage, GalneRen.Generic.Enums.MessageType.Error));
                         blnNoErrors = false;
                     }
                 }
@@ -74,7 +74,7 @@ namespace PortalShared
                 if (strToken.Length == 0)
                 {
 
-                    rlsBLLError.Add(new clsMessage("BAD TOKEN", GalneRen.Generic.Enums.MessageType.ERROR));
+                    rlsBLLError.Add(new clsMessage("BAD TOKEN", GalneRen.Generic.Enums.MessageType.Error));
                     blnNoErrors = false;
 
                 }

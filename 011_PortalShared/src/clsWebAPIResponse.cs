@@ -18,14 +18,14 @@ namespace PortalShared
                 e = new GalneRen.Generic.clsMessage();
                 e.MessageTitle = httpResponse.StatusCode.ToString();
                 e.MessageDescription = httpResponse.StatusDescription;
-                e.MessageType = GalneRen.Generic.Enums.MessageType.ERROR;
+                e.MessageType = GalneRen.Generic.Enums.MessageType.Error;
                 rlsBLLMessage.Add(e);
             }
             else
             {
                 e = new GalneRen.Generic.clsMessage();
                 e.MessageDescription = "(500) An unexpected error occurred on the web server";
-                e.MessageType = GalneRen.Generic.Enums.MessageType.ERROR;
+                e.MessageType = GalneRen.Generic.Enums.MessageType.Error;
                 rlsBLLMessage.Add(e);
             }
         }

@@ -1,8 +1,7 @@
 using Newtonsoft.Json;
 using PortalShared.Messages;
 using GalneRen.Generic;
-using GalneRen.Logging;
-using GalneRen.StringUtil;
+using Enums = GalneRen.Generic.Enums;
 using System;
 using System.Collections.Generic;
 using System.Web;
@@ -176,7 +175,7 @@ namespace PortalShared.General
                                 objClsMessage.MessageDescription = "User logged out";
                                 objClsMessage.MessageLocation = objDeAuthenticateResponse.objResult.strEntity;  // ID of the session for which logout was requested
                             }
-                            objClsMessage.MessageType = Enums.MessageType.Info;
+                            objClsMessage.MessageType = Enums.MessageType.Information;
                             rlsBLLMessage.Add(objClsMessage);
                         }
                         else
@@ -192,7 +191,7 @@ namespace PortalShared.General
                                 objClsMessage.MessageLocation = objDeAuthenticateResponse.objResult.strEntity;  // ID of the session for which logout was requested
                                 if (objDeAuthenticateResponse.objResult.strStatus == "SUCCESS")
                                 {
-                                    objClsMessage.MessageType = Enums.MessageType.Info;
+                                    objClsMessage.MessageType = Enums.MessageType.Information;
                                 }
                                 else
                                 {

@@ -176,7 +176,7 @@ namespace CyteFen
                 // update.
                 if (lngPKPortalTransaction > 0)
                 {
-                    objPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Error, lngPKPortalTransaction, ref rlsMessage);
+                    objPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Failed, lngPKPortalTransaction, ref rlsMessage);
                 }
             }
             catch (Exception)

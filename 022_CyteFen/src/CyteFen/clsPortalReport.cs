@@ -3,7 +3,6 @@ using BRASAVEL;
 using BRASAVEL.Classes.WebAPI.Complex;
 using BRASAVEL.Classes.WebAPI.Responses;
 using DORVAVO.Datasets.Standard;
-using GalneRen.Logging;
 using GalneRen.WebResponse;
 using System;
 using System.Collections.Generic;
@@ -51,7 +50,7 @@ namespace CyteFen
           // in lsResult.
           if (strPortalSubmissionStatus != "SUCCESS")
           {
-            rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.BLLError));
+            rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
             blnResult = false;
           }
         }
@@ -95,7 +94,7 @@ namespace CyteFen
           // adds no message.
           if (strPortalSubmissionStatus == "FAILED")
           {
-            rlsMessage.Add(new clsBLLMessage("P45 Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.BLLError));
+            rlsMessage.Add(new clsBLLMessage("P45 Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
             blnResult = false;
           }
           else if (strPortalSubmissionStatus == "PARTIAL")
@@ -103,9 +102,9 @@ namespace CyteFen
             // Look for BLL Error
             foreach (BRASAVEL.Classes.WebAPI.Responses.clsResult objItem in result.lsResult)
             {
-              if (objItem.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+              if (objItem.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
               {
-                rlsMessage.Add(new clsBLLMessage("P45 Upload Error", "", objItem.strMessage, BRASAVEL.clsEnum.enmMessageType.DataError));
+                rlsMessage.Add(new clsBLLMessage("P45 Upload Error", "", objItem.strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
               }
             }
 
@@ -192,7 +191,7 @@ namespace CyteFen
       {
         // The information message is added only when no BLLError is already in the list. A lookup
         // failure that reported an error is then not hidden behind "nothing to submit".
-        if ((rlsMessages.Where<BRASAVEL.clsBLLMessage>(m => m.MessageType == BRASAVEL.clsEnum.enmMessageType.BLLError).Count()) == 0)
+        if ((rlsMessages.Where<BRASAVEL.clsBLLMessage>(m => m.MessageType == BRASAVEL.clsEnum.enmMessageType.Error).Count()) == 0)
         {
           rlsMessages.Add(new clsBLLMessage("No P45s to submit for this period.", BRASAVEL.clsEnum.enmMessageType.Information));
         }
@@ -285,7 +284,7 @@ namespace CyteFen
       }
       else
       {
-        if ((rlsMessages.Where<BRASAVEL.clsBLLMessage>(m => m.MessageType == BRASAVEL.clsEnum.enmMessageType.BLLError).Count()) == 0)
+        if ((rlsMessages.Where<BRASAVEL.clsBLLMessage>(m => m.MessageType == BRASAVEL.clsEnum.enmMessageType.Error).Count()) == 0)
         {
           rlsMessages.Add(new clsBLLMessage("No P60s to submit for this company.", BRASAVEL.clsEnum.enmMessageType.Information));
         }
@@ -318,7 +317,7 @@ namespace CyteFen
           // error branch using the first result message.
           if (strPortalSubmissionStatus != "SUCCESS" && strPortalSubmissionStatus != "PARTIAL")
           {
-            rlsMessage.Add(new clsBLLMessage("P60 Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.BLLError));
+            rlsMessage.Add(new clsBLLMessage("P60 Upload Error", "", result.lsResult[0].strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
             blnResult = false;
           }
           else if (strPortalSubmissionStatus == "PARTIAL")
@@ -326,9 +325,9 @@ namespace CyteFen
             // Look for BLL Error
             foreach (BRASAVEL.Classes.WebAPI.Responses.clsResult objItem in result.lsResult)
             {
-              if (objItem.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+              if (objItem.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
               {
-                rlsMessage.Add(new clsBLLMessage("P60 Upload Error", "", objItem.strMessage, BRASAVEL.clsEnum.enmMessageType.DataError));
+                rlsMessage.Add(new clsBLLMessage("P60 Upload Error", "", objItem.strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
               }
             }
 

@@ -1,6 +1,7 @@
 using BRASAVEL;
 using BRASAVEL.Classes.WebAPI.Responses;
 using GalneRen.WebResponse;
+using Enums = GalneRen.WebResponse.Enums;
 using System;
 using System.Collections.Generic;
 
@@ -32,13 +33,13 @@ namespace CyteFen
           objError.MessageTitle = "Bad Token";
           objError.MessageDescription = strMessage;
           objError.MessageLocation = "Validate Response";
-          objError.MessageType = BRASAVEL.clsEnum.enmMessageType.BLLError;
+          objError.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
 
           rlsBLLError.Add(objError);
         }
         else
         {
-          rlsBLLError.Add(new clsBLLMessage(strMessage, BRASAVEL.clsEnum.enmMessageType.BLLError));
+          rlsBLLError.Add(new clsBLLMessage(strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
           blnResult = false;
         }
       }
@@ -69,7 +70,7 @@ namespace CyteFen
         {
           if (vobjUserSession.strSessionToken.Length == 0)
           {
-            rlsBLLError.Add(new clsBLLMessage("Invalid Session Token", BRASAVEL.clsEnum.enmMessageType.BLLError));
+            rlsBLLError.Add(new clsBLLMessage("Invalid Session Token", BRASAVEL.clsEnum.enmMessageType.Error));
             blnResult = false;
           }
           else
@@ -77,7 +78,7 @@ namespace CyteFen
         }
         else
         {
-          rlsBLLError.Add(new clsBLLMessage("Invalid Session Token", BRASAVEL.clsEnum.enmMessageType.BLLError));
+          rlsBLLError.Add(new clsBLLMessage("Invalid Session Token", BRASAVEL.clsEnum.enmMessageType.Error));
           blnResult = false;
         }
       }

@@ -8,7 +8,6 @@ using BRASAVEL.Classes.WebAPI.Responses;
 using Newtonsoft.Json;
 using GalneRen;
 using GalneRen.WebResponse;
-using GalneRen.Logging;
 using System.Reflection;
 
 namespace CyteFen
@@ -24,7 +23,7 @@ namespace CyteFen
     // USER LOGIN AND AUTHENTICATION
     // ************************************************************************************************
     public static bool ReturnObjectFromPortal(ref string strDataReceived, int lngFKUser, string strURI,
-      Enums.Action vstrHTTP,
+      GalneRen.WebResponse.Enums.Action vstrHTTP,
       ref List<clsBLLMessage> lsMessage)
     {
       string strLogin = "";
@@ -46,7 +45,7 @@ namespace CyteFen
           {            
             blnResult = RetrieveFromPortal(
                             strURI: strURI,
-                            vstrHttpMethod: Enums.Action.GET.ToString(),
+                            vstrHttpMethod: GalneRen.WebResponse.Enums.Action.GET.ToString(),
                             objUserSession: objUserSession,
                             rstrDataReceived: ref strDataReceived,
                             strPortalSubmissionStatus: ref strPortalSubmissionStatus);
@@ -58,15 +57,15 @@ namespace CyteFen
             clsMain.TruncateUrlIfGreaterThanDbLimit(ref strURI);
 
             objPortalTransaction.UpdateTransactionInTalmevik(
-                         strPortalSessionToken: objUserSession.strSessionToken,
-                         strUrl: strURI,
-                         strPortalResponseJson: strDataReceived,
-                         strPortalRequestJson: "",
-                         intFKUser: lngFKUser,
-                         strRefreshToken: objUserSession.strRefreshToken,
-                         enmPortalSubmissionStatus: (GalneRen.Portal.Enums.PortalSubmissionStatus)intPortalSubmissionStatus,
-                         intFKPortalTransactionHistory: lngFKPortalTransactionHistory,
-                         lsMessage: ref lsMessage);
+                         strSessionToken: objUserSession.strSessionToken,
+                         strURI: strURI,
+                         strDataReceived: strDataReceived,
+                         strDataSent: "",
+                         lngFKUser: lngFKUser,
+                         strRefeshToken: objUserSession.strRefreshToken,
+                         lngenmPortalSubmissionStatus: (GalneRen.Portal.Enums.PortalSubmissionStatus)intPortalSubmissionStatus,
+                         lngPKPortalTransaction: lngFKPortalTransactionHistory,
+                         rlsMessage: ref lsMessage);
 
             // Returns true only when the portal's X-API-STATUS is exactly SUCCESS.
             if (strPortalSubmissionStatus != "SUCCESS")
@@ -81,7 +80,7 @@ namespace CyteFen
         // If the failure came before CreatePortalTransaction, the transaction id is still 0.
         clsMain.SetTransactionToFailed(lngFKPortalTransactionHistory, ref lsMessage);
 
-        lsMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.BLLError));
+        lsMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.Error));
         blnResult = false;
       }
       catch (System.Exception ex)
@@ -98,7 +97,7 @@ namespace CyteFen
     // USER LOGIN AND AUTHENTICATION
     // ************************************************************************************************     
     public static bool SubmitObjectToPortal(object vobj, int vlngFKUser, string vstrURI,
-      Enums.Action vstrHTTP,
+      GalneRen.WebResponse.Enums.Action vstrHTTP,
       ref string strDataReceived,
       ref string strPortalSubmissionStatus,
       ref List<clsBLLMessage> rlsMessage)
@@ -135,15 +134,15 @@ namespace CyteFen
               var intPortalSubmissionStatus = GalneRen.Portal.EnumConversion.clsEnumConversion.GetPortalSubmissionStatusFromWebResponseStatusConstant(strPortalSubmissionStatus);
                                           
               objPortalTransaction.UpdateTransactionInTalmevik(
-                   strPortalSessionToken: objUserSession.strSessionToken,
-                   strUrl: vstrURI,
-                   strPortalResponseJson: strDataReceived,
-                   strPortalRequestJson: strJSON,
-                   intFKUser: vlngFKUser,
-                   strRefreshToken: objUserSession.strRefreshToken,
-                   enmPortalSubmissionStatus: (GalneRen.Portal.Enums.PortalSubmissionStatus)intPortalSubmissionStatus,
-                   intFKPortalTransactionHistory: lngFKPortalTransactionHistory,
-                   lsMessage: ref rlsMessage);
+                   strSessionToken: objUserSession.strSessionToken,
+                   strURI: vstrURI,
+                   strDataReceived: strDataReceived,
+                   strDataSent: strJSON,
+                   lngFKUser: vlngFKUser,
+                   strRefeshToken: objUserSession.strRefreshToken,
+                   lngenmPortalSubmissionStatus: (GalneRen.Portal.Enums.PortalSubmissionStatus)intPortalSubmissionStatus,
+                   lngPKPortalTransaction: lngFKPortalTransactionHistory,
+                   rlsMessage: ref rlsMessage);
             } // If CreatePortalTransaction
           } // if AuthenticateOnPortal
         } // If GetLoginForPortal  
@@ -157,11 +156,11 @@ namespace CyteFen
         if (webEx.Response != null)
         {          
           string result = new StreamReader(webEx.Response.GetResponseStream()).ReadToEnd();                    
-          rlsMessage.Add(new clsBLLMessage(webEx.Message, "", result.ToString(), BRASAVEL.clsEnum.enmMessageType.BLLError));          
+          rlsMessage.Add(new clsBLLMessage(webEx.Message, "", result.ToString(), BRASAVEL.clsEnum.enmMessageType.Error));          
         }
         else
         {
-          rlsMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.BLLError));
+          rlsMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.Error));
         }
         
         blnResult = false;
@@ -330,7 +329,7 @@ namespace CyteFen
       }
       catch (System.Net.WebException webEx)
       {
-        rlsBLLMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.BLLError));
+        rlsBLLMessage.Add(new clsBLLMessage("Error", "", webEx.Message, BRASAVEL.clsEnum.enmMessageType.Error));
         blnResult = false;
       }
       catch (System.Exception ex)
@@ -378,9 +377,9 @@ namespace CyteFen
       clsEnum.enmMessageType enmMessageType = new clsEnum.enmMessageType();
       enmMessageType = clsEnum.enmMessageType.Information;
 
-      if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+      if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
       {
-        enmMessageType = clsEnum.enmMessageType.BLLError;
+        enmMessageType = clsEnum.enmMessageType.Error;
       }
 
       rlsBLLMessage.Add(new clsBLLMessage("Authentication", "", objResult.strMessage, enmMessageType));

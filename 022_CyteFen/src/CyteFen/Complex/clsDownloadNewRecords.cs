@@ -4,6 +4,7 @@ using System.IO;
 using System.Linq;
 using Newtonsoft.Json;
 using System.Xml;
+using System.Xml.Linq;
 using System.Xml.Serialization;
 
 using CyteFenEnums = GalneRen.Portal.Enums;
@@ -372,14 +373,14 @@ namespace CyteFen.Complex
         {
           foreach (DORVAVO.Datasets.Standard.dstTempNewRecord.tblTempNewRecordRow drTempNewRecord in dtTempNewRecord)
           {
-            AddToNewRecordsRowSyncStateList(drTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList(drTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
 
         if (UpdateListOfKeysAndSyncStateInPortal(lsNewRecordsKeysAndSyncState, lngFKUser, ref rlsMessage))
         {
           // Update local state
-          blnSuccess = UpdateSyncProcessStateInLocalDB(lsNewRecordsKeysAndSyncState, GalneRen.Payroll.Enums.SyncProcessState.Complete, ref rlsMessage);
+          blnSuccess = UpdateSyncProcessStateInLocalDB(lsNewRecordsKeysAndSyncState, GalneRen.Payroll.Enums.SyncProcessState.Processed, ref rlsMessage);
         }
 
           return blnSuccess;
@@ -404,7 +405,7 @@ namespace CyteFen.Complex
           List<BRASAVEL.clsBLLMessage> columnNames = new List<BRASAVEL.clsBLLMessage>();
           List<NewRecordsKeysAndSyncState> lsNewRecordsKeysAndSyncState = new List<NewRecordsKeysAndSyncState>();
 
-          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Retrieve, ref rlsMessage);
+          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage);
 
           // An empty response means the portal has nothing new, and no portal update is sent.
           if (strObject.Length > 0)
@@ -443,7 +444,7 @@ namespace CyteFen.Complex
           List<BRASAVEL.clsBLLMessage> columnNames = new List<BRASAVEL.clsBLLMessage>();
           List<NewRecordsKeysAndSyncState> lsNewRecordsKeysAndSyncState = new List<NewRecordsKeysAndSyncState>();
 
-          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Retrieve, ref rlsMessage);
+          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage);
 
           if (strObject.Length > 0)
           {
@@ -478,7 +479,7 @@ namespace CyteFen.Complex
           List<BRASAVEL.clsBLLMessage> columnNames = new List<BRASAVEL.clsBLLMessage>();
           List<NewRecordsKeysAndSyncState> lsNewRecordsKeysAndSyncState = new List<NewRecordsKeysAndSyncState>();
 
-          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Retrieve, ref rlsMessage);
+          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage);
 
           if (strObject.Length > 0)
           {
@@ -512,7 +513,7 @@ namespace CyteFen.Complex
 
         try
         {
-          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Retrieve, ref rlsMessage);
+          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage);
 
           if (strObject.Length > 0)
           {
@@ -546,7 +547,7 @@ namespace CyteFen.Complex
 
         try
         {
-          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Retrieve, ref rlsMessage);
+          CyteFen.clsWebApi.ReturnObjectFromPortal(ref strObject, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage);
 
           if (strObject.Length > 0)
           {
@@ -589,7 +590,7 @@ namespace CyteFen.Complex
           // If there are no records to update don't go any further.
           if (lsNewRecordsKeysAndSyncState.Count == 0) { return false; }
 
-          if (CyteFen.clsWebApi.SubmitObjectToPortal(lsNewRecordsKeysAndSyncState, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.Edit, ref strObject, ref strResponse, ref rlsMessage))
+          if (CyteFen.clsWebApi.SubmitObjectToPortal(lsNewRecordsKeysAndSyncState, lngFKUser, strAPI, GalneRen.WebResponse.Enums.Action.PUT, ref strObject, ref strResponse, ref rlsMessage))
           {
             if (strResponse != "SUCCESS")
             {
@@ -663,68 +664,68 @@ namespace CyteFen.Complex
           if (SaveTempNewRecord(objComplete.Company.lngWPKCompany, strDownloadedByUser, "Company", objComplete.Company.strCompanyName, "", objComplete, objComplete.Company.lngWPKCompany, ref lsMessage))
           {
             // Company table
-            AddToNewRecordsRowSyncStateList("Company", 0, objComplete.Company.lngWPKCompany, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Company", 0, objComplete.Company.lngWPKCompany, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
 
             // CompanySetting table
-            AddToNewRecordsRowSyncStateList("CompanySetting", 0, objComplete.CompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("CompanySetting", 0, objComplete.CompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
 
             // AdditionDeductions table
             foreach (BRASAVEL.Classes.WebAPI.Standard.AdditionDeduction objAdditionDeduction in objComplete.AdditionDeductions)
             {
-              AddToNewRecordsRowSyncStateList("AdditionDeduction", 0, objAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("AdditionDeduction", 0, objAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // AEGroup table
             foreach (BRASAVEL.Classes.WebAPI.Standard.AEGroup objAEGroup in objComplete.AEGroups)
             {
-              AddToNewRecordsRowSyncStateList("AEGroup", 0, objAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("AEGroup", 0, objAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // Division table
             foreach (BRASAVEL.Classes.WebAPI.Standard.Division objDivision in objComplete.Divisions)
             {
-              AddToNewRecordsRowSyncStateList("Division", 0, objDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("Division", 0, objDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // Department table
             foreach (BRASAVEL.Classes.WebAPI.Standard.Department objDepartment in objComplete.Departments)
             {
-              AddToNewRecordsRowSyncStateList("Department", 0, objDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("Department", 0, objDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // EOYTotal table
             foreach (BRASAVEL.Classes.WebAPI.Standard.EOYTotal objEOYTotal in objComplete.EOYTotals)
             {
-              AddToNewRecordsRowSyncStateList("EOYTotal", 0, objEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("EOYTotal", 0, objEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // Location table
             foreach (BRASAVEL.Classes.WebAPI.Standard.Location objLocation in objComplete.Locations)
             {
-              AddToNewRecordsRowSyncStateList("Location", 0, objLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("Location", 0, objLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // PaymentSource table
             foreach (BRASAVEL.Classes.WebAPI.Standard.PaymentSource objPaymentSource in objComplete.PaymentSources)
             {
-              AddToNewRecordsRowSyncStateList("PaymentSource", 0, objPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("PaymentSource", 0, objPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // PensionFund table
             foreach (BRASAVEL.Classes.WebAPI.Standard.PensionFund objPensionFund in objComplete.PensionFunds)
             {
-              AddToNewRecordsRowSyncStateList("PensionFund", 0, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("PensionFund", 0, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
 
             // EmployeeComplete
             foreach (BRASAVEL.Classes.WebAPI.Complex.EmployeeComplete objEmployee in objComplete.Employees)
             {
-              AddToNewRecordsRowSyncStateList("Employee", 0, objEmployee.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("Employee", 0, objEmployee.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
 
               // PensionFund table
               foreach (BRASAVEL.Classes.WebAPI.Standard.EmployeePensionFund objEmpPensionFund in objEmployee.EmployeePensionFunds)
               {
-                AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+                AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
               }
             }
           }
@@ -751,12 +752,12 @@ namespace CyteFen.Complex
           // grouped or filtered by company.
           if (SaveTempNewRecord(objComplete.Employee.lngWPKEmployee, strDownloadedByUser, "Employee", objComplete.Employee.strSurname + " " + objComplete.Employee.strForenames, "", objComplete, objComplete.Employee.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Employee", 0, objComplete.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Employee", 0, objComplete.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
 
             // EmployeePensionFund
             foreach (BRASAVEL.Classes.WebAPI.Standard.EmployeePensionFund objEmpPensionFund in objComplete.EmployeePensionFunds)
             {
-              AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
           }
         }
@@ -775,7 +776,7 @@ namespace CyteFen.Complex
         {
           if (SaveTempNewRecord(newCompany.lngWPKCompany, strDownloadedByUser, "Company", newCompany.strCompanyName, "", newCompany, newCompany.lngWPKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Company", 0, newCompany.lngWPKCompany, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Company", 0, newCompany.lngWPKCompany, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -793,7 +794,7 @@ namespace CyteFen.Complex
         {
           if (SaveTempNewRecord(newEmployee.lngWPKEmployee, strDownloadedByUser, "Employee", newEmployee.strSurname + " " + newEmployee.strForenames, "", newEmployee, newEmployee.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Employee", 0, newEmployee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Employee", 0, newEmployee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -821,7 +822,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objEmployeePensionFund.lngWPKEmployeePensionFund, strDownloadedByUser, "EmployeePensionFund", objEmployeePensionFund.strEmployeeSchemeRef, strRelatedEntityDescription, objEmployeePensionFund, lngWPKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmployeePensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("EmployeePensionFund", 0, objEmployeePensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -862,7 +863,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objPensionFund.lngWPKPensionFund, strDownloadedByUser, "PensionFund", objPensionFund.strPensionFundName, strRelatedEntityDescription, objPensionFund, objPensionFund.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("PensionFund", 0, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("PensionFund", 0, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -884,7 +885,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objPaymentSource.lngWPKPaymentSource, strDownloadedByUser, "PaymentSource", objPaymentSource.strPaymentSource, strRelatedEntityDescription, objPaymentSource, objPaymentSource.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("PaymentSource", 0, objPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("PaymentSource", 0, objPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -906,7 +907,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objAdditionDeduction.lngWPKAdditionDeduction, strDownloadedByUser, "AdditionDeduction", objAdditionDeduction.strDescription, strRelatedEntityDescription, objAdditionDeduction, objAdditionDeduction.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("AdditionDeduction", 0, objAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("AdditionDeduction", 0, objAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -928,7 +929,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objCompanySetting.lngWPKCompanySetting, strDownloadedByUser, "CompanySetting", "Company Setting", strRelatedEntityDescription, objCompanySetting, objCompanySetting.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("CompanySetting", 0, objCompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("CompanySetting", 0, objCompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -950,7 +951,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objAEGroup.lngWPKAEGroup, strDownloadedByUser, "AEGroup", objAEGroup.strAEGroup, strRelatedEntityDescription, objAEGroup, objAEGroup.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("AEGroup", 0, objAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("AEGroup", 0, objAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -972,7 +973,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objDivision.lngWPKDivision, strDownloadedByUser, "Division", objDivision.strDivisionName, strRelatedEntityDescription, objDivision, objDivision.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Division", 0, objDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Division", 0, objDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -994,7 +995,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objDepartment.lngWPKDepartment, strDownloadedByUser, "Department", objDepartment.strDepartmentName, strRelatedEntityDescription, objDepartment, objDepartment.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Department", 0, objDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Department", 0, objDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -1016,7 +1017,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objLocation.lngWPKLocation, strDownloadedByUser, "Location", objLocation.strLocationName, strRelatedEntityDescription, objLocation, objLocation.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("Location", 0, objLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Location", 0, objLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -1038,7 +1039,7 @@ namespace CyteFen.Complex
 
           if (SaveTempNewRecord(objEOYTotal.lngWPKEOYTotal, strDownloadedByUser, "EOYTotal", Convert.ToString(objEOYTotal.lngMonthNumber), strRelatedEntityDescription, objEOYTotal, objEOYTotal.lngWFKCompany, ref lsMessage))
           {
-            AddToNewRecordsRowSyncStateList("EOYTotal", 0, objEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("EOYTotal", 0, objEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Downloaded, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
         }
       }
@@ -1074,8 +1075,8 @@ namespace CyteFen.Complex
         drTempNewRecord.strRelatedEntityDescription = strRelatedEntityDescription;
         drTempNewRecord.strXMLData = GalneRen.clsWeb.SerialiseObjectToXMLString(objEntity);
         drTempNewRecord.dtmDownloaded = DateTime.Now;
-        drTempNewRecord.lngenmUpdateState = (int)GalneRen.Payroll.Enums.SyncState.Local;
-        drTempNewRecord.lngenmProcessState = (int)GalneRen.Payroll.Enums.SyncProcessState.NotProcessed;
+        drTempNewRecord.lngenmUpdateState = (int)GalneRen.Payroll.Enums.SyncState.None;
+        drTempNewRecord.lngenmProcessState = (int)GalneRen.Payroll.Enums.SyncProcessState.None;
         drTempNewRecord.lngWPKCompany = lngWPKCompany;
         // This returns the data layer's result; false means nothing is added to the sync list for
         // this entity.
@@ -1359,7 +1360,7 @@ namespace CyteFen.Complex
               drTempNewRecord.lngLocalPrimaryKey = intPKInserted;
               blnSuccess = clsDALTempNewRecord.UpdateRow(drTempNewRecord, ref rlsBLLMessage);
 
-              AddToNewRecordsRowSyncStateList("Employee", intPKInserted, drEmployee.lngWPKEmployee, drTempNewRecord.lngPKTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+              AddToNewRecordsRowSyncStateList("Employee", intPKInserted, drEmployee.lngWPKEmployee, drTempNewRecord.lngPKTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
             }
           }
       }
@@ -1478,7 +1479,7 @@ namespace CyteFen.Complex
       // Every locally saved entity is reported to the portal as Reject with RowState Saved, along
       // with its holding-table key. A later CleanUpTempNewRecordsAlreadyProcessed uses that key to
       // mark the holding row Complete.
-      AddToNewRecordsRowSyncStateList(strEntityName, intPKJustInserted, intWPK, drTempNewRecord.lngPKTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+      AddToNewRecordsRowSyncStateList(strEntityName, intPKJustInserted, intWPK, drTempNewRecord.lngPKTempNewRecord, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
 
       return blnSuccess;
     }
@@ -1497,7 +1498,7 @@ namespace CyteFen.Complex
 
       if (objCompany.SaveRow(drCompany, ref intPKInserted, ref rlsBLLMessage))
       {
-        AddToNewRecordsRowSyncStateList("CompanySetting", 0, (int)objCompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+        AddToNewRecordsRowSyncStateList("CompanySetting", 0, (int)objCompanySetting.lngWPKCompanySetting, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
       }
       else
       {
@@ -1610,7 +1611,7 @@ namespace CyteFen.Complex
         SetAEGroupDataRowKeyValues(newAEGroup, ref drAEGroup);
         if (objAEGroup.SaveRow(drAEGroup, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("AEGroup", intPKInserted, (int)newAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("AEGroup", intPKInserted, (int)newAEGroup.lngWPKAEGroup, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -1724,7 +1725,7 @@ namespace CyteFen.Complex
         SetPaymentSourceDataRowKeyValues(newPaymentSource, ref drPaymentSource);
         if (objPaymentSource.SaveRow(drPaymentSource, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("PaymentSource", intPKInserted, (int)newPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("PaymentSource", intPKInserted, (int)newPaymentSource.lngWPKPaymentSource, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -1834,7 +1835,7 @@ namespace CyteFen.Complex
         SetDivisionDataRowKeyValues(newDivision, ref drDivision);
         if (objDivision.SaveRow(drDivision, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("Division", intPKInserted, (int)newDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("Division", intPKInserted, (int)newDivision.lngWPKDivision, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -1944,7 +1945,7 @@ namespace CyteFen.Complex
         SetDepartmentDataRowKeyValues(newDepartment, ref drDepartment);
         if (objDepartment.SaveRow(drDepartment, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("Department", intPKInserted, (int)newDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("Department", intPKInserted, (int)newDepartment.lngWPKDepartment, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -2054,7 +2055,7 @@ namespace CyteFen.Complex
         SetLocationDataRowKeyValues(newLocation, ref drLocation);
         if (objLocation.SaveRow(drLocation, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("Location", intPKInserted, (int)newLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("Location", intPKInserted, (int)newLocation.lngWPKLocation, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -2164,7 +2165,7 @@ namespace CyteFen.Complex
         SetEOYTotalDataRowKeyValues(newEOYTotal, ref drEOYTotal);
         if (objEOYTotal.SaveRow(drEOYTotal, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("EOYTotal", intPKInserted, (int)newEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("EOYTotal", intPKInserted, (int)newEOYTotal.lngWPKEOYTotal, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -2274,7 +2275,7 @@ namespace CyteFen.Complex
         SetAdditionDeductionDataRowKeyValues(newAdditionDeduction, ref drAdditionDeduction);
         if (objAdditionDeduction.SaveRow(drAdditionDeduction, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("AdditionDeduction", intPKInserted, (int)newAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("AdditionDeduction", intPKInserted, (int)newAdditionDeduction.lngWPKAdditionDeduction, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -2387,7 +2388,7 @@ namespace CyteFen.Complex
         SetPensionFundDataRowKeyValues(newPensionFund, ref drPensionFund);
         if (objPensionFund.SaveRow(drPensionFund, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("PensionFund", intPKInserted, (int)newPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("PensionFund", intPKInserted, (int)newPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {
@@ -2511,7 +2512,7 @@ namespace CyteFen.Complex
         {
           if (objEmployee.SaveRow(drEmployee, ref intPKInserted, ref rlsBLLMessage))
           {
-            AddToNewRecordsRowSyncStateList("Employee", intPKInserted, (int)newEmployee.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("Employee", intPKInserted, (int)newEmployee.Employee.lngWPKEmployee, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
           }
           else
           {
@@ -2613,7 +2614,7 @@ namespace CyteFen.Complex
         SetEmployeePensionFundDataRowKeyValues(newEmployeePensionFund, ref drEmployeePensionFund);
         if (objEmployeePensionFund.SaveRow(drEmployeePensionFund, ref intPKInserted, ref rlsBLLMessage))
         {
-          AddToNewRecordsRowSyncStateList("EmployeePensionFund", intPKInserted, (int)newEmployeePensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Saved, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("EmployeePensionFund", intPKInserted, (int)newEmployeePensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Active, ref lsNewRecordsKeysAndSyncState);
         }
         else
         {

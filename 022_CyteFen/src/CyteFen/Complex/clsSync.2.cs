@@ -91,10 +91,10 @@ namespace CyteFen.Complex
             DbEntityComplete objDbEntityComplete = new DbEntityComplete();
 
             // Get the complex company object
-            if (GetDbEntitiesNotSubmitted(GalneRen.Portal.Enums.PortalRowStatus.UpdatedToLive, ref objDbEntityComplete))
+            if (GetDbEntitiesNotSubmitted(GalneRen.Portal.Enums.PortalRowStatus.Sent, ref objDbEntityComplete))
             {
                 // send post request to upload the complex object to the portal
-                if (clsWebApi.SubmitObjectToPortal(objDbEntityComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Update, ref strResponseContent, ref strResult, ref rlsMessages))
+                if (clsWebApi.SubmitObjectToPortal(objDbEntityComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.PUT, ref strResponseContent, ref strResult, ref rlsMessages))
                 {
                     // deserialize the response result
                     // if all records successful
@@ -155,7 +155,7 @@ namespace CyteFen.Complex
             }
             else
             {
-                lsBLLMessage.Add(new BRASAVEL.clsBLLMessage("No companies to submit", "", "Check that Portal Synchronisation is activiated in Company Maintenance.", BRASAVEL.clsEnum.enmMessageType.Info));
+                lsBLLMessage.Add(new BRASAVEL.clsBLLMessage("No companies to submit", "", "Check that Portal Synchronisation is activiated in Company Maintenance.", BRASAVEL.clsEnum.enmMessageType.Information));
             }
 
             return blnSuccess;
@@ -192,12 +192,12 @@ namespace CyteFen.Complex
             List<CompanyComplete> lsCompanyComplete = new List<CompanyComplete>();
 
             // Get the complex company object
-            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
+            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
             {
                 if (lsCompanyComplete.Count > 0)
                 {
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsCompanyComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Create, ref strResponseContent, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsCompanyComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.POST, ref strResponseContent, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -269,12 +269,12 @@ namespace CyteFen.Complex
             List<EmployeeComplete> lsEmployeeComplete = new List<EmployeeComplete>();
 
             // Get the complex company object
-            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.UpdatedToLive, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
+            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Sent, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
             {
                 if (lsCompanyComplete.Count > 0)
                 {
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsCompanyComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Update, ref strResponseContent, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsCompanyComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.PUT, ref strResponseContent, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -336,12 +336,12 @@ namespace CyteFen.Complex
             List<EmployeeComplete> lsEmployeeComplete = new List<EmployeeComplete>();
 
             // Get the complex company object
-            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
+            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
             {
                 if (lsEmployeeComplete.Count > 0)
                 {
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsEmployeeComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Create, ref strResponseContent, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsEmployeeComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.POST, ref strResponseContent, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -402,12 +402,12 @@ namespace CyteFen.Complex
             List<EmployeeComplete> lsEmployeeComplete = new List<EmployeeComplete>();
 
             // Get the complex company object
-            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.UpdatedToLive, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
+            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.Sent, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
             {
                 if (lsEmployeeComplete.Count > 0)
                 {
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsEmployeeComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Update, ref strResponseContent, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsEmployeeComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.PUT, ref strResponseContent, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -469,12 +469,12 @@ namespace CyteFen.Complex
             List<PayComplete> lsPayComplete = new List<PayComplete>();
 
             // Get the complex company object
-            if (GetComplexPayUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, vblnDetailedOutputLog, ref lsPayComplete, ref rlsMessages))
+            if (GetComplexPayUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, vblnDetailedOutputLog, ref lsPayComplete, ref rlsMessages))
             {
                 if (lsPayComplete.Count > 0)
                 {
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsPayComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Create, ref strResponse, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsPayComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.POST, ref strResponse, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -535,7 +535,7 @@ namespace CyteFen.Complex
             List<PayComplete> lsPayComplete = new List<PayComplete>();
 
             // Get the complex company object
-            if (GetComplexPayUploadByCompanyAndTaxPeriod(intFKCompany, intTaxPeriod, enmPayFrequency, GalneRen.Portal.Enums.PortalRowStatus.New, vblnDetailedOutputLog, ref lsPayComplete, ref rlsMessages))
+            if (GetComplexPayUploadByCompanyAndTaxPeriod(intFKCompany, intTaxPeriod, enmPayFrequency, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, vblnDetailedOutputLog, ref lsPayComplete, ref rlsMessages))
             {
                 if (lsPayComplete.Count > 0)
                 {
@@ -549,7 +549,7 @@ namespace CyteFen.Complex
 
 
                     // send post request to upload the complex object to the portal
-                    if (clsWebApi.SubmitObjectToPortal(lsPayComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.Create, ref strResponse, ref strResult, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(lsPayComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.POST, ref strResponse, ref strResult, ref rlsMessages))
                     {
                         // deserialize the response result
                         // if all records successful
@@ -566,7 +566,7 @@ namespace CyteFen.Complex
                         }
                         else
                         {
-                            rlsMessages.Add(new clsBLLMessage(intNumberUploaded.ToString() + (intNumberUploaded == 1 ? " payslip " : " payslips ")  + "uploaded successfully.", clsEnum.enmMessageType.Info));
+                            rlsMessages.Add(new clsBLLMessage(intNumberUploaded.ToString() + (intNumberUploaded == 1 ? " payslip " : " payslips ")  + "uploaded successfully.", clsEnum.enmMessageType.Information));
                         }
                     }
                     else
@@ -580,7 +580,7 @@ namespace CyteFen.Complex
             {
                 if (rlsMessages.Where(m => m.MessageType == clsEnum.enmMessageType.Error).Count() == 0)
                 {
-                    rlsMessages.Add(new clsBLLMessage("No payslips to submit for this period.", clsEnum.enmMessageType.Info));
+                    rlsMessages.Add(new clsBLLMessage("No payslips to submit for this period.", clsEnum.enmMessageType.Information));
                 }              
             }
 
@@ -604,7 +604,7 @@ namespace CyteFen.Complex
                 strAPIRequest = clsWebApi.GetAPIURI() + "/Employee/SetEmployeeToLeaver";
 
                 // send post request to upload the complex object to the portal
-                if (clsWebApi.SubmitObjectToPortal(lsEmployeeLeaver, intFKUser, strAPIRequest, Action.Update, ref strContent, ref strResponse, ref rlsMessage))
+                if (clsWebApi.SubmitObjectToPortal(lsEmployeeLeaver, intFKUser, strAPIRequest, Action.PUT, ref strContent, ref strResponse, ref rlsMessage))
                 {
                     // deserialize the response result
                     // if all records successful
@@ -621,7 +621,7 @@ namespace CyteFen.Complex
                     {
                         foreach (clsResult objResult in objResultResponse.lsResult)
                         {
-                            if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+                            if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                             {
                                 rlsMessage.Add(new clsBLLMessage("P45 Upload Error", "", objResult.strMessage, clsEnum.enmMessageType.Warning));
                             }
@@ -631,7 +631,7 @@ namespace CyteFen.Complex
                     }
                     else if (strResponse == "SUCCESS")
                     {
-                        rlsMessage.Add(new clsBLLMessage(lsEmployeeLeaver.Count.ToString() + (lsEmployeeLeaver.Count == 1 ? " employee " : " employees ") + "set to leaver on portal.", clsEnum.enmMessageType.Info));
+                        rlsMessage.Add(new clsBLLMessage(lsEmployeeLeaver.Count.ToString() + (lsEmployeeLeaver.Count == 1 ? " employee " : " employees ") + "set to leaver on portal.", clsEnum.enmMessageType.Information));
                     }
 
                 }

@@ -6,17 +6,17 @@ using GalneRen.Payroll.Enums;
 using GalneRen.Portal.Enums;
 using BRASAVEL;
 
-using DORVAVO.Datasets.Extended.dstxPortalPay;
-using DORVAVO.Datasets.Extended.dstxPortalPayAdditionDeduction;
-using DORVAVO.Datasets.Extended.dstxPortalPayAEO;
-using DORVAVO.Datasets.Extended.dstxPortalPayHoliday;
-using DORVAVO.Datasets.Extended.dstxPortalPaySAP;
-using DORVAVO.Datasets.Extended.dstxPortalPaySMP;
-using DORVAVO.Datasets.Extended.dstxPortalPayNI;
-using DORVAVO.Datasets.Extended.dstxPortalPayPensionFund;
-using DORVAVO.Datasets.Extended.dstxPortalPaySPP;
-using DORVAVO.Datasets.Extended.dstxPortalPaySharedPL;
-using DORVAVO.Datasets.Extended.dstxPortalPaySick;
+using static DORVAVO.Datasets.Extended.dstxPortalPay;
+using static DORVAVO.Datasets.Extended.dstxPortalPayAdditionDeduction;
+using static DORVAVO.Datasets.Extended.dstxPortalPayAEO;
+using static DORVAVO.Datasets.Extended.dstxPortalPayHoliday;
+using static DORVAVO.Datasets.Extended.dstxPortalPaySAP;
+using static DORVAVO.Datasets.Extended.dstxPortalPaySMP;
+using static DORVAVO.Datasets.Extended.dstxPortalPayNI;
+using static DORVAVO.Datasets.Extended.dstxPortalPayPensionFund;
+using static DORVAVO.Datasets.Extended.dstxPortalPaySPP;
+using static DORVAVO.Datasets.Extended.dstxPortalPaySharedPL;
+using static DORVAVO.Datasets.Extended.dstxPortalPaySick;
 
 namespace CyteFen.Complex
 {

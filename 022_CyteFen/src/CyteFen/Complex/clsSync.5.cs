@@ -5,10 +5,8 @@ using System.Linq;
 using System.Data.SqlClient;
 using BRASAVEL;
 using DORVAVO;
-using DORVAVO.DatasetsTableAdapters;
 using BRASAVEL.Classes.WebAPI.Complex;
 using BRASAVEL.Classes.WebAPI.Standard;
-using GalneRen.Misc.Enums;
 using GalneRen.Portal.Enums;
 using GalneRen.WebResponse.Enums;
 using Newtonsoft.Json;
@@ -167,14 +165,14 @@ namespace CyteFen.Complex
 
             // GetAdditionDeductions returns false only when no rows are pending, so false here
             // means there is nothing to do, not an error.
-            if (GetAdditionDeductions(intPKCompany, PortalRowStatus.New, ref lsAdditionDeduction) == false)
+            if (GetAdditionDeductions(intPKCompany, PortalRowStatus.SendAndCreate, ref lsAdditionDeduction) == false)
             {
                 return true;
             }
 
             // A failed submit returns before results are processed, so no local row is marked as
             // handled when the portal did not accept the batch.
-            if (SubmitAdditionDeductions(intFKSoftwareSubmittingUser, PortalRowStatus.New, lsAdditionDeduction, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitAdditionDeductions(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndCreate, lsAdditionDeduction, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -196,12 +194,12 @@ namespace CyteFen.Complex
             clsPortalAdditionDeduction objPortalAdditionDeduction = new clsPortalAdditionDeduction();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetAdditionDeductions(intPKCompany, PortalRowStatus.Updated, ref lsAdditionDeduction) == false)
+            if (GetAdditionDeductions(intPKCompany, PortalRowStatus.SendAndUpdate, ref lsAdditionDeduction) == false)
             {
                 return true;
             }
 
-            if (SubmitAdditionDeductions(intFKSoftwareSubmittingUser, PortalRowStatus.Updated, lsAdditionDeduction, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitAdditionDeductions(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndUpdate, lsAdditionDeduction, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -242,7 +240,7 @@ namespace CyteFen.Complex
             string strJSONResponse = "";
             string strValidationResult = "";
 
-            if (clsWebApi.SubmitObjectToPortal(lsAdditionDeduction, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.New ? Action.Create : Action.Update), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
+            if (clsWebApi.SubmitObjectToPortal(lsAdditionDeduction, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.SendAndCreate ? Action.POST : Action.PUT), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
             {
                 // The response is parsed whenever the call succeeds, so lsResults is filled even
                 // when validation did not return SUCCESS. Callers still get false in that case and
@@ -274,13 +272,13 @@ namespace CyteFen.Complex
             clsPortalAEGroup objPortalAEGroup = new clsPortalAEGroup();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetAEGroups(intPKCompany, PortalRowStatus.New, ref lsAEGroup) == false)
+            if (GetAEGroups(intPKCompany, PortalRowStatus.SendAndCreate, ref lsAEGroup) == false)
             {
                 return true;
             }
 
             // On failure the results are not processed, so the rows stay pending for a later run.
-            if (SubmitAEGroups(intFKSoftwareSubmittingUser, PortalRowStatus.New, lsAEGroup, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitAEGroups(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndCreate, lsAEGroup, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -298,12 +296,12 @@ namespace CyteFen.Complex
             clsPortalAEGroup objPortalAEGroup = new clsPortalAEGroup();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetAEGroups(intPKCompany, PortalRowStatus.Updated, ref lsAEGroup) == false)
+            if (GetAEGroups(intPKCompany, PortalRowStatus.SendAndUpdate, ref lsAEGroup) == false)
             {
                 return true;
             }
 
-            if (SubmitAEGroups(intFKSoftwareSubmittingUser, PortalRowStatus.Updated, lsAEGroup, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitAEGroups(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndUpdate, lsAEGroup, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -342,7 +340,7 @@ namespace CyteFen.Complex
             string strJSONResponse = "";
             string strValidationResult = "";
 
-            if (clsWebApi.SubmitObjectToPortal(lsAEGroup, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.New ? Action.Create : Action.Update), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
+            if (clsWebApi.SubmitObjectToPortal(lsAEGroup, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.SendAndCreate ? Action.POST : Action.PUT), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
             {
                 clsResultResponse objResultResponse1 = JsonConvert.DeserializeObject<clsResultResponse>(strJSONResponse);
 
@@ -370,14 +368,14 @@ namespace CyteFen.Complex
             clsPortalDepartment objPortalDepartment = new clsPortalDepartment();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetDepartments(intPKCompany, PortalRowStatus.New, ref lsDepartment) == false)
+            if (GetDepartments(intPKCompany, PortalRowStatus.SendAndCreate, ref lsDepartment) == false)
             {
                 return true;
             }
 
             // A rejected or failed submit stops before results are processed, leaving local rows
             // unmarked.
-            if (SubmitDepartments(intFKSoftwareSubmittingUser, PortalRowStatus.New, lsDepartment, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitDepartments(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndCreate, lsDepartment, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -395,12 +393,12 @@ namespace CyteFen.Complex
             clsPortalDepartment objPortalDepartment = new clsPortalDepartment();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetDepartments(intPKCompany, PortalRowStatus.Updated, ref lsDepartment) == false)
+            if (GetDepartments(intPKCompany, PortalRowStatus.SendAndUpdate, ref lsDepartment) == false)
             {
                 return true;
             }
 
-            if (SubmitDepartments(intFKSoftwareSubmittingUser, PortalRowStatus.Updated, lsDepartment, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitDepartments(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndUpdate, lsDepartment, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -439,7 +437,7 @@ namespace CyteFen.Complex
             string strJSONResponse = "";
             string strValidationResult = "";
 
-            if (clsWebApi.SubmitObjectToPortal(lsDepartment, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.New ? Action.Create : Action.Update), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
+            if (clsWebApi.SubmitObjectToPortal(lsDepartment, intFKSoftwareSubmittingUser, strURL, (enmPortalRowStatus == PortalRowStatus.SendAndCreate ? Action.POST : Action.PUT), ref strJSONResponse, ref strValidationResult, ref lsBLLMessage))
             {
                 clsResultResponse objResultResponse1 = JsonConvert.DeserializeObject<clsResultResponse>(strJSONResponse);
 
@@ -468,14 +466,14 @@ namespace CyteFen.Complex
             clsPortalDivision objPortalDivision = new clsPortalDivision();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetDivisions(intPKCompany, PortalRowStatus.New, ref lsDivision) == false)
+            if (GetDivisions(intPKCompany, PortalRowStatus.SendAndCreate, ref lsDivision) == false)
             {
                 return true;
             }
 
             // Results are processed only after an accepted submit, so on failure the divisions
             // remain pending and are picked up again on the next run.
-            if (SubmitDivisions(intFKSoftwareSubmittingUser, PortalRowStatus.New, lsDivision, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitDivisions(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndCreate, lsDivision, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }
@@ -493,12 +491,12 @@ namespace CyteFen.Complex
             clsPortalDivision objPortalDivision = new clsPortalDivision();
             List<clsResult> lsResults = new List<clsResult>();
 
-            if (GetDivisions(intPKCompany, PortalRowStatus.Updated, ref lsDivision) == false)
+            if (GetDivisions(intPKCompany, PortalRowStatus.SendAndUpdate, ref lsDivision) == false)
             {
                 return true;
             }
 
-            if (SubmitDivisions(intFKSoftwareSubmittingUser, PortalRowStatus.Updated, lsDivision, ref lsResults, ref lsBLLMessage) == false)
+            if (SubmitDivisions(intFKSoftwareSubmittingUser, PortalRowStatus.SendAndUpdate, lsDivision, ref lsResults, ref lsBLLMessage) == false)
             {
                 return false;
             }

@@ -52,7 +52,7 @@ namespace CyteFen.Complex
                     lsDivision,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -89,9 +89,9 @@ namespace CyteFen.Complex
             List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults = new List<BRASAVEL.Classes.WebAPI.Responses.clsResult>();
 
             //Send all new
-            if (GetEOYTotals(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, ref lsEOYTotal))
+            if (GetEOYTotals(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, ref lsEOYTotal))
             {
-                if (SubmitEOYTotals(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.New, lsEOYTotal, ref lsResults, ref lsBLLMessage))
+                if (SubmitEOYTotals(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, lsEOYTotal, ref lsResults, ref lsBLLMessage))
                 {
                     // The return value of result processing is not checked. Per-row failures reach
                     // the caller only through lsBLLMessage.
@@ -116,10 +116,10 @@ namespace CyteFen.Complex
 
 
             //Send all edits
-            if (GetEOYTotals(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Edited, ref lsEOYTotal))
+            if (GetEOYTotals(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref lsEOYTotal))
             {
 
-                if (SubmitEOYTotals(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.Edited, lsEOYTotal, ref lsResults, ref lsBLLMessage))
+                if (SubmitEOYTotals(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, lsEOYTotal, ref lsResults, ref lsBLLMessage))
                 {
                     objPortalEOYTotal.ProcessEOYTotalResults(lsResults, ref lsBLLMessage);
                 }
@@ -167,7 +167,7 @@ namespace CyteFen.Complex
                     lsEOYTotal,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -198,9 +198,9 @@ namespace CyteFen.Complex
             List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults = new List<BRASAVEL.Classes.WebAPI.Responses.clsResult>();
 
             //Send all new
-            if (GetLocations(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, ref lsLocation))
+            if (GetLocations(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, ref lsLocation))
             {
-                if (SubmitLocations(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.New, lsLocation, ref lsResults, ref lsBLLMessage))
+                if (SubmitLocations(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, lsLocation, ref lsResults, ref lsBLLMessage))
                 {
                     // The outcome of result processing is reported only through lsBLLMessage, not
                     // through the return value.
@@ -224,10 +224,10 @@ namespace CyteFen.Complex
 
 
             //Send all edits
-            if (GetLocations(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Edited, ref lsLocation))
+            if (GetLocations(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref lsLocation))
             {
 
-                if (SubmitLocations(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.Edited, lsLocation, ref lsResults, ref lsBLLMessage))
+                if (SubmitLocations(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, lsLocation, ref lsResults, ref lsBLLMessage))
                 {
                     objPortalLocation.ProcessLocationResults(lsResults, ref lsBLLMessage);
                 }
@@ -275,7 +275,7 @@ namespace CyteFen.Complex
                     lsLocation,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -306,9 +306,9 @@ namespace CyteFen.Complex
             List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults = new List<BRASAVEL.Classes.WebAPI.Responses.clsResult>();
 
             //Send all new
-            if (GetPaymentSources(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, ref lsPaymentSource))
+            if (GetPaymentSources(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, ref lsPaymentSource))
             {
-                if (SubmitPaymentSources(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.New, lsPaymentSource, ref lsResults, ref lsBLLMessage))
+                if (SubmitPaymentSources(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, lsPaymentSource, ref lsResults, ref lsBLLMessage))
                 {
                     // The return value of result processing is not checked here.
                     objPortalPaymentSource.ProcessPaymentSourceResults(lsResults, ref lsBLLMessage);
@@ -331,10 +331,10 @@ namespace CyteFen.Complex
 
 
             //Send all edits
-            if (GetPaymentSources(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Edited, ref lsPaymentSource))
+            if (GetPaymentSources(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref lsPaymentSource))
             {
 
-                if (SubmitPaymentSources(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.Edited, lsPaymentSource, ref lsResults, ref lsBLLMessage))
+                if (SubmitPaymentSources(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, lsPaymentSource, ref lsResults, ref lsBLLMessage))
                 {
                     objPortalPaymentSource.ProcessPaymentSourceResults(lsResults, ref lsBLLMessage);
                 }
@@ -382,7 +382,7 @@ namespace CyteFen.Complex
                     lsPaymentSource,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -412,9 +412,9 @@ namespace CyteFen.Complex
             List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults = new List<BRASAVEL.Classes.WebAPI.Responses.clsResult>();
 
             //Send all new
-            if (GetPensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, ref lsPensionFund))
+            if (GetPensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, ref lsPensionFund))
             {
-                if (SubmitPensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.New, lsPensionFund, ref lsResults, ref lsBLLMessage))
+                if (SubmitPensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, lsPensionFund, ref lsResults, ref lsBLLMessage))
                 {
                     // Per-row outcomes are reported through lsBLLMessage, not through the return
                     // value.
@@ -438,10 +438,10 @@ namespace CyteFen.Complex
 
 
             //Send all edits
-            if (GetPensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Edited, ref lsPensionFund))
+            if (GetPensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref lsPensionFund))
             {
 
-                if (SubmitPensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.Edited, lsPensionFund, ref lsResults, ref lsBLLMessage))
+                if (SubmitPensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, lsPensionFund, ref lsResults, ref lsBLLMessage))
                 {
                     objPortalPensionFund.ProcessPensionFundResults(lsResults, ref lsBLLMessage);
                 }
@@ -489,7 +489,7 @@ namespace CyteFen.Complex
                     lsPensionFund,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -519,9 +519,9 @@ namespace CyteFen.Complex
             List<BRASAVEL.Classes.WebAPI.Responses.clsResult> lsResults = new List<BRASAVEL.Classes.WebAPI.Responses.clsResult>();
 
             //Send all new
-            if (GetEmployeePensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.New, ref lsEmployeePensionFund))
+            if (GetEmployeePensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, ref lsEmployeePensionFund))
             {
-                if (SubmitEmployeePensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.New, lsEmployeePensionFund, ref lsResults, ref lsBLLMessage))
+                if (SubmitEmployeePensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate, lsEmployeePensionFund, ref lsResults, ref lsBLLMessage))
                 {
                     // The return value of result processing is not checked.
                     objPortalEmployeePensionFund.ProcessEmployeePensionFundResults(lsResults, ref lsBLLMessage);
@@ -544,10 +544,10 @@ namespace CyteFen.Complex
 
 
             //Send all edits
-            if (GetEmployeePensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Edited, ref lsEmployeePensionFund))
+            if (GetEmployeePensionFunds(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref lsEmployeePensionFund))
             {
 
-                if (SubmitEmployeePensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.Edited, lsEmployeePensionFund, ref lsResults, ref lsBLLMessage))
+                if (SubmitEmployeePensionFunds(intFKSoftwareSubmittingUser, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, lsEmployeePensionFund, ref lsResults, ref lsBLLMessage))
                 {
                     objPortalEmployeePensionFund.ProcessEmployeePensionFundResults(lsResults, ref lsBLLMessage);
                 }
@@ -595,7 +595,7 @@ namespace CyteFen.Complex
                     lsEmployeePensionFund,
                     intFKSoftwareSubmittingUser,
                     webAPIUrl,
-                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.New ? GalneRen.WebResponse.Enums.Action.Create : GalneRen.WebResponse.Enums.Action.Update,
+                    enmPortalRowStatus == GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate ? GalneRen.WebResponse.Enums.Action.POST : GalneRen.WebResponse.Enums.Action.PUT,
                     ref responseString,
                     ref statusCode,
                     ref lsBLLMessage))
@@ -628,7 +628,7 @@ namespace CyteFen.Complex
                 {
                     // An error result adds a message to lsBLLMessage and does not change the
                     // return value.
-                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Error)
+                    if (objResult.enmStatus == GalneRen.Portal.Enums.RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new BRASAVEL.clsBLLMessage("Upload Error", "Pension Provider", objResult.strMessage, BRASAVEL.clsEnum.enmMessageType.Error));
                     }

@@ -1,6 +1,7 @@
 using BRASAVEL;
 using BRASAVEL.Classes.WebAPI.Complex;
 using GalneRen.Portal;
+using Enums = GalneRen.Portal.Enums;
 using System.Collections.Generic;
 
 namespace CyteFen.Complex
@@ -101,9 +102,9 @@ namespace CyteFen.Complex
             {
                 // A company the portal rejected becomes a Danger message, and none of its child
                 // results are applied. Processing then moves on to the next company.
-                if (objCompanyCompleteResponse.Company.enmStatus == Enums.RecordStatus.Failure)
+                if (objCompanyCompleteResponse.Company.enmStatus == Enums.RecordStatus.Failed)
                 {
-                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Company", objCompanyCompleteResponse.Company.strMessage, clsEnum.enmMessageType.Danger));
+                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Company", objCompanyCompleteResponse.Company.strMessage, clsEnum.enmMessageType.Error));
                 }
                 else if (!objPortalCompany.UpdateCompanyWPK(objCompanyCompleteResponse.Company, ref lsBLLMessage))
                 {
@@ -142,11 +143,11 @@ namespace CyteFen.Complex
 
             foreach (EmployeeCompleteResult objEmployeeCompleteResponse in lsEmployeeCompleteResponse)
             {
-                if (objEmployeeCompleteResponse.Employee.enmStatus == Enums.RecordStatus.Failure)
+                if (objEmployeeCompleteResponse.Employee.enmStatus == Enums.RecordStatus.Failed)
                 {
                     // A rejected employee adds a Danger message, and its pension fund results are
                     // not applied.
-                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Employee", objEmployeeCompleteResponse.Employee.strMessage, clsEnum.enmMessageType.Danger));
+                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Employee", objEmployeeCompleteResponse.Employee.strMessage, clsEnum.enmMessageType.Error));
                 }
                 else
                 {
@@ -182,9 +183,9 @@ namespace CyteFen.Complex
             {
                 // A rejected pay record only adds a Danger message carrying the portal's text, and
                 // it never reaches UpdatePayWPK.
-                if (objPayCompleteResponse.Pay.enmStatus == Enums.RecordStatus.Failure)
+                if (objPayCompleteResponse.Pay.enmStatus == Enums.RecordStatus.Failed)
                 {
-                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Pay", objPayCompleteResponse.Pay.strMessage, clsEnum.enmMessageType.Danger));
+                    lsBLLMessage.Add(new clsBLLMessage("Upload Error", "Pay", objPayCompleteResponse.Pay.strMessage, clsEnum.enmMessageType.Error));
                 }
                 else if (!objPortalPay.UpdatePayWPK(objPayCompleteResponse.Pay, ref lsBLLMessage))
                 {

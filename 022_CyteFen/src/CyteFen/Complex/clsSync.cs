@@ -10,14 +10,13 @@ using GalneRen;
 using BRASAVEL;
 using BRASAVEL.Classes.WebAPI.Complex;
 using BRASAVEL.Classes.WebAPI.Responses;
-using BRASAVEL.Classes.WebAPI.ResponseMessages;
 
 using DORVAVO.Datasets.Standard;
 
 using GalneRen.WebResponse.Enums;
 using GalneRen.Portal.Enums;
 using GalneRen.Payroll.Enums;
-using GalneRen.Standard;
+using Action = GalneRen.WebResponse.Enums.Action;
 
 namespace CyteFen.Complex
 {
@@ -43,7 +42,7 @@ namespace CyteFen.Complex
             string strResponse = "";
             string strEnum = "";
 
-            if (clsWebApi.SubmitObjectToPortal(strConnectionCode, lngFKSoftwareSubmittingUser, strURI, Action.Update, ref strResponse, ref strEnum, ref rlsMessages))
+            if (clsWebApi.SubmitObjectToPortal(strConnectionCode, lngFKSoftwareSubmittingUser, strURI, Action.PUT, ref strResponse, ref strEnum, ref rlsMessages))
             {
                 clsResultResponse objResultResponse = JsonConvert.DeserializeObject<clsResultResponse>(strResponse);
                 
@@ -75,7 +74,7 @@ namespace CyteFen.Complex
                 return false;
 
             // After activation, only companies whose rows have not yet been submitted are created.
-            return CreateComplexCompaniesOnPortal(PortalRowStatus.NotSubmitted, lngFKSoftwareSubmittingUser, ref lsMessages);
+            return CreateComplexCompaniesOnPortal(PortalRowStatus.SendAndCreate, lngFKSoftwareSubmittingUser, ref lsMessages);
         }
 
         // Update the local WPK values based on submissions that have not been processed.
@@ -88,7 +87,7 @@ namespace CyteFen.Complex
 
             // Only rows not yet processed are applied. If the lookup returns false, nothing is
             // done and the method still returns true.
-            if (objTempWPKUpdate.GetRowsByEnumProcessState(ProcessState.NotProcessed, ref dtTempWPKUpdate))
+            if (objTempWPKUpdate.GetRowsByEnumProcessState((int)clsEnum.enmTempWPKUpdateProcessState.NotProcessed, ref dtTempWPKUpdate))
             {
                 foreach (dstTempWPKUpdate.tblTempWPKUpdateRow Row in dtTempWPKUpdate.Rows)
                 {
@@ -206,7 +205,7 @@ namespace CyteFen.Complex
 
             // Any Incomplete row in the whole table makes the process incomplete. If the lookup
             // itself fails, it is treated as complete.
-            if (objTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.Incomplete, ref dtTempUpdate))
+            if (objTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.None, ref dtTempUpdate))
             {
                 if (dtTempUpdate.Rows.Count > 0)
                 {
@@ -226,7 +225,7 @@ namespace CyteFen.Complex
 
             // Only update rows whose parent is this company are considered. If the lookup fails,
             // it is treated as complete.
-            if (objTempUpdate.GetTempUpdateRowsByenmProcessStateAndParent("Company", lngPKCompany, SyncProcessState.Incomplete, ref dtTempUpdate))
+            if (objTempUpdate.GetTempUpdateRowsByenmProcessStateAndParent("Company", lngPKCompany, SyncProcessState.None, ref dtTempUpdate))
             {
                 if (dtTempUpdate.Rows.Count > 0)
                 {
@@ -310,7 +309,7 @@ namespace CyteFen.Complex
             // An empty list sends nothing and counts as success.
             if (dcRequestList.Count > 0)
             {
-                if (clsWebApi.SubmitObjectToPortal(dcRequestList, vlngFKSoftwareSubmittingUser, apiURI, Action.Update, ref strResponse, ref strEnum, ref rlsMessages))
+                if (clsWebApi.SubmitObjectToPortal(dcRequestList, vlngFKSoftwareSubmittingUser, apiURI, Action.PUT, ref strResponse, ref strEnum, ref rlsMessages))
                 {
                     clsResultResponse objResultResponse = JsonConvert.DeserializeObject<clsResultResponse>(strResponse);
                     lsResults = objResultResponse.lsResult;
@@ -356,7 +355,7 @@ namespace CyteFen.Complex
             // An empty list sends nothing and counts as success.
             if (dcRequestList.Count > 0)
             {
-                if (clsWebApi.SubmitObjectToPortal(dcRequestList, vlngFKSoftwareSubmittingUser, apiURI, Action.Update, ref strResponse, ref strEnum, ref rlsMessages))
+                if (clsWebApi.SubmitObjectToPortal(dcRequestList, vlngFKSoftwareSubmittingUser, apiURI, Action.PUT, ref strResponse, ref strEnum, ref rlsMessages))
                 {
                     clsResultResponse objResultResponse = JsonConvert.DeserializeObject<clsResultResponse>(strResponse);
                     lsResults = objResultResponse.lsResult;
@@ -427,7 +426,7 @@ namespace CyteFen.Complex
                 {
                     // Results with an error status keep their TempSync row so they are sent again
                     // next time. Every other result clears its row.
-                    if (objResult.enmStatus == RecordStatus.Error)
+                    if (objResult.enmStatus == RecordStatus.Failed)
                     {
                         lsBLLMessage.Add(new clsBLLMessage("Upload Error", "TempSync", objResult.strMessage, clsEnum.enmMessageType.Error));
                     }
@@ -506,7 +505,7 @@ namespace CyteFen.Complex
             // GetCompanyRow returning true is taken to mean at least one row was loaded, so row 0
             // is read without a count check. Companies marked NoSync are rejected here rather than
             // partly uploaded.
-            if (dtCompany[0].lngenmPortalSynchronisation == (int)enmPortalSyncStatus.NoSync)
+            if (dtCompany[0].lngenmPortalSynchronisation == (int)PortalSynchronisation.DoNotSync)
             {
                 rlsMessages.Add(new clsBLLMessage("Upload Error", "", dtCompany[0].strCompanyName + " has not been configured for portal synchronisation.", clsEnum.enmMessageType.Error));
                 return false;
@@ -611,7 +610,7 @@ namespace CyteFen.Complex
             clsTempSync objTempSync = new clsTempSync();
             dstTempSync.tblTempSyncDataTable dtTempSync = new dstTempSync.tblTempSyncDataTable();
 
-            objTempSync.SelectByEnumOperation(TempSyncOperation.Delete, ref dtTempSync);
+            objTempSync.SelectByEnumOperation((int)TempSyncOperation.Delete, ref dtTempSync);
 
             return dtTempSync;
         }
@@ -631,7 +630,7 @@ namespace CyteFen.Complex
             clsTempSync objTempSync = new clsTempSync();
             dstTempSync.tblTempSyncDataTable dtTempSync = new dstTempSync.tblTempSyncDataTable();
 
-            objTempSync.SelectByEnumOperation(TempSyncOperation.BackProcessed, ref dtTempSync);
+            objTempSync.SelectByEnumOperation((int)TempSyncOperation.Backprocess, ref dtTempSync);
 
             return dtTempSync;
         }
@@ -641,7 +640,7 @@ namespace CyteFen.Complex
             clsTempSync objTempSync = new clsTempSync();
             dstTempSync.tblTempSyncDataTable dtTempSync = new dstTempSync.tblTempSyncDataTable();
 
-            objTempSync.SelectRowsForEntityByOperationAndWPK(lngWFKCompany, TempSyncOperation.BackProcessed, ref dtTempSync);
+            objTempSync.SelectRowsForEntityByOperationAndWPK(lngWFKCompany, TempSyncOperation.Backprocess, ref dtTempSync);
 
             return dtTempSync;
         }
@@ -655,7 +654,7 @@ namespace CyteFen.Complex
             clsCompany objCompany = new clsCompany();
             dstCompany.tblCompanyDataTable dtCompany = new dstCompany.tblCompanyDataTable();
 
-            objCompany.GetRowsByEnumPortalSynchronisation(enmPortalSyncStatus.ToSync, ref dtCompany);
+            objCompany.GetRowsByEnumPortalSynchronisation((int)PortalSynchronisation.SyncWithPortal, ref dtCompany);
 
             return dtCompany;
         }
@@ -676,11 +675,11 @@ namespace CyteFen.Complex
 
             // Only database-level entities that have not yet been submitted are sent, so records
             // already on the portal are not created twice.
-            if (GetDbEntitiesNotSubmitted(PortalRowStatus.NotSubmitted, ref objDbEntityComplete))
+            if (GetDbEntitiesNotSubmitted(PortalRowStatus.SendAndCreate, ref objDbEntityComplete))
             {
                 if (objDbEntityComplete != null)
                 {
-                    if (clsWebApi.SubmitObjectToPortal(objDbEntityComplete, vlngFKSoftwareSubmittingUser, apiURI, Action.Create, ref strResponse, ref strEnum, ref rlsMessages))
+                    if (clsWebApi.SubmitObjectToPortal(objDbEntityComplete, vlngFKSoftwareSubmittingUser, apiURI, Action.POST, ref strResponse, ref strEnum, ref rlsMessages))
                     {
                         DbEntityCompleteResult objDbEntityCompleteResult = JsonConvert.DeserializeObject<DbEntityCompleteResult>(strResponse);
                         

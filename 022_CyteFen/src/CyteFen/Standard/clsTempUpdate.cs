@@ -36,7 +36,7 @@ namespace CyteFen.Standard
         public void ReturnTempUpdatesFromPortal(Int32 lngFKUser, ref List<clsBLLMessage> rlsMessage)
         {
 
-            string strTempUpdatesURL = clsWebApi.GetAPIURI() + "TempUpdate/GetTempUpdatesByenmProcessState/" + (int)SyncProcessState.Pending;
+            string strTempUpdatesURL = clsWebApi.GetAPIURI() + "TempUpdate/GetTempUpdatesByenmProcessState/" + (int)SyncProcessState.None;
 
             PollForTempUpdates(strTempUpdatesURL, lngFKUser, ref rlsMessage);
 
@@ -52,7 +52,7 @@ namespace CyteFen.Standard
             }
             else
             {
-                string strTempUpdatesURL = clsWebApi.GetAPIURI() + "TempUpdate/GetTempUpdatesByenmProcessStateAndCompany?intenmProcessState=" + (int)SyncProcessState.Pending + "&intWPKCompany=" + lngWFKCompany;
+                string strTempUpdatesURL = clsWebApi.GetAPIURI() + "TempUpdate/GetTempUpdatesByenmProcessStateAndCompany?intenmProcessState=" + (int)SyncProcessState.None + "&intWPKCompany=" + lngWFKCompany;
 
                 PollForTempUpdates(strTempUpdatesURL, lngFKUser, ref rlsMessage);
 
@@ -85,11 +85,11 @@ namespace CyteFen.Standard
 
             // Gets overwritten by each field check; it tells the copy step whether the field has
             // to be renamed for the local database.
-            PortalFieldExistsInLocalDB lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.EverythingIsAwesome;
+            PortalFieldExistsInLocalDB lngenmPortalFieldExistsInLocalDB = PortalFieldExistsInLocalDB.None;
 
             try
             {
-                if (clsWebApi.ReturnObjectFromPortal(ref strJSON, lngFKUser, strTempUpdateURL, GalneRen.WebResponse.Enums.Action.Get, ref rlsMessage)) {
+                if (clsWebApi.ReturnObjectFromPortal(ref strJSON, lngFKUser, strTempUpdateURL, GalneRen.WebResponse.Enums.Action.GET, ref rlsMessage)) {
 
                     if (!IsJSONResultNull(strJSON)) {
 
@@ -118,7 +118,7 @@ namespace CyteFen.Standard
                         }
 
                         //Update the record to reflect the download of the portal
-                        if (CyteFen.clsWebApi.SubmitObjectToPortal(lsClsTempUpdate, lngFKUser, strPostTempUpdateURL, GalneRen.WebResponse.Enums.Action.Update, ref strTempUpdate, ref strResult, ref rlsMessage))
+                        if (CyteFen.clsWebApi.SubmitObjectToPortal(lsClsTempUpdate, lngFKUser, strPostTempUpdateURL, GalneRen.WebResponse.Enums.Action.PUT, ref strTempUpdate, ref strResult, ref rlsMessage))
                         {
                             if (strResult != "SUCCESS")
                             {
@@ -178,7 +178,7 @@ namespace CyteFen.Standard
             try
             {
                 //OK, send it to portal
-                if (CyteFen.clsWebApi.SubmitObjectToPortal(lsTempUpdateProcessState, lngFKUser, strTempUpdateURL, GalneRen.WebResponse.Enums.Action.Update, ref strJSON, ref strResult, ref rlsMessage)) {
+                if (CyteFen.clsWebApi.SubmitObjectToPortal(lsTempUpdateProcessState, lngFKUser, strTempUpdateURL, GalneRen.WebResponse.Enums.Action.PUT, ref strJSON, ref strResult, ref rlsMessage)) {
 
                     if (strResult == "SUCCESS") {
                         blnTransactionCompleted = true;
@@ -277,7 +277,7 @@ namespace CyteFen.Standard
             {
 
                 objPortalTempUpdate.dtmDownloaded = dtmDownloaded;
-                objPortalTempUpdate.lngenmProcessState = (int)SyncProcessState.Complete;
+                objPortalTempUpdate.lngenmProcessState = (int)SyncProcessState.Processed;
             }
             catch (Exception)
             {
@@ -307,7 +307,7 @@ namespace CyteFen.Standard
                 objBLLTempUpdate.SetRowDefaults(ref drTempUpdate);
 
                 //Deal with name changes
-                if (lngenmPortalFieldExistsInLocalDB == PortalFieldExistsInLocalDB.ExistsWithDifferentName)
+                if (lngenmPortalFieldExistsInLocalDB == PortalFieldExistsInLocalDB.RequiresConversion)
                 {
                     // A field that has a different local name has its name and both values
                     // converted to the local form before they are written.
@@ -318,9 +318,9 @@ namespace CyteFen.Standard
 
                 //Manipulate data that won't import
                 drTempUpdate.dtmCreated = DateTime.Now;
-                drTempUpdate.lngenmProcessState = (int)SyncProcessState.Pending;
-                drTempUpdate.lngenmRowState = (int)GalneRen.Payroll.Enums.RowState.Record;
-                drTempUpdate.lngenmUpdateState = (int)GalneRen.Payroll.Enums.SyncState.Pending_change;
+                drTempUpdate.lngenmProcessState = (int)SyncProcessState.None;
+                drTempUpdate.lngenmRowState = (int)GalneRen.Portal.Enums.RowState.Active;
+                drTempUpdate.lngenmUpdateState = (int)GalneRen.Payroll.Enums.SyncState.Pending;
                 // Strips the generic Nullable prefix from the type name, so
                 // "System.Nullable`1[System.Int32]" becomes "[System.Int32]".
                 drTempUpdate.strDataType = objPortalTempUpdate.strDataType.Replace("System.Nullable`1", "");
@@ -350,13 +350,13 @@ namespace CyteFen.Standard
 
             try
             {
-                if (lngenmTempUpdateState == SyncState.Accepted_change)
+                if (lngenmTempUpdateState == SyncState.Accept)
                 {
-                    objTempUpdateProcessState.lngenmPortalProcessState = PortalProcessState.Accepted;
+                    objTempUpdateProcessState.lngenmPortalProcessState = PortalProcessState.Processed;
 
                 }
 
-                else if (lngenmTempUpdateState == SyncState.Rejected_change)
+                else if (lngenmTempUpdateState == SyncState.Reject)
                 {
                     objTempUpdateProcessState.lngenmPortalProcessState = PortalProcessState.Rejected;
                 }
@@ -384,27 +384,27 @@ namespace CyteFen.Standard
 
             try
             {
-                if (lngenmTempUpdateState == SyncState.Accepted_change)
+                if (lngenmTempUpdateState == SyncState.Accept)
                 {
                     if (objTempUpdate.ProcessTempUpdateRecord(drTempUpdate, ref rlsMessage))
                     {
-                        if (objTempUpdate.UpdateTempUpdateProcessState((long)drTempUpdate.lngPKTempUpdate, SyncProcessState.Complete))
+                        if (objTempUpdate.UpdateTempUpdateProcessState(drTempUpdate.lngPKTempUpdate, SyncProcessState.Processed))
                         {
-                            rlsMessage.Add(new BRASAVEL.clsBLLMessage(drTempUpdate.strFieldName, drTempUpdate.strFieldName, "Updated from " + drTempUpdate.strOldValue + " to " + drTempUpdate.strNewValue + ".", BRASAVEL.clsEnum.enmMessageType.Info));
+                            rlsMessage.Add(new BRASAVEL.clsBLLMessage(drTempUpdate.strFieldName, drTempUpdate.strFieldName, "Updated from " + drTempUpdate.strOldValue + " to " + drTempUpdate.strNewValue + ".", BRASAVEL.clsEnum.enmMessageType.Information));
                             blnSuccess = true;
                         }
                     }
                 }
 
-                if (blnSuccess || lngenmTempUpdateState == SyncState.Rejected_change)
+                if (blnSuccess || lngenmTempUpdateState == SyncState.Reject)
                 {
                     // A rejected change that cannot be recorded locally is still queued for the
                     // portal.
-                    if (objTempUpdate.UpdateTempUpdateState((long)drTempUpdate.lngPKTempUpdate, lngenmTempUpdateState))
+                    if (objTempUpdate.UpdateTempUpdateState(drTempUpdate.lngPKTempUpdate, lngenmTempUpdateState))
                     {
-                        if (lngenmTempUpdateState == SyncState.Rejected_change)
+                        if (lngenmTempUpdateState == SyncState.Reject)
                         {
-                            rlsMessage.Add(new BRASAVEL.clsBLLMessage(drTempUpdate.strFieldName + " update rejected", drTempUpdate.strFieldName, "Change from " + drTempUpdate.strOldValue + " to " + drTempUpdate.strNewValue + " rejected.", BRASAVEL.clsEnum.enmMessageType.Info));
+                            rlsMessage.Add(new BRASAVEL.clsBLLMessage(drTempUpdate.strFieldName + " update rejected", drTempUpdate.strFieldName, "Change from " + drTempUpdate.strOldValue + " to " + drTempUpdate.strNewValue + " rejected.", BRASAVEL.clsEnum.enmMessageType.Information));
                         }
                     }
                     BuildlsTempUpdateProcessState(ref lsTempUpdateProcessState, lngenmTempUpdateState, drTempUpdate.lngWFKTempUpdate);

@@ -197,12 +197,14 @@ namespace GalneRen.Payroll.Enums
 
     }
     /// <summary>
-    /// PlanType1 is 0, so an unset plan reads as PlanType1. Nothing here can express "no plan".
+    /// PlanType1 is 0, so an unset plan reads as PlanType1; "no plan" is NotSet (-1, as a null
+    /// tblEmployee.lngenmStudentLoanPlanType reads).
     /// </summary>
     public enum StudentLoanPlanType
     {
         PlanType1 ,
-        PlanType2 
+        PlanType2 ,
+        NotSet = -1
 
     }
 

@@ -215,7 +215,8 @@ namespace GalneRen.Portal.Enums
     {
         NotSent,
         Downloaded,
-        Sent 
+        Sent,
+        Reject
 
     }
 
@@ -237,7 +238,8 @@ namespace GalneRen.Portal.Enums
     {
         None ,
         Active ,
-        Deleted
+        Deleted,
+        Processed
         
 
     }

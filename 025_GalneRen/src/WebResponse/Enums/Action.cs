@@ -13,4 +13,14 @@ namespace GalneRen.WebResponse.Enums
         PUT,         
         DELETE
     }
+
+    /// <summary>
+    /// The status number of a portal API result, as clsValidation.ValidateResponse reads it: Success is
+    /// Portal.Enums.RecordStatus.Successful.
+    /// </summary>
+    public enum ResponseStatus
+    {
+        Success = 1,
+        BadAccessToken = 4
+    }
 }
