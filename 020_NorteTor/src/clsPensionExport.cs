@@ -5,14 +5,14 @@ using GalneRen.Generic;
 using GalneRen.Generic.Constants;
 using BRASAVEL;
 using DORVAVO.Datasets;
-using DORVAVO.Datasets.Other;
 using GalneRen.Pensions.EnumConversion;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Payroll;
 using GalneRen.Payroll.Enums;
-using GalneRen.AutoEnrolment.ReturnFile.PeoplesPension;
 using GalneRen.AutoEnrolment.Enums;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using clsEnumConversion = GalneRen.Pensions.EnumConversion.clsEnumConversion;
 
 namespace NorteTor
 {
@@ -174,7 +174,7 @@ namespace NorteTor
 
                 // drw_tblCompany is only used for the company name in messages. If the lookup
                 // fails it stays an empty new row, and blnReturn false stops the data section.
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -194,11 +194,11 @@ namespace NorteTor
                     {
                         // The value 4 is passed as the beneficiary type when every People's
                         // Pension fund for the company is exported.
-                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
                     else
                     {
-                        objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
                     
                     if (dtbl_vwPensionExport.Rows.Count > 0)
@@ -287,7 +287,7 @@ namespace NorteTor
                             // GetForenameSplit fills the first forename and the remaining
                             // forenames, each cut to 30 characters below. A missing first forename
                             // is an error.
-                            objString.GetForenameSplit(pensionRow.strForenames, out strForenameOne, out strForenameTwoEtc);
+                            objString.GetForenameSplit(pensionRow.strForenames, ref strForenameOne, ref strForenameTwoEtc);
 
                             if (strForenameOne != "")
                             {
@@ -466,7 +466,7 @@ namespace NorteTor
                             // The AE category is mapped to the People's Pension status text first.
                             // The two checks below then override it, and "Already in Qualifying
                             // Scheme" wins over "Contractual Enrolment".
-                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, out strAEStatus);
+                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, ref strAEStatus);
 
                             if (pensionRow.blnAlreadyInQualifyingScheme)
                             {
@@ -482,7 +482,7 @@ namespace NorteTor
                             // comparison. If there is no history row, the field stays blank.
                             if (pensionRow.blnActiveAEPension)
                             {
-                                if (objAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(pensionRow.lngPKEmployee, out drw_tblAutoEnrolHistory))
+                                if (objAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(pensionRow.lngPKEmployee, ref drw_tblAutoEnrolHistory))
                                 {
                                     if (pensionRow.dtmJoinDate > drw_tblAutoEnrolHistory.dtmTypeDate)
                                     {
@@ -814,7 +814,7 @@ namespace NorteTor
 
                 rlsFile.Add(strFileLine);
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -831,13 +831,13 @@ namespace NorteTor
                 {
                     if (blnExportAllPensions)
                     {
-                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
                     else
                     {
                         // Without blnExportAllPensions, rows come from the contributions query for
                         // the fund, not the all-employees query the other assessment method uses.
-                        objPensionFund.GetPensionExportAllContributionsByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllContributionsByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
 
                     if (dtbl_vwPensionExport.Rows.Count > 0)
@@ -914,7 +914,7 @@ namespace NorteTor
                                 strGender = "M";
                             }
 
-                            objString.GetForenameSplit(pensionRow.strForenames, out strForenameOne, out strForenameTwoEtc);
+                            objString.GetForenameSplit(pensionRow.strForenames, ref strForenameOne, ref strForenameTwoEtc);
 
                             if (strForenameOne != "")
                             {
@@ -1075,7 +1075,7 @@ namespace NorteTor
                                 rlsBLLMessage.Add(new clsBLLMessage("AE Worker Group missing", drw_tblCompany.strCompanyName, "Employee " + pensionRow.strForenames + " " + pensionRow.strSurname + " does not have an AE Worker Group defined.", clsEnum.enmMessageType.Error));
                             }
 
-                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, out strAEStatus);
+                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, ref strAEStatus);
 
                             if (pensionRow.blnAlreadyInQualifyingScheme)
                             {
@@ -1088,7 +1088,7 @@ namespace NorteTor
 
                             if (pensionRow.blnActiveAEPension)
                             {
-                                if (objAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(pensionRow.lngPKEmployee, out drw_tblAutoEnrolHistory))
+                                if (objAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(pensionRow.lngPKEmployee, ref drw_tblAutoEnrolHistory))
                                 {
                                     // The AE date is set only for category 3. It is the later of
                                     // the join date and the history row's date.
@@ -1352,7 +1352,7 @@ namespace NorteTor
 
                 rlsFile.Add(strFileLine);
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -1368,11 +1368,11 @@ namespace NorteTor
                 {
                     if (blnExportAllPensions)
                     {
-                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllContributionsByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
                     else
                     {
-                        objPensionFund.GetPensionExportAllContributionsByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllContributionsByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport);
                     }
 
                     if (dtbl_vwPensionExport.Rows.Count > 0)
@@ -1610,7 +1610,7 @@ namespace NorteTor
 
                 rlsFile.Add(strFileLine);
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -1628,11 +1628,11 @@ namespace NorteTor
                     {
                         // New members are selected by the PRP dates from the header, so the header
                         // must have set them before this point.
-                        objPensionFund.GetPensionExportAllNewMembersByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllNewMembersByBeneficiaryTypeAndCompany(4, vlngFKCompany, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, ref dtbl_vwPensionExport);
                     }
                     else
                     {
-                        objPensionFund.GetPensionExportAllNewMembersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency,dtmPRPStart,dtmPRPEnd, out dtbl_vwPensionExport);
+                        objPensionFund.GetPensionExportAllNewMembersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency,dtmPRPStart,dtmPRPEnd, ref dtbl_vwPensionExport);
                     }
 
                     if (dtbl_vwPensionExport.Rows.Count > 0)
@@ -1704,7 +1704,7 @@ namespace NorteTor
                                 strGender = "M";
                             }
 
-                            objString.GetForenameSplit(pensionRow.strForenames, out strForenameOne, out strForenameTwoEtc);
+                            objString.GetForenameSplit(pensionRow.strForenames, ref strForenameOne, ref strForenameTwoEtc);
 
                             if (strForenameOne != "")
                             {
@@ -1852,7 +1852,7 @@ namespace NorteTor
                                 rlsBLLMessage.Add(new clsBLLMessage("AE Worker Group missing", drw_tblCompany.strCompanyName, "Employee " + pensionRow.strForenames + " " + pensionRow.strSurname + " does not have an AE Worker Group defined.", clsEnum.enmMessageType.Error));  
                             }
 
-                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, out strAEStatus);
+                            objPensionHelper.ConvertAECategoryToPeoplesPension((AutoEnrolmentCategory)pensionRow.lngAECategory, ref strAEStatus);
 
                             // Uses the employee-in-qualifying-scheme-before-staging flag, not the
                             // already-in-qualifying-scheme flag the other People's Pension files
@@ -2007,7 +2007,7 @@ namespace NorteTor
         {
             bool blnReturn = true;
             bool blnSkip = false;
-            DateTime dtmPayslipDate;
+            DateTime dtmPayslipDate = DateTime.MinValue;
             string strPayFrequency = "";
             int intPayNumberWM = 0;
 
@@ -2055,7 +2055,7 @@ namespace NorteTor
 
             try
             {
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -2083,7 +2083,7 @@ namespace NorteTor
 
                     // When the query reports failure, it is treated as having no rows, which gives
                     // a warning and a false return.
-                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport))
+                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport))
                     {
                         foreach (dstxPensionExport.vwPensionExportRow pensionRow in dtbl_vwPensionExport)
                         {
@@ -2347,7 +2347,7 @@ namespace NorteTor
                                     // worked out by GetNextPayslipDate.
                                     if (pensionRow.dtmWorkerPostponeDate > pensionRow.dtmDutyStart)
                                     {
-                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmWorkerPostponeDate, out dtmPayslipDate))
+                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmWorkerPostponeDate, ref dtmPayslipDate))
                                         {
                                             strSchemeJoinDate = dtmPayslipDate.ToString("dd/MM/yyyy");
                                         }
@@ -2360,7 +2360,7 @@ namespace NorteTor
                                     }
                                     else
                                     {
-                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmDutyStart, out dtmPayslipDate))
+                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmDutyStart, ref dtmPayslipDate))
                                         {
                                             strSchemeJoinDate = dtmPayslipDate.ToString("dd/MM/yyyy");
                                         }
@@ -2484,12 +2484,12 @@ namespace NorteTor
         {
             bool blnReturn = true;
             bool blnSkip = false;
-            DateTime dtmPayslipDate;
+            DateTime dtmPayslipDate = DateTime.MinValue;
             string strPayFrequency = "";
             int intWorkingPattern = 0;
             DateTime dtmPRPStart = DateTime.MinValue;
             DateTime dtmPRPEnd = DateTime.MinValue;
-            DateTime dtmAutoEnrolJoinDate;
+            DateTime dtmAutoEnrolJoinDate = DateTime.MinValue;
 
             clsPensionFund objPensionFund = new clsPensionFund();
             clsCompany objCompany = new clsCompany();
@@ -2535,7 +2535,7 @@ namespace NorteTor
             {
                 #region Company Information
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -2555,11 +2555,11 @@ namespace NorteTor
                     // pay frequency cannot be found, the PRP dates stay at DateTime.MinValue.
                     if (objLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vlngFKLUPayFrequency))
                     {
-                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(out intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
+                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
 
-                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, out dtmPayslipDate);
+                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, ref dtmPayslipDate);
 
-                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, out dtmPRPStart, out dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
+                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, ref dtmPRPStart, ref dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
                     }
                     else
                     {
@@ -2570,7 +2570,7 @@ namespace NorteTor
                     #endregion
 
                     //Pension Export
-                    if (objPensionFund.GetPensionExportJoinersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, out dtbl_vwPensionExport))
+                    if (objPensionFund.GetPensionExportJoinersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, ref dtbl_vwPensionExport))
                     {
                         #region File Header
 
@@ -2809,7 +2809,7 @@ namespace NorteTor
                                 {
                                     if (pensionRow.dtmWorkerPostponeDate > pensionRow.dtmDutyStart)
                                     {
-                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmWorkerPostponeDate, out dtmPayslipDate))
+                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmWorkerPostponeDate, ref dtmPayslipDate))
                                         {
                                             strSchemeJoinDate = dtmPayslipDate.ToString("dd/MM/yyyy");
                                         }
@@ -2822,7 +2822,7 @@ namespace NorteTor
                                     }
                                     else
                                     {
-                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmDutyStart, out dtmPayslipDate))
+                                        if (objPay.GetNextPayslipDate(vlngFKCompany, strPayFrequency, pensionRow.dtmDutyStart, ref dtmPayslipDate))
                                         {
                                             strSchemeJoinDate = dtmPayslipDate.ToString("dd/MM/yyyy");
                                         }
@@ -2861,7 +2861,7 @@ namespace NorteTor
                                 // argument, so the list the caller passed in is replaced by
                                 // whatever it returns. If it returns false, both the eligible flag
                                 // and the start date stay blank.
-                                if (objEmployeePensionFund.GetPotentionalSchemeJoinDate(pensionRow.dtmWorkerPostponeDate, pensionRow.dtmJoinDate, pensionRow.dtmDutyStart, out dtmAutoEnrolJoinDate, out rlsBLLMessage))
+                                if (objEmployeePensionFund.GetPotentionalSchemeJoinDate(pensionRow.dtmWorkerPostponeDate, pensionRow.dtmJoinDate, pensionRow.dtmDutyStart, ref dtmAutoEnrolJoinDate, ref rlsBLLMessage))
                                 {
                                     strPPMemberStartsDate = dtmAutoEnrolJoinDate.ToString("dd/MM/yyyy");
 
@@ -2950,12 +2950,12 @@ namespace NorteTor
         {
             bool blnReturn = true;
             bool blnSkip = false;
-            DateTime dtmPayslipDate;
+            DateTime dtmPayslipDate = DateTime.MinValue;
             string strPayFrequency = "";
             int intWorkingPattern = 0;
             DateTime dtmPRPStart = DateTime.MinValue;
             DateTime dtmPRPEnd = DateTime.MinValue;
-            DateTime dtmEstimatedSchemeDate;
+            DateTime dtmEstimatedSchemeDate = DateTime.MinValue;
 
             clsPensionFund objPensionFund = new clsPensionFund();
             clsCompany objCompany = new clsCompany();
@@ -2994,7 +2994,7 @@ namespace NorteTor
             {
                 #region Company Information
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -3012,11 +3012,11 @@ namespace NorteTor
 
                     if (objLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vlngFKLUPayFrequency))
                     {
-                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(out intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
+                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
 
-                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, out dtmPayslipDate);
+                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, ref dtmPayslipDate);
 
-                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, out dtmPRPStart, out dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
+                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, ref dtmPRPStart, ref dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
                     }
                     else
                     {
@@ -3027,7 +3027,7 @@ namespace NorteTor
                     #endregion
 
                     //Pension Export
-                    if (objPensionFund.GetPensionExportJoinersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, out dtbl_vwPensionExport))
+                    if (objPensionFund.GetPensionExportJoinersByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, dtmPRPStart, dtmPRPEnd, ref dtbl_vwPensionExport))
                     {
                         #region File Header
 
@@ -3183,7 +3183,7 @@ namespace NorteTor
                             // with a blank eligible flag. The next branch covers other active AE
                             // members, and the last branch estimates a start date as the joiner
                             // file does.
-                            if (pensionRow.lngAutoEnrolType == (int)AutoEnrolTypeDefinitions.auto_enrol_eligible)
+                            if (pensionRow.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled)
                             {
                                 strAEContractType = "Yes";
                                 strEligibleFlag = "";
@@ -3202,7 +3202,7 @@ namespace NorteTor
 
                                 // As in the joiner file, this call replaces rlsBLLMessage with the
                                 // list it returns.
-                                if (objEmployeePensionFund.GetPotentionalSchemeJoinDate(pensionRow.dtmWorkerPostponeDate, pensionRow.dtmJoinDate, pensionRow.dtmDutyStart, out dtmEstimatedSchemeDate, out rlsBLLMessage))
+                                if (objEmployeePensionFund.GetPotentionalSchemeJoinDate(pensionRow.dtmWorkerPostponeDate, pensionRow.dtmJoinDate, pensionRow.dtmDutyStart, ref dtmEstimatedSchemeDate, ref rlsBLLMessage))
                                 {
                                     strPPMemberStartsDate = dtmEstimatedSchemeDate.ToString("dd/MM/yyyy");
 
@@ -3282,8 +3282,8 @@ namespace NorteTor
         {
             bool blnReturn = true;
             bool blnSkip = false;
-            DateTime dtmPayslipDate;
-            DateTime dtmLastPayslipDate;
+            DateTime dtmPayslipDate = DateTime.MinValue;
+            DateTime dtmLastPayslipDate = DateTime.MinValue;
             string strPayFrequency = "";
             int intWorkingPattern = 0;
             DateTime dtmPRPStart = DateTime.MinValue;
@@ -3327,7 +3327,7 @@ namespace NorteTor
             {
                 #region Company Information
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -3343,11 +3343,11 @@ namespace NorteTor
                 // drw_tblCompany is an empty new row.
                 if (objLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vlngFKLUPayFrequency))
                 {
-                    objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(out intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
+                    objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
 
-                    objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, out dtmPayslipDate);
+                    objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, ref dtmPayslipDate);
 
-                    objPensionFund.GetPayReferencePeriod(dtmPayslipDate, out dtmPRPStart, out dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
+                    objPensionFund.GetPayReferencePeriod(dtmPayslipDate, ref dtmPRPStart, ref dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
                 }
                 else
                 {
@@ -3368,7 +3368,7 @@ namespace NorteTor
                     rlsFile.Add(strFileLine);
                     #endregion
 
-                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport))
+                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport))
                     {
                         foreach (dstxPensionExport.vwPensionExportRow pensionRow in dtbl_vwPensionExport)
                         {
@@ -3548,12 +3548,12 @@ namespace NorteTor
                             // Disclaimed membership overrides any leaving details. The row's type
                             // date becomes the date of leaving, and the last payroll date is the
                             // last payslip before the PRP start.
-                            if (pensionRow.lngAutoEnrolType == (int)AutoEnrolTypeDefinitions.auto_enrol_membership_disclaimed)
+                            if (pensionRow.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment)
                             {
                                 strMemberCeaseDate = pensionRow.dtmTypeDate.ToString("dd/MM/yyyy");
                                 strDateSSPBegan = "left scheme";
 
-                                if (objPay.GetLastPayslipDate(vlngFKCompany, strPayFrequency, dtmPRPStart, out dtmLastPayslipDate))
+                                if (objPay.GetLastPayslipDate(vlngFKCompany, strPayFrequency, dtmPRPStart, ref dtmLastPayslipDate))
                                 {
                                     strStatWorkingPattern = dtmLastPayslipDate.ToString("dd/MM/yyyy");
                                 }
@@ -3653,7 +3653,7 @@ namespace NorteTor
         {
             bool blnReturn = true;
             bool blnSkip = false;
-            DateTime dtmPayslipDate;
+            DateTime dtmPayslipDate = DateTime.MinValue;
             string strPayFrequency = "";
             int intWorkingPattern = 0;
             DateTime dtmPRPStart = DateTime.MinValue;
@@ -3721,7 +3721,7 @@ namespace NorteTor
 
                 rlsFile.Add(strFileLine);
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -3735,11 +3735,11 @@ namespace NorteTor
 
                 if (objLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vlngFKLUPayFrequency))
                 {
-                    objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(out intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
+                    objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
 
-                    objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, out dtmPayslipDate);
+                    objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, ref dtmPayslipDate);
 
-                    objPensionFund.GetPayReferencePeriod(dtmPayslipDate, out dtmPRPStart, out dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
+                    objPensionFund.GetPayReferencePeriod(dtmPayslipDate, ref dtmPRPStart, ref dtmPRPEnd, vlngFKLUPayFrequency, vlngPayWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
                 }
                 else
                 {
@@ -3752,7 +3752,7 @@ namespace NorteTor
 
                 if (blnReturn)
                 {
-                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, out dtbl_vwPensionExport))
+                    if (objPensionFund.GetPensionExportAllEmployeesByPensionFund(vlngFKPensionFund, vlngFKLUPayFrequency, vlngPayWM, ref dtbl_vwPensionExport))
                     {
                         #region Data
 
@@ -4295,8 +4295,8 @@ namespace NorteTor
             int intWorkingPattern = 0;
             DateTime dtmPRPStart = DateTime.MinValue;
             DateTime dtmPRPEnd = DateTime.MinValue;
-            DateTime dtmPayslipDate;
-            PayFrequency enmPayFrequency = (PayFrequency)PayFrequency.Weekly;
+            DateTime dtmPayslipDate = DateTime.MinValue;
+            PayFrequency enmPayFrequency = (PayFrequency)PayFrequency.PayFrequencyWeekly;
             int intTaxWM = 0;
             int intCount = 0;
 
@@ -4322,7 +4322,7 @@ namespace NorteTor
             try
             {
 
-                if (objCompany.GetCompanyRow(vlngFKCompany, out dtbl_tblCompany))
+                if (objCompany.GetCompanyRow(vlngFKCompany, ref dtbl_tblCompany))
                 {
                     drw_tblCompany = (dstCompany.tblCompanyRow)dtbl_tblCompany.Rows[0];
                 }
@@ -4335,7 +4335,7 @@ namespace NorteTor
 
                 #region Payroll Information
 
-                if (objPensionFund.GetPensionFundRow(vlngFKPensionFund, out dtbl_tblPensionFund))
+                if (objPensionFund.GetPensionFundRow(vlngFKPensionFund, ref dtbl_tblPensionFund))
                 {
                     drw_tblPensionFund = (dstPensionFund.tblPensionFundRow)dtbl_tblPensionFund.Rows[0];
 
@@ -4360,16 +4360,16 @@ namespace NorteTor
 
                     if (objLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vlngFKLUPayFrequency))
                     {
-                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(out intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
+                        objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref intWorkingPattern, drw_tblCompany.blnPRPalignedToTaxperiod);
 
                         // The tax week or month number is worked out again from the payslip date
                         // and passed to GetPayReferencePeriod in place of vlngPayWM, so the PRP
                         // follows the payslip date.
-                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, out dtmPayslipDate);
+                        objPay.GetPayslipDateFromPayPeriod(strPayFrequency, vlngPayWM, drw_tblCompany.lngPKCompany, ref dtmPayslipDate);
                         objLUPayFrequency.GetEnumFromDescription(ref enmPayFrequency, strPayFrequency, false);
-                        objPay.GetTaxWMFromPayslipDate(dtmPayslipDate, enmPayFrequency, out intTaxWM);
+                        objPay.GetTaxWMFromPayslipDate(dtmPayslipDate, enmPayFrequency, ref intTaxWM);
 
-                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, out dtmPRPStart, out dtmPRPEnd, vlngFKLUPayFrequency, intTaxWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
+                        objPensionFund.GetPayReferencePeriod(dtmPayslipDate, ref dtmPRPStart, ref dtmPRPEnd, vlngFKLUPayFrequency, intTaxWM, 0, intWorkingPattern, (PayPeriodPRPType)drw_tblCompany.lngenmPayPeriodPRPType, vlngFKCompany);
 
                         // Either date left at or before the default value means the PRP could not
                         // be derived, and the header fails.

@@ -21,6 +21,8 @@ using eNestRetrieveSchedules = NorteTor.NEST.NESTRetrieveSchedules;
 using eNestUpdateContributions = NorteTor.NEST.NestUpdateContributions;
 using eNESTApproveForPayment = NorteTor.NEST.NESTApproveForPayment;
 using ePensionSync = NorteTor.PensionSync;
+using clsEnumConversion = GalneRen.Pensions.EnumConversion.clsEnumConversion;
+using NorteTor.Datasets.Entities;
 
 namespace NorteTor
 {
@@ -132,7 +134,7 @@ namespace NorteTor
                 if (blPensionFund.GetPensionFundByBeneficiaryTypeDescriptionAndCompany("NEST", vdrCompany.lngPKCompany, ref dtPensionFundsForCompany))
                 {
                     // Get account login details 
-                    if (blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.Pension, ref dtAccountLogin))
+                    if (blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.NEST, ref dtAccountLogin))
                     {
                         // Only the first pension login row for the company is used.
                         drAccountLogin = (dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyRow)dtAccountLogin.Rows[0];
@@ -168,20 +170,20 @@ namespace NorteTor
                                 else
                                 {
                                     blnReturn = false;
-                                    rlsBLLMessage.Add(new clsBLLMessage("No payment sources for a NEST beneficiary within company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Problem));
+                                    rlsBLLMessage.Add(new clsBLLMessage("No payment sources for a NEST beneficiary within company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Error));
                                 }
                             }//foreach update contributions
                         }
                         else
                         {
                             blnReturn = false;
-                            rlsBLLMessage.Add(new clsBLLMessage("No NEST beneficiary for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Problem));
+                            rlsBLLMessage.Add(new clsBLLMessage("No NEST beneficiary for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Error));
                         }
                     }
                     else
                     {
                         blnReturn = false;
-                        rlsBLLMessage.Add(new clsBLLMessage("No NEST login for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Problem));
+                        rlsBLLMessage.Add(new clsBLLMessage("No NEST login for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Error));
                     }
                 }
             }
@@ -247,12 +249,12 @@ namespace NorteTor
                                 if (enmPensionSyncDestination == PensionSyncDestination.NOW || enmPensionSyncDestination == PensionSyncDestination.NOW_BACS)
                                 {
                                     if (drAEWorkersAndContributions.blnEnrolWorkers)
-                                        enmPensionFileSubmissionType = PensionFileSubmissionType.CostCodeAndMembershipFile;
+                                        enmPensionFileSubmissionType = PensionFileSubmissionType.PayPeriodMemberShip;
                                     else
-                                        enmPensionFileSubmissionType = PensionFileSubmissionType.Contributions;
+                                        enmPensionFileSubmissionType = PensionFileSubmissionType.PayPeriodContributions;
                                 }
                                 else
-                                { enmPensionFileSubmissionType = PensionFileSubmissionType.MembershipAndContributionFile; }
+                                { enmPensionFileSubmissionType = PensionFileSubmissionType.PayPeriodMembershipAndContributions; }
 
                                 // For destinations other than NOW and NOW_BACS, enrolment rows are
                                 // never submitted on their own. Only non-enrolment rows are sent,
@@ -269,7 +271,7 @@ namespace NorteTor
                                     // ahead of an enrolment for the same company, period, fund and
                                     // frequency. That enrolment must first reach Paid or
                                     // Submitted.
-                                    if (enmPensionFileSubmissionType == PensionFileSubmissionType.Contributions)
+                                    if (enmPensionFileSubmissionType == PensionFileSubmissionType.PayPeriodContributions)
                                     {
                                         // Do we have a membership file still outstanding? If so, hold the contributions file back
                                         if (DoesUnsentMembershipFileExist(drAEWorkersAndContributions, vdtAEWorkersAndContributions))
@@ -304,7 +306,7 @@ namespace NorteTor
                         {
                             // The failure is recorded and the loop moves on to the next row.
                             blnReturn = false;
-                            rlsBLLMessage.Add(new clsBLLMessage("Could not convert beneficiary type to Pension Sync destination for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Problem));
+                            rlsBLLMessage.Add(new clsBLLMessage("Could not convert beneficiary type to Pension Sync destination for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Error));
                         }
                     }
                 }
@@ -333,8 +335,8 @@ namespace NorteTor
                 p.lngFKPensionFund == drAEWorkersAndContributions.lngFKPensionFund &&
                 p.lngFKLUPayFrequency == drAEWorkersAndContributions.lngFKLUPayFrequency && 
                 p.blnEnrolWorkers && 
-                p.lngenmSubmissionStatus != (int)SubmissionStatus.Paid &&
-                p.lngenmSubmissionStatus != (int)SubmissionStatus.Submitted).Count();
+                p.lngenmSubmissionStatus != (int)SubmissionStatus.Successful &&
+                p.lngenmSubmissionStatus != (int)SubmissionStatus.Successful).Count();
 
             return (intRowCount > 0);
         }
@@ -363,7 +365,7 @@ namespace NorteTor
                 blLUPayFrequency.GetEnumFromPK(ref enmPayFrequency, vintPKLUPayFrequency);
 
                 // If Now pension sync this may be 2 or 4 weekly, but it will all bundle as weekly.  So check to see if a transaction exists in the same period for any of these
-                if (venmPensionSyncDestination == PensionSyncDestination.NOW && (enmPayFrequency == PayFrequency.Weekly || enmPayFrequency == PayFrequency.TwoWeekly || enmPayFrequency == PayFrequency.FourWeekly))
+                if (venmPensionSyncDestination == PensionSyncDestination.NOW && (enmPayFrequency == PayFrequency.PayFrequencyWeekly || enmPayFrequency == PayFrequency.PayFrequency2Weekly || enmPayFrequency == PayFrequency.PayFrequency4Weekly))
                 {
                     // Starts as false so that only a successful lookup below can set it. All three
                     // lookups fill the same table by reference.
@@ -450,7 +452,7 @@ namespace NorteTor
                                         blBLLMessage.MessageTitle = "Not Found";
                                         blBLLMessage.MessageDescription = "Scheme Reference needs to be supplied for this company.";
                                         blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Pension Fund: " + drPensionFund.strPensionFundName;
-                                        blBLLMessage.MessageType = clsEnum.enmMessageType.Problem;
+                                        blBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                                         rlsBLLMessage.Add(blBLLMessage);
                                     }
                                     else
@@ -476,7 +478,7 @@ namespace NorteTor
                                                 blBLLMessage.MessageTitle = "Not Found";
                                                 blBLLMessage.MessageDescription = "Unable to convert Pension Provider to a Destination Code.";
                                                 blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Provider: " + dtBeneficiary[0].strBeneficiary;
-                                                blBLLMessage.MessageType = clsEnum.enmMessageType.Problem;
+                                                blBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                                                 rlsBLLMessage.Add(blBLLMessage);
                                             }
                                         }
@@ -487,7 +489,7 @@ namespace NorteTor
                                     blBLLMessage.MessageTitle = "Not Found";
                                     blBLLMessage.MessageDescription = "Unable to find pension provider type.";
                                     blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Provider: " + dtBeneficiary[0].strBeneficiary;
-                                    blBLLMessage.MessageType = clsEnum.enmMessageType.Problem;
+                                    blBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                                     rlsBLLMessage.Add(blBLLMessage);
                                 }
                             }
@@ -496,7 +498,7 @@ namespace NorteTor
                                 blBLLMessage.MessageTitle = "Not Found";
                                 blBLLMessage.MessageDescription = "Unable to find pension provider linked to pension.";
                                 blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Pension: " + drPensionFund.strPensionFundName;
-                                blBLLMessage.MessageType = clsEnum.enmMessageType.Problem;
+                                blBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                                 rlsBLLMessage.Add(blBLLMessage);
                             }
                         }
@@ -576,7 +578,7 @@ namespace NorteTor
             try
             {
                 // Get account login details 
-                blnReturn = blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.Pension, ref dtAccountLogin);
+                blnReturn = blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.NEST, ref dtAccountLogin);
                 if (blnReturn)
                 {
                     // The first login row is encoded into the credential string that every NEST
@@ -610,7 +612,7 @@ namespace NorteTor
                     blBLLMessage.MessageTitle = "Not Found";
                     blBLLMessage.MessageDescription = "Unable to find NEST account credentials.";
                     blBLLMessage.MessageLocation = vdrCompany.strCompanyName;
-                    blBLLMessage.MessageType = clsEnum.enmMessageType.Problem;
+                    blBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLMessage.Add(blBLLMessage);
                 }
             }
@@ -661,13 +663,13 @@ namespace NorteTor
                 if (blPensionFund.GetPensionFundByBeneficiaryTypeDescriptionAndCompany("NEST", vdrCompany.lngPKCompany, ref dtPensionFundsForCompany))
                 {
                     // Get account login details 
-                    if (blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.Pension, ref dtAccountLogin))
+                    if (blAccount.GetRowsByAccountTypeForCompany(vdrCompany.lngPKCompany, AccountType.NEST, ref dtAccountLogin))
                     {
                         drAccountLogin = (dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyRow)dtAccountLogin.Rows[0];
                         strEncryptedCredentials = clsEncryption.EncodeUsernamePassword(drAccountLogin.strUsername, drAccountLogin.strPassword);
 
                         // Poll EnrolWorkers
-                        if (blNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vdrCompany.lngPKCompany, NESTSubmissionType.EnrolWorkers, NESTSubmissionStatus.WaitingForResponse, ref dtNestTransaction))
+                        if (blNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vdrCompany.lngPKCompany, NESTSubmissionType.EnrolWorkers, NESTSubmissionStatus.Pending, ref dtNestTransaction))
                         {
                             // foreach transaction row, pass through the acknowledgement and credentials, and if specified, test mode.
                             foreach (dstNestTransaction.tblNestTransactionRow drNestTransaction in dtNestTransaction)
@@ -679,7 +681,7 @@ namespace NorteTor
 
                         // Poll UpdateContributions
                         dtNestTransaction = new dstNestTransaction.tblNestTransactionDataTable();
-                        if (blNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vdrCompany.lngPKCompany, NESTSubmissionType.UpdateContributions, NESTSubmissionStatus.WaitingForResponse, ref dtNestTransaction))
+                        if (blNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(vdrCompany.lngPKCompany, NESTSubmissionType.Contributions, NESTSubmissionStatus.Pending, ref dtNestTransaction))
                         {
                             // foreach transaction row, pass through the acknowledgement and credentials, and if specified, test mode.
                             foreach (dstNestTransaction.tblNestTransactionRow drNestTransaction in dtNestTransaction)
@@ -703,7 +705,7 @@ namespace NorteTor
                     else
                     {
                         blnReturn = false;
-                        rlsBLLMessage.Add(new clsBLLMessage("No NEST login for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Problem));
+                        rlsBLLMessage.Add(new clsBLLMessage("No NEST login for company " + vdrCompany.strCompanyName, clsEnum.enmMessageType.Error));
                     }
                 }
             }
@@ -783,19 +785,19 @@ namespace NorteTor
                 // returns true.
                 switch (venmAECategory)
                 {
-                    case AutoEnrolmentCategory.Eligible:
+                    case AutoEnrolmentCategory.EligibleJobholder:
                         rstrPeoplesCategory = "Eligible";
                         break;
-                    case AutoEnrolmentCategory.Entitled:
+                    case AutoEnrolmentCategory.EntitledWorker:
                         rstrPeoplesCategory = "Entitled";
                         break;
-                    case AutoEnrolmentCategory.NonEligible:
+                    case AutoEnrolmentCategory.NonEligibleJobholder:
                         rstrPeoplesCategory = "Non Eligible";
                         break;
-                    case AutoEnrolmentCategory.Unset:
+                    case AutoEnrolmentCategory.NotYetAssessed:
                         rstrPeoplesCategory = "Not Known";
                         break;
-                    case AutoEnrolmentCategory.DoesNotQualify:
+                    case AutoEnrolmentCategory.Worker:
                         rstrPeoplesCategory = "Not Applicable";
                         break;
                     default:
@@ -823,10 +825,10 @@ namespace NorteTor
             {
                 // The auto enrolment history is marked Submitted only after the pay contributions
                 // were updated. If that update fails, the history is left unchanged.
-                if (blPay.UpdatePensionContributionSubmissionStatusByCompany(vlngFKCompany, SubmissionStatus.Submitted))
+                if (blPay.UpdatePensionContributionSubmissionStatusByCompany(vlngFKCompany, SubmissionStatus.Successful))
                 {
                     // Update the Date Submitted even though there's no submission (Submit To is Excel/CSV)
-                    blnReturn = blAutoEnrolHistory.UpdateAEHistorySubmissionStatusByCompany(vlngFKCompany, SubmissionStatus.Submitted);
+                    blnReturn = blAutoEnrolHistory.UpdateAEHistorySubmissionStatusByCompany(vlngFKCompany, SubmissionStatus.Successful);
                 }
                 else
                 {

@@ -4,14 +4,13 @@ using GalneRen.Pensions;
 using System.Xml.Serialization;
 using GalneRen.Pensions.Enums;
 using BRASAVEL;
-using BRASAVEL.Datasets;
 using GalneRen;
 using GalneRen.Generic;
-using BRASAVEL.Datasets.Pension;
 using DORVAVO.Datasets.Standard;
 using DORVAVO;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Payroll.Enums;
+using clsEnum = BRASAVEL.clsEnum;
 
 
 namespace NorteTor.PensionSync
@@ -49,7 +48,7 @@ namespace NorteTor.PensionSync
                         clsBLLMessage.MessageDescription = "An error occurred saving transaction id against the leavers record.";
                         clsBLLMessage.MessageLocation = "Employee: " + tblEmployeeRow.strSurname + ", " + tblEmployeeRow.strForenames;
                         clsBLLMessage.MessageTitle = "Leaver Submission Status";
-                        clsBLLMessage.MessageType = clsEnum.enmMessageType.Exclamation;
+                        clsBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
 
                         rlsBLLMessage.Add(clsBLLMessage);
                     }
@@ -61,7 +60,7 @@ namespace NorteTor.PensionSync
                     clsBLLMessage.MessageDescription = "An error occurred retrieving the leavers record in order to set transaction id.";
                     clsBLLMessage.MessageLocation = "";
                     clsBLLMessage.MessageTitle = "Leaver Submission Status";
-                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Exclamation;
+                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
 
                     rlsBLLMessage.Add(clsBLLMessage);
                 }
@@ -100,7 +99,7 @@ namespace NorteTor.PensionSync
             List<clsMessage> lsSharedMessage = new List<clsMessage>();
             clsBLLMessage clsBLLMessage = new clsBLLMessage();
             dstxPapdis.vwPapdisDataTable tblPapdis = new dstxPapdis.vwPapdisDataTable();
-            PensionSyncSubmissionType enmPensionSyncsubmissionType = PensionSyncSubmissionType.MembershipAndContribution;
+            PensionSyncSubmissionType enmPensionSyncsubmissionType = PensionSyncSubmissionType.MembershipAndContributions;
 
             try
             {
@@ -111,7 +110,7 @@ namespace NorteTor.PensionSync
                     clsBLLMessage.MessageDescription = "An Intermediary account has not been created and is required prior to submission.";
                     clsBLLMessage.MessageLocation = "";
                     clsBLLMessage.MessageTitle = "Pension Submission Error";
-                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Exclamation;
+                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
 
                     rlsBLLError.Add(clsBLLMessage);
 
@@ -127,12 +126,12 @@ namespace NorteTor.PensionSync
                         // endpoint and MembershipAndContribution.
                         if (vblnTestMode)
                         {
-                            if (venmPensionFileType == PensionFileSubmissionType.MembershipOnly)
+                            if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
                             {
                                 strRequestURI = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Membership;
                             }
-                            else if (venmPensionFileType == PensionFileSubmissionType.ContributionOnly)
+                            else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
                             {
                                 strRequestURI = "https://sandboxapi.pensionsync.com/api/membercontribution/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Contribution;
@@ -144,12 +143,12 @@ namespace NorteTor.PensionSync
                         }
                         else
                         {
-                            if (venmPensionFileType == PensionFileSubmissionType.MembershipOnly)
+                            if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
                             {
                                 strRequestURI = "https://api.pensionsync.com/api/membermaintenance/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Membership;
                             }
-                            else if (venmPensionFileType == PensionFileSubmissionType.ContributionOnly)
+                            else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
                             {
                                 strRequestURI = "https://api.pensionsync.com/api/membercontribution/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Contribution;
@@ -220,7 +219,7 @@ namespace NorteTor.PensionSync
                                 blnSuccess = false;
                             }
 
-                            objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriodTo, GalneRen.Payroll.Enums.SubmissionStatus.Confirmed, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
+                            objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriodTo, GalneRen.Payroll.Enums.SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
 
                             // The return value of the conversion replaces blnSuccess, so the
                             // result of the pay link step is overwritten here.
@@ -247,7 +246,7 @@ namespace NorteTor.PensionSync
                             {
                                 if (objCompany.GetCompanyRow(vintPKCompany, ref tblCompany))
                                 {
-                                    objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriodTo, GalneRen.Payroll.Enums.SubmissionStatus.Error, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
+                                    objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriodTo, GalneRen.Payroll.Enums.SubmissionStatus.Failed, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
                                     clsBLLMessage.ConvertSharedMessageToBLLMessage(lsSharedMessage, ref rlsBLLError);
                                 }
                             }
@@ -290,7 +289,7 @@ namespace NorteTor.PensionSync
             List<clsMessage> lsSharedMessage = new List<clsMessage>();
             clsBLLMessage clsBLLMessage = new clsBLLMessage();
             dstxPapdis.vwPapdisDataTable tblPapdis = new dstxPapdis.vwPapdisDataTable();
-            PensionSyncSubmissionType enmPensionSyncsubmissionType = PensionSyncSubmissionType.MembershipAndContribution;
+            PensionSyncSubmissionType enmPensionSyncsubmissionType = PensionSyncSubmissionType.MembershipAndContributions;
 
             try
             {
@@ -301,7 +300,7 @@ namespace NorteTor.PensionSync
                     clsBLLMessage.MessageDescription = "An Intermediary account has not been created and is required prior to submission.";
                     clsBLLMessage.MessageLocation = "";
                     clsBLLMessage.MessageTitle = "Pension Submission Error";
-                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Exclamation;
+                    clsBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
 
                     rlsBLLError.Add(clsBLLMessage);
 
@@ -316,12 +315,12 @@ namespace NorteTor.PensionSync
                         // the default.
                         if (vblnTestMode)
                         {
-                            if (venmPensionFileType == PensionFileSubmissionType.MembershipOnly)
+                            if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
                             {
                                 strRequestURI = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Membership;
                             }
-                            else if (venmPensionFileType == PensionFileSubmissionType.ContributionOnly)
+                            else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
                             {
                                 strRequestURI = "https://sandboxapi.pensionsync.com/api/membercontribution/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Contribution;
@@ -333,12 +332,12 @@ namespace NorteTor.PensionSync
                         }
                         else
                         {
-                            if (venmPensionFileType == PensionFileSubmissionType.MembershipOnly)
+                            if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
                             {
                                 strRequestURI = "https://api.pensionsync.com/api/membermaintenance/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Membership;
                             }
-                            else if (venmPensionFileType == PensionFileSubmissionType.ContributionOnly)
+                            else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
                             {
                                 strRequestURI = "https://api.pensionsync.com/api/membercontribution/";
                                 enmPensionSyncsubmissionType = PensionSyncSubmissionType.Contribution;
@@ -408,7 +407,7 @@ namespace NorteTor.PensionSync
                                 blnSuccess = false;
                             }
   
-                            objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriod, GalneRen.Payroll.Enums.SubmissionStatus.Confirmed, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
+                            objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriod, GalneRen.Payroll.Enums.SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
 
                             blnSuccess = clsBLLMessage.ConvertSharedMessageToBLLMessage(lsSharedMessage, ref rlsBLLError);
 
@@ -431,7 +430,7 @@ namespace NorteTor.PensionSync
                             {
                                 if (objCompany.GetCompanyRow(vintPKCompany, ref tblCompany))
                                 {
-                                    objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriod, GalneRen.Payroll.Enums.SubmissionStatus.Error, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
+                                    objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriod, GalneRen.Payroll.Enums.SubmissionStatus.Failed, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
                                     clsBLLMessage.ConvertSharedMessageToBLLMessage(lsSharedMessage, ref rlsBLLError);
                                 }
                             }
@@ -471,7 +470,7 @@ namespace NorteTor.PensionSync
             // Every other destination gets one link row per pay row in vdtPapdis.
             if (!((int)venmPensionSyncDestination == (int)PensionSyncDestination.PensionProvider ||
                 (int)venmPensionSyncDestination == (int)PensionSyncDestination.None ||
-                venmPensionSyncDestination == PensionSyncDestination.Intermediary))
+                venmPensionSyncDestination == PensionSyncDestination.PensionSyncAdmin))
             {
                 foreach (dstxPapdis.vwPapdisRow rowPapdis in vdtPapdis.Rows)
                 {
@@ -512,13 +511,13 @@ namespace NorteTor.PensionSync
             // method then returns true without touching the table.
             if (!((int)venmPensionSyncDestination == (int)PensionSyncDestination.PensionProvider ||
                 (int)venmPensionSyncDestination == (int)PensionSyncDestination.None ||
-                venmPensionSyncDestination == PensionSyncDestination.Intermediary))
+                venmPensionSyncDestination == PensionSyncDestination.PensionSyncAdmin))
             {
                 // For Employer or NotSet destinations on a contribution-only message, the links
                 // come from a fresh query of contributions not yet submitted through the API
                 // across the period range, not from the rows that were sent. Every other case
                 // links exactly the rows in vdtPapdis.
-                if ((venmPensionSyncDestination == PensionSyncDestination.Employer || venmPensionSyncDestination == PensionSyncDestination.NotSet) && vdrPensionSyncTransaction.lngenmMessageType == (int)PensionSyncSubmissionType.Contribution)
+                if ((venmPensionSyncDestination == PensionSyncDestination.Employer || venmPensionSyncDestination == PensionSyncDestination.None) && vdrPensionSyncTransaction.lngenmMessageType == (int)PensionSyncSubmissionType.Contribution)
                 {
                     dstxPapdis.vwPapdisDataTable tblPapdisContributions = new dstxPapdis.vwPapdisDataTable();
 
@@ -579,7 +578,7 @@ namespace NorteTor.PensionSync
             // method then returns true without touching the table.
             if (!((int)venmPensionSyncDestination == (int)PensionSyncDestination.PensionProvider ||
                 (int)venmPensionSyncDestination == (int)PensionSyncDestination.None ||
-                venmPensionSyncDestination == PensionSyncDestination.Intermediary))
+                venmPensionSyncDestination == PensionSyncDestination.PensionSyncAdmin))
             {
                 // Unlike the period range version, only the Employer destination takes the fresh
                 // contributions query here; NotSet falls through and links the rows in vdtPapdis.
@@ -640,7 +639,7 @@ namespace NorteTor.PensionSync
             clsPensionSyncTransaction clsPensionSyncTransaction = new clsPensionSyncTransaction();
             clsBLLMessage clsBLLMessage = new clsBLLMessage();
                         
-            if (venmPensionSyncsubmissionType == PensionSyncSubmissionType.MembershipAndContribution)                            
+            if (venmPensionSyncsubmissionType == PensionSyncSubmissionType.MembershipAndContributions)                            
             {
                 blnSuccess = clsPensionSyncTransaction.UpdatePensionSyncMembershipSubmissionSuccessStatus(vintPKPensionSyncTransaction);
                 blnSuccess = clsPensionSyncTransaction.UpdatePensionSyncContributionSubmissionSuccessStatus(vintPKPensionSyncTransaction);
@@ -682,7 +681,7 @@ namespace NorteTor.PensionSync
                 rdrPensionSyncTransaction.dtmDateModified = System.DateTime.Now;
                 rdrPensionSyncTransaction.lngenmDestination = (int)venmPensionSyncDestination;
                 rdrPensionSyncTransaction.lngenmFilesubmissionType = (int)venmPensionFileSubmissionType;
-                rdrPensionSyncTransaction.lngenmStatus = (int)PensionSyncValidationResult.Pending;
+                rdrPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
                 rdrPensionSyncTransaction.strDocumentId = documentGuid.ToString();
                 rdrPensionSyncTransaction.strRequestURI = vstrRequestURI;
                 rdrPensionSyncTransaction.lngenmMessageType = (int)venmPensionSyncSubmissionType;

@@ -119,7 +119,7 @@ namespace NorteTor.PensionSync
                     if (blnSuccess == true)
                     {
                         // Create POST HTTP Request to Pension Sync
-                        blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.Generic, PensionFileSubmissionType.Submission, PensionSyncSubmissionType.CreateIntermediary, "https://api.pensionsync.com/api/admin/intermediary/", ref drPensionSyncTransaction);
+                        blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.PensionSyncAdmin, PensionFileSubmissionType.None, PensionSyncSubmissionType.Intermediary, "https://api.pensionsync.com/api/admin/intermediary/", ref drPensionSyncTransaction);
 
                         //Get URL Correct for either sandbox or live.
                         if (objGeneric.IsTalmevikDeveloper() && objConfiguration.GetFeatureSet() == GalneRen.Generic.Enums.FeatureSet.Development)
@@ -169,7 +169,7 @@ namespace NorteTor.PensionSync
                                 drCredential.strPassword = "";
 
                                 // Set the 'account' type as API Admin (3) and set the identifier (url) to what is stored in db.
-                                drAccount.lngenmAccountType = (long)BRASAVEL.clsEnum.enmSyncAccountType.PensionSync_Admin;
+                                drAccount.lngenmAccountType = (int)GalneRen.Payroll.Enums.AccountType.PensionSync;
                                 // This id is the one that later scope, credential, authorisation
                                 // and worker instruction URLs put in place of {IntermediaryId}.
                                 drAccount.strIdentifier = objDeserial.strIntermediaryId;
@@ -181,7 +181,7 @@ namespace NorteTor.PensionSync
                                     objBLLMessage.MessageDescription = "Error saving Intermediary account.";
                                     objBLLMessage.MessageLocation = "CreateIntermediary";
                                     objBLLMessage.MessageTitle = "Error on save";
-                                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.EXCEPTION;
+                                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                                     rlsBLLError.Add(objBLLMessage);
                                 }
                             }
@@ -196,7 +196,7 @@ namespace NorteTor.PensionSync
                         // processing."
                         if (rlsBLLError.Count > 0)
                         {
-                            drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Error;
+                            drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                             drPensionSyncTransaction.strErrorCode = "Validation Error";
                             drPensionSyncTransaction.strErrorMessage = rlsBLLError.Count.ToString() + " errors validation errors encountered during processing.";
                         }
@@ -204,7 +204,7 @@ namespace NorteTor.PensionSync
                         {
                             // The success path writes a fixed status of 200 and 100 percent; it
                             // does not copy them from the actual HTTP reply.
-                            drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Success;
+                            drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                             drPensionSyncTransaction.lngHttpStatusCode = 200;
                             drPensionSyncTransaction.lngPercentageComplete = 100;
                             drPensionSyncTransaction.strPensionSyncStage = "";
@@ -223,7 +223,7 @@ namespace NorteTor.PensionSync
                     objBLLMessage.MessageDescription = "Unable to create Pension Sync submission for Intermediary setup. Product must be registered in order to create account.";
                     objBLLMessage.MessageLocation = "Intermediary Submission";
                     objBLLMessage.MessageTitle = "Pension Sync Submission Error";
-                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.EXCEPTION;
+                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLMessage);
                 }
             }
@@ -402,7 +402,7 @@ namespace NorteTor.PensionSync
 
                 // The transaction row is created before the request, so both a failed call and a
                 // successful one update the same row further down.
-                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.Generic, PensionFileSubmissionType.Requisition, PensionSyncSubmissionType.IntermediaryScope, strURL, ref drPensionSyncTransaction);
+                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.PensionSyncAdmin, PensionFileSubmissionType.None, PensionSyncSubmissionType.IntermediaryScope, strURL, ref drPensionSyncTransaction);
 
                 // Create POST HTTP Request to Pension Sync
                 xsSerializer.Serialize(xwTextWriter, objSerial, xmlns);
@@ -440,7 +440,7 @@ namespace NorteTor.PensionSync
                 #region Process Response and Update DB with Status
                 if (rlsBLLError.Count > 0)
                 {
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Error;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     drPensionSyncTransaction.strErrorCode = "Validation Error";
                     drPensionSyncTransaction.strErrorMessage = rlsBLLError.Count.ToString() + " errors validation errors encountered during processing.";
                 }
@@ -453,14 +453,14 @@ namespace NorteTor.PensionSync
                     if (objDeserial.strAction == "AuthorizationNotRequired")
                     {
                         objBLLMessage = new clsBLLMessage();
-                        objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.INFORMATION;
+                        objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Information;
                         objBLLMessage.MessageTitle = objDeserial.strAction;
                         objBLLMessage.MessageDescription = "Authorization is not required for this Pension Provider.";
                         objBLLMessage.MessageLocation = "IntermediaryScope";
                         rlsBLLError.Add(objBLLMessage);
                     }
 
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Success;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                     drPensionSyncTransaction.lngHttpStatusCode = 200;
                     drPensionSyncTransaction.lngPercentageComplete = 100;
                     drPensionSyncTransaction.strPensionSyncStage = "";
@@ -540,7 +540,7 @@ namespace NorteTor.PensionSync
                     strURL = "https://api.pensionsync.com/api/admin/intermediary/{IntermediaryId}/{CredentialType}/credentials/".Replace("{IntermediaryId}", vstrIntermediaryId).Replace("{CredentialType}", "BasicCredentials");
                 }
 
-                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.Generic, PensionFileSubmissionType.Submission, PensionSyncSubmissionType.IntermediaryCredential, strURL, ref drPensionSyncTransaction);
+                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.PensionSyncAdmin, PensionFileSubmissionType.None, PensionSyncSubmissionType.IntermediaryCredentials, strURL, ref drPensionSyncTransaction);
 
                 // Create POST HTTP Request to Pension Sync
                 xsSerializer.Serialize(xwTextWriter, objSerial, xmlns);
@@ -563,13 +563,13 @@ namespace NorteTor.PensionSync
                 #region Process Response and Update DB with Status
                 if (rlsBLLError.Count > 0)
                 {
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Error;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     drPensionSyncTransaction.strErrorCode = "Validation Error";
                     drPensionSyncTransaction.strErrorMessage = rlsBLLError.Count.ToString() + " errors validation errors encountered during processing.";
                 }
                 else
                 {
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Success;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                     drPensionSyncTransaction.lngHttpStatusCode = 200;
                     drPensionSyncTransaction.lngPercentageComplete = 100;
                     drPensionSyncTransaction.strPensionSyncStage = "";
@@ -633,7 +633,7 @@ namespace NorteTor.PensionSync
                     strURL = "https://api.pensionsync.com/api/admin/intermediary/{IntermediaryId}/smtAuthorization".Replace("{IntermediaryId}", vstrIntermediaryId);
                 }
 
-                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.Generic, PensionFileSubmissionType.Submission, PensionSyncSubmissionType.SmtAuthorization, strURL, ref drPensionSyncTransaction);
+                blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.PensionSyncAdmin, PensionFileSubmissionType.None, PensionSyncSubmissionType.SmtAuthorisation, strURL, ref drPensionSyncTransaction);
 
                 //POST with no body
                 blnSuccess = objPensionSyncHelper.SubmitPensionSyncRequest(strURL, "POST", "", "application/xml", "SMT Authorisation", ref strHttpResponse, ref rlsBLLError);
@@ -662,13 +662,13 @@ namespace NorteTor.PensionSync
                 #region Process Response and Update DB with Status
                 if (rlsBLLError.Count > 0)
                 {
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Error;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     drPensionSyncTransaction.strErrorCode = "Validation Error";
                     drPensionSyncTransaction.strErrorMessage = rlsBLLError.Count.ToString() + " errors validation errors encountered during processing.";
                 }
                 else
                 {
-                    drPensionSyncTransaction.lngenmStatus = (long)PensionSyncStatus.Success;
+                    drPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                     drPensionSyncTransaction.lngHttpStatusCode = 200;
                     drPensionSyncTransaction.lngPercentageComplete = 100;
                     drPensionSyncTransaction.strPensionSyncStage = "";
@@ -741,11 +741,11 @@ namespace NorteTor.PensionSync
                         blnSuccess = objCompany.GetCompanyRow(vintPKCompany, ref dtCompany);
                         if (blnSuccess == true)
                         {
-                            AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.EXCEPTION, "Not Found", "A pension scheme reference has not been provided for this auto enrolment pension.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
+                            AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.Error, "Not Found", "A pension scheme reference has not been provided for this auto enrolment pension.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
                         }
                         else
                         {
-                            AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.EXCEPTION, "Not Found", "A pension scheme reference has not been provided for this auto enrolment pension.", "", rlsBLLError);
+                            AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.Error, "Not Found", "A pension scheme reference has not been provided for this auto enrolment pension.", "", rlsBLLError);
                         }
                         // This is forced to false even after the company lookup succeeded, so an
                         // empty employer id always returns false.
@@ -775,7 +775,7 @@ namespace NorteTor.PensionSync
                             // The transaction row is created only when the company row loads.
                             // Otherwise the update at the end saves a row that was never filled
                             // in.
-                            blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.Generic, PensionFileSubmissionType.Submission, PensionSyncSubmissionType.WorkerInstruction, strURL, ref drPensionSyncTransaction);
+                            blnSuccess = this.CreatePensionSyncTransaction(PensionSyncDestination.PensionSyncAdmin, PensionFileSubmissionType.None, PensionSyncSubmissionType.WorkerInstruction, strURL, ref drPensionSyncTransaction);
 
                             blnSuccess = objPensionSyncHelper.SubmitPensionSyncRequest(strURL, "GET", "", "application/xml", "Company: " + dtCompany[0].strCompanyName, ref strHttpResponse, ref rlsBLLError);
                         }
@@ -804,7 +804,7 @@ namespace NorteTor.PensionSync
                                 if (this.SaveEmployeeUpdatesFromPensionSync(objDeserial, dtCompany, ref rlsBLLError) == false)
                                 {
                                     blnSuccess = false;
-                                    AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.EXCEPTION, "Update Error", "Error updating employee updates downloaded from pension provider.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
+                                    AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.Error, "Update Error", "Error updating employee updates downloaded from pension provider.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
                                 }
                             }
                             #endregion
@@ -818,7 +818,7 @@ namespace NorteTor.PensionSync
                             if (objCompany.UpdateRow(drCompany, ref rlsBLLError) == false)
                             {
                                 blnSuccess = false;
-                                AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.EXCEPTION, "Update Error", "Error updating date last synced with pension provider.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
+                                AddBLLMessage(BRASAVEL.clsEnum.enmMessageType.Error, "Update Error", "Error updating date last synced with pension provider.", "Company: " + dtCompany[0].strCompanyName, rlsBLLError);
                             }
                         }
 
@@ -835,7 +835,7 @@ namespace NorteTor.PensionSync
                 else
                 {
                     objBLLMessage = new clsBLLMessage();
-                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.ERROR;
+                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                     objBLLMessage.MessageTitle = "Intermediary Error";
                     objBLLMessage.MessageDescription = "An Intermediary ID cannot be found. Please ensure that you have set one up prior to submission.";
                     objBLLMessage.MessageLocation = "IntermediaryScope";

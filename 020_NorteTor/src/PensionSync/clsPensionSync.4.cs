@@ -15,6 +15,8 @@ using System.Xml.Serialization;
 using GalneRen.Generic;
 using System.Data.SqlClient;
 using System.Data.SqlTypes;
+using clsEnum = BRASAVEL.clsEnum;
+using clsConnection = BRASAVEL.clsConnection;
 
 namespace NorteTor.PensionSync
 {
@@ -310,7 +312,7 @@ namespace NorteTor.PensionSync
                 if (rlsBLLError.Count > 0)
                 {
                     vdrPensionSyncTransaction.dtmDateModified = DateTime.Now;
-                    vdrPensionSyncTransaction.lngenmStatus = (int)Enums.Submissions.Status.Error;
+                    vdrPensionSyncTransaction.lngenmStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     vdrPensionSyncTransaction.strErrorCode = "Validation";
                     // For example, three entries produce "3 errors validation errors encountered
                     // during processing."
@@ -320,7 +322,7 @@ namespace NorteTor.PensionSync
                 {
                     // A results link is stored only for the PensionPlayPen destination and only
                     // when the response carries a job id.
-                    if (vobjPensionSyncResponse.strJobId != null && vdrPensionSyncTransaction.lngenmDestination == (int)Enums.Pensions.Destination.PensionPlayPen)
+                    if (vobjPensionSyncResponse.strJobId != null && vdrPensionSyncTransaction.lngenmDestination == (int)GalneRen.Pensions.Enums.PensionSyncDestination.PensionPlaypen)
                     {
                         // The development link is used only when both conditions hold: a developer
                         // machine and the Development feature set. Anything else uses the live
@@ -401,15 +403,15 @@ namespace NorteTor.PensionSync
             if (vobjPensionSyncResponse.strStatus != "NotStarted" && vobjPensionSyncResponse.strStatus != "Running" &&
                 vobjPensionSyncResponse.strStatus != "Completed")
             {
-                return (int)Enums.Submissions.Status.Error;
+                return (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
             }
 
             if (vobjPensionSyncResponse.intPercentageCompletion < 100)
             {
-                return (int)Enums.Submissions.Status.Incomplete;
+                return (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
             }
 
-            return (int)Enums.Submissions.Status.Complete;
+            return (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
         }
 
 
@@ -426,53 +428,53 @@ namespace NorteTor.PensionSync
             {
                 
                 case "NotStarted":
-                    intStatus = (int)Enums.Submissions.Status.Incomplete;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
                     break;
 
                 case "Running":
-                    intStatus = (int)Enums.Submissions.Status.Incomplete;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
                     break;
 
                 case "Completed":
-                    intStatus = (int)Enums.Submissions.Status.Complete;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                     break;
 
                 case "Errored":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 case "ValidationError":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 case "DeliveryError":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 case "AuthorizationRequired":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 case "AuthorizationPending":
-                    intStatus = (int)Enums.Submissions.Status.Incomplete;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
                     break;
 
                 case "DeliveryResponsePending":
-                    intStatus = (int)Enums.Submissions.Status.Incomplete;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Pending;
                     break;
 
                 case "DestinationResponseProcessingError":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 case "DeliveryResponseUnavailable":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
 
                 // A completed job with rejections counts as an error, so a mix of rejected and
                 // accepted records is not stored as complete.
                 case "CompletedWithRejections":
-                    intStatus = (int)Enums.Submissions.Status.Error;
+                    intStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Failed;
                     break;
             }
 
@@ -755,7 +757,7 @@ namespace NorteTor.PensionSync
                 GalneRen.Generic.clsIO.SaveTextFile((strPath + "\\Pension Sync Errors\\"), "ErrorResponse" + DateTime.Now.Year + "-" +
                     DateTime.Now.Month + "-" + DateTime.Now.Day + "_" +
                     DateTime.Now.Hour + DateTime.Now.Minute + DateTime.Now.Second,
-                    GalneRen.Generic.Enums.FileExtension.Txt, lsText, ref lsErrorMessages);
+                    GalneRen.Generic.Enums.FileExtension.TXT, lsText, ref lsErrorMessages);
 
                 clsBLLMessage objBLLMessage = new clsBLLMessage();
                 objBLLMessage.MessageType = clsEnum.enmMessageType.Error;

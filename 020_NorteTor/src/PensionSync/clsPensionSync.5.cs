@@ -1,26 +1,24 @@
 using BRASAVEL;
 using DORVAVO;
 using DORVAVO.Datasets.Extended;
-using DORVAVO.Datasets.Extended.dstxLUPayFrequencyKeyFields;
-using DORVAVO.Datasets.Extended.dstxPapdis;
+using static DORVAVO.Datasets.Extended.dstxLUPayFrequencyKeyFields;
+using static DORVAVO.Datasets.Extended.dstxPapdis;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstAutoEnrolHistory;
-using DORVAVO.Datasets.Standard.dstEmployee;
-using DORVAVO.Datasets.Standard.dstPay;
-using DORVAVO.Datasets.Standard.dstPayPensionFund;
+using static DORVAVO.Datasets.Standard.dstAutoEnrolHistory;
+using static DORVAVO.Datasets.Standard.dstEmployee;
+using static DORVAVO.Datasets.Standard.dstPay;
+using static DORVAVO.Datasets.Standard.dstPayPensionFund;
 using NorteTor.PAPDIS;
-using GalneRen.ApplicationWideConstants;
 using GalneRen.AutoEnrolment.Enums;
 using GalneRen.Generic.Constants;
 using GalneRen.Generic.Enums;
 using GalneRen.Payroll;
 using GalneRen.Pensions.EnumConversion;
 using GalneRen.Pensions.Enums;
-using GalneRen.Resources;
-using GalneRen.Security.Enums;
-using GalneRen.UserInterface.Enums;
 using System;
 using System.Collections.Generic;
+using clsEnum = BRASAVEL.clsEnum;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 
 namespace NorteTor.PensionSync
 {
@@ -76,7 +74,7 @@ namespace NorteTor.PensionSync
                     // A row with no pay record, or whose latest history is a leaver, sends an
                     // assessment code only for a leaver whose exit has not yet gone to the
                     // provider.
-                    if (vdrPapdis.lngPKPay == 0 || rdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.Leaver)
+                    if (vdrPapdis.lngPKPay == 0 || rdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.TerminatedMember)
                     {
                         if (IsLeaverWhoHasNotBeenSubmittedToPensionSync(venmPensionsyncDestination, vdrPapdis.dtmLeaveDate, vdrPapdis.blnLeaverSubmittedToPensionSync))
                         {
@@ -89,7 +87,7 @@ namespace NorteTor.PensionSync
                     }
                     else
                     {
-                        if (rdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.JobholderOptOut)
+                        if (rdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment)
                         {
                             DateTime dtmOptOutDate = new DateTime();
 
@@ -145,7 +143,7 @@ namespace NorteTor.PensionSync
                                 }
                             }
                         }
-                        else if (rdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.Deferral)
+                        else if (rdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.PostponementApplied)
                         {
                             // A deferral sends an assessment code only when a real pension end
                             // date falls on or after the period start.
@@ -201,7 +199,7 @@ namespace NorteTor.PensionSync
                 {
                     // Any last pay status other than Not_Updated_Or_Submitted counts as paid; an
                     // employee row that cannot be read also returns false.
-                    if (dtEmployee[0].lngLastPayStatus == (int)StuffDoneToEmployeeOnPayrollUpdate.Not_Updated_Or_Submitted)
+                    if (dtEmployee[0].lngLastPayStatus == (int)GalneRen.Payroll.Enums.PayStatus.None)
                     {
                         blnResult = false;
                     }
@@ -264,7 +262,7 @@ namespace NorteTor.PensionSync
                 // For a new joiner the event date is the latest of the join date, the duty start
                 // and the history type date. For example, join 1 May, duty start 10 May and type
                 // date 5 May give 10 May.
-                if (vdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.NewJoiner)
+                if (vdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled)
                 {
                     if (vdrPapdis.dtmJoinDate > vdrPapdis.dtmDutyStart)
                     {
@@ -289,11 +287,11 @@ namespace NorteTor.PensionSync
                         }
                     }
                 }
-                else if (vdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.JobholderOptIn)
+                else if (vdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn)
                 {
                     dtmResult = vdrPapdis.dtmTypeDate;
                 }
-                else if (vdrAEHistory.lngAutoEnrolType == (int)AutoEnrolHistoryType.JobholderOptInViaNEST)
+                else if (vdrAEHistory.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn)
                 {
                     dtmResult = vdrAEHistory.dtmTypeDate;
                 }
@@ -701,7 +699,7 @@ namespace NorteTor.PensionSync
             {
                 // Uses the row's own pay reference period dates rather than the shared period
                 // fields.
-                if (vdrPapdis.dtmTypeDate >= vdrPapdis.dtmPRPStartDate & vdrPapdis.dtmTypeDate <= vdrPapdis.dtmPRPEndDate && vdrPapdis.lngAutoEnrolType == (int)AutoEnrolHistoryType.JobholderOptOut)
+                if (vdrPapdis.dtmTypeDate >= vdrPapdis.dtmPRPStartDate & vdrPapdis.dtmTypeDate <= vdrPapdis.dtmPRPEndDate && vdrPapdis.lngAutoEnrolType == (int)GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment)
                 {
                     blnResult = true;
                 }

@@ -14,6 +14,9 @@ using GalneRen.Generic;
 using GalneRen.Generic.Constants;
 using GalneRen.Generic.Enums;
 using GalneRen.Payroll.Enums;
+using clsEnum = BRASAVEL.clsEnum;
+using clsAudit = GalneRen.Payroll.clsAudit;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 
 namespace NorteTor.PensionSync
 {
@@ -81,7 +84,7 @@ namespace NorteTor.PensionSync
 					{
 						// The sandbox endpoint is used only when both checks hold, a developer
 						// machine and the Test feature set. Otherwise the live endpoint is used.
-						if (objGeneric.IsTalmevikDeveloper() == true && objConfig.GetFeatureSet() == FeatureSet.Test)
+						if (objGeneric.IsTalmevikDeveloper() == true && objConfig.GetFeatureSet() == FeatureSet.Development)
 						{
 							strURL = "https://sandboxapi.pensionsync.com/api/membermaintenance_and_contributions/";
 						}
@@ -92,7 +95,7 @@ namespace NorteTor.PensionSync
 						
 						// The transaction row is created before the send because its strDocumentId
 						// goes into the submission.
-						blnReturn = CreatePensionSyncTransaction(PensionSyncDestination.PensionPlaypen, PensionFileSubmissionType.MembershipAndContributions, PensionSyncSubmissionType.Assessment, strURL, ref drwPensionSyncTransaction);
+						blnReturn = CreatePensionSyncTransaction(PensionSyncDestination.PensionPlaypen, PensionFileSubmissionType.PayPeriodMembershipAndContributions, PensionSyncSubmissionType.PensionPlaypen, strURL, ref drwPensionSyncTransaction);
 
 						// If the company row is not found, nothing is sent and blnReturn keeps the
 						// result of CreatePensionSyncTransaction. A true value then reaches the
@@ -104,7 +107,7 @@ namespace NorteTor.PensionSync
 
 							// The fourth argument is taken from IsDoNotDeliverToEndPoint(), so the
 							// file may be built without reaching the endpoint.
-							blnReturn = SubmitPASSToPensionSync(1, vintPKCompany, 1, 0, PensionFileSubmissionType.MembershipAndContributions, PensionSyncDestination.PensionPlaypen, strIntermediaryId, IsDoNotDeliverToEndPoint(), strURL, drwPensionSyncTransaction.strDocumentId, 0, "Company: " + tblCompany[0].strCompanyName, ref strBodyAndUrl, ref strResponse, ref rlsBLLError, ref vwPapdis);
+							blnReturn = SubmitPASSToPensionSync(1, vintPKCompany, 1, 0, PensionFileSubmissionType.PayPeriodMembershipAndContributions, PensionSyncDestination.PensionPlaypen, strIntermediaryId, IsDoNotDeliverToEndPoint(), strURL, drwPensionSyncTransaction.strDocumentId, 0, "Company: " + tblCompany[0].strCompanyName, ref strBodyAndUrl, ref strResponse, ref rlsBLLError, ref vwPapdis);
 						}
 						
 						if (blnReturn == true)
@@ -113,7 +116,7 @@ namespace NorteTor.PensionSync
 							// holds its key before the audit entry that refers to it.
 							blnReturn = SavePensionSyncTransaction(vintPKCompany, ref rintPKPensionSyncTransaction, ref drwPensionSyncTransaction, ref rlsBLLError);
 
-							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, PensionSyncSubmissionType.Assessment, "", 0, SubmissionStatus.Succeeded, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
+							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, PensionSyncSubmissionType.PensionPlaypen, "", 0, SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
 							// This assignment replaces the save result, so a failed save is no
 							// longer visible in blnReturn. Only the later
 							// UpdatePensionSyncTransaction result is returned.
@@ -146,7 +149,7 @@ namespace NorteTor.PensionSync
 								// before tblCompany was filled.
 								if (objCompany.GetCompanyRow(vintPKCompany, ref tblCompany))
 								{
-									objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, PensionSyncSubmissionType.Assessment, "", 0, SubmissionStatus.Failed, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
+									objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, PensionSyncSubmissionType.PensionPlaypen, "", 0, SubmissionStatus.Failed, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
 									objBLLMessage.ConvertSharedMessageToBLLMessage(objMessages, ref rlsBLLError);
 								}
 							}
@@ -203,7 +206,7 @@ namespace NorteTor.PensionSync
 			clsConfiguration objConfig = new clsConfiguration();
 			try
 			{
-				if (objGeneric.IsTalmevikDeveloper() == true && objConfig.GetFeatureSet() == FeatureSet.Test)
+				if (objGeneric.IsTalmevikDeveloper() == true && objConfig.GetFeatureSet() == FeatureSet.Development)
 				{
 					rstrIntermediaryId = "YOUR_SANDBOX_INTERMEDIARY_ID";
 				}
@@ -272,12 +275,12 @@ namespace NorteTor.PensionSync
 						// IsDoNotDeliverToEndPoint(), not the developer check.
 						if (IsDoNotDeliverToEndPoint() == true)
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -289,12 +292,12 @@ namespace NorteTor.PensionSync
 						}
 						else
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://api.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://api.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -383,12 +386,12 @@ namespace NorteTor.PensionSync
 					{
 						if (IsDoNotDeliverToEndPoint() == true)
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -400,12 +403,12 @@ namespace NorteTor.PensionSync
 						}
 						else
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://api.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://api.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -493,12 +496,12 @@ namespace NorteTor.PensionSync
 					{
 						if (IsDoNotDeliverToEndPoint() == true)
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -510,12 +513,12 @@ namespace NorteTor.PensionSync
 						}
 						else
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://api.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://api.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -611,12 +614,12 @@ namespace NorteTor.PensionSync
 							// Membership and Contribution files each have their own endpoint and
 							// submission type. Any other file type goes to the combined endpoint
 							// with the combined type.
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://sandboxapi.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -628,12 +631,12 @@ namespace NorteTor.PensionSync
 						}
 						else
 						{
-							if (venmPensionFileType == PensionFileSubmissionType.Membership)
+							if (venmPensionFileType == PensionFileSubmissionType.PayPeriodMemberShip)
 							{
 								strURL = "https://api.pensionsync.com/api/membermaintenance/";
-								enmPsSubmissionType = PensionSyncSubmissionType.Member;
+								enmPsSubmissionType = PensionSyncSubmissionType.Membership;
 							}
-							else if (venmPensionFileType == PensionFileSubmissionType.Contribution)
+							else if (venmPensionFileType == PensionFileSubmissionType.PayPeriodContributions)
 							{
 								strURL = "https://api.pensionsync.com/api/membercontribution/";
 								enmPsSubmissionType = PensionSyncSubmissionType.Contribution;
@@ -693,7 +696,7 @@ namespace NorteTor.PensionSync
 							}
 
 							//Store XML
-							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPsSubmissionType, "", vintPayPeriod, SubmissionStatus.Succeeded, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
+							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPsSubmissionType, "", vintPayPeriod, SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
 							blnReturn = objBLLMessage.ConvertSharedMessageToBLLMessage(objMessages, ref rlsBLLError);
 
 

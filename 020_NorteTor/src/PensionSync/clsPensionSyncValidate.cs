@@ -6,6 +6,7 @@ using GalneRen.Pensions.EnumConversion;
 using BRASAVEL;
 using GalneRen.Payroll.Validate;
 using GalneRen.Generic.Constants;
+using clsValidate = GalneRen.Payroll.Validate.clsValidate;
 
 namespace NorteTor.PensionSync {
     /// <summary>
@@ -27,7 +28,7 @@ namespace NorteTor.PensionSync {
 
             foreach (dstxPapdis.vwPapdisRow ldrPapdis in vdtPapdis) {
                 // Staff Number
-                if (ldrPapdis.lngenmEmployeeReferenceTypeForComms == (int)PensionSyncEmployeeReferenceTypeForComms.StaffNo) {
+                if (ldrPapdis.lngenmEmployeeReferenceTypeForComms == (int)GalneRen.Pensions.Enums.EmployeeReferenceTypeForComms.StaffNumber) {
                     if (ldrPapdis.strStaffNo == null) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
@@ -145,7 +146,7 @@ namespace NorteTor.PensionSync {
             }
 
             // Automatic Enrolment Group required
-            if (vdtPapdis[0].strAEGroup == "(None)" && lsPensionSyncDest != PensionSyncDestination.PensionPlayPenAssessment) {
+            if (vdtPapdis[0].strAEGroup == "(None)" && lsPensionSyncDest != PensionSyncDestination.PensionPlaypen) {
                 lsExceptMessage = new clsBLLMessage();
                 lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                 lsExceptMessage.MessageTitle = "Validation Error";
@@ -240,7 +241,7 @@ namespace NorteTor.PensionSync {
                 }
 
                 // Staff Number
-                if (ldrPapdis.lngenmEmployeeReferenceTypeForComms == (int)PensionSyncEmployeeReferenceTypeForComms.StaffNo) {
+                if (ldrPapdis.lngenmEmployeeReferenceTypeForComms == (int)GalneRen.Pensions.Enums.EmployeeReferenceTypeForComms.StaffNumber) {
                     if (ldrPapdis.strStaffNo == null) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;

@@ -6,8 +6,8 @@ using GalneRen;
 using GalneRen.WebService.Enums;
 using Constants = GalneRen.Generic.Constants;
 
-using DORVAVO.Datasets.Standard.dstCompany;
-using DORVAVO.Datasets.Standard.dstTaxDistrict;
+using static DORVAVO.Datasets.Standard.dstCompany;
+using static DORVAVO.Datasets.Standard.dstTaxDistrict;
 
 using Newtonsoft.Json;
 
@@ -65,7 +65,7 @@ namespace NorteTor.TheMiraRex
                     // The response body comes back through strReferrer. A false return means the
                     // request failed, and this method then adds no message of its own, relying on
                     // the helper to have reported the failure.
-                    blnSuccessful = helper.SubmitWebServiceRequest(strUrl, "GET", "", RequestContentType.XML, ResponseAcceptType.JSON, requestHeaders, ref strReferrer, ref rlsBLLMessages);
+                    blnSuccessful = helper.SubmitWebServiceRequest(strUrl, "GET", "", RequestContentType.ApplicationXML, ResponseAcceptType.TextJSON, requestHeaders, ref strReferrer, ref rlsBLLMessages);
 
                     if (blnSuccessful)
                     {
@@ -112,7 +112,7 @@ namespace NorteTor.TheMiraRex
                                         if (UpdateCompany(vdrCompany, ref rlsBLLMessages))
                                         {
                                             bllMessage = new clsBLLMessage();
-                                            bllMessage.MessageType = clsEnum.enmMessageType.Confirmation;
+                                            bllMessage.MessageType = clsEnum.enmMessageType.Information;
                                             bllMessage.MessageTitle = "Updated";
                                             bllMessage.MessageDescription = "Staging Date updated to " + objStagingDateResponse.dtmStagingDate.ToShortDateString() + ". Previous value: " + dtmExistingDate.ToShortDateString();
                                             bllMessage.MessageLocation = vdrCompany.strCompanyName;
@@ -122,7 +122,7 @@ namespace NorteTor.TheMiraRex
                                     else
                                     {
                                         bllMessage = new clsBLLMessage();
-                                        bllMessage.MessageType = clsEnum.enmMessageType.Confirmation;
+                                        bllMessage.MessageType = clsEnum.enmMessageType.Information;
                                         bllMessage.MessageTitle = "Date Exists";
                                         bllMessage.MessageDescription = "A Staging Date (" + dtmExistingDate.ToShortDateString() + ") already exists for this company.";
                                         bllMessage.MessageLocation = vdrCompany.strCompanyName;
@@ -136,7 +136,7 @@ namespace NorteTor.TheMiraRex
                                     if (UpdateCompany(vdrCompany, ref rlsBLLMessages))
                                     {
                                         bllMessage = new clsBLLMessage();
-                                        bllMessage.MessageType = clsEnum.enmMessageType.Confirmation;
+                                        bllMessage.MessageType = clsEnum.enmMessageType.Information;
                                         bllMessage.MessageTitle = "Updated";
                                         bllMessage.MessageDescription = "Staging Date updated to " + objStagingDateResponse.dtmStagingDate.ToShortDateString() + ".";
                                         bllMessage.MessageLocation = vdrCompany.strCompanyName;

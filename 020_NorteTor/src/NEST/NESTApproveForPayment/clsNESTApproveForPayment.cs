@@ -53,14 +53,14 @@ namespace NorteTor.NEST.NESTApproveForPayment
                 // first. Only rows that are both Accepted and of the UpdateContributions method
                 // qualify for approval.
                 if (dtbNestTransactionForPeriod.Where<DORVAVO.Datasets.Standard.dstNestTransaction.tblNestTransactionRow>(
-                           P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted)
-                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions)).Count() > 0)
+                           P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful)
+                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.Contributions)).Count() > 0)
                 {
                     // This matches the filter above exactly. If either filter changes, the other
                     // must change with it, or CopyToDataTable can be called on an empty sequence.
                     dtbNestTransaction = dtbNestTransactionForPeriod
-                        .Where(P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted)
-                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions)).CopyToDataTable();
+                        .Where(P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful)
+                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.Contributions)).CopyToDataTable();
 
                     // CopyToDataTable returns an untyped DataTable. Merging it into the typed
                     // table lets the row below be cast to tblNestTransactionRow.
@@ -100,7 +100,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                                         "",
                                         oBLLCompany.GetCompanyName(vlngPKCompany),
                                         "Approve for payment successful.",
-                                        BRASAVEL.clsEnum.enmMessageType.Info));
+                                        BRASAVEL.clsEnum.enmMessageType.Information));
                             }
                             else
                             {
@@ -169,12 +169,12 @@ namespace NorteTor.NEST.NESTApproveForPayment
             {
 
                 if (dtbNestTransactionAll.Where<DORVAVO.Datasets.Standard.dstNestTransaction.tblNestTransactionRow>(
-                           P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted)
-                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions)).Count() > 0)
+                           P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful)
+                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.Contributions)).Count() > 0)
                 {
                     dtbNestTransaction = dtbNestTransactionAll
-                        .Where(P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted)
-                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions)).CopyToDataTable();
+                        .Where(P => P.lngenmStatus == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful)
+                           && P.lngenmWebApiMethod == Convert.ToInt32(GalneRen.Pensions.Enums.NESTSubmissionType.Contributions)).CopyToDataTable();
 
                     dtbNestTransactionSuccessful.Merge(dtbNestTransaction);
 
@@ -301,7 +301,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     blnSuccess = false;
                     // This is logged as Info, not Error, but it still makes the method return
                     // false.
-                    rlsBLLError.Add(new BRASAVEL.clsBLLMessage("No Valid Nest Transaction for Acknowledgement ID " + lngAcknowledgementId, BRASAVEL.clsEnum.enmMessageType.Info));
+                    rlsBLLError.Add(new BRASAVEL.clsBLLMessage("No Valid Nest Transaction for Acknowledgement ID " + lngAcknowledgementId, BRASAVEL.clsEnum.enmMessageType.Information));
                 }
 
             }
@@ -413,8 +413,8 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     objNestHelper.InsertNestTransaction(
                         response, 
                         vlngPKCompany,
-                        (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApproveForPayment,
-                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Submitted, 
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment,
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, 
                         ref lngPKNestTransaction,
                         vlngTaxPeriod,
                         venmPayFrequency,
@@ -437,7 +437,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                         // reports, which is why the window is tested again below.
                         objNestHelper.GetStatus(
                             lngAcknowledgementId,
-                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApproveForPayment,
+                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment,
                             ref rlsBLLError,
                             ref strArResult,
                             ref dtmExpectedCompletion,
@@ -487,7 +487,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                             // example "Expected response time is 05/04/2024 at 14:30".
                             rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " +
                                 dtmExpectedCompletion.ToLocalTime().ToString("dd/MM/yyyy") + " at " +
-                                dtmExpectedCompletion.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Info));
+                                dtmExpectedCompletion.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
 
                         }
                     }
@@ -496,7 +496,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                         blnSuccess = true;
                         rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " +
                             dtmExpectedCompletion.ToLocalTime().ToString("dd/MM/yyyy") + " at " +
-                            dtmExpectedCompletion.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Info));
+                            dtmExpectedCompletion.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                     }
                 }
                 else if (response.Headers["X-NEST-STATUS"] == "FAILED")
@@ -506,8 +506,8 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     objNestHelper.InsertNestTransaction(
                         response, 
                         vlngPKCompany,
-                        (int)GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions,
-                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Rejected, 
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionType.Contributions,
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, 
                         ref lngPKNestTransaction,
                         vlngTaxPeriod,
                         venmPayFrequency,
@@ -531,7 +531,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                         response, 
                         vlngPKCompany,
                         (int)GalneRen.Pensions.Enums.NESTSubmissionType.AccountLocked,
-                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Rejected, 
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, 
                         ref lngPKNestTransaction,
                         vlngTaxPeriod,
                         venmPayFrequency,
@@ -575,7 +575,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                         objNestHelper.InsertErrorWebExceptionNestTransaction(
                             (int)response.StatusCode,
                             vlngPKCompany,
-                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApproveForPayment
+                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment
                             , strErrorDescription, ref rlsBLLError);
                     }
 
@@ -670,7 +670,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     if (vstrNestStatus == "SUCCESS")
                     {
                         objNestHelper.UpdateNestTransaction(lngPKNestTransaction,
-                            (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted,
+                            (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful,
                             GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE,
                             true,
                             vstrXMLResponse,
@@ -686,7 +686,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     else if (vstrNestStatus == "PARTIAL")
                     {
                         objNestHelper.UpdateNestTransaction(lngPKNestTransaction,
-                            (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.PartiallyAccepted,
+                            (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Partial,
                             GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE,
                             true,
                             vstrXMLResponse,
@@ -700,7 +700,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     else if (vstrNestStatus == "FAILED")
                     {
                         objNestHelper.UpdateNestTransaction(lngPKNestTransaction,
-                           (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Rejected,
+                           (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed,
                            GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE,
                            true,
                            vstrXMLResponse,
@@ -763,7 +763,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                 // replacing the values sent in the request.
                 drwNestTransaction.dblTotalAmountPayable = (double)vobjNestApproveForPaymentResponse.Success.AmountToBePaid;
                 drwNestTransaction.strScheduleRefNumber = vobjNestApproveForPaymentResponse.Header.Schedule.ScheduleRefNumber;
-                drwNestTransaction.lngenmStatus = (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Accepted;
+                drwNestTransaction.lngenmStatus = (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful;
                 blnSuccess = oBLLNestTransaction.SaveRow(drwNestTransaction, ref lngLastRowId, ref rlsBLLError);
 
                 // Update the pay row so that Update Contributions or Amend Contributions Can be enabled.
@@ -813,7 +813,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                 {
                     DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow drwNestContributionSchedule;
                     drwNestContributionSchedule = (DORVAVO.Datasets.Standard.dstNESTContributionSchedule.tblNESTContributionScheduleRow)dtbNESTContributionSchedule.Rows[0];
-                    drwNestContributionSchedule.lngenmPaymentStatus = (int)GalneRen.Pensions.Enums.eTypNESTContributionSchedulePaymentStatus.AdminConfirmed;
+                    drwNestContributionSchedule.lngenmPaymentStatus = (int)GalneRen.Pensions.Enums.ContributionPaymentStatus.Paid;
                     blnSuccess = oBLLNESTContributionSchedule.SaveRow(drwNestContributionSchedule, ref lngLastRowId, ref rlsBLLError);
                 }
             }
@@ -857,7 +857,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
 
                 // One submission error is created for each message. Only the first error entry of
                 // each message, Error[0], is read.
-                foreach (NorteTor.NEST.NESTApproveForPaymentsResponse.ErrorInfoType TempErrorInfo in vobjNestApproveForPaymentResponse.Messages)
+                foreach (NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType TempErrorInfo in vobjNestApproveForPaymentResponse.Messages)
                 {
                     lngUniqueReference = Convert.ToInt32(TempErrorInfo.UniqueRecordIdentifier);
 
@@ -952,7 +952,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                         objNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletion, vblnUseExpectedDate);
 
                         blnSuccess = objNestHelper.GetStatus(vintAcknowledgementId,
-                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApproveForPayment,
+                            (int)GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment,
                             ref rlsBLLError,
                             ref resultOut,
                             ref dtmExpectedCompletion,
@@ -997,7 +997,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                                 // The date is joined using the current culture's default DateTime
                                 // format.
                                 rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Response polling expected date is " +
-                                   dtmExpectedCompletion + ".", BRASAVEL.clsEnum.enmMessageType.Info));
+                                   dtmExpectedCompletion + ".", BRASAVEL.clsEnum.enmMessageType.Information));
 
                             }
                         }
@@ -1005,7 +1005,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     else
                     {
                         blnSuccess = true;
-                        rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.Info));
+                        rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.Information));
                     }
                 }
                 else

@@ -23,6 +23,15 @@ using GalneRen.AutoEnrolment.Enums;
 using NorteTor.NEST.NESTEnrolWorkersRequest;
 using NorteTor.NEST.NESTEnrolWorkersResponse;
 using DORVAVO.Datasets.Extended;
+using clsEnum = BRASAVEL.clsEnum;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using AddressType = NorteTor.NEST.NESTSetupNewEmployerRequest.AddressType;
+using EmployerType = NorteTor.NEST.NestUpdateContributionsRequest.EmployerType;
+using PaymentType = NorteTor.NEST.NESTRetrieveSchedulesResponse.PaymentType;
+using ErrorInfoType = NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType;
+using Gender = GalneRen.Payroll.Enums.Gender;
+using MaritalStatus = GalneRen.Payroll.Enums.MaritalStatus;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 
 namespace NorteTor.NEST.NESTEnrolWorkers
 {
@@ -432,7 +441,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 
                         // An empty selection is reported as an error and blocks submission. An
                         // empty Detail array is never sent.
-                        rlsBLLError.Add(new clsBLLMessage("There are no members to enrol for selection.", clsEnum.enmMessageType.Summary));
+                        rlsBLLError.Add(new clsBLLMessage("There are no members to enrol for selection.", clsEnum.enmMessageType.Error));
                     }
                     objEnrolWorkersRequest.Detail = lsMember.ToArray();
 
@@ -479,49 +488,49 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 if (vobjMember.PaymentSource.PaymentSourceName == "(None)")
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Address
                 if (vobjMember.Address.AddressLine1 == "")
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Address Line 1 missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Address Line 1 missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Postcode 
                 if (vobjMember.Address.PostCode == "")
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Postcode missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Postcode missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Date of Birth 
                 if (vobjMember.DateOfBirth <= clsDefaultColumnValues.dtm_DEFAULT_VALUE)
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Date of Birth missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Date of Birth missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Date of Birth 
                 if (vobjMember.DateOfBirth <= clsDefaultColumnValues.dtm_DEFAULT_VALUE)
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Date of Birth missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Date of Birth missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Payment Source
                 if (vobjMember.PaymentSource.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Group
                 if (vobjMember.Group.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
-                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Summary));
+                    lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
             }
             catch (Exception ex)
@@ -630,7 +639,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                     clsNestHelper.ClearPreviousErrorsByAckID(Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), ref rlsBLLError);
 
                     //nest transaction
-                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)enmNestTransactionType.Member, (int)enmNestTransactionStatus.Pending, ref lngPKNestTransaction, vlngTaxPeriod, default(PayFrequency), lstrRequestXML, ref rlsBLLError);
+                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, ref lngPKNestTransaction, vlngTaxPeriod, default(PayFrequency), lstrRequestXML, ref rlsBLLError);
 
                     //link employees with transaction
                     ReturnListOfEnrolWorkersEmployees(vobjEnrolWorkersRequest, ref lstrEmployees);
@@ -654,7 +663,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 
                         //now we have the acknowledgmentid we can construct a new URI for the acknowledgement once it is ready
                         int lstrAcknowledgementID = Convert.ToInt32(lWebResponse.Headers["X-ACKID"]);
-                        clsNestHelper.GetStatus(lstrAcknowledgementID, (int)enmNestTransactionType.Member, ref rlsBLLError, ref requestedStatus, ref expectedCompletionTime, ref lngPKNestTransaction, vstrAuthEncString);
+                        clsNestHelper.GetStatus(lstrAcknowledgementID, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, ref rlsBLLError, ref requestedStatus, ref expectedCompletionTime, ref lngPKNestTransaction, vstrAuthEncString);
                         if (clsNestHelper.IsDateTimeWithinOneMinute(expectedCompletionTime, extraLogging))
                         {
                             clsNestHelper.WaitTillExpectedCompletionTime(expectedCompletionTime, extraLogging);
@@ -704,15 +713,15 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                     // On FAILED the transaction is recorded with le_pk, which is always 0, in
                     // place of the tax period. The raw HttpWebResponse is then passed where
                     // ProcessEnrolWorkerResponse expects an upload response object.
-                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)enmNestTransactionType.Member, (int)enmNestTransactionStatus.Error, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
+                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
                     blnReturnValue = ProcessEnrolWorkerResponse(lWebResponse, lWebResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), lngPKNestTransaction, lstrRequestXML, ref rlsBLLError);
 
                 }
                 else if (lWebResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                 {
-                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)enmNestTransactionType.Error, (int)enmNestTransactionStatus.Error, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
+                    clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.AccountLocked, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
                     blnReturnValue = false;
-                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Summary));
+                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Error));
 
                 }
             }
@@ -725,12 +734,12 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 //422 or any others...
                 if (ex.Message == "The remote server returned an error: (422) Unprocessable Entity.")
                 {
-                    clsNestHelper.ProcessErrorXML(ex, (int)enmNestTransactionType.Member, vlngPKCompany, ref rlsBLLError);
+                    clsNestHelper.ProcessErrorXML(ex, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, vlngPKCompany, ref rlsBLLError);
                     blnReturnValue = false;
                 }
                 else if (ex.Message == "Unable to connect to the remote server")
                 {
-                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Summary));
+                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Error));
                     blnReturnValue = false;
                 }
                 else
@@ -743,7 +752,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 				    HttpWebResponse webresponse = ex.Response as HttpWebResponse;
                     if (webresponse != null)
                     {
-                        clsNestHelper.InsertErrorWebExceptionNestTransaction((int)webresponse.StatusCode, vlngPKCompany, (int)enmNestTransactionType.Member, filename, ref rlsBLLError);
+                        clsNestHelper.InsertErrorWebExceptionNestTransaction((int)webresponse.StatusCode, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, filename, ref rlsBLLError);
                     }
 				
                     blnReturnValue = false;
@@ -810,19 +819,19 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                     //different responses determine different actions..
                     if (vstrNestStatus == "SUCCESS")
                     {
-                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)enmEnrolWorkersSubmission.Sent, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         SetEnrolWorkersSubmissionSent(lngPKNestTransaction, ref rlsBLLError);
                     }
                     else if (vstrNestStatus == "PARTIAL")
                     {
                         //there was a problem with an employees data; hence we will trap this and record the error...
-                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)enmEnrolWorkersSubmission.Partial, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Partial, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         UpdateNestTransactionEnrolWorkersError(lngPKNestTransaction, objNestEnrolWorkersResponse, ref rlsBLLError);
                     }
                     else if (vstrNestStatus == "FAILED")
                     {
                         //there was a problem with an employees data; hence we will trap this and record the error...
-                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)enmEnrolWorkersSubmission.Error, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        clsNestHelper.UpdateNestTransaction(lngPKNestTransaction, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         UpdateNestTransactionEnrolWorkersError(lngPKNestTransaction, objNestEnrolWorkersResponse, ref rlsBLLError);
                         // PARTIAL still returns true, but no employee is marked as submitted on
                         // that path.
@@ -833,7 +842,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 else
                 {
                     blnReturnValue = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Summary));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
 
             }
@@ -886,11 +895,11 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 
                     if (clsEmployee.GetEmployeeName(lngPKEmployee, ref firstName, ref lastName))
                     {
-                        rlsBLLError.Add(new clsBLLMessage("", firstName + " " + lastName, msgDescription, clsEnum.enmMessageType.Summary));
+                        rlsBLLError.Add(new clsBLLMessage("", firstName + " " + lastName, msgDescription, clsEnum.enmMessageType.Error));
                     }
                     else
                     {
-                        rlsBLLError.Add(new clsBLLMessage(msgDescription, clsEnum.enmMessageType.Summary));
+                        rlsBLLError.Add(new clsBLLMessage(msgDescription, clsEnum.enmMessageType.Error));
                     }
                 }
 
@@ -969,7 +978,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                     {
                         clsNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, vblnUseExpectedDate);
                         
-                        if(clsNestHelper.GetStatus(vintAcknowledgementId, (int)enmNestTransactionType.Member, ref rlsBLLError, ref requestedStatus, ref dtmExpectedCompletionTime, ref lngPKNestTransaction, vstrAuthEncString))
+                        if(clsNestHelper.GetStatus(vintAcknowledgementId, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, ref rlsBLLError, ref requestedStatus, ref dtmExpectedCompletionTime, ref lngPKNestTransaction, vstrAuthEncString))
                         {
                             // An empty status means the service has nothing ready yet, so the
                             // response is not fetched and the call returns true with no message.
@@ -1015,7 +1024,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 else
                 {
                     blnReturnValue = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Summary));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
             }
             catch (Exception ex)
@@ -1056,7 +1065,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                     // sent.
                     if (clsAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(e, ref drAutoEnrolHistory))
                     {
-                        drAutoEnrolHistory.lngenmSubmissionStatus = (int)enmAutoEnrolHistorySubmissionStatus.Sent;
+                        drAutoEnrolHistory.lngenmSubmissionStatus = (int)GalneRen.Payroll.Enums.SubmissionStatus.Successful;
                         // intPKEmployee is reused here as the output key for the history save, so
                         // it holds that row's key afterwards.
                         clsAutoEnrolHistory.SaveRow(drAutoEnrolHistory, ref intPKEmployee, ref rlsBLLError);

@@ -99,7 +99,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                         // the new transaction row is written, so that a repeated request does not
                         // leave stale errors beside the fresh result.
                         objNestHelper.ClearPreviousErrorsByAckID(Convert.ToInt32(HTTPWResponse.Headers["X-ACKID"]), ref rlsBLLError);
-                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, (int)NESTSubmissionTransaction.RetrieveMemberNotifiedStoppedContributions, (Int32)NestTransaction.Requested, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
+                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveStoppedContributions, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
                         // The expected completion time is checked twice. If the service finishes
                         // within a minute, the method waits, gets the status and fetches the
                         // result in the same call. Otherwise it returns true with an information
@@ -109,7 +109,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                         {
                             objNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, blnRetrieveMemberCeased);
                             lngAcknowledgementId = Convert.ToInt32(HTTPWResponse.Headers["X-ACKID"]);
-                            objNestHelper.GetStatus(lngAcknowledgementId, (int)NESTSubmissionTransaction.RetrieveMemberNotifiedStoppedContributions, ref rlsBLLError, ref strReturnData, ref dtmExpectedCompletionTime, ref lngnNestTransaction, vstrAuthEncString);
+                            objNestHelper.GetStatus(lngAcknowledgementId, (int)GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveStoppedContributions, ref rlsBLLError, ref strReturnData, ref dtmExpectedCompletionTime, ref lngnNestTransaction, vstrAuthEncString);
                             if (objNestHelper.IsDateTimeWithinOneMinute(dtmExpectedCompletionTime, blnRetrieveMemberCeased))
                             {
                                 objNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, blnRetrieveMemberCeased);
@@ -132,7 +132,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                                     // path formats dtmExpectedCompletionTime as it is, so the same
                                     // completion can show different times depending on which path
                                     // reports it.
-                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.INFORMATION));
+                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                                 }
                                 
                             }
@@ -142,7 +142,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                             blnResult = true;
                             if (!vblnSupressResponseTime)
                             {
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.INFORMATION));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -152,7 +152,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                         // not a deserialised response object, so
                         // ProcessRetrieveStoppedContributionsResponse must not treat it as a
                         // parsed body on the FAILED path unless that changes too.
-                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, 8, (Int32)NestTransaction.NESTResponded, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
+                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, 8, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
                         // The response object and the status string are passed where the callee
                         // expects the upload object and the status, but the correlation key is
                         // passed in the XML slot. On the success path the XML and key arrive in
@@ -162,9 +162,9 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     }
                     else if (HTTPWResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
-                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, 8, (Int32)NestTransaction.NESTResponded, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
+                        objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, 8, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
                         blnResult = false;
-                        rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                        rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", BRASAVEL.clsEnum.enmMessageType.Error));
                     }
                 }
              }
@@ -174,12 +174,12 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                 // no response came back, status code 0 is logged in place of an HTTP status.
                 objNestHelper.HandleStatusCodeError(ex, strCompanyName, ref strErrorMessage,  ref rlsBLLError);
                 HttpWebResponse HTTPWError = ex.Response as HttpWebResponse;
-                objNestHelper.InsertErrorWebExceptionNestTransaction(HTTPWError != null ? (int)HTTPWError.StatusCode : 0, vlngPKCompany, (Int32)NESTSubmissionTransaction.RetrieveMemberNotifiedStoppedContributions, strErrorMessage, ref rlsBLLError);
+                objNestHelper.InsertErrorWebExceptionNestTransaction(HTTPWError != null ? (int)HTTPWError.StatusCode : 0, vlngPKCompany, (Int32)GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveStoppedContributions, strErrorMessage, ref rlsBLLError);
                 blnResult = false;
             }
             catch (Exception ex)
             {
-                objNestHelper.InsertErrorExceptionNestTransaction(ex, vlngPKCompany, (Int32)NESTSubmissionTransaction.RetrieveMemberNotifiedStoppedContributions, ref rlsBLLError);
+                objNestHelper.InsertErrorExceptionNestTransaction(ex, vlngPKCompany, (Int32)GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveStoppedContributions, ref rlsBLLError);
                 blnResult = false;
                 // Other exceptions are logged against the company and then rethrown, so the caller
                 // has to handle them. The WebException path returns false instead.
@@ -211,7 +211,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     if (objNestHelper.IsDateTimeWithinOneMinute(dtmExpectedCompletionTime, vblnUseExpectedDate))
                     {
                         objNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, vblnUseExpectedDate);
-                        objNestHelper.GetStatus(vintAcknowledgementId, (int)NESTSubmissionTransaction.RetrieveMemberNotifiedStoppedContributions, ref rlsBLLError, ref strReturnData, ref dtmExpectedCompletionTime, ref lngnNestTransaction, vstrAuthEncString);
+                        objNestHelper.GetStatus(vintAcknowledgementId, (int)GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveStoppedContributions, ref rlsBLLError, ref strReturnData, ref dtmExpectedCompletionTime, ref lngnNestTransaction, vstrAuthEncString);
                         // An empty status body means the status call gave no result. In that case
                         // nothing is added to rlsBLLError here and the method returns true.
                         if (strReturnData != "")
@@ -233,20 +233,20 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                             else
                             {
                                 blnResult = true;
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.INFORMATION));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                             }
                         }
                     }
                     else
                     {
                         blnResult = true;
-                        rlsBLLError.Add(new clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.INFORMATION));
+                        rlsBLLError.Add(new clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.Information));
                     }
                 }
                 else
                 {
                     blnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", BRASAVEL.clsEnum.enmMessageType.Error));
                 }
             }
             catch (Exception ex)
@@ -282,7 +282,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
 
                     if (vstrNestStatus == "SUCCESS")
                     {
-                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)NestTransaction.Approved, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                          
                         // MemberDetails is null when the XML has no MemberDetails element, and
                         // ToList would then throw. An empty array simply skips the loop.
@@ -302,19 +302,19 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     }
                     else if (vstrNestStatus == "PARTIAL")
                     {
-                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)NestTransaction.NESTPartiallyApproved, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Partial, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         blnResult = UpdateRetrieveStoppedContributionsError(lngPensionSchemeMemberId, objNestRetrieveMemberNotifiedStoppedContributionResponse, ref rlsBLLError);
                     }
                     else if (vstrNestStatus == "FAILED")
                     {
-                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)NestTransaction.NESTRejected, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(lngPensionSchemeMemberId, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         blnResult = UpdateRetrieveStoppedContributionsError(lngPensionSchemeMemberId, objNestRetrieveMemberNotifiedStoppedContributionResponse, ref rlsBLLError);
                     }
                 }
                 else
                 {
                     blnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", BRASAVEL.clsEnum.enmMessageType.Error));
                 }
             }
             catch (Exception ex)
@@ -392,12 +392,12 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                         if (strErrorMessage == "No data is available for the period requested.")
                         {
                             blnResult = true;
-                            rlsBLLError.Add(new clsBLLMessage("There are no ceased pension notices within the current period.", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                            rlsBLLError.Add(new clsBLLMessage("There are no ceased pension notices within the current period.", BRASAVEL.clsEnum.enmMessageType.Error));
                         }
                         else
                         {
                             blnResult = false;
-                            rlsBLLError.Add(new clsBLLMessage(strErrorMessage, BRASAVEL.clsEnum.enmMessageType.ERROR));
+                            rlsBLLError.Add(new clsBLLMessage(strErrorMessage, BRASAVEL.clsEnum.enmMessageType.Error));
                         }
                     }
                     else
@@ -409,12 +409,12 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                         if (strErrorMessage == "No data is available for the period requested.")
                         {
                             blnResult = true;
-                            rlsBLLError.Add(new clsBLLMessage("There are no ceased pension notices within the current period.", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                            rlsBLLError.Add(new clsBLLMessage("There are no ceased pension notices within the current period.", BRASAVEL.clsEnum.enmMessageType.Error));
                         }
                         else
                         {
                             blnResult = false;
-                            rlsBLLError.Add(new clsBLLMessage(strErrorMessage, BRASAVEL.clsEnum.enmMessageType.ERROR));
+                            rlsBLLError.Add(new clsBLLMessage(strErrorMessage, BRASAVEL.clsEnum.enmMessageType.Error));
                         }
                     }
                 }
@@ -468,13 +468,13 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     else
                     {
                         blnResult = false;
-                        rlsBLLError.Add(new clsBLLMessage(dtbEmployeeSearch.Rows.Count + " employees found with NI Number " + vstrNINumber + "- Pension end date provided is " + vdtmCeaseDate.ToString("dd/MM/yyyy") + " please manually cease the employee", BRASAVEL.clsEnum.enmMessageType.ERROR));
+                        rlsBLLError.Add(new clsBLLMessage(dtbEmployeeSearch.Rows.Count + " employees found with NI Number " + vstrNINumber + "- Pension end date provided is " + vdtmCeaseDate.ToString("dd/MM/yyyy") + " please manually cease the employee", BRASAVEL.clsEnum.enmMessageType.Error));
                     }
                 }
                 else
                 {
                     blnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Could not find employee matching NI Number " + vstrNINumber + "- Pension end date provided is " + vdtmCeaseDate.ToString("dd/MM/yyyy"), BRASAVEL.clsEnum.enmMessageType.ERROR));
+                    rlsBLLError.Add(new clsBLLMessage("Could not find employee matching NI Number " + vstrNINumber + "- Pension end date provided is " + vdtmCeaseDate.ToString("dd/MM/yyyy"), BRASAVEL.clsEnum.enmMessageType.Error));
                 }
             }
             catch (Exception ex)

@@ -154,7 +154,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                                 {
                                     // ToLocalTime treats a Kind of Unspecified as UTC. The message
                                     // reads like "05/04/2018 at 14:30".
-                                    rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Info));
+                                    rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                                 }
                             }
                         }
@@ -166,7 +166,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                             blnSuccess = true;
                             if (!vblnSupressResponseTime)
                             {
-                                rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmAcknowledgementResponseTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -276,7 +276,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                             else
                             {
                                 blnSuccess = true;
-                                rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), BRASAVEL.clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -285,7 +285,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                         blnSuccess = true;
                         // The stored completion time is still more than a minute away, so the
                         // caller is expected to poll again later.
-                        rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.Info));
+                        rlsBLLError.Add(new BRASAVEL.clsBLLMessage("Waiting for expected completion time", BRASAVEL.clsEnum.enmMessageType.Information));
                     }
                 }
                 else
@@ -432,7 +432,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
 
                 // Each message gives one submission error, and only the first error in each
                 // message is recorded.
-                foreach (NorteTor.NEST.NESTRetrieveOptOutsResponse.ErrorInfoType _errors in vobjNestRetrieveOptOutsResponse.Messages)
+                foreach (NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType _errors in vobjNestRetrieveOptOutsResponse.Messages)
                 {
                     // UniqueRecordIdentifier must be numeric, or Convert throws. A value of 0 or
                     // less skips the employee link lookup.

@@ -5,6 +5,8 @@ using System.ComponentModel;
 
 namespace NorteTor.NEST.NESTRetrieveOptOutsResponse
 {
+    using ErrorInfoType = NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType;
+
     [System.Xml.Serialization.XmlTypeAttribute(AnonymousType=true, Namespace="http://www.ws.nestpensions.org.uk/ns/RetrieveOptOutsResponse")]
     [System.Xml.Serialization.XmlRootAttribute(Namespace="http://www.ws.nestpensions.org.uk/ns/RetrieveOptOutsResponse", IsNullable=false)]
     [System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038")]

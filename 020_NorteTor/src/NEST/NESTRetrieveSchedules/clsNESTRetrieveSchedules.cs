@@ -18,6 +18,9 @@ using NorteTor.NEST.NESTRetrieveSchedulesResponse;
 using System.Net.Security;
 using System.Security.Cryptography.X509Certificates;
 using DORVAVO.Datasets.Standard;
+using clsEnum = BRASAVEL.clsEnum;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
 
 
 namespace NorteTor.NEST.NESTRetrieveSchedules
@@ -150,7 +153,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                         // status 4 instead.
                         clsNestHelper.InsertNestTransaction(webResponse, vlngPKCompany, lngTransactionType
                                                                                 , 1, ref lngPKNestTransaction, 0
-                                                                                , PayFrequency.Monthly
+                                                                                , PayFrequency.PayFrequencyMonthly
                                                                                 , xmlRequest, ref rlsBLLError);
 
                         //Either wait till expected time to pool or exit
@@ -205,7 +208,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                     // The completion time is shown in local time, for example
                                     // "03/09/2013 at 14:05".
                                     rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dateTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dateTime.ToLocalTime().ToString("HH:mm")
-                                                                      , clsEnum.enmMessageType.Info));
+                                                                      , clsEnum.enmMessageType.Information));
                                 }
                             }
                         }
@@ -215,7 +218,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                             if (vblnSupressResponseTime == false)
                             {
                                 rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dateTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dateTime.ToLocalTime().ToString("HH:mm")
-                                                                   , clsEnum.enmMessageType.Info));
+                                                                   , clsEnum.enmMessageType.Information));
                             }
                         }
 
@@ -224,7 +227,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                     {
                         clsNestHelper.InsertNestTransaction(webResponse, vlngPKCompany, lngTransactionType, 4
                                                                               , ref lngPKNestTransaction, 0
-                                                                              , PayFrequency.Monthly
+                                                                              , PayFrequency.PayFrequencyMonthly
                                                                               , xmlRequest, ref rlsBLLError);
 
 
@@ -239,7 +242,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                         //Should't really fail at this point, but just in case
                         clsNestHelper.InsertNestTransaction(webResponse, vlngPKCompany, 8, 4  // Reinitiate
                                                                               , ref lngPKNestTransaction, 0
-                                                                              , PayFrequency.Monthly
+                                                                              , PayFrequency.PayFrequencyMonthly
                                                                               , xmlRequest, ref rlsBLLError);
                         flag = false;
 
@@ -362,7 +365,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                 blnSuccess = true;
                                 //Return from method, expected completion to far into the future
                                 rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm")
-                                                                  , clsEnum.enmMessageType.Info));
+                                                                  , clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -372,7 +375,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                         // failure; the caller can poll again later.
                         blnSuccess = true;
                         rlsBLLError.Add(new clsBLLMessage("Waiting for expected completion time"
-                                                          , clsEnum.enmMessageType.Info));
+                                                          , clsEnum.enmMessageType.Information));
                     }
                 }
                 else

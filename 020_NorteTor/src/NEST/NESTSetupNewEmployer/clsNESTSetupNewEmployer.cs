@@ -16,6 +16,9 @@ using GalneRen.Generic.Constants;
 using GalneRen.Payroll.Enums;
 using GalneRen.Pensions.Enums;
 using GalneRen.Pensions.Constants;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using ErrorInfoType = NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType;
+using NESTSubmissionStatus = GalneRen.Pensions.Enums.NESTSubmissionStatus;
 
 namespace NorteTor.NEST.NESTSetupNewEmployer
 {
@@ -415,7 +418,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     {
                         objGroupInfo.Frequency = FrequencyType.Weekly;
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("Weekly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.Weekly;
+                        enmPayFrequency = PayFrequency.PayFrequencyWeekly;
                     }
                     else if (vobjNESTSetupEmployerFormData.strPaymentFrequency == "Tax Weekly")
                     {
@@ -424,19 +427,19 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                         // alignment is kept on the company instead, through
                         // blnPRPalignedToTaxperiod in CreateNewPension.
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("Weekly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.Weekly;
+                        enmPayFrequency = PayFrequency.PayFrequencyWeekly;
                     }
                     else if (vobjNESTSetupEmployerFormData.strPaymentFrequency == "Fortnightly")
                     {
                         objGroupInfo.Frequency = FrequencyType.Fortnightly;
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("2-weekly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.Fortnightly;
+                        enmPayFrequency = PayFrequency.PayFrequency2Weekly;
                     }
                     else if (vobjNESTSetupEmployerFormData.strPaymentFrequency == "Four Weekly")
                     {
                         objGroupInfo.Frequency = FrequencyType.FourWeekly;
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("4-weekly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.FourWeekly;
+                        enmPayFrequency = PayFrequency.PayFrequency4Weekly;
                     }
                     else if (vobjNESTSetupEmployerFormData.strPaymentFrequency == "Tax Monthly")
                     {
@@ -444,7 +447,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                         // Tax monthly shares the local monthly frequency, just as tax weekly
                         // shares weekly.
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("Monthly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.Monthly;
+                        enmPayFrequency = PayFrequency.PayFrequencyMonthly;
                     }
                     else
                     {
@@ -452,7 +455,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                         // is sent as Monthly.
                         objGroupInfo.Frequency = FrequencyType.Monthly;
                         objLUPayFrequency.GetPayFrequencyPKFromDescription("Monthly", ref lngPKPayFrequency);
-                        enmPayFrequency = PayFrequency.Monthly;
+                        enmPayFrequency = PayFrequency.PayFrequencyMonthly;
                     }
                 }
                 else
@@ -519,7 +522,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                 // With neither due-date basis selected, DueDateBasisSpecified stays false and no
                 // due-date fields are sent.
                 if (vobjNESTSetupEmployerFormData.enmPaymentDueDateBasis ==
-                    clsNESTSetupNewEmployerFormData.enmPaymentDueBasis.RelativeDates)
+                    clsNESTSetupNewEmployerFormData.enmPaymentDueBasis.PRPRelativePostInvoice)
                 {
                     objGroupInfo.DueDateBasis = DueDateBasisType.R;
                     objGroupInfo.DueDateBasisSpecified = true;
@@ -527,7 +530,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     objGroupInfo.RelativeDaysAfterEPED = vobjNESTSetupEmployerFormData.intDaysAfterEndOfPeriod.ToString();
                 }
                 else if (vobjNESTSetupEmployerFormData.enmPaymentDueDateBasis ==
-                    clsNESTSetupNewEmployerFormData.enmPaymentDueBasis.SpecificDays)
+                    clsNESTSetupNewEmployerFormData.enmPaymentDueBasis.SpecificDayOfMonth)
                 {
                     objGroupInfo.DueDateBasis = DueDateBasisType.S;
                     objGroupInfo.DueDateBasisSpecified = true;
@@ -631,8 +634,8 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     // Earlier errors for this acknowledgement ID are cleared before the new
                     // transaction and the pension records are written against it.
                     objNestHelper.ClearPreviousErrorsByAckID(Convert.ToInt32(objResponse.Headers["X-ACKID"]), ref rlsBLLError);
-                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)NestSubmissiontype.SetupNewEmployer,
-                      (int)NESTSubmissionstatusType.Success, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
+                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer,
+                      (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
 
 
 
@@ -674,7 +677,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                                 bReturn = true;
                                 if (!vblnSupressResponseTime)
                                 {
-                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                                 }
                             }
                         }
@@ -683,7 +686,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                             bReturn = true;
                             if (!vblnSupressResponseTime)
                             {
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -694,8 +697,8 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                 }
                 else if (objResponse.Headers["X-NEST-STATUS"] == "FAILED")
                 {
-                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)NestSubmissiontype.SetupNewEmployer,
-                       (int)NESTSubmissionstatusType.Failed, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
+                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer,
+                       (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
                     // On FAILED the raw HTTP response object is passed where the other caller
                     // passes a deserialised SetUpNewEmployerResponse, and the request XML is
                     // passed as the message text.
@@ -706,8 +709,8 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     // A locked account is recorded under the gateway locked-account submission
                     // type rather than the set-up type, with 0 passed where the other branches
                     // pass intCompanyPK.
-                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)NestSubmissiontype.SubmitPayDataGatewayLockedAccount,
-                        (int)NESTSubmissionstatusType.Failed, ref intNestTransactionID, 0, 0, xmlSerializedString, ref rlsBLLError);
+                    objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.AccountLocked,
+                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref intNestTransactionID, 0, 0, xmlSerializedString, ref rlsBLLError);
 
                     bReturn = false;
                     rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Error));
@@ -780,19 +783,19 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     if (vstrNestStatus == "SUCCESS")
                     {
                         //Return of SUCCESS means the pension requires polling. Therefore, don't set the transaction to Successful.
-                        objNestHelper.UpdateNestTransaction(intPKPension, (int)NESTSubmissionstatusType.Polled, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(intPKPension, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         objPensionFund.GetRowsByAcknowledgementID(vintAcknowledgementId, ref dtPensionFund);
                         if (dtPensionFund.Rows.Count > 0)
                         {
                             drPensionFund = (dstPensionFund.tblPensionFundRow)dtPensionFund.Rows[0];
                             drPensionFund.strSchemeRef = objNestSetupNewEmployerResponse.Success.NESTEmployerReferenceNumber;
-                            drPensionFund.lngenmPensionSchemeStatus = (int)PensionSchemeStatus.Pending;
+                            drPensionFund.lngenmPensionSchemeStatus = (int)PensionSchemeStatus.InProgress;
                             objPensionFund.SaveRow(drPensionFund, ref intPKPensionFund, ref rlsBLLError);
                         }
                     }
                     else if (vstrNestStatus == "PARTIAL")
                     {
-                        objNestHelper.UpdateNestTransaction(intPKPension, (int)NESTSubmissionstatusType.PartiallyAccepted, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(intPKPension, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Partial, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         // A PARTIAL result is handled as a failure: its messages are saved as
                         // errors and false is returned.
                         bReturn = UpdateNestTransactionSetupNewEmployerError(intPKPension, objNestSetupNewEmployerResponse, ref rlsBLLError);
@@ -800,7 +803,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     //Process FAILED
                     else if (vstrNestStatus == "FAILED")
                     {
-                        objNestHelper.UpdateNestTransaction(intPKPension, (int)NESTSubmissionstatusType.Failed, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
+                        objNestHelper.UpdateNestTransaction(intPKPension, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, clsDefaultColumnValues.dtm_DEFAULT_VALUE, true, vstrXML, ref rlsBLLError);
                         bReturn = UpdateNestTransactionSetupNewEmployerError(intPKPension, objNestSetupNewEmployerResponse, ref rlsBLLError);
                     }
                 }
@@ -973,14 +976,14 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                             else
                             {
                                 bReturn = true;
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                             }
                         }
                     }
                     else
                     {
                         bReturn = true;
-                        rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                        rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                     }
                 }
                 else
@@ -1138,7 +1141,7 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                 drPensionFund.blnUsePensionProviderAPI = true;
                 // New funds start as Configuring with no scheme reference. A SUCCESS response
                 // later sets the reference and moves the fund to Pending.
-                drPensionFund.lngenmPensionSchemeStatus = (int)PensionSchemeStatus.Configuring;
+                drPensionFund.lngenmPensionSchemeStatus = (int)PensionSchemeStatus.InProgress;
                 drPensionFund.lngFKSchemeSetupSubmissionID = vlngAcknowledementID;
                 drPensionFund.strSchemeRef = "";
                 drPensionFund.blnNetPayArrangement = false;

@@ -14,6 +14,8 @@ using System.Linq;
 using GalneRen.Generic.Constants;
 using GalneRen.Pension.Validate;
 using GalneRen.Pensions.Constants;
+using NESTSubmissionStatus = GalneRen.Pensions.Enums.NESTSubmissionStatus;
+using clsValidate = GalneRen.Pension.Validate.clsValidate;
 
 namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 {
@@ -136,12 +138,12 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                             // ToLocalTime assumes the expected time is not already local.
                             // PollRetrieveCurrentSetupDetails formats it without conversion, so
                             // the two messages can differ.
-                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                         }
                     }
                     else
                     {
-                        rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                        rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                     }
 
                 }
@@ -174,7 +176,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                         ref rlsBLLError);
 
                     returnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Error));
                 }
             }
 
@@ -190,7 +192,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                 else if (wex.Message == "Unable to connect to the remote server")
                 {
-                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Error));
                     returnResult = false;
                 }
 
@@ -263,7 +265,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                 else
                 {
                     returnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("A valid employer reference has not been provided.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("A valid employer reference has not been provided.", clsEnum.enmMessageType.Error));
                 }
 
                 if (returnResult)
@@ -332,7 +334,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                                 if (!vblnSupressResponseTime)
                                 {
-                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                                 }
                             }
                         }
@@ -343,7 +345,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                             if (!vblnSupressResponseTime)
                             {
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToLocalTime().ToString("HH:mm"), clsEnum.enmMessageType.Information));
                             }
                         }
 
@@ -378,7 +380,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                 else if (wex.Message == "Unable to connect to the remote server")
                 {
-                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Error));
                     returnResult = false;
                 }
 
@@ -426,7 +428,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
             try
             {
-                if (objNestHelper.SelectNestTransactionValues(vintAcknowledgementId, out lngPKNestTransaction, out strHRRecordReference))
+                if (objNestHelper.SelectNestTransactionValues(vintAcknowledgementId, ref lngPKNestTransaction, ref strHRRecordReference))
                 {
                     objRetrieveCurrentSetupDetailsResponse = (RetrieveCurrentSetUpDetailsResponse)vobjUploadResponse;
 
@@ -442,7 +444,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                         // decides between updating existing schemes and creating a new set from
                         // scratch. Creating when funds already exist would duplicate groups and
                         // funds.
-                        if (objPensionFund.GetPensionFundByBeneficiaryTypeDescriptionAndCompany("NEST", vlngPKCompany, out dtbPensionFund))
+                        if (objPensionFund.GetPensionFundByBeneficiaryTypeDescriptionAndCompany("NEST", vlngPKCompany, ref dtbPensionFund))
                         {
                             if (!UpdateExistingScheme(vlngPKCompany, objRetrieveCurrentSetupDetailsResponse, vintAcknowledgementId, ref rlsBLLError))
                             {
@@ -487,14 +489,14 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                 else
                 {
                     returnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
 
                 // The company is marked as having retrieved its NEST setup only when every earlier
                 // step returned true. A failed company save turns the overall result false.
                 if (returnResult)
                 {
-                    if (objCompany.GetCompanyRow(vlngPKCompany, out dtbCompany))
+                    if (objCompany.GetCompanyRow(vlngPKCompany, ref dtbCompany))
                     {
                         // Rows[0] assumes GetCompanyRow returned at least one row whenever it
                         // returns true.
@@ -503,7 +505,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                         if (!objCompany.SaveRow(drwCompany, ref vlngPKCompany, ref rlsBLLError))
                         {
-                            rlsBLLError.Add(new clsBLLMessage("Unable to update Company.", clsEnum.enmMessageType.User));
+                            rlsBLLError.Add(new clsBLLMessage("Unable to update Company.", clsEnum.enmMessageType.Error));
                             returnResult = false;
                         }
                     }
@@ -532,7 +534,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
             try
             {
-                objNestTransaction.GetNestTransactionRow(vlngPKNestTransaction, out dtbUploadResponse);
+                objNestTransaction.GetNestTransactionRow(vlngPKNestTransaction, ref dtbUploadResponse);
 
                 dstNestTransaction.tblNestTransactionRow drwUploadResponse = (dstNestTransaction.tblNestTransactionRow)dtbUploadResponse.Rows[0];
                 drwUploadResponse.lngApproveForPaymentAckID = vintAcknowledgementId;
@@ -570,11 +572,11 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
             try
             {
-                objNestTransaction.GetNestTransactionRow(vlngPKNestTransaction, out dtbUploadResponse);
+                objNestTransaction.GetNestTransactionRow(vlngPKNestTransaction, ref dtbUploadResponse);
 
                 drwUploadResponse = (dstNestTransaction.tblNestTransactionRow)dtbUploadResponse.Rows[0];
 
-                objNestHelper.GetStatusFromFailedMessage(strErrorMsg, out enmNestSubmissionStatus);
+                objNestHelper.GetStatusFromFailedMessage(strErrorMsg, ref enmNestSubmissionStatus);
                 drwUploadResponse.lngenmStatus = (int)enmNestSubmissionStatus;
                 drwUploadResponse.strErrorMessage = strErrorMsg;
 
@@ -640,7 +642,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                 foreach (CSDGroupInfoType objGroup in lstCSDGroup)
                 {
-                    objGeneralLedger.GetNoneByFKCompany(vlngPKCompany, out dtbGeneralLedger);
+                    objGeneralLedger.GetNoneByFKCompany(vlngPKCompany, ref dtbGeneralLedger);
 
                     if (dtbGeneralLedger.Rows.Count > 0)
                     {
@@ -670,7 +672,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                         if (lstPaymentInfo.Count > 1)
                         {
-                            rlsBLLError.Add(new clsBLLMessage("Multiple Payment Source Records", clsEnum.enmMessageType.Info));
+                            rlsBLLError.Add(new clsBLLMessage("Multiple Payment Source Records", clsEnum.enmMessageType.Information));
                         }
                     }
 
@@ -678,7 +680,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                     {
                         // With no payment sources in the response, the company's "(None)" source
                         // is used; -1 means none found.
-                        objPaymentSource.GetNoneByFKCompany(vlngPKCompany, out dtbPaymentSource);
+                        objPaymentSource.GetNoneByFKCompany(vlngPKCompany, ref dtbPaymentSource);
 
                         if (dtbPaymentSource.Rows.Count > 0)
                         {
@@ -694,7 +696,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                     // The beneficiary is looked up as "Nest", while the existence check earlier
                     // uses "NEST"; matching depends on the data layer's comparison.
-                    objBeneficiary.GetBeneficiaryByBeneficiary("Nest", out dtbBeneficiary);
+                    objBeneficiary.GetBeneficiaryByBeneficiary("Nest", ref dtbBeneficiary);
 
                     if (dtbBeneficiary.Rows.Count > 0)
                     {
@@ -758,7 +760,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                     if (objPensionFund.SaveRow(drwPensionFund, ref lngPKPensionFund, ref rlsBLLError))
                     {
-                        objCompany.GetCompanyRow(vlngPKCompany, out dtbCompany);
+                        objCompany.GetCompanyRow(vlngPKCompany, ref dtbCompany);
                         drwCompany = (dstCompany.tblCompanyRow)dtbCompany.Rows[0];
 
                         // The company flag is rewritten for every group, so the last group's
@@ -778,14 +780,14 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                         if (!objCompany.SaveRow(drwCompany, ref lngPKPensionFund, ref rlsBLLError))
                         {
                             returnResult = false;
-                            rlsBLLError.Add(new clsBLLMessage("Failed to Update Company", clsEnum.enmMessageType.User));
+                            rlsBLLError.Add(new clsBLLMessage("Failed to Update Company", clsEnum.enmMessageType.Error));
                         }
                     }
 
                     else
                     {
                         returnResult = false;
-                        rlsBLLError.Add(new clsBLLMessage("Failed to Create Pension", clsEnum.enmMessageType.User));
+                        rlsBLLError.Add(new clsBLLMessage("Failed to Create Pension", clsEnum.enmMessageType.Error));
                     }
                 }
             }
@@ -842,7 +844,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                 foreach (CSDGroupInfoType objGroup in lstCSDGroup)
                 {
-                    if (objPensionFund.GetPensionFundByNESTGroupReference(objGroup.GroupUniqueReference, vlngPKCompany, out dtbPensionFund))
+                    if (objPensionFund.GetPensionFundByNESTGroupReference(objGroup.GroupUniqueReference, vlngPKCompany, ref dtbPensionFund))
                     {
                         drwPensionFund = (dstPensionFund.tblPensionFundRow)dtbPensionFund.Rows[0];
 
@@ -857,7 +859,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                                 // A payment source is created only when none with that name exists
                                 // for the company. lngFKPaymentSource then holds the last newly
                                 // created key, or stays -1 when all existed.
-                                if (!objPaymentSource.PaymentSourceByDescriptionAndCompany(objPaymentInfo.PaymentSourceName, vlngPKCompany, out dtbPaymentSource))
+                                if (!objPaymentSource.PaymentSourceByDescriptionAndCompany(objPaymentInfo.PaymentSourceName, vlngPKCompany, ref dtbPaymentSource))
                                 {
                                     drwPaymentSource = (dstPaymentSource.tblPaymentSourceRow)dtbPaymentSource.NewRow();
                                     drwPaymentSource.strPaymentSource = objPaymentInfo.PaymentSourceName;
@@ -892,7 +894,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                             dtbEmployeePensionFund = new dstEmployeePensionFund.tblEmployeePensionFundDataTable();
 
-                            if (objPaymentSource.GetPaymentSourceRow(drwPensionFund.lngFKPaymentSource, out dtbPaymentSource))
+                            if (objPaymentSource.GetPaymentSourceRow(drwPensionFund.lngFKPaymentSource, ref dtbPaymentSource))
                             {
                                 drwPaymentSource = (dstPaymentSource.tblPaymentSourceRow)dtbPaymentSource.Rows[0];
 
@@ -912,7 +914,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                                         // second; the order must match the data layer's
                                         // parameters. Employee link saves are not checked for
                                         // failure.
-                                        if (objEmployeePensionFund.GetEmployeePensionFundByCompanyAndPensionFundAndPaymentSource(drwPensionFund.lngPKPensionFund, vlngPKCompany, "(None)", out dtbEmployeePensionFund))
+                                        if (objEmployeePensionFund.GetEmployeePensionFundByCompanyAndPensionFundAndPaymentSource(drwPensionFund.lngPKPensionFund, vlngPKCompany, "(None)", ref dtbEmployeePensionFund))
                                         {
                                             foreach (dstEmployeePensionFund.tblEmployeePensionFundRow drwEmployeePension in dtbEmployeePensionFund.Rows)
                                             {
@@ -927,7 +929,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                         if (objPensionFund.SaveRow(drwPensionFund, ref lngPKPensionFund, ref rlsBLLError))
                         {
-                            if (objCompany.GetCompanyRow(vlngPKCompany, out dtbCompany))
+                            if (objCompany.GetCompanyRow(vlngPKCompany, ref dtbCompany))
                             {
                                 drwCompany = (dstCompany.tblCompanyRow)dtbCompany.Rows[0];
 
@@ -943,7 +945,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                                 if (!objCompany.SaveRow(drwCompany, ref lngPKCompany, ref rlsBLLError))
                                 {
-                                    rlsBLLError.Add(new clsBLLMessage("Unable to update Company.", clsEnum.enmMessageType.User));
+                                    rlsBLLError.Add(new clsBLLMessage("Unable to update Company.", clsEnum.enmMessageType.Error));
                                     returnResult = false;
                                 }
                             }
@@ -951,7 +953,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                         else
                         {
-                            rlsBLLError.Add(new clsBLLMessage("Unable to update pension fund.", clsEnum.enmMessageType.User));
+                            rlsBLLError.Add(new clsBLLMessage("Unable to update pension fund.", clsEnum.enmMessageType.Error));
                             returnResult = false;
                         }
 
@@ -1005,14 +1007,14 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
             {
 
 
-                if (objPensionFund.GetPensionFundByGroupAndCompany(vobjGroup.GroupName, vlngPKCompany, out dtbPensionFund))
+                if (objPensionFund.GetPensionFundByGroupAndCompany(vobjGroup.GroupName, vlngPKCompany, ref dtbPensionFund))
                 {
                     //Found a scheme for the group, update the AE Group with the NEST group reference
 
                     drwPensionFund = (dstPensionFund.tblPensionFundRow)dtbPensionFund.Rows[0];
 
                     // A missing AE group row leaves returnResult true and does nothing.
-                    if (objAEGroup.GetAEGroupRow(drwPensionFund.lngFKAEGroup, out dtbAEGroup))
+                    if (objAEGroup.GetAEGroupRow(drwPensionFund.lngFKAEGroup, ref dtbAEGroup))
                     {
                         drwAEGroup = (dstAEGroup.tblAEGroupRow)dtbAEGroup.Rows[0];
                         drwAEGroup.strNestGroupReference = vobjGroup.GroupUniqueReference;
@@ -1041,7 +1043,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                     else
                     {
 
-                        rlsBLLError.Add(new clsBLLMessage("AE Group '" + vobjGroup.GroupName + "' could not be created.", clsEnum.enmMessageType.User));
+                        rlsBLLError.Add(new clsBLLMessage("AE Group '" + vobjGroup.GroupName + "' could not be created.", clsEnum.enmMessageType.Error));
                         returnResult = false;
                     }
 
@@ -1070,16 +1072,16 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
             {
                 if (objContributionLevel == ContributionLevelType.BA)
                 {
-                    objNestHelper.GetContributionRatesFromXML(objGroup, DateTime.Now, true, out rdblEE, out rdblER);
+                    objNestHelper.GetContributionRatesFromXML(objGroup, DateTime.Now, true, ref rdblEE, ref rdblER);
                 }
 
                 else if (objContributionLevel == ContributionLevelType.EN)
                 {
-                    objNestHelper.GetContributionRatesFromXML(objGroup, AEPhasingDates.dtmPhase3Start, true, out rdblEE, out rdblER);
+                    objNestHelper.GetContributionRatesFromXML(objGroup, AEPhasingDates.dtmPhase3Start, true, ref rdblEE, ref rdblER);
                 }
                 else if (objContributionLevel == ContributionLevelType.CU)
                 {
-                    objNestHelper.GetContributionRatesFromXML(objGroup, DateTime.Now, true, out rdblEE, out rdblER);
+                    objNestHelper.GetContributionRatesFromXML(objGroup, DateTime.Now, true, ref rdblEE, ref rdblER);
                 }
             }
 
@@ -1110,7 +1112,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
             try
             {
-                if (objNestHelper.SelectNestTransactionValues(vintAcknowledgementId, out dtmExpectedTime))
+                if (objNestHelper.SelectNestTransactionValues(vintAcknowledgementId, ref dtmExpectedTime))
                 {
                     if (objNestHelper.IsDateTimeWithinOneMinute(dtmExpectedTime, vblnUseExpectedDate))
                     {
@@ -1151,7 +1153,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                                 returnResult = true;
                                 // The time is not converted with ToLocalTime here, unlike in the
                                 // other methods.
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToString("HH:mm"), clsEnum.enmMessageType.Info));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedTime.ToString("dd/MM/yyyy") + " at " + dtmExpectedTime.ToString("HH:mm"), clsEnum.enmMessageType.Information));
                             }
                         }
                     }
@@ -1159,14 +1161,14 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                     else
                     {
                         returnResult = true;
-                        rlsBLLError.Add(new clsBLLMessage("Waiting for expected completion time", clsEnum.enmMessageType.Info));
+                        rlsBLLError.Add(new clsBLLMessage("Waiting for expected completion time", clsEnum.enmMessageType.Information));
                     }
                 }
 
                 else
                 {
                     returnResult = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.User));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
             }
 

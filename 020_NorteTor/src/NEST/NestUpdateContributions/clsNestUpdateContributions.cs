@@ -19,6 +19,11 @@ using GalneRen.Generic.Enums;
 using GalneRen.Payroll.Enums;
 using GalneRen.Pensions.Enums;
 using Constants = GalneRen.Generic.Constants;
+using FrequencyValue = NorteTor.NEST.NESTRetrieveSchedulesResponse.FrequencyValue;
+using PaymentType = NorteTor.NEST.NESTRetrieveSchedulesResponse.PaymentType;
+using FrequencyType = NorteTor.NEST.NESTRetrieveSchedulesResponse.FrequencyType;
+using YorNType = NorteTor.NEST.NestUpdateContributionsRequest.YorNType;
+using ContributionReasonType = NorteTor.NEST.NestUpdateContributionsRequest.ContributionReasonType;
 
 namespace NorteTor.NEST.NestUpdateContributions
 {
@@ -58,7 +63,7 @@ namespace NorteTor.NEST.NestUpdateContributions
             UpdateContributionsRequest objUpdateContributions = new UpdateContributionsRequest();
 
             clsLUPayFrequency cLUPayFrequencyBLL = new clsLUPayFrequency();
-            PayFrequency enmPayFrequency = PayFrequency.Monthly;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyMonthly;
             // The enum is stored against the NEST transaction. The header frequency is worked out
             // separately inside CreateXML, from the description and the company's PRP alignment.
             cLUPayFrequencyBLL.GetEnumFromPK(ref enmPayFrequency, vlngFKLUPayFrequency);
@@ -113,7 +118,7 @@ namespace NorteTor.NEST.NestUpdateContributions
             DateTime dtmDueDate = Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
             DateTime dtmPayDate = Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
             DateTime dtmSchemeJoinDate = Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
-            PayFrequency enmPayFrequency = PayFrequency.Monthly;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyMonthly;
             int intCntrControlNumber = 0;
             int intPKNestTransaction = 0;
 
@@ -150,7 +155,7 @@ namespace NorteTor.NEST.NestUpdateContributions
             clsNestHelper cNestHelper = new clsNestHelper();
 
             FrequencyType enmPaymentFrequency = FrequencyType.Monthly;
-            PayPeriodPRPType enmPRPDefinition = PayPeriodPRPType.eFollowsPayrollMonth;
+            PayPeriodPRPType enmPRPDefinition = PayPeriodPRPType.PayPeriod;
             clsConfiguration cConfiguration = new clsConfiguration();
 
             try
@@ -175,7 +180,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                     {
                         blnSubmissionSuccess = false;
                         objBLLMessage.MessageDescription = "Invalid Payment Source";
-                        objBLLMessage.MessageType = clsEnum.enmMessageType.ErrorMessage;
+                        objBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                         rlsBLLError.Add(objBLLMessage);
                     }
                 }
@@ -183,7 +188,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 {
                     blnSubmissionSuccess = false;
                     objBLLMessage.MessageDescription = "A pension payment source could not be found";
-                    objBLLMessage.MessageType = clsEnum.enmMessageType.ErrorMessage;
+                    objBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLMessage);
                 }
 
@@ -270,7 +275,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 else
                 {
                     objBLLMessage.MessageDescription = "A payment frequency has not been specified.";
-                    objBLLMessage.MessageType = clsEnum.enmMessageType.ErrorMessage;
+                    objBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLMessage);
                     blnSubmissionSuccess = false;
                 }
@@ -290,7 +295,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 {
                     blnSubmissionSuccess = false;
                     objBLLMessage.MessageDescription = "There was an issue deriving the Pay Reference Period";
-                    objBLLMessage.MessageType = clsEnum.enmMessageType.ErrorMessage;
+                    objBLLMessage.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLMessage);
                 }
 
@@ -362,7 +367,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 else
                 {
                     rlsBLLError.Add(new clsBLLMessage("", cCompanyBLL.GetCompanyName(vlngPKCompany),
-                        "No employees with contributions this period could be found.", clsEnum.enmMessageType.ErrorMessage));
+                        "No employees with contributions this period could be found.", clsEnum.enmMessageType.Error));
                     blnSubmissionSuccess = false;
                 }
             }
@@ -655,7 +660,7 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                             if (!vblnSupressResponseTime)
                             {
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.SuccessMessage));
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.Success));
                             }
                         }
                     }
@@ -665,7 +670,7 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                         if (!vblnSupressResponseTime)
                         {
-                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.SuccessMessage));
+                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.Success));
                         }
                     }
                 }
@@ -686,7 +691,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                     cNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, 8, 4, ref intPKNestTransaction,
                                                     vlngTaxPeriod, venmPayFrequency, strXML, ref rlsBLLError);
                     blnSucess = false;
-                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.ErrorMessage));
+                    rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Error));
                 }
             }
 
@@ -705,7 +710,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 }
                 else if (ex.Message == "Unable to connect to the remote server")
                 {
-                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.ErrorMessage));
+                    rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Error));
                     blnSucess = false;
                 }
                 else
@@ -830,7 +835,7 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                                     SetUpdateContributionsForSuccess(lngCompanyPensionRun, objNestUpdateContributionsResponse, ref rlsBLLError);
 
-                                    rlsBLLError.Add(new clsBLLMessage("Contributions have already been submitted to NEST. The submission has been set to successful.", clsEnum.enmMessageType.SuccessMessage));
+                                    rlsBLLError.Add(new clsBLLMessage("Contributions have already been submitted to NEST. The submission has been set to successful.", clsEnum.enmMessageType.Success));
                                 }
                             }
                         }
@@ -852,7 +857,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 else
                 {
                     blnSuccess = false;
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.ErrorMessage));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
             }
 
@@ -1008,11 +1013,11 @@ namespace NorteTor.NEST.NestUpdateContributions
                     if (cEmployeeBLL.GetRowsByPKPay(intPKPay, ref EmployeeDT) && intPKPay > 0)
                     {
                         dstEmployee.tblEmployeeRow EmployeeDR = (dstEmployee.tblEmployeeRow)EmployeeDT.Rows[0];
-                        rlsBLLError.Add(new clsBLLMessage("", EmployeeDR.strForenames + " " + EmployeeDR.strSurname, strErrorMessage, clsEnum.enmMessageType.ErrorMessage));
+                        rlsBLLError.Add(new clsBLLMessage("", EmployeeDR.strForenames + " " + EmployeeDR.strSurname, strErrorMessage, clsEnum.enmMessageType.Error));
                     }
                     else
                     {
-                        rlsBLLError.Add(new clsBLLMessage(strErrorMessage, clsEnum.enmMessageType.ErrorMessage));
+                        rlsBLLError.Add(new clsBLLMessage(strErrorMessage, clsEnum.enmMessageType.Error));
                     }
                 }
                 NestTransactionDR.strErrorMessage = strErrorMessage;
@@ -1112,7 +1117,7 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                                 if (!vblnSupressResponseTime)
                                 {
-                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.SuccessMessage));
+                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.Success));
                                 }
                             }
 
@@ -1124,7 +1129,7 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                         if (!vblnSupressResponseTime)
                         {
-                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.SuccessMessage));
+                            rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtExpectedResult.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtExpectedResult.ToLocalTime().ToString("HH:MM"), clsEnum.enmMessageType.Success));
                         }
                     }
                 }
@@ -1132,7 +1137,7 @@ namespace NorteTor.NEST.NestUpdateContributions
                 {
                     blnSuccess = false;
 
-                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.ErrorMessage));
+                    rlsBLLError.Add(new clsBLLMessage("Invalid Acknowledgement ID.", clsEnum.enmMessageType.Error));
                 }
             }
             

@@ -1,5 +1,7 @@
 namespace NorteTor.NEST.NestUpdateContributionsRequest {
     using System.Xml.Serialization;
+    using FrequencyValue = NorteTor.NEST.NESTRetrieveSchedulesResponse.FrequencyValue;
+    using PaymentType = NorteTor.NEST.NESTRetrieveSchedulesResponse.PaymentType;
 
     [System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038")]
     [System.SerializableAttribute()]

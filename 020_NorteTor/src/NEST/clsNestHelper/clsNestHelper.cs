@@ -10,13 +10,11 @@ using System.Xml.Serialization;
 using Newtonsoft.Json.Linq;
 using Newtonsoft.Json.Schema;
 using BRASAVEL;
-using BRASAVEL.Datasets.Standard;
 using DORVAVO.Datasets.Standard;
 using NorteTor.NEST.NESTErrorResponse;
 using NorteTor.NEST.NESTEnrolWorkersRequest;
 using NorteTor.NEST.NESTRetrieveCurrentSetupDetailsResponse;
 using NorteTor.NEST.NestUpdateContributionsRequest;
-using GalneRen.AEReturn.Enums;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
 using GalneRen.Pensions.Constants;
@@ -25,13 +23,20 @@ using GalneRen.Payroll.Enums;
 using GalneRen.Pensions.EnumConversion;
 using static GalneRen.Generic.Constants.clsDefaultColumnValues;
 using GalneRen.Payroll;
-using static GalneRen.Generic.Enums;
+using GalneRen.Generic.Enums;
 using GalneRen.Pension.Validate;
 using DORVAVO;
 using static DORVAVO.Datasets.Standard.dstCompany;
-using GalneRen.ErrorHanding;
 using GalneRen.AutoEnrolment.Enums;
 using static DORVAVO.Datasets.Standard.dstAEGroup;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using FrequencyType = NorteTor.NEST.NESTRetrieveSchedulesResponse.FrequencyType;
+using clsEnum = BRASAVEL.clsEnum;
+using ErrorInfoType = NorteTor.NEST.NESTRetrieveSchedulesResponse.ErrorInfoType;
+using NESTSubmissionStatus = GalneRen.Pensions.Enums.NESTSubmissionStatus;
+using clsAudit = GalneRen.Payroll.clsAudit;
+using clsDefaultColumnValues = GalneRen.Generic.Constants.clsDefaultColumnValues;
+using clsEnumConversion = GalneRen.Pensions.EnumConversion.clsEnumConversion;
 
 namespace NorteTor.NEST.clsNestHelper
 {
@@ -53,7 +58,7 @@ namespace NorteTor.NEST.clsNestHelper
                 List<string> lstString = new List<string>();
                 lstString.Add(strXML);
                 List<clsMessage> lstMSg = new List<clsMessage>();
-                GalneRen.Generic.clsIO.SaveTextFile(Directory.GetCurrentDirectory() + "\\DEBUG", "NEST_DEBUG_" + DateTime.Now.ToString("dd-MM-yyyy_HH-mm-ss"), GalneRen.Generic.Enums.FileExtension.xml, lstString, ref lstMSg);
+                GalneRen.Generic.clsIO.SaveTextFile(Directory.GetCurrentDirectory() + "\\DEBUG", "NEST_DEBUG_" + DateTime.Now.ToString("dd-MM-yyyy_HH-mm-ss"), GalneRen.Generic.Enums.FileExtension.XML, lstString, ref lstMSg);
             }
         }
         #endregion
@@ -228,15 +233,15 @@ namespace NorteTor.NEST.clsNestHelper
             {
                 // All automatic enrolment kinds map to AE and voluntary enrolment maps to OPTIN.
                 // Other values return false and leave the output unset.
-                if (vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.AutoEnrolled ||
-                    vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.EligibleJobhHolder ||
-                    vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.NonEligibleJobHolder ||
-                    vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.TriggeredDynamically ||
-                    vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.ScottishAutoEnrolment)
+                if (vlngAutoEnrolType == (int)Activities.EmployeeAutoEnrolled ||
+                    vlngAutoEnrolType == (int)Activities.EmployeeAutoEnrolledAge22 ||
+                    vlngAutoEnrolType == (int)Activities.EnrolledAfterCeasedQualifyingScheme ||
+                    vlngAutoEnrolType == (int)Activities.EnrolledOnThreeYearAnniversary ||
+                    vlngAutoEnrolType == (int)Activities.EmployeeReenrolled)
                 {
                     renmEnrolmentType = EnrolmentTypeType.AE;
                 }
-                else if (vlngAutoEnrolType == (int)GalneRen.Pension.Enums.AutoEnrolmentType.VoluntaryEnrolment)
+                else if (vlngAutoEnrolType == (int)Activities.EnrolmentOccurredAfterOptIn)
                 {
                     renmEnrolmentType = EnrolmentTypeType.OPTIN;
                 }
@@ -468,7 +473,7 @@ namespace NorteTor.NEST.clsNestHelper
                     // request is still in progress, and the expected time is reported to the user.
                     if (objResponse.StatusCode == HttpStatusCode.Created)
                     {
-                        UpdateNestTransaction(intPKNestTransactionCA, (int)NESTSubmissionStatus.Responded, GetExpectedCompletionTimeFromResponse(objResponse), true, "", ref rlsBLLError);
+                        UpdateNestTransaction(intPKNestTransactionCA, (int)NESTSubmissionStatus.Pending, GetExpectedCompletionTimeFromResponse(objResponse), true, "", ref rlsBLLError);
 
                         rstrResponseURL = objResponse.Headers["Location"];
 
@@ -476,7 +481,7 @@ namespace NorteTor.NEST.clsNestHelper
                     }
                     else if (objResponse.StatusCode == HttpStatusCode.OK)
                     {
-                        UpdateNestTransaction(intPKNestTransactionCA, (int)NESTSubmissionStatus.Responded, GetExpectedCompletionTimeFromResponse(objResponse), true, "", ref rlsBLLError);
+                        UpdateNestTransaction(intPKNestTransactionCA, (int)NESTSubmissionStatus.Pending, GetExpectedCompletionTimeFromResponse(objResponse), true, "", ref rlsBLLError);
                         rdtmExpectedCompletionTime = GetExpectedCompletionTimeFromResponse(objResponse);
                         rlsBLLError.Add(new clsBLLMessage("Expected response time is " + rdtmExpectedCompletionTime.ToString() + ".", clsEnum.enmMessageType.Information));
                     }
@@ -1642,7 +1647,7 @@ namespace NorteTor.NEST.clsNestHelper
                 // Responded, not Failed.
                 if (vstrMessage == "User Name or Pasword is Invalid.")
                 {
-                    renmNESTSubmissionStatus = NESTSubmissionStatus.Responded;
+                    renmNESTSubmissionStatus = NESTSubmissionStatus.Pending;
                 }
                 else
                 {
