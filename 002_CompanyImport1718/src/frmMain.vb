@@ -44,7 +44,7 @@ Friend Class frmMain
             Case 0
                 strTitle = "Select Source Folder"
                 strCurrentFolder = gobjGlobalData.SourceFolder
-                intFolderType = qgFolderType.qgSourceFolder
+                intFolderType = qgFolderTypeEnum.qgFolderSource
 
                 ' The form, frame and text box positions are added in twips. The result is shifted
                 ' 650 twips down and 1050 twips left of the text box, then converted back to
@@ -54,7 +54,7 @@ Friend Class frmMain
             Case 1
                 strTitle = "Select Target Folder"
                 strCurrentFolder = gobjGlobalData.TargetFolder
-                intFolderType = qgFolderType.qgTargetFolder
+                intFolderType = qgFolderTypeEnum.qgFolderTarget
                 intTop = VB6.PixelsToTwipsY(Me.Top) + VB6.PixelsToTwipsY(fraSourceAndTarget.Top) + VB6.PixelsToTwipsY(txtTargetFolder.Top) + 650
                 intLeft = VB6.PixelsToTwipsX(Me.Left) + VB6.PixelsToTwipsX(fraSourceAndTarget.Left) + VB6.PixelsToTwipsX(txtTargetFolder.Left) - 1050
         End Select
@@ -194,9 +194,10 @@ PROC_ERR:  'Standard Error-Handling code.
             Case 1
                 strFileName = lblProblemsFile.Text
         End Select
-        ' The path is wrapped in quotes so that folders containing spaces are passed to Notepad as
-        ' a single argument.
-        Shell("notepad """ & strFileName & """", AppWinStyle.NormalFocus)
+        ' The file is shown in the program's own viewer (Notepad is not on every machine).
+        Dim frmView As New frmViewfile
+        frmView.Filename = strFileName
+        frmView.ShowDialog()
         Exit Sub
 
 PROC_ERR:  'Standard Error-Handling code.
@@ -339,11 +340,11 @@ PROC_ERR:  'Standard Error-Handling code.
         Select Case gobjGlobalData.SourceAppType
             Case qgSourceAppTypeEnum.qgNone
                 ' Not currently considered (Should never arrive here)
-            Case qgSourceAppTypeEnum.qgSage7
+            Case qgSourceAppTypeEnum.qgSourceSage7
                 MigrateSage7Data()
-            Case qgSourceAppTypeEnum.qgBureau2003
+            Case qgSourceAppTypeEnum.qgSourceBureau
                 ' Not currently considered (Should never arrive here)
-            Case qgSourceAppTypeEnum.qgGeneric2004
+            Case qgSourceAppTypeEnum.qgSourceGeneric
                 MigrateGeneric2004Data()
             Case qgSourceAppTypeEnum.qgPlus2004
                 ' Not currently considered (Should never arrive here)
@@ -535,7 +536,7 @@ PROC_ERR:  'Standard Error-Handling code.
                 ' Ensure that the directory from which files are to be sourced exists,
                 ' before proceeding.
                 '------------------------------------------------------------------------
-                blnOK = ValidInputFileFormat(strInputFilePath, "COMPANY.CSV", blnOKToProcess, strInvalidFieldName, intMinimumPensionLevel)
+                blnOK = ValidInputFileFormat(strInputFilePath, "Company.csv", blnOKToProcess, strInvalidFieldName, intMinimumPensionLevel)
 
                 If Not blnOK Then
                     If Not blnOKToProcess Then

@@ -499,4 +499,70 @@ Module modConstants
     Public Const glng_EMPLOYEEPENSION_FIELD_COUNT As Integer = 23
     Public Const glng_EMPLOYEEAEO_FIELD_COUNT As Integer = 16
 
+    ''' <summary>
+    ''' A date in the payroll tax year; its Year is the tax year PAYEX calculates for.
+    ''' </summary>
+    Public Const gcPayrollTaxYear As Date = #4/6/2017#
+
+    ''' <summary>
+    ''' Company values the CSV import sets: no department, division or location level in the tree
+    ''' view (a ViewBy value of 1 to 3 is a level), and the standard calculation and NI method.
+    ''' </summary>
+    Public Const VIEWBY_GL_SUBJECTIVE As Integer = 0
+    Public Const NONACS_CALCTYPE_STANDARD As Integer = 0
+
+    ''' <summary>
+    ''' The payslip formats of the source company's PayslipType column, numbered in the order
+    ''' SelectSourceCompanyRecord maps them (0, a blank column, is none of them), and the report
+    ''' numbers (tblReport.lngReportNumber) they map to. The tree holds no other numbering for these
+    ''' formats and reports, so each report is the standard Payslips report (R15).
+    ''' </summary>
+    Public Const XFER_PAYSLIP_FORMAT_CUSTOM As Integer = 1
+    Public Const XFER_PAYSLIP_FORMAT_REDUCED As Integer = 2
+    Public Const XFER_PAYSLIP_FORMAT_ALL As Integer = 3
+    Public Const XFER_PAYSLIP_FORMAT_CUSTOMER As Integer = 4
+    Public Const XFER_PAYSLIP_FORMAT_SECURITY As Integer = 5
+    Public Const XFER_PAYSLIP_FORMAT_ANONYMOUS As Integer = 6
+    Public Const XFER_PAYSLIP_FORMAT_ATHENSNMW As Integer = 7
+    Public Const XFER_PAYSLIP_FORMAT_OTHER As Integer = 8
+    Public Const XFER_PAYSLIP_FORMAT_MERIDIAN As Integer = 9
+    Public Const XFER_PAYSLIP_FORMAT_DEEPSEA As Integer = 10
+    Public Const XFER_PAYSLIP_FORMAT_DEEPSEA_W As Integer = 11
+    Public Const XFER_PAYSLIP_FORMAT_CUSTOMER_BRAREVAN As Integer = 12
+    Public Const XFER_PAYSLIP_FORMAT_MERIDIAN_EXTRA As Integer = 13
+    Public Const XFER_PAYSLIP_FORMAT_MILLER As Integer = 14
+    Public Const XFER_PAYSLIP_FORMAT_PELLETOR As Integer = 15
+    Public Const XFER_PAYSLIP_FORMAT_CYRONIX As Integer = 16
+    Public Const XFER_PAYSLIP_FORMAT_CALDABEX As Integer = 17
+    Public Const XFER_PAYSLIP_FORMAT_CWM As Integer = 18
+    Public Const XFER_PAYSLIP_FORMAT_LBC As Integer = 19
+    Public Const XFER_PAYSLIP_FORMAT_JALNOLIX As Integer = 20
+    Public Const XFER_PAYSLIP_FORMAT_FMRDO As Integer = 21
+    Public Const XFER_PAYSLIP_FORMAT_INDIGO As Integer = 22
+    Public Const XFER_PAYSLIP_FORMAT_NLS As Integer = 23
+    Public Const XFER_PAYSLIP_FORMAT_NLS_CUST As Integer = 24
+
+    Public Const COMPLETE_PAYSLIP_GROUP As Integer = 15
+    Public Const REDUCED_PAYSLIP_GROUP As Integer = 15
+    Public Const MERIDIAN_GROUP As Integer = 15
+    Public Const ATHENS_REPORT As Integer = 15
+    Public Const ATHENS_NMW_REPORT As Integer = 15
+    Public Const PROSCENIUM_REPORT As Integer = 15
+    Public Const MERIDIAN_REPORT As Integer = 15
+    Public Const DEEP_SEA_REPORT As Integer = 15
+    Public Const VELA_REPORT As Integer = 15
+    Public Const BRAREVAN_REPORT As Integer = 15
+    Public Const MERIDIAN_EXTRA_REPORT As Integer = 15
+    Public Const MILAVEL_REPORT As Integer = 15
+    Public Const PELLETOR_REPORT As Integer = 15
+    Public Const ZALLETRA_REPORT As Integer = 15
+    Public Const CALDABEX_REPORT As Integer = 15
+    Public Const CWM_REPORT As Integer = 15
+    Public Const LBC_REPORT As Integer = 15
+    Public Const JALNOLIX_REPORT As Integer = 15
+    Public Const FMRDO_REPORT As Integer = 15
+    Public Const INDIGO_REPORT As Integer = 15
+    Public Const NLS_REPORT As Integer = 15
+    Public Const NLS_CUST_REPORT As Integer = 15
+
 End Module

@@ -49,6 +49,20 @@ Module modEnums
         qgSourceCompuserve = 4
         qgSourcePracticeNet = 5
         qgSourceGeneric = 6
+        ' Further members that frmMain.MigrateData names; no source type is set to them.
+        qgNone = -1
+        qgPlus2004 = 7
+        qgEmployer2003 = 8
+    End Enum
+
+    ''' <summary>
+    ''' The source layouts that Initialise chooses between; the first is the one it uses.
+    ''' </summary>
+    Public Enum qgSourceTestEnum
+        qgSourceTorteTec2015 = 0
+        qgSourceTorteTec = 1
+        qgSourceAccess = 2
+        qgSourceSage3 = 3
     End Enum
 
 
@@ -113,6 +127,28 @@ Module modEnums
         qgInputFilePension
         qgInputFileEmployeePension
         qgInputFileEmployeeAEO
+    End Enum
+
+    ''' <summary>
+    ''' The columns of EmployeeAEO.csv, by position from 1.
+    ''' </summary>
+    Public Enum _eSourceEmpAEOFields
+        StaffNo = 1
+        AEOType
+        LoanAmount
+        BFLoanAmount
+        LoanDeduction
+        BFLoanDeduction
+        RBStartDate
+        AEOReferenceNumber
+        AEODateOfIssue
+        AEODateReceived
+        FinshDate
+        AOEIssuingBodyRef
+        AEOAdminCharge
+        HoldBackAlternativeLoanBal
+        PaymentsFinished
+        CAOEARequired
     End Enum
 	
 	

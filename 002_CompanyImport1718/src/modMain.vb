@@ -595,7 +595,7 @@ DisplayMessageExclamation_Err:
 
   ''' <summary>
   ''' Sets rlngVariant from characters 9–12 of the PIN. A slice in neither list, or a PIN shorter
-  ''' than 12 characters after trimming, gives qgVariantTalmevik. Returns True unless an error is
+  ''' than 12 characters after trimming, gives qgVariantQtac. Returns True unless an error is
   ''' raised.
   ''' </summary>
   Public Function AnalysePIN(ByVal vstrTorteTec2003PIN As String, ByRef rlngVariant As qgVariantEnum) As Boolean
@@ -621,13 +621,13 @@ DisplayMessageExclamation_Err:
         rlngVariant = qgVariantEnum.qgVariantCalnevo
       Else
         If InStr("4012|4052|4102|4252|4502|4602", strTest) > 0 Then
-          rlngVariant = qgVariantEnum.qgVariantGarroro
+          rlngVariant = qgVariantEnum.qgVariantKalamazoo
         Else
-          rlngVariant = qgVariantEnum.qgVariantTalmevik
+          rlngVariant = qgVariantEnum.qgVariantQtac
         End If
       End If
     Else
-      rlngVariant = qgVariantEnum.qgVariantTalmevik
+      rlngVariant = qgVariantEnum.qgVariantQtac
     End If
 
     AnalysePIN = True
@@ -891,7 +891,7 @@ CreateLogFile_Err:
       Select Case gobjGlobalData.MigrationType
         Case modEnums.qgMigrationTypeEnum.qgMigrationCreate
           strText = "             : " & "New (no existing data)"
-        Case modEnums.qgMigrationTypeEnum.qgMigrationExists
+        Case modEnums.qgMigrationTypeEnum.qgMigrationAppend
           strText = "             : " & "Already contains payroll data"
       End Select
       .LogFileTextStream.WriteLine(strText)
@@ -1108,7 +1108,7 @@ CheckNIFormat_Err:
           'If male is 65 or over he cannot be contracted out
           datPDate = DateSerial(Year("06/04/2017"), Month("06/04/2017"), DatePart(DateInterval.Day, CDate("06/04/2017")))
           junk = datPDate.ToOADate()
-          datPresent = DateSerial(Year(vstrDOB), Month(vstrDOB), DatePart(DateInterval.Day, vstrDOB))
+          datPresent = DateSerial(Year(vstrDOB), Month(vstrDOB), DatePart(DateInterval.Day, CDate(vstrDOB)))
 
           ' 23725 is 65 × 365 days, measured to the fixed 06/04/2017 rather than to today. That
           ' literal is parsed with the current culture, so it means 6 April only where dates are
@@ -1480,7 +1480,7 @@ CreateProblemsFile_Err:
       Select Case gobjGlobalData.MigrationType
         Case modEnums.qgMigrationTypeEnum.qgMigrationCreate
           strText = "             : " & "New (no existing data)"
-        Case modEnums.qgMigrationTypeEnum.qgMigrationExists
+        Case modEnums.qgMigrationTypeEnum.qgMigrationAppend
           strText = "             : " & "Already contains payroll data"
       End Select
       .ProblemsFileTextStream.WriteLine(strText)
@@ -1872,9 +1872,9 @@ GetInitialsFromName_Err:
     On Error GoTo GetPayDate_Err
 
     Select Case gobjGlobalData.PayFrequency
-      Case modEnums.qgPayFrequencyEnum.qgPayFrequency2Weekly, _
-          modEnums.qgPayFrequencyEnum.qgPayFrequency4Weekly, _
-          modEnums.qgPayFrequencyEnum.qgPayFrequencyWeekly
+      Case modMain.qgPayFrequencyEnum.qgPayFrequency2Weekly, _
+          modMain.qgPayFrequencyEnum.qgPayFrequency4Weekly, _
+          modMain.qgPayFrequencyEnum.qgPayFrequencyWeekly
         objCW = New VELRERIX.clsCompanyWeeks
         blnOK = gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(gobjGlobalData.CurrentCompanyPK, objCW)
         If blnOK Then
@@ -2438,6 +2438,42 @@ GetUserID_Err:
       If UCase(.Source) = UCase(My.Application.Info.Title) Then
         'If not then don't change it; leave it pointing at the original source of the raise
         .Source = "modMain.GetUserID"
+      End If
+      .Raise(Err.Number, .Source, Err.Description)
+    End With
+  End Function
+
+  Public Function GetDataSource(ByRef rstrDataSource As String, Optional ByVal vstrINIFileName As String = "payroll.ini", Optional ByVal vstrINIFileLocation As String = "") As Boolean
+    'Get string for configured data source (the SQL Server instance).
+
+    Dim blnOK As Boolean
+    Dim strReturnValue As String
+    strReturnValue = ""
+
+    On Error GoTo GetDataSource_Err
+
+    blnOK = False
+    rstrDataSource = ""
+    If vstrINIFileLocation = "" Then
+      vstrINIFileLocation = My.Application.Info.DirectoryPath & "\datafiles\"
+    End If
+
+    If GetINIFileString(vstrINIFileLocation & vstrINIFileName, "Database", "Datasource", strReturnValue) Then
+
+      'Return string
+      rstrDataSource = strReturnValue
+      blnOK = True
+    End If
+    GetDataSource = blnOK
+
+GetDataSource_Exit:
+    Exit Function
+
+GetDataSource_Err:
+    With Err()
+      If UCase(.Source) = UCase(My.Application.Info.Title) Then
+        'If not then don't change it; leave it pointing at the original source of the raise
+        .Source = "modMain.GetDataSource"
       End If
       .Raise(Err.Number, .Source, Err.Description)
     End With

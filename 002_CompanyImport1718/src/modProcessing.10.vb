@@ -95,7 +95,7 @@ Partial Module modProcessing
 					lngNoWksPay = 3
 				Case qgPayFrequencyEnum.qgPayFrequencyHalfYearly
 					lngNoWksPay = 6
-				Case qgPayFrequencyEnum.qgPayFrequencyYearly
+				Case qgPayFrequencyEnum.qgPayFrequencyAnnually
 					lngNoWksPay = 12
 			End Select
 			.NoWksPay = lngNoWksPay
@@ -112,7 +112,7 @@ Partial Module modProcessing
 						.BasicRate = vobjEmployee.PayRate
 						.BasicPay = .BasicHrs * .BasicRate
 					End If
-				Case qgPayFrequencyEnum.qgPayFrequencyMonthly, qgPayFrequencyEnum.qgPayFrequencyQuarterly, qgPayFrequencyEnum.qgPayFrequencyHalfYearly, qgPayFrequencyEnum.qgPayFrequencyYearly
+				Case qgPayFrequencyEnum.qgPayFrequencyMonthly, qgPayFrequencyEnum.qgPayFrequencyQuarterly, qgPayFrequencyEnum.qgPayFrequencyHalfYearly, qgPayFrequencyEnum.qgPayFrequencyAnnually
 					If vobjEmployee.Salaried Then
 						' Pro-rata applies only to a salaried employee's first monthly payment
 						' (LastPayWM below 1). For quarterly, half-yearly and yearly pay it falls
@@ -238,7 +238,7 @@ Partial Module modProcessing
 			objPays = New clsPays
 			' The new key is read back as the latest Pay record. This relies on no other Pay
 			' insert in between. rlngPKPay is set only when this select succeeds.
-			If gobjVELRERIX.TorteTecSelectEntityLatest("Pay", qgFieldSelectionNumeric, objPays) Then
+			If gobjVELRERIX.TorteTecSelectEntityLatest("Pay", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.All, objPays) Then
 				lngPKPay = objPays.Item(1).PKPay
 
 				' access variable passed by reference

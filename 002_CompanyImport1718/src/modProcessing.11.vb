@@ -311,7 +311,7 @@ Partial Module modProcessing
                 lstrFieldHeadings.Add(UCase("TAXABLEBENEFITSYTD")) ' 107
                 lstrFieldHeadings.Add(UCase("PAYROLLIDUNKNOWN")) ' 108
 
-            Case qgInputFileEnum.qgInputFileEmployeeBroughtForward
+            Case qgInputFileEnum.qgInputFileEmployeeBF
 
                 lngRequiredFieldCount = 21
 
@@ -339,7 +339,7 @@ Partial Module modProcessing
                 lstrFieldHeadings.Add("SHAREDPL") ' 20
                 lstrFieldHeadings.Add("SHAREDPLRECLAIM") ' 21
 
-            Case qgInputFileEnum.qgInputFileEmployeeBroughtForwardNI
+            Case qgInputFileEnum.qgInputFileEmployeeBFNI
 
                 lngRequiredFieldCount = 15
 
@@ -413,7 +413,7 @@ Partial Module modProcessing
                 lstrFieldHeadings.Add("AEGROUP") ' 22
                 lstrFieldHeadings.Add("PAYMENTSOURCE") ' 23
 
-            Case qgInputFileEnum.qgInputFileEmployeeBroughtForwardAEO
+            Case qgInputFileEnum.qgInputFileEmployeeAEO
 
                 lngRequiredFieldCount = 16
 

@@ -4,7 +4,6 @@ Option Explicit On
 Imports System.IO
 Imports Microsoft.VisualBasic.Compatibility
 Imports VELRERIX
-Imports BRASAVEL
 Imports DORVAVO
 Imports CompanyImport1718.modMain
 Imports CompanyImport1718.modDeclarations
@@ -412,7 +411,7 @@ Partial Module modProcessing
       ' lintExpectedFieldCount holds the field count found, which the message prints against the
       ' fixed 20. If none of these is set, nothing is logged, but the file is still treated as
       ' absent.
-      If Not ValidInputFileFormat(lstrFile, "ADDITIONDEDUCTION.CSV", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
+      If Not ValidInputFileFormat(lstrFile, "AdditionDeduction.csv", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
         If (lBoolTemp1 = False) Then
           Call WriteToFile("* " & lstrFile & "\AdditionDeduction.csv does not exist.")
         Else
@@ -631,7 +630,7 @@ Partial Module modProcessing
       '
       lstrFile = gobjGlobalData.SourceFolder & vstrCompanyName
       ' Same validation and logging as AdditionDeduction.csv, against 27 fields.
-      If Not ValidInputFileFormat(lstrFile, "PENSION.CSV", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
+      If Not ValidInputFileFormat(lstrFile, "Pension.csv", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
         If (lBoolTemp1 = False) Then
           Call WriteToFile("* " & lstrFile & "\Pension.csv does not exist")
         Else
@@ -911,7 +910,7 @@ Partial Module modProcessing
       ' Employees are imported only when Employee.csv passes validation against 108 fields.
       ' Otherwise the company, calendars, additions/deductions and pension funds remain without
       ' employees, and the return value is unaffected.
-      If Not ValidInputFileFormat(lstrFile, "EMPLOYEE.CSV", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
+      If Not ValidInputFileFormat(lstrFile, "Employee.csv", lBoolTemp1, lstrFieldName, lintExpectedFieldCount) Then
         If (lBoolTemp1 = False) Then
           Call WriteToFile("* " & lstrFile & "\Employee.csv does not exist")
         Else

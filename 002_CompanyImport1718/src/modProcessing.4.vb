@@ -390,25 +390,25 @@ ErrorHandler:
                     Case 1
                         robjEmployee.BFAlreadyPayingIntoAEScheme = wAEDate
                         strTypeOfDate = "EnrolmentDateBF"
-                        lobjAutoEnrolType = Enums.Activities.BF
+                        lobjAutoEnrolType = Enums.Activities.EmployeeAutoEnrolled
                         Exit Select
 
                     Case 2
                         robjEmployee.EmpPostponementEndDate = wAEDate
                         strTypeOfDate = "PostponementDateBF"
-                        lobjAutoEnrolType = Enums.Activities.PostponementDateBF
+                        lobjAutoEnrolType = Enums.Activities.PostponementApplied
                         Exit Select
 
                     Case 3
                         robjEmployee.DateEmpLastOptedOut = wAEDate
                         strTypeOfDate = "LastOptOutDateBF"
-                        lobjAutoEnrolType = Enums.Activities.LastOptOutDateBF
+                        lobjAutoEnrolType = Enums.Activities.EmployeeOptedOutofAutoEnrolment
                         Exit Select
 
                     Case 4
                         robjEmployee.DateEmpCeasedContribs = wAEDate
                         strTypeOfDate = "PensionEndDateBF"
-                        lobjAutoEnrolType = Enums.Activities.LeaverDateBF
+                        lobjAutoEnrolType = Enums.Activities.PensionContributionsEnded
                         Exit Select
 
                     ' Keys are only ever 1 to 4, so this branch is not reached with the dictionary
@@ -484,7 +484,7 @@ ErrorHandler:
             lobjtblCompany = latblCompany.Rows(0)
 
             'Get the pay type.
-            If enmAutoEnrolType = Enums.Activities.PostponementDateBF Then
+            If enmAutoEnrolType = Enums.Activities.PostponementApplied Then
                 objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(lintCurrentPeriodYear, lobjtblCompany.blnPRPalignedToTaxperiod)
                 If objPay.GetPayReferencePeriod(objEmployee.EmpPostponementEndDate, dtmLastPayDate, dtmFirstPayDate, objEmployee.PKEmployee, 0, objEmployee.PKEmployee, lintCurrentPeriodYear, objEmployee.FKCompany) Then
                     dtmTypeDate = dtmLastPayDate

@@ -1051,7 +1051,7 @@ Partial Module modProcessing
 		
 		
 		' Check file exists AND has correct file structure before importing!
-        If ValidInputFileFormat(sCompanyFilesFolder, "EMPLOYEEBF.CSV", blnObsoleteDBError, sIgnoredFields, lngActualFieldcount) = False Then
+        If ValidInputFileFormat(sCompanyFilesFolder, "EmployeeBF.csv", blnObsoleteDBError, sIgnoredFields, lngActualFieldcount) = False Then
 			' When the BF file fails the format check, the BF, BFNI and pay-record steps are all
 			' skipped and the employee is kept without brought-forward figures. A missing file is
 			' reported only once per run through the module flag.
@@ -1838,7 +1838,7 @@ Partial Module modProcessing
 			Call WriteToFile("* " & objEmployee.Surname & ", " & objEmployee.Forenames & " - Tax Credits. The Start date and Daily rate for the tax credit are missing and need to be entered manually. The year to date figures have been saved.", False, "")
 		End If
 		
-		If ValidInputFileFormat(sCompanyFilesFolder, "EmployeeAEO.CSV", blnObsoleteDBError, sIgnoredFields, lngActualFieldcount) = False Then
+		If ValidInputFileFormat(sCompanyFilesFolder, "EmployeeAEO.csv", blnObsoleteDBError, sIgnoredFields, lngActualFieldcount) = False Then
 			If blnObsoleteDBError = False Then
 				If mblnAEOFileWarning = False Then
 					Call WriteToFile("* " & sCompanyFilesFolder & "\EmployeeAEO.csv does not exist.", False, "")

@@ -3,8 +3,6 @@ Option Explicit On
 
 Imports VELRERIX
 Imports VELRERIX.clsQTACBL
-Imports BRASAVEL
-Imports DORVAVO
 Imports DORVAVO.Datasets.Standard
 Imports GalneRen.Generic.Constants
 Imports GalneRen.SharedData
@@ -50,8 +48,8 @@ ErrHandler:
 		'This function inserts one or more records into the AEHistory table
 		Dim objAEHistory As New clsAutoEnrolHistory
 		Dim objAEHistorys As New clsAutoEnrolHistorys
-		Dim objPay As New clsPay
-		Dim objCompany As New clsCompany
+		Dim objPay As New BRASAVEL.clsPay
+		Dim objCompany As New BRASAVEL.clsCompany
 		Dim blnReturn As Boolean
 		Dim bln7867Company As Boolean = False
 		Dim tblCompany As dstCompany.tblCompanyRow
@@ -66,7 +64,7 @@ ErrHandler:
 
 			tblCompany = CType(tblCompanyDT.Rows(0), dstCompany.tblCompanyRow)
 
-			bln7867Company = tblCompany.blnAllowQtacToAssessWorkers
+			bln7867Company = tblCompany.blnAllowTalmevikToAssessWorkers
 
 			' One entity object is reused for every insert, so each block must set every field
 			' itself before inserting.
@@ -77,7 +75,7 @@ ErrHandler:
 					' is created for them.
 					If (vobjSourceEmployee.OptInEnrolment > clsDefaultColumnValues.dtm_DEFAULT_VALUE And vobjSourceEmployee.ActiveAEPension = True) Then
 						blnInsertAEHistory = True
-						.AutoEnrolType = clsAutoEnrolHistory.qAutoEnrolType.qOptInEnrolmentDate
+						.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn
 						.TypeDate = vobjSourceEmployee.OptInEnrolment
 						.PertinentDate = vobjSourceEmployee.OptInEnrolment
 						.FKEmployee = vlngFKEmployee
@@ -92,7 +90,7 @@ ErrHandler:
 				If IsDate(vobjSourceEmployee.ContractualEnrolment) Then
 					If (vobjSourceEmployee.ContractualEnrolment > clsDefaultColumnValues.dtm_DEFAULT_VALUE And vobjSourceEmployee.ActiveAEPension = True) Then
 						blnInsertAEHistory = True
-						.AutoEnrolType = clsAutoEnrolHistory.qAutoEnrolType.qContractualEnrolmentDate
+						.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled
 						.TypeDate = vobjSourceEmployee.ContractualEnrolment
 						.PertinentDate = vobjSourceEmployee.ContractualEnrolment
 						.FKEmployee = vlngFKEmployee
@@ -110,7 +108,7 @@ ErrHandler:
 					' the others.
 					If (vobjSourceEmployee.JobholderOptOut > clsDefaultColumnValues.dtm_DEFAULT_VALUE And vobjSourceEmployee.ActiveAEPension = False) Then
 						blnInsertAEHistory = True
-						.AutoEnrolType = clsAutoEnrolHistory.qAutoEnrolType.qJobHolderOptOutDate
+						.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment
 						.TypeDate = vobjSourceEmployee.JobholderOptOut
 						.PertinentDate = vobjSourceEmployee.JobholderOptOut
 						.FKEmployee = vlngFKEmployee
@@ -274,15 +272,15 @@ ErrHandler:
 		' An unlisted format value leaves the search text empty, so it normally falls through to
 		' the first record.
 		Select Case vlngBACSFileFormat
-			Case clsLUBACSFileFormat.qBACSFileFormat.qNONE
+			Case qgBACSFormatEnum.qgNone
 				strSearchFor = "(None)"
-			Case clsLUBACSFileFormat.qBACSFileFormat.qStandard
+			Case qgBACSFormatEnum.qgStandard
 				strSearchFor = "Standard Format"
-			Case clsLUBACSFileFormat.qBACSFileFormat.qBarclays
+			Case qgBACSFormatEnum.qgBarclays
 				strSearchFor = "Barclays Business Master Format"
-			Case clsLUBACSFileFormat.qBACSFileFormat.qWebBACS
+			Case qgBACSFormatEnum.qgWebBACS
 				strSearchFor = "Web BACS"
-			Case clsLUBACSFileFormat.qBACSFileFormat.qBACSGenie
+			Case qgBACSFormatEnum.qgBACSGENIE
 				strSearchFor = "BACS Genie"
 		End Select
 

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VELRERIX
-Imports BRASAVEL
 Imports BELDAVO
 Imports DORVAVO
 

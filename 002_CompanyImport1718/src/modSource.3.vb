@@ -86,7 +86,7 @@ Partial Module modSource
         ' the function still returns True.
         Select Case gobjGlobalData.SourceAppType
 
-            Case djcPROTECTSJ
+            Case qgSourceAppTypeEnum.qgSourceGeneric
 
                 ' Identify the LU_PayFrequency record for the Company record
                 Call IdentifyLUPayFrequencyRecord(vobjSourceCompany.PayFrequency, vcolLUPayFrequencys, lngLUPayFrequencyIndex)
@@ -296,27 +296,27 @@ Partial Module modSource
                     .UserDefinedLabel4 = vobjSourceCompany.UserDefinedLabel4
                     .UserDefinedLabel5 = vobjSourceCompany.UserDefinedLabel5
 
-                    .AllowQtacToAssessWorkers = vobjSourceCompany.AllowQtacAssessWorkers
+                    .AllowTalmevikToAssessWorkers = vobjSourceCompany.AllowQtacAssessWorkers
                     .PostponeAssessonStaging = vobjSourceCompany.PostponeAssessonStaging
-                    .WeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponement, gcstrWEEKLY)
-                    .TwoWeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponement, gcstr2_WEEKLY)
-                    .FourWeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponement, gcstr4_WEEKLY)
-                    .MonthlyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponement, gcstrMONTHLY)
+                    .WeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponement, gstr_LU_PAY_FREQUENCY_WEEKLY)
+                    .TwoWeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponement, gstr_LU_PAY_FREQUENCY_2_WEEKLY)
+                    .FourWeeklyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponement, gstr_LU_PAY_FREQUENCY_4_WEEKLY)
+                    .MonthlyPostponement = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponement, gstr_LU_PAY_FREQUENCY_MONTHLY)
                     .DefineOwnPostponementOnStaging = vobjSourceCompany.DefineOwnPostponementOnStaging
                     .DelayAssessmentDate = vobjSourceCompany.DelayAssessmentDate
                     .PostponeNewEmployees = vobjSourceCompany.PostponeNewEmployees
-                    .WeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponementNewEmp, gcstrWEEKLY)
-                    .TwoWeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponementNewEmp, gcstr2_WEEKLY)
-                    .FourWeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponementNewEmp, gcstr4_WEEKLY)
-                    .MonthlyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponementNewEmp, gcstrMONTHLY)
+                    .WeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponementNewEmp, gstr_LU_PAY_FREQUENCY_WEEKLY)
+                    .TwoWeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponementNewEmp, gstr_LU_PAY_FREQUENCY_2_WEEKLY)
+                    .FourWeeklyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponementNewEmp, gstr_LU_PAY_FREQUENCY_4_WEEKLY)
+                    .MonthlyPostponementNewEmp = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponementNewEmp, gstr_LU_PAY_FREQUENCY_MONTHLY)
                     .WholeMonthPostponementOnNewEmp = vobjSourceCompany.WholeMonthPostponementOnNewEmp
                     .PostponeAllNewEmps = vobjSourceCompany.PostponeAllNewEmps
 
                     .EnableEJPostponement = vobjSourceCompany.EnableEJPostponement
-                    .WeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponementEJ, gcstrWEEKLY)
-                    .TwoWeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponementEJ, gcstr2_WEEKLY)
-                    .FourWeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponementEJ, gcstr4_WEEKLY)
-                    .MonthlyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponementEJ, gcstrMONTHLY)
+                    .WeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.WeeklyPostponementEJ, gstr_LU_PAY_FREQUENCY_WEEKLY)
+                    .TwoWeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.TwoWeeklyPostponementEJ, gstr_LU_PAY_FREQUENCY_2_WEEKLY)
+                    .FourWeeklyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.FourWeeklyPostponementEJ, gstr_LU_PAY_FREQUENCY_4_WEEKLY)
+                    .MonthlyPostponementEJ = ConvertPayPeriodToPostponementIndex(vobjSourceCompany.MonthlyPostponementEJ, gstr_LU_PAY_FREQUENCY_MONTHLY)
                     .WholeMonthPostponementOnEJ = vobjSourceCompany.WholeMonthPostponementOnEJ
                     .PostponeAllEJs = vobjSourceCompany.PostponeAllEJs
 
@@ -464,7 +464,7 @@ Partial Module modSource
 
                 End With
 
-            Case djcQUARTET
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
 
                 lngFileNumber = FreeFile()
 

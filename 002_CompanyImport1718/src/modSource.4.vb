@@ -25,7 +25,7 @@ Partial Module modSource
 
         Select Case gobjGlobalData.SourceAppType
 
-            Case SourceAppType.QuickGold2001
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
                 ' File number 4 is also used by SelectSourceUserRecord. Both must not have the
                 ' file open at once, because FileOpen on a number already in use raises an error.
                 lngHandle = 4
@@ -117,7 +117,7 @@ Partial Module modSource
                 'UPGRADE_NOTE: Object objUser may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
                 objUser = Nothing
 				
-            Case SourceAppType.FlightDeck
+            Case qgSourceAppTypeEnum.qgSourceSage7
                 'NOTE: Handled in "PopulateSourceArrays"
 				
         End Select
@@ -156,7 +156,7 @@ ErrorTrap:
 
             ' Multi-folder sources carry no per-user rights, so every user gets full rights on
             ' every company.
-            Case SourceAppType.MultiFolder
+            Case qgSourceAppTypeEnum.qgSourceGeneric
 
                 With robjUserCompany
                     .FKUser = vlngPKUser
@@ -169,7 +169,7 @@ ErrorTrap:
                     .CompanyEdit = True
                 End With
 
-            Case SourceAppType.QuickGold2001
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
 
                 lngHandle = 4
                 FileOpen(lngHandle, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFileUsr, OpenMode.Random, , , Len(udtUsr))
@@ -201,7 +201,7 @@ ErrorTrap:
 
             ' Rights are left at the clsUserCompany defaults and the function still reports
             ' success.
-            Case SourceAppType.FlightDeck
+            Case qgSourceAppTypeEnum.qgSourceSage7
 				
         End Select
 		
@@ -225,14 +225,14 @@ ErrorTrap:
         On Error GoTo ErrorTrap
 
         Select Case gobjGlobalData.SourceAppType
-            Case SourceAppType.MultiFolder
+            Case qgSourceAppTypeEnum.qgSourceGeneric
                 'Enumerate all of the Company subfolders
                 GetDirectories(gobjGlobalData.SourceFolder, rcolCompanies)
             ' This source has a single company file, so no companies are added and the collection
             ' is left as passed.
-            Case SourceAppType.QuickGold2001
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
                 'Do nothing
-            Case SourceAppType.FlightDeck
+            Case qgSourceAppTypeEnum.qgSourceSage7
         End Select
 
         EnumerateCompanies = True
@@ -258,9 +258,9 @@ ErrorTrap:
 
         Select Case gobjGlobalData.SourceAppType
 
-            Case SourceAppType.QuickGold2001
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
 
-            Case SourceAppType.FlightDeck
+            Case qgSourceAppTypeEnum.qgSourceSage7
 
         End Select
 		
@@ -292,7 +292,7 @@ ErrorTrap:
 
         Select Case gobjGlobalData.SourceAppType
 
-            Case SourceAppType.QuickGold2001
+            Case qgSourceAppTypeEnum.qgSourceTorteTec
                 ' This function uses file number 8, which is separate from the user file's number
                 ' 4.
                 lngHandle = 8
@@ -331,7 +331,7 @@ ErrorTrap:
                 ' The bar returns to its minimum so the next stage starts from empty.
                 gfrmMainObject.prgMigration.Value = gfrmMainObject.prgMigration.Minimum
 
-            Case SourceAppType.FlightDeck
+            Case qgSourceAppTypeEnum.qgSourceSage7
         End Select
 		
         EnumeratePayPeriods = True

@@ -214,12 +214,12 @@ Partial Module modSource
                                     ' text gives False. Every yes/no field below follows the same
                                     ' rule.
                                     If UCase(Trim(strTempString)) = "NO" Or UCase(Trim(strTempString)) = "N" Then
-                                        robjSourceCompany.AllowTalmevikAssessWorkers = False
+                                        robjSourceCompany.AllowQtacAssessWorkers = False
                                     Else
                                         If UCase(Trim(strTempString)) = "YES" Or UCase(Trim(strTempString)) = "Y" Then
-                                            robjSourceCompany.AllowTalmevikAssessWorkers = True
+                                            robjSourceCompany.AllowQtacAssessWorkers = True
                                         Else
-                                            robjSourceCompany.AllowTalmevikAssessWorkers = False
+                                            robjSourceCompany.AllowQtacAssessWorkers = False
                                         End If
                                     End If
                                 Case 41

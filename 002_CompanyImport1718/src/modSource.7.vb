@@ -129,9 +129,9 @@ Partial Module modSource
                             ' skips the delimiter. For the line "Smith, J",Mr the first comma is
                             ' at 7 and the closing quote at 10. The field becomes "Smith, J",
                             ' lngCommaIndex becomes 11, and the rest of the line becomes Mr.
-                            If strLeftTemp = Chr$(34) Then
+                            If strLeftTemp = Chr(34) Then
                                 If lngCommaIndex <> 0 Then
-                                    lngCommaIndex = InStr(2, strLinein, Chr$(34))
+                                    lngCommaIndex = InStr(2, strLinein, Chr(34))
                                     If lngCommaIndex > 0 Then
                                         strTempData = Left(strLinein, lngCommaIndex)
                                         lngCommaIndex = lngCommaIndex + 1
@@ -139,7 +139,7 @@ Partial Module modSource
                                 End If
                                 ' Every double quote in the value is removed, not only the outer
                                 ' pair.
-                                strTempData = Replace(strTempData, Chr$(34), "")
+                                strTempData = Replace(strTempData, Chr(34), "")
                             End If
 
                             ' Trimming happens after quote removal, so spaces just inside the
@@ -1079,21 +1079,21 @@ Partial Module modSource
                                     tmpCategory = UCase(strTempData)
                                     Select Case tmpCategory
                                         Case ""
-                                            .AECategory = enmAECategory.AECategory_NotSet
+                                            .AECategory = VELRERIX.qgAECategory.qgNotSet
                                         Case UCase("NotSet")
-                                            .AECategory = enmAECategory.AECategory_NotSet
+                                            .AECategory = VELRERIX.qgAECategory.qgNotSet
                                         Case UCase("EntitledWorker")
-                                            .AECategory = enmAECategory.AECategory_EntitledWorker
+                                            .AECategory = VELRERIX.qgAECategory.qgEntitledWorker
                                         Case UCase("EligibleJobholder")
-                                            .AECategory = enmAECategory.AECategory_EligibleJobholder
+                                            .AECategory = VELRERIX.qgAECategory.qgEligibleJobholder
                                         Case UCase("NonEligibleJobholder")
-                                            .AECategory = enmAECategory.AECategory_NonEligibleJobholder
+                                            .AECategory = VELRERIX.qgAECategory.qgNonEligibleJobholder
                                         Case UCase("DOBMissing")
-                                            .AECategory = enmAECategory.AECategory_DOBMissing
+                                            .AECategory = VELRERIX.qgAECategory.qgDOBMissing
                                         Case UCase("Worker")
-                                            .AECategory = enmAECategory.AECategory_Worker
+                                            .AECategory = VELRERIX.qgAECategory.qgWorker
                                         Case Else
-                                            .AECategory = enmAECategory.AECategory_NotSet
+                                            .AECategory = VELRERIX.qgAECategory.qgNotSet
                                             WriteToFile("AE Category is in an invalid format. - " & .StaffNo & " " & .Surname & " , " & strTempData, False, "")
                                     End Select
 
@@ -1137,12 +1137,12 @@ Partial Module modSource
                                 Case 100                  'StudentLoanPlanType
                                     strTempData = Trim(strTempData)
                                     If Trim(strTempData) = "" Then
-                                        .StudentLoanPlanType = enmStudentLoanPlanType.NotSet
+                                        .StudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.NotSet
                                     Else
                                         If IsNumeric(strTempData) Then
                                             .StudentLoanPlanType = CLng(strTempData)
                                         Else
-                                            .StudentLoanPlanType = enmStudentLoanPlanType.NotSet
+                                            .StudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.NotSet
                                             WriteToFile("enmStudentLoanPlanType in invalid format. - " & .StaffNo & " " & .Surname & " , " & strTempData, False, "")
                                         End If
 

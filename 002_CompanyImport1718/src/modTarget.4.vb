@@ -4,7 +4,6 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports DORVAVO
 Imports VELRERIX
-Imports BRASAVEL
 Imports BELDAVO
 Imports GalneRen1718
 
@@ -33,7 +32,7 @@ Partial Module modTarget
 
             ' The key is read back only after a successful insert. Item 1 of the collection filled
             ' by TorteTecSelectEntityLatest is taken to be the row just inserted.
-            blnOK = gobjVELRERIX.TorteTecSelectEntityLatest("LUVPDBName", , objLUVPDBNames)
+            blnOK = gobjVELRERIX.TorteTecSelectEntityLatest("LUVPDBName", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, objLUVPDBNames)
 
             If blnOK Then
                 robjLUVPDBName.PKLUVPDBName = objLUVPDBNames(1).PKLUVPDBName

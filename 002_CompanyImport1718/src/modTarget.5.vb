@@ -88,7 +88,7 @@ ErrorHandler:
         ' The same clsVariant object is reused for all three variants, so anything read from it
         ' must be read before the next With block overwrites its fields.
         With robjVariant
-            .VariantType = gqgVTBase
+            .VariantType = qgVariantEnum.qgVariantQtac
             .ApplicationTitle = "TALMEVIK Payroll " & strTaxYearLong
             .EnableVPLink = False
         End With
@@ -97,10 +97,10 @@ ErrorHandler:
             PopulateSystemTables = False
         End If
 
-        If intLoop = gqgVTBase Then lngPKVariant = robjVariant.PKVariant
+        If intLoop = qgVariantEnum.qgVariantQtac Then lngPKVariant = robjVariant.PKVariant
 
         With robjVariant
-            .VariantType = gqgVTDIS
+            .VariantType = qgVariantEnum.qgVariantCalnevo
             .ApplicationTitle = "Calnevo Payroll Manager " & strTaxYearLong
             .EnableVPLink = False
         End With
@@ -109,10 +109,10 @@ ErrorHandler:
             PopulateSystemTables = False
         End If
 
-        If intLoop = gqgVTDIS Then lngPKVariant = robjVariant.PKVariant
+        If intLoop = qgVariantEnum.qgVariantCalnevo Then lngPKVariant = robjVariant.PKVariant
 
         With robjVariant
-            .VariantType = gqgVTCoinTree
+            .VariantType = qgVariantEnum.qgVariantKalamazoo
             .ApplicationTitle = "Garroro beldenex " & strTaxYearLong
             .EnableVPLink = False
         End With
@@ -121,7 +121,7 @@ ErrorHandler:
             PopulateSystemTables = False
         End If
 
-        If intLoop = gqgVTCoinTree Then lngPKVariant = robjVariant.PKVariant
+        If intLoop = qgVariantEnum.qgVariantKalamazoo Then lngPKVariant = robjVariant.PKVariant
 
         ' **** Configuration
 
@@ -374,6 +374,22 @@ ErrorHandler:
             End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
+
+    End Function
+
+    ''' <summary>
+    ''' The gender a title implies (qgGenderEnum: 0 male, 1 female), or -1 where it implies none.
+    ''' </summary>
+    Public Function ReturnGenderFromTitle(ByVal vstrTitle As String) As Integer
+
+        Select Case UCase$(Trim$(vstrTitle))
+            Case "MR", "SIR", "LORD", "EARL", "DUKE", "PRINCE"
+                ReturnGenderFromTitle = qgGenderEnum.qgGenderMale
+            Case "MRS", "MISS", "MS", "LADY", "DUCHESS", "PRINCESS"
+                ReturnGenderFromTitle = qgGenderEnum.qgGenderFemale
+            Case Else
+                ReturnGenderFromTitle = -1
+        End Select
 
     End Function
 

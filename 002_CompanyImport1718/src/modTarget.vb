@@ -33,7 +33,7 @@ Partial Module modTarget
 			' directly. Example: "C:\Pay\" & "x.mdb" gives "C:\Pay\x.mdb".
 			strMDBNameTarget = .TargetFolder & .TargetDBName
 
-			With .FileSystem
+			With .FileSystem_Renamed
 				'Make sure target folder exists
 				If .FolderExists(strTargetFolder) = False Then
 					objFolder = .CreateFolder(strTargetFolder)

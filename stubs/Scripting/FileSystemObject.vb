@@ -24,15 +24,20 @@ Namespace Scripting
 
     Public Function CreateTextFile(ByVal FileName As String, Optional ByVal Overwrite As Boolean = True) As TextStream
       If Not Overwrite AndAlso System.IO.File.Exists(FileName) Then Throw New IOException("File already exists")
-      Return New TextStream(New StreamWriter(FileName, False, Encoding.Default))
+      ' Each write reaches the file at once, as with the Runtime's TextStream, so a file that is
+      ' left open is still read whole.
+      Return New TextStream(New StreamWriter(FileName, False, Encoding.Default) With {.AutoFlush = True})
     End Function
 
     ''' <summary>Opens a file to read (the one mode the callers use); Create makes it when it is missing.</summary>
     Public Function OpenTextFile(ByVal FileName As String, Optional ByVal IOMode As IOMode = IOMode.ForReading, Optional ByVal Create As Boolean = False, Optional ByVal Format As Tristate = Tristate.TristateFalse) As TextStream
-      If Not System.IO.File.Exists(FileName) Then
-        If Not Create Then Throw New FileNotFoundException("File not found", FileName)
+      ' Opened before any test for the file: under MONO_IOMAP an open ignores the case of the name,
+      ' File.Exists does not.
+      Try
+        Return New TextStream(New StreamReader(FileName, Encoding.Default))
+      Catch ex As FileNotFoundException When Create
         System.IO.File.WriteAllText(FileName, "")
-      End If
+      End Try
       Return New TextStream(New StreamReader(FileName, Encoding.Default))
     End Function
 
@@ -43,6 +48,12 @@ Namespace Scripting
     Public Function FolderExists(ByVal FolderSpec As String) As Boolean
       Return Directory.Exists(FolderSpec)
     End Function
+
+    ''' <summary>Copies a file; a Destination ending in a path separator is the folder to copy into.</summary>
+    Public Sub CopyFile(ByVal Source As String, ByVal Destination As String, Optional ByVal OverWriteFiles As Boolean = True)
+      If Destination.EndsWith("\") OrElse Destination.EndsWith("/") Then Destination = Destination & System.IO.Path.GetFileName(Source)
+      System.IO.File.Copy(Source, Destination, OverWriteFiles)
+    End Sub
 
     Public Function GetFile(ByVal FilePath As String) As File
       If Not System.IO.File.Exists(FilePath) Then Throw New FileNotFoundException("File not found", FilePath)
