@@ -23,6 +23,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetNESTTransactionRowsByStatus(
             ref dstxNESTTransactionByStatus.spxSelectNESTTransactionByStatusDataTable rdtNESTTransaction
+            , int vlngenmStatus)
+        {
+            bool lblnResult = true;
+            clsDALNestTransaction lobjDALNestTransaction = new clsDALNestTransaction();
+
+            try
+            {
+                lblnResult = lobjDALNestTransaction.SelectRowsNESTTransactionByStatus(ref rdtNESTTransaction, vlngenmStatus);
+            }
+            catch (SqlException lSqlEx) { lblnResult = false; throw lSqlEx; }
+            catch (Exception lEx) { lblnResult = false; throw lEx; }
+
+            return lblnResult;
+        }
+
+        public bool GetNESTTransactionRowsByStatus(
+            ref dstxNESTTransactionByStatus.spxSelectNESTTransactionByStatusDataTable rdtNESTTransaction
             , int vlngFKCompany
             , int vlngenmStatus)
         {

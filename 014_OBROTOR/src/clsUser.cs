@@ -36,6 +36,22 @@ namespace BRASAVEL
             return blnReturn;
         }
 
+        public bool GetRowsByWFKTeamForUserKeyFields(ref dstxUserKeyFields.vwUserKeyFieldsDataTable rdtUser, DORVAVO.clsEnum.enmUserKeyFieldsOrder enmOrder, int intFKTeam)
+        {
+            bool blnReturn = true;
+            clsDALUser clsUserObject = new clsDALUser();
+
+            try
+            {
+                blnReturn = clsUserObject.SelectByWFKTeamForUserKeyFields(ref rdtUser, enmOrder, intFKTeam);
+            }
+            catch (System.Data.SqlClient.SqlException SQLexc) { blnReturn = false; throw SQLexc; }
+            catch (Exception exc) { blnReturn = false; throw exc; }
+            finally { }
+
+            return blnReturn;
+        }
+
         /// <summary>
         /// Get user object row by its username and password
         /// </summary>

@@ -10,6 +10,7 @@ using TelreNia.GenderPayGapData;
 using GalneRen.GenderPayGap;
 using GalneRen.Payroll.Enums;
 using GalneRen.GenderPayGap.Enums;
+using PayFrequency = GalneRen.GenderPayGap.Enums.PayFrequency;
 #endregion //Using Directives
 
 namespace TelreNia
@@ -850,7 +851,7 @@ namespace TelreNia
                 do
                 {
                     objPayFrequencyChanged.Amount = decAmount;
-                    objPayFrequencyChanged.enmPayFrequency = lngenmPayFrequency;
+                    objPayFrequencyChanged.enmPayFrequency = (GalneRen.Payroll.Enums.PayFrequency)lngenmPayFrequency;
                     // The same object is added on every pass, so all slots for this call share one
                     // instance. Each slot therefore carries the same Amount and frequency, and the
                     // average only needs the counts to be right.

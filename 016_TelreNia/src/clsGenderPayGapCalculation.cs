@@ -4,6 +4,7 @@ using System.Linq;
 using System.Data;
 using TelreNia.GenderPayGapData;
 using GalneRen.Generic;
+using GalneRen.Generic.Enums;
 
 namespace TelreNia
 {
@@ -1342,7 +1343,7 @@ namespace TelreNia
 
                 
                 //save gender pay gap output file
-                fileWriteResult = clsIO.SaveTextFile(strCSVDirectory, strCSVFile, Enums.FileExtension.csv,
+                fileWriteResult = clsIO.SaveTextFile(strCSVDirectory, strCSVFile, FileExtension.CSV,
                     lsOutput, ref lsMessagesWriting);
                 
             }//try
@@ -1410,7 +1411,7 @@ namespace TelreNia
 
                
                 //save gender pay gap output file
-                fileWriteResult = clsIO.SaveTextFile(strCSVDirectory, strCSVFile, Enums.FileExtension.csv,
+                fileWriteResult = clsIO.SaveTextFile(strCSVDirectory, strCSVFile, FileExtension.CSV,
                     lsOutput, ref lsMessagesWriting);
                 
             }//try

@@ -13,6 +13,9 @@ using GalneRen.Payroll.Calendar.Enums;
 
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
+using DayOfWeek = System.DayOfWeek;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
 
 using DORVAVO.Datasets.Standard;
 
@@ -223,7 +226,7 @@ namespace NORMEVEX
             }
             intLastClickTick = Environment.TickCount;
 
-            if (enmCalendarType == GalneRen.Payroll.Calendar.Enums.CalendarType.SingleDate)
+            if (enmCalendarType == GalneRen.Payroll.Calendar.Enums.CalendarType.ThreeYearReenrolment)
             {
                 ClearAllSelected();
 
@@ -250,7 +253,7 @@ namespace NORMEVEX
         {
             clsSelectedDates objSelectedDate = new clsSelectedDates();
 
-            if (enmCalendarType == GalneRen.Payroll.Calendar.Enums.CalendarType.DateRange)
+            if (enmCalendarType == GalneRen.Payroll.Calendar.Enums.CalendarType.Absence)
             {
                 ClearHighlightedSelection();
 
@@ -279,7 +282,7 @@ namespace NORMEVEX
         /// coloured days. Errors are shown rather than thrown so a bad paint does not end the
         /// message loop.
         /// </summary>
-        protected override void WndProc(ref Message m)
+        protected override void WndProc(ref System.Windows.Forms.Message m)
         {
             try
             {
@@ -639,7 +642,7 @@ namespace NORMEVEX
                     {
                         intPK = objSelectedDateStart.lngPK;
 
-                        renmModificationMode = ModificationMode.ChangeExistingAbsence;
+                        renmModificationMode = ModificationMode.UpdateAndDelete;
 
                         objSelectedDateStart = lstSelectedDates.Find(e => e.dtmDate == vdtmSelectionStart.AddDays(-1) && e.lngenmAbsenceType == venmAbsenceTypeCurrent);
                         objSelectedDateEnd = lstSelectedDates.Find(e => e.dtmDate == vdtmSelectionEnd.AddDays(1) && e.lngenmAbsenceType == venmAbsenceTypeCurrent);
@@ -665,13 +668,13 @@ namespace NORMEVEX
 
                         if (objSelectedDateStart == null && objSelectedDateEnd == null)
                         {
-                            renmModificationMode = ModificationMode.ERROR_AreaDoesntChange;
+                            renmModificationMode = ModificationMode.None;
                         }
                         else if (objSelectedDateStart == null && objSelectedDateEnd != null)
                         {
                             if (intPK != objSelectedDateEnd.lngPK)
                             {
-                                renmModificationMode = ModificationMode.ERROR_AreaDoesntChange;
+                                renmModificationMode = ModificationMode.None;
                             }
 
                         }
@@ -679,7 +682,7 @@ namespace NORMEVEX
                         {
                             if (intPK != objSelectedDateStart.lngPK)
                             {
-                                renmModificationMode = ModificationMode.ERROR_AreaDoesntChange;
+                                renmModificationMode = ModificationMode.None;
                             }
                         }
 
@@ -687,7 +690,7 @@ namespace NORMEVEX
                     }
                     else
                     {
-                        renmModificationMode = ModificationMode.ERROR_AreaDoesntChange;
+                        renmModificationMode = ModificationMode.None;
                     }
                 }
                 else
@@ -710,7 +713,7 @@ namespace NORMEVEX
 
                     if (blnSelectedDateMiddle)
                     {
-                        renmModificationMode = ModificationMode.ERROR_AreaOverlapsOtherAbsence;
+                        renmModificationMode = ModificationMode.None;
                     }
                     else
                     {
@@ -766,11 +769,11 @@ namespace NORMEVEX
 
                 if (blnSelectedDate)
                 {
-                    renmModificationMode = ModificationMode.ERROR_AreaOverlapsOtherAbsence;
+                    renmModificationMode = ModificationMode.None;
                 }
                 else
                 {
-                    renmModificationMode = ModificationMode.AddNewAbsence;
+                    renmModificationMode = ModificationMode.Insert;
                 }
 
 
@@ -812,7 +815,7 @@ namespace NORMEVEX
 
                 switch (enmCalendarType)
                 {
-                    case CalendarType.DateRange:
+                    case CalendarType.Absence:
 
                         CalendarDimensions = new Size(4, 3);
                         MaxSelectionCount = 365;
@@ -820,7 +823,7 @@ namespace NORMEVEX
                         intNumberOfMonths = 12;
 
                         break;
-                    case CalendarType.SingleDate:
+                    case CalendarType.ThreeYearReenrolment:
 
                         MaxSelectionCount = 1;
                         CalendarDimensions = new Size(3, 2);
@@ -1247,7 +1250,7 @@ namespace NORMEVEX
 
                 // Only the single-date calendar treats a Sunday start as 7, pushing the first week
                 // a full column set to the right. The range calendar keeps it at 0.
-                if (intDayOfWeek == 0 && enmCalendarType == CalendarType.SingleDate)
+                if (intDayOfWeek == 0 && enmCalendarType == CalendarType.ThreeYearReenrolment)
                 {
                     intDayOfWeek = 7;
                 }
@@ -1723,7 +1726,7 @@ namespace NORMEVEX
             DateTime dtmPensionReferenceStart = new DateTime();
             DateTime dtmPensionReferenceEnd = new DateTime();
 
-            PayFrequency enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.Weekly;
+            PayFrequency enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly;
 
             bool blnDatesPopulated = true;
 
@@ -1761,7 +1764,7 @@ namespace NORMEVEX
                                         if (dtmEndDate > clsConstTaxYear.clsDates.dtmTaxYearEnd)
                                         {
                                             //if weekly or fortnightly pay frequency offset correctly
-                                            if (enmPayFrequency == PayFrequency.Weekly || enmPayFrequency == PayFrequency.FourWeekly || enmPayFrequency == PayFrequency.Fortnightly)
+                                            if (enmPayFrequency == PayFrequency.PayFrequencyWeekly || enmPayFrequency == PayFrequency.PayFrequency4Weekly || enmPayFrequency == PayFrequency.PayFrequency2Weekly)
                                             {
                                                 intPensionPeriod = intPensionPeriod + 52;
                                             }
@@ -1807,15 +1810,15 @@ namespace NORMEVEX
                     // or more give ReenrolmentYear.
                     if (!blnDatesPopulated)
                     {
-                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.ERROR_EasliestPRPStagingDateClash;
+                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.NoDateAlignment;
                     }
                     else if (intCountOfPayFrequencies == 1)
                     {
-                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.NotReenrolmentYear;
+                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.AlignmentForSinglePayFrequency;
                     }
                     else
                     {
-                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.ReenrolmentYear;
+                        vlngenmReenrolmentDateStatus = ReenrolmentDateStatus.AlignmentForMultiplePayFrequencies;
                     }
 
 
@@ -1962,7 +1965,7 @@ namespace NORMEVEX
 
                     switch (enmPayFrequency)
                     {
-                        case PayFrequency.Fortnightly:
+                        case PayFrequency.PayFrequency2Weekly:
 
                             // This is a do-while, so the starting date is always checked once even
                             // if it is already on or before dtmStartDate.
@@ -1991,7 +1994,7 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
 
                             do
                             {
@@ -2015,7 +2018,7 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
 
                             do
                             {
@@ -2039,10 +2042,10 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.None:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone:
 
                             break;
-                        case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
 
                             do
                             {
@@ -2067,7 +2070,7 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                             do
                             {
 
@@ -2091,7 +2094,7 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.FourWeeklyMonthly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
 
                             do
                             {
@@ -2122,7 +2125,7 @@ namespace NORMEVEX
 
                             break;
 
-                        case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
 
                             do
                             {
@@ -2494,9 +2497,9 @@ namespace NORMEVEX
                     {
 
                         // Every SPP row uses the SPP colour and its notified leave dates.
-                        if (objDesign.ReturnCalendarColour(AbsenceType.SPP, ref colDate))
+                        if (objDesign.ReturnCalendarColour(AbsenceType.PaternityPay, ref colDate))
                         {
-                            blnReturn = PopulateListWithDateRange(item.dtmNotifiedLeaveStart, item.dtmNotifiedLeaveEnd, colDate, AbsenceType.SPP, item.lngPKEmployeeSPP);
+                            blnReturn = PopulateListWithDateRange(item.dtmNotifiedLeaveStart, item.dtmNotifiedLeaveEnd, colDate, AbsenceType.PaternityPay, item.lngPKEmployeeSPP);
                         }
                     }
                 }

@@ -157,13 +157,13 @@ namespace NORMEVEX
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.RetrievePensionUpdates), "Retrieve Pension Updates");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.ImportPayFromCSV), "Import Pay from CSV Timesheet");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.ImportPayFromCSVTimesheet), "Import Pay from CSV Timesheet");
                 lsGenerickeyData.Add(objGenericKeyData);
 
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.ProcessPayroll), "Process Payroll");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.BACSExport), "Process BACS Export");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.ProcessBACSExport), "Process BACS Export");
                 lsGenerickeyData.Add(objGenericKeyData);
 
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.PrintPayslips), "Print Payslips");
@@ -178,10 +178,10 @@ namespace NORMEVEX
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.BuildInvoice), "Build Invoice");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.RunReports), "Run Automated Reports");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.RunAutomatedReports), "Run Automated Reports");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.PublishOnPortal), "Publish Payroll on Portal");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.PublishPayrollOnPortal), "Publish Payroll on Portal");
                 lsGenerickeyData.Add(objGenericKeyData);
 
 
@@ -192,10 +192,10 @@ namespace NORMEVEX
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.SubmitEPS), "Submit EPS");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.SubmitNewPensionMembers), "Submit New Pension Members");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.Submit_New_Members), "Submit New Pension Members");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.SubmitPensionContributions), "Submit Pension Contributions");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityAction.Submit_Contributions), "Submit Pension Contributions");
                 lsGenerickeyData.Add(objGenericKeyData);
                 
                 vobjCombo.cboControl.ValueMember = "intID";
@@ -228,16 +228,16 @@ namespace NORMEVEX
                 GalneRen.clsGeneric.clsGenericKeyData objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Scheduled), "Scheduled");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.InProgress), "In Progress");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress), "In Progress");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.OnHold), "On Hold");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.On_Hold), "On Hold");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.WaitingOnCustomer), "Waiting on Customer");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Waiting_On_Customer), "Waiting on Customer");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.WaitingOnSupport), "Waiting on Support");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Waiting_On_Support), "Waiting on Support");
                 lsGenerickeyData.Add(objGenericKeyData);
 
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Complete), "Complete");
@@ -368,16 +368,16 @@ namespace NORMEVEX
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Scheduled), "Scheduled");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.InProgress), "In Progress");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress), "In Progress");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.OnHold), "On Hold");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.On_Hold), "On Hold");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.WaitingOnCustomer), "Waiting on Customer");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Waiting_On_Customer), "Waiting on Customer");
                 lsGenerickeyData.Add(objGenericKeyData);
 
-                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.WaitingOnSupport), "Waiting on Support");
+                objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Waiting_On_Support), "Waiting on Support");
                 lsGenerickeyData.Add(objGenericKeyData);
 
                 objGenericKeyData = new GalneRen.clsGeneric.clsGenericKeyData((int)(GalneRen.WorkManagement.Enums.ActivityProgress.Complete), "Complete");
@@ -425,13 +425,13 @@ namespace NORMEVEX
                         // By name and by client number both display the company name, and by
                         // registration number shows the client number. The order value mainly
                         // sorts the rows.
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByCompanyName:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByClientNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PrimaryKey:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName"; 
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByRegistrationNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ClientNumber:
                             vobjCombo.cboControl.DisplayMember = "strClientNumber"; 
                             break;
                     }
@@ -477,13 +477,13 @@ namespace NORMEVEX
                     // whatever it held before.
                     switch (venmOrder)
                     {
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByCompanyName:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName:
                             robjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByClientNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PrimaryKey:
                             robjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByRegistrationNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ClientNumber:
                             robjCombo.cboControl.DisplayMember = "strClientNumber";
                             break;
                     }
@@ -713,13 +713,13 @@ namespace NORMEVEX
 
                     switch (venmOrder)
                     {
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByCompanyName:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByClientNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PrimaryKey:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByRegistrationNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ClientNumber:
                             vobjCombo.cboControl.DisplayMember = "strClientNumber";
                             break;
                     }
@@ -784,13 +784,13 @@ namespace NORMEVEX
 
                     switch (venmOrder)
                     {
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByCompanyName:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByClientNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PrimaryKey:
                             vobjCombo.cboControl.DisplayMember = "strCompanyName";
                             break;
-                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ByRegistrationNumber:
+                        case DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.ClientNumber:
                             vobjCombo.cboControl.DisplayMember = "strClientNumber";
                             break;
                     }
@@ -834,11 +834,11 @@ namespace NORMEVEX
             try
             {                                
                 // The enum number is stored as a string, because this list uses the alpha-ID type.
-                intVal = (int)GalneRen.Generic.Enums.EmployeeReferenceType.StaffNumber;
+                intVal = (int)GalneRen.Pensions.Enums.EmployeeReferenceTypeForComms.StaffNumber;
                 GalneRen.clsGeneric.clsGenericKeyDataAlphaID objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(intVal.ToString(), "Staff Number");
                 lsGenerickeyData.Add(objGenericKeyDataAlphaID);
 
-                intVal = (int)GalneRen.Generic.Enums.EmployeeReferenceType.PayrollID;
+                intVal = (int)GalneRen.Pensions.Enums.EmployeeReferenceTypeForComms.PayrollId;
                 objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(intVal.ToString(), "Payroll ID");
                 lsGenerickeyData.Add(objGenericKeyDataAlphaID);
                                 
@@ -875,19 +875,19 @@ namespace NORMEVEX
             {
                 switch (vintenmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         {
                             intPayPeriodStart = 1;
                             intPayPeriodEnd = 53;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Fortnightly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         {
                             intPayPeriodStart = 1;
                             intPayPeriodEnd = 54;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         {
                             intPayPeriodStart = 1;
                             intPayPeriodEnd = 56;
@@ -1008,27 +1008,27 @@ namespace NORMEVEX
 
                 // Each branch tests intPayPeriod == 0 again, so a non-zero period from the query
                 // is never replaced.
-                if ((intPayPeriod == 0) & ((vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Weekly) | (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Monthly)))
+                if ((intPayPeriod == 0) & ((vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly) | (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly)))
                 {
                     intPayPeriod = 1;
                 }
-                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Fortnightly))
+                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly))
                 {
                     intPayPeriod = 2;
                 }
-                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.FourWeekly))
+                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly))
                 {
                     intPayPeriod = 4;
                 }
-                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Quarterly))
+                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly))
                 {
                     intPayPeriod = 3;
                 }
-                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Bimonthly))
+                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly))
                 {
                     intPayPeriod = 6;
                 }
-                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.Annual))
+                else if ((intPayPeriod == 0) & (vobjSelection.enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually))
                 {
                     intPayPeriod = 12;
                 }
@@ -1255,10 +1255,10 @@ namespace NORMEVEX
             {                                               
                 // The pay frequency number is stored as a string ID. Callers convert it back to an
                 // int to compare with PayFrequency.
-                GalneRen.clsGeneric.clsGenericKeyDataAlphaID objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  ((int)GalneRen.Payroll.Enums.PayFrequency.FourWeekly).ToString(), "4-weekly");
+                GalneRen.clsGeneric.clsGenericKeyDataAlphaID objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  ((int)GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly).ToString(), "4-weekly");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
-                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(((int)GalneRen.Payroll.Enums.PayFrequency.Monthly).ToString(), "Monthly");
+                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(((int)GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly).ToString(), "Monthly");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
                 vobjCombo.cboControl.DataSource = lsGenericKeyDataAlphaID;
@@ -1562,16 +1562,16 @@ namespace NORMEVEX
             try
             {
                 // The ID is the enum name, not its number. Callers must parse it back by name.
-                GalneRen.clsGeneric.clsGenericKeyDataAlphaID objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID( GalneRen.WorkManagement.Enums.ActivityRescheduleAction.AsDefinedLeave.ToString() , "As Defined. Leave Activity Due Date on Non-Working Day");
+                GalneRen.clsGeneric.clsGenericKeyDataAlphaID objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID( GalneRen.WorkManagement.Enums.ActivityRescheduleAction.Do_Nothing.ToString() , "As Defined. Leave Activity Due Date on Non-Working Day");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
-                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.AsDefinedBackward.ToString(), "As Defined. Move Activity Back to First Working Day After Due Date");
+                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.Move_Back.ToString(), "As Defined. Move Activity Back to First Working Day After Due Date");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
-                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.AsDefinedForward.ToString(), "As Defined. Bring Activity Forward to First Working Day Before Due Date");
+                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.Bring_Forward.ToString(), "As Defined. Bring Activity Forward to First Working Day Before Due Date");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
-                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.PositionRelativeToPayslipDate.ToString(), "Linked to Payslip Date. Move Relative to Payslip Date");
+                objGenericKeyDataAlphaID = new GalneRen.clsGeneric.clsGenericKeyDataAlphaID(  GalneRen.WorkManagement.Enums.ActivityRescheduleAction.Move_Relative_To_Payslip_Date.ToString(), "Linked to Payslip Date. Move Relative to Payslip Date");
                 lsGenericKeyDataAlphaID.Add(objGenericKeyDataAlphaID);
 
                 vobjCombo.cboControl.DataSource = lsGenericKeyDataAlphaID;
@@ -2270,48 +2270,48 @@ namespace NORMEVEX
             {
                 switch (vintenmPayFrequency)
                 {
-                    case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                         {
                             intPayPeriodStart = 1;
                             intPayPeriodEnd = 53;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Fortnightly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                         {
                             // Fortnightly pay lists 2, 4 … 54.
                             intPayPeriodStart = 2;
                             intPayPeriodEnd = 54;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                         {
                             // Four-weekly pay lists 4, 8 … 56.
                             intPayPeriodStart = 4;
                             intPayPeriodEnd = 56;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Bimonthly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
                         {
                             // Bimonthly pay lists 6 and 12.
                             intPayPeriodStart = 6;
                             intPayPeriodEnd = 12;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
                         {
                             // Quarterly pay lists 3, 6, 9 and 12.
                             intPayPeriodStart = 3;
                             intPayPeriodEnd = 12;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Annual:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                         {
                             // Annual pay lists only 12.
                             intPayPeriodStart = 12;
                             intPayPeriodEnd = 12;
                             break;
                         }
-                    case GalneRen.Payroll.Enums.PayFrequency.Monthly:
+                    case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
                         {
                             intPayPeriodStart = 1;
                             intPayPeriodEnd = 12;
@@ -2614,7 +2614,7 @@ namespace NORMEVEX
                 foreach ( GalneRen.Payroll.Enums.EmailFunction en in Enum.GetValues(typeof(GalneRen.Payroll.Enums.EmailFunction)))
                 {
                     // None (0) and InvoiceForJob are not offered as choices.
-                    if ((int)en == (int)(GalneRen.Payroll.Enums.EmailFunction.None) || (int)en == (int)(GalneRen.Payroll.Enums.EmailFunction.InvoiceForJob))
+                    if ((int)en == (int)(GalneRen.Payroll.Enums.EmailFunction.NotSet) || (int)en == (int)(GalneRen.Payroll.Enums.EmailFunction.InvoiceForJob))
                     {
                     }
                     else

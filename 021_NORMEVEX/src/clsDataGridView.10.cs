@@ -7,6 +7,7 @@ using System.Drawing;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
 using DORVAVO;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
 using GalneRen.Invoicing;
 using GalneRen.Generic;
 using GalneRen.Generic.Constants;
@@ -422,7 +423,7 @@ namespace NORMEVEX
                     strRowFilter += dtInvoiceDashboard.lngenmStatusColumn.ColumnName + " <> " + (int)GalneRen.Invoicing.Enums.InvoiceStatus.Paid;
 
                     CheckAndAddAndStatementToRowFilter(ref strRowFilter, blnAndRequired);
-                    strRowFilter += dtInvoiceDashboard.lngenmStatusColumn.ColumnName + " <> " + (int)GalneRen.Invoicing.Enums.InvoiceStatus.Write_Off;
+                    strRowFilter += dtInvoiceDashboard.lngenmStatusColumn.ColumnName + " <> " + (int)GalneRen.Invoicing.Enums.InvoiceStatus.Credited;
 
                     CheckAndAddAndStatementToRowFilter(ref strRowFilter, blnAndRequired);
                     strRowFilter += dtInvoiceDashboard.lngenmStatusColumn.ColumnName + " <> " + (int)GalneRen.Invoicing.Enums.InvoiceStatus.Cancelled;

@@ -7,13 +7,14 @@ using System.Windows.Forms;
 using DORVAVO.Datasets.Extended;
 
 using DORVAVO;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
 
 using GalneRen.Generic.Constants;
 using GalneRen.WorkManagement.Enums;
 using GalneRen.WorkManagement.Constants;
 using GalneRen.Pensions.Constants;
 using GalneRen.Pensions.Enums;
-using GalneRen.Generic.Enum;
+using ActivityProgress = GalneRen.WorkManagement.Enums.ActivityProgress;
 
 namespace NORMEVEX
 {
@@ -149,7 +150,7 @@ namespace NORMEVEX
                     blnFiltered = true;
                 }
 
-                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.DueToStage)
+                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.Staged)
                 {
 
                     if (strRowFilter.Length > 0)
@@ -167,7 +168,7 @@ namespace NORMEVEX
                     blnFiltered = true;
                 }
 
-                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.CurrentlyStaging)
+                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.NotStaged)
                 {
                     if (strRowFilter.Length > 0)
                     {
@@ -184,7 +185,7 @@ namespace NORMEVEX
                     blnFiltered = true;
                 }
 
-                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.ReadyToConfirmStaged)
+                if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.Warnings)
                 {
                     if (strRowFilter.Length > 0)
                     {
@@ -289,7 +290,7 @@ namespace NORMEVEX
                         blnFiltered = true;
                     }
                     //Communications and submissions
-                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.CommunicationsAndSubmissions)
+                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.SubmissionsDue)
                     {
 
                         if (strRowFilter.Length > 0)
@@ -305,7 +306,7 @@ namespace NORMEVEX
 
                     //Communications
 
-                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.Communications)
+                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.LettersDue)
                     {
 
                         if (strRowFilter.Length > 0)
@@ -319,7 +320,7 @@ namespace NORMEVEX
                         blnFiltered = true;
                     }
                     //Ongoing Monitoring
-                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.OngoingMonitoring)
+                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.SyncsDue)
                     {
                         if (strRowFilter.Length > 0)
                         {
@@ -335,7 +336,7 @@ namespace NORMEVEX
                     }
 
                     //Re Enrols Due
-                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.ReEnrolsDue)
+                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.Reenrolment)
                     {
 
                         if (strRowFilter.Length > 0)
@@ -353,7 +354,7 @@ namespace NORMEVEX
                     }
 
                     //Re Declare Compliance
-                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.ReDeclareCompliance)
+                    if (vobjPensionFilters.enmCompanyAEStatus == CompanyAEStatus.Redeclaration)
                     {
 
                         if (strRowFilter.Length > 0)
@@ -534,7 +535,7 @@ namespace NORMEVEX
                 }
                 //Due Dates
                 //                                   Pending or new
-                if (venmActivityState == ActivityState.NotActionedOrNew)
+                if (venmActivityState == ActivityState.Active)
                 {
                     if (strRowFilter.Length > 0)
                     {

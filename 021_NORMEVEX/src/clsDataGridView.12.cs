@@ -4,7 +4,6 @@ using System.Linq;
 using System.Windows.Forms;
 using DORVAVO;
 using System.Data;
-using BRASAVEL.Enums;
 using GalneRen.Generic;
 using GalneRen.Pensions.Enums;
 using GalneRen.PL.DataGridView.Enums;
@@ -55,7 +54,7 @@ namespace NORMEVEX
                 {
 
                 }
-                else if (enmDataGridViewType == DataGridViewType.PayrollUserActivity)
+                else if (enmDataGridViewType == DataGridViewType.UsersWorkScheduleSummary)
                 {
                     isSuccess = PopulatePayrollUserActivityDataGrid(this);
                 }
@@ -63,19 +62,19 @@ namespace NORMEVEX
                 {
                     isSuccess = PopulateEmployeeAutoEnrolmentSummaryDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.AutoEnrolmentActivity)
+                else if (enmDataGridViewType == DataGridViewType.EmployeeAutoEnrolmentActivity)
                 {
                     isSuccess = PopulateEmployeeAutoEnrolmentActivityDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.AutoEnrolmentHealthCheck)
+                else if (enmDataGridViewType == DataGridViewType.AEHealthCheck)
                 {
                     isSuccess = PopulateAEHealthCheckDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.EmployeeAutoEnrolmentContribution)
+                else if (enmDataGridViewType == DataGridViewType.EmployeeAutoEnrolmentContributions)
                 {
                     isSuccess = PopulateEmployeeAutoEnrolmentContributionsDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.CompanyAutoEnrolmentContribution)
+                else if (enmDataGridViewType == DataGridViewType.CompanyAutoEnrolmentContributions)
                 {
                     isSuccess = PopulateCompanyAutoEnrolmentContributionsDataGrid(this);
                 }
@@ -95,11 +94,11 @@ namespace NORMEVEX
                 {
                     isSuccess = PopulateDeclarationOfComplianceDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.LUActivityType)
+                else if (enmDataGridViewType == DataGridViewType.LUActivityTypes)
                 {
                     isSuccess = PopulateLUActivityTypeDataGrid(this);
                 }
-                else if (enmDataGridViewType == DataGridViewType.CompanyInvoiceStatusBySection)
+                else if (enmDataGridViewType == DataGridViewType.CompanyInvoiceStatus)
                 {
                     isSuccess = PopulateCompanyInvoiceStatusBySection(this);
                 }

@@ -8,7 +8,6 @@ using DORVAVO.Datasets.Extended;
 using DORVAVO;
 using GalneRen;
 using BRASAVEL;
-using GalneRen.Error;
 
 namespace NORMEVEX
 {

@@ -9,6 +9,7 @@ using GalneRen.PL.DataGridView.Enums;
 using GalneRen.Generic.Constants;
 using BRASAVEL;
 using DORVAVO;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
 using System.Data.SqlClient;
@@ -399,7 +400,7 @@ namespace NORMEVEX
             {
                 // Only the health check grid type is counted; for any other type the count is left
                 // unchanged and true is returned.
-                if (enmDataGridViewType == DataGridViewType.AE_Health_Check)
+                if (enmDataGridViewType == DataGridViewType.AEHealthCheck)
                 {
                     // A very large page size pulls every health check row in one call so its count
                     // is the total across all pages. This value stays in the shared company

@@ -7,20 +7,13 @@ using System.Windows.Forms;
 using GalneRen.Generic.Constants;
 using GalneRen.Generic.Enums;
 using GalneRen.Payroll;
-using GalneRen.System;
-using GalneRen.System.Constants;
 using GalneRen.Payroll.Constants;
-using NORMEVEX.Common;
 using BRASAVEL;
 using DORVAVO;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
+using ContactType = GalneRen.Generic.Enums.ContactType;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
-using DORVAVO.Datasets.Filtered;
-using BRASAVEL.Common;
-using NORMEVEX.Excel;
-using NORMEVEX.Constants;
-using NORMEVEX.Reports;
-using NORMEVEX.Reports.Global;
 using PdfSharp.Pdf;
 using Outlook = Microsoft.Office.Interop.Outlook;
 
@@ -442,15 +435,15 @@ namespace NORMEVEX
 		{
 			// The selection type decides which query runs. Any type not handled here throws, so a
 			// new selection type needs a branch here.
-			if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.AllCompanies)
+			if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.All)
 			{
 				blnReturn = objPensionFund.GetDeclarationOfComplianceAllCompanies(objSelection.blnNotSubmittedOnly, ref dtDeclarationOfCompliance);
 			}
-			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.BySection)
+			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.Section)
 			{
 				blnReturn = objPensionFund.GetDeclarationOfComplianceBySection(objSelection.lngFKSection, objSelection.blnNotSubmittedOnly, ref dtDeclarationOfCompliance);
 			}
-			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.ByCompany)
+			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.Company)
 			{
 				// Several keys are sent as one comma-separated string with a trailing comma; for
 				// example keys 4 and 9 become "4,9,".
@@ -544,15 +537,15 @@ namespace NORMEVEX
 
 		try
 		{
-			if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.AllCompanies)
+			if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.All)
 			{
 				blnReturn = objPensionFund.GetRedeclarationOfComplianceAllCompanies(objSelection.blnNotSubmittedOnly, ref dtRedeclarationOfCompliance);
 			}
-			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.BySection)
+			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.Section)
 			{
 				blnReturn = objPensionFund.GetRedeclarationOfComplianceBySection(objSelection.lngFKSection, objSelection.blnNotSubmittedOnly, ref dtRedeclarationOfCompliance);
 			}
-			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.ByCompany)
+			else if (objSelection.enmGlobalSelectionType == GalneRen.Generic.Enums.GlobalSelectionType.Company)
 			{
 				if (objSelection.intCompanyPKs.Length > 1)
 				{

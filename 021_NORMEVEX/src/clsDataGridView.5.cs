@@ -8,36 +8,15 @@ using GalneRen.WorkManagement.EnumConversion;
 using GalneRen.AutoEnrolment.EnumConversion;
 using GalneRen.Pensions.EnumConversion;
 using GalneRen.Payroll.EnumConversion;
-using GalneRen.Employer.EnumConversion;
-using GalneRen.WorkManagement.Constants.Activity.GridView.ActivityMaintenance;
-using GalneRen.AdHocQuery;
-using GalneRen.AdHocQuery.EnumConversion.TableAndColumnMaintenance;
-using GalneRen.AdHocQuery.EnumConversion.ReportCreation;
-using GalneRen.EmailSystem.EnumConversion;
-using GalneRen.EmailSystem.Constants.EmailSystem;
 
 using GalneRen.Generic;
 using GalneRen.Generic.Enums;
 using GalneRen.Generic.Constants;
-using GalneRen.Generic.SystemConstants;
 
-using GalneRen.Pensions.Constants.Employee.GridView.AutoEnrolmentMaintenance.Summary;
-using GalneRen.AutoEnrolment.Constants.EmployeeAutoEnrolmentSummaryGridView;
-using GalneRen.Pensions.Constants.Employee.GridView.AutoEnrolmentMaintenance.Activities;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
-using NORMEVEX.ConstantValues;
-using GalneRen.Pensions.Constants.Filters;
-using GalneRen.Pensions.Constants.Reports.CompanyEnrolmentSummaryReport;
-using GalneRen.Pensions.Constants.Reports.CompanyContributionSummaryReport;
-using NORMEVEX.ReportConstantData;
-using DORVAVO.Datasets.Extended.dstxReportMaintenanceGovResponse;
-using GalneRen.WorkManagement.Constants.WorkManagementVirtualTable;
-using GalneRen.WorkManagement.Constants.WorkManagementVirtualTable.UpdateControl;
-using GalneRen.Pensions.Constants.FormulaValues;
-using GalneRen.Pensions.BusinessObjects.CompanyContacts;
-using GalneRen.Generic.Exceptions;
-using GalneRen.Generic.ExceptionTypes.BusinessLogicLayer;
+using ContactType = GalneRen.Generic.Enums.ContactType;
+using AmountType = GalneRen.Generic.Enums.AmountType;
 
 namespace NORMEVEX
 {
@@ -572,7 +551,7 @@ namespace NORMEVEX
                     // The payslip offset applies only to BasedOnPayRunStart. Every other
                     // reschedule action gets an empty string, whatever
                     // lngPositionRelativeToPayslipDate holds.
-                    if (drwActivityType.lngenmRescheduleAction == (int)GalneRen.WorkManagement.Enums.ActivityRescheduleAction.BasedOnPayRunStart)
+                    if (drwActivityType.lngenmRescheduleAction == (int)GalneRen.WorkManagement.Enums.ActivityRescheduleAction.Move_Relative_To_Payslip_Date)
                     {
                         objEnumConversion.GetPositionRelativeToPayslipDateStringFromInt(drwActivityType.lngPositionRelativeToPayslipDate, ref strRelativePosition);
                         drwActivityType[objDataColumn.ColumnName] = strRelativePosition;
@@ -798,7 +777,7 @@ namespace NORMEVEX
                 {
                     // Convert.ToInt32 is applied before comparing to the enum value, so the rule
                     // holds whatever integer type the column stores.
-                    if (System.Convert.ToInt32(drwActivityKeyField.lngenmLetterStatus) == (int)GalneRen.Pensions.Enums.LetterStatus.Undelegated)
+                    if (System.Convert.ToInt32(drwActivityKeyField.lngenmLetterStatus) == (int)GalneRen.Pensions.Enums.LetterStatus.Pending)
                     {
                         objEnumConversion.GetLetterStatusFromEnum((GalneRen.Pensions.Enums.LetterStatus)System.Convert.ToInt32(drwActivityKeyField.lngenmLetterStatus), ref strActivity);
 

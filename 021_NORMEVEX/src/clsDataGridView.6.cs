@@ -34,9 +34,9 @@ namespace NORMEVEX
                 foreach (DORVAVO.Datasets.Standard.dstLURegularCharge.tblLURegularChargeRow row in dtRegularCharge.Rows)
                 {
                     // The amount type is compared as an integer, so the stored type code must
-                    // equal the numeric value of AmountType.Monetary. A DBNull amount type makes
+                    // equal the numeric value of AmountType.Value. A DBNull amount type makes
                     // Convert.ToInt32 throw, which aborts the whole column build.
-                    if (Convert.ToInt32(row[dtRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Monetary))
+                    if (Convert.ToInt32(row[dtRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Value))
                     {
                         // Monetary amounts use the "C" format, so the currency symbol, separators
                         // and decimals follow the current culture. Under en-GB, 1234.5 shows as
@@ -106,9 +106,9 @@ namespace NORMEVEX
                 dtCompanyRegularCharge.Columns.Add(dclAmount);
                 foreach (DORVAVO.Datasets.Extended.dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyRow row in dtCompanyRegularCharge.Rows)
                 {
-                    // Rows are split on the integer value of AmountType.Monetary, the same as the
+                    // Rows are split on the integer value of AmountType.Value, the same as the
                     // standard regular-charge table above, so both screens format amounts alike.
-                    if (Convert.ToInt32(row[dtCompanyRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Monetary))
+                    if (Convert.ToInt32(row[dtCompanyRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Value))
                     {
                         // The "C" format uses the current culture's currency symbol and grouping.
                         // Under en-GB, 250 shows as "£250.00".
@@ -147,7 +147,7 @@ namespace NORMEVEX
                 dtCompanyRegularCharge.Columns.Add(dclRate);
                 foreach (DORVAVO.Datasets.Extended.dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyRow row in dtCompanyRegularCharge.Rows)
                 {
-                    if (Convert.ToInt32(row[dtCompanyRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Monetary))
+                    if (Convert.ToInt32(row[dtCompanyRegularCharge.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Value))
                     {
                         // Monetary charges carry no rate, so the cell is set to an empty string
                         // rather than a formatted zero. The stored rate is not read for these
@@ -493,7 +493,7 @@ namespace NORMEVEX
                 dtInvoiceItem.Columns.Add(dclRate);
                 foreach (DORVAVO.Datasets.Standard.dstInvoiceItem.tblInvoiceItemRow row in dtInvoiceItem.Rows)
                 {
-                    if (Convert.ToInt32(row[dtInvoiceItem.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Monetary))
+                    if (Convert.ToInt32(row[dtInvoiceItem.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Value))
                     {
                         // Monetary items carry no rate, so the cell stays blank and the stored
                         // rate is not read.
@@ -530,7 +530,7 @@ namespace NORMEVEX
                 dtInvoiceItem.Columns.Add(dclQunatity);
                 foreach (DORVAVO.Datasets.Standard.dstInvoiceItem.tblInvoiceItemRow row in dtInvoiceItem.Rows)
                 {
-                    if (Convert.ToInt32(row[dtInvoiceItem.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Monetary))
+                    if (Convert.ToInt32(row[dtInvoiceItem.lngenmAmountTypeColumn.ColumnName]) == Convert.ToInt32(GalneRen.Generic.Enums.AmountType.Value))
                     {
                         // Monetary items have no meaningful quantity, so the cell is blank, which
                         // matches the blank Rate column for the same rows.

@@ -1,7 +1,7 @@
 namespace NORMEVEX 
 {
     using System.Windows.Forms;
-    using DORVAVO.Datasets.Extended.dstxDeclarationOfCompliance;
+    using static DORVAVO.Datasets.Extended.dstxDeclarationOfCompliance;
 
     
 

@@ -2,7 +2,6 @@ using System.Linq.Expressions;
 using System.Windows.Forms;
 using BRASAVEL;
 using DORVAVO.Datasets.Extended;
-using NORMEVEX.Properties;
 using GalneRen.Generic;
 using GalneRen.Pensions;
 using System;
@@ -412,7 +411,7 @@ namespace NORMEVEX
         {
             var blnSuccess = true;
 
-            GalneRen.Payroll.clsAudit clsAudit = new clsAudit();
+            GalneRen.Payroll.clsAudit clsAudit = new GalneRen.Payroll.clsAudit();
 
             string strAuditFilePath = "";
             string strAuditFilename = "";
@@ -460,7 +459,7 @@ namespace NORMEVEX
                     // NEST rows are read with the NEST status and submission enums. All other
                     // destinations use the payroll status enum and the pension destination and
                     // file-type conversions.
-                    if (dwrPensionProviderAPISubmission.lngenmDestination == (int)GalneRen.Pensions.Enums.PensionSubmissionDestination.NEST)
+                    if (dwrPensionProviderAPISubmission.lngenmDestination == (int)GalneRen.Pensions.Enums.PensionSyncDestination.NEST)
                     {
                       
                         enumConversionPension.GetNESTSubmissionStatusFromEnum(
@@ -472,7 +471,7 @@ namespace NORMEVEX
                       
                         // Any NEST submission type other than AddContributions is shown as
                         // Membership.
-                        if (dwrPensionProviderAPISubmission.lngenmFilesubmissionType == (int)GalneRen.Pensions.Enums.NESTSubmissionType.AddContributions)
+                        if (dwrPensionProviderAPISubmission.lngenmFilesubmissionType == (int)GalneRen.Pensions.Enums.NESTSubmissionType.Contributions)
                         {
                             strFileType = "Contributions";
                         }
@@ -515,7 +514,7 @@ namespace NORMEVEX
                     }
                     else
                     {
-                        enmAuditSubCategory = GalneRen.Payroll.Enums.AuditSubCategory.TPR;
+                        enmAuditSubCategory = GalneRen.Payroll.Enums.AuditSubCategory.PensionSync;
                         // Non-NEST submissions are filed under TPR with no pay frequency in the
                         // filename.
                         strPayFrequency = "";
@@ -528,15 +527,15 @@ namespace NORMEVEX
                     if (clsAudit.BuildSubmissionFolderPath(
                         dwrPensionProviderAPISubmission.strCompanyName.Replace("\\", " ").Replace("/", " "),
                         enmAuditSubCategory,
-                        GalneRen.Payroll.Enums.AuditCategory.Auditing, strFileType, ref strAuditFilePath))
+                        GalneRen.Payroll.Enums.AuditCategory.Pension, strFileType, ref strAuditFilePath))
                     {
                         // The filename is built only when the folder path was built.
                         if
                         (clsAudit.BuildSubmissionFilename(
                             dwrPensionProviderAPISubmission.strCompanyName.Replace("\\", " ").Replace("/", " "), "",
                             enmAuditSubCategory,
-                            GalneRen.Payroll.Enums.AuditCategory.Auditing,
-                            GalneRen.Payroll.Enums.SubmissionStatus.Submission, strPayFrequency,
+                            GalneRen.Payroll.Enums.AuditCategory.Pension,
+                            GalneRen.Payroll.Enums.SubmissionStatus.Unsubmitted, strPayFrequency,
                             dwrPensionProviderAPISubmission.lngTaxPeriod,
                             dwrPensionProviderAPISubmission.lngPKTransaction, ref strAuditFilename))
                         {

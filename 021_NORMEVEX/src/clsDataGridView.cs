@@ -5,29 +5,16 @@ using System.Linq;
 using System.Windows.Forms;
 using GalneRen.Pensions;
 using GalneRen.Pensions.EnumConversion;
+using clsEnumConversion = GalneRen.Pensions.EnumConversion.clsEnumConversion;
 using BRASAVEL;
-using GalneRen.PL.ValidationControls;
-using BRASAVEL.Validation;
 using DORVAVO;
 using DORVAVO.Datasets.Extended;
 using System.Data;
-using BRASAVEL.Data;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.Datasets.Standard.dstCompanyTableAdapters;
-using DORVAVO.Datasets.Standard.dstCompanyFilterTableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployerFinalSubmissionTableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployerHistoryTableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployerSubmissionTableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployeeHistoryTableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployeePAYETableAdapters;
-using DORVAVO.Datasets.Standard.dstRTI_EmployeePensionTableAdapters;
 using PdfSharp.Pdf;
-using GalneRen.Enums;
-using GalneRen.Exceptions;
 using GalneRen.Generic;
 using GalneRen.Payroll;
 using GalneRen.WorkManagement.Enums;
-using DORVAVO.Datasets.Standard.dstNESTTransactionTableAdapters;
 using MessageBox = System.Windows.Forms.MessageBox;
 using System.Diagnostics;
 
@@ -522,7 +509,7 @@ namespace NORMEVEX
 
             try
             {
-                objNest.GetNESTTransactionRowsByStatus(ref dtNest, lngPKCompany, (int)clsNestTransaction.NestTransactionState.Pending);
+                objNest.GetNESTTransactionRowsByStatus(ref dtNest, lngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending);
                 
                 // These unbound columns are added before the DataSource is set, so they sit ahead
                 // of the bound columns and stay on the grid after binding; a second call on the
@@ -563,7 +550,7 @@ namespace NORMEVEX
 
             try
             {
-                objNest.GetNESTTransactionRowsByStatus(ref dtNest, (int)clsNestTransaction.NestTransactionState.Pending);
+                objNest.GetNESTTransactionRowsByStatus(ref dtNest, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending);
 
                 vdgvControl.dgvControl.Columns.Add("Submission Type", "Submission Type");
                 vdgvControl.dgvControl.Columns.Add("Current Status", "Current Status");
@@ -676,7 +663,7 @@ namespace NORMEVEX
             drNew.lngPKCompany = 0;
             this.objDALActivityFilters.drCompany = drNew;
             this.objDALActivityFilters.enmActivityState = ActivityState.Active;
-            this.objDALActivityFilters.enmActivityProgress = ActivityProgress.NotStarted;
+            this.objDALActivityFilters.enmActivityProgress = ActivityProgress.Scheduled;
             // Midnight at the start of tomorrow, so the before-filter takes in every record dated
             // today.
             this.objDALActivityFilters.dtmDisplayRecordBefore = DateTime.Now.Date.AddDays(1);

@@ -9,6 +9,7 @@ using GalneRen.Generic.Constants;
 using GalneRen.Payroll;
 using GalneRen.Payroll.Enums;
 using GalneRen.Pensions.Enums;
+using PayFrequency = GalneRen.Payroll.Enums.PayFrequency;
 
 namespace NORMEVEX
 {
@@ -177,7 +178,7 @@ namespace NORMEVEX
                 }
                 else
                 {
-                    renmAutoEnrolmentPostponementType = AutoEnrolmentPostponementType.STAGING_DATE;
+                    renmAutoEnrolmentPostponementType = AutoEnrolmentPostponementType.StagingPostponement;
                 }
             }
             else
@@ -188,7 +189,7 @@ namespace NORMEVEX
                 }
                 else
                 {
-                    renmAutoEnrolmentPostponementType = AutoEnrolmentPostponementType.NEW_EMPLOYEE;
+                    renmAutoEnrolmentPostponementType = AutoEnrolmentPostponementType.StarterPostponement;
                     // The box is unticked after enabling, because the earlier
                     // SelectPostponementDate call may have ticked it.
                     EnableControls();
@@ -231,7 +232,7 @@ namespace NORMEVEX
                 {
                     // On failure the output date keeps the value the caller passed in. The caller
                     // receives a warning instead of an exception.
-                    objBLLMessage.MessageType = clsEnum.enmMessageType.WARNING;
+                    objBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
                     objBLLMessage.MessageDescription = "No rows returned for company";
 
                     rlsBLLMessages.Add(objBLLMessage);
@@ -275,7 +276,7 @@ namespace NORMEVEX
                 }
                 else
                 {
-                    if (renmAutoEnrolmentPostponementType == AutoEnrolmentPostponementType.NONE)
+                    if (renmAutoEnrolmentPostponementType == AutoEnrolmentPostponementType.None)
                     {
                         // Clear the date time picker and stipulate do not postpone
                         DisableControls();
@@ -470,8 +471,8 @@ namespace NORMEVEX
         {
             bool blnReturn = true;
 
-            if (venmPostponementType == AutoEnrolmentPostponementType.STAGING_DATE ||
-                venmPostponementType == AutoEnrolmentPostponementType.NEW_EMPLOYEE)
+            if (venmPostponementType == AutoEnrolmentPostponementType.StagingPostponement ||
+                venmPostponementType == AutoEnrolmentPostponementType.StarterPostponement)
             {
                 // A false result from this check also adds a warning to rlsBLLMessages.
                 if (IsPostponementDateInAllowedRange(vdrEmployee.dtmWorkerPostponeDate, vdtmStart, vdtmEnd, ref rlsBLLMessages))
@@ -498,7 +499,7 @@ namespace NORMEVEX
                     blnReturn = false;
                 }
             }
-            else if (venmPostponementType == AutoEnrolmentPostponementType.MAX_DATE)
+            else if (venmPostponementType == AutoEnrolmentPostponementType.EligibleJobholderPostponement)
             {
                 if (this.IsPostponementDateInAllowedRange(vdrEmployee.dtmEJPostponementDate, vdtmStart, vdtmEnd, ref rlsBLLMessages))
                 {
@@ -535,7 +536,7 @@ namespace NORMEVEX
                 clsBLLMessage objBLLMessage = new clsBLLMessage();
                 objBLLMessage.MessageTitle = "Postponement Date Out of Range";
                 objBLLMessage.MessageDescription = "This employees postponement date is out of the acceptable range. The date has been changed to the first day of the postponement period. Please ensure that you select the required date.";
-                objBLLMessage.MessageType = clsEnum.enmMessageType.WARNING;
+                objBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
                 objBLLMessage.MessageLocation = "clsDateTimePicker";
 
                 rlsBLLMessages.Add(objBLLMessage);

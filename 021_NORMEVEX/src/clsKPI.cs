@@ -5,6 +5,7 @@ using System.Data.SqlClient;
 using System.Linq;
 using BRASAVEL;
 using DORVAVO;
+using clsDefaultColumnValues = DORVAVO.clsDefaultColumnValues;
 using DORVAVO.Datasets.Standard;
 using DORVAVO.Datasets.Extended;
 using GalneRen.WorkManagement.Enums;
@@ -541,7 +542,7 @@ namespace NORMEVEX
                 }
                 // Only AERequired applies the section filter; any other status returns the total
                 // of all cached rows across every section.
-                if (venmCompanyAEstatus == CompanyAEStatus.AERequired)
+                if (venmCompanyAEstatus == CompanyAEStatus.Warnings)
                 {
                     // The section must match exactly here, so a section of 0 matches only rows
                     // stored with section 0, unlike the pre-staging method where 0 means all.
@@ -579,7 +580,7 @@ namespace NORMEVEX
                 rintAllInvoices = vdtInvoiceDashboard.Count();
                 // Draft invoices are reported as not approved and Approved ones as not sent, so
                 // each invoice falls in at most one of these status counts.
-                rintNotApproved = vdtInvoiceDashboard.Where(p => p.lngenmStatus == Convert.ToInt32(GalneRen.Invoicing.Enums.InvoiceStatus.Draft)).Count();
+                rintNotApproved = vdtInvoiceDashboard.Where(p => p.lngenmStatus == Convert.ToInt32(GalneRen.Invoicing.Enums.InvoiceStatus.WaitingForApproval)).Count();
                 rintNotSent = vdtInvoiceDashboard.Where(p => p.lngenmStatus == Convert.ToInt32(GalneRen.Invoicing.Enums.InvoiceStatus.Approved)).Count();
                 // Overdue is a subset of not paid: both count Sent invoices, and overdue further
                 // requires the payment due date to be before the current moment.

@@ -97,7 +97,7 @@ namespace NORMEVEX
 
 		#region Class specific variable declarations
 
-        private GalneRen.PL.DataGridView.clsDataGridView mobjDataGridView = new GalneRen.PL.DataGridView.clsDataGridView();
+        private NORMEVEX.clsDataGridView mobjDataGridView = new NORMEVEX.clsDataGridView();
 
         private int _intPageNumber = 0;
         private DORVAVO.Datasets.Extended.dstxEmployeePensionFundByPensionFundAndUpliftState.spxSelectEmployeePensionFundByPensionFundAndUpliftStateDataTable _dtEmployeePensionFundByPensionFundAndUpliftState = new DORVAVO.Datasets.Extended.dstxEmployeePensionFundByPensionFundAndUpliftState.spxSelectEmployeePensionFundByPensionFundAndUpliftStateDataTable();
@@ -248,8 +248,8 @@ namespace NORMEVEX
         private void PopulateDGV(int intFKPensionFund)
         {
             BRASAVEL.clsEmployeePensionFund objEmployeePensionFund = new BRASAVEL.clsEmployeePensionFund();
-            NORMEVEX.Data.clsComboBox objCbo = new NORMEVEX.Data.clsComboBox();
-            NORMEVEX.Data.clsListBox objLbo = new NORMEVEX.Data.clsListBox();
+            NORMEVEX.clsComboBox objCbo = new NORMEVEX.clsComboBox();
+            NORMEVEX.clsListBox objLbo = new NORMEVEX.clsListBox();
             DORVAVO.clsDALFilters objDALFilters = new DORVAVO.clsDALFilters();
 
             try
@@ -257,7 +257,7 @@ namespace NORMEVEX
                 //Intialise the selected item for the page size combobox
                 cboPageSize.SelectedIndex = 0;
 
-                mobjDataGridView = new GalneRen.PL.DataGridView.clsDataGridView(GalneRen.PL.DataGridView.Enums.DataGridViewType.AEUpliftPensionsByPensionFund, dgvEmployeesRequiringUplift, pnlPaging, 1);
+                mobjDataGridView = new NORMEVEX.clsDataGridView(GalneRen.PL.DataGridView.Enums.DataGridViewType.AEUpliftPensionsByPensionFund, dgvEmployeesRequiringUplift, pnlPaging, 1);
 
                 //Populate all employee pension fund requiring uplifts
                 _dtEmployeePensionFundByPensionFundAndUpliftState = new DORVAVO.Datasets.Extended.dstxEmployeePensionFundByPensionFundAndUpliftState.spxSelectEmployeePensionFundByPensionFundAndUpliftStateDataTable();
@@ -316,7 +316,7 @@ namespace NORMEVEX
                 }
 
                 //Instantiate clsDataGridView
-                mobjDataGridView = new GalneRen.PL.DataGridView.clsDataGridView();
+                mobjDataGridView = new NORMEVEX.clsDataGridView();
                 mobjDataGridView.dgvControl = dgvEmployeesRequiringUplift;
 
                 //Populate fields within the object
@@ -546,7 +546,7 @@ namespace NORMEVEX
         /// <exception cref="Exception">Thrown from any uncatchable code.</exception>
         private void PopulatePensionFundCbo(int intPKCompany)
         {
-            NORMEVEX.Data.clsComboBox objCbo = new NORMEVEX.Data.clsComboBox();
+            NORMEVEX.clsComboBox objCbo = new NORMEVEX.clsComboBox();
 
             try
             {
@@ -573,7 +573,7 @@ namespace NORMEVEX
         /// <exception cref="Exception">Thrown from any uncatchable code.</exception>
         private void txtEEPensionContributionFrom_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
-            NORMEVEX.Data.clsTextBox objNum = new NORMEVEX.Data.clsTextBox();
+            NORMEVEX.clsTextBox objNum = new NORMEVEX.clsTextBox();
             objNum.RestrictTextToTwoDecimalPlaceOnKeyPress(sender, e);
         }
         /// <summary>
@@ -601,7 +601,7 @@ namespace NORMEVEX
         /// <exception cref="Exception">Thrown from any uncatchable code.</exception>
         private void txtEEPensionContributionTo_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
-            NORMEVEX.Data.clsTextBox objNum = new NORMEVEX.Data.clsTextBox();
+            NORMEVEX.clsTextBox objNum = new NORMEVEX.clsTextBox();
             objNum.RestrictTextToTwoDecimalPlaceOnKeyPress(sender, e);
         }
         /// <summary>
@@ -626,7 +626,7 @@ namespace NORMEVEX
         /// <exception cref="Exception">Thrown from any uncatchable code.</exception>
         private void txtERPensionContributionFrom_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
-            NORMEVEX.Data.clsTextBox objNum = new NORMEVEX.Data.clsTextBox();
+            NORMEVEX.clsTextBox objNum = new NORMEVEX.clsTextBox();
             objNum.RestrictTextToTwoDecimalPlaceOnKeyPress(sender, e);
         }
         /// <summary>
@@ -651,7 +651,7 @@ namespace NORMEVEX
         /// <exception cref="Exception">Thrown from any uncatchable code.</exception>
         private void txtERPensionContributionTo_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
-            NORMEVEX.Data.clsTextBox objNum = new NORMEVEX.Data.clsTextBox();
+            NORMEVEX.clsTextBox objNum = new NORMEVEX.clsTextBox();
             objNum.RestrictTextToTwoDecimalPlaceOnKeyPress(sender, e);
         }
         /// <summary>
@@ -994,7 +994,7 @@ namespace NORMEVEX
             try
             {
                 //Should we be showing the warning
-                if(_lngenmPensionCalculationOperation == GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.NetPensions)
+                if(_lngenmPensionCalculationOperation == GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.BasicRateTaxRelief)
                 {
                     //If the number entered is whole or an exact half number then we need to show the warning
                     if(GalneRen.Generic.clsMath.IsWholeNumber(dblEmployeeContribution) || GalneRen.Generic.clsMath.IsExactHalfNumber(dblEmployeeContribution))
@@ -1395,6 +1395,9 @@ namespace NORMEVEX
             this.txtEEPensionContributionTo.TabIndex = 122;
             this.txtEEPensionContributionTo.Text = "3.00";
             this.txtEEPensionContributionTo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right;
+            this.txtEEPensionContributionTo.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.txtEEPensionContributionTo_KeyPress);
+            this.txtEEPensionContributionTo.Leave += new System.EventHandler(this.txtEEPensionContributionTo_Leave);
+            this.txtEEPensionContributionTo.Validated += new System.EventHandler(this.txtEEPensionContributionTo_Validated);
             // 
             // label10
             // 

@@ -79,22 +79,16 @@ namespace NORMEVEX.Design
                 //Determine Icon To Use
                 switch (objVariant.GetVariantType())
                 {
-                    // Both known variants load the same icon file from the start-up folder. Any
-                    // other variant leaves the form's icon unchanged. A missing file makes
-                    // ExtractAssociatedIcon throw, and that exception reaches the caller.
-                    case VariantType.Care:
+                    // The TALMEVIK variant (its Care and Enterprise editions) loads the icon file
+                    // from the start-up folder. Any other variant leaves the form's icon unchanged.
+                    // A missing file makes ExtractAssociatedIcon throw, and that exception reaches
+                    // the caller.
+                    case VariantType.TALMEVIK:
                         //Icon Location
                         Icon favicon = Icon.ExtractAssociatedIcon(Application.StartupPath + @"\QTAC.ico");
 
                         //Set Icon As Form Icon
                         vForm.Icon = favicon;
-                        break;
-                    case VariantType.Enterprise:
-                        //Icon Location
-                        Icon favicon1 = Icon.ExtractAssociatedIcon(Application.StartupPath + @"\QTAC.ico");
-
-                        //Set Icon As Form Icon
-                        vForm.Icon = favicon1;
                         break;
                 }
             }
@@ -1002,6 +996,8 @@ namespace NORMEVEX.Design
                                 System.Drawing.FontStyle.Regular);
                         cmdTemp.FlatStyle = FlatStyle.Flat;
                         cmdTemp.UseVisualStyleBackColor = false;
+                        cmdTemp.MouseEnter += new System.EventHandler(this.AdjustButtonKPIWarningOnRollover);
+                        cmdTemp.MouseLeave += new System.EventHandler(this.AdjustButtonKPIWarningOnLeave);
                     }
                     //Tab Panel Buttons
                     //Check If Active
@@ -1640,22 +1636,22 @@ namespace NORMEVEX.Design
             {
                 // Holiday returns false with the colour unchanged, so holiday dates keep their
                 // default appearance.
-                case AbsenceType.Holiday:
+                case AbsenceType.HolidayDays:
                     blnReturn = false;
                     break;
-                case AbsenceType.Sickness:
+                case AbsenceType.SickPay:
                     rcolReturn = clsCalendar.colCalendar01;
                     break;
                 case AbsenceType.Sickness_SSP:
                     rcolReturn = clsCalendar.colCalendar02;
                     break;
-                case AbsenceType.Maternity:
+                case AbsenceType.MaternityPay:
                     rcolReturn = clsCalendar.colCalendar03;
                     break;
-                case AbsenceType.Paternity:
+                case AbsenceType.PaternityPay:
                     rcolReturn = clsCalendar.colCalendar04;
                     break;
-                case AbsenceType.Adoption:
+                case AbsenceType.AdoptionPay:
                     rcolReturn = clsCalendar.colCalendar05;
                     break;
                 // Statutory, enhanced and company maternity all share calendar colour 06, so they

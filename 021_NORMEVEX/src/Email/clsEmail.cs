@@ -19,7 +19,6 @@ using PdfSharp.Pdf.Security;
 using PdfSharp.Drawing;
 using PdfSharp.Drawing.Layout;
 
-using BRASAVEL.Imports;
 
 namespace NORMEVEX.Email
 {
@@ -82,7 +81,7 @@ namespace NORMEVEX.Email
                                 // A delivery method of Empty gives a warning, Outlook sends
                                 // through the desktop client, and any other value falls through to
                                 // SMTP.
-                                if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Empty)
+                                if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.None)
                                 {
                                     objBLLMessage.MessageLocation = "Company: " + drCompany.strCompanyName;
                                     objBLLMessage.MessageTitle = "Delivery method not specified.";
@@ -91,7 +90,7 @@ namespace NORMEVEX.Email
                                     rlsBLLError.Add(objBLLMessage);
                                     blnReturn = false;
                                 }
-                                else if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Outlook)
+                                else if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.Outlook)
                                 {
                                     // Both branches make the same call. An empty attachment path
                                     // tells the Outlook helper to add no attachment.
@@ -233,12 +232,12 @@ namespace NORMEVEX.Email
                             if (blnReturn)
                             {
 
-                                if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Empty)
+                                if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.None)
                                 {
                                     rlsBLLError.Add(new clsBLLMessage("No email delivery method specified.", clsEnum.enmMessageType.Warning));
                                     blnReturn = false;
                                 }
-                                else if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Outlook)
+                                else if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.Outlook)
                                 {
                                     if (vstrAttachmentLocation == "")
                                     {
@@ -330,14 +329,14 @@ namespace NORMEVEX.Email
                     // split on semicolons as in the other SendEmail overload.
                     if (objValidate.ValidEmail(vstrRecipient))
                     {
-                        if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Empty)
+                        if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.None)
                         {
                             objBLLMessage.MessageDescription = "No email delivery method specified.";
                             objBLLMessage.MessageType = clsEnum.enmMessageType.Warning;
                             rlsBLLError.Add(objBLLMessage);
                             blnReturn = false;
                         }
-                        else if (drCompany.lngEmailDeliveryMethodEnum == (int)GalneRen.Enum.clsEnum.enmEmailDeliveryMethodType.Outlook)
+                        else if (drCompany.lngEmailDeliveryMethodEnum == (int)clsEnum.enmEmailDeliveryMethod.Outlook)
                         {
 
                             if (!SendEmailViaOutlook(vstrRecipient, vstrSubject, vstrBody.Replace(Environment.NewLine, "<br/>"), vlsAttachmentLocations, ref lsMessage))
@@ -810,7 +809,6 @@ namespace NORMEVEX.Email
                 // rights.
                 pdfSecuritySetting.UserPassword = vstrPDFPassword;
                 pdfSecuritySetting.OwnerPassword = vstrPDFPassword;
-                pdfSecuritySetting.PermitAccessibilityExtractContent = true;
                 pdfSecuritySetting.PermitAnnotations = true;
                 pdfSecuritySetting.PermitAssembleDocument = true;
                 pdfSecuritySetting.PermitExtractContent = true;
