@@ -118,7 +118,7 @@ namespace SolviDex
                                 intEABroughtForwardPeriod = dstCompany[0].lngEABroughtForwardPeriod;
                                 intEASetandSubmittedInEPSPeriod = dstCompany[0].lngEASetAndEPSSubmittedPeriod;
                                 // The stored integer is cast straight to the enum. A value that no
-                                // member matches will not equal SetandSubmittedInEPSET, so it
+                                // member matches will not equal SetandSubmittedInEPS, so it
                                 // takes the plain branch below.
                                 enmEmploymentAllowanceInEPS =
                                     (GalneRen.Payroll.Enums.EmploymentAllowanceInEPS)dstCompany[0].lngEmploymentAllowance;
@@ -159,8 +159,8 @@ namespace SolviDex
                                     CheckEmploymentAllowanceLimit(drEmploymentAllowanceTotals.lngMonthlyPeriod, intEABroughtForwardPeriod, dblCumulativeEmpAllowance, ref drtblEOYToal);
 
                                     // if An allowance is "Set and Submitted in EPS" and showing as
-                                    // SetandSubmittedInEPSET, then we need to do the following
-                                    if ((enmEmploymentAllowanceInEPS == GalneRen.Payroll.Enums.EmploymentAllowanceInEPS.SetandSubmittedInEPSET) && (drEmploymentAllowanceTotals.lngMonthlyPeriod >= intEASetandSubmittedInEPSPeriod) && (intEABroughtForwardPeriod < drEmploymentAllowanceTotals.lngMonthlyPeriod))
+                                    // SetandSubmittedInEPS, then we need to do the following
+                                    if ((enmEmploymentAllowanceInEPS == GalneRen.Payroll.Enums.EmploymentAllowanceInEPS.SetandSubmittedInEPS) && (drEmploymentAllowanceTotals.lngMonthlyPeriod >= intEASetandSubmittedInEPSPeriod) && (intEABroughtForwardPeriod < drEmploymentAllowanceTotals.lngMonthlyPeriod))
                                     {
                                         // 1 i Month is <= TaxMonth AND
                                         if ((drEmploymentAllowanceTotals.lngMonthlyPeriod >= vintStartPayPeriod) && (drEmploymentAllowanceTotals.lngMonthlyPeriod <= vintEndPayPeriod))

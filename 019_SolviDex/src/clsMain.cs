@@ -8,6 +8,7 @@ using DORVAVO.Datasets.Standard;
 using GalneRen;
 using GalneRen.Payroll;
 using GalneRen.Reports;
+using Enums = GalneRen.Reports.Enums;
 namespace SolviDex
 {
     public class clsMain
@@ -60,7 +61,7 @@ namespace SolviDex
                 ReportData objReportData = new ReportData();
 
                 // get report details from tblReport 
-                if (objDalReport.SelectReportWherelngReportNumberEquals(vobjSelection.intReportID, out dttReports))
+                if (objDalReport.SelectReportWherelngReportNumberEquals(vobjSelection.intReportID, ref dttReports))
                 {
                     // Only the first matching row is used, even if the report number matches more
                     // than one row.

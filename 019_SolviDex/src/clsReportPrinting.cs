@@ -326,12 +326,12 @@ namespace SolviDex
             {
                 // A report missing from tblReport throws. A missing user assignment or printer row
                 // still returns true and leaves the name unchanged.
-                if (objclsReport.GetReportByReportNumber(vintReportNumber, out dttReport))
+                if (objclsReport.GetReportByReportNumber(vintReportNumber, ref dttReport))
                 {
                     if (objclsUserReportPrinter.GetRowByFKReportandFKUser(dttReport[0].lngPKReport, vintFKUser,
-                                    out dttUserReportPrinter))
+                                    ref dttUserReportPrinter))
                     {
-                        if (objclsPrinter.GetPrinterRow(dttUserReportPrinter[0].lngFKPrinter, out dttPrinter))
+                        if (objclsPrinter.GetPrinterRow(dttUserReportPrinter[0].lngFKPrinter, ref dttPrinter))
                         {
                             foreach (string strPrinter in PrinterSettings.InstalledPrinters)
                             {

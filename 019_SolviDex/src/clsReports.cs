@@ -6,6 +6,7 @@ using System.IO;
 using System.Windows.Forms;
 using Microsoft.Reporting.WinForms;
 using GalneRen.Reports;
+using Enums = GalneRen.Reports.Enums;
 using BRASAVEL;
 
 namespace SolviDex 
@@ -204,7 +205,7 @@ namespace SolviDex
                             // Selection keys must be populated before the next steps, because both
                             // calculations and the report query read the selected companies
                             // through them.
-                            objSelectionKey.PopulateSelectionKey(vobjSelection.strCompanyPKs, vobjSelection.intFKUser, GalneRen.Payroll.Enums.SelectionOperation.CompanyByCompanyNumber, ref rlsBLLError);
+                            objSelectionKey.PopulateSelectionKey(vobjSelection.strCompanyPKs, vobjSelection.intFKUser, GalneRen.Payroll.Enums.SelectionOperation.HMRCRemittance, ref rlsBLLError);
 
                             rPrgReport.Value = 40;
                             rlblMessage.Text = "Populating Employment Allowance";
@@ -462,7 +463,7 @@ namespace SolviDex
 				{
 					case Enums.ReportID.HMRCRemittance:
                         CalculateIRPayments(vobjSelection, ref rlsBLLError);
-                        objSelectionKey.DeleteRowsByFKUserAndOperation(vobjSelection.intFKUser, GalneRen.Payroll.Enums.SelectionOperation.CompanyByCompanyNumber);								
+                        objSelectionKey.DeleteRowsByFKUserAndOperation(vobjSelection.intFKUser, GalneRen.Payroll.Enums.SelectionOperation.HMRCRemittance);								
 						break;
 					default:
 						break;

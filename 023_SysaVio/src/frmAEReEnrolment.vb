@@ -32,7 +32,7 @@ Friend Class frmAEReEnrolment
     Private _lngPKCompany As Long
     Public _drCompany As DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow
     Private _lngenmReenrolmentDateStatus As GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus = _
-        GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.NotDefined
+        GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.None
     Public _objMessage As NORMEVEX.Message.clsMessage
 #End Region
 
@@ -198,7 +198,7 @@ Friend Class frmAEReEnrolment
                 End If
             Else
                 ' Set the message values
-                objBLLMessage.MessageType = clsEnum.enmMessageType.TryAgain
+                objBLLMessage.MessageType = clsEnum.enmMessageType.Warning
                 objBLLMessage.MessageDescription = "No Company matches lngPKCompany " & Me.PKCompany
                 lstBLLMessage.Add(objBLLMessage)
                 ' Display error form
@@ -244,7 +244,7 @@ Friend Class frmAEReEnrolment
             dtmEndDate = DateAdd(DateInterval.Day, -1, dtmEndDate)
 
             ' Create a new calendar
-            _objCalendar = New clsCalendar(11, GalneRen.Payroll.Calendar.Enums.CalendarType.AEReenrolment)
+            _objCalendar = New clsCalendar(11, GalneRen.Payroll.Calendar.Enums.CalendarType.ThreeYearReenrolment)
 
             objPay.GetLatestPayPeriodEndDateByFKCompany(Me.PKCompany, dtmLatestPayDate)
 
@@ -482,7 +482,7 @@ Friend Class frmAEReEnrolment
         Try
 
             If objAutoEnrolHistory.GetAutoEnrolHistoryByFKCompanyAndType(Me.PKCompany, _
-                                                                         GalneRen.AutoEnrolment.Enums.Activities.ReenrolmentDate, _
+                                                                         GalneRen.AutoEnrolment.Enums.Activities.EmployeeReenrolled, _
                                                                          dstAutoEnrolHistory) Then
                 ' Any history row of this activity type locks the date. Nothing here sets the flag
                 ' back to False.
@@ -572,11 +572,11 @@ Friend Class frmAEReEnrolment
                         " configuration. Alignment can be useful if your selected pension provider requires pro-rated pension " & _
                         "contributions if a part PRP is submitted."
                     Else
-                        If _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignedToCurrentPRP And blnSelectedDate Then
+                        If _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForSinglePayFrequency And blnSelectedDate Then
                             Me.lblMessage.Text = "The date selected falls in line with your current Pay Reference Period (PRP) configuration."
-                        ElseIf _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.MultiplePRPFrequencies And blnMatchingDate Then
+                        ElseIf _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForMultiplePayFrequencies And blnMatchingDate Then
                             Me.lblMessage.Text = "The date selected falls in line with your current Pay Reference Period (PRP) configuration for multiple pay frequencies."
-                        ElseIf _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.MultiplePRPFrequencies And Not blnMatchingDate Then
+                        ElseIf _lngenmReenrolmentDateStatus = GalneRen.Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForMultiplePayFrequencies And Not blnMatchingDate Then
                             Me.lblMessage.Text = "The date selected does not fall in line with your current Pay Reference Period (PRP) configuration for all pay frequencies. "
                         End If
 

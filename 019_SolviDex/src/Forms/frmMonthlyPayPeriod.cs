@@ -8,7 +8,6 @@ using BRASAVEL;
 using GalneRen.Payroll;
 using GalneRen.Reports;
 using GalneRen.Reports.Enums;
-using BRASAVEL.Reports;
 using NORMEVEX;
 using NORMEVEX.Design;
 using NORMEVEX.Message;
@@ -470,6 +469,7 @@ namespace SolviDex.Forms
             Name = "frmMonthlyPayPeriod";
             Text = "frmMonthlyPayPeriod";
             Load += new System.EventHandler(frmMonthlyPayPeriod_Load);
+            FormClosing += new FormClosingEventHandler(frmMonthlyPayPeriod_FormClosing);
             pnlFooter.ResumeLayout(false);
             pnlHeading_ph1.ResumeLayout(false);
             pnlHeading_ph1.PerformLayout();
@@ -566,7 +566,7 @@ namespace SolviDex.Forms
         {
             bool functionReturnValue = false;
             NORMEVEX.clsComboBox mobjCombo = new NORMEVEX.clsComboBox();
-            PayFrequency enmPayFrequency = PayFrequency.Monthly;
+            PayFrequency enmPayFrequency = PayFrequency.PayFrequencyMonthly;
             clsSelectionIRRemittance udtSelection = new clsSelectionIRRemittance();
 
             try
@@ -724,7 +724,7 @@ namespace SolviDex.Forms
                 if (rlsBLLError.Count > 0)
                 {
                     NORMEVEX.frmDisplayErrors mfrmDisplayErrors;
-                    mfrmDisplayErrors = new NORMEVEX.frmDisplayErrors("Errors", false, true, GalneRen.Payroll.Enums.VariantType.Integer, rlsBLLError);
+                    mfrmDisplayErrors = new NORMEVEX.frmDisplayErrors("Errors", false, true, GalneRen.Payroll.Enums.VariantType.TALMEVIK, rlsBLLError);
                     mfrmDisplayErrors.Show();
                 }
                 else
