@@ -6,12 +6,8 @@ using System.Drawing;
 using System.Windows.Forms;
 using System.Data.SqlClient;
 
-using GalneRen1718;
 using NORMEVEX.Design;
 using BRASAVEL;
-using DORVAVO;
-
-using NORMEVEX.GeneralForms;
 
 namespace AutoEnrolmentControlCentre
 {
@@ -355,7 +351,7 @@ namespace AutoEnrolmentControlCentre
             int intErrorCount = m_ErrorList.Where(a => a.MessageType == clsEnum.enmMessageType.Error).Count();
             int intWarningCount = m_ErrorList.Where(a => a.MessageType == clsEnum.enmMessageType.Warning).Count();
             int intInformationCount = m_ErrorList.Where(a => a.MessageType == clsEnum.enmMessageType.Information).Count();
-            int intFatalCount = m_ErrorList.Where(a => a.MessageType == clsEnum.enmMessageType.Fatal).Count();
+            int intFatalCount = m_ErrorList.Where(a => a.MessageType == clsEnum.enmMessageType.Critical).Count();
 
             //If there are any Errors or Fatal then load the error panel
             if (intErrorCount > 0)

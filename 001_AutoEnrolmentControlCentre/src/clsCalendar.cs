@@ -44,7 +44,7 @@ namespace AutoEnrolmentControlCentre
         private Rectangle rectMonthBox = new Rectangle();
         private int intLastClickTick = 0;
 
-        [Description("Sets the Calendar Type"), Category("Values"), DefaultValue(CalendarType.IncomeTaxReporting), Browsable(true)]
+        [Description("Sets the Calendar Type"), Category("Values"), DefaultValue(CalendarType.ThreeYearReenrolment), Browsable(true)]
         public CalendarType enmCalendarType { get; set; }
         [Description("Sets the Font Size"), Category("Values"), DefaultValue(9), Browsable(true)]
         public float dblFontSize { get; set; }
@@ -112,9 +112,9 @@ namespace AutoEnrolmentControlCentre
                 dblFontSize = 9;
             }
 
-            if (enmCalendarType == CalendarType.Unknown)
+            if (enmCalendarType == CalendarType.None)
             {
-                enmCalendarType = CalendarType.IncomeTaxReporting;
+                enmCalendarType = CalendarType.ThreeYearReenrolment;
             }
 
             if (intStartMonthAdjustment == 0)
@@ -170,7 +170,7 @@ namespace AutoEnrolmentControlCentre
             }
             intLastClickTick = System.Environment.TickCount;
 
-            if (enmCalendarType == CalendarType.IncomeTaxReporting)
+            if (enmCalendarType == CalendarType.ThreeYearReenrolment)
             {
                 int intLast = lstSelectedDates.Count - 1;
 
@@ -512,7 +512,7 @@ namespace AutoEnrolmentControlCentre
                 // In income-tax reporting a month that starts on Sunday is counted as weekday 7
                 // rather than 0, which pushes the 1st to the last column. Other calendar types
                 // keep 0.
-                if (intDiff == 0 && enmCalendarType == CalendarType.IncomeTaxReporting)
+                if (intDiff == 0 && enmCalendarType == CalendarType.ThreeYearReenrolment)
                 {
                     intDiff = 7;
                 }
@@ -783,13 +783,13 @@ namespace AutoEnrolmentControlCentre
                 // day.
                 switch (enmCalendarType)
                 {
-                    case CalendarType.PayDates:
+                    case CalendarType.Absence:
                         CalendarDimensions = new Size(4, 3);
                         MaxSelectionCount = 365;
                         intStartMonth = 1;
                         intNumberOfMonths = 12;
                         break;
-                    case CalendarType.IncomeTaxReporting:
+                    case CalendarType.ThreeYearReenrolment:
                         MaxSelectionCount = 1;
                         CalendarDimensions = new Size(3, 2);
                         intNumberOfMonths = 6;

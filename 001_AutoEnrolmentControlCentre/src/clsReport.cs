@@ -15,16 +15,13 @@ using GalneRen.Reports.Enums;
 using GalneRen.Generic;
 using DORVAVO.Datasets.Extended;
 using DORVAVO.Datasets.Standard;
-using DORVAVO.DataLayer;
 using System.Security.AccessControl;
 using System.Security.Principal;
 using System.Windows.Forms;
-using GalneRen.Settings;
 using System.Collections;
 using GalneRen.Payroll;
 using GalneRen.Generic.Enums;
 using NORMEVEX.Email;
-using NORMEVEX.AutoEnrolment;
 using BELDAVO;
 
 namespace AutoEnrolmentControlCentre
@@ -172,12 +169,12 @@ namespace AutoEnrolmentControlCentre
                     case ReportAction.EmailEmployee:
                         EmailReport(vrptLocal, vstrExportPath, vstrFilename);
                         break;
-                    //Action is EMAILCOMPANYCONTACT, create a PDF for the email
-                    case ReportAction.EmailCompanyContact:
+                    //Action is EMAILCOMPANY, create a PDF for the email
+                    case ReportAction.EmailCompany:
                         EmailReport(vrptLocal, vstrExportPath, vstrFilename);
                         break;
-                    //Action is PDF, create a PDF and save to a specified path.
-                    case ReportAction.PDF:
+                    //Action is EXPORT, create a PDF and save to a specified path.
+                    case ReportAction.Export:
                         ExportReport(vrptLocal, vstrExportPath, vstrFilename);
                         break;
                     // RTF and Portal produce no output and raise no error, so the caller still
@@ -188,8 +185,8 @@ namespace AutoEnrolmentControlCentre
                     case ReportAction.Print:
                         PrintReport(vrptLocal);
                         break;
-                    //Action is WINDOW, display the selected report in the report viewer.
-                    case ReportAction.Window:
+                    //Action is PRINTPREVIEW, display the selected report in the report viewer.
+                    case ReportAction.PrintPreview:
                         // ShowDialog blocks until the viewer is closed. Only after that does the
                         // caller's finally block dispose the streams.
                         frmReportViewer objfrmReportViewer = new frmReportViewer(vrptLocal, vReportParamaters);
@@ -518,7 +515,7 @@ namespace AutoEnrolmentControlCentre
                 // path.
                 switch (venmAutoEnrolmentLetterType)
                 {
-                    case AutoEnrolmentLetterType.AutoEnrolment:
+                    case AutoEnrolmentLetterType.AutoEnrolmentLetter:
                         //Instantiate the BLL function and call the get letters procedure for the selected employees.
                         blnReturn = objPensionFund.GetAutoEnrolmentLetterByEmployee(vobjSelectionGlobalReport.strEmployeePKs, ref dtAEL);
                         if (blnReturn == true)
@@ -533,7 +530,7 @@ namespace AutoEnrolmentControlCentre
                             rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                         }
                         break;
-                    case AutoEnrolmentLetterType.Insert:
+                    case AutoEnrolmentLetterType.AutoEnrolmentInsert:
                         blnReturn = objPensionFund.GetAutoEnrolmentInsertByEmployee(vobjSelectionGlobalReport.strEmployeePKs, ref dtAEI);
                         if (blnReturn == true)
                         {
@@ -547,7 +544,7 @@ namespace AutoEnrolmentControlCentre
                             rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                         }
                         break;
-                    case AutoEnrolmentLetterType.NonEnrolment:
+                    case AutoEnrolmentLetterType.NonEnrolmentLetter:
                         blnReturn = objPensionFund.GetNonEnrolmentLetterByEmployee(vobjSelectionGlobalReport.strEmployeePKs, ref dtNEL);
                         if (blnReturn == true)
                         {
@@ -561,7 +558,7 @@ namespace AutoEnrolmentControlCentre
                             rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                         }
                         break;
-                    case AutoEnrolmentLetterType.Postponement:
+                    case AutoEnrolmentLetterType.PostponementLetter:
                         blnReturn = objPensionFund.GetPostponementLetterByEmployee(vobjSelectionGlobalReport.strEmployeePKs, ref dtPL);
                         if (blnReturn == true)
                         {
@@ -895,7 +892,7 @@ namespace AutoEnrolmentControlCentre
                     dtType = vdtAELetters.GetType();
 
                     //Email the Company.
-                    if (venmReportAction == ReportAction.EmailCompanyContact)
+                    if (venmReportAction == ReportAction.EmailCompany)
                     {
                         EnumerableRowCollection<dstxAutoEnrolmentLetters.vwAutoEnrolmentLettersRow> drsCompany = vdtAELetters.Where(l => l.lngPKCompany == vintPK);
                         // CopyToDataTable throws on an empty sequence, so an empty clone of the
@@ -927,7 +924,7 @@ namespace AutoEnrolmentControlCentre
                                 // Stored subject and body wording for the company replace the
                                 // defaults when they exist. An empty body means no stored wording,
                                 // and the built-in text is used instead.
-                                objEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.AutoEnrolment, vintPK, ref strSubject, ref strBody);
+                                objEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.AELetters, vintPK, ref strSubject, ref strBody);
 
                                 if (strBody == "")
                                 {
@@ -984,7 +981,7 @@ namespace AutoEnrolmentControlCentre
                                         rlsBLLMessage.Add(objBLLMessage);
 
                                         //processing successful, update the pension fund history information
-                                        SetLetterToSuccessfullyProcess(dtAEL, ReportAction.EmailCompanyContact, ref rlsBLLMessage);
+                                        SetLetterToSuccessfullyProcess(dtAEL, ReportAction.EmailCompany, ref rlsBLLMessage);
                                     }
                                 }
                             }
@@ -1041,7 +1038,7 @@ namespace AutoEnrolmentControlCentre
                                 if (dtblEmployee.Rows.Count > 0)
                                 {
                                     drEmployee = dtblEmployee[0];
-                                    objEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Employee, GalneRen.Payroll.Enums.EmailFunction.AutoEnrolment, drEmployee.lngFKCompany, ref strSubject, ref strBody);
+                                    objEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Employee, GalneRen.Payroll.Enums.EmailFunction.AELetters, drEmployee.lngFKCompany, ref strSubject, ref strBody);
                                     strPDFPassword = drEmployee.strEmailPassword;
                                 }
 
@@ -1187,7 +1184,7 @@ namespace AutoEnrolmentControlCentre
                         dt.Clear();
                     }
                     // Window reports.
-                    else if (venmReportAction == ReportAction.Window)
+                    else if (venmReportAction == ReportAction.PrintPreview)
                     {
                         dt = vdtAELetters;
                         AddAELetterParameters(ref reportParams);
@@ -1225,17 +1222,17 @@ namespace AutoEnrolmentControlCentre
                         // Any email action sets the status to Emailed. PDF, Print and Window set
                         // Printed, and Portal sets Portalled. Any other action leaves the status
                         // as it was, but still stamps the sent time.
-                        if (venmReportAction == ReportAction.Email || venmReportAction == ReportAction.EmailCompanyContact || venmReportAction == ReportAction.EmailEmployee)
+                        if (venmReportAction == ReportAction.Email || venmReportAction == ReportAction.EmailCompany || venmReportAction == ReportAction.EmailEmployee)
                         {
-                            drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Emailed;
+                            drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Emailed;
                         }
-                        else if (venmReportAction == ReportAction.PDF || venmReportAction == ReportAction.Print || venmReportAction == ReportAction.Window)
+                        else if (venmReportAction == ReportAction.Export || venmReportAction == ReportAction.Print || venmReportAction == ReportAction.PrintPreview)
                         {
-                            drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Printed;
+                            drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Printed;
                         }
                         else if (venmReportAction == ReportAction.Portal)
                         {
-                            drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Portalled;
+                            drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Portaled;
                         }
                         // The sent time is the local machine time at the moment of marking, not
                         // the time the letter was produced.
@@ -1280,17 +1277,17 @@ namespace AutoEnrolmentControlCentre
                         {
                             dstAutoEnrolHistory.tblAutoEnrolHistoryRow drAutoEnrolHistory = dtblAEH[0];
 
-                            if (venmReportAction == ReportAction.Email || venmReportAction == ReportAction.EmailCompanyContact || venmReportAction == ReportAction.EmailEmployee)
+                            if (venmReportAction == ReportAction.Email || venmReportAction == ReportAction.EmailCompany || venmReportAction == ReportAction.EmailEmployee)
                             {
-                                drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Emailed;
+                                drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Emailed;
                             }
-                            else if (venmReportAction == ReportAction.PDF || venmReportAction == ReportAction.Print || venmReportAction == ReportAction.Window)
+                            else if (venmReportAction == ReportAction.Export || venmReportAction == ReportAction.Print || venmReportAction == ReportAction.PrintPreview)
                             {
-                                drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Printed;
+                                drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Printed;
                             }
                             else if (venmReportAction == ReportAction.Portal)
                             {
-                                drAutoEnrolHistory.lngenmLetterStatus = (int)clsEnum.enmLetterStatus.Portalled;
+                                drAutoEnrolHistory.lngenmLetterStatus = (int)GalneRen.Pensions.Enums.LetterStatus.Portaled;
                             }
                             drAutoEnrolHistory.dtmLetterSent = System.DateTime.Now;
 
@@ -1317,7 +1314,7 @@ namespace AutoEnrolmentControlCentre
             private bool ProcessLettersByCompany(clsSelectionGlobalReport vobjSelectionGlobalReport, AutoEnrolmentLetterType venmAutoEnrolmentLetterType, ref string rstrPDFDirectory, ref List<clsBLLMessage> rlsBLLMessage, ref DataTable rdt, ref Type rdtType)
             {
                 bool blnReturn = true;
-                int intGFP;
+                int intGFP = 0;
                 string strSheetName = "";
 
                 //tbl
@@ -1338,10 +1335,10 @@ namespace AutoEnrolmentControlCentre
                 {
                     // Turns the pay frequency enum into its table key, which the pay-period
                     // lookups below take as an argument.
-                    objPayFreq.GetPKFromEnum(out intGFP, vobjSelectionGlobalReport.enmPayFrequency);
+                    objPayFreq.GetPKFromEnum(ref intGFP, vobjSelectionGlobalReport.enmPayFrequency);
                     switch (venmAutoEnrolmentLetterType)
                     {
-                        case AutoEnrolmentLetterType.AutoEnrolment:
+                        case AutoEnrolmentLetterType.AutoEnrolmentLetter:
                             //Instantiate the BLL function and call the get letters procedure for the selected company and pay period.
                             blnReturn = objPensionFund.GetAutoEnrolmentLettersByPayPeriod(vobjSelectionGlobalReport.intFKCompany, vobjSelectionGlobalReport.intStartPayPeriod, intGFP, ref dtAEL);
                             if (blnReturn == true)
@@ -1356,7 +1353,7 @@ namespace AutoEnrolmentControlCentre
                                 rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                             }
                             break;
-                        case AutoEnrolmentLetterType.Insert:
+                        case AutoEnrolmentLetterType.AutoEnrolmentInsert:
                             blnReturn = objPensionFund.GetAutoEnrolmentInsertsByPayPeriod(vobjSelectionGlobalReport.intFKCompany, vobjSelectionGlobalReport.intStartPayPeriod, intGFP, ref dtAEI);
                             if (blnReturn == true)
                             {
@@ -1370,7 +1367,7 @@ namespace AutoEnrolmentControlCentre
                                 rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                             }
                             break;
-                        case AutoEnrolmentLetterType.NonEnrolment:
+                        case AutoEnrolmentLetterType.NonEnrolmentLetter:
                             blnReturn = objPensionFund.GetNonEnrolmentLettersByPayPeriod(vobjSelectionGlobalReport.intFKCompany, vobjSelectionGlobalReport.intStartPayPeriod, intGFP, ref dtNEL);
                             if (blnReturn == true)
                             {
@@ -1384,7 +1381,7 @@ namespace AutoEnrolmentControlCentre
                                 rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                             }
                             break;
-                        case AutoEnrolmentLetterType.Postponement:
+                        case AutoEnrolmentLetterType.PostponementLetter:
                             blnReturn = objPensionFund.GetPostponementLettersByPayPeriod(vobjSelectionGlobalReport.intFKCompany, vobjSelectionGlobalReport.intStartPayPeriod, intGFP, ref dtPL);
                             if (blnReturn == true)
                             {
@@ -1398,7 +1395,7 @@ namespace AutoEnrolmentControlCentre
                                 rlsBLLMessage.Add(new clsBLLMessage("There are no letters waiting to be printed for the selection.", clsEnum.enmMessageType.Error));
                             }
                             break;
-                        case AutoEnrolmentLetterType.Summary:
+                        case AutoEnrolmentLetterType.AllLetters:
                             // The summary lookup takes the frequency key before the pay period,
                             // which is the reverse of the other four lookups.
                             blnReturn = objPensionFund.GetAutoEnrolmentLettersWhereRequiredByCompaniesByPeriod(vobjSelectionGlobalReport.intFKCompany, intGFP, vobjSelectionGlobalReport.intStartPayPeriod, ref vdt);
@@ -1425,7 +1422,7 @@ namespace AutoEnrolmentControlCentre
                             drCompany = dtblCompany[0];
 
                             //Get the pay freqeuncy string equivalent from the enum value.
-                            objPayFreq.GetPayFrequencyAbbreviationFromEnum(vobjSelectionGlobalReport.enmPayFrequency, out strSheetName);
+                            objPayFreq.GetPayFrequencyAbbreviationFromEnum(vobjSelectionGlobalReport.enmPayFrequency, ref strSheetName);
 
                             // For example, "Acme Ltd" with key 12, sheet "M", period 4 and report
                             // ID 3 gives "AcmeLtd/M4/AcmeLtd_12_3_M4.pdf".

@@ -247,10 +247,10 @@ namespace AutoEnrolmentControlCentre
                 //if pension sync transactions exist, store the Pension Playpen one in a field
                 if (dtPensionPlaypenTransaction.Rows.Count > 0)
                 {
-                    // Only a Pension Playpen transaction whose status is Sent or ResultsReturned
-                    // counts; any other status leaves the field null. When no rows come back at
-                    // all, the field keeps its earlier value.
-                    drPensionPlaypenTransaction = dtPensionPlaypenTransaction.FirstOrDefault(p => p.lngenmDestination == (long)clsEnum.PensionSyncDestination.PensionPlaypen && (p.lngenmStatus == (long)clsEnum.PensionSyncStatus.Sent || p.lngenmStatus == (long)clsEnum.PensionSyncStatus.ResultsReturned));
+                    // Only a Pension Playpen transaction whose status is Pending (sent) or
+                    // Successful (results returned) counts; any other status leaves the field
+                    // null. When no rows come back at all, the field keeps its earlier value.
+                    drPensionPlaypenTransaction = dtPensionPlaypenTransaction.FirstOrDefault(p => p.lngenmDestination == (long)GalneRen.Pensions.Enums.PensionSyncDestination.PensionPlaypen && (p.lngenmStatus == (long)GalneRen.Payroll.Enums.SubmissionStatus.Pending || p.lngenmStatus == (long)GalneRen.Payroll.Enums.SubmissionStatus.Successful));
                 }
             }
             catch (SqlException exc)
@@ -853,7 +853,7 @@ namespace AutoEnrolmentControlCentre
 
                 strNotificationDescription = "Auto Enrolment Checklist saved successfully.";
 
-                objNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.INFORMATION;
+                objNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.Information;
 
                 DisplayNotification();
             }
@@ -965,7 +965,7 @@ namespace AutoEnrolmentControlCentre
                     lsBLLMessage = lstMessages;
 
                     strNotificationDescription = "Errors encountered during save!";
-                    objNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.ERROR;    //show red
+                    objNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.Error;    //show red
 
                     DisplayNotification();
                 }
@@ -1024,7 +1024,7 @@ namespace AutoEnrolmentControlCentre
 
         private void lnkDetails_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
         {
-            NORMEVEX.frmDisplayErrors frmErrors = new NORMEVEX.frmDisplayErrors("Auto Enrolment Checklist Issues", false, true, GalneRen.Payroll.Enums.VariantType.None, lsBLLMessage);
+            NORMEVEX.frmDisplayErrors frmErrors = new NORMEVEX.frmDisplayErrors("Auto Enrolment Checklist Issues", false, true, GalneRen.Payroll.Enums.VariantType.TALMEVIK, lsBLLMessage);
             frmErrors.ShowDialog();
         }
 

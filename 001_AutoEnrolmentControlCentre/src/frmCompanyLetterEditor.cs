@@ -8,8 +8,6 @@ using QTACBLL = BRASAVEL;
 using QTACDAL = DORVAVO;
 using QTACDS_Standard = DORVAVO.Datasets.Standard;
 using QTACDS_Standard_dstCompany = DORVAVO.Datasets.Standard.dstCompany;
-using QTACDS_Standard_dstStaticData = DORVAVO.Datasets.Standard.dstStaticData;
-using TALMEVIKLookup = AutoEnrolmentControlCentre.Lookup;
 using TALMEVIKReports = GalneRen.Reports;
 
 namespace AutoEnrolmentControlCentre
@@ -200,6 +198,7 @@ namespace AutoEnrolmentControlCentre
             }
             catch (Exception ex)
             {
+                blnSuccess = false;
                 objMessage = new QTACPL.Message.clsMessage();
                 objMessage.DisplayExceptionError(ex);
             }

@@ -1,6 +1,5 @@
 using MarkupConverter;
 using BRASAVEL;
-using DORVAVO;
 using DORVAVO.Datasets.Standard;
 using NORMEVEX;
 using NORMEVEX.Design;
@@ -187,6 +186,7 @@ namespace AutoEnrolmentControlCentre
             }
             catch (Exception ex)
             {
+                blnSuccessfulSave = false;
                 objMessage = new clsMessage();
                 objMessage.DisplayExceptionError(ex);
             }
@@ -350,12 +350,12 @@ namespace AutoEnrolmentControlCentre
         {
             if (SaveLetters())
             {
-                DisplayNotification("Changes updated successfully.", clsEnum.enmMessageType.Saved);
+                DisplayNotification("Changes updated successfully.", clsEnum.enmMessageType.Success);
                 blnLetterEdited = false;
             }
             else
             {
-                DisplayNotification("Error updating letters.", clsEnum.enmMessageType.Failed);
+                DisplayNotification("Error updating letters.", clsEnum.enmMessageType.Error);
             }
         }
         #endregion 

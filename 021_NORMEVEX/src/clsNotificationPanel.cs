@@ -88,6 +88,11 @@ namespace NORMEVEX
             return blnReturn;
         }
 
+        public void Hide()
+        {
+            pnlControl.Visible = false;
+        }
+
         private static bool IsError(clsEnum.enmMessageType venmMessageType)
         {
             return venmMessageType == clsEnum.enmMessageType.Urgent || venmMessageType == clsEnum.enmMessageType.Critical || venmMessageType == clsEnum.enmMessageType.Error;

@@ -38,7 +38,8 @@ namespace GalneRen.Reports.Enums
         Print ,
         PrintPreview ,
         EmailCompany ,
-        EmailEmployee 
+        EmailEmployee ,
+        RTF
 
     }
     /// <summary>
