@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Globalization
 
-Module modFunctions
+Public Module modFunctions
 
 
     Private Const gstr_PROJECT_NAME As String = "QTAC1314BL"

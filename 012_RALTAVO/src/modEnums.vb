@@ -1194,4 +1194,60 @@ Public Module modEnums
     Public Const qgPayFreqQuarterly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyQuarterly
     Public Const qgPayFreqSixMonthly As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyHalfYearly
     Public Const qgPayFreqAnnual As qgPayFrequencyEnum = qgPayFrequencyEnum.qgPayFrequencyAnnually
+
+    ''' <summary>
+    ''' An employee pension fund's opt-in state, as stored in its OptIn field.
+    ''' </summary>
+    Public Enum qgOptInStatus
+        qgNotOptedIn
+        qgOptInThisPeriod
+        qgOptInPrevPeriod
+    End Enum
+
+    Public Enum qgPostponementType
+        qgNone
+        qgStaging
+        qgNewEmployee
+        qgEligibleJobHolder
+    End Enum
+
+    ''' <summary>
+    ''' Where an age-related NI code check was started from.
+    ''' </summary>
+    Public Enum qgNICodeAgeCheckOperation
+        qgEmployee = 1
+        qgEmployeePayment
+        qgOpenAndPay
+        qgPayAll
+        qgUpdateNICodeButton
+    End Enum
+
+    ''' <summary>
+    ''' An FPS late-reporting reason as the pay's LateSubmissionReason stores it: 0 for none, then 1
+    ''' to 8 for the letters A to H.
+    ''' </summary>
+    Public Enum qgLateReasonForSubmission
+        qgeReasonNone
+        qgeReasonComputerFailure
+        qgeReasonProblemWithPayRollSoftware
+        qgeReasonHumanError
+        qgeReasonNonDeliveryOfReturn
+        qgeReasonProblewithCP38RTI
+        qgeReasonProblewithP14RTI
+        qgeReasonProblewithP6RTI
+        qgeReasonProblewithP9DRTI
+        ' Other names that callers use for the members above.
+        qgImpracticalToReportWorkDoneOnTheDay = qgeReasonProblewithP14RTI
+        qgCorrectionToEarlierSubmission = qgeReasonProblewithP9DRTI
+    End Enum
+
+    Public Enum qgLateSubmissionCriteria
+        qgeEmployee
+        qgeCompany
+        qgeGateway
+        ' Other names that callers use for the members above.
+        Employee = qgeEmployee
+        Company = qgeCompany
+        Other = qgeGateway
+    End Enum
 End Module

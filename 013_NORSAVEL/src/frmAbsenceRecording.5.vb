@@ -6,16 +6,6 @@ Imports VELRERIX
 Partial Friend Class frmAbsenceRecording
     Inherits System.Windows.Forms.Form
 
-    Public Property DirtyLeaveDate() As Boolean
-
-    Public Property StartPKEmployee As Integer
-
-    Public Property ModificationMode As qgModificationModeEnum
-
-    Public Property Populated As Boolean
-
-    Public Property Dirty As Boolean
-
     Private Sub cmdUndo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUndo.Click
 
         On Error GoTo ErrLabel

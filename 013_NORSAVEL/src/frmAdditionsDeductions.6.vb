@@ -15,10 +15,6 @@ Partial Friend Class frmAdditionsDeductions
     End Enum
 #End Region
 
-    Public Property SetListviewFocus() As Boolean
-    Public Property Populated() As Boolean
-    Public Property ModificationMode() As modEnums.qgModificationModeEnum
-    Public Property Dirty() As Boolean
 
 
     Private Sub tabAdditionDeduction_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tabAdditionDeduction.SelectedIndexChanged

@@ -17,7 +17,7 @@ Partial Friend Class frmAdditionsDeductions
     ''' can't convert, is re-raised to the caller rather than returned as False.
     ''' </summary>
     Private Function CopyControlsToAdditionDeductionObject( _
-                    ByRef robjAdditionDeduction As clsAdditionDeduction) As Boolean
+                    ByRef robjAdditionDeduction As VELRERIX.clsAdditionDeduction) As Boolean
 
         'copy the data from the form into the
         'AdditionDeduction object

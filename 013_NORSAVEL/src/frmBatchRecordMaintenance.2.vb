@@ -50,6 +50,9 @@ Partial Friend Class frmBatchRecordMaintenance
       mblnPainted = Value
     End Set
   End Property
+  ''' <summary>
+  ''' Every TextChanged handler sets this, so text assigned from code also marks the form dirty.
+  ''' </summary>
   Public Property Dirty() As Boolean
     Get
       Dirty = mblnDirty

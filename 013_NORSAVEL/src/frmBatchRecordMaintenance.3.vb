@@ -6,11 +6,6 @@ Partial Friend Class frmBatchRecordMaintenance
     Public WithEvents cmdAddNew As System.Windows.Forms.Button
     Public WithEvents cmdSave As System.Windows.Forms.Button
     Public WithEvents cmdUndo As System.Windows.Forms.Button
-    Public Property ModificationMode As modEnums.qgModificationModeEnum
-    ''' <summary>
-    ''' Every TextChanged handler sets this, so text assigned from code also marks the form dirty.
-    ''' </summary>
-    Public Property Dirty As Boolean
 
     Private Sub lvwBatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwBatch.Click
         PopulateCurrentBatchInput()

@@ -14,8 +14,6 @@ Partial Friend Class frmBatchRecordMaintenance
 
     Public WithEvents lblNoWeeks As System.Windows.Forms.Label
 
-    Public Property Populated As Boolean
-    Public Property Dirty As Boolean
 	
 	
 	Private Enum qgCboEntityEnum

@@ -107,7 +107,7 @@ ErrHnd:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmCompany.CreateForiegnTaxDeduction"
         Err.Raise(Err.Number, Err.Source, Err.Description)
     End Function
-    Private Function CopyControlsToBankAccountObject(ByRef robjBankAccount As clsBankAccount) As Boolean
+    Private Function CopyControlsToBankAccountObject(ByRef robjBankAccount As VELRERIX.clsBankAccount) As Boolean
 
         Dim objDataItem As DataItem
         Dim lngID As Long
@@ -136,7 +136,7 @@ ErrHnd:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmCompany.CopyControlsToBankAccountObject"
         Err.Raise(Err.Number, Err.Source, Err.Description)
     End Function
-    Private Function CopyControlsToBankAccountHMRCObject(ByRef robjBankAccount As clsBankAccount) As Boolean
+    Private Function CopyControlsToBankAccountHMRCObject(ByRef robjBankAccount As VELRERIX.clsBankAccount) As Boolean
 
         Dim objDataItem As DataItem
         Dim lngID As Long
@@ -170,7 +170,7 @@ ErrHnd:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmCompany.CopyControlsToBankAccountHMRCObject"
         Err.Raise(Err.Number, Err.Source, Err.Description)
     End Function
-    Private Function CopyCompanyObjectToCollection(ByRef rcolCompanys As clsCompanys, ByVal vlngElement As Integer, ByVal vobjCompany As clsCompany) As Boolean
+    Private Function CopyCompanyObjectToCollection(ByRef rcolCompanys As clsCompanys, ByVal vlngElement As Integer, ByVal vobjCompany As VELRERIX.clsCompany) As Boolean
 
         On Error GoTo ErrHnd
 

@@ -563,10 +563,6 @@ PROC_ERR:
 
 #Region "Properties"
 
-    Public Property Populated() As Boolean
-
-    Public Property Dirty() As Boolean
-
 #End Region
 
 End Class

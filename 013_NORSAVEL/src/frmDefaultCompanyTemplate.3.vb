@@ -51,6 +51,10 @@ Partial Friend Class frmDefaultCompanyTemplate
 		End Set
 	End Property
 
+	''' <summary>
+	''' Set by every edit handler on this form, including changes made in code, such as a list
+	''' selection or a date reset. Nothing here clears it.
+	''' </summary>
 	Public Property Dirty() As Boolean
 		' Dirty
 		' -----

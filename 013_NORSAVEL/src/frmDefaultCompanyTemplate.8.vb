@@ -5,12 +5,6 @@ Partial Friend Class frmDefaultCompanyTemplate
 #Region "Windows Form Designer generated code "
 #End Region 
 
-    ''' <summary>
-    ''' Set by every edit handler on this form, including changes made in code, such as a list
-    ''' selection or a date reset. Nothing here clears it.
-    ''' </summary>
-    Public Property Dirty As Boolean
-
     Private Sub lstGLCodeFormat_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstGLCodeFormat.SelectedIndexChanged
         On Error GoTo PROC_ERR
 

@@ -381,7 +381,7 @@ PopulateAssessAfterOptIn_Error:
 
     End Function
 
-    Private Function UpdatePayTaxWM(ByRef robjEmployee As clsEmployee) As Boolean
+    Private Function UpdatePayTaxWM(ByRef robjEmployee As VELRERIX.clsEmployee) As Boolean
 
         On Error GoTo UpdatePayTaxWM_Error
 

@@ -10,14 +10,6 @@ Partial Friend Class frmEmployeeChanges
 #End Region
 
 #Region "Properties"
-    Public Property CalculatedTax() As Double
-    Public Property P45CheckPassed() As Boolean
-    Public Property Populated() As Boolean
-    Public Property ModificationMode() As modEnums.qgModificationModeEnum
-    Public Property Dirty() As Boolean
-    Public Property DirtyPension() As Boolean
-    Public Property DirtyAEO() As Boolean
-    Public Property DirtyPayRate() As Boolean
 #End Region
 
 #Region "Methods"

@@ -14,15 +14,6 @@ Partial Friend Class frmEmployeeChanges
 
 
 
-    Public Property P45CheckPassed As Boolean
-    Public Property DirtyPayRelatedData As Boolean
-    Public Property PayMethodChanged As Boolean
-    Public Property Populated As Boolean
-    Public Property ModificationMode As qgModificationModeEnum
-    Public Property ModificationModeAddition As qgModificationModeEnum
-    Public Property Dirty As Boolean
-    Public Property DirtyAddition As Boolean
-    Public Property DirtyPrevEmp As Boolean
     Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
         Dim blnNewEmployee As Boolean
         Dim blnLeftYear As Boolean

@@ -10,8 +10,6 @@ Imports BELDAVO
 Partial Friend Class frmEmployeeTransfer
     Inherits System.Windows.Forms.Form
 
-    Public Property Populated As Boolean
-
     ''' <summary>
     ''' Copies every EmployeeSAP row of the old employee onto the new employee. The result is
     ''' overwritten by each insert, so it reports only the last insert, or the select result

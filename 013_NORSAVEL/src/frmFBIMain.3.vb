@@ -5,12 +5,6 @@ Partial Friend Class frmFBIMain
     Inherits System.Windows.Forms.Form
 
 
-    Public Property SubmissionCancelled As Boolean ' User clicked on 'Cancel' button on submission status form
-    Public Property CorrelationID As String ' Unique ID used to identify an asynchronous submission
-    Public Property QuerySubmissionStatus As Boolean ' True if submission is asynchronous and we need a CorrelationID to identify it
-
-    Public Property CompanyName_Renamed As String
-
     Private Sub cmdCopyXML_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCopyXML.Click
 
         ' This routine allows the developer to copy the XML files created when testing to a folder visible to the reseller containers

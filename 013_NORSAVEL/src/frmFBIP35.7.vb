@@ -13,12 +13,6 @@ Partial Friend Class frmFBIP35
 	''' </summary>
 	Private mcolP35Details As VELRERIX.clsP35Details
 	
-    Public Property NoPayments() As Boolean
-
-    Public Property ValidationPassed() As Boolean
-
-    Public Property Dirty() As Boolean
-
     Private Sub txtTotalTax_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
         Dirty = True

@@ -282,7 +282,7 @@ PROC_ERR:
 
     End Sub
 
-    Public Sub GlobalRTI(ByVal vintGlobalRTIOption As Global.NORSAVEL.modEnums.qgGlobalRTIOptions, Optional ByVal objSelection As GalneRen.Payroll.clsSelectionActivity = Nothing)
+    Public Sub GlobalRTI(ByVal vintGlobalRTIOption As Global.VELRERIX.modEnums.qgGlobalRTIOptions, Optional ByVal objSelection As GalneRen.Payroll.clsSelectionActivity = Nothing)
         'Runs global RTI, creating either the FPS file or the EPS file
         Dim frmMain As frmMain
         Dim frmOpenForms As FormCollection

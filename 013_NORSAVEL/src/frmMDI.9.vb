@@ -12,8 +12,6 @@ Imports System.Security.Permissions
 Partial Friend Class frmMDI
 	Inherits System.Windows.Forms.Form
 
-    Public Property Populated As Boolean
-
     Private Sub cboCalcTypeClick()
 
         On Error GoTo ErrLabel

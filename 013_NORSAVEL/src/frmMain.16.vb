@@ -35,7 +35,7 @@ Partial Friend Class frmMain
 	'
 	' Outputs: vobjEmployeeSPP.AverageWeeklyEarnings is updated
 	'------------------------------------------------------------------------------
-	Public Function CopyEmpSPPToPaySPP(ByVal vobjEmployeeSPP As clsEmployeeSPP) As Boolean
+	Public Function CopyEmpSPPToPaySPP(ByVal vobjEmployeeSPP As VELRERIX.clsEmployeeSPP) As Boolean
 
 		Dim mcolPaySPPStatutoryPayPeriods As clsPaySPPs
 		Dim dtmStartOfWorkingWeek As Date

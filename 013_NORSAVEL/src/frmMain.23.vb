@@ -2,7 +2,7 @@ Imports VELRERIX
 Imports GalneRen.Pensions.Enums
 Imports GalneRen.Pensions.EnumConversion
 
-Partial Public Class frmMain
+Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub RetrieveWorkerChangesFromPensionSync()

@@ -3,11 +3,6 @@ Imports VELRERIX
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Index into the mnuEmployeeMaintenance control array.
-    ''' </summary>
-    Private Const mint_RTI_ON As Int32 = 11
-
 	Public Function EnablePopupMenus() As Boolean
 
 		On Error GoTo EnablePopupMenus_Error

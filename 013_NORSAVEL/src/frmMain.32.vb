@@ -30,7 +30,7 @@ Partial Friend Class frmMain
 
 #End Region
 
-    Private Function CopyPayHolidaytoEmployeeHoliday(ByVal vobjPayHoliday As clsPayHoliday, _
+    Private Function CopyPayHolidaytoEmployeeHoliday(ByVal vobjPayHoliday As VELRERIX.clsPayHoliday, _
                                 ByRef rintPKRowInserted As Integer) As Boolean
 
         '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
@@ -202,7 +202,7 @@ Err_Handler:
     End Sub
 
 
-    Private Function CopyPayAbsencetoEmployeeAbsence(ByVal vobjPayAbsence As clsPayAbsence, ByRef rintPKRowInserted As Integer) As Boolean
+    Private Function CopyPayAbsencetoEmployeeAbsence(ByVal vobjPayAbsence As VELRERIX.clsPayAbsence, ByRef rintPKRowInserted As Integer) As Boolean
 
         '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
         ' Purpose : This routine will create or update an Employee Absence item based

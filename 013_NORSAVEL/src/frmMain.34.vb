@@ -316,8 +316,8 @@ PROC_ERR:
     ''' Works out this pay's deduction against a decreasing order balance and moves the
     ''' brought-forward balance and cumulative deduction on the pay order.
     ''' </summary>
-    Private Function UpdateDecrementingBalance(ByRef robjEmployeeAEO As clsEmployeeAEO, _
-                                                ByRef robjPayAEO As clsPayAEO, _
+    Private Function UpdateDecrementingBalance(ByRef robjEmployeeAEO As VELRERIX.clsEmployeeAEO, _
+                                                ByRef robjPayAEO As VELRERIX.clsPayAEO, _
                                                 ByRef rdblLoanDeduction As Double) As Boolean
 
 
@@ -400,7 +400,7 @@ PROC_ERR:
     ''' For the listed percentage and arrestment order types, LoanDeduction is swapped for Value and
     ''' the original is returned through rdblStoredLoandeduction.
     ''' </summary>
-    Private Function StoreCalcValue(ByRef rblnStoreCalcValue As Boolean, ByRef rdblStoredLoandeduction As Double, ByRef robjEmployeeAEO As clsEmployeeAEO) As Boolean
+    Private Function StoreCalcValue(ByRef rblnStoreCalcValue As Boolean, ByRef rdblStoredLoandeduction As Double, ByRef robjEmployeeAEO As VELRERIX.clsEmployeeAEO) As Boolean
 
 
         On Error GoTo PROC_ERR

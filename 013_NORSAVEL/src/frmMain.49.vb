@@ -13,9 +13,6 @@ Imports GalneRen.Payroll.Enums
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Public Property SecondPayment As Double
-    Public Property Pay As VELRERIX.clsPay
-
 #Region "Object  declarations"
 
 #End Region
@@ -559,7 +556,7 @@ ErrLabel:
     End Function
 
 
-    Public Function CheckDecBalforBureau(vcolPayDeductions As clsPayAdditionDeductions, vobjPay As clsPay) As Boolean
+    Public Function CheckDecBalforBureau(vcolPayDeductions As clsPayAdditionDeductions, vobjPay As VELRERIX.clsPay) As Boolean
 
         On Error GoTo ErrLabel
 

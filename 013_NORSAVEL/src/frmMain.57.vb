@@ -322,7 +322,7 @@ Err_ResetAEFields:
 	' Returns        : True if an AEPension exists in the collection.
 	'*******************************************************************************************************
 	
-	Private Function ReturnCurrentAEPension(ByRef robjEmployeePension As clsEmployeePensionFund) As Boolean
+	Private Function ReturnCurrentAEPension(ByRef robjEmployeePension As VELRERIX.clsEmployeePensionFund) As Boolean
 		' If several AE pensions exist, the last one in the collection is returned. If there are
 		' none, robjEmployeePension is left as passed.
 		ReturnCurrentAEPension = False
@@ -415,7 +415,7 @@ Err_FinalPaymentBonusCalculation:
 		End With
 	End Function
 	
-	Private Function CalcDirectorOnAlternateMethodForLastPayPeriod(ByVal vobjEmployee As clsEmployee, ByVal vobjPay As clsPay, ByRef robjPAYE1 As BELDAVO.PAYEX, ByRef robjPAYE2 As BELDAVO.PAYEX) As Boolean
+	Private Function CalcDirectorOnAlternateMethodForLastPayPeriod(ByVal vobjEmployee As VELRERIX.clsEmployee, ByVal vobjPay As VELRERIX.clsPay, ByRef robjPAYE1 As BELDAVO.PAYEX, ByRef robjPAYE2 As BELDAVO.PAYEX) As Boolean
 		
 		' Purpose : To benefit directors, if they earn more than the upper earnings limit,
 		'           in the last tax period of the tax year. Procedure calculates the NIC

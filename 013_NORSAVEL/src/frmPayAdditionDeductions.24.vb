@@ -324,7 +324,7 @@ Err_Handler:
 		End If
 
     End Sub
-    Public Function CalculateSSPDue(ByVal vobjPaySick As clsPaySick, Optional ByRef rlngNoSickDays As Integer = 0, Optional ByRef rlngWaitingDaysAlreadySuffered As Integer = 0, Optional ByRef rlngWaitingDaysThisWeek As Integer = 0, Optional ByVal vblnFirstRecord As Boolean = False, Optional ByVal vblnIgnoreWaitingDays As Boolean = False, Optional ByVal vblnRecalculateFirstPeriod As Boolean = False) As Double
+    Public Function CalculateSSPDue(ByVal vobjPaySick As VELRERIX.clsPaySick, Optional ByRef rlngNoSickDays As Integer = 0, Optional ByRef rlngWaitingDaysAlreadySuffered As Integer = 0, Optional ByRef rlngWaitingDaysThisWeek As Integer = 0, Optional ByVal vblnFirstRecord As Boolean = False, Optional ByVal vblnIgnoreWaitingDays As Boolean = False, Optional ByVal vblnRecalculateFirstPeriod As Boolean = False) As Double
 
         Dim objPAYEX As New BELDAVO.PAYEX
         Dim lngNoQualifyingDays As Integer, lngNoSickDaysinThisTaxWeek As Integer, lngNoSickDaysInPreviousTaxYear As Integer

@@ -380,7 +380,7 @@ ErrorHandler:
 
 
     End Function
-    Private Function RequiresRecalculationofWaitingDays(ByVal vobjPaySick As clsPaySick) As Object
+    Private Function RequiresRecalculationofWaitingDays(ByVal vobjPaySick As VELRERIX.clsPaySick) As Object
         Dim blnRequiresRecalculation As Boolean = False
 
         On Error GoTo ErrorHandler
@@ -414,7 +414,7 @@ ErrorHandler:
         Err.Raise(Err.Number, Err.Source, Err.Description)
 
     End Function
-    Private Function ReturnPreviousSickRecordWaitingDays(ByVal vobjPaySick As clsPaySick, ByRef rlngTotalWaitingDays As Integer) As Object
+    Private Function ReturnPreviousSickRecordWaitingDays(ByVal vobjPaySick As VELRERIX.clsPaySick, ByRef rlngTotalWaitingDays As Integer) As Object
         Dim blnReturnValue As Boolean = True
 
         On Error GoTo ErrorHandler

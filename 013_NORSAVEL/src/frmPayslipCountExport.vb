@@ -39,7 +39,7 @@ Public Class frmPayslipCountExport
         End Set
     End Property
 
-    Private mobjCompany As clsCompany
+    Private mobjCompany As VELRERIX.clsCompany
     Private mcolCompanys As clsCompanys
 
 #End Region

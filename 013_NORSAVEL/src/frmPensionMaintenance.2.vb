@@ -17,6 +17,11 @@ Partial Friend Class frmPensionMaintenance
     Public WithEvents Label23 As System.Windows.Forms.Label
     Public WithEvents btnResubmitPensionSyncScope As System.Windows.Forms.Button
 
+    Private Enum qgFormStateEnum
+        qgFormStateDefault = 0
+        qgFormStateModification = 1
+    End Enum
+
     ''' <summary>
     ''' -1 means open on the first company in the list.
     ''' </summary>

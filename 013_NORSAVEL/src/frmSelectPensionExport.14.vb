@@ -3,8 +3,6 @@ Imports System.IO
 Partial Public Class frmSelectPensionExport
     Inherits System.Windows.Forms.Form
 
-    Public Property FKBeneficiary As String
-
 #Region "Export"
     ''' <summary>
     ''' Writes the People's Pension upload file: a header row, a column-title row, one detail row

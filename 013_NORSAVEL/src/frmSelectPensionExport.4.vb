@@ -14,6 +14,17 @@ Imports System.Reflection
 Partial Public Class frmSelectPensionExport
     Inherits System.Windows.Forms.Form
 
+    Private Enum qgExportFileType
+        qgExportFileTypeMembership
+        qgExportFileTypeContribution
+        qgExportFileTypeContributionGroupedByEmployee
+        qgExportFileTypePeoplesFullAssess
+        qgExportFileTypePeoplesFullConts
+        qgExportFileTypePeoplesMaintenance
+        qgExportFileTypePeoplesConts
+        qgExportFileTypeUserDefinedStarterLeavers
+    End Enum
+
     Private Sub PopulateForm()
 
         Dim lintPeriodLength As Integer

@@ -3,8 +3,6 @@ Option Explicit On
 Partial Friend Class frmUserManagement
 	Inherits System.Windows.Forms.Form
 	
-	Public Property Dirty As Boolean
-	Public Property Populated As Boolean
 	
 	Private Function PopulateControls(ByVal vlngPKUser As Integer, ByVal vlngPKCompany As Integer) As Boolean
 		

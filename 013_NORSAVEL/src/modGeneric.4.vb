@@ -87,7 +87,7 @@ ErrLabel:
 
     End Function
 
-    Public Function ReturnPayPeriodStartAndEnd(ByVal vlngPayPeriod As Integer, ByVal vlngFKEmployee As Integer, ByRef rdtmStartDate As Date, ByRef rdtmEndDate As Date, Optional ByVal vlngFKPayFrequency As Long = 0, Optional ByVal vlngPayPeriodPRPType As AutoEnrolment.Enums.PayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriodDates) As Boolean
+    Public Function ReturnPayPeriodStartAndEnd(ByVal vlngPayPeriod As Integer, ByVal vlngFKEmployee As Integer, ByRef rdtmStartDate As Date, ByRef rdtmEndDate As Date, Optional ByVal vlngFKPayFrequency As Long = 0, Optional ByVal vlngPayPeriodPRPType As AutoEnrolment.Enums.PayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod) As Boolean
         On Error GoTo ErrLabel
 
         Dim blnOK As Boolean
@@ -117,7 +117,7 @@ ErrLabel:
                 For Each objCompanyWeek In objCompanyWeeks.CollectionObj
                     With objCompanyWeek
                         If vlngPayPeriod = .WeekNumber Then
-                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriodDates Then
+                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod Then
                                 rdtmStartDate = .WeekStartDate
                                 rdtmEndDate = .WeekEndDate
                             Else
@@ -136,7 +136,7 @@ ErrLabel:
                 For Each objCompanyTwoWeek In objCompanyTwoWeeks.CollectionObj
                     With objCompanyTwoWeek
                         If vlngPayPeriod = .WeekNumber Then
-                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriodDates Then
+                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod Then
                                 rdtmStartDate = .WeekStartDate
                                 rdtmEndDate = .WeekEndDate
                             Else
@@ -152,7 +152,7 @@ ErrLabel:
                 For Each objClsCompanyFourWeek In objCompanyFourWeeks.CollectionObj
                     With objClsCompanyFourWeek
                         If vlngPayPeriod = .WeekNumber Then
-                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriodDates Then
+                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod Then
                                 rdtmStartDate = .WeekStartDate
                                 rdtmEndDate = .WeekEndDate
                             Else
@@ -168,7 +168,7 @@ ErrLabel:
                 For Each objCompanyMonth In objCompanyMonths.CollectionObj
                     With objCompanyMonth
                         If vlngPayPeriod = .MonthNumber Then
-                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriodDates Then
+                            If vlngPayPeriodPRPType = AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod Then
                                 rdtmStartDate = .MonthStartDate
                                 rdtmEndDate = .MonthEndDate
                             Else

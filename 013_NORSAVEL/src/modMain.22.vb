@@ -20,7 +20,7 @@ Partial Module modMain
     'One line entry
     'We either do or do not record a change i.e. are there changes between the Old and new and do or do not create a record
 
-    Public Function WriteAuditEmployee(ByVal vobjCompany As clsCompany, ByVal vobjEmployee As clsEmployee, ByVal strAuditAction As String, Optional ByVal vlngOldLUBank As Integer = 0) As Boolean
+    Public Function WriteAuditEmployee(ByVal vobjCompany As VELRERIX.clsCompany, ByVal vobjEmployee As VELRERIX.clsEmployee, ByVal strAuditAction As String, Optional ByVal vlngOldLUBank As Integer = 0) As Boolean
         ' Writes the audit trail for an employee INSERT or UPDATE. A one-line header entry goes
         ' first, then one detail entry per field holding the value before the change. Lookup keys
         ' are turned into readable names, and flags and codes into words. Any other action string

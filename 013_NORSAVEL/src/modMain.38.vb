@@ -15,7 +15,7 @@ Imports AddPayrollCommonBLL
 
 Partial Module modMain
 
-	Public Function CheckandUpdateBFAEDateFields(ByRef robjEmployee As clsEmployee, ByRef rstrErrorMsg As String) As Boolean
+	Public Function CheckandUpdateBFAEDateFields(ByRef robjEmployee As VELRERIX.clsEmployee, ByRef rstrErrorMsg As String) As Boolean
 		'BUG 20718
 		Const mstrFunctionName As String = "modMain.CheckandUpdateBFAEDateFields"
 

@@ -539,7 +539,7 @@ CleanUpAndExit:
 
     '20/07/2009 - Internal number 4 added as a valid end character
     '---------------------------------------------------------------------------------------
-    Public Function SetAutoEnrolmentPINIndicator(ByVal robjRegistration As clsRegistration) As Boolean
+    Public Function SetAutoEnrolmentPINIndicator(ByVal robjRegistration As VELRERIX.clsRegistration) As Boolean
         Dim lstrAutoEnrolmentPIN As String = ""
         On Error GoTo ErrLabel
 
@@ -582,7 +582,7 @@ ErrLabel:
     End Function
 
 
-    Public Function BuildAutoEnrolHistoryCollection(ByVal vdtmdate As Date, ByVal vintAutoEnrolType As Integer, ByRef robjAutoEnrolmentHistory As clsAutoEnrolHistory) As Boolean
+    Public Function BuildAutoEnrolHistoryCollection(ByVal vdtmdate As Date, ByVal vintAutoEnrolType As Integer, ByRef robjAutoEnrolmentHistory As VELRERIX.clsAutoEnrolHistory) As Boolean
 
 
         On Error GoTo ErrLabel

@@ -9,7 +9,7 @@ Partial Module modRTI
     ''' paid"), for pay vlngPKPay and across every pay the query returns. Returns False only when a
     ''' pay's fund rows cannot be read.
     ''' </summary>
-    Public Function GetRTIPayPensionFundDetails(vobjEmployee As clsEmployee, ByVal vlngPKPay As Integer, ByRef rdblEmpeePenContribnsPaid As Double,
+    Public Function GetRTIPayPensionFundDetails(vobjEmployee As VELRERIX.clsEmployee, ByVal vlngPKPay As Integer, ByRef rdblEmpeePenContribnsPaid As Double,
                                                 ByRef rdblEmpeePenContribnsNotPaid As Double, ByRef rdblEmpeePenContribnsPaidYTD As Double, ByRef rdblEmpeePenContribnsNotPaidYTD As Double) As Boolean
 
         Dim mblnOK As Boolean

@@ -155,7 +155,7 @@ Partial Friend Module modRTI
     ''' Always returns True on success. If the leave date is not after 1/1/1901, the ByRef
     ''' period is left as the caller passed it.
     ''' </summary>
-    Private Function GetLeaversPayPeriod(ByVal vobjEmployee As clsEmployee, _
+    Private Function GetLeaversPayPeriod(ByVal vobjEmployee As VELRERIX.clsEmployee, _
                                          ByRef rlngLeaversPayPeriod As Integer) _
                     As Boolean
         Const cstrThisSub As String = "GetLeaversPayPeriod"

@@ -18,8 +18,8 @@ Partial Module modRTI
     ''' node is created first, then appended further down in the order the return expects. When
     ''' vblnFPS is set, it can also save the employee's EmployeeSharedPL record.
     ''' </summary>
-    Public Function CreateEmployeeDetails(ByRef rxdocGovTalk As MSXML2.DOMDocument30, ByRef rxeleEmployee As MSXML2.IXMLDOMElement, ByVal vobjEmployee As clsEmployee, ByVal vblnFPS As Boolean,
-                                          ByVal vobjPay As clsPay, ByVal vlngPKRTILog As Integer) As Boolean
+    Public Function CreateEmployeeDetails(ByRef rxdocGovTalk As MSXML2.DOMDocument30, ByRef rxeleEmployee As MSXML2.IXMLDOMElement, ByVal vobjEmployee As VELRERIX.clsEmployee, ByVal vblnFPS As Boolean,
+                                          ByVal vobjPay As VELRERIX.clsPay, ByVal vlngPKRTILog As Integer) As Boolean
         Dim blnOK As Boolean
         Dim blnFirstnameNull As Boolean
         Dim objCompanys As clsCompanys
@@ -427,7 +427,7 @@ Partial Module modRTI
     ''' appended in this order: OccPenInd, ExpatInd, Starter, PayId, IrrEmp, LeavingDate,
     ''' Payment/TaxCode.
     ''' </summary>
-    Public Function CreateEASEmployment(ByRef rxdocGovTalk As MSXML2.DOMDocument30, ByRef rxeleEmployee As MSXML2.IXMLDOMElement, ByVal vobjEmployee As clsEmployee) As Boolean
+    Public Function CreateEASEmployment(ByRef rxdocGovTalk As MSXML2.DOMDocument30, ByRef rxeleEmployee As MSXML2.IXMLDOMElement, ByVal vobjEmployee As VELRERIX.clsEmployee) As Boolean
 
         Dim ablnOK As Boolean
         Dim blnNewstarter As Boolean

@@ -19,7 +19,7 @@ Partial Module modRTI
 #Region "Field Validation  Functions"
 
 
-    Public Function Validate_RTI_Field_EmployeeDetails_NINO(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_NINO(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -82,7 +82,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_NICode(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_NICode(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -194,7 +194,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_Title(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_Title(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -241,7 +241,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_Surname(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_Surname(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -300,7 +300,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_Forename(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_Forename(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim strFirstCharacter As String = ""
@@ -353,7 +353,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_Address(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_Address(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -412,7 +412,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_PostCodeOrForeignCountry(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_PostCodeOrForeignCountry(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -450,7 +450,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_PostCode(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_PostCode(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -499,7 +499,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_ForeignCountry(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_ForeignCountry(ByVal vstrValue As String, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False
@@ -551,7 +551,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_EmployeeDetails_BirthDate(ByVal vdtmValue As Date, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_EmployeeDetails_BirthDate(ByVal vdtmValue As Date, ByRef rstrErrorMessage As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim dtm120YearsMax As Date
@@ -612,7 +612,7 @@ Partial Module modRTI
 
     End Function
 
-    Public Function Validate_RTI_Field_DateWithinCurrenTaxYear(ByVal vdtmValue As Date, ByRef rstrErrorMessage As String, ByVal vstrDateFieldDescription As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As clsEmployee = Nothing) As Boolean
+    Public Function Validate_RTI_Field_DateWithinCurrenTaxYear(ByVal vdtmValue As Date, ByRef rstrErrorMessage As String, ByVal vstrDateFieldDescription As String, Optional ByRef rintValidationCount As Integer = 0, Optional ByVal vblnAddToErrorFile As Boolean = True, Optional ByVal vobjEmployee As VELRERIX.clsEmployee = Nothing) As Boolean
 
         Dim blnOK As Boolean = True
         Dim blnHasErrors As Boolean = False

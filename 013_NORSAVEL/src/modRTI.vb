@@ -22,7 +22,7 @@ Partial Module modRTI
     '------------------------------------------------------------------------------------------------------------
 
     Public Function CallSubmitRTIDocument(ByVal vintRTIDocumentType As qgRTISubmissionTypeEnum, _
-                                          ByVal vobjCompany As clsCompany, _
+                                          ByVal vobjCompany As VELRERIX.clsCompany, _
                                           ByVal vlngPKLUPayFrequency As Long, _
                                           ByVal vintPeriodStart As Integer, _
                                           ByVal vintPeriodEnd As Integer, _
@@ -196,7 +196,7 @@ Partial Module modRTI
     '------------------------------------------------------------------------------------------------------------
 
     Public Function SubmitRTIDocument(ByVal vintRTIDocumentType As qgRTISubmissionTypeEnum, _
-                                      ByVal vobjCompany As clsCompany, _
+                                      ByVal vobjCompany As VELRERIX.clsCompany, _
                                       ByVal vlngPKLUPayFrequency As Long, _
                                       ByVal vintPeriodStart As Integer, _
                                       ByVal vintPeriodEnd As Integer, _

@@ -8,16 +8,6 @@ Imports NORMEVEX.clsCertificateValues
 
 Partial Module modReports
 
-    ''' <summary>
-    ''' Two decimals, at least one integer digit, no grouping separator.
-    ''' </summary>
-    Private Const mstr_CURRENCY_FORMAT As String = "################0.00"
-
-    Public gObjReportValues As clsReportValues
-    ''' <summary>
-    ''' Shared between calls so one file can be built across several calls.
-    ''' </summary>
-    Private mlngFreefile As Integer
 
     ''' <summary>
     ''' Writes a CSV payment file in one call or across several. The header call opens the file and

@@ -222,7 +222,7 @@ ErrLabel:
     ''' leaves the object unchanged and still returns True, so a new month would be inserted with
     ''' default values.
     ''' </summary>
-    Private Function UpdateEOYTotalFromArray(ByRef robjEOYTotal As clsEOYTotal, ByRef rvarPeriodTotals() As Object, ByVal vlngArrayCount As Integer) As Boolean
+    Private Function UpdateEOYTotalFromArray(ByRef robjEOYTotal As VELRERIX.clsEOYTotal, ByRef rvarPeriodTotals() As Object, ByVal vlngArrayCount As Integer) As Boolean
 
       On Error GoTo ErrLabel
 

@@ -16,41 +16,7 @@ Partial Module modReports
     ''' Indexed by tax month (idxMnth), so each array must reach at least the highest TaxPeriodEnd a
     ''' report can ask for.
     ''' </summary>
-    Private mdblMonthlyIncTx() As Double, _
-        mdblMonthlyStudl() As Double, _
-        mdblMonthlyTaxCR() As Double, _
-        mdblMonthlyGrsNI() As Double, _
-        mdblMonthlySSP() As Double, _
-        mdblMonthlySMPRe() As Double, _
-        mdblMonthlySAPRe() As Double, _
-        mdblMonthlyOSPPRe() As Double, _
-        mdblMonthlySHPLRe() As Double, _
-        mdblMonthlySMPCo() As Double, _
-        mdblMonthlySAPCo() As Double, _
-        mdblMonthlyOSPPCo() As Double, _
-        mdblMonthlySHPLCo() As Double, _
-        mdblMonthlyNIReb() As Double, _
-        mdblMonthlySubContractor() As Double
-
-    ''' <summary>
-    ''' Keyed by CStr of the week collection index. A week with no item leaves the matching field
-    ''' unset on its row.
-    ''' </summary>
-    Private mcolWeeklyIncTx As clsTaxWeekPeriods, _
-        mcolWeeklyStudl As clsTaxWeekPeriods, _
-        mcolWeeklyGrsNI As clsTaxWeekPeriods, _
-        mcolWeeklySSP As clsTaxWeekPeriods, _
-        mcolWeeklySMPRe As clsTaxWeekPeriods, _
-        mcolWeeklySAPRe As clsTaxWeekPeriods, _
-        mcolWeeklyOSPPRe As clsTaxWeekPeriods, _
-        mcolWeeklyShPLRe As clsTaxWeekPeriods, _
-        mcolWeeklySMPCo As clsTaxWeekPeriods, _
-        mcolWeeklySAPCo As clsTaxWeekPeriods, _
-        mcolWeeklyOSPPCo As clsTaxWeekPeriods, _
-        mcolWeeklyASPPCo As clsTaxWeekPeriods, _
-        mcolWeeklyShPLCo As clsTaxWeekPeriods, _
-        mcolWeeklyNIReb As clsTaxWeekPeriods, _
-        mcolWeeklySubContractor As clsTaxWeekPeriods
+    Private mdblMonthlyIncTx() As Double
 
 
     ''' <summary>

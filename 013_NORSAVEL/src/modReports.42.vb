@@ -627,7 +627,7 @@ ErrHandler:
 
     End Function
 
-    Public Function SetPayFrequency(ByVal vlngFKLUPayFrequency As Integer, ByRef roptPayFrequency() As Windows.Forms.RadioButton) As Boolean
+    Public Function SetPayFrequency(ByVal vlngFKLUPayFrequency As Integer, ByRef roptPayFrequency() As System.Windows.Forms.RadioButton) As Boolean
         Dim blnOK As Boolean
         Dim objLUPayFrequencys As clsLUPayFrequencys
         Dim strPayFrequency As String

@@ -186,7 +186,7 @@ Partial Module modReports
     ''' <summary>
     ''' The Boolean return is always True, and the change is made on the row passed in.
     ''' </summary>
-    Private Function SetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns(ByVal vblnSetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns As Boolean, ByRef robjEOYTotal As clsEOYTotal) As Boolean
+    Private Function SetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns(ByVal vblnSetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns As Boolean, ByRef robjEOYTotal As VELRERIX.clsEOYTotal) As Boolean
         Dim mblnReturnValue As Boolean
 
         mblnReturnValue = True
