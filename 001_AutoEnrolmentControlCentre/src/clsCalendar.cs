@@ -174,7 +174,7 @@ namespace AutoEnrolmentControlCentre
             {
                 int intLast = lstSelectedDates.Count - 1;
 
-                // Income-tax reporting keeps only one selected date: if the last entry is a
+                // The three-year re-enrolment calendar keeps only one selected date: if the last entry is a
                 // selection it is removed before the new one is added, so the list holds at most
                 // one item with blnSelected set, and it is always the last one.
                 if (intLast >= 0 && lstSelectedDates[intLast].blnSelected)
@@ -509,7 +509,7 @@ namespace AutoEnrolmentControlCentre
                 DateTime dtmStartOfMonth = new DateTime(vdtmDate.Year, vdtmDate.Month, 1);
                 intDiff = (int)dtmStartOfMonth.DayOfWeek;
 
-                // In income-tax reporting a month that starts on Sunday is counted as weekday 7
+                // In the three-year re-enrolment calendar a month that starts on Sunday is counted as weekday 7
                 // rather than 0, which pushes the 1st to the last column. Other calendar types
                 // keep 0.
                 if (intDiff == 0 && enmCalendarType == CalendarType.ThreeYearReenrolment)
@@ -778,8 +778,8 @@ namespace AutoEnrolmentControlCentre
                 ShowTodayCircle = false;
                 ShowToday = false;
 
-                // Pay dates show a 4 by 3 grid of twelve months with up to 365 selected days.
-                // Income-tax reporting shows a 3 by 2 grid of six months with a single selected
+                // The absence calendar shows a 4 by 3 grid of twelve months with up to 365 selected days.
+                // The three-year re-enrolment calendar shows a 3 by 2 grid of six months with a single selected
                 // day.
                 switch (enmCalendarType)
                 {

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.IO
 
 ''' <summary>
 ''' Start of DatabaseUpgrade1718EXE, which the payroll program runs and waits for. It reads the
@@ -52,25 +51,13 @@ Module modMain
     ''' and ConnectionTimeout (15 when missing).
     ''' </summary>
     Public Function GetConnectionString(ByVal vstrINIFile As String) As String
-        Dim colSettings As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        Dim strSection As String = ""
+        Dim objINI As New GalneRen.IniParser(vstrINIFile)
+        Dim strUserID As String = If(objINI.GetSetting("Database", "UserID"), "")
+        Dim strTimeout As String = If(objINI.GetSetting("Database", "ConnectionTimeout"), "15")
+        Dim strDatabase As String = If(objINI.GetSetting("Database", "DatabaseName"), "").Replace(".mdf", "")
 
-        For Each strLine As String In File.ReadAllLines(vstrINIFile)
-            strLine = strLine.Trim
-            If strLine.StartsWith("[") Then
-                strSection = strLine.Trim("["c, "]"c)
-            ElseIf strSection.ToUpper = "DATABASE" AndAlso strLine.Contains("=") Then
-                colSettings(strLine.Substring(0, strLine.IndexOf("=")).Trim) = strLine.Substring(strLine.IndexOf("=") + 1).Trim
-            End If
-        Next
-
-        Dim strUserID As String = If(colSettings.ContainsKey("UserID") AndAlso colSettings("UserID") <> "", colSettings("UserID"), "sa")
-        Dim strTimeout As String = If(colSettings.ContainsKey("ConnectionTimeout"), colSettings("ConnectionTimeout"), "15")
-        Dim strDatabase As String = If(colSettings.ContainsKey("DatabaseName"), colSettings("DatabaseName").Replace(".mdf", ""), "")
-        Dim strServer As String = If(colSettings.ContainsKey("Datasource"), colSettings("Datasource"), "")
-
-        GetConnectionString = "Server=" & strServer & ";Database=" & strDatabase & ";Uid=" & strUserID & ";Pwd=YOUR_DB_PASSWORD;Connection Timeout=" & strTimeout
-        If colSettings.ContainsKey("Authentication") AndAlso colSettings("Authentication").ToUpper = "WINDOWS" Then
+        GetConnectionString = "Server=" & objINI.GetSetting("Database", "Datasource") & ";Database=" & strDatabase & ";Uid=" & If(strUserID = "", "sa", strUserID) & ";Pwd=YOUR_DB_PASSWORD;Connection Timeout=" & strTimeout
+        If If(objINI.GetSetting("Database", "Authentication"), "").ToUpper = "WINDOWS" Then
             GetConnectionString &= ";Integrated Security=SSPI"
         End If
     End Function

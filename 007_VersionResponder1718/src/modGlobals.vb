@@ -42,13 +42,10 @@ Module modGlobals
     End Function
 
     ''' <summary>
-    ''' The value of the first line of payroll.ini that starts with the key and "=" (any case).
+    ''' The value of the key in payroll.ini's [Database] section, or "" where it has none.
     ''' </summary>
     Private Function GetINIValue(ByVal vstrKey As String) As String
-        For Each strLine As String In File.ReadAllLines(App_Path() & "datafiles\payroll.ini")
-            If strLine.StartsWith(vstrKey & "=", StringComparison.OrdinalIgnoreCase) Then Return strLine.Substring(vstrKey.Length + 1).Trim
-        Next
-        Return ""
+        Return If(New GalneRen.IniParser(App_Path() & "datafiles\payroll.ini").GetSetting("Database", vstrKey), "")
     End Function
 
     ''' <summary>

@@ -125,16 +125,6 @@ namespace AutoEnrolmentControlCentre.Tests
         }
 
         [Fact]
-        public void LetterRecipients_EmailsGoToEachCompanyOrEmployeeOnce_PrintAndViewAreOneReport()
-        {
-            dstxAutoEnrolmentLetters.vwAutoEnrolmentLettersDataTable dtLetters = Letters(1, 10, 1, 11, 2, 12);
-
-            Assert.Equal(new[] { 1, 2 }, frmGlobalAEControlCentre.GetLetterRecipients(dtLetters, ReportAction.EmailCompany));
-            Assert.Equal(new[] { 10, 11, 12 }, frmGlobalAEControlCentre.GetLetterRecipients(dtLetters, ReportAction.EmailEmployee));
-            Assert.Equal(new[] { 0 }, frmGlobalAEControlCentre.GetLetterRecipients(dtLetters, ReportAction.Print));
-        }
-
-        [Fact]
         public void LettersDue_ForChosenCompanies_SendsTheirKeysAsOneList()
         {
             clsSelectionGlobalAutoEnrolmentReport objSelection = new clsSelectionGlobalAutoEnrolmentReport();

@@ -91,7 +91,7 @@ namespace CyteFen.Complex
             DbEntityComplete objDbEntityComplete = new DbEntityComplete();
 
             // Get the complex company object
-            if (GetDbEntitiesNotSubmitted(GalneRen.Portal.Enums.PortalRowStatus.Sent, ref objDbEntityComplete))
+            if (GetDbEntitiesNotSubmitted(GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, ref objDbEntityComplete))
             {
                 // send post request to upload the complex object to the portal
                 if (clsWebApi.SubmitObjectToPortal(objDbEntityComplete, vlngFKSoftwareSubmittingUser, strAPIRequest, Action.PUT, ref strResponseContent, ref strResult, ref rlsMessages))
@@ -269,7 +269,7 @@ namespace CyteFen.Complex
             List<EmployeeComplete> lsEmployeeComplete = new List<EmployeeComplete>();
 
             // Get the complex company object
-            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.Sent, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
+            if (GetComplexCompanyPendingUploadByCompany(intPKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, vblnDetailedOutputLog, ref lsCompanyComplete, ref rlsMessages))
             {
                 if (lsCompanyComplete.Count > 0)
                 {
@@ -402,7 +402,7 @@ namespace CyteFen.Complex
             List<EmployeeComplete> lsEmployeeComplete = new List<EmployeeComplete>();
 
             // Get the complex company object
-            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.Sent, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
+            if (GetComplexEmployeePendingUploadByCompany(intFKCompany, GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate, vblnDetailedOutputLog, ref lsEmployeeComplete, ref rlsMessages))
             {
                 if (lsEmployeeComplete.Count > 0)
                 {
