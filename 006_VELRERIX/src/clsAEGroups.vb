@@ -58,6 +58,11 @@ Add_Error:
         End Get
     End Property
 
+    ' Lets For Each run over the members.
+    Public Function GetEnumerator() As System.Collections.IEnumerator
+        GetEnumerator = mcolAEGroup.GetEnumerator()
+    End Function
+
     Public ReadOnly Property Count() As Integer
         Get
             Count = mcolAEGroup.Count

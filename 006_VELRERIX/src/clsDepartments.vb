@@ -96,6 +96,11 @@ ErrLabel:
 		End Get
 	End Property
 	
+	' Lets For Each run over the members.
+	Public Function GetEnumerator() As System.Collections.IEnumerator
+		GetEnumerator = mcolDepartment.GetEnumerator()
+	End Function
+
 	Public ReadOnly Property Count() As Integer
 		Get
 			Count = mcolDepartment.Count

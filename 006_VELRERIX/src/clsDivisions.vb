@@ -93,6 +93,11 @@ ErrLabel:
 		End Get
 	End Property
 	
+	' Lets For Each run over the members.
+	Public Function GetEnumerator() As System.Collections.IEnumerator
+		GetEnumerator = mcolDivision.GetEnumerator()
+	End Function
+
 	Public ReadOnly Property Count() As Integer
 		Get
 			Count = mcolDivision.Count

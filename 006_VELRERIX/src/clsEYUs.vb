@@ -57,7 +57,7 @@ ErrorHandler:
 		
 	End Function
 	
-    Public ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsEYU
+    Default Public ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsEYU
         Get
             'used when referencing an element in the collection
             'vntIndexOrKey contains either the index or key to the collection,

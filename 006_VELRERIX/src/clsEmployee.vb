@@ -9,6 +9,78 @@
 Public Class clsEmployee
 	Private Const mstr_MODULE_NAME As String = "clsEmployee"
 
+	' Other names that callers use for the values stored in the properties below.
+	Public Enum Genders
+		Male = qgGenderEnum.qgGenderMale
+		Female = qgGenderEnum.qgGenderFemale
+	End Enum
+
+	Public Enum GenderEnum
+		enumMale = qgGenderEnum.qgGenderMale
+		enumFemale = qgGenderEnum.qgGenderFemale
+	End Enum
+
+	Public Enum MaritalStatuses
+		qgSingle = qgMaritalStatusEnum.qgMaritalStatusSingle
+		qgMarried = qgMaritalStatusEnum.qgMaritalStatusMarried
+		qgWidowed = qgMaritalStatusEnum.qgMaritalStatusWidowed
+		qgDivorced = qgMaritalStatusEnum.qgMaritalStatusDivorced
+	End Enum
+
+	Public Enum BusinessTypes
+		Qgsoletrader = qgBusinessType.qgBusinessTypeSoleTrader
+		QgPartnership = qgBusinessType.qgBusinessTypePartnership
+		QgLimitedCompany = qgBusinessType.qgBusinessTypeLimitedCompany
+		QgMatrix = qgBusinessType.qgBusinessTypeMatrix
+	End Enum
+
+	Public Enum enmAECategory
+		qgAutoEnrolEntitledWorker = qgAECategory.qgEntitledWorker
+		qgAutoEnrolNonEligibleJobholder = qgAECategory.qgNonEligibleJobholder
+		qgAutoEnrolEligibleJobholder = qgAECategory.qgEligibleJobholder
+	End Enum
+
+	' PaymentType: 0 salary, 1 additional payment (the import's N / Y).
+	Public Enum PaymentTypes
+		qgSalary = 0
+		qgAdditional = 1
+	End Enum
+
+	' CalculationType as the VP import file codes it: 0 table, 1 cumulative P45, 3 non-cumulative.
+	Public Enum VPCalculationTypes
+		qgTable = 0
+		qgCumP45 = 1
+		qgNonCumulative = 3
+	End Enum
+
+	Public Enum LastPayStatusEnum
+		qgEmplDormant = qgPayStatus.qgEmplDormant
+		qgEmplPaidPartWeek = qgPayStatus.qgEmplPaidPartWeek
+		qgEmplVariableAmounts = qgPayStatus.qgEmplVariableAmounts
+	End Enum
+
+	' enmPortalRowStatus holds the portal row status: 0 new (send and create), 1 sent, 2 changed (send and update).
+	Public Enum enmPortalRowStatusEnum
+		stateNoChange = 1
+		stateUpdate = 2
+	End Enum
+
+	Public Enum PortalRowStatusEnum
+		NoChange = 1
+		Changes = 2
+	End Enum
+
+	Public Enum enmPortalRowStatusArb
+		DefaultInsert = 0
+		PortalUpdate = 2
+	End Enum
+
+	' enmStudentLoanPlanType: 0 plan 1, 1 plan 2.
+	Public Enum enmStudentLoanPlanTypeEnum
+		STUDENT_LOAN_PLAN_1 = 0
+		STUDENT_LOAN_PLAN_2 = 1
+	End Enum
+
 
 	''' <summary>
 	''' Stays 0 on a new instance until a caller sets it. The class never assigns it itself.

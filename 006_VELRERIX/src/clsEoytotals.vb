@@ -62,7 +62,7 @@ ErrorHandler:
 	''' There is no explicit cast here. With Option Strict Off the conversion to clsEOYTotal happens
 	''' at run time and fails if the collection holds another type.
 	''' </summary>
-	Public ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsEOYTotal
+	Default Public ReadOnly Property Item(ByVal vvntIndexOrKey As Object) As clsEOYTotal
 		Get
 			'used when referencing an element in the collection
 			'vntIndexOrKey contains either the index or key to the collection,

@@ -57,6 +57,11 @@ ErrHand:
     End Get
   End Property
 
+  ' Lets For Each run over the members.
+  Public Function GetEnumerator() As System.Collections.IEnumerator
+    GetEnumerator = mcolPayNI.GetEnumerator()
+  End Function
+
   Public ReadOnly Property Count() As Integer
     Get
       Count = mcolPayNI.Count

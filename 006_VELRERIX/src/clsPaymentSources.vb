@@ -56,6 +56,11 @@ ErrHand:
     End Get
   End Property
 
+  ' Lets For Each run over the members.
+  Public Function GetEnumerator() As System.Collections.IEnumerator
+    GetEnumerator = mcolPaymentSource.GetEnumerator()
+  End Function
+
   Public ReadOnly Property Count() As Integer
     Get
       Count = mcolPaymentSource.Count

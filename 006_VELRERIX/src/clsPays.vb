@@ -58,6 +58,11 @@ ErrHand:
     End Get
   End Property
 
+  ' Lets For Each run over the members.
+  Public Function GetEnumerator() As System.Collections.IEnumerator
+    GetEnumerator = mcolPay.GetEnumerator()
+  End Function
+
   Public ReadOnly Property Count() As Integer
     Get
       Count = mcolPay.Count

@@ -10,6 +10,11 @@ Public Class clsUserCompany
 	
 	Private Const mstr_MODULE_NAME As String = "clsUserCompany"
 
+	' Other name that callers use for the qgRTIActionAfterPayslip values of RTIActionAfterPayslip / RTIActionAfterP32.
+	Public Enum RTIAction
+		xmlmsg = qgRTIActionAfterPayslip.qgCreateFPSXML
+	End Enum
+
 	''' <summary>
 	''' Despite the lng prefix, these fields are Integer (32-bit). All of them start at 0 or False
 	''' until assigned.

@@ -82,4 +82,14 @@ Public Class clsLocation
 		End Set
 	End Property
 
+	Public Property enmPortalStatus() As Long
+		Get
+			enmPortalStatus = mlngenmPortalStatus
+		End Get
+		Set(ByVal Value As Long)
+			mlngenmPortalStatus = Value
+		End Set
+	End Property
+	Private mlngenmPortalStatus As Long
+
 End Class

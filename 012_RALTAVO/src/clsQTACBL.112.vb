@@ -148,6 +148,8 @@ Partial Public Class clsQTACBL
     qgFieldsSelected = qgFieldsMain
     qgFieldSelectionNoDataStructures = qgFieldsMain
     GoldFieldSelect_Standard = qgFieldsAll
+    [Select] = qgFieldsAll
+    qgcfeAllFields = qgFieldsAll
   End Enum
 
   Public Enum TorteTecGenderEnum

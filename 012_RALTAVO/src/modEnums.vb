@@ -27,6 +27,11 @@ Public Module modEnums
       qgAppVariantTorteTec2
       qgAppVariantDDPay
       qgAppVariantGalralia
+      ' Further members that callers act on (3 is Pastel).
+      qgAppVariantLite = 4
+      qgAppVariantVelmeRa
+      qgAppVariantInternal
+      qgAppVariantAlderia
     End Enum
 
     Public Enum qgPensionSelectionEnum
@@ -59,6 +64,13 @@ Public Module modEnums
       qgCalculationTypeNetToGross
       qgCalculationTypeUmbrella
       qgCalculationTypeP45Check
+      ' Further members that callers act on.
+      qgCalculationTypeUnknown
+      qgCalculationTypeManual
+      qgCalculationTypeAEMC
+      qgCalculationTypeFormula2
+      qgCalculationTypeEE
+      qgCalculationTypePreFinance2010
       ' Other names that callers use for the members above.
       qgCalcmethodUmbrella = qgCalculationTypeUmbrella
       qgCalcmethodGrossToNet = qgCalculationTypeGrossToNet
@@ -429,6 +441,8 @@ Public Module modEnums
         qgNICPayrollStatusTradeDispute
         qgNICPayrollStatusDeceased
         qgNICPayrollStatusDueToLeave
+        ' Further members that callers act on.
+        qgNICPayrollStatusCalcLeft
     End Enum
 
     Public Enum qgEmploymentAllowance
@@ -725,6 +739,7 @@ Public Module modEnums
         qgBusinessTypeCompany
         ' Further members that callers act on.
         qgBusinessTypeLimitedCompany
+        qgBusinessTypeMatrix
     End Enum
 
     Public Enum qgDuplex
@@ -1103,7 +1118,37 @@ Public Module modEnums
         qgPayPeriodNextNotAdvancePeriod
         ' Further members that callers act on.
         qgPayStatusLeaveLocked
+        qgPayStatusPreLoaded
+        qgPayStatusTerminatedLTDP
+        qgPayStatusFinalBasicWage
+        qgPayStatusBonusArrearWage
+        qgPayStatusPaymentError
+        qgPayStatusZeroNetPayWithTaxableBenefits
+        qgPayStatusCalculatedDuplicate
+        qgPayStatusYearEnd
+        qgPayStatusSecondPayment
+        qgPayStatusBacsFailed
+        qgPayStatusPensionPaid
+        qgPayStatusAbsentSMP
+        qgPayStatusAbsentSSP
+        ' Further members for an employee's LastPayStatus (which holds the values of this enum).
+        qgLastPayStatusFirstPayInProgress
+        qgLastPayStatusCalculatedPaySlipNotPrinted
+        qgLastPayStatusCalculatedPaySlipPrinted
+        qgLastPayStatusCalculationNotSaved
+        qgLastPayStatusPaySlipNotUpdated
+        qgLastPayStatusLeft
+        qgLastPayStatusRejoin
+        qgLastPayStatusSmallEmp
+        qgLastPayStatusSuspended
+        qgEmplDormant
+        qgEmplPaidPartWeek
+        qgEmplVariableAmounts
         ' Other names that callers use for the members above.
+        qgLastPayStatusNoPay = qgPayStatusNone
+        qgLastPayStatusNotCalculated = qgPayStatusNone
+        qgLastPayStatusPaid = qgPayStatusOpenandPaid
+        qgLastPayStatusPayClosed = qgPayStatusClosed
         qgPayStatusNotcreated = qgPayStatusNone
         qgPayStatusFinal = qgPayStatusClosed
         qgPayStatusSaved = qgPayStatusOpened
@@ -1249,5 +1294,43 @@ Public Module modEnums
         Employee = qgeEmployee
         Company = qgeCompany
         Other = qgeGateway
+    End Enum
+
+    ''' <summary>
+    ''' Row type of a NOW: Pensions membership file: new entrant (NE), record amendment (RA), leaver (LV), opt-out (OO).
+    ''' </summary>
+    Public Enum qgPensionNOWRecordType
+        qgPensionNOWRecordTypeNone
+        qgPensionNOWRecordTypeNewEntrant
+        qgPensionNOWRecordTypeRecordAmendment
+        qgPensionNOWRecordTypeLeaver
+        qgPensionNOWRecordTypeOptOut
+    End Enum
+
+    ''' <summary>
+    ''' A pension fund's scheme status (enmPensionSchemeStatus): 1 is closed.
+    ''' </summary>
+    Public Enum qgPensionSchemeStatusEnum
+        qgPensionSchemeSTATUSOpen
+        qgPensionSchemeSTATUSClosed
+    End Enum
+
+    Public Enum qgCustomerTypeEnum
+        qgCustomerTypeNone
+        qgCustomerTypeAll
+        qgCustomerTypeSimplicity
+        qgCustomerTypeJSA
+        qgCustomerTypeNannyPaye
+    End Enum
+
+    ''' <summary>
+    ''' A company's e-mail delivery method (tblCompany.lngEmailDeliveryMethodEnum), in the order of frmCompany's list.
+    ''' </summary>
+    Public Enum qgEmailDeliveryMethod
+        qgNone
+        qgOutlook
+        qgGmail
+        qgHotmail
+        qgSMTP
     End Enum
 End Module

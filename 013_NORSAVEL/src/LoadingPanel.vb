@@ -318,7 +318,7 @@ Public Class LoadingPanel
         ' Each count enumerates the whole list again.
         Dim intWarningCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Warning).Count()
         Dim intInformationCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Information).Count()
-        Dim intExceptionCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Exception).Count()
+        Dim intExceptionCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Error).Count()
         ' If errors appear or an exception occurs, display error panel
         If intErrorCount > 0 Then DisplayErrorPanel(strMessageTitle) Else If intExceptionCount > 0 Then DisplayErrorPanel(strMessageTitle) Else If intWarningCount > 0 Then DisplayWarningPanel(strMessageTitle) Else If intInformationCount > 0 Then DisplayInformationPanel(strMessageTitle) Else processComplete(strMessageTitle, "", "")
     End Sub

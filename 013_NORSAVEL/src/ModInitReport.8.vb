@@ -329,7 +329,7 @@ CatchAllError:
 
         ' The narrative is only passed for the Lloyds BACS format, where it comes from the current
         ' company.
-        If gobjGlobalData.BACSFormat = EnumBACSFormat.Lloyds Then
+        If gobjGlobalData.BACSFormat = modEnums.qgBACSFormatEnum.qgLloyds Then
             robjReport.DataDefinition.FormulaFields("strBeneficiaryNarrative").Text =
                                      "'" & gobjGlobalData.CurrentCompany.BeneficiaryNarrative & "'"
         Else

@@ -1396,7 +1396,7 @@ SaveSelectCompanies_Err:
         'If there are any
         If vlngTotalAnomaliesCount > 0 Then
             objReports = New clsReportValues
-            objReports.ReportId = qgReportTypeEnum.qgPayAnomalyReportRS
+            objReports.ReportId = glng_R50_ANOMALIES
             Call InitReport(objReports, Nothing)
             objReports = Nothing
         End If

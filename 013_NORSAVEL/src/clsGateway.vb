@@ -100,7 +100,7 @@ Friend Class clsGateway
         End If
 
 
-        objResponse.Payload(objHTTP.responseText) = objMessage.TransmissionFormat
+        objResponse.ResponseText(objHTTP.responseText) = objMessage.TransmissionFormat
 
         Send = objResponse
 

@@ -2484,4 +2484,96 @@ Friend Class clsGlobalData
         End Set
     End Property
 
+    ' The report run's selection: the tree node and tax years it was started for, and what it hands back.
+
+    Public Property TreeViewKey() As String
+        Get
+            Return mstrTreeViewKey
+        End Get
+        Set(ByVal Value As String)
+            mstrTreeViewKey = Value
+        End Set
+    End Property
+    Private mstrTreeViewKey As String
+
+    Public Property NodeTag() As String
+        Get
+            Return mstrNodeTag
+        End Get
+        Set(ByVal Value As String)
+            mstrNodeTag = Value
+        End Set
+    End Property
+    Private mstrNodeTag As String
+
+    Public Property NodeName() As String
+        Get
+            Return mstrNodeName
+        End Get
+        Set(ByVal Value As String)
+            mstrNodeName = Value
+        End Set
+    End Property
+    Private mstrNodeName As String
+
+    Public Property TaxYearStart() As String
+        Get
+            Return mstrTaxYearStart
+        End Get
+        Set(ByVal Value As String)
+            mstrTaxYearStart = Value
+        End Set
+    End Property
+    Private mstrTaxYearStart As String
+
+    Public Property TaxYearEnd() As String
+        Get
+            Return mstrTaxYearEnd
+        End Get
+        Set(ByVal Value As String)
+            mstrTaxYearEnd = Value
+        End Set
+    End Property
+    Private mstrTaxYearEnd As String
+
+    Public Property PkPayFreq() As Long
+        Get
+            Return mlngPkPayFreq
+        End Get
+        Set(ByVal Value As Long)
+            mlngPkPayFreq = Value
+        End Set
+    End Property
+    Private mlngPkPayFreq As Long
+
+    Public Property PayWM() As Integer
+        Get
+            Return mintPayWM
+        End Get
+        Set(ByVal Value As Integer)
+            mintPayWM = Value
+        End Set
+    End Property
+    Private mintPayWM As Integer
+
+    Public Property ResultsVisible() As Boolean
+        Get
+            Return mblnResultsVisible
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnResultsVisible = Value
+        End Set
+    End Property
+    Private mblnResultsVisible As Boolean
+
+    Public Property PKSection() As Long
+        Get
+            Return mlngPKSection
+        End Get
+        Set(ByVal Value As Long)
+            mlngPKSection = Value
+        End Set
+    End Property
+    Private mlngPKSection As Long
+
 End Class

@@ -373,12 +373,12 @@ Public Function BuildMessageDetails(ByRef rxdocGovTalk As MSXML2.DOMDocument30, 
   
   'Qualifier
   xeleQualifier = rxdocGovTalk.createElement("Qualifier")
-  Call ConvertEnumToString(eMsgQualifier, Me.MessageQualifier, xstrQualifier)
+  Call ConvertEnumToString(GovEnumTypes.GovEnumTypesMsgQualifier, Me.MessageQualifier, xstrQualifier)
   xnodQualifier = rxdocGovTalk.createTextNode(xstrQualifier)
   
   'Function
   xeleFunction = rxdocGovTalk.createElement("Function")
-  Call ConvertEnumToString(eMsgFunction, Me.MessageFunction, xstrFunction)
+  Call ConvertEnumToString(GovEnumTypes.GovEnumTypesMsgFunction, Me.MessageFunction, xstrFunction)
   xnodFunction = rxdocGovTalk.createTextNode(xstrFunction)
   
   'CorrelationId
@@ -386,7 +386,7 @@ Public Function BuildMessageDetails(ByRef rxdocGovTalk As MSXML2.DOMDocument30, 
   
   'Transformation
   xeleTransformation = rxdocGovTalk.createElement("Transformation")
-  Call ConvertEnumToString(eMsgTransformation, Me.Transformation, xstrTransformation)
+  Call ConvertEnumToString(GovEnumTypes.GovEnumTypesTransformation, Me.Transformation, xstrTransformation)
   xnodTransformation = rxdocGovTalk.createTextNode(xstrTransformation)
   
   'GatewayTest
@@ -469,12 +469,12 @@ Public Function BuildSenderDetails(ByRef rxdocGovTalk As MSXML2.DOMDocument30, _
   
   'Method
   xeleMethod = rxdocGovTalk.createElement("Method")
-  Call ConvertEnumToString(eAuthMethod, Me.AuthMethod, xstrMethod)
+  Call ConvertEnumToString(GovEnumTypes.GovEnumTypesAuthMethod, Me.AuthMethod, xstrMethod)
   xnodMethod = rxdocGovTalk.createTextNode(xstrMethod)
          
   'Role
   xeleRole = rxdocGovTalk.createElement("Role")
-  Call ConvertEnumToString(eAuthRole, Me.AuthRole, xstrRole)
+  Call ConvertEnumToString(GovEnumTypes.GovEnumTypesAuthRole, Me.AuthRole, xstrRole)
   xnodRole = rxdocGovTalk.createTextNode(xstrRole)
       
   'Value

@@ -1877,4 +1877,16 @@ Class clsReportValues
         End Set
     End Property
 
+    ' The data set the report run hands back.
+
+    Public Property dsDatset() As DataSet
+        Get
+            Return mdsDatset
+        End Get
+        Set(ByVal Value As DataSet)
+            mdsDatset = Value
+        End Set
+    End Property
+    Private mdsDatset As DataSet
+
 End Class

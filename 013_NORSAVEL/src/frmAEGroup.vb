@@ -556,9 +556,9 @@ ErrorTrap:
 
                 mobjAEGroup.AEGroup = txtAEGroup.Text
 
-                ' Only PS_YES is changed to PS_CHG. Any other status is saved as it was.
-                If mobjAEGroup.enmPortalStatus = enumPortalStatus.PS_YES Then
-                    mobjAEGroup.enmPortalStatus = enumPortalStatus.PS_CHG
+                ' Only Sent is changed to SendAndUpdate. Any other status is saved as it was.
+                If mobjAEGroup.enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    mobjAEGroup.enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
                 blnOK = gobjVELRERIX.TorteTecUpdateEntity("AEGroup", mobjAEGroup)
             Else

@@ -68,7 +68,7 @@ Public Class frmAEHealthCheck
             Else
                 With objClsComboBox
                     .cboControl = cboCompany
-                    blnSuccess = .PopulateCompaniesforAEHealthCheck(objClsComboBox, enmCompanyKeyFieldsOrder.Code)
+                    blnSuccess = .PopulateCompaniesforAEHealthCheck(objClsComboBox, enmCompanyKeyFieldsOrder.ClientNumber)
                 End With
             End If
             ' Index 0 is "25", matching the rows per page set in PopulateDGV. This runs while

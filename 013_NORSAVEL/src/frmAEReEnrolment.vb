@@ -214,7 +214,7 @@ Form_Unload_Error:
         Dim dtmLatestPayPeriodEndDate As Date
         Dim objPay As New clsPay
         Dim lstMessages As New List(Of clsBLLMessage)
-        Dim frmDisplayErrors As frmDisplayErrors
+        Dim frmDisplayErrors As NORMEVEX.frmDisplayErrors
 
         Try
             ' The window opens two months before the anniversary, less one day, so the latest pay
@@ -235,7 +235,7 @@ Form_Unload_Error:
             dtmEndDate = DateAdd(DateInterval.Day, -1, dtmEndDate)
 
             'intialise a calendar
-            mobjCalendar = New clsCalendar(11, Payroll.Calendar.Enums.CalendarType.AutoEnrolment)
+            mobjCalendar = New clsCalendar(11, Payroll.Calendar.Enums.CalendarType.ThreeYearReenrolment)
 
             'this date is checked against the selected date, checking that selected date is after last employee pay date.
             objPay.GetLatestPayPeriodEndDateByFKCompany(CInt(PKCompany), dtmLatestPayPeriodEndDate)
@@ -282,7 +282,7 @@ Form_Unload_Error:
             Me.Controls.Add(mobjCalendar)
 
             If lstMessages.Count > 0 Then
-                frmDisplayErrors = New frmDisplayErrors("Error populating calendar.", True, True, 0, lstMessages)
+                frmDisplayErrors = New NORMEVEX.frmDisplayErrors("Error populating calendar.", True, True, 0, lstMessages)
                 frmDisplayErrors.Show()
             End If
 
@@ -552,15 +552,15 @@ Form_Unload_Error:
 
                         ' With a single pay frequency, membership of the selected list is enough.
                         ' With multiple frequencies, the date must also be in the matching list.
-                        If mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignedSinglePayFrequency And blnSelectedDateIsAlreadyInTheList = True Then
+                        If mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForSinglePayFrequency And blnSelectedDateIsAlreadyInTheList = True Then
 
                             lblMessage1.Text = "The date selected falls in line with your current Pay Reference Period (PRP) configuration."
 
-                        ElseIf mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignedMultiPayFrequency And blnIsMatching = True Then
+                        ElseIf mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForMultiplePayFrequencies And blnIsMatching = True Then
 
                             lblMessage1.Text = "The date selected falls in line with your current Pay Reference Period (PRP) configuration for multiple pay frequencies."
 
-                        ElseIf mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignedMultiPayFrequency And blnIsMatching = False Then
+                        ElseIf mlngenmReenrolmentDateStatus = Payroll.Calendar.Enums.ReenrolmentDateStatus.AlignmentForMultiplePayFrequencies And blnIsMatching = False Then
                             lblMessage1.Text = "The date selected does not fall in line with your current Pay Reference Period (PRP) configuration for all pay frequencies. "
                             lblMessage1.ForeColor = Color.Red
                         End If
@@ -591,7 +591,7 @@ Form_Unload_Error:
         'Purpose : If validation successful saves the record.
 
         Dim objCompany As New clsCompany
-        Dim frmDisplayErrors As frmDisplayErrors
+        Dim frmDisplayErrors As NORMEVEX.frmDisplayErrors
         Dim lngFKSuccessorPRI As Integer
         Dim lstMessages As New List(Of clsBLLMessage)
 
@@ -601,10 +601,10 @@ Form_Unload_Error:
             ' DateAdd clamps to the end of the month. For example, 29/02/2024 gives 28/02/2027.
             mdrCompany.dtmNextThreeYearAnniversary = DateAdd(DateInterval.Year, 3, mdtmThreeYearAnniversary)
 
-            ' A row still marked as just received is moved to AdamOrMiscChange when this screen
+            ' A row marked as sent to the portal is marked SendAndUpdate when this screen
             ' changes it. Other statuses are left as they are.
-            If mdrCompany.lngenmPortalRowStatus = Enums.PortalRowStatus.JustRecevied Then
-                mdrCompany.lngenmPortalRowStatus = Enums.PortalRowStatus.AdamOrMiscChange
+            If mdrCompany.lngenmPortalRowStatus = Portal.Enums.PortalRowStatus.Sent Then
+                mdrCompany.lngenmPortalRowStatus = Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
             'JIRA PEN-217
@@ -612,7 +612,7 @@ Form_Unload_Error:
                 ' Errors are shown only when SaveRow returns messages. A failed save leaves Dirty
                 ' set, so Save stays enabled.
                 If lstMessages.Count > 0 Then
-                    frmDisplayErrors = New frmDisplayErrors("Company failed to save.", True, True, 0, lstMessages)
+                    frmDisplayErrors = New NORMEVEX.frmDisplayErrors("Company failed to save.", True, True, 0, lstMessages)
                     frmDisplayErrors.Show()
                 End If
             Else

@@ -68,7 +68,7 @@ ErrLabel:
         ' A variant type not listed here keeps the logos the designer leaves visible.
         Select Case gobjGlobalData.CurrentVariant.VariantType
 
-            Case g_enmVariantTypes.Payroll
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
 
                 imgTALMEVIK.Visible = True
                 imgBeldenex.Visible = False
@@ -77,7 +77,7 @@ ErrLabel:
                 imgGalralia.Visible = False
                 imgPastel.Visible = False
 
-            Case g_enmVariantTypes.Accounts
+            Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
 
                 imgTALMEVIK.Visible = False
                 imgBeldenex.Visible = False
@@ -87,7 +87,7 @@ ErrLabel:
                 imgGalralia.Visible = False
                 imgPastel.Visible = False
 
-            Case g_enmVariantTypes.Galralia
+            Case GalneRen.Payroll.Enums.VariantType.Galralia
 
                 imgTALMEVIK.Visible = False
                 imgBeldenex.Visible = False
@@ -96,7 +96,7 @@ ErrLabel:
                 imgGalralia.Visible = True
                 imgPastel.Visible = False
 
-            Case g_enmVariantTypes.Pastel
+            Case GalneRen.Payroll.Enums.VariantType.Pastel
 
                 imgTALMEVIK.Visible = False
                 imgBeldenex.Visible = False
@@ -134,7 +134,7 @@ ErrLabel:
         End If
         Select Case gobjGlobalData.CurrentVariant.VariantType
 
-            Case g_enmVariantTypes.Payroll
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
 
                 lblTaxYear.Visible = True
 
@@ -164,7 +164,7 @@ ErrLabel:
                         lblAutoEnrolment.Location = New Drawing.Point(imgPayrollManager.Location.X, imgPayrollManager.Location.Y + lngY)
                 End Select
 
-            Case g_enmVariantTypes.Galralia
+            Case GalneRen.Payroll.Enums.VariantType.Galralia
                 lblProductNameGalralia.Text = gobjGlobalData.CurrentVariant.ApplicationTitle & " "
 
                 lblProductNameGalralia.Visible = True
@@ -194,15 +194,15 @@ ErrLabel:
             imgPayrollAssistant.Visible = False
             imgPayrollAssistant.Visible = False
             Select Case gobjGlobalData.CurrentVariant.VariantType
-                Case g_enmVariantTypes.Payroll
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     imgTALMEVIKPayroll.Visible = True
-                Case g_enmVariantTypes.Accounts
+                Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                     imgDD.Visible = True
 
-                Case g_enmVariantTypes.Galralia
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     imgGalralia.Visible = True
 
-                Case g_enmVariantTypes.Pastel
+                Case GalneRen.Payroll.Enums.VariantType.Pastel
                     imgPastel.Visible = True
             End Select
 

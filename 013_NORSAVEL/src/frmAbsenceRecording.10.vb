@@ -210,13 +210,13 @@ Err_Handler:
                                     ' records never reach it. AbsentSSP records fall through both
                                     ' cases and are skipped.
                                     Select Case aobjPay(lngCount).PayStatus
-                                        Case enumPayStatus.AbsentSMP
+                                        Case modEnums.qgPayStatus.qgPayStatusAbsentSMP
                                             aobjPayFrequency = New clsLUPayFrequencys
                                             If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", aobjPay(lngCount).FKLUPayFrequency, aobjPayFrequency) Then
                                                 RetrieveLeaveStartDate(datSMPStartDate, aobjPay(lngCount).PayWM, aobjPayFrequency(1).PayFrequency, datEndDate2)
                                                 Exit For
                                             End If
-                                        Case Is <> enumPayStatus.AbsentSSP
+                                        Case Is <> modEnums.qgPayStatus.qgPayStatusAbsentSSP
                                             aobjPayFrequency = New clsLUPayFrequencys
                                             If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", aobjPay(lngCount).FKLUPayFrequency, aobjPayFrequency) Then
                                                 RetrieveLeaveStartDate(datFinalStartDate, aobjPay(lngCount).PayWM, aobjPayFrequency(1).PayFrequency, datEndDate2)
@@ -371,7 +371,7 @@ Err_Handler:
                             strMessageText = strMessageText & " - Form MAT B1 Required" & vbNewLine
                             fOK = False
                         End If
-                        If gobjGlobalData.CurrentEmployee.Gender = enumGender.qgGenderMale Then
+                        If gobjGlobalData.CurrentEmployee.Gender = modEnums.qgGenderEnum.qgGenderMale Then
                             strMessageText = strMessageText & " - Men cannot claim SMP" & vbNewLine
                             fOK = False
                         End If

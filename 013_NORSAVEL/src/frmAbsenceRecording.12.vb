@@ -238,8 +238,8 @@ ErrHandler:
             ' 2015 for qualifying weeks before the first boundary.
             intKeyTaxYear = RightString(strTaxYearStartDate, 4) - 2
 
-            Dim objPayeX1 As PAYEX
-            objPayeX1 = New PAYEX
+            Dim objPayeX1 As BELDAVO.PAYEX
+            objPayeX1 = New BELDAVO.PAYEX
 
             With objPayeX1
 
@@ -273,8 +273,8 @@ ErrHandler:
             ' string.
             intKeyTaxYear = RightString(strTaxYearStartDate, 4) - 1
 
-            Dim objPayeX2 As PAYEX
-            objPayeX2 = New PAYEX
+            Dim objPayeX2 As BELDAVO.PAYEX
+            objPayeX2 = New BELDAVO.PAYEX
 
             With objPayeX2
 
@@ -302,8 +302,8 @@ ErrHandler:
             ' Qualifying weeks on or after the start string use the year in the string itself.
             intKeyTaxYear = RightString(strTaxYearStartDate, 4)
 
-            Dim objPayeX3 As PAYEX
-            objPayeX3 = New PAYEX
+            Dim objPayeX3 As BELDAVO.PAYEX
+            objPayeX3 = New BELDAVO.PAYEX
 
             With objPayeX3
 

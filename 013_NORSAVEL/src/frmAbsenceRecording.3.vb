@@ -227,7 +227,7 @@ ErrLabel:
                         strNewAWE = InputBox("Enter Average Weekly Earnings.")
                         If IsNumeric(strNewAWE) Then
                             ' Rounded to five decimal places, e.g. 123.456789 becomes 123.45679.
-                            dblAWE = CDbl(Format(CDbl(strNewAWE), "0.00000"))
+                            dblAWE = CDbl(Strings.Format(CDbl(strNewAWE), "0.00000"))
                         End If
                     End If
                 End If    ' If colPAys.Count = 1 Then

@@ -711,7 +711,7 @@ Partial Friend Class frmAbsenceRecording
 
             ' The status is set on the in-memory employee before TorteTecUpdateEntity, so the stored
             ' employee carries it.
-            gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.PayStatusEnum.AbsentOnLeave
+            gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusSavedAndEmpChanged
 
             ' This overwrites any False put into blnSave by the branches above.
             blnSave = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

@@ -16,7 +16,7 @@ Partial Friend Class frmAbsenceRecording
         ' type turns Save off even in edit state.
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormStateAddNew
+            Case qgFormStateEnum.qgFormStateDefault
 
                 lblExpectedDate.Text = "Expected Date"
 
@@ -42,7 +42,7 @@ Partial Friend Class frmAbsenceRecording
                     .Enabled = True
                 End With
 
-            Case qgFormStateEnum.qgFormStateEditRecord
+            Case qgFormStateEnum.qgFormStateModification
 
                 cmdAddNew.Enabled = False
                 cmdDelete.Enabled = False

@@ -168,7 +168,7 @@ Public Class frmAccountManagement
 
         Try
             objCombo.cboControl = cboManagementType
-            objCombo.PopulateCompanies(objCombo, clsEnum.enmCompanyKeyFieldsOrder.CompanyName)
+            objCombo.PopulateCompanies(objCombo, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName)
             ' Preselects the current company. The resulting SelectedIndexChanged is ignored
             ' because mblnPopulated is still False.
             cboManagementType.SelectedValue = gobjGlobalData.CurrentCompany.PKCompany

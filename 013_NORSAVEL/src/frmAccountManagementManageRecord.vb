@@ -104,13 +104,13 @@ Public Class frmAccountManagementManageRecord
             lclsComboBox.cboControl = cboAccountType
             lclsComboBox.PopulateAccountType(lclsComboBox)
 
-            cboAccountType.Items.Remove(Enums.AccountType.enuDB)
+            cboAccountType.Items.Remove(Enums.AccountType.DB)
 
             If mlngFKCompany > 0 Then
-                cboAccountType.Items.Remove(Enums.AccountType.enuIR)
+                cboAccountType.Items.Remove(Enums.AccountType.RTI)
             Else
                 If mlngFKBureau > 0 Then
-                    cboAccountType.Items.Remove(Enums.AccountType.enuIR)
+                    cboAccountType.Items.Remove(Enums.AccountType.RTI)
                 End If
             End If
 
@@ -214,14 +214,14 @@ Public Class frmAccountManagementManageRecord
             If Not lngPKCredential > 0 Then
                 'Existing Credential record is not present
 
-                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.enuCompany, mlngFKCompany, 0) And lngPKCredential = 0 Then
+                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.Company, mlngFKCompany, 0) And lngPKCredential = 0 Then
                     'Account type for the given Company FK is already present in the db.
                     'Do not overwrite the account type 
 
                     lblnSuccess = False
                     pnlNotification.Visible = True
                     lclsNotificationPanel.ctrlParent = Me
-                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.MessageType_Information
+                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.Information
                     lclsNotificationPanel.pnlControl = pnlNotification
                     lclsNotificationPanel.intWidth = Me.Width
                     lclsNotificationPanel.Show("An account for this type aready exists.", larrBLLMessages)
@@ -282,14 +282,14 @@ Public Class frmAccountManagementManageRecord
             If Not lngPKCredential > 0 Then
                 'Existing Credential record is not present
 
-                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.enuCompany, mlngFKCompany, 0) And lngPKCredential = 0 Then
+                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.Company, mlngFKCompany, 0) And lngPKCredential = 0 Then
                     'Account type for the given Company FK is already present in the db.
                     'Do not overwrite the account type 
 
                     lblnSuccess = False
                     pnlNotification.Visible = True
                     lclsNotificationPanel.ctrlParent = Me
-                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.MessageType_Information
+                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.Information
                     lclsNotificationPanel.pnlControl = pnlNotification
                     lclsNotificationPanel.intWidth = Me.Width
                     lclsNotificationPanel.Show("An account for this type aready exists.", larrBLLMessages)
@@ -350,14 +350,14 @@ Public Class frmAccountManagementManageRecord
             If Not lngPKCredential > 0 Then
                 'Existing Credential record is not present
 
-                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.enuDB, 0, 0 And lngPKCredential = 0) Then
+                If Not lclsAccount.IsAccountTypeAlreadyPresent(cboAccountType.SelectedItem, Enums.CredentialType.DB, 0, 0 And lngPKCredential = 0) Then
                     'Account type for the given Credential PK is already present in the db.
                     'Do not overwrite the account type 
 
                     lblnSuccess = False
                     pnlNotification.Visible = True
                     lclsNotificationPanel.ctrlParent = Me
-                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.MessageType_Information
+                    lclsNotificationPanel.enmErrorLevel = clsEnum.enmMessageType.Information
                     lclsNotificationPanel.pnlControl = pnlNotification
                     lclsNotificationPanel.intWidth = Me.Width
                     lclsNotificationPanel.Show("An account for this type aready exists.", larrBLLMessages)

@@ -309,7 +309,7 @@ Public Class frmActivatePensionSyncPension
                 End If
 
             Else
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage("Unable to locate Pension Sync Intermediary ID", BRASAVEL.clsEnum.enmMessageType.Err))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage("Unable to locate Pension Sync Intermediary ID", BRASAVEL.clsEnum.enmMessageType.Error))
                 e.Cancel = True
             End If
 
@@ -343,7 +343,7 @@ Public Class frmActivatePensionSyncPension
                 LoadingPanel.processFailed("Submission Failed")
                 ' InnerException.ToString includes the inner stack trace, so the user sees the
                 ' full trace in the error list.
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), BRASAVEL.clsEnum.enmMessageType.Err))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), BRASAVEL.clsEnum.enmMessageType.Error))
                 LoadingPanel.ErrorList = mlsBLLMessage
 
 
@@ -382,7 +382,7 @@ Public Class frmActivatePensionSyncPension
                     e.Cancel = True
                 End If
             Else
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage("Unable to locate Pension Sync Intermediary ID", BRASAVEL.clsEnum.enmMessageType.Err))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage("Unable to locate Pension Sync Intermediary ID", BRASAVEL.clsEnum.enmMessageType.Error))
                 e.Cancel = True
             End If
 
@@ -412,7 +412,7 @@ Public Class frmActivatePensionSyncPension
             ' Check the error property to see if any exceptions were thrown.
             If e.Error IsNot Nothing Then
                 LoadingPanel.processFailed("Submission Failed")
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), BRASAVEL.clsEnum.enmMessageType.Err))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), BRASAVEL.clsEnum.enmMessageType.Error))
                 LoadingPanel.ErrorList = mlsBLLMessage
 
             Else

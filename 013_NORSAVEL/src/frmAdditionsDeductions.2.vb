@@ -93,7 +93,7 @@ Partial Friend Class frmAdditionsDeductions
                             ' A company PK of 0 is passed when no company is selected. The user
                             ' name and time are passed by reference, and the warning shows them as
                             ' they come back from the lock call.
-                            If Not LockUnlockCompany(lngCompanyPK, qgRECORD_LOCK, strUserName, dtmLockingDatetime) Then
+                            If Not LockUnlockCompany(lngCompanyPK, clsQTACBL.TorteTecRecLockEnum.RecLock, strUserName, dtmLockingDatetime) Then
                                 Call DisplayWarningMessage("Company record was locked by " & strUserName & " at " & dtmLockingDatetime & ".")
                                 ' Populated is cleared while the company is reloaded so that the
                                 ' reload cannot re-enter this setter. Value is then forced to

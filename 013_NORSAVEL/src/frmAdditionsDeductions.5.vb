@@ -33,7 +33,7 @@ Partial Friend Class frmAdditionsDeductions
 		Dim TempSyncTable As New dstTempSync.tblTempSyncDataTable
 		Dim TempSyncRow As dstTempSync.tblTempSyncRow = TempSyncTable.NewRow
 		Dim lngSyncWPK As Integer
-		Dim objAddDedData As clsAdditionDeduction
+		Dim objAddDedData As VELRERIX.clsAdditionDeduction
 		Dim genericList As List(Of clsBLLMessage) = New List(Of clsBLLMessage)
 		Dim lngselectAdditionLvw As Integer
 		Dim strTypeAddDed As String
@@ -122,7 +122,7 @@ Partial Friend Class frmAdditionsDeductions
 				' whether or not the delete worked.
 				If LockUnlockCompany(lngCompanyWPK, clsQTACBL.TorteTecRecLockEnum.RecLock, strCurrentUser, datDateTime) Then
 
-					objAddDedData = New clsAdditionDeduction
+					objAddDedData = New VELRERIX.clsAdditionDeduction
 					' blnOK is reset here from the copy result, so the outcome of any earlier
 					' batch input delete does not carry forward.
 					blnOK = CopyControlsToAdditionDeductionObject(objAddDedData)
@@ -396,7 +396,7 @@ PROC_ERR:
 	Private Function InsertAdditionDeduction() As Boolean
 
 		''Declarations
-		Dim udtAdditionDeduction As clsAdditionDeduction
+		Dim udtAdditionDeduction As VELRERIX.clsAdditionDeduction
 		Dim udtErrors As clsTALMEVIKErrors
 		Dim blnOK As Boolean
 		Dim ctl As Control = New Control
@@ -406,7 +406,7 @@ PROC_ERR:
 
 		On Error GoTo PROC_ERR
 
-		udtAdditionDeduction = New clsAdditionDeduction
+		udtAdditionDeduction = New VELRERIX.clsAdditionDeduction
 
 		'Copy data from controls to object
 
@@ -547,7 +547,7 @@ PROC_ERR:
 	Private Function UpdateAdditionDeduction() As Boolean
 
 		''Declarations
-		Dim udtAdditionDeduction As clsAdditionDeduction
+		Dim udtAdditionDeduction As VELRERIX.clsAdditionDeduction
 		Dim udtAdditionDeductions As clsAdditionDeductions
 		Dim udtErrors As clsTALMEVIKErrors
 		Dim blnOK As Boolean
@@ -557,7 +557,7 @@ PROC_ERR:
 
 		On Error GoTo PROC_ERR
 
-		udtAdditionDeduction = New clsAdditionDeduction
+		udtAdditionDeduction = New VELRERIX.clsAdditionDeduction
 
 		If tabAdditionDeduction.SelectedIndex = 0 Then
 			' The key comes from the focused item on the active tab, the same way as in the

@@ -605,8 +605,8 @@ ErrHandler:
                     objAdd.QualifyingEarnings = True
                     ' A row that is already new or modified keeps its status; only unchanged rows
                     ' are flagged as modified before the update call.
-                    If objAdd.enmPortalRowStatus = VELRERIX.clsAdditionDeduction.PortalRowStatusCode.rsUnchanged Then
-                        objAdd.enmPortalRowStatus = VELRERIX.clsAdditionDeduction.PortalRowStatusCode.rsModified
+                    If objAdd.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        objAdd.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                     ' Only the result of the last update is kept, so the closing message depends
                     ' on the last pension addition alone.

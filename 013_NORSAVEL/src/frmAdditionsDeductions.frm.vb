@@ -25,7 +25,7 @@ Partial Friend Class frmAdditionsDeductions
 
         Dim item As DataItem
         Dim objDepartments As clsDepartments
-        Dim objDepartment As clsDepartment
+        Dim objDepartment As VELRERIX.clsDepartment
 
         With robjAdditionDeduction
             ' A company must be selected; with SelectedIndex -1 the Items lookup raises and the

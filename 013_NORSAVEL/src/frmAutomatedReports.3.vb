@@ -18,6 +18,116 @@ Partial Friend Class frmAutomatedReports
 		qgFormStateDefault = 0
 		qgFormStateModification = 1
 	End Enum
+
+	Private Const mstr_MODULE_NAME As String = "frmAutomatedReports"
+
+	Private mblnDirty As Boolean
+	Private mblnPopulated As Boolean
+	Private mobjSelectionActivity As GalneRen.Payroll.clsSelectionActivity
+
+	Public Sub New()
+		MyBase.New()
+		InitializeComponent()
+	End Sub
+
+	''' <summary>
+	''' The selection the form was opened from (frmMDI.OpenAutomatedReportsForm); Nothing when opened
+	''' from the menu. Its start pay period is the period shown.
+	''' </summary>
+	Public Property SelectionActivity() As GalneRen.Payroll.clsSelectionActivity
+		Get
+			SelectionActivity = mobjSelectionActivity
+		End Get
+		Set(ByVal Value As GalneRen.Payroll.clsSelectionActivity)
+			mobjSelectionActivity = Value
+		End Set
+	End Property
+
+	Public Property Populated() As Boolean
+		Get
+			Populated = mblnPopulated
+		End Get
+		Set(ByVal Value As Boolean)
+			mblnPopulated = Value
+		End Set
+	End Property
+
+	''' <summary>
+	''' Changes are only recorded once the form is populated, so filling the controls never marks it
+	''' dirty.
+	''' </summary>
+	Public Property Dirty() As Boolean
+		Get
+			Dirty = mblnDirty
+		End Get
+		Set(ByVal Value As Boolean)
+			If Me.Populated Then
+				mblnDirty = Value
+			End If
+		End Set
+	End Property
+
+	Private Function Initialise() As Boolean
+		On Error GoTo ErrorHandler
+		Me.Populated = False
+		DisplayFormIcon(Me)
+		PopulatePayFrequencyCombo()
+		PopulateCurrentAutomatedReportRecord()
+		Me.Populated = True
+		Me.Dirty = False
+		Initialise = True
+		Exit Function
+ErrorHandler:
+		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAutomatedReports.Initialise"
+		Err.Raise(Err.Number, Err.Source, Err.Description)
+	End Function
+
+	''' <summary>
+	''' Fills cboPayFrequency from LUPayFrequency, one DataItem per frequency (ID = its key), as
+	''' PopulateCurrentAutomatedReportRecord looks the company's frequency up by item data.
+	''' </summary>
+	Private Function PopulatePayFrequencyCombo() As Boolean
+		On Error GoTo ErrorHandler
+		Dim objLUPayFrequencys As VELRERIX.clsLUPayFrequencys
+		Dim objLUPayFrequency As VELRERIX.clsLUPayFrequency
+		objLUPayFrequencys = New VELRERIX.clsLUPayFrequencys
+		PopulatePayFrequencyCombo = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPayFrequency", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectAll, objLUPayFrequencys, False, False)
+		With cboPayFrequency
+			.Items.Clear()
+			For Each objLUPayFrequency In objLUPayFrequencys.CollectionObj
+				.Items.Add(New DataItem(CType(objLUPayFrequency.PKLUPayFrequency, String), CType(objLUPayFrequency.PayFrequency, String)))
+			Next objLUPayFrequency
+			.SelectedIndex = 0
+		End With
+		Exit Function
+ErrorHandler:
+		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAutomatedReports.PopulatePayFrequencyCombo"
+		Err.Raise(Err.Number, Err.Source, Err.Description)
+	End Function
+
+	''' <summary>
+	''' A new frequency rebuilds the pay period list and selects the most popular period for it.
+	''' </summary>
+	Private Sub cboPayFrequency_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPayFrequency.SelectedIndexChanged
+		On Error GoTo ErrorHandler
+		Dim lngMostPopularPayPeriod As Integer
+		GetMostPopularPayPeriodForPayFreq(cboPayFrequency.Text, lngMostPopularPayPeriod)
+		SetPayPeriodandFrequency(modEnums.qgPayActionEnum.qgPayActionNone, lngMostPopularPayPeriod)
+		Dirty = True
+		Exit Sub
+ErrorHandler:
+		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAutomatedReports.cboPayFrequency_SelectedIndexChanged"
+		DisplayErrorMessage(Err)
+	End Sub
+
+	Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
+		On Error GoTo ErrorHandler
+		Call ModificationActions(qgModificationActionEnum.qgModificationActionClose)
+		Exit Sub
+ErrorHandler:
+		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAutomatedReports.cmdClose_Click"
+		DisplayErrorMessage(Err)
+	End Sub
 	
 	''' <summary>
 	''' If the frequency is not found, or its name matches neither list below, rblnMonthly keeps the
@@ -72,7 +182,7 @@ PROC_ERR:
 		Err.Raise(Err.Number, Err.Source, Err.Description)
 		
 	End Function
-	Private Sub cmdExport_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub cmdExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdExport.Click
 		'================================================================================
 		' Name			: cmdExport_Click
 		' Inputs		: 
@@ -132,11 +242,11 @@ PROC_ERR:
 		
 	End Sub
 	
-	Private Sub chkAEOSummary_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub chkAEOSummary_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAEOSummary.CheckStateChanged
 		Dirty = True
 	End Sub
 	
-	Private Sub chkAutopayList_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub chkAutopayList_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAutopayList.CheckStateChanged
 		Dirty = True
 	End Sub
 

@@ -543,13 +543,13 @@ cmdUndo_Click_Error:
         GoTo cmdUndo_Click_CloseAndExit
     End Sub
 
-    Private Sub frmAutomatedReports_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmAutomatedReports_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
             ShowHelp(Me)
         End If
     End Sub
 
-    Private Sub frmAutomatedReports_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmAutomatedReports_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         'Populate the form with its initial values
         On Error GoTo frmAutomatedReports_Load_Error
 

@@ -59,8 +59,8 @@ ErrorHandler:
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         On Error GoTo ErrorHandler
-        ' The format is set to bacsFFQTAC whichever option is checked.
-        gobjGlobalData.BACSFormat = BACSFileFormat.bacsFFQTAC
+        ' The format is set to qgTALMEVIK whichever option is checked.
+        gobjGlobalData.BACSFormat = qgBACSFormatEnum.qgTALMEVIK
         If optTALMEVIKGlobalBACSFile.Checked Then
             Me.CreateTALMEVIKGlobalBACSFile = True
         Else

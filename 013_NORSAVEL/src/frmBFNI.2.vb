@@ -140,7 +140,7 @@ ErrLabel:
                 '   Update Record
                 '------------------------------------------------------------------------------------------------------------------------------------
 
-                If UpdateBFNI(gobjGlobalData.TaxYear) Then
+                If SaveBFNI(gobjGlobalData.TaxYear) Then
                     ' Dirty must be cleared before the Me.Close below. Otherwise FormClosing would
                     ' ask about losing changes that have just been saved. If the update fails,
                     ' Dirty stays set and the close will prompt.

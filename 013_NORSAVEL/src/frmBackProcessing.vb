@@ -15,6 +15,14 @@ Friend Class frmBackProcessing
     Const mstr_MODULE_NAME As String = "frmBackProcessing"
     Const mbln_DEBUG_MODE As Boolean = False
 
+    ' Outcome of the search for the period to back-process to.
+    Private Enum qgBackProcessStatus
+        qgNone = 0
+        qgPeriodFound = 1
+        qgPayFrequencyChanged = 2
+        qgBackProcessToBeforeSelectedPeriod = 3
+    End Enum
+
     ''' <summary>
     ''' Replaced by PopulateCombo, BackProcess and BackProcessLeaveClosed, so it holds the pays of
     ''' the employee loaded last.
@@ -1115,7 +1123,7 @@ ExitLabel:
                                     ' lngNumberOfWeeksInPeriodForPayFrequency for the chosen
                                     ' frequency.
                                     Select Case enmPayFrequency
-                                        Case GalneRen.Payroll.Enums.PayFrequency.Monthly, GalneRen.Payroll.Enums.PayFrequency.Quarterly, GalneRen.Payroll.Enums.PayFrequency.HalfYearly
+                                        Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly
                                             Call objPayFrequencyBL.GetNumberOfWeeksFromEnum(enmPayFrequency, lngNumberOfWeeksInPeriodForPayFrequency)
                                         Case Else
                                             Call objPayFrequencyBL.GetNumberOfWeeksFromEnum(enmPayFrequency, lngNumberOfWeeksInPeriodForPayFrequency)

@@ -96,7 +96,7 @@ Partial Friend Class frmBatchRecordMaintenance
         Select Case vlngState
 
             ' SaveAddNew is offered only while inserting, and Delete only when the batch has rows.
-            Case qgFormStateEnum.qgFormStateNoData
+            Case qgFormStateEnum.qgFormStateDefault
 
                 'No 'current' record
                 Me.cmdAddNew.Enabled = True
@@ -118,7 +118,7 @@ Partial Friend Class frmBatchRecordMaintenance
                     .Enabled = True
                 End With
 
-            Case qgFormStateEnum.qgFormStateData
+            Case qgFormStateEnum.qgFormStateModification
 
                 Me.cmdAddNew.Enabled = False
                 Me.cmdSave.Enabled = True

@@ -30,6 +30,16 @@ Public Class frmBeneficiaries
         qgFormStateModification = 1
     End Enum
 
+    ''' <summary>
+    ''' The running variant as CurrentVariant.VariantType holds it (DisplayFormIcon).
+    ''' </summary>
+    Private Enum qgVariantTypeEnum
+        qgVariantDefault = 0
+        qgVariantDD = 1
+        qgVariantGalralia = 2
+        qgVariantPastel = 3
+    End Enum
+
     Public Property Initialised() As Boolean
         Get
             Initialised = mblnInitialised
@@ -134,14 +144,14 @@ ErrLabel:
         frmCurrent = rfrmCurrent
         With gobjGlobalData.CurrentVariant
             Select Case .VariantType
-                Case qgVariantDefault
+                Case qgVariantTypeEnum.qgVariantDefault
                     rfrmCurrent.Icon = New System.Drawing.Icon(My.Application.Info.DirectoryPath & _
                                 "\TALMEVIK.ico")
-                Case qgVariantDD
+                Case qgVariantTypeEnum.qgVariantDD
                     rfrmCurrent.Icon = frmSplashDD.Icon
-                Case qgVariantGalralia
+                Case qgVariantTypeEnum.qgVariantGalralia
                     rfrmCurrent.Icon = frmSplashGalralia.Icon
-                Case qgVariantPastel
+                Case qgVariantTypeEnum.qgVariantPastel
                     rfrmCurrent.Icon = frmSplashPastel.Icon
             End Select
         End With

@@ -340,7 +340,7 @@ Public Class frmBuildCompanyInvoice
 
         Dim blnReturn As Boolean = True
         Dim objBLLInvoice As New BRASAVEL.clsInvoice
-        Dim objMessage As New List(Of clsMessage)
+        Dim objMessage As New List(Of GalneRen.Generic.clsMessage)
 
         Try
             objBLLInvoice.SaveCompanyRegularChargesForInvoice(mlngFKCompany, mlngPKInvoice, mintPayslipQuantityTP, objMessage)
@@ -369,7 +369,7 @@ Public Class frmBuildCompanyInvoice
         Try
             ' Existing automatic items for this invoice are removed first, so a refresh replaces
             ' them rather than adding a second copy.
-            objBLLInvoice.DeleteInvoiceItemRowsByFKInvoiceAndAmountType(mlngPKInvoice, Enums.AmountType.Automatic)
+            objBLLInvoice.DeleteInvoiceItemRowsByFKInvoiceAndAmountType(mlngPKInvoice, Enums.AmountType.SystemRate)
             objQueryFilters.intFKCompany = mlngFKCompany
             objQueryFilters.intPKInvoice = mlngPKInvoice
             objQueryFilters.dtmDateToAutoPopulateFrom = DateTime.Now
@@ -762,7 +762,7 @@ Public Class frmBuildCompanyInvoice
 
         Dim blnReturn As Boolean = True
         Dim objBLLInvoice As New BRASAVEL.clsInvoice
-        Dim objMessage As New List(Of clsMessage)
+        Dim objMessage As New List(Of GalneRen.Generic.clsMessage)
         Dim objBLLMessage As New BRASAVEL.clsBLLMessage
 
         Try
@@ -863,14 +863,14 @@ Public Class frmBuildCompanyInvoice
                 mdrInvoice.dtmDateCreated = mdtmDateAutomaticallyPopulated
             End If
 
-            ' A credit invoice is saved as Created and Credited. Any other invoice is saved as
-            ' InProgress and Regular.
+            ' A credit invoice is saved as Generated and Credit. Any other invoice is saved as
+            ' Building and Invoice.
             If mlngPKInvoiceToCredit > 0 Then
-                mdrInvoice.lngenmStatus = Enums.InvoiceStatus.Created
-                mdrInvoice.lngenmInvoiceType = Enums.InvoiceType.Credited
+                mdrInvoice.lngenmStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Generated
+                mdrInvoice.lngenmInvoiceType = GalneRen.Invoicing.Enums.InvoiceType.Credit
             Else
-                mdrInvoice.lngenmStatus = Enums.InvoiceStatus.InProgress
-                mdrInvoice.lngenmInvoiceType = Enums.InvoiceType.Regular
+                mdrInvoice.lngenmStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Building
+                mdrInvoice.lngenmInvoiceType = GalneRen.Invoicing.Enums.InvoiceType.Invoice
             End If
 
             'Save the invoice

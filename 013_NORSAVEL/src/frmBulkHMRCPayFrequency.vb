@@ -39,7 +39,7 @@ Err_Handler:
                 ' An error raised inside this project gets this method's name as its Source. Any
                 ' other source is kept after the name, and the error is then raised again to the
                 ' caller.
-                If UCase(.Source) = conPROJECT_NAME Then
+                If UCase(.Source) = gstr_PROJECT_NAME Then
                     'append method name to the existing source text
                     .Source = ("frmBulkHMRCPayFrequency.Dirty (Property Let)")
                 Else
@@ -77,7 +77,7 @@ Exit_Sub:
 
 Err_Handler:
         With Err
-            If UCase(.Source) = conPROJECT_NAME Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 'append method name to the existing source text
                 .Source = ("frmBulkHMRCPayFrequency.EnableControls")
             Else
@@ -148,7 +148,7 @@ Exit_Sub:
 
 Err_Handler:
         With Err
-            If UCase(.Source) = conPROJECT_NAME Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 'append method name to the existing source text
                 .Source = ("frmBulkHMRCPayFrequency.cmdUpdate_Click")
             Else

@@ -374,11 +374,11 @@ ErrHandler:
         Dim ldblPayRate As Double
         Dim ldblUpdatedPay As Double
         Dim lclsEmployees As clsEmployees
-        Dim lclsEmployee As clsEmployee
+        Dim lclsEmployee As VELRERIX.clsEmployee
         Dim lclsPayHistorys As clsPayHistorys
         Dim lstrSearchOn As String
-        Dim lclsPayHistory As clsPayHistory
-        Dim lclsTempBulkPayment As clsTempBulkPayment
+        Dim lclsPayHistory As VELRERIX.clsPayHistory
+        Dim lclsTempBulkPayment As VELRERIX.clsTempBulkPayment
         Dim llngNewPayId As Long
         Dim intI As Integer
         Dim liPayHistoryPK As Integer
@@ -407,7 +407,7 @@ ErrHandler:
                 ' changed. Salaried staff are changed only for Salary, hourly staff only for
                 ' Hourly.
                 If lclsEmployee.Salaried = optPayRateIndicator(0).Checked And lblnFound Then
-                    lclsTempBulkPayment = New clsTempBulkPayment
+                    lclsTempBulkPayment = New VELRERIX.clsTempBulkPayment
                     With lclsTempBulkPayment
                         ' One audit row per changed employee holds the name, staff number, and old
                         ' and new rate.
@@ -442,7 +442,7 @@ ErrHandler:
 
                     ' Only one of PayRate and Salary is computed per run; the other field in this
                     ' new row stays 0.
-                    lclsPayHistory = New clsPayHistory
+                    lclsPayHistory = New VELRERIX.clsPayHistory
                     With lclsPayHistory
                         .StdHours = lclsEmployees.Item(1).StdHours
                         .PayRate = ldblPayRate
@@ -535,7 +535,7 @@ ErrHandler:
         Dim lblnFound As Boolean
         Dim lclsEmployeesForCompanys As clsEmployeesForCompanys
         Dim lclsEmployeesForCompany As clsEmployeesForCompany
-        Dim lclsCompany As clsCompany
+        Dim lclsCompany As VELRERIX.clsCompany
         Dim lenmSort As clsQTACBL.TorteTecSortEmployeeField
         Dim lblnIncludeLeavers As Boolean
         Dim llngCount As Integer
@@ -598,7 +598,7 @@ ErrHandler:
         Dim lblnOK As Boolean
         Dim lstrMessage As String
         Dim lclsLUPayFrequencys As clsLUPayFrequencys
-        Dim lclsLUPayFrequency As clsLUPayFrequency
+        Dim lclsLUPayFrequency As VELRERIX.clsLUPayFrequency
         Dim lctlCombo As ComboBox
         Dim llngFKforSelect As Integer
         Dim lrstSorted As ADODB.Recordset

@@ -342,7 +342,7 @@ ErrLabel:
                     ' In the pension-only feature set the NEST checks run once per run, on the
                     ' first record that is not skipped. A True result aborts the whole run before
                     ' any record is applied.
-                    If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = modEnums.qgConfigFeatureSets.qgCFSPensionOnly Then
+                    If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
                         If Not proceed Then
                             With objTempBatchInput
                                 dtmPayslipDate = GetPayslipdateForPayPeriod(.Amount, gobjGlobalData.CurrentEmployee.FKLUPayFrequency)
@@ -1352,7 +1352,7 @@ ErrLabel:
                     ' For a preloaded employee the last and start periods are moved to this
                     ' period. ValidateEmployee then sees a last period equal to the requested one,
                     ' not greater.
-                    If gobjGlobalData.CurrentEmployee.LastPayStatus = qgEmployeeStatus.qgEmployeeStatusPreLoaded Then
+                    If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusPreLoaded Then
                         gobjGlobalData.CurrentEmployee.LastPayWM = gobjGlobalData.PaySelectionTaxWm
                         gobjGlobalData.CurrentEmployee.LastTaxWM = gobjGlobalData.PaySelectionTaxWm
                         gobjGlobalData.CurrentEmployee.StartPayWM = gobjGlobalData.PaySelectionTaxWm
@@ -1624,7 +1624,7 @@ ErrLabel:
                         ' The scheme type follows the fund: ECONS_CONS funds take the
                         ' salary-exchange type, net pay funds take the NPA type, and all others
                         ' take the NPNA type.
-                        If objPensionFund.ECONSCONSelection = qgECONSCONS.qgECONS_CONS Then
+                        If objPensionFund.ECONSCONSelection = modEnums.qgPensionSelectionEnum.qgPensionSelectionCOSR Then
                             newPayPension.FKLUPensionSchemeType = lngSchemeTypeSalaryExchange
                         ElseIf objPensionFund.NetPayArrangement = True Then
                             newPayPension.FKLUPensionSchemeType = lngSchemeTypeNPA
@@ -2540,7 +2540,7 @@ ErrLabel:
         ' forced it, even if nobody was rejected.
         If rlngAnomaliesCount > 0 Or rblnRunAnomaly Or rlngWarningsCount > 0 Then
             objReportValues = New clsReportValues
-            objReportValues.ReportId = modEnums.qgReports.qgRepPayAnomalyReport
+            objReportValues.ReportId = glng_R50_ANOMALIES
             InitReport(objReportValues, Nothing)
             objReportValues = Nothing
         End If

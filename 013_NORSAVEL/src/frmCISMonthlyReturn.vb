@@ -1233,7 +1233,7 @@ ErrLabel:
 		Dim intMonths As Integer
 		Dim intEmployee As Integer
 		
-		Dim colDirectors As clsDirectorPartners
+		Dim colDirectors As clsPartnerDetailss
 		Dim colColumnHeader As System.Windows.Forms.ColumnHeader
 		
 		With lvwSubContractors
@@ -1636,8 +1636,8 @@ ErrLabel:
 		Dim blnCounting As Boolean
 		Dim xdocGovTalk As MSXML2.DOMDocument30
 		Dim objGT As clsGovTalkData
-		Dim colDirectors As clsDirectorPartners
-		Dim objDirector As clsDirectorPartner
+		Dim colDirectors As clsPartnerDetailss
+		Dim objDirector As clsPartnerDetails
 		
 		objGT = Nothing
 		
@@ -1768,7 +1768,6 @@ ErrLabel:
 		Dim intAns As Integer
 		Dim objMonthEnd As clsEOYTotal
 		Dim strCompanyNameTemp As String
-		Dim colQueries As clsQueries
 		'UPGRADE_WARNING: Dim has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADD-D8FE-4819-A36C-6DEDAF088CC7"'
 		Dim strFileName As String
 		Dim fFBI As frmSubmission

@@ -160,7 +160,7 @@ DirtyErr:
 
         With objReportValues
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = qgReportId.qgReportCISSubcontractor
+            .ReportId = glng_R128_CIS_VERIFICATION
             .EmployeeId = mlngPKEmployee
         End With
 

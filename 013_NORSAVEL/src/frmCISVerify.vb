@@ -380,7 +380,7 @@ ErrLabel:
 
                                 objIRHeader = New clsIRheader
                                 objSender = New GovGateway.clsGovTalkMessage
-                                If gobjVELRERIX.TorteTecSelectEntities("FBIRegistration", qgSelectOneEntity, objReg) Then
+                                If gobjVELRERIX.TorteTecSelectEntities("FBIRegistration", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objReg) Then
                                     objContact = New VELRERIX.clsContacts
                                     blnError = gobjVELRERIX.TorteTecSelectEntity("Contact", objReg.Item(1).FKContact, objContact)
                                     objContact1 = New VELRERIX.clsContacts
@@ -543,7 +543,7 @@ ErrLabel:
             End With
         Else
             Dim objReg As New clsFBIRegistrations
-            If gobjVELRERIX.TorteTecSelectEntities("FBIRegistration", qgSelectOneEntity, objReg) Then
+            If gobjVELRERIX.TorteTecSelectEntities("FBIRegistration", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objReg) Then
                 txtSenderID.Text = objReg.Item(1).SenderId
                 txtPassword.Text = objReg.Item(1).AuthenicationValue
                 txtRetypePassword.Text = objReg.Item(1).AuthenicationValue

@@ -582,7 +582,7 @@ Partial Friend Class frmCSVEmployeeImport
                                 ' A row waiting with SyncToPortal is moved to Ready before
                                 ' saving. Invalid rows are not saved, so they keep their
                                 ' status.
-                                If objCurrentEmployeeObj.enmPortalRowStatus = TALMEVIK18PortalBL.clsPortal.enumPortalRowStatus.SyncToPortal Then objCurrentEmployeeObj.enmPortalRowStatus = TALMEVIK18PortalBL.clsPortal.enumPortalRowStatus.Ready
+                                If objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                                 ' The created counter counts only successful inserts.
                                 If modDeclarations.gobjVELRERIX.TorteTecInsertEntity("employee", objCurrentEmployeeObj) Then
@@ -604,7 +604,7 @@ Partial Friend Class frmCSVEmployeeImport
                         Else
 
                             'Existing employee - update the record
-                            If objCurrentEmployeeObj.enmPortalRowStatus = TALMEVIK18PortalBL.clsPortal.enumPortalRowStatus.SyncToPortal Then objCurrentEmployeeObj.enmPortalRowStatus = TALMEVIK18PortalBL.clsPortal.enumPortalRowStatus.Ready
+                            If objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                             ' The updated counter counts only successful updates, so a failed
                             ' update leaves no count and no anomaly entry.
@@ -704,7 +704,7 @@ Partial Friend Class frmCSVEmployeeImport
         If InvalidEmployeeCount > 0 Then
 
             objReportValues = New clsReportValues
-            objReportValues.ReportId = modReports.enumReports.SubcontractorNotInFileReportID
+            objReportValues.ReportId = glng_R62_IMPORT_ANOMALY
             'need to load detail for report from Report Value object
 
             modReports.InitReport(objReportValues, Nothing)

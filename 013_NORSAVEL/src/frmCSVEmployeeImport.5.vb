@@ -129,7 +129,7 @@ Partial Friend Class frmCSVEmployeeImport
                 End If
                 ' A pay date on or before the fixed cutoff less one year moves forward seven days,
                 ' and only once.
-                If .PayDate <= DateAdd(DateInterval.Year, -1, "2018-04-05") Then
+                If .PayDate <= DateAdd(DateInterval.Year, -1, CDate("2018-04-05")) Then
                     'Check no date was created in current tax year (it's buggy now that Classic Gold databases are getting older!)
                     .PayDate = DateAdd(DateInterval.Day, 7, .PayDate) 'Push back to current tax year!
                 End If
@@ -183,7 +183,7 @@ Partial Friend Class frmCSVEmployeeImport
 
                 .MonthStartDate = DateAdd(DateInterval.Day, 1, .MonthStartDate)
                 'Check no date was created in current tax year (it's buggy now that Classic Gold databases are getting older!)
-                If .MonthStartDate <= DateAdd(DateInterval.Year, -1, "2018-04-05") Then
+                If .MonthStartDate <= DateAdd(DateInterval.Year, -1, CDate("2018-04-05")) Then
                     .MonthStartDate = DateAdd(DateInterval.Day, 7, .MonthStartDate) 'Push back to current tax year!
                 End If
 

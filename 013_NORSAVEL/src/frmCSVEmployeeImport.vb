@@ -9,6 +9,116 @@ Partial Friend Class frmCSVEmployeeImport
     Private mlngPKDivision As Integer
     Private mlngPKDepartment As Integer
     Private mlngPKLocation As Integer
+    Private mblnEmployeeImport As Boolean
+    Private mblnGalralia As Boolean
+    Private mblnPenYTDSS As Boolean
+    Private mblnImportHRToolkit As Boolean
+    Private mblnExportHRToolkit As Boolean
+    Private mblnFPSXML As Boolean
+    Private mblnEPSXML As Boolean
+    Private mblnLiabilitySpreadsheet As Boolean
+
+    ' The caller sets one of these mode flags before ShowDialog; Initialise, cmdSearch_Click and
+    ' cmdImport_Click test them in turn. With none set the form runs the company export.
+    Public Property EmployeeImport() As Boolean
+        Get
+            EmployeeImport = mblnEmployeeImport
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnEmployeeImport = Value
+        End Set
+    End Property
+
+    Public Property Galralia() As Boolean
+        Get
+            Galralia = mblnGalralia
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnGalralia = Value
+        End Set
+    End Property
+
+    Public Property PenYTDSS() As Boolean
+        Get
+            PenYTDSS = mblnPenYTDSS
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnPenYTDSS = Value
+        End Set
+    End Property
+
+    Public Property ImportHRToolkit() As Boolean
+        Get
+            ImportHRToolkit = mblnImportHRToolkit
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnImportHRToolkit = Value
+        End Set
+    End Property
+
+    Public Property ExportHRToolkit() As Boolean
+        Get
+            ExportHRToolkit = mblnExportHRToolkit
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnExportHRToolkit = Value
+        End Set
+    End Property
+
+    Public Property FPSXML() As Boolean
+        Get
+            FPSXML = mblnFPSXML
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnFPSXML = Value
+        End Set
+    End Property
+
+    Public Property EPSXML() As Boolean
+        Get
+            EPSXML = mblnEPSXML
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnEPSXML = Value
+        End Set
+    End Property
+
+    Public Property LiabilitySpreadsheet() As Boolean
+        Get
+            LiabilitySpreadsheet = mblnLiabilitySpreadsheet
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnLiabilitySpreadsheet = Value
+        End Set
+    End Property
+
+    Public Property PKDepartment() As Integer
+        Get
+            PKDepartment = mlngPKDepartment
+        End Get
+        Set(ByVal Value As Integer)
+            mlngPKDepartment = Value
+        End Set
+    End Property
+
+    Public Property PKDivision() As Integer
+        Get
+            PKDivision = mlngPKDivision
+        End Get
+        Set(ByVal Value As Integer)
+            mlngPKDivision = Value
+        End Set
+    End Property
+
+    Public Property PKLocation() As Integer
+        Get
+            PKLocation = mlngPKLocation
+        End Get
+        Set(ByVal Value As Integer)
+            mlngPKLocation = Value
+        End Set
+    End Property
+
 
     Public WithEvents lblDestination As System.Windows.Forms.Label
     Public WithEvents txtCompany As System.Windows.Forms.TextBox

@@ -129,7 +129,7 @@ ErrLabel:
 		
 	End Sub
 	
-	Private Sub chkAllPayFreq_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub chkAllPayFreq_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkAllPayFreq.CheckStateChanged
 		On Error GoTo ErrLabel
 		
 		If chkAllPayFreq.CheckState = System.Windows.Forms.CheckState.Checked Then

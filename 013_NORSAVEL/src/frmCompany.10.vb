@@ -28,7 +28,7 @@ Partial Friend Class frmCompany
 			End If
 			' The type is stored as the enum's numeric value in text form, so it is compared with
 			' CStr of the enum rather than its name.
-			If lclsContact.EmailType = CStr(enumType.enumWork) Then
+			If lclsContact.EmailType = CStr(qgWorkHomeType.qgWorkHomeTypeWork) Then
 				chkEmailWork.Checked = True
 			Else
 				chkEmailWork.Checked = False
@@ -45,7 +45,7 @@ Partial Friend Class frmCompany
 			Else
 				chkFaxPreferred.Checked = False
 			End If
-			If lclsContact.FaxType = CStr(enumType.enumWork) Then
+			If lclsContact.FaxType = CStr(qgWorkHomeType.qgWorkHomeTypeWork) Then
 				chkFaxWork.Checked = True
 			Else
 				chkFaxWork.Checked = False
@@ -65,7 +65,7 @@ Partial Friend Class frmCompany
 			Else
 				chkTelephonePreferred.Checked = False
 			End If
-			If lclsContact.TelephoneType = CStr(enumType.enumWork) Then
+			If lclsContact.TelephoneType = CStr(qgWorkHomeType.qgWorkHomeTypeWork) Then
 				chkTelephoneWork.Checked = True
 			Else
 				chkTelephoneWork.Checked = False

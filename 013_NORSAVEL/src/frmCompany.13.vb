@@ -30,7 +30,7 @@ Partial Friend Class frmCompany
             If gobjVELRERIX.TorteTecValidateBankAccount(objBankAccount, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 ' Focus moves to the control behind the first entry only when that entry is
                 ' error-level. A lower level leaves focus where it is. Item(1) needs at least one
                 ' entry whenever validation returns False.
@@ -93,7 +93,7 @@ InsertBankAccount_Error:
             If gobjVELRERIX.TorteTecValidateBankAccount(objBankAccount, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)
@@ -164,7 +164,7 @@ InsertBankAccountHMRC_Error:
             If gobjVELRERIX.TorteTecValidateCompany(objCompany, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)
@@ -233,7 +233,7 @@ InsertCompany_Error:
             If gobjVELRERIX.TorteTecValidateCompanyMonth(objCompanyMonth, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)
@@ -295,7 +295,7 @@ InsertCompanyMonths_Error:
             If gobjVELRERIX.TorteTecValidateCompanyWeek(objCompanyWeek, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)
@@ -353,7 +353,7 @@ InsertCompanyWeeks_Error:
             If gobjVELRERIX.TorteTecValidateCompanyTwoWeek(objCompanyTwoWeek, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)
@@ -411,7 +411,7 @@ InsertCompanyTwoWeeks_Error:
             If gobjVELRERIX.TorteTecValidateCompanyFourWeek(objCompanyFourWeek, objErrors) Then
                 blnOK = True
             Else
-                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK)
+                DisplayTorteTec2ValidationErrors(objErrors, "Insert new", blnOK, False)
                 If objErrors.Item(1).ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceError Then
                     If GetControlFromTagProperty(objErrors.Item(1).ErrorPropertyName, Me, objErrorControl, lngErrorLineNo) Then
                         Call SetFocusByTagDetails(objErrorControl, lngErrorLineNo)

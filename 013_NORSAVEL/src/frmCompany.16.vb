@@ -33,7 +33,7 @@ Partial Friend Class frmCompany
             ' On insert the name always counts as changed. On update it counts only when the
             ' trimmed name, or the forenames display setting, differs from the loaded mobjCompany.
             If ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
-                If (Not LTrim(RTrim(mobjCompany.CompanyName)) = LTrim(RTrim(txtCompanyName.Text))) Or (Not mobjCompany.DisplayForenames = CBool(Abs(chkDisplay(0).CheckState))) Then
+                If (Not LTrim(RTrim(mobjCompany.CompanyName)) = LTrim(RTrim(txtCompanyName.Text))) Or (Not mobjCompany.DisplayForenames = CBool(System.Math.Abs(chkDisplay(0).CheckState))) Then
                     CompanyNameChanged = True
                 End If
             Else
@@ -440,10 +440,10 @@ Partial Friend Class frmCompany
                 End If
 
                 If radAlignPayPeriodEnd.Checked Then
-                    mintPayPeriodPRPTypeNew = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PRPForAlignToEndOfPayPeriod
+                    mintPayPeriodPRPTypeNew = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod
                 Else
                     If radAlignPayslipDate.Checked Then
-                        mintPayPeriodPRPTypeNew = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PRPForAlignToPayslipDate
+                        mintPayPeriodPRPTypeNew = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PRPisPayDate
                     End If
                 End If
 

@@ -32,12 +32,12 @@ ErrHnd:
     End Function
     Private Function CreateForiegnTaxDeduction(ByVal vlngFKCompany As Long) As Boolean
         Dim objDepartments As clsDepartments
-        Dim objDepartment As clsDepartment
+        Dim objDepartment As VELRERIX.clsDepartment
         Dim objGeneralLedgers As clsGeneralLedgers
-        Dim objGeneralLedger As clsGeneralLedger
+        Dim objGeneralLedger As VELRERIX.clsGeneralLedger
 
         Dim objADRecordset As ADODB.Recordset
-        Dim objAdditionDeduction As clsAdditionDeduction
+        Dim objAdditionDeduction As VELRERIX.clsAdditionDeduction
         Dim strSQL As String
         Dim lngAddDeducID As Long
 
@@ -51,7 +51,7 @@ ErrHnd:
             objADRecordset.LockType = ADODB.LockTypeEnum.adLockOptimistic
             If gobjVELRERIX.TorteTecSelectRecordset(strSQL, objADRecordset, ADODB.LockTypeEnum.adLockOptimistic) Then
                 If objADRecordset.RecordCount = 0 Then
-                    objAdditionDeduction = New clsAdditionDeduction
+                    objAdditionDeduction = New VELRERIX.clsAdditionDeduction
                     With objAdditionDeduction
 
                         .Addition = False
@@ -187,7 +187,7 @@ ErrHnd:
     Private Function GenerateTaxMonthsWithSameDates(ByVal vstrPayslipDayNumber As Integer, ByVal vstrPayPeriodEndDate As String) As Boolean
 
         Dim intMonthNumber As Integer
-        Dim objCompanyMonth As clsCompanyMonth
+        Dim objCompanyMonth As VELRERIX.clsCompanyMonth
         Dim strDate As String
         Dim LeapYear As Boolean
 
@@ -346,7 +346,7 @@ ErrHnd:
     Private Function GenerateTaxMonthsWithDifferentDates(ByVal vlngWeekday As Integer, ByVal vlngWeekNumber As Integer, ByVal vstrPayPeriodEndDate As String) As Boolean
 
         Dim intMonthNumber As Integer
-        Dim objCompanyMonth As clsCompanyMonth
+        Dim objCompanyMonth As VELRERIX.clsCompanyMonth
         Dim dtStart As Date
         Dim strDate As String = " "
         Dim LeapYear As Boolean
@@ -470,7 +470,7 @@ ErrHnd:
         Dim lngWeekIndex As Integer
         Dim strTaxDate As String
         Dim strNewDate As String
-        Dim objCompanyWeek As clsCompanyWeek
+        Dim objCompanyWeek As VELRERIX.clsCompanyWeek
 
         dtPayslipDate = CDate(vstrPayslipDate)
         dtPayPeriodEndDate = CDate(vstrPayPeriodEndDate)
@@ -504,7 +504,7 @@ ErrHnd:
         Dim lngWeekIndex As Integer
         Dim strTaxDate As String
         Dim strNewDate As String
-        Dim objCompanyTwoWeek As clsCompanyTwoWeek
+        Dim objCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek
         Dim lngFKCompany As Long
 
         dtPayslipDate = CDate(vstrPayslipDate)

@@ -170,7 +170,7 @@ Partial Friend Class frmCompany
                     If bOK Then
                         'now do the store values procedure for each employee
                         For Each Pay In Pays.CollectionObj
-                            If InStr(1, strFrequencies, Pay.FKLUPayFrequency) > 0 Then
+                            If InStr(1, strFrequencies, CStr(Pay.FKLUPayFrequency)) > 0 Then
                                 EmployeeBF = New clsEmployeeBF
                                 With EmployeeBF
                                     .FKEmployee = Pay.FKEmployee

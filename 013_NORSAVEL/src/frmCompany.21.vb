@@ -60,7 +60,7 @@ Partial Friend Class frmCompany
                 If mobjEmployee.ActiveAEPension = False And CDate2Julian(mobjEmployee.JoinDate) > CDate2Julian(gobjGlobalData.CurrentCompany.DutyStart) Then
 
                     'Does the employee have a deferral date?
-                    If CDate(mobjEmployee.WorkerPostponeDate.ToString("dd/MM/yyyy")) > clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
+                    If CDate(mobjEmployee.WorkerPostponeDate.ToString("dd/MM/yyyy")) > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
 
                         If CDate2Julian(mobjEmployee.JoinDate) > CDate2Julian(gobjGlobalData.CurrentCompany.DutyStart) Then
                             dtmPostponementStartDate = mobjEmployee.JoinDate
@@ -140,10 +140,10 @@ Partial Friend Class frmCompany
                         'Update the employee with the new deferral date..
                         mobjEmployee.WorkerPostponeDate = dtmNewEmployeePostponementEndDate
 
-                        ' Only qgNoAction is raised to qgUpdate, so a row already marked with
+                        ' Only Sent is raised to SendAndUpdate, so a row already marked with
                         ' another portal status keeps it.
-                        If mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgNoAction Then
-                            mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgUpdate
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         ' mblnSuccess is overwritten for each employee, so the function returns
@@ -155,8 +155,8 @@ Partial Friend Class frmCompany
 
                         'No deferral date so clear the employee's postponement flag ..
 
-                        If mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgNoAction Then
-                            mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgUpdate
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         ' Only the flag is reset here, and WorkerPostponeDate is left unchanged.
@@ -200,7 +200,7 @@ ErrorHandler:
 
         ' This is the default alignment. The staging branch below overwrites it from the radio
         ' buttons before it is used.
-        enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.qgPayPeriodPRPisAlignedToPayPeriodEnd
+        enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod
         Dim lngPayFrequencyID As Long
         Dim mobjLUPayFrequency As New BRASAVEL.clsLUPayFrequency
         Dim strPayFrequencyDescription As String = ""
@@ -277,8 +277,8 @@ ErrorHandler:
                                 ' Item(1) below reads the first row of this lookup.
                                 mblnSuccess = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", lngPayFrequencyID, mobjLUPayFrequencys)
 
-                                If radAlignPayPeriodEnd.Checked Then : enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.qgPayPeriodPRPisAlignedToPayPeriodEnd
-                                Else : enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.qgPayPeriodPRPisAlignedToTaxperiod
+                                If radAlignPayPeriodEnd.Checked Then : enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod
+                                Else : enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.TaxPeriod
                                 End If
 
                                 If radPRPAlignTaxPeriod.Checked Then mobjLUPayFrequency.GetDescriptionFromPK(strPayFrequencyDescription, lngPayFrequencyID)
@@ -379,8 +379,8 @@ ErrorHandler:
 
                         End Select
 
-                        If mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgNoAction Then
-                            mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgUpdate
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         mblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", mobjEmployee)
@@ -388,8 +388,8 @@ ErrorHandler:
                     Else
                         'Employee is just on through the merged postponements so the instruction is they should not be enrolled until the 36th month
                         'there is no postponement for re-enrolling or brand new onto staged or pre staged companies.
-                        If mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgNoAction Then
-                            mobjEmployee.enmPortalRowStatus = enmPortalRowStatus.qgUpdate
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         ' The postponement date is left as stored, and only the flag changes.

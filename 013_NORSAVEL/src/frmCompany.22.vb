@@ -124,17 +124,17 @@ Partial Class frmCompany
                             ' frequency. That key is passed as the first argument, so each
                             ' weekly-based frequency is updated with its own difference. If the
                             ' lookup fails, that frequency is skipped.
-                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.Weekly) = True Then
+                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.PayFrequencyWeekly) = True Then
                                 objEmployee.ExecuteUpdateWeeklyEJPostponementDate(gobjGlobalData.CurrentCompany.PKCompany, _
                                                     intWeekDiff, vintWeeklyEJDifference, lngRecordsUpdated)
                             End If
 
-                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.TwoWeekly) = True Then
+                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.PayFrequency2Weekly) = True Then
                                 objEmployee.ExecuteUpdateWeeklyEJPostponementDate(gobjGlobalData.CurrentCompany.PKCompany, _
                                                     intWeekDiff, vintTwoWeeklyEJDifference, lngRecordsUpdated)
                             End If
 
-                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.FourWeekly) = True Then
+                            If objLUPayFrequency.GetPKFromEnum(intWeekDiff, PayFrequency.PayFrequency4Weekly) = True Then
                                 objEmployee.ExecuteUpdateWeeklyEJPostponementDate(gobjGlobalData.CurrentCompany.PKCompany, _
                                                     intWeekDiff, vintFourWeeklyEJDifference, lngRecordsUpdated)
                             End If

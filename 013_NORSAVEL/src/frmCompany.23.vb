@@ -711,11 +711,11 @@ PROC_EXIT:
 								objEmployee.HolidayGPPer = CDbl(txtHolidayGPPer.Text)
 								' Only an unchanged row is switched to updated, so a row already
 								' carrying another status keeps it.
-								If objEmployee.enmPortalRowStatus = rowUnchanged Then
-									objEmployee.enmPortalRowStatus = rowUpdated
+								If objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+									objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 								End If
-								If objEmployee.enmPortalRowStatus = rowUnchanged Then
-									objEmployee.enmPortalRowStatus = rowUpdated
+								If objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+									objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 								End If
 								SetEmployeeHolGPPer = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployee)
 							End If

@@ -587,7 +587,7 @@ PROC_ERR:
     End Function
 
     Private Function EnableStagingDate() As Boolean
-        Dim mobjEmployee As New clsEmployee
+        Dim mobjEmployee As New BRASAVEL.clsEmployee
         Dim iCountEmp As Integer
 
 

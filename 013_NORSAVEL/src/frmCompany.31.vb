@@ -21,7 +21,7 @@ Partial Friend Class frmCompany
         On Error GoTo Err_Handler
 
         Dim objAdditionDeductions As clsAdditionDeductions
-        Dim objAdditionDeduction As clsAdditionDeduction
+        Dim objAdditionDeduction As VELRERIX.clsAdditionDeduction
 
         objAdditionDeductions = New clsAdditionDeductions
         If gobjVELRERIX.TorteTecSelectEntityByFK("AdditionDeduction", "Company", vlngPKCompany, objAdditionDeductions, "") Then
@@ -86,9 +86,9 @@ Err_Handler:
 
         IdentifyGeneralLedgerRecord(vlngPKCompany, "", objGeneralLedgers, lngFKGL)
 
-        Dim objAdditionDeduction As clsAdditionDeduction
+        Dim objAdditionDeduction As VELRERIX.clsAdditionDeduction
 
-        objAdditionDeduction = New clsAdditionDeduction
+        objAdditionDeduction = New VELRERIX.clsAdditionDeduction
         With objAdditionDeduction
 
             .FKCompany = vlngPKCompany
@@ -109,7 +109,7 @@ Err_Handler:
 
         CreateTrivialCommutationAdditions = gobjVELRERIX.TorteTecInsertEntity("AdditionDeduction", objAdditionDeduction, -1)
 
-        objAdditionDeduction = New clsAdditionDeduction
+        objAdditionDeduction = New VELRERIX.clsAdditionDeduction
         With objAdditionDeduction
 
             .FKCompany = vlngPKCompany
@@ -127,7 +127,7 @@ Err_Handler:
 
         CreateTrivialCommutationAdditions = gobjVELRERIX.TorteTecInsertEntity("AdditionDeduction", objAdditionDeduction, -1)
 
-        objAdditionDeduction = New clsAdditionDeduction
+        objAdditionDeduction = New VELRERIX.clsAdditionDeduction
         With objAdditionDeduction
 
             .FKCompany = vlngPKCompany
@@ -145,7 +145,7 @@ Err_Handler:
 
         CreateTrivialCommutationAdditions = gobjVELRERIX.TorteTecInsertEntity("AdditionDeduction", objAdditionDeduction, -1)
 
-        objAdditionDeduction = New clsAdditionDeduction
+        objAdditionDeduction = New VELRERIX.clsAdditionDeduction
         With objAdditionDeduction
 
             .FKCompany = vlngPKCompany
@@ -237,7 +237,7 @@ Err_Handler:
     Private Function SetTrivialCommutationAdditionsDisplayFlag(ByVal vlngPKCompany As Integer, ByVal vblnDisplay As Boolean) As Boolean
 
         Dim objAdditionDeductions As clsAdditionDeductions
-        Dim objAdditionDeduction As clsAdditionDeduction
+        Dim objAdditionDeduction As VELRERIX.clsAdditionDeduction
 
         SetTrivialCommutationAdditionsDisplayFlag = True
 
@@ -467,10 +467,10 @@ Err_Handler:
         On Error GoTo Err_Handler
 
         With Me.mobjCompany
-            ' Any setting other than AllocatedDayOfMonth or LastDayOfMonth selects option 0.
-            If .enmMonthlyPayslipDateSetting = eMonthlyPayslipDateSetting.AllocatedDayOfMonth Then
+            ' Any setting other than DayOfSpecifiedWeekInMonth or LastDayOfMonth selects option 0.
+            If .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth Then
                 Me._optMonthRepeatedType_1.Checked = True
-            ElseIf .enmMonthlyPayslipDateSetting = eMonthlyPayslipDateSetting.LastDayOfMonth Then
+            ElseIf .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth Then
                 Me.radLastDayOfMonth.Checked = True
             Else
                 Me._optMonthRepeatedType_0.Checked = True
@@ -486,19 +486,19 @@ Err_Handler:
             End If
 
             Select Case .enmDayOfWeek
-                Case eDayOfWeek.Sunday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Sunday
                     Me.cboDay.Text = "Sunday"
-                Case eDayOfWeek.Monday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Monday
                     Me.cboDay.Text = "Monday"
-                Case eDayOfWeek.Tuesday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Tuesday
                     Me.cboDay.Text = "Tuesday"
-                Case eDayOfWeek.Wednesday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Wednesday
                     Me.cboDay.Text = "Wednesday"
-                Case eDayOfWeek.Thursday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Thursday
                     Me.cboDay.Text = "Thursday"
-                Case eDayOfWeek.Friday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Friday
                     Me.cboDay.Text = "Friday"
-                Case eDayOfWeek.Saturday
+                Case GalneRen.Payroll.Calendar.Enums.DayOfWeek.Saturday
                     Me.cboDay.Text = "Saturday"
                 ' Unrecognised day values show as Friday, and unrecognised week values show as
                 ' Last.
@@ -507,15 +507,15 @@ Err_Handler:
             End Select
 
             Select Case .enmWeekInMonth
-                Case eWeekInMonth.First
+                Case GalneRen.Payroll.Calendar.Enums.WeekInMonth.First
                     Me.cboWeekNumber.Text = "First"
-                Case eWeekInMonth.Second
+                Case GalneRen.Payroll.Calendar.Enums.WeekInMonth.Second
                     Me.cboWeekNumber.Text = "Second"
-                Case eWeekInMonth.Third
+                Case GalneRen.Payroll.Calendar.Enums.WeekInMonth.Third
                     Me.cboWeekNumber.Text = "Third"
-                Case eWeekInMonth.Fourth
+                Case GalneRen.Payroll.Calendar.Enums.WeekInMonth.Fourth
                     Me.cboWeekNumber.Text = "Fourth"
-                Case eWeekInMonth.Last
+                Case GalneRen.Payroll.Calendar.Enums.WeekInMonth.Last
                     Me.cboWeekNumber.Text = "Last"
                 Case Else
                     Me.cboWeekNumber.Text = "Last"

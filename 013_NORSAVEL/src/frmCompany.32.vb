@@ -55,7 +55,7 @@ Partial Friend Class frmCompany
 
 PopulateReleasePayslipToEmployee_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source
@@ -96,7 +96,7 @@ PopulateReleasePayslipToEmployee_error:
 
 PopulatePrintablePayslipType_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source
@@ -133,7 +133,7 @@ PopulatePrintablePayslipType_error:
 
 PopulateReleaseP60ToEmployee_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source
@@ -167,7 +167,7 @@ PopulateReleaseP60ToEmployee_error:
 
 PopulateReleaseP45ToEmployee_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source
@@ -233,7 +233,7 @@ PopulateReleaseP45ToEmployee_error:
 
 PopulateAllowCompanyToSetRemittancePaid_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source
@@ -269,7 +269,7 @@ PopulateAllowCompanyToSetRemittancePaid_error:
 
 PopulateCompanyPortalAccess_error:
         'Error raising
-        With System.Err
+        With Err()
             ErrNumber = .Number
             ErrDescription = .Description
             ErrSource = .Source

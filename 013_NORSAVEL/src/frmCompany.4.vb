@@ -106,10 +106,10 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        ' States other than PreInsert and PreUpdate leave these buttons as they were.
+        ' States other than Default and Modification leave these buttons as they were.
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormStatePreInsert
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdAddNew.Enabled = True
                 ' Delete and the per-company settings buttons need at least one company in the
                 ' list.
@@ -128,7 +128,7 @@ ErrorHandler:
                 cmdUndo.Enabled = False
                 cmdClose.Enabled = True
                 lstCompany.Enabled = True
-            Case qgFormStateEnum.qgFormStatePreUpdate
+            Case qgFormStateEnum.qgFormStateModification
                 cmdAddNew.Enabled = False
                 cmdDelete.Enabled = False
                 cmdSave.Enabled = True

@@ -21,7 +21,7 @@ Partial Friend Class frmCompany
 
         ' The portal group and tab 16's caption are hidden only when the feature set is not
         ' Portal. Nothing in this function shows them again once hidden.
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet <> VELRERIX.clsConfiguration.FeatureSet.Portal Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet <> GalneRen.Generic.Enums.FeatureSet.Portal Then
             fraPortal.Visible = False
             tabCompany.TabPages(16).Text = ""
         End If

@@ -141,7 +141,7 @@ Partial Friend Class frmCompany
 
             ' This mask always gives at least one whole digit and exactly two decimals, with no
             ' grouping. For example, 15000 becomes "15000.00" and 0 becomes "0.00".
-            txtApprenticeLevyAllowance.Text = Format(.ApprenticeLevyAllowance, "################0.00")
+            txtApprenticeLevyAllowance.Text = Microsoft.VisualBasic.Format(.ApprenticeLevyAllowance, "################0.00")
 
             Me.cboTaxDistrict.SelectedIndex = GetListIndexFromItemDataCbo(cboTaxDistrict, .FKTaxDistrict)
             Call PopulateLabelsforTaxDistrict(cboTaxDistrict, lblTaxDistrictName, mcolTaxDistricts)
@@ -188,8 +188,8 @@ Partial Friend Class frmCompany
                 Me.chkSplitPAYEScheme.CheckState = CheckState.Unchecked
             End If
 
-            Me.txtApprenticeLevyOverride.Text = Format((.ApprenticeLevyOverride), "################0.00")
-            Me.txtApprenticeLevyAllowanceOverride.Text = Format((.ApprenticeLevyAllowanceOverride), "################0.00")
+            Me.txtApprenticeLevyOverride.Text = Microsoft.VisualBasic.Format((.ApprenticeLevyOverride), "################0.00")
+            Me.txtApprenticeLevyAllowanceOverride.Text = Microsoft.VisualBasic.Format((.ApprenticeLevyAllowanceOverride), "################0.00")
 
             ' The reference is split by position. For a 13-character value such as
             ' "123PX12345678", the boxes get "123", "X", "1234567" and "8". The fourth character
@@ -865,9 +865,9 @@ Partial Friend Class frmCompany
                 Me.cboPayMethod.SelectedIndex = 0
             End If
 
-            txtStandardHours.Text = Format(.StdHours, "################0.00")
+            txtStandardHours.Text = Microsoft.VisualBasic.Format(.StdHours, "################0.00")
             ' Rates are shown to four decimals, while hours and amounts elsewhere use two.
-            txtRatePerHour.Text = Format(.PayRate, "###################0.0000")
+            txtRatePerHour.Text = Microsoft.VisualBasic.Format(.PayRate, "###################0.0000")
             If .IrregularPayment Then
                 chkIrregularPayments.Checked = True
             Else

@@ -1234,10 +1234,10 @@ Partial Friend Class frmCompany
                                                         ' and this loop.
                                                         .FKLUPayrollStatus = intCount
                                                         .LeaveDate = CDate(mecDateCessation.Text)
-                                                        ' Only a row marked original is switched to update.
+                                                        ' Only a row marked Sent is switched to SendAndUpdate.
                                                         ' Rows in any other portal status keep their status.
-                                                        If .enmPortalRowStatus = enmPortalRowStatuses.PORTAL_STATUS_ORIGINAL Then
-                                                            .enmPortalRowStatus = enmPortalRowStatuses.PORTAL_STATUS_UPDATE
+                                                        If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                                            .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                                         End If
                                                         ' A failed update shows a warning naming the
                                                         ' employee and moves on to the next one. The field's

@@ -351,7 +351,7 @@ Public Class frmCompanyInvoiceStatus
                 For Each dgvrow In lstSelectedRows
                     ' Only rows whose status is Building and that have a latest invoice key above
                     ' 0 are moved to Generated. Other selected rows are skipped without a message.
-                    If dgvrow.Cells(dtrInvoiceStatus.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.eInvoiceStatus_Building Then
+                    If dgvrow.Cells(dtrInvoiceStatus.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Building Then
                         If dgvrow.Cells(dtrInvoiceStatus.lngPKInvoiceLatestColumn.ColumnName).Value > 0 Then
                             'Update invoice with the generated status
                             objInvoice.SetInvoiceStatusToGenerated(CInt(dgvrow.Cells(dtrInvoiceStatus.lngPKInvoiceLatestColumn.ColumnName).Value), lstMessages)

@@ -39,7 +39,7 @@ Public Class frmCompanyInvoiceWizard
     ''' whether step 3 is skipped. CompleteWizard does not read it; it works the saved model out
     ''' again from the radio buttons.
     ''' </summary>
-    Private mlngenmBillingModel As BillingModel = BillingModel.PriceListPerPayslipCharge
+    Private mlngenmBillingModel As BillingModel = BillingModel.SinglePriceList
 #End Region
 
 #Region " >     Properties "
@@ -102,7 +102,7 @@ Public Class frmCompanyInvoiceWizard
             EnableControls()
 
             'Start the wizard on its first step
-            NavigateWizard(WizardNavigation.WizardStart)
+            NavigateWizard(WizardNavigation.Initialise)
         Catch exEX As Exception
             gobjMessage.DisplayExceptionError(exEX)
         End Try
@@ -277,11 +277,11 @@ Public Class frmCompanyInvoiceWizard
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
-        NavigateWizard(WizardNavigation.WizardStepForward)
+        NavigateWizard(WizardNavigation.Next)
     End Sub
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
-        NavigateWizard(WizardNavigation.WizardStepBack)
+        NavigateWizard(WizardNavigation.Back)
     End Sub
 #End Region
 
@@ -322,7 +322,7 @@ Public Class frmCompanyInvoiceWizard
         Try
 
             'Action to perform the wizard is starting....
-            If qgWizardAction = WizardNavigation.WizardStart Then
+            If qgWizardAction = WizardNavigation.Initialise Then
                 HideAllPanels()
 
                 ' Show the billing model page (1)
@@ -331,7 +331,7 @@ Public Class frmCompanyInvoiceWizard
                 ' Ensure the back button is hidden
                 btnBack.Visible = False
 
-            ElseIf qgWizardAction = WizardNavigation.WizardStepForward Then
+            ElseIf qgWizardAction = WizardNavigation.Next Then
                 'Press NEXT          
 
                 'If current page is the billing model page
@@ -377,7 +377,7 @@ Public Class frmCompanyInvoiceWizard
                     CompleteWizard()
                 End If
 
-            ElseIf qgWizardAction = WizardNavigation.WizardStepBack Then
+            ElseIf qgWizardAction = WizardNavigation.Back Then
                 'Press Back
 
                 If pnlStep2.Visible = True Then
@@ -491,9 +491,9 @@ Public Class frmCompanyInvoiceWizard
                     ' rbStep2MultiPriceListNo starts checked, so the single price list model is
                     ' saved unless Yes was picked on step 2.
                     If rbStep2MultiPriceListYes.Checked = True Then
-                        drCompany.lngenmBillingModel = CInt(BillingModel.PriceListMultiLevel)
+                        drCompany.lngenmBillingModel = CInt(BillingModel.MultiPriceList)
                     Else
-                        drCompany.lngenmBillingModel = CInt(BillingModel.PriceListPerPayslipCharge)
+                        drCompany.lngenmBillingModel = CInt(BillingModel.SinglePriceList)
                     End If
                 End If
 
@@ -506,22 +506,22 @@ Public Class frmCompanyInvoiceWizard
                     Select Case drCompany.lngenmBillingModel
                         Case CInt(BillingModel.FixedFee)
                             ' Billing model is set to fixed fee so retrieve the pk for regular invoice and assign it
-                            If CType(objLURegularCharge.GetLURegularChargeBySystemID(GalneRen.Invoicing.Enums.LURegularChargeSystemIDs.InvoiceFixedFeeCharge, dtLURegularCharge), Boolean) = True Then
+                            If CType(objLURegularCharge.GetLURegularChargeBySystemID(GalneRen.Invoicing.Enums.RegularChargeSystemID.PayrollProcessing, dtLURegularCharge), Boolean) = True Then
                                 drLURegularCharge = CType(dtLURegularCharge.Rows(0), tblLURegularChargeRow)
                                 ' The company row has already been saved by this point. If the fee
                                 ' text does not convert, the catch below reports it, and the
                                 ' company keeps the FixedFee model with no fee charge written.
                                 drCompanyRegularCharge.dblAmount = Convert.ToDouble(txtStep2FixedFeeValue.Text)
-                                drCompanyRegularCharge.lngenmAmountType = CInt(GalneRen.Invoicing.Enums.AmountType.FixedPrice)
+                                drCompanyRegularCharge.lngenmAmountType = CInt(GalneRen.Generic.Enums.AmountType.Value)
                                 drCompanyRegularCharge.lngFKCompany = mlngFKCompany
                                 drCompanyRegularCharge.lngFKLURegularCharge = drLURegularCharge.lngPKLURegularCharge
                                 objCompanyRegularCharge.SaveRow(drCompanyRegularCharge, intPKCompany, dtMessages)
 
                             End If
 
-                        Case CInt(BillingModel.PriceListMultiLevel)
+                        Case CInt(BillingModel.MultiPriceList)
                             drCompanyPriceList.lngFKCompany = mlngFKCompany
-                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Invoicing.Enums.PriceListFrequencyType.MonthlyPriceList, Integer)
+                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, Integer)
                             ' As with the company fields, an empty combo saves 0 as the price list
                             ' key.
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3MultiPriceListMonthly.SelectedValue, Integer)
@@ -532,14 +532,14 @@ Public Class frmCompanyInvoiceWizard
                             drCompanyPriceList = CType(dtCompanyPriceList.NewRow, tblCompanyPriceListRow)
 
                             drCompanyPriceList.lngFKCompany = mlngFKCompany
-                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Invoicing.Enums.PriceListFrequencyType.WeeklyPriceList, Integer)
+                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, Integer)
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3MultiPriceListWeekly.SelectedValue, Integer)
                             objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages)
 
 
-                        Case CInt(BillingModel.PriceListPerPayslipCharge)
+                        Case CInt(BillingModel.SinglePriceList)
                             drCompanyPriceList.lngFKCompany = mlngFKCompany
-                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Invoicing.Enums.PriceListFrequencyType.None, Integer)
+                            drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone, Integer)
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3SinglePriceList.SelectedValue, Integer)
                             objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages)
                     End Select
@@ -656,7 +656,7 @@ Public Class frmCompanyInvoiceWizard
                     pnlStep2FixedFee.Visible = False
 
                     ' Set the model based on the selection...
-                    mlngenmBillingModel = BillingModel.PriceListPerPayslipCharge
+                    mlngenmBillingModel = BillingModel.SinglePriceList
 
                     If CType(LUPayFrequency.GetEmployeePayFrequencyCountForWeeklyAndMonthlyByCompany(mlngFKCompany, _
                                                                                                      dtEmployeePayFrequencyCount), Boolean) = True Then
@@ -715,11 +715,11 @@ Public Class frmCompanyInvoiceWizard
                 If rbStep2MultiPriceListYes.Checked = True Then
                     ' The step 3 choice overwrites the model set on step 2. CompleteWizard still
                     ' reads the radio buttons directly when it saves.
-                    mlngenmBillingModel = BillingModel.PriceListMultiLevel
+                    mlngenmBillingModel = BillingModel.MultiPriceList
                     pnlStep3MultiPriceList.Visible = True
 
                 Else
-                    mlngenmBillingModel = BillingModel.PriceListPerPayslipCharge
+                    mlngenmBillingModel = BillingModel.SinglePriceList
                     pnlStep3SinglePriceList.Visible = True
                 End If
             End If

@@ -38,8 +38,9 @@ Partial Friend Class frmCompanyUpdate
 			' company.csv is present.
 			If (Len(Dir(gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName)) > 0) Then
 				Select Case gobjGlobalData.CurrentConfiguration.CustomerTypeEnum
-					' For qgTS customers nothing is imported and no message is shown.
-					Case qgCustomerTypeEnum.qgTS
+					' For Simplicity customers (their companies come in through ProcessSimplicityTables)
+					' nothing is imported and no message is shown.
+					Case qgCustomerTypeEnum.qgCustomerTypeSimplicity
 					Case Else
 						CSVCompanyImport(gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName)
 				End Select

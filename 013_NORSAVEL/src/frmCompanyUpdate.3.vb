@@ -115,7 +115,7 @@ Partial Friend Class frmCompanyUpdate
       Do While objrstEmployee.EOF = False
 
         'Gender
-        If objrstEmployee!lngGender = qgGenderEnum.qgGenderMale Then
+        If objrstEmployee!lngGender.Value = qgGenderEnum.qgGenderMale Then
           ' Any gender value other than male is exported as "F".
           strGender = "M"
         Else
@@ -123,46 +123,46 @@ Partial Friend Class frmCompanyUpdate
         End If
 
         'Address 1
-        If InStr((objrstEmployee!strAddress1), ",") > 0 Then
+        If InStr((objrstEmployee!strAddress1.Value), ",") > 0 Then
           ' Fields are not quoted, so a comma inside an address would shift every later column. It
           ' is replaced by a space instead.
-          strAddress1 = Replace((objrstEmployee!strAddress1), ",", " ")
+          strAddress1 = Replace((objrstEmployee!strAddress1.Value), ",", " ")
         Else
-          strAddress1 = (objrstEmployee!strAddress1)
+          strAddress1 = (objrstEmployee!strAddress1.Value)
         End If
 
         'Address 2
-        If InStr((objrstEmployee!strAddress2), ",") > 0 Then
-          strAddress2 = Replace((objrstEmployee!strAddress2), ",", " ")
+        If InStr((objrstEmployee!strAddress2.Value), ",") > 0 Then
+          strAddress2 = Replace((objrstEmployee!strAddress2.Value), ",", " ")
         Else
-          strAddress2 = (objrstEmployee!strAddress2)
+          strAddress2 = (objrstEmployee!strAddress2.Value)
         End If
 
         'Address 3
-        If InStr((objrstEmployee!strAddress3), ",") > 0 Then
-          strAddress3 = Replace((objrstEmployee!strAddress3), ",", " ")
+        If InStr((objrstEmployee!strAddress3.Value), ",") > 0 Then
+          strAddress3 = Replace((objrstEmployee!strAddress3.Value), ",", " ")
         Else
-          strAddress3 = (objrstEmployee!strAddress3)
+          strAddress3 = (objrstEmployee!strAddress3.Value)
         End If
 
         'Address 4
-        If InStr((objrstEmployee!strAddress4), ",") > 0 Then
-          strAddress4 = Replace((objrstEmployee!strAddress4), ",", " ")
+        If InStr((objrstEmployee!strAddress4.Value), ",") > 0 Then
+          strAddress4 = Replace((objrstEmployee!strAddress4.Value), ",", " ")
         Else
-          strAddress4 = (objrstEmployee!strAddress4)
+          strAddress4 = (objrstEmployee!strAddress4.Value)
         End If
 
         'Marital Status
-        If objrstEmployee!lngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusDivorced Then
+        If objrstEmployee!lngMaritalStatus.Value = qgMaritalStatusEnum.qgMaritalStatusDivorced Then
           strMaritalStatus = "Divorced"
         Else
-          If objrstEmployee!lngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusMarried Then
+          If objrstEmployee!lngMaritalStatus.Value = qgMaritalStatusEnum.qgMaritalStatusMarried Then
             strMaritalStatus = "Married"
           Else
-            If objrstEmployee!lngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusSingle Then
+            If objrstEmployee!lngMaritalStatus.Value = qgMaritalStatusEnum.qgMaritalStatusSingle Then
               strMaritalStatus = "Single"
             Else
-              If objrstEmployee!lngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusWidowed Then
+              If objrstEmployee!lngMaritalStatus.Value = qgMaritalStatusEnum.qgMaritalStatusWidowed Then
                 strMaritalStatus = "Widowed"
               End If
             End If
@@ -170,89 +170,89 @@ Partial Friend Class frmCompanyUpdate
         End If
 
         'DOB
-        If objrstEmployee!dtmDOB = DateNotDefined() Then
+        If objrstEmployee!dtmDOB.Value = DateNotDefined() Then
           ' The DateNotDefined sentinel becomes an empty field rather than a printed date.
           strDOB = ""
         Else
-          strDOB = (objrstEmployee!dtmDOB)
+          strDOB = (objrstEmployee!dtmDOB.Value)
         End If
 
         'Join Date
-        If objrstEmployee!dtmJoinDate = DateNotDefined() Then
+        If objrstEmployee!dtmJoinDate.Value = DateNotDefined() Then
           strJoinDate = ""
         Else
-          strJoinDate = (objrstEmployee!dtmJoinDate)
+          strJoinDate = (objrstEmployee!dtmJoinDate.Value)
         End If
 
         'Leave Date
-        If objrstEmployee!dtmLeaveDate = DateNotDefined() Then
+        If objrstEmployee!dtmLeaveDate.Value = DateNotDefined() Then
           strLeaveDate = ""
         Else
-          strLeaveDate = (objrstEmployee!dtmLeaveDate)
+          strLeaveDate = (objrstEmployee!dtmLeaveDate.Value)
         End If
 
         'Director
-        If objrstEmployee!blnDirector = True Then
+        If objrstEmployee!blnDirector.Value = True Then
           strDirector = "YES"
         Else
           strDirector = "NO"
         End If
 
         'Director Date
-        If objrstEmployee!dtmDirectorDate = DateNotDefined() Then
+        If objrstEmployee!dtmDirectorDate.Value = DateNotDefined() Then
           strDirectorDate = ""
         Else
-          strDirectorDate = (objrstEmployee!dtmDirectorDate)
+          strDirectorDate = (objrstEmployee!dtmDirectorDate.Value)
         End If
 
         'Cum Tax Basis
-        If objrstEmployee!blnCumulativeTaxBasis = True Then
+        If objrstEmployee!blnCumulativeTaxBasis.Value = True Then
           strCumulativeTaxBasis = "YES"
         Else
           strCumulativeTaxBasis = "NO"
         End If
 
         'Salaried
-        If objrstEmployee!blnSalaried = True Then
+        If objrstEmployee!blnSalaried.Value = True Then
           strSalaried = "YES"
         Else
           strSalaried = "NO"
         End If
 
         'Pay Date
-        If objrstEmployee!dtmPayDate = DateNotDefined() Then
+        If objrstEmployee!dtmPayDate.Value = DateNotDefined() Then
           strPayDate = ""
         Else
-          strPayDate = (objrstEmployee!dtmPayDate)
+          strPayDate = (objrstEmployee!dtmPayDate.Value)
         End If
 
         'Holiday Hours
-        If objrstEmployee!blnHolidayHours = True Then
+        If objrstEmployee!blnHolidayHours.Value = True Then
           strHolidayHours = "YES"
         Else
           strHolidayHours = "NO"
         End If
 
         'Bank Reference
-        If Len(objrstEmployee!strBankSortCode) > 0 Then
+        If Len(objrstEmployee!strBankSortCode.Value) > 0 Then
           'Stick hyphens into the Sort Code
-          strBankSortCode = LeftString(objrstEmployee!strBankSortCode, 2) & "-" & Mid(objrstEmployee!strBankSortCode, 3, 2) & "-" & RightString(objrstEmployee!strBankSortCode, 2)
+          strBankSortCode = LeftString(objrstEmployee!strBankSortCode.Value, 2) & "-" & Mid(objrstEmployee!strBankSortCode.Value, 3, 2) & "-" & RightString(objrstEmployee!strBankSortCode.Value, 2)
         End If
 
         'PayrollStatus
-        If objrstEmployee!strPayrollStatus = "Active" Then
+        If objrstEmployee!strPayrollStatus.Value = "Active" Then
           strPayrollStatus = "A"
         Else
-          If objrstEmployee!strPayrollStatus = "Left" Then
+          If objrstEmployee!strPayrollStatus.Value = "Left" Then
             strPayrollStatus = "L"
           Else
-            If objrstEmployee!strPayrollStatus = "Due to Leave" Then
+            If objrstEmployee!strPayrollStatus.Value = "Due to Leave" Then
               strPayrollStatus = "DL"
             Else
-              If objrstEmployee!strPayrollStatus = "On-hold" Then
+              If objrstEmployee!strPayrollStatus.Value = "On-hold" Then
                 strPayrollStatus = "H"
               Else
-                If objrstEmployee!strPayrollStatus = "Deceased" Then
+                If objrstEmployee!strPayrollStatus.Value = "Deceased" Then
                   strPayrollStatus = "D"
                 End If
               End If
@@ -262,7 +262,7 @@ Partial Friend Class frmCompanyUpdate
 
         ' Maps the payment method name to a numeric code, 1 to 10. An unrecognised name gets 1,
         ' the same code as Cash.
-        Select Case objrstEmployee!strPaymentMethod
+        Select Case objrstEmployee!strPaymentMethod.Value
           Case "Cash"
             strPaymentMethod = 1
           Case "Cheque"
@@ -295,26 +295,26 @@ Partial Friend Class frmCompanyUpdate
 
         'Incase there is extra stuff in the address fields - remove commas
         'First Bank Branch
-        If InStr((objrstEmployee!strBankBranch), ",") > 0 Then
+        If InStr((objrstEmployee!strBankBranch.Value), ",") > 0 Then
           ' Bank text fields get the same comma-to-space handling as the address lines.
-          strBankBranch = Replace((objrstEmployee!strBankBranch), ",", " ")
+          strBankBranch = Replace((objrstEmployee!strBankBranch.Value), ",", " ")
         Else
-          strBankBranch = (objrstEmployee!strBankBranch)
+          strBankBranch = (objrstEmployee!strBankBranch.Value)
         End If
 
         'Bank Name
-        If InStr((objrstEmployee!strBankName), ",") > 0 Then
-          strBankName = Replace((objrstEmployee!strBankName), ",", " ")
+        If InStr((objrstEmployee!strBankName.Value), ",") > 0 Then
+          strBankName = Replace((objrstEmployee!strBankName.Value), ",", " ")
         Else
-          strBankName = (objrstEmployee!strBankName)
+          strBankName = (objrstEmployee!strBankName.Value)
         End If
 
         'Bank Account Name
-        If Not IsDBNull(objrstEmployee!strBankAccountName) Then
-          If InStr((objrstEmployee!strBankAccountName), ",") > 0 Then
-            strBankAccountName = Replace((objrstEmployee!strBankAccountName), ",", " ")
+        If Not IsDBNull(objrstEmployee!strBankAccountName.Value) Then
+          If InStr((objrstEmployee!strBankAccountName.Value), ",") > 0 Then
+            strBankAccountName = Replace((objrstEmployee!strBankAccountName.Value), ",", " ")
           Else
-            strBankAccountName = (objrstEmployee!strBankAccountName)
+            strBankAccountName = (objrstEmployee!strBankAccountName.Value)
           End If
         Else
           strBankAccountName = ""
@@ -322,98 +322,98 @@ Partial Friend Class frmCompanyUpdate
 
 
         ' The PaymentType column is YES only for same-day payment. Every other type exports as NO.
-        If objrstEmployee!lngPaymentType = qgPaymentType.qgSameDay Then
+        If objrstEmployee!lngPaymentType.Value = qgPaymentType.qgSameDay Then
           strPaymentType = "YES"
         Else
           strPaymentType = "NO"
         End If
 
-        strDepartmentName = objrstEmployee!strDepartmentName
+        strDepartmentName = objrstEmployee!strDepartmentName.Value
         ' An empty department, location or division is exported as "(None)", never as a blank
         ' field.
         If strDepartmentName = "" Then strDepartmentName = "(None)"
 
-        strLocationName = objrstEmployee!strLocationName
+        strLocationName = objrstEmployee!strLocationName.Value
         If strLocationName = "" Then strLocationName = "(None)"
 
-        strDivisionName = objrstEmployee!strDivisionName
+        strDivisionName = objrstEmployee!strDivisionName.Value
         If strDivisionName = "" Then strDivisionName = "(None)"
 
         ' Flags are written as YES or NO to match the other Boolean columns.
-        If objrstEmployee!blnUserDefinedFlag1 = True Then
+        If objrstEmployee!blnUserDefinedFlag1.Value = True Then
           strUserDefinedFlag1 = "YES"
         Else
           strUserDefinedFlag1 = "NO"
         End If
 
-        If objrstEmployee!blnUserDefinedFlag2 = True Then
+        If objrstEmployee!blnUserDefinedFlag2.Value = True Then
           strUserDefinedFlag2 = "YES"
         Else
           strUserDefinedFlag2 = "NO"
         End If
 
-        If objrstEmployee!blnUserDefinedFlag3 = True Then
+        If objrstEmployee!blnUserDefinedFlag3.Value = True Then
           strUserDefinedFlag3 = "YES"
         Else
           strUserDefinedFlag3 = "NO"
         End If
 
-        If objrstEmployee!blnUserDefinedFlag4 = True Then
+        If objrstEmployee!blnUserDefinedFlag4.Value = True Then
           strUserDefinedFlag4 = "YES"
         Else
           strUserDefinedFlag4 = "NO"
         End If
 
-        If objrstEmployee!blnUserDefinedFlag5 = True Then
+        If objrstEmployee!blnUserDefinedFlag5.Value = True Then
           strUserDefinedFlag5 = "YES"
         Else
           strUserDefinedFlag5 = "NO"
         End If
 
         'quotes are not necessary and can be destructive (stop spaces from being displayed)
-        strRecord = strRecord & (objrstEmployee!strStaffNo) & "," &
-                    (objrstEmployee!strTitle) & "," &
-        (objrstEmployee!strSurname) & "," &
-        (objrstEmployee!strForenames) & "," &
-        (objrstEmployee!strSalutation) & "," &
+        strRecord = strRecord & (objrstEmployee!strStaffNo.Value) & "," &
+                    (objrstEmployee!strTitle.Value) & "," &
+        (objrstEmployee!strSurname.Value) & "," &
+        (objrstEmployee!strForenames.Value) & "," &
+        (objrstEmployee!strSalutation.Value) & "," &
         (strGender) & "," &
-        (objrstEmployee!strEmailAddress) & "," &
+        (objrstEmployee!strEmailAddress.Value) & "," &
         (strAddress1) & "," &
         (strAddress2) & "," &
         (strAddress3) & "," &
         (strAddress4) & "," &
-        (objrstEmployee!strPostcode) & "," &
-        (objrstEmployee!strPhoneNumber) & "," &
+        (objrstEmployee!strPostcode.Value) & "," &
+        (objrstEmployee!strPhoneNumber.Value) & "," &
         (strMaritalStatus) & "," &
         (strDOB) & "," &
         (strJoinDate) & "," &
         (strLeaveDate) & "," &
         (strDirector) & "," &
         (strDirectorDate) & "," &
-        (objrstEmployee!strCurTaxCode) & "," &
+        (objrstEmployee!strCurTaxCode.Value) & "," &
         (strCumulativeTaxBasis) & "," &
-        (objrstEmployee!lngCalculationType) & "," &
-        (objrstEmployee!strNINumber) & "," &
-        (objrstEmployee!strNICode) & "," &
-        (objrstEmployee!dblPayRate) & "," &
+        (objrstEmployee!lngCalculationType.Value) & "," &
+        (objrstEmployee!strNINumber.Value) & "," &
+        (objrstEmployee!strNICode.Value) & "," &
+        (objrstEmployee!dblPayRate.Value) & "," &
         (strSalaried) & "," &
-        (objrstEmployee!dblSalary) & "," &
+        (objrstEmployee!dblSalary.Value) & "," &
         (strPayDate) & "," &
-        (objrstEmployee!dblStdHours) & "," &
-        (objrstEmployee!lngLastTaxWM) & "," &
+        (objrstEmployee!dblStdHours.Value) & "," &
+        (objrstEmployee!lngLastTaxWM.Value) & "," &
         (strHolidayHours) & "," &
-        (objrstEmployee!dblHolsAllowance) & "," &
-        (objrstEmployee!dblHolsTaken) & "," &
-        (objrstEmployee!dblP45GP) & "," &
-        (objrstEmployee!dblP45Tax) & "," &
-        (objrstEmployee!strIRPRNumber) & "," &
+        (objrstEmployee!dblHolsAllowance.Value) & "," &
+        (objrstEmployee!dblHolsTaken.Value) & "," &
+        (objrstEmployee!dblP45GP.Value) & "," &
+        (objrstEmployee!dblP45Tax.Value) & "," &
+        (objrstEmployee!strIRPRNumber.Value) & "," &
         (strBankName) & "," &
         (strBankSortCode) & "," &
         (strBankBranch) & "," &
-        (objrstEmployee!strBankAccountNo) & "," &
+        (objrstEmployee!strBankAccountNo.Value) & "," &
         (strBankAccountName) & "," &
-        (objrstEmployee!strBSocRollNo) & "," &
-        (objrstEmployee!strBOBSAutopayNo) & "," &
+        (objrstEmployee!strBSocRollNo.Value) & "," &
+        (objrstEmployee!strBOBSAutopayNo.Value) & "," &
         (strDepartmentName) & "," &
         (strDivisionName) & ","
 
@@ -421,7 +421,7 @@ Partial Friend Class frmCompanyUpdate
         strRecord = strRecord & (strLocationName) & "," &
         (strPayrollStatus) & "," &
         (strPaymentMethod) & "," &
-        (objrstEmployee!strPayFrequency) & "," &
+        (objrstEmployee!strPayFrequency.Value) & "," &
         (strPaymentType) & ","
 
         'Keep flags together
@@ -431,11 +431,11 @@ Partial Friend Class frmCompanyUpdate
         strRecord &= strUserDefinedFlag4 & ","
         strRecord &= strUserDefinedFlag5 & ","
 
-        strRecord = strRecord & (objrstEmployee!strNewTaxCode) & ","
+        strRecord = strRecord & (objrstEmployee!strNewTaxCode.Value) & ","
         ' This Boolean is written in its default text form, not as YES or NO.
-        strRecord = strRecord & (objrstEmployee!blnNewTaxCodeTaxBasis) & ","
-        strRecord = strRecord & (objrstEmployee!dtmNewTaxCodeEffectiveDate) & ","
-        strRecord = strRecord & (objrstEmployee!dtmSLoanStopDate) & ","
+        strRecord = strRecord & (objrstEmployee!blnNewTaxCodeTaxBasis.Value) & ","
+        strRecord = strRecord & (objrstEmployee!dtmNewTaxCodeEffectiveDate.Value) & ","
+        strRecord = strRecord & (objrstEmployee!dtmSLoanStopDate.Value) & ","
 
         ' Removes the trailing comma from the row just built. Earlier rows already end with their
         ' last value.

@@ -636,9 +636,9 @@ Partial Friend Class frmCompanyUpdate
                                             End If
 
                                             ' This only fills an empty IRPRNumber, and only under
-                                            ' the GlasgowCouncil setting. Column 36 may overwrite
+                                            ' the RenretroCouncil setting. Column 36 may overwrite
                                             ' it afterwards.
-                                            If .StaffNo <> "" And .IRPRNumber = "" And gobjGlobalData.CurrentConfiguration.GlasgowCouncil = True Then
+                                            If .StaffNo <> "" And .IRPRNumber = "" And gobjGlobalData.CurrentConfiguration.RenretroCouncil = True Then
                                                 .IRPRNumber = .StaffNo
                                             End If
 
@@ -1490,7 +1490,7 @@ Partial Friend Class frmCompanyUpdate
                                                                 mcolPreviousEmployments.Item(1).FKTaxDistrict = mlngTaxDistrict
                                                             Else
                                                                 mcolTaxDistricts = New clsTaxDistricts
-                                                                If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", , mcolTaxDistricts, , 0) Then
+                                                                If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
                                                                     For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                                         If mobjTaxDistrict.Description = "(None)" Then
                                                                             mcolPreviousEmployments.Item(1).FKTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
@@ -1562,7 +1562,7 @@ Partial Friend Class frmCompanyUpdate
                                                                 mcolPreviousEmployments.Item(1).FKTaxDistrict = mlngTaxDistrict
                                                             Else
                                                                 mcolTaxDistricts = New clsTaxDistricts
-                                                                If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", , mcolTaxDistricts, , 0) Then
+                                                                If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
                                                                     For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                                         If mobjTaxDistrict.Description = "(None)" Then
                                                                             mcolPreviousEmployments.Item(1).FKTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
@@ -2986,7 +2986,7 @@ Partial Friend Class frmCompanyUpdate
                                     Else
 
                                         mcolTaxDistricts = New clsTaxDistricts
-                                        If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", , mcolTaxDistricts, , 0) Then
+                                        If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
 
                                             For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                 If mobjTaxDistrict.TaxDistrict = mstrOverpaymentReason Then
@@ -3045,10 +3045,10 @@ Partial Friend Class frmCompanyUpdate
                                 mclsEmployee.CumulativeTaxBasis = False
                             End If
 
-                            ' A record flagged as new for the portal is marked as existing once it
+                            ' A record already sent to the portal is marked for update once it
                             ' has been updated from the file.
-                            If mclsEmployee.enmPortalRowStatus = QuataFenLib1718.clsEmployee.RowStatus.qgNew Then
-                                mclsEmployee.enmPortalRowStatus = QuataFenLib1718.clsEmployee.RowStatus.qgExisting
+                            If mclsEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                mclsEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             End If
 
                             If gobjVELRERIX.TorteTecUpdateEntity("employee", mclsEmployee) Then
@@ -3162,7 +3162,7 @@ Partial Friend Class frmCompanyUpdate
                                     Else
 
                                         mcolTaxDistricts = New clsTaxDistricts
-                                        If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", , mcolTaxDistricts, , 0) Then
+                                        If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
                                             For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                 If mobjTaxDistrict.TaxDistrict = mstrOverpaymentReason Then
                                                     mobjPreviousEmployment.FKTaxDistrict = mobjTaxDistrict.PKTaxDistrict

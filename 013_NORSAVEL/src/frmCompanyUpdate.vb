@@ -128,8 +128,9 @@ Partial Friend Class frmCompanyUpdate
         strLineRead = ""
         blnNoCompanyFound = chkCreateNewCompanies.CheckState = CheckState.Checked
         Cursor.Current = Cursors.WaitCursor
-        ' A missing file returns False without raising.
-        If Len(Dir(lblDestination.Text)) = 0 Then
+        ' A missing file returns False without raising. CSV text from CSVCompanyImportSimplicity has no
+        ' file.
+        If mstrCompanyCSV Is Nothing AndAlso Len(Dir(lblDestination.Text)) = 0 Then
             Cursor.Current = Cursors.WaitCursor
             strMessageText = "File does not exist."
             DisplayWarningMessage(strMessageText)
@@ -164,7 +165,7 @@ Partial Friend Class frmCompanyUpdate
 
         objAudits = New clsAudits
         'do a file line read count on the file 
-        objStreamReader = System.IO.File.OpenText(vstrFilePath)
+        objStreamReader = OpenCompanyCSV(vstrFilePath)
 
         ' This first pass only counts lines to size the progress bar. The file is reopened below
         ' for the real read.
@@ -185,7 +186,7 @@ Partial Friend Class frmCompanyUpdate
             .Value = 0
             .Visible = True
         End With
-        objStreamReader = System.IO.File.OpenText(vstrFilePath)
+        objStreamReader = OpenCompanyCSV(vstrFilePath)
         With objStreamReader
             ' The first line is read and discarded as a column header. A file holding only that
             ' line ends the loop without processing anything.
@@ -329,8 +330,8 @@ Partial Friend Class frmCompanyUpdate
                             .DBPasingEnd = #1/1/1800#
                             .DutyStart = #1/1/1800#
                             .RTIEnabled = True
-                            If .enmPortalRowStatus = enumPortalStatus.gintINSERTED Then
-                                .enmPortalRowStatus = enumPortalStatus.gintUPDATED
+                            If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             End If
                             .RTIOnboarded = True
                             objFBIRegistrations = New clsFBIRegistrations
@@ -514,8 +515,8 @@ Partial Friend Class frmCompanyUpdate
                                         Call AddAudit(objAudits, lngCompanyFoundNumber, "PayFrequency Changed.", strMessage4)
                                     End If
                                     ' This company is already in the system you are not inserting a new Company
-                                    If .enmPortalRowStatus = enumPortalStatus.gintINSERTED Then
-                                        .enmPortalRowStatus = enumPortalStatus.gintUPDATED
+                                    If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                        .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                     End If
 
                                 End With
@@ -1648,7 +1649,11 @@ Partial Friend Class frmCompanyUpdate
         blnNewStaff = True ' we are forcing it to import new staff
         ' Employee.csv is read from gobjGlobalData.FilePath, whichever company file was imported.
         ' It runs only after the companies have been saved.
-        CSVEmployeeImport(gobjGlobalData.FilePath & "\" & "Employee.csv", prgEmployeeImport, lblInfo, blnNewStaff, False, chkP45CheckUsePreBudgetTaxRates.Checked, False)
+        If mstrStaffCSV Is Nothing Then
+            CSVEmployeeImport(gobjGlobalData.FilePath & "\" & "Employee.csv", prgEmployeeImport, lblInfo, blnNewStaff, False, chkP45CheckUsePreBudgetTaxRates.Checked, False)
+        Else
+            CSVEmployeeImportSimplicity(mstrStaffCSV, prgEmployeeImport, lblInfo, blnNewStaff, False, chkP45CheckUsePreBudgetTaxRates.Checked, False)
+        End If
 
         ' The anomaly report opens only when some row was invalid and either an audit was written
         ' or an empty client number was met.

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmConfigureCompanyInvoice
+Partial Class frmCompanyInvoiceSettings
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -613,7 +613,7 @@ Partial Class frmConfigureCompanyInvoice
         Me.Label6.Tag = "H4"
         Me.Label6.Text = "No regular charges have been set!"
         '
-        'frmConfigureCompanyInvoice
+        'frmCompanyInvoiceSettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -623,7 +623,7 @@ Partial Class frmConfigureCompanyInvoice
         Me.Controls.Add(Me.pnlFooter)
         Me.Controls.Add(Me.pnlHeader)
         Me.MinimumSize = New System.Drawing.Size(1065, 785)
-        Me.Name = "frmConfigureCompanyInvoice"
+        Me.Name = "frmCompanyInvoiceSettings"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Company Invoice Configuration"
         Me.pnlHeader.ResumeLayout(False)

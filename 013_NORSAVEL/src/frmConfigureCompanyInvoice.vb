@@ -3,7 +3,7 @@ Imports NORSAVEL.modGeneric
 Imports GalneRen.Invoicing
 Imports DORVAVO.Datasets.Standard
 
-Public Class frmConfigureCompanyInvoice
+Public Class frmCompanyInvoiceSettings
 
 #Region "Variables"
 

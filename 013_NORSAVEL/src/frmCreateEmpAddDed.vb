@@ -361,7 +361,7 @@ ErrHandler:
         pblnOK = False
 
         pcolEmps = New clsEmployeesForCompanys
-        pblnOK = gobjVELRERIX.TorteTecSelectEmployeesForCompany(vlngPKCompany, gobjGlobalData.CurrentUser.AlreRenMode, pcolEmps, , VELRERIX.clsQTACBL.TorteTecSortEmployeeField.qgEmployeeSurname)
+        pblnOK = gobjVELRERIX.TorteTecSelectEmployeesForCompany(vlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, pcolEmps, , VELRERIX.clsQTACBL.TorteTecSortEmployeeField.qgEmployeeSurname)
 
         If pblnOK = True Then
             prgBulkEmpAddDed.Minimum = 0
@@ -558,7 +558,7 @@ ErrHandler:
         ' skips them, so they never receive a record.
         pblnIncludeLeavers = gobjGlobalData.CurrentCompany.IncludeLeavers
 
-        pblnOK = gobjVELRERIX.TorteTecSelectEmployeesForCompany(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentUser.AlreRenMode, pcolEmps, gobjGlobalData.CurrentUser.PKUser, plngSortOrder, pblnIncludeLeavers, , , "", vlngWhereLevel1Field, vlngWhereLevel1Value, vlngWhereLevel2Field, vlngWhereLevel2Value, vlngWhereLevel3Field, vlngWhereLevel3Value)
+        pblnOK = gobjVELRERIX.TorteTecSelectEmployeesForCompany(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentUser.QPayMode, pcolEmps, gobjGlobalData.CurrentUser.PKUser, plngSortOrder, pblnIncludeLeavers, , , "", vlngWhereLevel1Field, vlngWhereLevel1Value, vlngWhereLevel2Field, vlngWhereLevel2Value, vlngWhereLevel3Field, vlngWhereLevel3Value)
 
         If pblnOK = True Then
             bobjLevel = gobjGlobalData.CurrentCompany
@@ -681,7 +681,7 @@ ErrHandler:
 
         Dim pReportValues As clsReportValues
         pReportValues = New clsReportValues
-        pReportValues.ReportId = qrptIDs.qrptBulkPayAmendment
+        pReportValues.ReportId = glng_R52_TEMP_BULK_PAYMENT
         Call InitReport(pReportValues, Nothing)
         pReportValues = Nothing
 
@@ -709,7 +709,7 @@ ErrHandler:
         Dim pReportValues As clsReportValues
 
         pReportValues = New clsReportValues
-        pReportValues.ReportId = qrptIDs.qrptBulkEmpAddDedAmendment
+        pReportValues.ReportId = glng_R148_BULK_EMP_ADD_DED
         Call InitReport(pReportValues, Nothing)
         pReportValues = Nothing
 

@@ -143,7 +143,7 @@ Public Class frmCreatePensionSyncAccount
             BW.ReportProgress(50)
 
             ' get agent token
-            If clsGetAccount.GetRowsByAccountTypeForCompany(gobjGlobalData.CurrentCompany.PKCompany, AccountType.PENSIONS, dtxSPXAccountLogin) Then
+            If clsGetAccount.GetRowsByAccountTypeForCompany(gobjGlobalData.CurrentCompany.PKCompany, AccountType.PensionSync, dtxSPXAccountLogin) Then
                 ' Relies on a True return meaning at least one row exists; otherwise Rows(0)
                 ' throws, and the exception reaches RunWorkerCompleted as e.Error.
                 dtrSPXAccountLogin = dtxSPXAccountLogin.Rows(0)
@@ -185,7 +185,7 @@ Public Class frmCreatePensionSyncAccount
                 strInner = e.Error.InnerException.ToString()
             End If
             ' With no inner exception, strInner is empty and the text ends with " - ".
-            Me.mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & strInner, clsEnum.enmMessageType.Exception))
+            Me.mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & strInner, clsEnum.enmMessageType.Error))
             LoadingPanel.ErrorList = Me.mlsBLLMessage
             LoadingPanel.processFailed("Submission Failed")
         Else

@@ -80,7 +80,7 @@ Public Class frmCreatePensionSyncIntermediaryScope
             If strEmployerId = "" Or strDestinationCode = "" Then
                 'create message
                 objBLLMessage = New clsBLLMessage
-                objBLLMessage.MessageType = clsEnum.enmMessageType.messageFailure
+                objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                 objBLLMessage.MessageTitle = "Information Required"
                 objBLLMessage.MessageDescription = "A Pension Scheme Reference and Pension Provider needs to be provided before proceeding."
                 objBLLMessage.MessageLocation = "Pension Fund"
@@ -112,7 +112,7 @@ Public Class frmCreatePensionSyncIntermediaryScope
                     Else
                         'create message
                         objBLLMessage = New clsBLLMessage
-                        objBLLMessage.MessageType = clsEnum.enmMessageType.messageFailure
+                        objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                         objBLLMessage.MessageTitle = "Authorization Error"
                         objBLLMessage.MessageDescription = "Error Authorizing Intermediary"
                         objBLLMessage.MessageLocation = "IntermediaryScope"
@@ -123,7 +123,7 @@ Public Class frmCreatePensionSyncIntermediaryScope
                 Else
                     'create message
                     objBLLMessage = New clsBLLMessage
-                    objBLLMessage.MessageType = clsEnum.enmMessageType.messageFailure
+                    objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                     objBLLMessage.MessageTitle = "Intermediary Required"
                     objBLLMessage.MessageDescription = "Please set up an Intermediary Account before proceeding."
                     objBLLMessage.MessageLocation = "IntermediaryScope"
@@ -144,7 +144,7 @@ Public Class frmCreatePensionSyncIntermediaryScope
             pnlLoading.processMessages("Submission Suspended")
 
         ElseIf e.Error IsNot Nothing Then
-            lsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, clsEnum.enmMessageType.messageFailure))
+            lsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, clsEnum.enmMessageType.Error))
             pnlLoading.ErrorList = Me.lsBLLMessage
             pnlLoading.processFailed("Submission Failed")
         Else

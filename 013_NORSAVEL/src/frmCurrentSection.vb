@@ -60,7 +60,7 @@ Dirty_Renamed_Err:
 			' The Source is replaced only while it still equals the entry point, so the innermost
 			' routine that failed keeps its name as the error is raised up to the event handler.
 			With Err
-				If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.Dirty (Property Let)"
+				If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.Dirty (Property Let)"
 				.Raise(.Number, .Source, .Description)
 			End With
 		End Set
@@ -90,7 +90,7 @@ Initialise_End:
 		
 Initialise_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.Initialise"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.Initialise"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Function
@@ -116,7 +116,7 @@ EnableControls_End:
 		
 EnableControls_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.EnableControls"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.EnableControls"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Sub
@@ -138,7 +138,7 @@ cboSection_Click_Err:
 		' Event handlers have no caller to pass the error to, so they show it here and do not
 		' raise it again.
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.cboSection_Click"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.cboSection_Click"
 			Call DisplayErrorMessage(Err)
 		End With
 	End Sub
@@ -156,7 +156,7 @@ PopulateForm_End:
 		
 PopulateForm_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.PopulateForm"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.PopulateForm"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Sub
@@ -180,7 +180,7 @@ ModificationActions_End:
 		
 ModificationActions_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.ModificationActions"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.ModificationActions"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Sub
@@ -226,7 +226,7 @@ Form_Load_End:
 		
 Form_Load_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.Form_Load"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.Form_Load"
 			Call DisplayErrorMessage(Err)
 		End With
 	End Sub
@@ -259,7 +259,7 @@ cmdClose_Click_End:
 		
 cmdClose_Click_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.cmdClose_Click"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.cmdClose_Click"
 			Call DisplayErrorMessage(Err)
 		End With
 	End Sub
@@ -332,7 +332,7 @@ PopulateSections_End:
 		
 PopulateSections_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.PopulateSections"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.PopulateSections"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Function
@@ -365,7 +365,7 @@ PopulateControls_End:
 		
 PopulateControls_Err: 
 		With Err
-			If UCase(.Source) = gstrENTRY_POINT Then .Source = "frmCurrentSection.PopulateDivisionControls"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.PopulateDivisionControls"
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Function

@@ -72,7 +72,7 @@ Public Class frmDataSecurityManagement
         Dim lstReturns As New List(Of BRASAVEL.clsBLLMessage)
         Dim lstRows As New List(Of DataGridViewRow)
         Dim frmPasswordGenerator As New frmDataSecurityCheckPasswordGenerator
-        Dim frmMessage As New NORMEVEX.frmDisplayMessage("", "", "")
+        Dim frmMessage As New NORMEVEX.frmDisplayMessage
 
         Try
 
@@ -352,9 +352,9 @@ Public Class frmDataSecurityManagement
             ' A positive section key limits the companies to that section. Any other value,
             ' including a SelectedValue of Nothing, which compares as 0, loads every company.
             If cboEmployeeSection.SelectedValue > 0 Then
-                clsComboBox.PopulateCompaniesWithAllCompaniesItemBySection(clsComboBox, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PayrollAlpha, CInt(Me.cboEmployeeSection.SelectedValue))
+                clsComboBox.PopulateCompaniesWithAllCompaniesItemBySection(clsComboBox, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName, CInt(Me.cboEmployeeSection.SelectedValue))
             Else
-                clsComboBox.PopulateCompaniesWithAllCompaniesItem(clsComboBox, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.PayrollAlpha)
+                clsComboBox.PopulateCompaniesWithAllCompaniesItem(clsComboBox, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder.CompanyName)
             End If
 
         Catch ex As Exception

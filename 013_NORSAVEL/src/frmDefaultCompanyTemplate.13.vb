@@ -239,6 +239,7 @@ cboSection_SelectionChangeCommittedError:
     Private Enum qgFormStateEnum
         qgFormStateDefault = 0
         qgFormStateModification = 1
+        qgFormStateUnpopulated = 2
     End Enum
 
 End Class

@@ -203,7 +203,7 @@ Initialise_Err:
 			Me.cboSection.Visible = False
 		End If
 
-		If Not (gobjGlobalData.CurrentConfiguration.EnumFeatureSet = modEnums.qgFeatureSetEnum.qgFeatureSetFostersPort Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = modEnums.qgFeatureSetEnum.qgFeatureSetFostersPortStarSuite Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = modEnums.qgFeatureSetEnum.qgFeatureSetFostersStarSuite Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = modEnums.qgFeatureSetEnum.qgFeatureSetFostersSelect) Then
+		If Not (gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.FostersPort Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.FostersPortStarSuite Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.FostersStarSuite Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.FostersSelect) Then
 		End If
 
 

@@ -132,8 +132,8 @@ On Error GoTo PopulateCompanyControls_Error
 			End If
 			' 37.5 hours displays as "37.50". The rate on the next line keeps four decimals, so
 			' 9.5 displays as "9.5000".
-			txtStandardHours.Text = Format(CDbl(.StdHours), "################0.00")
-			txtRatePerHour.Text = Format(CDbl(.PayRate), "###################0.0000")
+			txtStandardHours.Text = Microsoft.VisualBasic.Format(CDbl(.StdHours), "################0.00")
+			txtRatePerHour.Text = Microsoft.VisualBasic.Format(CDbl(.PayRate), "###################0.0000")
 
 			If .IrregularPayment = True Then
 				chkIrregularPayments.Checked = True

@@ -389,21 +389,21 @@ err_Renamed:
             ' For effective date
             Select Case True
                 Case radEffectiveDateStartOfPayPeriod.Checked
-                    .EffectiveDateOption = enumEffectiveDateOption.SpecificNumberOfDaysBefore
+                    .EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Start_Of_Pay_Period
                 Case radEffectiveDateStartDate.Checked
-                    .EffectiveDateOption = enumEffectiveDateOption.StartDate
+                    .EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Join_Date
                 Case radEffectiveDateDayBefore.Checked
-                    .EffectiveDateOption = enumEffectiveDateOption.PayDayRule
+                    .EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Start_Of_Tax_Year
             End Select
 
             ' For basic pay adjustment
             Select Case True
                 Case optBasicPayAdjustmentStat.Checked
-                    .BasicPayAdjustment = qgBasicPayAdjustmentEnum.qgBasicPayAdjStatutory
+                    .BasicPayAdjustment = qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentReduceBasicPay
                 Case optBasicPayAdjustmentNoPay.Checked
-                    .BasicPayAdjustment = qgBasicPayAdjustmentEnum.qgBasicPayAdjNoPay
+                    .BasicPayAdjustment = qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentZeroiseBasicPay
                 Case optBasicPayAdjustmentPayAsEntered.Checked
-                    .BasicPayAdjustment = qgBasicPayAdjustmentEnum.qgBasicPayAdjPayAsEntered
+                    .BasicPayAdjustment = qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentNoAdjustment
             End Select
 
             ' First payslip dates
@@ -422,15 +422,15 @@ err_Renamed:
                 .DateOfEachMonth = CInt(txtDayNumber.Text)
                 .WeekNumberOfMonth = -1
                 .DayOfWeek = -1
-                .enmMonthlyPayslipDateSetting = enumMonthlyPayslipDateSetting.DateOfEachMonth
+                .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth
             Else
                 If radLastDayOfMonth.Checked Then
-                    .enmMonthlyPayslipDateSetting = enumMonthlyPayslipDateSetting.LastDateOfMonth
+                    .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth
                 Else
                     .DateOfEachMonth = -1
                     .WeekNumberOfMonth = cboWeekNumber.SelectedIndex
                     .DayOfWeek = cboDay.SelectedIndex
-                    .enmMonthlyPayslipDateSetting = enumMonthlyPayslipDateSetting.RepeatingDay
+                    .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth
                 End If
             End If
 

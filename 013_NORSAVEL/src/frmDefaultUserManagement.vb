@@ -115,7 +115,7 @@ ErrHandler:
 
         ' The portal option is shown only for the PayrollAndHR feature set on a non-production
         ' variant. Its stored value is still loaded and saved when it is hidden.
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = enFeatureSetID.PayrollAndHR And gobjGlobalData.CurrentVariant.VariantType <> enVariantType.Production Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal And gobjGlobalData.CurrentVariant.VariantType <> GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
             Me.lblProcessRecordsFromPortal.Visible = True
             Me.chkProcessPortalUpdates.Visible = True
         End If

@@ -99,7 +99,7 @@ Partial Friend Class frmDivDepLoc
                                     ModificationMode = qgModificationModeEnum.qgModificationModeInsert
                                 End If
 
-                            Case qgEntity.qgEntityGLCode
+                            Case qgEntity.qgEntityGLCodes
                                 If lvwGLCodes.Items.Count = 0 Then
                                     ModificationMode = qgModificationModeEnum.qgModificationModeInsert
                                 End If
@@ -266,7 +266,7 @@ ErrLabel:
                             cmdDelete.Enabled = False
                         End If
 
-                    Case qgEntity.qgEntityGLCode
+                    Case qgEntity.qgEntityGLCodes
                         lvwGLCodes.Enabled = True
                         If lvwGLCodes.Items.Count > 0 Then
                             cmdDelete.Enabled = True
@@ -299,7 +299,7 @@ ErrLabel:
                     Case qgEntity.qgEntityLocation
                         lstLocation.Enabled = False
 
-                    Case qgEntity.qgEntityGLCode
+                    Case qgEntity.qgEntityGLCodes
                         lvwGLCodes.Enabled = False
                 End Select
 
@@ -398,7 +398,7 @@ ErrLabel:
                 fraLocation.Enabled = True
                 fraGLCode.Enabled = False
 
-            Case qgEntity.qgEntityGLCode
+            Case qgEntity.qgEntityGLCodes
                 If Dirty = True Then
                     tabDivDepLocGL.TabPages(0).Enabled = False
                     tabDivDepLocGL.TabPages(1).Enabled = False
@@ -529,7 +529,7 @@ ErrLabel:
                         cmdDelete.Enabled = False
                     End If
 
-                Case qgEntity.qgEntityGLCode
+                Case qgEntity.qgEntityGLCodes
                     If mobjGeneralLedger.Modifiable = False And ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
                         txtGLCode.Enabled = False
                         txtGLCodeDescription.Enabled = False

@@ -572,14 +572,14 @@ ExitLabel:
         ElseIf LeftString(oFrm.tvwCompany.SelectedNode.Name, 3) = "Emp" Then
             objReportValues.EmployeeId = gobjGlobalData.CurrentEmployee.PKEmployee
         End If
-        objReportValues.ReportId = Reports.P45
+        objReportValues.ReportId = glng_R33_P45
         ' objReportValues reaches only the Crystal path. RunReportDll is given only the report ID.
         If gobjGlobalData.CrystalP45 Then
             objReportValues.SSRS = False
             InitReport(objReportValues, Nothing)
         Else
             objReportValues.SSRS = True
-            RunReportDll(Reports.P45, objReportDataset, False, Nothing)
+            RunReportDll(glng_R33_P45, objReportDataset, False, Nothing)
         End If
 
         objReportValues = Nothing
@@ -832,9 +832,9 @@ ErrLabel:
         ElseIf LeftString(oFrm.tvwCompany.SelectedNode.Name, 3) = "Emp" Then
             gObjReportValues.EmployeeId = gobjGlobalData.CurrentEmployee.PKEmployee
         End If
-        gObjReportValues.ReportId = Reports.P45PlainPaper
+        gObjReportValues.ReportId = glng_R163_P45_PLAIN_PAPER
         gObjReportValues.SSRS = True
-        RunReportDll(Reports.P45PlainPaper, objReportDataset, False, Nothing)
+        RunReportDll(glng_R163_P45_PLAIN_PAPER, objReportDataset, False, Nothing)
         gObjReportValues = Nothing
         oFrm = Nothing
 
@@ -948,10 +948,10 @@ ErrLabel:
             .TaxRef = txtTaxDistrictRef.Text
         End With
 
-        ' Only the Sent portal state is stepped back, to part processed. Other states are saved
+        ' Only the Sent portal state is marked SendAndUpdate. Other states are saved
         ' unchanged.
-        If gobjGlobalData.CurrentCompany.enmPortalRowStatus = qgPortalPurgeStatus.qgPortalEntrySent Then
-            gobjGlobalData.CurrentCompany.enmPortalRowStatus = qgPortalPurgeStatus.qgPortalEntryPartProcessed
+        If gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         blnOK = gobjVELRERIX.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)

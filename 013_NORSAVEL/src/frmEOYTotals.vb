@@ -761,8 +761,8 @@ ReturnEOYTotalObjectByMonth_Err:
 
 
         ' Only a row in the Inserted state moves to Updated. Any other status is left as it is.
-        If objEOYTotal.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusInserted Then
-            objEOYTotal.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusUpdated
+        If objEOYTotal.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            objEOYTotal.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         CopyControlsToEOYTotalObject = True

@@ -100,7 +100,7 @@ Friend Class frmEmailP60
             DisplayFormIcon(Me)
 
             'Navigate to the wizard's starting point
-            NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.NavigateStart)
+            NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Initialise)
 
 
             'Populate Form
@@ -302,7 +302,7 @@ PropertyError:
 
         Try
             'Check if we are navigating to the start
-            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.NavigateStart Then
+            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.Initialise Then
                 Me.pnlStep1.Visible = True
                 Me.pnlStep2.Visible = False
                 Me.pnlStep3.Visible = False
@@ -312,7 +312,7 @@ PropertyError:
             End If
 
             'Check if we are navigating to the next step
-            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.NavigateNext Then
+            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.Next Then
                 'We are currently on Step 1 - Distribution Settings, we are moving to Step 2 - Email Details
                 If Me.pnlStep1.Visible Then
                     ' The template is reloaded on every move from step 1 to step 2, because the
@@ -360,7 +360,7 @@ PropertyError:
             End If
 
             'Check if we are navigating to the back
-            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.NavigateBack Then
+            If WizardAction = GalneRen.Payroll.Enums.WizardNavigation.Back Then
 
                 'We are currently on Step 2 - Email Details, we are moving back to Step 1 - Distribution Settings
                 If Me.pnlStep2.Visible Then
@@ -676,7 +676,7 @@ PropertyError:
 
                     lstrFileName = lrowEmployee.Cells("strSurname").Value.ToString.Replace(" ", "-") & "-" & lstrForenames & "_" & lrowEmployee.Cells("lngPKEmployee").Value & "_" & "1718" & "_" & "_P60.pdf"
                     ' The same report number, 172, is passed here and to GeneratePDFExport below.
-                    lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, lrowEmployee.Cells("strSurname").Value.ToString() & "-" & lstrForenames, "", 172, GalneRen.Payroll.Enums.PayFrequency.All, "", "")
+                    lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, lrowEmployee.Cells("strSurname").Value.ToString() & "-" & lstrForenames, "", 172, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone, "", "")
                     lstrCurrentDirectory = lstrCurrentDirectory & lstrFileName
 
 
@@ -864,7 +864,7 @@ PropertyError:
                 Return lblnAllOK
             End If
 
-            lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, "", "", 172, GalneRen.Payroll.Enums.PayFrequency.All, "", "")
+            lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, "", "", 172, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone, "", "")
             lstrCurrentDirectory = lstrCurrentDirectory & lstrFileName
 
 
@@ -979,11 +979,11 @@ PropertyError:
 
 #Region "Navigation Events"
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
-        NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.NavigateNext)
+        NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Next)
     End Sub
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
-        NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.NavigateBack)
+        NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Back)
     End Sub
 
 #End Region

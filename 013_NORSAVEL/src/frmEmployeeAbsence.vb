@@ -172,7 +172,7 @@ Friend Class frmEmployeeAbsence
         Try
 
             'Create the calendar with an item size of 11
-            objCalendar = New NORMEVEX.clsCalendar(11, GalneRen.Payroll.Calendar.Enums.CalendarType.SingleDateSelection)
+            objCalendar = New NORMEVEX.clsCalendar(11, GalneRen.Payroll.Calendar.Enums.CalendarType.Absence)
 
             'Populate the calendar with existing absences
             If objCalendar.PopulateListWithAbsences(gobjGlobalData.CurrentEmployee.PKEmployee) Then
@@ -224,7 +224,7 @@ Friend Class frmEmployeeAbsence
 
             'Get the selected dates for the absence ,if they exist
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     If IsDate(mecStartDate.Text) And IsDate(mecEndDate.Text) Then
                         ' The masked text is converted to Date with VB's implicit conversion,
                         ' which follows the current culture's date order.
@@ -232,13 +232,13 @@ Friend Class frmEmployeeAbsence
                         dtmEndDate = mecEndDate.Text
                         blnOK = True
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     If IsDate(mecStartDateHoliday.Text) And IsDate(mecEndDateHoliday.Text) Then
                         dtmStartDate = mecStartDateHoliday.Text
                         dtmEndDate = mecEndDateHoliday.Text
                         blnOK = True
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     If IsDate(mecStatutoryStartDate.Text) And IsDate(mecStatutoryEndDate.Text) Then
                         dtmStartDate = mecStatutoryStartDate.Text
                         dtmEndDate = mecStatutoryEndDate.Text
@@ -376,25 +376,25 @@ Friend Class frmEmployeeAbsence
     Private Function ClickButtonByAbsence() As Boolean
         Try
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
                     btnSAP.PerformClick()
                 Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday
                     btnAuthorisedHoliday.PerformClick()
                 Case GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday
                     btnUnauthorisedHoliday.PerformClick()
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     btnHoliday.PerformClick()
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
                     btnSMP.PerformClick()
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     btnSPP.PerformClick()
                 Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
                     btnShPP.PerformClick()
                 Case GalneRen.Payroll.Enums.AbsenceType.SickPay
                     btnSSP.PerformClick()
-                Case GalneRen.Payroll.Enums.AbsenceType.ShPPPartner
+                Case GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay
                     btnShPPPartner.PerformClick()
-                Case GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.KITDays
                     btnKITDays.PerformClick()
                 Case GalneRen.Payroll.Enums.AbsenceType.Charity
                     'Do nothing
@@ -432,17 +432,17 @@ Friend Class frmEmployeeAbsence
             Populated = False
 
             'Set the appropriate date controls from the calendar selection
-            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Save Then
+            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Insert Then
                 Select Case objCalendar.enmAbsenceType
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                    Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                         mecStartDate.Text = objCalendar.SelectionStart
                         mecEndDate.Text = objCalendar.SelectionEnd
 
                         txtAbsenceDescription.Text = ""
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                         mecStartDateHoliday.Text = objCalendar.SelectionStart
                         mecEndDateHoliday.Text = objCalendar.SelectionEnd
                         ' The format gives at least one digit before the point and always two
@@ -450,18 +450,18 @@ Friend Class frmEmployeeAbsence
                         ' zero text is what PopulateMergedAbsenceControls tests for.
                         txtHolidayValue.Text = CStr(Format(0, "################0.00"))
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.Holiday
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays
                         mecStartDateHoliday.Text = objCalendar.SelectionStart
                         mecEndDateHoliday.Text = objCalendar.SelectionEnd
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.Hours
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayHours
                         mecStartDateHoliday.Text = objCalendar.SelectionStart
                         mecEndDateHoliday.Text = objCalendar.SelectionEnd
                         txtHolidayValue.Text = CStr(Format(0, "################0.00"))
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                         ' For a new paternity absence, the start and end dates are derived from
                         ' the day clicked, and the expected date is set to the derived start.
                         objPaternity.ReturnPaternityStartAndEndDates(objCalendar.SelectionStart, dtmStart, dtmEnd, dtmLELStartDate, dtmLELEndDate)
@@ -506,25 +506,25 @@ Friend Class frmEmployeeAbsence
         Try
             Populated = False
 
-            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.EditSave Or ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Update Then
+            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Update Or ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.UpdateAndDelete Then
                 Select Case objCalendar.enmAbsenceType
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                    Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                         If objAbsence.GetEmployeeAbsenceRow(vlngPKCurrentAbsence, dtblAbsence) Then
                             PopulateAuthorisedAbsence(dtblAbsence)
                         End If
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                         If objHolidays.GetEmployeeHolidayRow(vlngPKCurrentAbsence, dtblHolidays) Then
 
                             PopulateHolidayAbsence(dtblHolidays)
 
                         End If
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                    Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                    Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                         If objPaternityPay.GetEmployeeSPPRow(vlngPKCurrentAbsence, dtblPaternityPay) Then
 
                             PopulateStatutoryPaternityPay(dtblPaternityPay)
@@ -643,13 +643,13 @@ Friend Class frmEmployeeAbsence
         Try
             rdrEmployeeHoliday = vdtEmployeeHoliday(0)
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     If rdrEmployeeHoliday.dblActualHolidayPayCreditsTaken > 0 Then
                         txtHolidayValue.Text = CStr(Format(rdrEmployeeHoliday.dblActualHolidayPayCreditsTaken, "################0.00"))
                     Else
                         txtHolidayValue.Text = CStr(Format(rdrEmployeeHoliday.dblHolidayPayCreditsTaken, "################0.00"))
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.Hours
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayHours
                     txtHolidayValue.Text = CStr(rdrEmployeeHoliday.dblHolidayHoursTaken)
             End Select
             mecStartDateHoliday.Text = rdrEmployeeHoliday.dtmStartDate
@@ -671,19 +671,19 @@ Friend Class frmEmployeeAbsence
     Private Sub ClearControls()
         Try
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     mecStartDate.Text = "__/__/____"
                     mecEndDate.Text = "__/__/____"
                     txtAbsenceDescription.Text = ""
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     mecStartDateHoliday.Text = "__/__/____"
                     mecEndDateHoliday.Text = "__/__/____"
                     txtHolidayValue.Text = CStr(Format(0, "################0.00"))
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     StatutoryAdvanced = New BRASAVEL.clsStatutoryAdvanced
                     mecStatutoryStartDate.Text = "__/__/____"
                     mecStatutoryEndDate.Text = "__/__/____"
@@ -725,38 +725,38 @@ Friend Class frmEmployeeAbsence
                 If ModificationMode <> GalneRen.Payroll.Calendar.Enums.ModificationMode.None Then
 
                     Select Case objCalendar.enmAbsenceType
-                        Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                        Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                        Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.KIT
+                        Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.KITDays
                             pnlEmployeeAbsence.BringToFront()
                             pnlEmployeeAbsence.Visible = True
                             txtAbsenceDescription.Visible = True
                             lblEmployeeAbsence.Visible = True
                         ' Partner's ShPP shares the absence panel but hides the description.
                         ' Whatever text the box holds is still copied into the row on save.
-                        Case GalneRen.Payroll.Enums.AbsenceType.ShPPPartner
+                        Case GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay
                             pnlEmployeeAbsence.BringToFront()
                             pnlEmployeeAbsence.Visible = True
                             txtAbsenceDescription.Visible = False
                             lblEmployeeAbsence.Visible = False
-                        Case GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                        Case GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                             pnlHoliday.BringToFront()
                             pnlHoliday.Visible = True
                             lblHoliday.Visible = True
                             txtHolidayValue.Visible = True
-                        Case GalneRen.Payroll.Enums.AbsenceType.Holiday
+                        Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays
                             pnlHoliday.BringToFront()
                             pnlHoliday.Visible = True
                             lblHoliday.Visible = False
                             txtHolidayValue.Visible = False
-                        Case GalneRen.Payroll.Enums.AbsenceType.Hours
+                        Case GalneRen.Payroll.Enums.AbsenceType.HolidayHours
                             pnlHoliday.BringToFront()
                             pnlHoliday.Visible = True
                             lblHoliday.Visible = True
                             txtHolidayValue.Visible = False
-                        Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                        Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                        Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                        Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                             pnlStatutory.BringToFront()
                             pnlStatutory.Visible = True
                         Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
@@ -791,13 +791,13 @@ Friend Class frmEmployeeAbsence
                     ' Save is a new absence, so there is nothing to delete. EditSave allows saving
                     ' only. Update allows both save and delete. Any other mode turns both buttons
                     ' off.
-                    If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Save Then
+                    If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Insert Then
                         btnSave.Enabled = True
                         btnDelete.Enabled = False
-                    ElseIf ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.EditSave Then
-                        btnDelete.Enabled = False
-                        btnSave.Enabled = True
                     ElseIf ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Update Then
+                        btnDelete.Enabled = False
+                        btnSave.Enabled = True
+                    ElseIf ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.UpdateAndDelete Then
                         btnSave.Enabled = True
                         btnDelete.Enabled = True
                     Else
@@ -821,15 +821,15 @@ Friend Class frmEmployeeAbsence
         Try
 
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     EnableEmployeeAbsenceControls(vblnEnable)
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     EnableHolidayControls(vblnEnable)
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     EnablePaternityControls(vblnEnable)
                 Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
 
@@ -965,7 +965,7 @@ Friend Class frmEmployeeAbsence
 #Region "Absence Types"
     Private Sub btnSMP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSMP.Click
         Try
-            SetAbsenceMode(AbsenceType.StatutoryMaternityPay)
+            SetAbsenceMode(AbsenceType.MaternityPay)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -981,7 +981,7 @@ Friend Class frmEmployeeAbsence
 
     Private Sub btnSPP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSPP.Click
         Try
-            SetAbsenceMode(AbsenceType.StatutoryPaternityPay)
+            SetAbsenceMode(AbsenceType.PaternityPay)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -989,7 +989,7 @@ Friend Class frmEmployeeAbsence
 
     Private Sub btnSAP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSAP.Click
         Try
-            SetAbsenceMode(AbsenceType.StatutoryAdoptionPay)
+            SetAbsenceMode(AbsenceType.AdoptionPay)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -1012,11 +1012,11 @@ Friend Class frmEmployeeAbsence
 
             'Set the current absence type by whether hours or days button has been selected
             If gobjGlobalData.CurrentEmployee.HolidayGPPer > 0 Then
-                enmCurrentAbsence = AbsenceType.HolidayPayCredits
+                enmCurrentAbsence = AbsenceType.HolidayCredits
             ElseIf gobjGlobalData.CurrentCompany.HolidayHours Then
-                enmCurrentAbsence = AbsenceType.Hours
+                enmCurrentAbsence = AbsenceType.HolidayHours
             Else
-                enmCurrentAbsence = AbsenceType.Holiday
+                enmCurrentAbsence = AbsenceType.HolidayDays
             End If
             SetAbsenceMode(enmCurrentAbsence)
 
@@ -1048,11 +1048,11 @@ Friend Class frmEmployeeAbsence
     Private Function SetLabels(ByVal vblnInFuture As Boolean) As Boolean
         Try
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays
 
-                Case GalneRen.Payroll.Enums.AbsenceType.Hours
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayHours
                     lblHoliday.Text = "Holiday Hours"
-                Case GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     If vblnInFuture Then
                         lblHoliday.Text = "Holiday Credits to be taken"
                     Else
@@ -1172,7 +1172,7 @@ Friend Class frmEmployeeAbsence
         SaveEmployeeAbsence = True
 
         Try
-            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Save Then
+            If ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Insert Then
                 If IsAbsenceToBeMerged() Then
                     ' Any message in the list here comes from the delete inside
                     ' IsAbsenceToBeMerged. Save() starts with an empty list, so stopping at this
@@ -1190,7 +1190,7 @@ Friend Class frmEmployeeAbsence
                         SaveEmployeeAbsence = False
                     End If
                 End If
-            ElseIf ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.EditSave Or ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Update Then
+            ElseIf ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.Update Or ModificationMode = GalneRen.Payroll.Calendar.Enums.ModificationMode.UpdateAndDelete Then
                 If Not UpdateEmployeeAbsence() Then
                     SaveEmployeeAbsence = False
                 End If
@@ -1261,23 +1261,23 @@ Friend Class frmEmployeeAbsence
 
         Try
             Select Case venmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     If Not objAbsence.DeleteEmployeeAbsenceRow(vintPKAbsenceToDelete) Then
-                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.ErrorMsg))
+                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.Error))
                         Return False
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     If Not objHoliday.DeleteEmployeeHolidayRow(vintPKAbsenceToDelete) Then
-                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.ErrorMsg))
+                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.Error))
                         Return False
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     If Not objPaternity.DeleteEmployeeSPPRow(vintPKAbsenceToDelete) Then
-                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.ErrorMsg))
+                        mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.Error))
                         Return False
                     End If
                 Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
@@ -1309,9 +1309,9 @@ Friend Class frmEmployeeAbsence
         Try
             Select Case venmAbsenceType
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionPay
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     If vdtmMergedStartDate > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
                         mecStartDate.Text = vdtmMergedStartDate
                     End If
@@ -1324,7 +1324,7 @@ Friend Class frmEmployeeAbsence
                         End If
                     End If
 
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     If vdtmMergedStartDate > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
                         mecStartDateHoliday.Text = vdtmMergedStartDate
                     End If
@@ -1339,19 +1339,19 @@ Friend Class frmEmployeeAbsence
                             'Need to decouple this  - if holiday credits then populate with holiday credits taken,however
                             'if bank holiday then credits = 0 so use holiday hours taken. The problem is not using the caption as it relies on an eponential date comparison.
 
-                            If venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits Then
+                            If venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayCredits Then
                                 txtHolidayValue.Text = CStr(dtblHoliday(0).dblHolidayPayCreditsTaken)
-                            ElseIf venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.Hours Then
+                            ElseIf venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayHours Then
                                 txtHolidayValue.Text = CStr(dtblHoliday(0).dblHolidayHoursTaken)
-                            ElseIf venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.Hours Then
+                            ElseIf venmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayHours Then
                                 txtHolidayValue.Text = CStr(DateDiff(DateInterval.Weekday, vdtmMergedStartDate, vdtmMergedEndDate))
                             End If
                         End If
                     End If
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
 
                 Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
 
@@ -1390,7 +1390,7 @@ Friend Class frmEmployeeAbsence
 
             Select Case objCalendar.enmAbsenceType
 
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     rdrEmployeeHoliday = dtblEmployeeHoliday.NewRow
                     If CopyControlsToEmployeeHoliday(rdrEmployeeHoliday, False) Then
 
@@ -1398,7 +1398,7 @@ Friend Class frmEmployeeAbsence
                             InsertEmployeeAbsence = False
                         End If
                     End If
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     rdrEmployeeAbsence = dtblEmployeeAbsence.NewRow
                     If CopyControlsToEmployeeAbsence(rdrEmployeeAbsence, False) Then
 
@@ -1407,11 +1407,11 @@ Friend Class frmEmployeeAbsence
                         End If
                     End If
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
 
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     rdrEmployeeSPP = dtblEmployeeSPP.NewRow
 
                     If CopyControlsToEmployeePaternityPay(rdrEmployeeSPP, False) Then
@@ -1461,7 +1461,7 @@ Friend Class frmEmployeeAbsence
 
         Try
             Select Case objCalendar.enmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.Holiday, GalneRen.Payroll.Enums.AbsenceType.Hours, GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays, GalneRen.Payroll.Enums.AbsenceType.HolidayHours, GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                     'Retrieve the current absence record
                     If objEmployeeHoliday.GetEmployeeHolidayRow(PKCurrentAbsence, dtblEmployeeHoliday) Then
                         'Copy the current controls into the datarow
@@ -1474,7 +1474,7 @@ Friend Class frmEmployeeAbsence
                         End If
                     End If
 
-                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.ShPPPartner, GalneRen.Payroll.Enums.AbsenceType.KIT
+                Case GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.UnauthorisedHoliday, GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay, GalneRen.Payroll.Enums.AbsenceType.KITDays
                     'Retrieve the current absence record
                     If objEmployeeAbsence.GetEmployeeAbsenceRow(PKCurrentAbsence, dtblEmployeeAbsence) Then
                         'Copy the current controls into the datarow
@@ -1487,9 +1487,9 @@ Friend Class frmEmployeeAbsence
                         End If
                     End If
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
 
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     'Retrieve the current absence record
                     If objEmployeePaternityPay.GetEmployeeSPPRow(PKCurrentAbsence, dtblEmployeeSPP) Then
                         'Copy the current controls into the datarow
@@ -1539,7 +1539,7 @@ Friend Class frmEmployeeAbsence
                 'Delete the absence
                 If Not DeleteAbsence(objCalendar.enmAbsenceType, intPK) Then
                     'Add an error to the bll collection
-                    mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.ErrorMsg))
+                    mlsBLLError.Add(New BRASAVEL.clsBLLMessage("Error deleting absence.", BRASAVEL.clsEnum.enmMessageType.Error))
                     Return False
                 End If
             End If
@@ -1572,21 +1572,21 @@ Friend Class frmEmployeeAbsence
 
 
                 Select Case objCalendar.enmAbsenceType
-                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayPayCredits
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayCredits
                         ' The text is parsed with CDbl and rounded to two places. For example,
                         ' "7.555" is stored as 7.56 under the usual midpoint rounding.
                         .dblHolidayPayCreditsTaken = Format(CDbl(txtHolidayValue.Text), "################0.00")
                         'Set the other value to zero
                         .dblHolidayTaken = CStr(Format(0, "################0.00"))
                         .dblHolidayHoursTaken = CStr(Format(0, "################0.00"))
-                    Case GalneRen.Payroll.Enums.AbsenceType.Holiday
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayDays
                         .dblHolidayPayCreditsTaken = CStr(Format(0, "################0.00"))
                         ' Counts calendar days inclusively, weekends included. In DateDiff,
                         ' DayOfYear behaves like Day, so 02/01 to 06/01 gives 5, and 30/12 to
                         ' 02/01 gives 4.
                         .dblHolidayTaken = DateDiff(DateInterval.DayOfYear, .dtmStartDate, .dtmEndDate) + 1
                         .dblHolidayHoursTaken = CStr(Format(0, "################0.00"))
-                    Case GalneRen.Payroll.Enums.AbsenceType.Hours
+                    Case GalneRen.Payroll.Enums.AbsenceType.HolidayHours
                         'Set the other values to zero
                         .dblHolidayPayCreditsTaken = CStr(Format(0, "################0.00"))
                         .dblHolidayTaken = CStr(Format(0, "################0.00"))
@@ -1800,7 +1800,7 @@ Friend Class frmEmployeeAbsence
 
     Private Sub btnShPPPartner_Click(sender As Object, e As EventArgs) Handles btnShPPPartner.Click
         Try
-            SetAbsenceMode(AbsenceType.ShPPPartner)
+            SetAbsenceMode(AbsenceType.PartnerSharedParentalPay)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -1828,7 +1828,7 @@ Friend Class frmEmployeeAbsence
                     .Title = strTitle
 
                     Select Case objCalendar.enmAbsenceType
-                        Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityPay
+                        Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                             'If the actual date of birth is blank then set it to the expected date of birth
                             If Not IsDate(StatutoryAdvanced.dtmActualDate) Or StatutoryAdvanced.dtmActualDate <= GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
                                 ' A blank or default actual birth date is replaced by the expected
@@ -1874,7 +1874,7 @@ Friend Class frmEmployeeAbsence
     Private Sub btnKITDays_Click(sender As Object, e As EventArgs) Handles btnKITDays.Click
 
         Try
-            SetAbsenceMode(AbsenceType.KIT)
+            SetAbsenceMode(AbsenceType.KITDays)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try

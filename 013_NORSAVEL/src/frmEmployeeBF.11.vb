@@ -67,7 +67,7 @@ Partial Friend Class frmEmployeeBF
         With oGovTalk
             .PIN = "100000PX8003HX01"
             ' Takes the first four characters of the tax year, for example "2017/18" becomes 2017.
-            .TaxYear = CInt(Left(gobjGlobalData.TaxYear, 4))
+            .TaxYear = CInt(Microsoft.VisualBasic.Left(gobjGlobalData.TaxYear, 4))
             .PAYErr = CShort(32767)
             ' Runs before any NICBand array is read.
             .NIC()

@@ -17,12 +17,12 @@ Partial Friend Class frmEmployeeBF
         ' Insert lets the user pick an employee but not save. Update fixes the employee and allows
         ' saving. Any other state leaves the controls as they are.
         Select Case vlngState
-            Case qgFormStateEnum.qgFSInsert
+            Case qgFormStateEnum.qgFormStateDefault
                 Me.cboEmployee.Enabled = True
                 Me.cboStaffNumber.Enabled = True
                 cmdSave.Enabled = False
                 cmdClose.Enabled = True
-            Case qgFormStateEnum.qgFSUpdate
+            Case qgFormStateEnum.qgFormStateModification
                 Me.cboEmployee.Enabled = False
                 Me.cboStaffNumber.Enabled = False
                 cmdSave.Enabled = True

@@ -24,7 +24,7 @@ Partial Friend Class frmEmployeeBF
 		
 		Dim intNICode0 As Integer
 		Dim curUELPT As Double
-		Dim objNICode As clsEmployeeBFNI
+		Dim objNICode As VELRERIX.clsEmployeeBFNI
 		
 		On Error GoTo err_CopyControlsToEmployeeBFNICollection
 		

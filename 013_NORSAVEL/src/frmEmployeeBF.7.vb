@@ -27,7 +27,7 @@ Partial Friend Class frmEmployeeBF
         ' cover every entry in that array.
         For iColumn = lngStartColumn To cboNICode.UBound
             Select Case iColumn
-                Case qgBFNIColumn.qgBFNIColumn0
+                Case qgBFNIColumn.qgBFNIColumn1
                     txtUptoLEL0.Enabled = vblnEnabled
                     txtLELtoPT0.Enabled = vblnEnabled
                     txtPTtoST0.Enabled = vblnEnabled
@@ -63,7 +63,7 @@ Partial Friend Class frmEmployeeBF
                         txtErNI0.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_ENABLED_BACKGROUND)
                     End If
 
-                Case qgBFNIColumn.qgBFNIColumn1
+                Case qgBFNIColumn.qgBFNIColumn2
                     txtUptoLEL1.Enabled = vblnEnabled
                     txtLELtoPT1.Enabled = vblnEnabled
                     txtPTtoST1.Enabled = vblnEnabled
@@ -91,7 +91,7 @@ Partial Friend Class frmEmployeeBF
                         txtErNI1.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_ENABLED_BACKGROUND)
                     End If
 
-                Case qgBFNIColumn.qgBFNIColumn2
+                Case qgBFNIColumn.qgBFNIColumn3
                     txtUptoLEL2.Enabled = vblnEnabled
                     txtLELtoPT2.Enabled = vblnEnabled
                     txtPTtoST2.Enabled = vblnEnabled
@@ -168,7 +168,7 @@ ErrLabel:
 
         For iColumn = lngStartColumn To cboNICode.UBound
             Select Case iColumn
-                Case qgBFNIColumn.qgBFNIColumn0
+                Case qgBFNIColumn.qgBFNIColumn1
                     txtUptoLEL0.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtLELtoPT0.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtPTtoST0.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
@@ -205,7 +205,7 @@ ErrLabel:
                         txtErNI0.ReadOnly = False
                         txtErNI0.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_ENABLED_BACKGROUND)
                     End If
-                Case qgBFNIColumn.qgBFNIColumn1
+                Case qgBFNIColumn.qgBFNIColumn2
                     txtUptoLEL1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtLELtoPT1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtPTtoST1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
@@ -236,7 +236,7 @@ ErrLabel:
                         txtErNI1.ReadOnly = False
                         txtErNI1.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_ENABLED_BACKGROUND)
                     End If
-                Case qgBFNIColumn.qgBFNIColumn2
+                Case qgBFNIColumn.qgBFNIColumn3
                     txtUptoLEL2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtLELtoPT2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
                     txtPTtoST2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)

@@ -341,13 +341,13 @@ UpdateEmployeeBFNIsError:
             End If
 
 
-            .GrossToNet = (vobjEmployee.CalculationType = qgEmployeeCalcTypeEnum.qgCalculationTypeGrossToNet)
+            .GrossToNet = (vobjEmployee.CalculationType = qgCalculationTypeEnum.qgCalculationTypeGrossToNet)
             If gobjGlobalData.CurrentCompany.NICMethod = qgNICMethodEnum.qgNICMethodUpToLEL Then
                 .ExactNICMethod = True
             Else
                 .ExactNICMethod = False
             End If
-            .PayStatus = enumPayStatus.qgPayStatusProcessed
+            .PayStatus = modEnums.qgPayStatus.qgPayStatusProcessed
 
             'this pay record is the first Pay record and its not part of a linked list so FKPayBF, FKPayCF  wil all be the same
 

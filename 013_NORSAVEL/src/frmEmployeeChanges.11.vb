@@ -418,7 +418,7 @@ Partial Friend Class frmEmployeeChanges
             End If
             ' For rate-based companies the first entry is always used. Otherwise CalculationType
             ' is used directly as the list index, so its values must follow the list order.
-            If gobjGlobalData.CurrentCompany.CalculationType = BRASAVEL.clsCompany.enmCalculationType.qgRateBasedCalculation Then
+            If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
                 cboCalculationType.SelectedIndex = 0
             Else
                 cboCalculationType.SelectedIndex = .CalculationType
@@ -431,7 +431,7 @@ Partial Friend Class frmEmployeeChanges
                 Me.chkStudentLoanDeduction.CheckState = CheckState.Unchecked
             End If
             ' Every plan type other than plan 2 shows as plan 1.
-            If .enmStudentLoanPlanType = mobjEmployee.enmStudentLoanPlanType.qgStudentLoanPlan2 Then
+            If .enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
                 optPlanType2.Checked = True
             Else
                 optPlanType1.Checked = True
@@ -765,11 +765,11 @@ Partial Friend Class frmEmployeeChanges
                     lblAEInfo.Text = "Auto Enrolment Qualifying Scheme Active."
                 Else
                     lblAEInfo.Text = "Auto Enrolment Scheme Not Active." & vbCrLf
-                    If .AECategory = mobjEmployee.enmAECategory.qgAutoEnrolEntitledWorker Then
+                    If .AECategory = modEnums.qgAECategory.qgEntitledWorker Then
                         lblAEInfo.Text = lblAEInfo.Text & "Category: Entitled Worker."
-                    ElseIf .AECategory = mobjEmployee.enmAECategory.qgAutoEnrolNonEligibleJobholder Then
+                    ElseIf .AECategory = modEnums.qgAECategory.qgNonEligibleJobholder Then
                         lblAEInfo.Text = lblAEInfo.Text & "Category: Non Eligible Jobholder."
-                    ElseIf .AECategory = mobjEmployee.enmAECategory.qgAutoEnrolEligibleJobholder Then
+                    ElseIf .AECategory = modEnums.qgAECategory.qgEligibleJobholder Then
                         lblAEInfo.Text = lblAEInfo.Text & "Category: Eligible Jobholder."
                     End If
                 End If

@@ -109,17 +109,17 @@ Partial Friend Class frmEmployeeChanges
                 objSubItem = objListItem.SubItems.Add("")
                 ' A company-wide umbrella setting overrides each record's own type. Every row then
                 ' shows Umbrella and the Salaried column stays blank.
-                If (gobjGlobalData.CurrentCompany.CalculationType = ecCalcType.qgUmbrella) Then
+                If (gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella) Then
                     objSubItem.Text = "Umbrella"
                     bTempUmbrella = True
                 Else
                     '---------------------------------------------------------------------------------------------
-                    If (mcolPayHistorys.Item(lngIndex).CalculationType = ecCalcType.qgUmbrella) Then
+                    If (mcolPayHistorys.Item(lngIndex).CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella) Then
                         objSubItem.Text = "Umbrella"
                         bTempUmbrella = True
                     Else
                         ' Any type other than umbrella or gross-up is shown as Net to Gross.
-                        If (mcolPayHistorys.Item(lngIndex).CalculationType = ecCalcType.qgGrossUp) Then
+                        If (mcolPayHistorys.Item(lngIndex).CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeGrossToNet) Then
                             objSubItem.Text = "Gross to Net"
                         Else
                             objSubItem.Text = "Net to Gross"
@@ -509,7 +509,7 @@ ErrLabel:
                 End If
                 ' This column shows UmbrellaExp for umbrella companies and CISDedn otherwise, so
                 ' the later columns keep the same positions either way.
-                If gobjGlobalData.CurrentCompany.CalculationType = ecCalcType.qgUmbrella Then
+                If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
                     objSubItem = objListItem.SubItems.Add("")
                     If objAdditionDeductTemp.Item(1).UmbrellaExp Then
                         objSubItem.Text = "Y"

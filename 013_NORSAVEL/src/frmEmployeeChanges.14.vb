@@ -640,8 +640,8 @@ ErrLabel:
 				End If
 				
 				' A row still marked Current is marked Synchronised before the final update.
-				If mobjEmployee.enmPortalRowStatus = qgPRSCurrent Then
-					mobjEmployee.enmPortalRowStatus = qgPRSSyncronised
+				If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+					mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent
 				End If
 				' The result of this update decides whether the transaction is committed or rolled
 				' back.

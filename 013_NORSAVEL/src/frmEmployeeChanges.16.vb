@@ -29,7 +29,7 @@ Partial Friend Class frmEmployeeChanges
     Private Function UpdateEmployee(ByVal vlngPKEmployee As Integer) As Boolean
 
         Dim objEmployees As clsEmployees
-        Dim mobjEmployee As clsEmployee
+        Dim mobjEmployee As VELRERIX.clsEmployee
         Dim dtmAssessAfterOptIn As Date
         Dim blnOK As Boolean
         Dim objPay As New VELRERIX.clsPays
@@ -180,8 +180,8 @@ Partial Friend Class frmEmployeeChanges
                         WriteAuditEmployee(gobjGlobalData.CurrentCompany, mobjEmployee, "UPDATE", mlngOldLUBankPK)
                         ' Only a row with no portal action pending is flagged as an update. A
                         ' status that is already pending is kept.
-                        If mobjEmployee.enmPortalRowStatus = enmRowStatus.qgsRSNoPortalAction Then
-                            mobjEmployee.enmPortalRowStatus = enmRowStatus.qgsRSUpdate
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         UpdateEmployee = gobjVELRERIX.TorteTecUpdateEntity("Employee", mobjEmployee)
@@ -240,10 +240,10 @@ UpdateEmployee_Error:
         Dim enmPRPDefinition As Integer
         Dim lngNumPays As Integer
         Dim objCompany As New BRASAVEL.clsCompany
-        Dim objCompTwoWeek As clsCompanyTwoWeek
-        Dim objCompFourWeek As clsCompanyFourWeek
-        Dim objCompMonth As clsCompanyMonth
-        Dim objCompWeek As clsCompanyWeek
+        Dim objCompTwoWeek As VELRERIX.clsCompanyTwoWeek
+        Dim objCompFourWeek As VELRERIX.clsCompanyFourWeek
+        Dim objCompMonth As VELRERIX.clsCompanyMonth
+        Dim objCompWeek As VELRERIX.clsCompanyWeek
         Dim objPayEntity As New BRASAVEL.clsPay
         Dim blnOK As Boolean
 
@@ -405,7 +405,7 @@ UpdatePayTaxWM_Error:
     Private Function UpdateEmployeeAEOs(ByVal vlngFKEmployee As Integer) As Boolean
 
         Dim objTALMEVIKErrors As clsTALMEVIKErrors
-        Dim objEmployeeAEO As clsEmployeeAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
 
         On Error GoTo UpdateEmployeeAEOs_Error
 
@@ -448,7 +448,7 @@ UpdateEmployeeAEOs_Error:
     Private Function UpdateEmployeeAdditions(ByVal vlngFKEmployee As Integer) As Boolean
 
         Dim objTALMEVIKErrors As clsTALMEVIKErrors
-        Dim objEmployeeAdditions As clsEmployeeAdditionDeduction
+        Dim objEmployeeAdditions As VELRERIX.clsEmployeeAdditionDeduction
 
         On Error GoTo UpdateEmployeeAdditions_Error
 
@@ -491,7 +491,7 @@ UpdateEmployeeAdditions_Error:
     Private Function UpdateEmployeeDeductions(ByVal vlngFKEmployee As Integer) As Boolean
 
         Dim objTALMEVIKErrors As clsTALMEVIKErrors
-        Dim objEmployeeDeductions As clsEmployeeAdditionDeduction
+        Dim objEmployeeDeductions As VELRERIX.clsEmployeeAdditionDeduction
 
         On Error GoTo UpdateEmployeeDeductions_Error
 
@@ -534,7 +534,7 @@ UpdateEmployeeDeductions_Error:
 
         Dim lngCount As Integer
         Dim blnOK As Boolean
-        Dim objEmployeePensionFund As clsEmployeePensionFund
+        Dim objEmployeePensionFund As VELRERIX.clsEmployeePensionFund
         Dim objTALMEVIKErrors As clsTALMEVIKErrors
 
         On Error GoTo UpdateEmployeePensionFunds_Error
@@ -554,8 +554,8 @@ UpdateEmployeeDeductions_Error:
                         ' it is written after the insert.
                         WriteAuditPension(gobjGlobalData.CurrentCompany, mobjEmployee, objEmployeePensionFund, "UPDATE")
 
-                        If objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSNoPortalAction Then
-                            objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSUpdate
+                        If objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         UpdateEmployeePensionFunds = gobjVELRERIX.TorteTecUpdateEntity("EmployeePensionFund", objEmployeePensionFund)
@@ -564,8 +564,8 @@ UpdateEmployeeDeductions_Error:
 
                         ' New funds get the same portal update flag as existing ones, but only
                         ' when no portal action is already pending.
-                        If objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSNoPortalAction Then
-                            objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSUpdate
+                        If objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         UpdateEmployeePensionFunds = gobjVELRERIX.TorteTecInsertEntity("EmployeePensionFund", objEmployeePensionFund, -1)
@@ -596,7 +596,7 @@ UpdateEmployeePensionFunds_Error:
 
         Dim lngCount As Integer
         Dim blnOK As Boolean
-        Dim objEmployeePensionFund As clsEmployeePensionFund
+        Dim objEmployeePensionFund As VELRERIX.clsEmployeePensionFund
         Dim objTALMEVIKErrors As clsTALMEVIKErrors
 
         On Error GoTo UpdateAEEmployeePensionFunds_Error
@@ -614,16 +614,16 @@ UpdateEmployeePensionFunds_Error:
                     If .PKEmployeePensionFund > 0 Then
                         WriteAuditPension(gobjGlobalData.CurrentCompany, mobjEmployee, objEmployeePensionFund, "UPDATE")
 
-                        If objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSNoPortalAction Then
-                            objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSUpdate
+                        If objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         UpdateAEEmployeePensionFunds = gobjVELRERIX.TorteTecUpdateEntity("EmployeePensionFund", objEmployeePensionFund)
                     Else
                         .FKEmployee = vlngFKEmployee
 
-                        If objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSNoPortalAction Then
-                            objEmployeePensionFund.enmPortalRowStatus = enmRowStatus.qgsRSUpdate
+                        If objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            objEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         UpdateAEEmployeePensionFunds = gobjVELRERIX.TorteTecInsertEntity("EmployeePensionFund", objEmployeePensionFund, -1)

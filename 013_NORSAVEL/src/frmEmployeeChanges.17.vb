@@ -454,8 +454,8 @@ ErrHandler:
                         .StdHours = lclsPayHistory.StdHours
                     End With
                     'Update portal row
-                    If mobjEmployee.enmPortalRowStatus = PortalRowStatus.UNCHANGED Then
-                        mobjEmployee.enmPortalRowStatus = PortalRowStatus.CHANGED
+                    If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
 
                     ' The employee row is written from mobjEmployee after the pay fields above are

@@ -102,16 +102,16 @@ Partial Friend Class frmEmployeeChanges
             objDivision = cboPersonnelDatabaseName.Items(cboPersonnelDatabaseName.SelectedIndex)
             .FKLUVPDBName = objDivision.ID
 
-            If optGender(modEnums.qgGenderTypeEnum.qgGenderTypeMale).Checked = True Then
-                .Gender = modEnums.qgGenderTypeEnum.qgGenderTypeMale
+            If optGender(modEnums.qgGenderEnum.qgGenderMale).Checked = True Then
+                .Gender = modEnums.qgGenderEnum.qgGenderMale
             Else
-                .Gender = modEnums.qgGenderTypeEnum.qgGenderTypeFemale
+                .Gender = modEnums.qgGenderEnum.qgGenderFemale
             End If
 
             If optPaymentType(0).Checked = True Then
-                .PaymentType = modEnums.qgPayModeEnum.qgPayModeSalary
+                .PaymentType = modEnums.qgPaymentType.qgNormal
             Else
-                .PaymentType = modEnums.qgPayModeEnum.qgPayModeHourly
+                .PaymentType = modEnums.qgPaymentType.qgSameDay
             End If
 
 
@@ -409,11 +409,11 @@ Partial Friend Class frmEmployeeChanges
             ' Only the exact trimmed codes CT, CT0 and CTI set TaxTreatment. Any other code leaves
             ' the existing TaxTreatment unchanged.
             If .CurTaxCode = "CT" Then
-                .TaxTreatment = modEnums.qgTaxTreatmentEnum.qgTaxTreatmentContarct
+                .TaxTreatment = GalneRen.Payroll.Enums.TaxTreatment.Net
             ElseIf .CurTaxCode = "CT0" Then
-                .TaxTreatment = modEnums.qgTaxTreatmentEnum.qgTaxTreatmentContarct0
+                .TaxTreatment = GalneRen.Payroll.Enums.TaxTreatment.Gross
             ElseIf .CurTaxCode = "CTI" Then
-                .TaxTreatment = modEnums.qgTaxTreatmentEnum.qgTaxTreatmentContarctInactive
+                .TaxTreatment = GalneRen.Payroll.Enums.TaxTreatment.Incentive
             End If
 
             If optTaxBasis(0).Checked = True Then
@@ -591,9 +591,9 @@ Partial Friend Class frmEmployeeChanges
             ' The plan type is set whether or not StudentLoan is ticked. Anything other than plan
             ' 2 is stored as plan 1.
             If optPlanType2.Checked Then
-                .enmStudentLoanPlanType = GalneRen.modEnums.qgStudentLoanPlanType.qgStudentLoanPlanType2
+                .enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
             Else
-                .enmStudentLoanPlanType = GalneRen.modEnums.qgStudentLoanPlanType.qgStudentLoanPlanType1
+                .enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
             End If
 
 
@@ -740,7 +740,7 @@ Partial Friend Class frmEmployeeChanges
 
                 If chkNoPostponement.Checked Then
                     'Set postponement date to default value to identify that employee is not to be assessed.
-                    If menmAutoEnrolmentPostponementType = qgAutoEnrolmentEJPostponementType Then
+                    If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.EligibleJobholderPostponement Then
                         ' 1/1/1800 is written into whichever field matches the postponement type,
                         ' E&J or worker. Company and Employment types leave both fields untouched.
                         .EJPostponementDate = #1/1/1800#
@@ -750,10 +750,10 @@ Partial Friend Class frmEmployeeChanges
                 Else
                     'If the postponement type is by employee, and the date is
                     ' is later than the E&J postponement date, then save the new date in the correct field
-                    If menmAutoEnrolmentPostponementType = qgAutoEnrolmentEJPostponementType Then
+                    If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.EligibleJobholderPostponement Then
                         .EJPostponementDate = dtpPostponement.Value
                     Else
-                        If menmAutoEnrolmentPostponementType = qgAutoEnrolmentWorkerPostponementType Or menmAutoEnrolmentPostponementType = qgAutoEnrolmentWorkerExclusionType Then
+                        If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.StarterPostponement Or menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.StagingPostponement Then
                             .WorkerPostponeDate = dtpPostponement.Value
                         Else
                             ' Company or Employment type - Do not update the employee record.
@@ -765,7 +765,7 @@ Partial Friend Class frmEmployeeChanges
 
             Else
                 'Set postponement date to default value to identify that employee is not to be assessed.
-                If menmAutoEnrolmentPostponementType = qgAutoEnrolmentEJPostponementType Then
+                If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.EligibleJobholderPostponement Then
                     .EJPostponementDate = #1/1/1800#
                 Else
                     .WorkerPostponeDate = #1/1/1800#
@@ -794,7 +794,7 @@ Partial Friend Class frmEmployeeChanges
                     'If a new user is being set up set the Dump the entered postponement date
                     'If the employee has an AE Pension then leave the postponement date alone unless the ee date is entered
                     If ModificationMode = modEnums.qgModificationModeEnum.qgModificationModeUpdate Then
-                        If menmAutoEnrolmentPostponementType = qgAutoEnrolmentEJPostponementType Then
+                        If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.EligibleJobholderPostponement Then
                             .EJPostponementDate = #1/1/1800#
                         Else
                             .WorkerPostponeDate = #1/1/1800#
@@ -806,7 +806,7 @@ Partial Friend Class frmEmployeeChanges
                         If Not .ActiveAEPension Then
                             'If the postponement type is by employee, and the date is
                             ' is later than the E&J postponement date, then save the new date in the correct field
-                            If menmAutoEnrolmentPostponementType = qgAutoEnrolmentEJPostponementType Then
+                            If menmAutoEnrolmentPostponementType = GalneRen.Pensions.Enums.AutoEnrolmentPostponementType.EligibleJobholderPostponement Then
                                 .EJPostponementDate = dtpPostponement.Value
                             Else
                                 .WorkerPostponeDate = dtpPostponement.Value
@@ -952,7 +952,7 @@ Partial Friend Class frmEmployeeChanges
 
                 'Use a playroll date instead of Todays date 
                 'If the staff has not Opted Out
-                If .JobholderOptOut > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE And LatestAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.modEnums.qgAEHistoryType.qgAEOptOut) = True Then
+                If .JobholderOptOut > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE And LatestAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment) = True Then
 
                     .ActiveAEPension = False
                 Else
@@ -1010,12 +1010,12 @@ Partial Friend Class frmEmployeeChanges
 
             'before setting the portal row status, make sure the row is not marked to be newly created
             'so we dont try and  update a non existant row
-            If .enmPortalRowStatus = qgPortalRowStatus.qgPortalRowStatusUpdated Then
-                .enmPortalRowStatus = qgPortalRowStatus.qgPortalRowStatusTobeUpdated
+            If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             Else
                 'so as to prevent the code with the QPaye screen from firing
                 'only change the RowStatus After a successfull save
-                .enmPortalRowStatus = qgPortalRowStatus.qgPortalRowStatusNA
+                .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate
             End If
 
 
@@ -1075,7 +1075,7 @@ Partial Friend Class frmEmployeeChanges
             ' end. It needs DOB, Apprentice and ApprenticeshipEndDate already set above. When the
             ' check returns True, the code picked from cboNICodeLetter is replaced by
             ' lngOldNICode.
-            If ChangeAgeRelatedNICodes(strNotes, lngOldNICode, .DOB, qgNICodeAgeCheckCompare, strAddressAreas, "", dtmNextPayPeriodEnds, .Apprentice, .ApprenticeshipEndDate) = True Then
+            If ChangeAgeRelatedNICodes(strNotes, lngOldNICode, .DOB, qgNICodeAgeCheckOperation.qgEmployee, strAddressAreas, "", dtmNextPayPeriodEnds, .Apprentice, .ApprenticeshipEndDate) = True Then
                 .FKLUNICode = lngOldNICode
             End If
 
@@ -1085,7 +1085,7 @@ Partial Friend Class frmEmployeeChanges
         ' The AE back-processing flags gathered above are acted on here, after the With block, so
         ' it sees the final employee values. It is skipped when the last pay status is leaver, and
         ' in that case mblnBackProcessAE stays True.
-        If mblnBackProcessAE = True And gobjGlobalData.CurrentEmployee.LastPayStatus <> qgPaystatusLeaver Then
+        If mblnBackProcessAE = True And gobjGlobalData.CurrentEmployee.LastPayStatus <> modEnums.qgPayStatus.qg_PS_Terminated Then
             objPay = New VELRERIX.clsPays
 
             If (gobjVELRERIX.TorteTecSelectPayForEmployee(CInt(gobjGlobalData.CurrentEmployee.PKEmployee), objPay)) Then
@@ -1094,7 +1094,7 @@ Partial Friend Class frmEmployeeChanges
                 ' processed pay it finds, because of the Exit For below. If no pay is processed,
                 ' nothing is back-processed.
                 For intCount = objPay.Count To 1 Step -1
-                    If objPay(intCount).PayStatus = GalneRen.modEnums.qgPayStatus.qgPayStatusProcessed Then
+                    If objPay(intCount).PayStatus = modEnums.qgPayStatus.qgPayStatusProcessed Then
 
 
                         'OC00003472(5.7.1)

@@ -82,7 +82,7 @@ ErrLabel:
 		
 		' The stored status is read only in update mode. For a new employee it stays "", so
 		' choosing Left or Deceased on a new record returns True.
-		If ModificationMode = qgModificationModeUpdate Then
+		If ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
 			colLUPayrollStatuss = New clsLUPayrollStatuss
 			SelectLUPayrollStatusRecords(colLUPayrollStatuss)
 			For	Each objLUPayrollStatus In colLUPayrollStatuss.CollectionObj
@@ -148,7 +148,7 @@ ErrLabel:
 		objLUPayrollStatus = Nothing
 		strEmployeePayrollStatus = ""
 		
-		If ModificationMode = qgModificationModeUpdate Then
+		If ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
 			colLUPayrollStatuss = New clsLUPayrollStatuss
 			SelectLUPayrollStatusRecords(colLUPayrollStatuss)
 			For	Each objLUPayrollStatus In colLUPayrollStatuss.CollectionObj

@@ -19,7 +19,7 @@ Partial Friend Class frmEmployeeChanges
         On Error GoTo PROC_ERR
 
         Dim colPays As clsPays
-        Dim objpay As clsPay
+        Dim objpay As VELRERIX.clsPay
         Dim lngpay As Long
         Dim lngPayFrequency As Long
         Dim strPayFrequency As String = ""
@@ -76,7 +76,7 @@ Partial Friend Class frmEmployeeChanges
                             gobjGlobalData.CurrentEmployee.FKLUPayFrequency = mcolPayHistorys(1).FKPayFrequency
                             ' The status is only raised from NoChange, so any other pending status
                             ' the employee holds is left as it is.
-                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusNoChange Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusModified
+                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             blnResult = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                         End If
 
@@ -90,7 +90,7 @@ Partial Friend Class frmEmployeeChanges
 
                         Select Case gobjGlobalData.CurrentEmployee.LastPayStatus
 
-                            Case qgLastPayStatusEnum.qgLastPayStatusNoPay
+                            Case modEnums.qgPayStatus.qgLastPayStatusNoPay
                                 Dim colPayFreq As New clsLUPayFrequencys
                                 blnResult = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", CInt(gobjGlobalData.CurrentEmployee.FKLUPayFrequency), colPayFreq)
                                 strPayFrequency = colPayFreq(1).PayFrequency
@@ -127,14 +127,14 @@ Partial Friend Class frmEmployeeChanges
                                         ' the employee after the change.
                                         mlngPKCurrentPayFreq = CInt(gobjGlobalData.CurrentEmployee.FKLUPayFrequency)
 
-                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusNoChange Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusModified
+                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                         blnResult = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                         blnResult = gobjVELRERIX.TorteTecUpdateEntity("Pay", objpay)
                                     End If
 
                                 End If
 
-                            Case qgLastPayStatusEnum.qgLastPayStatusFirstPayInProgress
+                            Case modEnums.qgPayStatus.qgLastPayStatusFirstPayInProgress
                                 ' Any frequency whose text contains "WEEK", in any case, gets the
                                 ' week label. Every other frequency gets the month label.
                                 If InStr(1, UCase(cboPayFrequency.Text), "WEEK") > 0 Then
@@ -323,9 +323,9 @@ PROC_ERR:
 
         Dim objDataItem As DataItem
         Dim lngIndex As Integer
-        Dim objNewAEO As clsEmployeeAEO
-        Dim objEmployeeAEO As clsEmployeeAEO
-        Dim objAEO As clsEmployeeAEO
+        Dim objNewAEO As VELRERIX.clsEmployeeAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
+        Dim objAEO As VELRERIX.clsEmployeeAEO
 
         ' Nothing is stored unless validation passes. The focus and dirty flags at the end are set
         ' either way.

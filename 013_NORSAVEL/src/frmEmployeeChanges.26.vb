@@ -383,7 +383,7 @@ Partial Friend Class frmEmployeeChanges
 
                             blnValidate = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUNICode", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionCurrent, colLUNICodes, False, False)
 
-                            Dim parcelLUNICode As clsLUNICode
+                            Dim parcelLUNICode As VELRERIX.clsLUNICode
                             For Each parcelLUNICode In colLUNICodes.CollectionObj
                                 ' Matched on the full display text. If no lookup row has exactly
                                 ' this text, FKLUNICode keeps its previous value, but the employee
@@ -394,8 +394,8 @@ Partial Friend Class frmEmployeeChanges
                                 End If
                             Next
 
-                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enumPortalRowStatusCodes.[New] Then
-                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enumPortalRowStatusCodes.Updated
+                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate Then
+                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             End If
 
                             blnValidate = gobjVELRERIX.TorteTecUpdateEntity("Employee", CObj(gobjGlobalData.CurrentEmployee))

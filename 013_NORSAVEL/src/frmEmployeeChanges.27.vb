@@ -552,7 +552,7 @@ ErrLine:
 
         ' The company's employee recordset is loaded only once and reused on later clicks.
         If mrstEmployeesForCompanys Is Nothing Then
-            Call gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, mrstEmployeesForCompanys)
+            Call gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, mrstEmployeesForCompanys, VELRERIX.clsQTACBL.qgEmployeesForCompanySelectOptions.qgEmployeesForCompanySelectAll)
         End If
         ' An employee being updated with no rows in the recordset and no deductions is switched to
         ' insert mode. The loaded employee, bank and BF objects are dropped and every collection

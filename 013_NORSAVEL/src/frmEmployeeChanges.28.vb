@@ -215,7 +215,7 @@ ErrHandler:
 									
 									'look up this pay reference.  If it is the current month
 									'clear NIE Director BFs.  If it is an interim pay record
-									If .PayStatus = eCurrentInterimStatus.Closed Or .PayStatus = eCurrentInterimStatus.RTI Then
+									If .PayStatus = modEnums.qgPayStatus.qgPayStatusClosed Or .PayStatus = modEnums.qgPayStatus.qgPayStatusPaid Then
 										'clear the pay record
 										.BFNIEarnings = 0
 										.BFNIGrs = 0
@@ -289,7 +289,7 @@ ErrHandler:
 									
 									' An open last pay that is not yet flagged as a director also
 									' pushes the director date to the day after its pay date.
-									If .PayStatus = eCurrentInterimStatus.Open Then 
+									If .PayStatus = modEnums.qgPayStatus.qgPayStatusOpen Then 
 										If Not .Director Then
 											'THE OPEN PERIOD HAS NOT YET BEEN FLAGGED AS A DIRECTOR
 											'BUT THEY MUST HAVE BEEN ONE OR THERE WOULD BE NO PAY RECORD

@@ -663,11 +663,11 @@ ErrorTrap:
         ' With no postponement options to pick from, the stored date is reset to the default,
         ' so the check below is skipped.
         If cboPostponementDate.Items.Count = 0 Then
-            gobjGlobalData.CurrentEmployee.WorkerPostponeDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            gobjGlobalData.CurrentEmployee.WorkerPostponeDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
         End If
 
         ' Only a real postponement date later than today is checked.
-        If gobjGlobalData.CurrentEmployee.WorkerPostponeDate > clsDefaultColumnValues.dtm_DEFAULT_VALUE And gobjGlobalData.CurrentEmployee.WorkerPostponeDate > Today Then
+        If gobjGlobalData.CurrentEmployee.WorkerPostponeDate > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE And gobjGlobalData.CurrentEmployee.WorkerPostponeDate > Today Then
             'Check whether the currently selected postponement end date is still available
             'This would normally be the case, but will not be available where the end of the postponement period
             'has changed for the worker(s) postponed due to a Pay Reference Period change

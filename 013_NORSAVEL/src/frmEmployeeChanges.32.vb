@@ -22,7 +22,7 @@ Partial Friend Class frmEmployeeChanges
 
         On Error GoTo ErrHandler
 
-        Dim objLUBank As clsLUBank
+        Dim objLUBank As VELRERIX.clsLUBank
         Dim lngCursor As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -55,7 +55,7 @@ ErrHandler:
 
         Dim objLink As VB.Collection
         Dim objLinkProperty As VB.Collection
-        Dim objLUBank As clsLUBank
+        Dim objLUBank As VELRERIX.clsLUBank
         Dim lngCursor As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -69,7 +69,7 @@ ErrHandler:
         objLinkProperty.Add("strBankSortCode")
 
         objLink = New VB.Collection
-        objLUBank = New clsLUBank
+        objLUBank = New VELRERIX.clsLUBank
         objLink.Add(objLUBank.BankSortCode)
 
         ' The result of the lookup becomes this function's result. Rows are sorted ascending on
@@ -140,13 +140,13 @@ ErrHandler:
                 Dim objBankAccounts As clsBankAccounts
                 Dim objLink As VB.Collection
                 Dim objLinkProperty As VB.Collection
-                Dim objBankAccount As clsBankAccount
+                Dim objBankAccount As VELRERIX.clsBankAccount
                 Dim intPositionInCollection As Integer
                 objLinkProperty = New VB.Collection
                 objLinkProperty.Add("lngPKBankAccount")
 
                 objLink = New VB.Collection
-                objBankAccount = New clsBankAccount
+                objBankAccount = New VELRERIX.clsBankAccount
                 objLink.Add(objBankAccount.PKBankAccount)
 
                 objBankAccounts = New clsBankAccounts
@@ -193,7 +193,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        Dim objEmployeePensionFund As clsEmployeePensionFund
+        Dim objEmployeePensionFund As VELRERIX.clsEmployeePensionFund
         Dim strWarningString As String
         Dim boolExistingAERecood As Boolean
 
@@ -464,7 +464,7 @@ ErrHandler:
 
         ' Existing AE funds are revalidated and repopulated from the AE controls. The flag is set
         ' so that no second AE record is inserted below.
-        For Each objEmployeePensionFund As clsEmployeePensionFund In mcolEmployeePensionFunds.CollectionObj
+        For Each objEmployeePensionFund As VELRERIX.clsEmployeePensionFund In mcolEmployeePensionFunds.CollectionObj
             If objEmployeePensionFund.AEPension Then
 
                 ModificationModeAEPension = qgModificationModeEnum.qgModificationModeUpdate

@@ -590,7 +590,7 @@ Partial Friend Class frmEmployeeChanges
                                 ' A first pay date on the last day of its month makes every
                                 ' earlier-year date below land on a month end as well.
                                 intLastDayOfMonth = LastDayOfMonth(Format(Month(objCoMonths(1).PayDate), "MMM"), IsLeapYear(Year(objCoMonths(1).PayDate)))
-                                If intLastDayOfMonth = Day(objCoMonths(1).PayDate) Then
+                                If intLastDayOfMonth = DateAndTime.Day(objCoMonths(1).PayDate) Then
                                     blnIsMonthEnd = True
                                 Else
                                     blnIsMonthEnd = False
@@ -603,7 +603,7 @@ Partial Friend Class frmEmployeeChanges
                                 dtMthBefMthEnd = DateAdd(DateInterval.Day, 1, dtPayDate)
                             Else
                                 intLastDayOfMonth = LastDayOfMonth(Month(objCoMonths(1).PayDate).ToString(), IsLeapYear(Year(objCoMonths(1).PayDate)))
-                                If intLastDayOfMonth = Day(objCoMonths(1).PayDate) Then
+                                If intLastDayOfMonth = DateAndTime.Day(objCoMonths(1).PayDate) Then
                                     blnIsMonthEnd = True
                                 Else
                                     blnIsMonthEnd = False

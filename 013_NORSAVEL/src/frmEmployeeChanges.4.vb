@@ -23,7 +23,7 @@ Partial Friend Class frmEmployeeChanges
 
         Dim mlngLastPayWM As Long
 
-        Dim mcolAEhistorys As New colAutoEnrolHistorys
+        Dim mcolAEhistorys As New VELRERIX.clsAutoEnrolHistorys
         Dim mobjPay As New BRASAVEL.clsPay
         Dim mobjCompany As New BRASAVEL.clsCompany
 
@@ -37,8 +37,8 @@ Partial Friend Class frmEmployeeChanges
             ' or stop-assessment-type entry. Only that entry decides the flags.
             For lngI = mobjAEhistory.Count To 1 Step -1
 
-                If mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAssessNonStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeJoiner Or
-                mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypePreFullAdoptionStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolStarter Or (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolContractualJoiner And gobjGlobalData.CurrentEmployee.QualTransferToAE) Then
+                If mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsNonEligibleJobholder Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn Or
+                mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.DBTransitionalPeriodApplied Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22 Or (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging And gobjGlobalData.CurrentEmployee.QualTransferToAE) Then
                     pdtmAssessDate = (mobjAEhistory.Item(lngI).TypeDate)
 
                     If gobjVELRERIX.TorteTecSelectLatestPayDateForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, pdtmLastPayrollDateWM, gobjGlobalData.CurrentEmployee.LastPayWM) = True Then
@@ -68,7 +68,7 @@ Partial Friend Class frmEmployeeChanges
 
                                 ' An assessment inside the current PRP for an employee whose last
                                 ' pay status is Starter also allows opt-out.
-                                If gobjGlobalData.CurrentEmployee.LastPayStatus = qgLUPayStatusEnumeration.qgLUPayStatusStarter Then
+                                If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusNone Then
                                     mblnWithinWorkingDaysOfEndDate = True
 
                                 Else
@@ -77,7 +77,7 @@ Partial Friend Class frmEmployeeChanges
                                     ' entries mark the employee out of postponement.
                                     ' AssessNonStarter and PreFullAdoptionStarter fall through to
                                     ' False and get the opt-in control.
-                                    If (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeJoiner Or (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolContractualJoiner And gobjGlobalData.CurrentEmployee.QualTransferToAE)) Then
+                                    If (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22 Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn Or (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging And gobjGlobalData.CurrentEmployee.QualTransferToAE)) Then
                                         mblnOutOfPostponment = True
 
                                     Else
@@ -90,7 +90,7 @@ Partial Friend Class frmEmployeeChanges
 
                             Else
 
-                                If (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeJoiner Or (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeAutoEnrolContractualJoiner And gobjGlobalData.CurrentEmployee.QualTransferToAE)) Then
+                                If (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22 Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn Or (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging And gobjGlobalData.CurrentEmployee.QualTransferToAE)) Then
                                     mblnOutOfPostponment = True
                                 Else
 
@@ -109,7 +109,7 @@ Partial Friend Class frmEmployeeChanges
                 End If
                 ' Stop-assessment entries decide the flag from the pension start date against the
                 ' PRP of the latest pay date.
-                If mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeContractualStopAssess Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessNonStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessLeaver Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopassessOptoutLeaver Then
+                If mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolledAfterCeasedQualifyingScheme Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.TerminatedMember Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment Then
 
                     If gobjVELRERIX.TorteTecSelectLatestPayDateForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, mdtAEAssessDate, gobjGlobalData.CurrentEmployee.LastPayWM) = True Then
 
@@ -130,11 +130,11 @@ Partial Friend Class frmEmployeeChanges
                                 ' Inside the PRP, only ContractualStopAssess and
                                 ' StopAssessNonStarter allow opt-out, and only when the last pay
                                 ' status is not Leaver.
-                                If gobjGlobalData.CurrentEmployee.LastPayStatus = qgLUPayStatusEnumeration.qgLUPayStatusLeaver Then
+                                If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qg_PS_Terminated Then
                                     mblnWithinWorkingDaysOfEndDate = False
                                 Else
 
-                                    If mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessLeaver Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopassessOptoutLeaver Then
+                                    If mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.TerminatedMember Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment Then
                                         mblnWithinWorkingDaysOfEndDate = False
                                     Else
                                         mblnWithinWorkingDaysOfEndDate = True
@@ -146,12 +146,12 @@ Partial Friend Class frmEmployeeChanges
                                 ' With LastPayWM of 0, ContractualStopAssess and
                                 ' StopAssessNonStarter do not allow opt-out. Otherwise the same
                                 ' type rule as inside the PRP applies.
-                                If gobjGlobalData.CurrentEmployee.LastPayWM = 0 And (mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeContractualStopAssess Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessNonStarter) Then
+                                If gobjGlobalData.CurrentEmployee.LastPayWM = 0 And (mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolledAfterCeasedQualifyingScheme) Then
                                     mblnWithinWorkingDaysOfEndDate = False
 
                                 Else
 
-                                    If mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessStarter Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopAssessLeaver Or mobjAEhistory.Item(lngI).AutoEnrolType = qgTypeEnumeration.qgTypeStopassessOptoutLeaver Then
+                                    If mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.TerminatedMember Or mobjAEhistory.Item(lngI).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment Then
                                         mblnWithinWorkingDaysOfEndDate = False
                                     Else
                                         mblnWithinWorkingDaysOfEndDate = True
@@ -174,13 +174,13 @@ Partial Friend Class frmEmployeeChanges
 
         'Check whether user previously defined a postponement date on the  Auto-enrol
         'If so, disable the Postponement combobox
-        If DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, qgTypeEnumeration.qgTypeOptInReceived, False, mdtmPRPStartDate) Then
+        If DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.Opt_In, False, mdtmPRPStartDate) Then
             cboPostponementDate.Enabled = False
-        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, qgTypeEnumeration.qgTypeAssessStarter, False, mdtmPRPStartDate) Then
+        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled, False, mdtmPRPStartDate) Then
             cboPostponementDate.Enabled = False
-        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, qgTypeEnumeration.qgTypeJoiner, False, mdtmPRPStartDate) Then
+        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn, False, mdtmPRPStartDate) Then
             cboPostponementDate.Enabled = False
-        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, qgTypeEnumeration.qgTypeAutoEnrolContractualJoiner, False, mdtmPRPStartDate) Then
+        ElseIf DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging, False, mdtmPRPStartDate) Then
             cboPostponementDate.Enabled = False
         End If
 
@@ -298,12 +298,12 @@ ProcError:
 
         On Error GoTo ProcError
 
-        Dim mcolLUPayrollStatuss As colLUPayrollStatuss
-        Dim mcolTaxDistricts As New colTaxDistricts
-        mcolLUPayrollStatuss = New colLUPayrollStatuss
+        Dim mcolLUPayrollStatuss As VELRERIX.clsLUPayrollStatuss
+        Dim mcolTaxDistricts As New VELRERIX.clsTaxDistricts
+        mcolLUPayrollStatuss = New VELRERIX.clsLUPayrollStatuss
         Dim mlngPayrollStatusCode As Long
 
-        If gobjGlobalData.CurrentEmployee.FKLUPayrollStatus = qgLUPayStatusEnumeration.qgLUPayStatusStarter Then
+        If gobjGlobalData.CurrentEmployee.FKLUPayrollStatus = modEnums.qgPayStatus.qgPayStatusNone Then
             'Do nothing
 
         End If
@@ -352,7 +352,7 @@ ProcError:
     Private Sub EnableHolidayControls(ByVal vblnHolidayCredits As Boolean)
 
         Dim pblnNoPay As Boolean
-        Dim mcolPays As New colPays
+        Dim mcolPays As New VELRERIX.clsPays
 
         On Error GoTo ProcError
 
@@ -495,14 +495,14 @@ ProcError:
         On Error GoTo ProcError
 
         Dim pblnBACS As Boolean
-        Dim mcolLUPaymentMethods As New colLUPaymentMethods
+        Dim mcolLUPaymentMethods As New VELRERIX.clsLUPaymentMethods
 
         Call SelectLUPaymentMethodRecords(mcolLUPaymentMethods)
         Call IdentifyLUPaymentMethodRecord((cboPayMethod.Text), mcolLUPaymentMethods, mintPKLUPaymentMethod)
 
         ' A fresh collection means index 1 is the single looked-up method and not the first of the
         ' full list.
-        mcolLUPaymentMethods = New colLUPaymentMethods
+        mcolLUPaymentMethods = New VELRERIX.clsLUPaymentMethods
         pblnBACS = gobjVELRERIX.TorteTecSelectEntity("LUPaymentMethod", mintPKLUPaymentMethod, mcolLUPaymentMethods)
 
         ' The collection is 1-based. If the lookup returns nothing, indexing it raises an error,
@@ -535,7 +535,7 @@ ProcError:
 
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormStateView
+            Case qgFormStateEnum.qgFormStateDefault
 
                 With lvwAddition
                     .HideSelection = False
@@ -549,7 +549,7 @@ ProcError:
                 ' The main Save is enabled only when the form has unsaved changes.
                 cmdSave.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
 
                 With lvwAddition
                     .FullRowSelect = True
@@ -610,13 +610,13 @@ ProcError:
 
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormStateView
+            Case qgFormStateEnum.qgFormStateDefault
 
                 cmdUndoPension.Enabled = False
                 cmdSavePension.Enabled = False
                 cmdSave.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
 
                 cmdUndoPension.Enabled = True
                 cmdSavePension.Enabled = True

@@ -135,7 +135,7 @@ PROC_ERR:
             cboNICodeLetter.SelectedIndex = GetListIndexFromItemDataCbo(cboNICodeLetter, gobjGlobalData.CurrentEmployee.FKLUNICode)
             ' Any plan type other than plan 2 selects plan 1, so an unset plan type also shows as
             ' plan 1.
-            If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = clsEmployee.enmStudentLoanPlanTypeEnum.STUDENT_LOAN_PLAN_2 Then
+            If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
                 optPlanType2.Checked = True
             Else
                 optPlanType1.Checked = True

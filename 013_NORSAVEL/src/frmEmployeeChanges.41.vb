@@ -4,8 +4,8 @@ Imports VELRERIX.clsLUPayrollStatus
 Imports VELRERIX.clsLUTaxYear
 Imports VELRERIX.clsLUPensionSchemeType
 Imports NORSAVEL.modEnums
-Imports NORSAVEL.modEnums.qgLookupsEnum
-Imports NORSAVEL.modEnums.qgControlTypeEnum
+Imports VELRERIX.modEnums.qgLookupsEnum
+Imports VELRERIX.modEnums.qgControlTypeEnum
 Imports System.ComponentModel
 Partial Friend Class frmEmployeeChanges
     Inherits System.Windows.Forms.Form
@@ -84,7 +84,7 @@ Partial Friend Class frmEmployeeChanges
                 lobjNICodes = New clsLUNICodes
                 lblnOK = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUNICode", clsQTACBL.TorteTecFieldSelectionEnum.qgFullRecordSet, lobjNICodes, False, False)
 
-            Case qgLookupFrequency
+            Case qgLookupPayFrequency
                 lstrItemTitle = "Pay Frequencies"
                 lobjPayFrequencys = New clsLUPayFrequencys
                 lblnOK = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPayFrequency", clsQTACBL.TorteTecFieldSelectionEnum.qgFullRecordSet, lobjPayFrequencys, False, False)
@@ -182,7 +182,7 @@ Partial Friend Class frmEmployeeChanges
                         Next lobjNICode
 
 
-                    Case qgLookupFrequency
+                    Case qgLookupPayFrequency
                         For Each lobjPayFrequency In lobjPayFrequencys.CollectionObj
                             .Items.Add(New DataItem(lobjPayFrequency.PKLUPayFrequency, lobjPayFrequency.PayFrequency))
                         Next lobjPayFrequency

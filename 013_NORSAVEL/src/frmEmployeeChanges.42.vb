@@ -97,8 +97,8 @@ Partial Friend Class frmEmployeeChanges
 
             ' Both lookups always run. The prompt is needed only when neither kind of declaration
             ' was found.
-            If Not gobjVELRERIX.TorteTecSelectEntityByFK(qgP46Declaration, qgEmployee, CInt(mobjEmployee.PKEmployee), mobjP46Declarations, "") And
-                Not gobjVELRERIX.TorteTecSelectEntityByFK(qgP46ExPatDeclaration, qgEmployee, CInt(mobjEmployee.PKEmployee), mobjP46ExPatDeclarations, "") Then
+            If Not gobjVELRERIX.TorteTecSelectEntityByFK("P46Declaration", "Employee", CInt(mobjEmployee.PKEmployee), mobjP46Declarations, "") And
+                Not gobjVELRERIX.TorteTecSelectEntityByFK("P46ExPatDeclaration", "Employee", CInt(mobjEmployee.PKEmployee), mobjP46ExPatDeclarations, "") Then
                 mblnDisplayP46Selection = True
             End If
 
@@ -117,14 +117,14 @@ Partial Friend Class frmEmployeeChanges
 
                 ' Checked again after the dialog. If neither declaration was saved there, a
                 ' default P46 with Declaration2 set is inserted so the employee still has one.
-                If Not gobjVELRERIX.TorteTecSelectEntityByFK(qgP46Declaration, qgEmployee, CInt(mobjEmployee.PKEmployee), mobjP46Declarations, "") And
-                    Not gobjVELRERIX.TorteTecSelectEntityByFK(qgP46ExPatDeclaration, qgEmployee, CInt(mobjEmployee.PKEmployee), mobjP46ExPatDeclarations, "") Then
+                If Not gobjVELRERIX.TorteTecSelectEntityByFK("P46Declaration", "Employee", CInt(mobjEmployee.PKEmployee), mobjP46Declarations, "") And
+                    Not gobjVELRERIX.TorteTecSelectEntityByFK("P46ExPatDeclaration", "Employee", CInt(mobjEmployee.PKEmployee), mobjP46ExPatDeclarations, "") Then
                     mobjP46Declaration = New clsP46Declaration
                     With mobjP46Declaration
                         .FKEmployee = CInt(mobjEmployee.PKEmployee)
                         .Declaration2 = True
                     End With
-                    mblnOK = gobjVELRERIX.TorteTecInsertEntity(qgP46Declaration, mobjP46Declaration, -1)
+                    mblnOK = gobjVELRERIX.TorteTecInsertEntity("P46Declaration", mobjP46Declaration, -1)
                 End If
 
             End If
@@ -165,11 +165,11 @@ PROC_ERR:
 
         mrstAnnualVariants = New ADODB.Recordset
 
-        If gobjVELRERIX.QTACSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectBasicCurrentYear) Then
+        If gobjVELRERIX.TALMEVIKSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectBasicCurrentYear) Then
             mblnP46DetailsSubmitted = True
-        ElseIf gobjVELRERIX.QTACSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectBasicPreviousYear) Then
+        ElseIf gobjVELRERIX.TALMEVIKSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectBasicPreviousYear) Then
             mblnP46DetailsSubmitted = True
-        ElseIf gobjVELRERIX.QTACSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectEnteredDate) Then
+        ElseIf gobjVELRERIX.TALMEVIKSelectP46VariantForEmployeeRst(vlngFKEmployee, "S", mrstAnnualVariants, clsQTACBL.qgP46SelectOptions.qgP46SelectEnteredDate) Then
             mblnP46DetailsSubmitted = True
         End If
 
@@ -320,7 +320,7 @@ PROC_ERR:
         mobjLUPayFrequencys = New clsLUPayFrequencys
         ' Only the first frequency row for the year is used. If the lookup fails, mstrFrequency
         ' stays empty, neither conversion branch matches, and the period number is used unchanged.
-        If gobjVELRERIX.TorteTecSelectEntity(qgLUPayFrequency, mintTestPeriodYear, mobjLUPayFrequencys) Then
+        If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", mintTestPeriodYear, mobjLUPayFrequencys) Then
             mstrFrequency = mobjLUPayFrequencys.Item(1).PayFrequency
         End If
 
@@ -560,7 +560,7 @@ PROC_ERR:
                     .NewValue = CType(True, String)
                     .Processing = False
                 End With
-                mblnOK = gobjVELRERIX.TorteTecInsertEntity(qgAudit, mobjAudit, -1)
+                mblnOK = gobjVELRERIX.TorteTecInsertEntity("Audit", mobjAudit, -1)
 
             End If
 

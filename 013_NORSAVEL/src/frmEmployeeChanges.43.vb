@@ -62,11 +62,11 @@ ErrLabel:
                         For intARow = colAutoEnrolHistorys.Count To 1 Step -1
                             ' Starter-details-received counts only when the employee is flagged
                             ' for transfer to AE. The other listed types always count.
-                            If colAutoEnrolHistorys.Item(intARow).AutoEnrolType = enumAutoEnrolHistType.enumEligible _
-                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = enumAutoEnrolHistType.enumOptedIn _
-                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = enumAutoEnrolHistType.enumJoiningDate _
-                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = enumAutoEnrolHistType.enumQualifyingMeetActiveSchemeCriteria _
-                            Or (colAutoEnrolHistorys.Item(intARow).AutoEnrolType = enumAutoEnrolHistType.enumStarterDetailsReceived And gobjGlobalData.CurrentEmployee.QualTransferToAE) Then
+                            If colAutoEnrolHistorys.Item(intARow).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled _
+                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn _
+                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22 _
+                            Or colAutoEnrolHistorys.Item(intARow).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled _
+                            Or (colAutoEnrolHistorys.Item(intARow).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging And gobjGlobalData.CurrentEmployee.QualTransferToAE) Then
                                 mecBFAlreadyPayingIntoAEScheme.Text = colAutoEnrolHistorys.Item(intARow).TypeDate
                                 blnFoundType = True
                                 Exit For

@@ -43,12 +43,12 @@ Partial Friend Class frmEmployeeChanges
         lstrPayFrequency = ""
 
         Select Case vlngState
-            Case qgFormStateEnum.qgFormstateView
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdUndoAEPension.Enabled = False
                 cmdSaveAEPension.Enabled = False
                 ' In view, the form-level Save follows the unsaved-changes flag.
                 cmdSave.Enabled = Dirty
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 cmdUndoAEPension.Enabled = True
                 cmdSaveAEPension.Enabled = True
                 ' The form-level Save stays off while this tab is in edit, so the tab's own Save
@@ -165,7 +165,7 @@ EnableAEPensionControls_Error:
         On Error GoTo EnableDeductionControls_Error
 
         Select Case vlngState
-            Case qgFormStateEnum.qgFormstateView
+            Case qgFormStateEnum.qgFormStateDefault
                 With lvwDeduction
                     .HideSelection = False
                     .Enabled = True
@@ -177,7 +177,7 @@ EnableAEPensionControls_Error:
                 cmdUndoDeduction.Enabled = False
                 cmdSaveDeduction.Enabled = False
                 cmdSave.Enabled = Dirty
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 With lvwDeduction
                     .FullRowSelect = True
                     .HideSelection = True
@@ -244,7 +244,7 @@ EnableDeductionControls_Error:
 
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormstateView
+            Case qgFormStateEnum.qgFormStateDefault
                 With lvwPayHistory
                     .HideSelection = False
                     .Enabled = True
@@ -273,7 +273,7 @@ EnableDeductionControls_Error:
                 EffectiveDateCbo = False
 
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 With lvwPayHistory
                     .FullRowSelect = True
                     .HideSelection = True
@@ -356,7 +356,7 @@ EnablePayHistoryControls_Error:
 
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormstateView
+            Case qgFormStateEnum.qgFormStateDefault
                 With lvwAEO
                     .HideSelection = False
                     .Enabled = True
@@ -380,7 +380,7 @@ EnablePayHistoryControls_Error:
                 cmdSaveAEO.Enabled = False
                 cmdSave.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 With lvwAEO
                     .FullRowSelect = True
                     .HideSelection = True
@@ -432,9 +432,9 @@ EnableAEOControls_Error:
         On Error GoTo EnableTaxCreditControls_Error
 
         Select Case vlngState
-            Case qgFormStateEnum.qgFormstateView
+            Case qgFormStateEnum.qgFormStateDefault
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
 
         End Select
 

@@ -21,13 +21,13 @@ Partial Friend Class frmEmployeeChanges
         '</EhHeader>
 
         Dim dteTemp As Date
-        Dim objTwoWeek As clsCompanyTwoWeek
+        Dim objTwoWeek As VELRERIX.clsCompanyTwoWeek
         Dim colTwoWeeks As clsCompanyTwoWeeks
-        Dim objFourWeek As clsCompanyFourWeek
+        Dim objFourWeek As VELRERIX.clsCompanyFourWeek
         Dim colFourWeeks As clsCompanyFourWeeks
-        Dim objMonth As clsCompanyMonth
+        Dim objMonth As VELRERIX.clsCompanyMonth
         Dim colMonths As clsCompanyMonths
-        Dim objWeek As clsCompanyWeek
+        Dim objWeek As VELRERIX.clsCompanyWeek
         Dim colWeeks As clsCompanyWeeks
         Dim colPayFrequencys As clsLUPayFrequencys
 

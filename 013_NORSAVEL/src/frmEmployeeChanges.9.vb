@@ -33,7 +33,7 @@ Partial Friend Class frmEmployeeChanges
         mrstEmployeesForCompanys = New ADODB.Recordset
         ' The recordset is kept in a form-level field and is left positioned at EOF after the loop
         ' below.
-        vblnOK = gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, mrstEmployeesForCompanys, gintEmpsForCompanyStaffNumberPK)
+        vblnOK = gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, mrstEmployeesForCompanys, VELRERIX.clsQTACBL.qgEmployeesForCompanySelectOptions.qgSurnameAndOrForenames)
 
         ' EmployeesForCompany
         If vblnOK Then
@@ -69,7 +69,7 @@ Partial Friend Class frmEmployeeChanges
                 ' Second query for the same company with a different key. Items carry
                 ' lngPKEmployee as the ID and strStaffNo as the text, so a staff number maps back
                 ' to the same employee key as cboEmployee.
-                vblnOK = gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, vrstEmployeesForCompanyNS, gintEmpsForCompanyClockNumberPK)
+                vblnOK = gobjVELRERIX.TALMEVIKSelectEmployeesForCompanyRst(mlngPKCompany, gobjGlobalData.CurrentUser.QPayMode, vrstEmployeesForCompanyNS, VELRERIX.clsQTACBL.qgEmployeesForCompanySelectOptions.qgStaffNo)
 
                 If vrstEmployeesForCompanyNS.BOF And vrstEmployeesForCompanyNS.EOF Then
                 Else
@@ -397,11 +397,11 @@ PopulateCompanyLinkedCombos_ERR:
 
         ' An umbrella company offers only the umbrella method. Any other company gets Gross to Net
         ' and Net to Gross, never Umbrella.
-        If gobjGlobalData.CurrentCompany.CalculationType = gintCalculationTypeUmbrella Then
-            vcomCombo.Items.Add(New DataItem(gintCalculationTypeUmbrella, "Umbrella"))
+        If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
+            vcomCombo.Items.Add(New DataItem(modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella, "Umbrella"))
         Else
-            vcomCombo.Items.Add(New DataItem(gintCalculationTypeGrossToNet, "Gross to Net"))
-            vcomCombo.Items.Add(New DataItem(gintCalculationTypeNetToGross, "Net to Gross"))
+            vcomCombo.Items.Add(New DataItem(modEnums.qgCalculationTypeEnum.qgCalculationTypeGrossToNet, "Gross to Net"))
+            vcomCombo.Items.Add(New DataItem(modEnums.qgCalculationTypeEnum.qgCalculationTypeNetToGross, "Net to Gross"))
         End If
 
 PopulateCalculationMethodCombo_SAFE_EXIT:

@@ -78,14 +78,14 @@ ErrLabel:
 			' tried.
 			If IsDate(mecBFAlreadyPayingIntoAEScheme.Text) Then
 				blnFoundAEHistory = True
-				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.enmAEHistoryTypes.AccruingOpeningRightstoPensionBenefits
+				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled
 				.TypeDate = mecBFAlreadyPayingIntoAEScheme.Text
 				.PertinentDate = mecBFAlreadyPayingIntoAEScheme.Text
 				
 			ElseIf IsDate(mecBFAlreadyPayingIntoQualifyingScheme.Text) Then 
 				blnFoundAEHistory = True
 				blnExcludeOptedOut = True
-				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.enmAEHistoryTypes.BeingAEWorker
+				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging
 				.TypeDate = mecBFAlreadyPayingIntoQualifyingScheme.Text
 				.PertinentDate = mecBFAlreadyPayingIntoQualifyingScheme.Text
 				
@@ -93,7 +93,7 @@ ErrLabel:
 				Call objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(enmPRPaligned, gobjGlobalData.CurrentCompany.PRPalignedToTaxperiod)
 				If objPay.GetPayReferencePeriod(Me.mecPostponementDate.Text, varStart, varEnd, gobjGlobalData.CurrentEmployee.FKLUPayFrequency, 0, gobjGlobalData.CurrentEmployee.PKEmployee, enmPRPaligned, gobjGlobalData.CurrentCompany.PKCompany) Then
 					blnFoundAEHistory = True
-					.AutoEnrolType = GalneRen.AutoEnrolment.Enums.enmAEHistoryTypes.ContractualRightstoPensionAccrues
+					.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PostponementApplied
 					' TypeDate is the start of the pay reference period that holds the
 					' postponement date, while PertinentDate keeps the postponement date itself.
 					.TypeDate = varStart
@@ -102,7 +102,7 @@ ErrLabel:
 				
 			ElseIf IsDate(mecDateEmpLastOptedOut.Text) Then 
 				blnFoundAEHistory = True
-				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.enmAEHistoryTypes.OptInNoticeIssued
+				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment
 				.TypeDate = mecDateEmpLastOptedOut.Text
 				.PertinentDate = mecDateEmpLastOptedOut.Text
 				
@@ -112,7 +112,7 @@ ErrLabel:
 				
 			ElseIf IsDate(mecDateEmpCeasedContribs.Text) Then 
 				blnFoundAEHistory = True
-				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.enmAEHistoryTypes.EmployeeCeasedtoBeAEWorker
+				.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded
 				.TypeDate = mecDateEmpCeasedContribs.Text
 				.PertinentDate = mecDateEmpCeasedContribs.Text
 				

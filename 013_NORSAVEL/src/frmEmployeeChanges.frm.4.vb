@@ -28,7 +28,7 @@ Partial Friend Class frmEmployeeChanges
 
         Dim objItemData As DataItem
         Dim lngSelected As Integer
-        Dim objEmployeeAdditionDeduction As clsEmployeeAdditionDeduction
+        Dim objEmployeeAdditionDeduction As VELRERIX.clsEmployeeAdditionDeduction
 
         If ValidateAdditionsandDeductions(False) Then
 
@@ -448,7 +448,7 @@ cboEmployee_Click_Error:
             DirtyPension = True
             Dim strtempValue As String
             Dim objPaysheme As clsPensionFunds
-            Dim objPayscheme21 As clsPensionFund
+            Dim objPayscheme21 As VELRERIX.clsPensionFund
 
 
             ' Choosing (None) clears the fund row but puts its key back afterwards, so the
@@ -667,13 +667,13 @@ cboNICodeLetter_Click_Error:
             If IsDate(mecApprenticeshipEndDate.Text) Then
                 dtmApprenticeshipEndDate = CDate(mecApprenticeshipEndDate.Text)
             Else
-                dtmApprenticeshipEndDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+                dtmApprenticeshipEndDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
             End If
 
             If IsDate(mecDOB.Text) Then
                 dtmDOB = CDate(mecDOB.Text)
             Else
-                dtmDOB = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+                dtmDOB = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
             End If
 
             If Not oValidate.ValidateNICode(LeftString(cboNICodeLetter.Text, 1), blnIsApprentice, dtmApprenticeshipEndDate, dtmDOB, colMessages) Then

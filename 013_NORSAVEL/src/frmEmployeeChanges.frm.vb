@@ -27,7 +27,7 @@ Partial Friend Class frmEmployeeChanges
         'This is an option for the first step of the employer to change the pension fund
         'and provide the member number
         Select Case vlngState
-            Case qgFormStateEnum.qgFormStateAdd
+            Case qgFormStateEnum.qgFormStateDefault
                 ShowControlColourTextBox(txtStaffNumber, qgControlTypeEnum.qgControlTypeEdit)
                 cmdAddNew.Enabled = True
                 cmdSave.Enabled = False
@@ -51,7 +51,7 @@ Partial Friend Class frmEmployeeChanges
                 'Reset PreSave Postponement Date to prevent cross skipping
                 PreSavePostponementDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_OLD
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 cmdAddNew.Enabled = False
                 cmdEmployeeBF.Enabled = False
 
@@ -407,7 +407,7 @@ Partial Friend Class frmEmployeeChanges
         EnableDeptCostings()
 
         ' Starting in employment mode during initialisation prevents adding a new employee.
-        If StartMode = qgStartModeEnum.qgStartModeEmployment And mblnInitialising = True Then
+        If StartMode = qgModificationModeEnum.qgModificationModeInsert And mblnInitialising = True Then
             cmdAddNew.Enabled = False
         End If    '(17.181)
 
@@ -451,7 +451,7 @@ Partial Friend Class frmEmployeeChanges
             cmdSaveAEO.Enabled = False
 
             cmdAddRate.Enabled = True
-            If StartMode = qgStartModeEnum.qgStartModeEmployment And mblnInitialising = True Then
+            If StartMode = qgModificationModeEnum.qgModificationModeInsert And mblnInitialising = True Then
                 cmdAddRate.Enabled = False
 
             End If '(17.181)
@@ -538,7 +538,7 @@ Partial Friend Class frmEmployeeChanges
 
             ' These filings need a saved employee, so they are off when inserting or when started
             ' in employment mode.
-            If ModificationMode = qgModificationModeEnum.qgModificationModeInsert Or StartMode = qgStartModeEnum.qgStartModeEmployment Then
+            If ModificationMode = qgModificationModeEnum.qgModificationModeInsert Or StartMode = qgModificationModeEnum.qgModificationModeInsert Then
                 cmdefileP46.Enabled = False
                 cmdEfileP451.Enabled = False
             Else
@@ -607,7 +607,7 @@ Partial Friend Class frmEmployeeChanges
             If P46DetailsSubmitted(CInt(gobjGlobalData.CurrentEmployee.PKEmployee)) Then
                 cmdefileP46.Enabled = False
             Else
-                If ModificationMode = qgModificationModeEnum.qgModificationModeInsert Or StartMode = qgStartModeEnum.qgStartModeEmployment Then
+                If ModificationMode = qgModificationModeEnum.qgModificationModeInsert Or StartMode = qgModificationModeEnum.qgModificationModeInsert Then
                     cmdefileP46.Enabled = False
                 Else
                     cmdefileP46.Enabled = True

@@ -427,7 +427,7 @@ ErrLabel:
                     lobjAdditionDeductionsTo = New clsAdditionDeductions
                     ' The new key is read back as the latest AdditionDeduction row. This relies on
                     ' no other insert happening in between.
-                    CopyCompanyAdditions = gobjVELRERIX.TorteTecSelectEntityLatest("AdditionDeduction", , lobjAdditionDeductionsTo)
+                    CopyCompanyAdditions = gobjVELRERIX.TorteTecSelectEntityLatest("AdditionDeduction", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, lobjAdditionDeductionsTo)
                     'Collect the from and to PK of the record.
                     mcolAddtionsDeductions.Add(lobjAdditionDeductionFrom.PKAdditionDeduction & ":" & lobjAdditionDeductionsTo.Item(1).PKAdditionDeduction)
                 Else
@@ -456,7 +456,7 @@ ErrLabel:
                     'if not add the record.
                     CopyCompanyAdditions = gobjVELRERIX.TorteTecInsertEntity("AdditionDeduction", lobjAdditionDeductionTo)
                     lobjAdditionDeductionsTo = New clsAdditionDeductions
-                    CopyCompanyAdditions = gobjVELRERIX.TorteTecSelectEntityLatest("AdditionDeduction", , lobjAdditionDeductionsTo)
+                    CopyCompanyAdditions = gobjVELRERIX.TorteTecSelectEntityLatest("AdditionDeduction", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, lobjAdditionDeductionsTo)
                     'Collect the from and to PK of the record.
                     mcolAddtionsDeductions.Add(lobjAdditionDeduction.PKAdditionDeduction & ":" & lobjAdditionDeductionsTo.Item(1).PKAdditionDeduction)
                 Else

@@ -86,7 +86,7 @@ Public Class frmExportInvoices
         Dim plsMessages As New List(Of GalneRen.Generic.clsMessage)
         Dim plngUserPK As Integer
         Dim pobjNotificationDetails As New clsNotificationPanel(pnlNotification, lblNotificationDescription, lnkNotificationDetails, lnkNotificationClose, pnlMain)
-        Dim pobjInvoices As New clsInvoice
+        Dim pobjInvoices As New BRASAVEL.clsInvoice
         Dim plngPage As Integer
         Dim pblnSuccess As Boolean
 

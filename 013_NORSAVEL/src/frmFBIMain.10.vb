@@ -25,22 +25,22 @@ Partial Friend Class frmFBIMain
                     ' different place. The end-of-year types use company fields, P38A uses its own
                     ' record, and the rest use their own logs.
                     Select Case mobjGovTalkData.FBIType
-                        Case MessageType.EOY
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part3
                             With objCompany
                                 .EOYCorreleationID = vstrCorrId
                                 If Len(.EOYCorreleationID) > 0 Then .EOYStatus = "P"
                             End With
-                        Case MessageType.EOY_P14_Part
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part1
                             With objCompany
                                 .EOYP14PartCorreleationID = vstrCorrId
                                 If Len(.EOYP14PartCorreleationID) > 0 Then .EOYP14PartStatus = "P"
                             End With
-                        Case MessageType.EOY_P35_Part
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part2
                             With objCompany
                                 .EOYP35PartCorreleationID = vstrCorrId
                                 If Len(.EOYP35PartCorreleationID) > 0 Then .EOYP35PartStatus = "P"
                             End With
-                        Case MessageType.EOY_P38A_Templates
+                        Case modEnums.qgFBIType.qgFBI_P38A
                             'If there is no record, create one
                             If (mobjP38ACorrelationID Is Nothing) Then
                                 mobjP38ACorrelationID = New clsP38ACorrelationID
@@ -59,37 +59,37 @@ Partial Friend Class frmFBIMain
                                 End With
                                 Me.UpdateRecordForP38ACorrelationID(mobjP38ACorrelationID)
                             End If
-                        Case MessageType.P45
+                        Case modEnums.qgFBIType.qgFBI_P45_P60
                             If Len(vstrCorrId) > 0 Then
                                 UpdateP451Status(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.P46
+                        Case modEnums.qgFBIType.qgFBI_P46
                             If Len(vstrCorrId) > 0 Then
                                 UpdateP453Status(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.P46P
+                        Case modEnums.qgFBIType.qgFBI_P46_NVR_P45
                             If Len(vstrCorrId) > 0 Then
                                 UpdateP46Status(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.P46Ex
+                        Case modEnums.qgFBIType.qgFBI_P46_NVR_Non_Employee
                             If Len(vstrCorrId) > 0 Then
                                 UpdateP46ExPatStatus(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.P46Pens
+                        Case modEnums.qgFBIType.qgFBI_P46_NVR_Pension
                             If Len(vstrCorrId) > 0 Then
                                 UpdateP46PensionStatus(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.WNU
+                        Case modEnums.qgFBIType.qgFBI_WNU
                             If Len(vstrCorrId) > 0 Then
                                 UpdateWNUStatus(vstrCorrId, "P", "", vstrCompany)
                             End If
-                        Case MessageType.CISStarter 'BUG 2139 starts
+                        Case modEnums.qgFBIType.qgFBI_CIS 'BUG 2139 starts
                             UpdateTaxTreatment(vobjResponse.Message)
                             If Len(vstrCorrId) > 0 Then
                                 UpdateCISVerificationStatus(vstrCorrId, "P", "", vstrCompany)
                             End If
                             'BUG 2139 END
-                        Case MessageType.CISMonthlyReturn 'Bug 2394
+                        Case modEnums.qgFBIType.qgFBI_CIS_Monthly_Submission 'Bug 2394
                             If Len(vstrCorrId) > 0 Then
                                 UpdateCISMonthlyStatus(vstrCorrId, "P", "", vstrCompany)
                             End If
@@ -97,11 +97,11 @@ Partial Friend Class frmFBIMain
                         ' Payment submissions point the company at the log row found for this
                         ' correlation ID. If the response holds error text, that row is marked
                         ' failed ("F") with the text, even when the correlation ID is empty.
-                        Case MessageType.NoPaymentIndicator, MessageType.FullPaymentSubmission, MessageType.EmployeeAmendment, MessageType.HMRCAmendment
+                        Case modEnums.qgFBIType.qgFBI_RTI_EPS, modEnums.qgFBIType.qgFBI_RTI_FPS, modEnums.qgFBIType.qgFBI_RTI_EYU, modEnums.qgFBIType.qgFBI_RTI_NVR
                             'DEV-405/DEV-29 Writing Full payment submission correlationid on company table to further implementation of last submission
                             objCompany.FKRTILog = PKTRILog
-                            If Len(gobjMessage.objResponse.Message.ErrorText.Trim()) > 0 Then
-                                UpdateRTILog(vstrCorrId, "F", gobjMessage.objResponse.Message.ErrorText, vstrCompany, False)
+                            If Len(vobjResponse.Message.ErrorText.Trim()) > 0 Then
+                                UpdateRTILog(vstrCorrId, "F", vobjResponse.Message.ErrorText, vstrCompany, False)
                             Else
                                 If Len(vstrCorrId) > 0 Then
                                     UpdateRTILog(vstrCorrId, "P", "", vstrCompany, False)

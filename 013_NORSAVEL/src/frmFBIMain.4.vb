@@ -10,6 +10,13 @@ Imports EvlaLio
 Partial Friend Class frmFBIMain
     Inherits System.Windows.Forms.Form
 
+    ' Entity names the gateway-response code passes to gobjVELRERIX.
+    Private Const CLASS_COMPANY As String = "Company"
+    Private Const CLASS_EMPLOYEE As String = "Employee"
+    Private Const CLASS_EOYTOTAL As String = "EOYTotal"
+    Private Const CLASS_P35DETAIL As String = "P35Detail"
+    Private Const CLASS_RTILOG As String = "RTILog"
+
 #Region " Gateway Methods "
     ''' <summary>
     ''' Handles one reply from the gateway. It saves the reply to disk, decides whether to keep
@@ -45,8 +52,8 @@ Partial Friend Class frmFBIMain
         Dim objEmployees As clsEmployees
         Dim objP35Details As clsP35Details
         Dim objRTILogs As clsRTILogs
-        Dim objRTILog As clsRTILog
-        Dim objEmployee As clsEmployee
+        Dim objRTILog As VELRERIX.clsRTILog
+        Dim objEmployee As VELRERIX.clsEmployee
         Dim frmMain As frmMain
         Dim modallemployees As FormCollection
         Dim xmlDoc As MSXML2.DOMDocument30
@@ -193,7 +200,7 @@ Partial Friend Class frmFBIMain
                         End If
                     Else
                         Me.lblInfo.Text = "The Gateway could not locate a record for the supplied correlation ID - the submission may have been deleted or the correlation ID may be invalid; If you have not received a response you should resubmit the document"
-                        Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_RED)
+                        Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_RED)
                     End If
                     Select Case mobjGovTalkData.FBIType
 
@@ -274,7 +281,7 @@ Partial Friend Class frmFBIMain
                     End If
 
                     Me.lblInfo.Text = strErrorReturn
-                    Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_RED)
+                    Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_RED)
                     objCompanys = New clsCompanys
                     ' The failure is stored on the company record or on the document's own record
                     ' depending on type. Error text is always cut to 250 characters.
@@ -298,7 +305,7 @@ Partial Friend Class frmFBIMain
                                     ' The P38A result lives in its own record: it is inserted when
                                     ' this form holds none and updated otherwise.
                                     If mobjP38ACorrelationID Is Nothing Then
-                                        mobjP38ACorrelationID = New clsP38ACorrelationID
+                                        mobjP38ACorrelationID = New VELRERIX.clsP38ACorrelationID
                                         With mobjP38ACorrelationID
                                             .EOYP38AStatus = "F"
                                             .EOYP38AError = LeftString(strErrorReturn, 250)
@@ -417,7 +424,7 @@ Partial Friend Class frmFBIMain
                     ' The label shows strInfo, which holds the extracted error unless one of the
                     ' special cases above replaced it.
                     Me.lblInfo.Text = strInfo
-                    Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_RED)
+                    Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_RED)
                     objCompanys = New clsCompanys
                     If gobjVELRERIX.TorteTecSelectEntity(CLASS_COMPANY, PKCompany, objCompanys) Then
                         With objCompanys(1)
@@ -433,7 +440,7 @@ Partial Friend Class frmFBIMain
                                     .EOYP35PartError = LeftString(strErrorReturn, 250)
                                 Case modEnums.qgFBIType.qgFBI_P38A
                                     If mobjP38ACorrelationID Is Nothing Then
-                                        mobjP38ACorrelationID = New clsP38ACorrelationID
+                                        mobjP38ACorrelationID = New VELRERIX.clsP38ACorrelationID
                                         With mobjP38ACorrelationID
                                             .EOYP38AStatus = "F"
                                             .EOYP38AError = LeftString(strErrorReturn, 250)
@@ -530,14 +537,14 @@ Partial Friend Class frmFBIMain
                             strResponseXML = LeftString(strResponseXML, lngVal - 1)
                         End If
                         If blnCheckPayRef = True Then
-                            Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_GREEN)
+                            Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_GREEN)
                         Else
                             If blnComplete = True Then
                                 Me.lblInfo.Text = "This submission would have been successfully processed if sent under non test conditions." & vbCrLf & "The EOY Return has been processed and passed full validation"
-                                Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_RED)
+                                Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_RED)
                             Else
                                 Me.lblInfo.Text = strResponseXML & "." & vbCrLf & "The correlation ID for this submission was " & objResponse.Message.CorrelationID & " which may be needed in any query there may be from HMRC regarding the submission." & vbCrLf & "This correlation ID can also be obtained from the menu option File by Internet>Status Reports>EOY status."
-                                Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(RGB_GREEN)
+                                Me.lblInfo.BackColor = System.Drawing.ColorTranslator.FromOle(glng_COLOUR_GREEN)
                             End If
                         End If
                         ' On success the main, pending and scheduled copies of the file are all
@@ -595,7 +602,7 @@ Partial Friend Class frmFBIMain
                                         End If
                                     Case modEnums.qgFBIType.qgFBI_P38A
                                         If mobjP38ACorrelationID Is Nothing Then
-                                            mobjP38ACorrelationID = New clsP38ACorrelationID
+                                            mobjP38ACorrelationID = New VELRERIX.clsP38ACorrelationID
                                             With mobjP38ACorrelationID
                                                 .EOYP38ACorreleationID = objResponse.Message.CorrelationID
                                                 .EOYP38AStatus = "S"
@@ -678,7 +685,7 @@ Partial Friend Class frmFBIMain
                                             If Not gobjGlobalData.EmpAllIndOnlySet Then
                                                 Dim objEOYTotals As New clsEoytotals
                                                 If gobjVELRERIX.TorteTecSelectEntityByFK(CLASS_EOYTOTAL, CLASS_COMPANY, CInt(gobjGlobalData.CurrentCompany.PKCompany), objEOYTotals, "") Then
-                                                    For Each objEOYTotal As clsEOYTotal In objEOYTotals.CollectionObj
+                                                    For Each objEOYTotal As VELRERIX.clsEOYTotal In objEOYTotals.CollectionObj
                                                         ' Only the first EOY total for the month is linked
                                                         ' to this log; later rows for the same month are
                                                         ' left alone.

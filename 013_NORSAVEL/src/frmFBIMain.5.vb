@@ -54,7 +54,7 @@ ErrLabel:
             fbiReceived = New frmFBIReceived()
             ' The row index is used directly as the processor item index, so rows must be added in
             ' the same order as the processor's items.
-            With mobjProcessor.Item(objEvent.Index)
+            With mobjProcessor.Request(objEvent.Index)
                 ' When the response carries no XML, the plain message text is shown instead.
                 If .Response.Message.XML = "" Then
                     fbiReceived.mstrXMLResponse = .Response.Message.MsgText
@@ -349,7 +349,7 @@ ErrLabel:
             ' A status query with the poll qualifier is sent to the poll endpoint. This relies on
             ' the gateway URL containing "/submission".
             If QuerySubmissionStatus Then
-                If mobjGovTalkData.MessageQualifier = GovMsgQualifierPoll Then
+                If mobjGovTalkData.MessageQualifier = GovMsgQualifier.GovMsgQualifierPoll Then
                     strGatewayURL = strGatewayURL.Replace("/submission", "/poll")
                 End If
             End If
@@ -520,36 +520,36 @@ ErrLabel:
             If gobjVELRERIX.TorteTecSelectEntity("Company", PKCompany, qgCompanies) Then
                 With qgCompanies.Item(1)
                     Select Case mobjGovTalkData.FBIType
-                        Case qgFBIEOY
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part3
                             .EOYStatus = strAccepted
                             .EOYError = strErr
-                        Case qgFBIP14EOY
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part1
                             .EOYP14PartStatus = strAccepted
                             .EOYP14PartError = .EOYP35PartError & " " & gobjGlobalData.UniqueID & " " & strErr
-                        Case qgFBIP35EOY
+                        Case modEnums.qgFBIType.qgFBI_EOY_Part2
                             .EOYP35PartStatus = strAccepted
                             .EOYP35PartError = strErr
-                        Case qgFBIP38A
+                        Case modEnums.qgFBIType.qgFBI_P38A
                             qgP38ACorrelationIDs = New clsP38ACorrelationIDs
                             If gobjVELRERIX.TorteTecSelectEntity("P38ACorrelationID", PKP38ACorrelationID, qgP38ACorrelationIDs) Then
                                 qgP38ACorrelationIDs.Item(1).EOYP38AError = strErr
                                 qgP38ACorrelationIDs.Item(1).EOYP38AStatus = strAccepted
                             End If
-                        Case qgFBIP45
+                        Case modEnums.qgFBIType.qgFBIP451
                             ' Per-employee and CIS updates receive the message cut to its first
                             ' 250 characters.
                             UpdateP451Status(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBIP45GB
+                        Case modEnums.qgFBIType.qgFBIP453
                             UpdateP453Status(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBIP46
+                        Case modEnums.qgFBIType.qgFBIP46
                             UpdateP46Status(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBIP46Exec
+                        Case modEnums.qgFBIType.qgFBIP46Expat
                             UpdateP46ExPatStatus(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBIWNU
+                        Case modEnums.qgFBIType.qgFBIWNU
                             UpdateWNUStatus(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBICISVerification
+                        Case modEnums.qgFBIType.qgFBICISVerification
                             UpdateCISVerificationStatus(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
-                        Case qgFBICISMonthly
+                        Case modEnums.qgFBIType.qgFBICISMonthly
                             UpdateCISMonthlyStatus(vstrCorrelationID, strAccepted, LeftString(strErr, 250), vstrCompany)
                     End Select
 
@@ -557,7 +557,7 @@ ErrLabel:
 
                 ' P38A returns are saved to their own record, all others to the company. With no
                 ' P38A key, the form's own P38A object is saved with a blank status.
-                If mobjGovTalkData.FBIType = qgFBIP38A Then
+                If mobjGovTalkData.FBIType = modEnums.qgFBIType.qgFBI_P38A Then
                     If PKP38ACorrelationID = 0 Then
                         mobjP38ACorrelationID.EOYP38AError = strErr
                         mobjP38ACorrelationID.EOYP38AStatus = ""

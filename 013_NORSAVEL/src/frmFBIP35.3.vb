@@ -52,7 +52,7 @@ cmdSave_Click_Error:
                 ' the last one when the loop ends.
                 mlngCurrentCompany = CInt(objDataItem.ID)
                 strCompanies = strCompanies & CStr(mlngCurrentCompany) & ","
-                If EOYValidationReport(mlngCurrentCompany, True, 0, qgDisplayLevelNone, 0, qgDisplayLevelNone, 0, qgDisplayLevelNone, 0, lngPK, chkMultiSelect.Checked) Then
+                If EOYValidationReport(mlngCurrentCompany, True, 0, modEnums.qgDisplayLevelsEnum.qgDisplayLevelNone, 0, modEnums.qgDisplayLevelsEnum.qgDisplayLevelNone, 0, modEnums.qgDisplayLevelsEnum.qgDisplayLevelNone, 0, lngPK, chkMultiSelect.Checked) Then
                     ScheduleSubmission(lngPK)
                 Else
                     Me.ValidationPassed = False
@@ -134,7 +134,7 @@ cmdTPVS_Click_Error:
         If AbortCheck(False, chkMultiSelect.Checked) = False Then
 
 
-            If gobjGlobalData.FBIType <> qgFBIP14Part Then
+            If gobjGlobalData.FBIType <> modEnums.qgFBIType.qgFBIP14Part Then
                 ' The P14 part has no P35 figures to save.
                 SaveP35Details()
             End If
@@ -152,11 +152,11 @@ cmdTPVS_Click_Error:
             If gobjVELRERIX.TorteTecSelectEntity("Company", mlngCurrentCompany, objCompanys) = True Then
 
             End If
-            If gobjGlobalData.FBIType = qgFBIP14Part Then
+            If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
                 gobjGlobalData.UniqueID = txtUniqueID.Text
                 mstrCompany = gobjGlobalData.CurrentCompany.CompanyName
             Else
-                If gobjGlobalData.FBIType = qgFBIP35Part Then
+                If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
                     mstrCompany = gobjGlobalData.CurrentCompany.CompanyName
                 Else
                     gobjGlobalData.UniqueID = ""
@@ -164,7 +164,7 @@ cmdTPVS_Click_Error:
             End If
             ' The save must succeed before any document is built. On failure the form closes and
             ' nothing is sent.
-            If ModificationActions(qgModificationActionSave) = False Then
+            If ModificationActions(modEnums.qgModificationActionEnum.qgModificationActionSave) = False Then
                 Me.Close()
                 Exit Sub
 
@@ -173,11 +173,11 @@ cmdTPVS_Click_Error:
             ' The company name is taken again after the save, from the record loaded before it.
             ' For a full and complete return, mstrCompany keeps whatever value it already had and
             ' only UniqueID is cleared.
-            If gobjGlobalData.FBIType = qgFBIP14Part Then
+            If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
                 gobjGlobalData.UniqueID = txtUniqueID.Text
                 mstrCompany = objCompanys(1).CompanyName
             Else
-                If gobjGlobalData.FBIType = qgFBIP35Part Then
+                If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
                     mstrCompany = objCompanys(1).CompanyName
                 Else
                     gobjGlobalData.UniqueID = ""
@@ -240,7 +240,7 @@ cmdTransmit_Click_Error:
         If AbortCheck(False, chkMultiSelect.Checked) = False Then
 
 
-            If gobjGlobalData.FBIType <> qgFBIP14Part Then
+            If gobjGlobalData.FBIType <> modEnums.qgFBIType.qgFBIP14Part Then
                 SaveP35Details()
             End If
 
@@ -254,16 +254,16 @@ cmdTransmit_Click_Error:
             If gobjVELRERIX.TorteTecSelectEntity("Company", mlngCurrentCompany, objCompanys) = True Then
 
             End If
-            If gobjGlobalData.FBIType = qgFBIP14Part Then
+            If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
                 gobjGlobalData.UniqueID = txtUniqueID.Text
                 mstrCompany = gobjGlobalData.CurrentCompany.CompanyName
             Else
-                If gobjGlobalData.FBIType = qgFBIP35Part Then
+                If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
                     mstrCompany = objCompanys(1).CompanyName
                 End If
             End If
 
-            If ModificationActions(qgModificationActionSave) = False Then
+            If ModificationActions(modEnums.qgModificationActionEnum.qgModificationActionSave) = False Then
 
                 Me.Close()
                 Exit Sub
@@ -272,7 +272,7 @@ cmdTransmit_Click_Error:
 
 
             ' Unlike cmdTransmit, every non-P14 type clears UniqueID here, including the P35 part.
-            If gobjGlobalData.FBIType = qgFBIP14Part Then
+            If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
                 gobjGlobalData.UniqueID = txtUniqueID.Text
                 mstrCompany = objCompanys(1).CompanyName
             Else
@@ -387,18 +387,18 @@ frmFBI_Load_Error:
         gobjGlobalData.InitialiseFBI = True
         ' Any other FBIType leaves the title and P35Details as they were.
         Select Case gobjGlobalData.FBIType
-            Case qgFBIP14Part
+            Case modEnums.qgFBIType.qgFBIP14Part
                 Me.Text = "File By Internet P14 Part"
                 P35Details = False
-            Case qgFBIP35Part
+            Case modEnums.qgFBIType.qgFBIP35Part
                 Me.Text = "File By Internet P35 Part Declarations and Checklist"
                 P35Details = True
-            Case qgFBIFullandComplete
+            Case modEnums.qgFBIType.qgFBIFullandComplete
                 Me.Text = "File By Internet P35 Declarations and Checklist"
                 P35Details = True
         End Select
 
-        If gobjGlobalData.FBIType = qgFBIFullandComplete Then
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIFullandComplete Then
             If gobjGlobalData.Bureau Or gobjGlobalData.Specialist Then
 
                 Call PopulateSections()
@@ -425,13 +425,13 @@ frmFBI_Load_Error:
 
         End If
 
-        If gobjGlobalData.FBIType = qgFBIP14Part Or gobjGlobalData.FBIType = qgFBIP35Part Then
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Or gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
             mlngCurrentCompany = gobjGlobalData.CurrentCompany.PKCompany
         End If
 
         ' This covers all three known types, so PopulateForm runs for each of them with the
         ' company chosen above.
-        If gobjGlobalData.FBIType = qgFBIP35Part Or gobjGlobalData.FBIType = qgFBIFullandComplete Or gobjGlobalData.FBIType = qgFBIP14Part Then
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Or gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIFullandComplete Or gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
 
             Call PopulateForm(mlngCurrentCompany)
             If lstCompany.SelectedIndex >= 0 Then
@@ -492,35 +492,35 @@ Initialise_Error:
 
         On Error GoTo EnableControls_Error
 
-        If gobjGlobalData.FBIType = qgFBIP35Part Then
-            Call ShowControlColourTextBox(txtTotalNICs, qgControlTypeEdit)
-            Call ShowControlColourTextBox(txtTotalTax, qgControlTypeEdit)
-            Call ShowControlColourTextBox(txtTotalTaxandNic, qgControlTypedisplay)
-            Call ShowControlColourTextBox(txtSLoanDed, qgControlTypeEdit)
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
+            Call ShowControlColourTextBox(txtTotalNICs, modEnums.qgControlTypeEnum.qgControlTypeEdit)
+            Call ShowControlColourTextBox(txtTotalTax, modEnums.qgControlTypeEnum.qgControlTypeEdit)
+            Call ShowControlColourTextBox(txtTotalTaxandNic, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+            Call ShowControlColourTextBox(txtSLoanDed, modEnums.qgControlTypeEnum.qgControlTypeEdit)
             cmdSave.Visible = False
             fraNoParts.Visible = True
             cmdSave.Visible = True
 
         Else
             cmdFilePreview.Visible = True
-            Call ShowControlColourTextBox(txtTotalNICs, qgControlTypedisplay)
-            Call ShowControlColourTextBox(txtTotalTax, qgControlTypedisplay)
-            Call ShowControlColourTextBox(txtTotalTaxandNic, qgControlTypedisplay)
-            Call ShowControlColourTextBox(txtSLoanDed, qgControlTypedisplay)
+            Call ShowControlColourTextBox(txtTotalNICs, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+            Call ShowControlColourTextBox(txtTotalTax, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+            Call ShowControlColourTextBox(txtTotalTaxandNic, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+            Call ShowControlColourTextBox(txtSLoanDed, modEnums.qgControlTypeEnum.qgControlTypedisplay)
             fraNoParts.Visible = False
             cmdSave.Visible = False
 
         End If
 
 
-        Call ShowControlColourTextBox(txtTotalTaxBox8, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtTotalbox11, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtTotalBox21, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtTotalBox22, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtStatutoryPaymentsRec, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtAmountPayableforYear, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtNowPayable, qgControlTypedisplay)
-        Call ShowControlColourTextBox(txtRevisedAmount, qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtTotalTaxBox8, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtTotalbox11, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtTotalBox21, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtTotalBox22, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtStatutoryPaymentsRec, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtAmountPayableforYear, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtNowPayable, modEnums.qgControlTypeEnum.qgControlTypedisplay)
+        Call ShowControlColourTextBox(txtRevisedAmount, modEnums.qgControlTypeEnum.qgControlTypedisplay)
         ' Both P14 enclosed options are always disabled, for every return type.
         _optP14Enclosed_0.Enabled = False
         _optP14Enclosed_1.Enabled = False
@@ -606,7 +606,7 @@ Initialise_Error:
 
         End If
 
-        If gobjGlobalData.FBIType = qgFBIFullandComplete Then
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIFullandComplete Then
             cmdSave.Visible = True
             If gobjGlobalData.Bureau Or gobjGlobalData.Specialist Then
                 chkMultiSelect.Visible = True
@@ -619,7 +619,7 @@ Initialise_Error:
         Else
             chkMultiSelect.Visible = False
         End If
-        If gobjGlobalData.FBIType = qgFBIP14Part Then
+        If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP14Part Then
             ' The P14 part shows no tabs or company frame, so the remaining controls are packed
             ' into a small form.
             tabP35.Visible = False
@@ -653,7 +653,7 @@ Initialise_Error:
             Me.Height = TwipsToPixelsYNET(2700)
             Me.Width = TwipsToPixelsXNET(4100)
         Else
-            If gobjGlobalData.FBIType = qgFBIP35Part Then
+            If gobjGlobalData.FBIType = modEnums.qgFBIType.qgFBIP35Part Then
                 tabP35.Left = TwipsToPixelsXNET(200)
                 fraCompany.Visible = False
                 lblUniqueID.Visible = False

@@ -13,7 +13,7 @@ Partial Friend Class frmFBIP35
 	''' </summary>
 	Private mcolP35Details As VELRERIX.clsP35Details
 	
-    Private Sub txtTotalTax_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtTotalTax_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalTax.TextChanged
 
         Dirty = True
 		

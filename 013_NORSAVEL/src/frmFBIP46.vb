@@ -655,9 +655,9 @@ ErrLabel:
                 End If
 
 				' The plan type comes from the employee record, not the declaration.
-				If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgSlPlan1 Then
+				If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1 Then
 					radSLoanPlan1.Checked = True
-				ElseIf gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgSlPlan2 Then
+				ElseIf gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
 					radSLoanPlan2.Checked = True
 				End If
 
@@ -738,9 +738,9 @@ ErrLabel:
 			If (chkSLoanNotFullyRepaid.CheckState = CheckState.Checked) And (chkSLoanRepaying.CheckState = CheckState.Unchecked) Then
 				.SLoan = True
 				If radSLoanPlan1.Checked Then
-					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgSlPlan1
+					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 				ElseIf radSLoanPlan2.Checked Then
-					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgSlPlan2
+					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
 				End If
                 blnEmpUpdate = True
             Else
@@ -879,7 +879,7 @@ ErrLabel:
                     .StudentLoan = blnSLoan
                     ' Anything other than Plan 2, including 0 for no loan, shows Plan 1 on
                     ' frmEmployeeChanges.
-                    If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgSlPlan2 Then
+                    If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
                         frmMain.optPlanType2.Checked = True
                     Else
                         frmMain.optPlanType1.Checked = True

@@ -71,7 +71,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
         Try
 
             AdjustFormControls(Me)
-            NavigateWizard(enmWizardAction.Create)
+            NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Initialise)
 
             lobjComboBox.cboControl = cboSection
             lobjComboBox.PopulateSections(lobjComboBox)
@@ -188,7 +188,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
         Try
             'When it is in new record mode
-            If qgWizardAction = enmWizardAction.Create Then
+            If qgWizardAction = GalneRen.Payroll.Enums.WizardNavigation.Initialise Then
 
                 pnlStep1.Visible = True
                 pnlStep2.Visible = False
@@ -196,7 +196,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
                 btnBack.Visible = False
                 'Try to close the first wizard and go ahead
-            ElseIf qgWizardAction = enmWizardAction.Edit Then
+            ElseIf qgWizardAction = GalneRen.Payroll.Enums.WizardNavigation.Next Then
 
                 If pnlStep1.Visible = True Then
                     CheckAndSetPasswordsForCompany()
@@ -224,7 +224,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
                 End If
                 'Trying to go backward
-            ElseIf qgWizardAction = enmWizardAction.Report Then
+            ElseIf qgWizardAction = GalneRen.Payroll.Enums.WizardNavigation.Back Then
 
                 If pnlStep2.Visible = True Then
                     pnlStep1.Visible = True

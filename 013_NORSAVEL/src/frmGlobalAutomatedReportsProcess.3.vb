@@ -23,7 +23,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
         Dim intGenericCount As Integer = 0
         Dim intReportNumberWithPayslip As Integer
         Dim strProtectedAttachmentLocation As String
-        Dim lngenmEmailDeliveryMethod As GalneRen.Email.Enums.EmailDeliveryMethod
+        Dim lngenmEmailDeliveryMethod As BRASAVEL.clsEnum.enmEmailDeliveryMethod
         Dim clsReportLocal As New clsReport
         Dim clsEmail As New clsEmail
         Dim lstMessages As New List(Of clsBLLMessage)
@@ -90,7 +90,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                                 UpdateDGVRStatus(dgvR, "Successfully Sent")
                             End If
 
-                        ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.Both Then
+                        ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.All Then
 
                             ' attempt to run the company report once (email it later)
                             If AttachCompanyReport(intLastCompany, dgvR, mlsCompanyAttachmentLocations, lstMessages) = False Then
@@ -194,7 +194,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                             blnSuccess = False
                         End If
 
-                    ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.Both Then
+                    ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.All Then
                         ' attempt to run company report (email it later)
 
                         If AttachCompanyReport(intLastCompany, dgvR, mlsCompanyAttachmentLocations, lstMessages) = False Then
@@ -246,7 +246,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                                 UpdateDGVRStatus(dgvR, "Successfully Sent")
                             End If
 
-                        ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.Both Then
+                        ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.All Then
                             If PortalCompanyReport(intLastCompany, dgvR, lstMessages) = False Then
                                 UpdateErrors(dgvR, lstMessages)
                                 blnSuccess = False
@@ -291,7 +291,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 Dim pnlNotificationInstance = New clsNotificationPanel(pnlNotification, lblNotificationDescription, lnkNotificationDetails, lnkClose, pnlContainer)
                 'adds a temp message to the message list. this is required as the clsNotificationPanel panel
                 'uses this message list object to determine if it needs to show or not.
-                lstMessages.Add(New clsBLLMessage("Temp Message", clsEnum.enmMessageType.Error))
+                lstMessages.Add(New clsBLLMessage("Temp Message", BRASAVEL.clsEnum.enmMessageType.Error))
                 'displays the notification panel with a custom message.
                 pnlNotificationInstance.Show("A failure occured, please review the results.", lstMessages)
                 lnkNotificationDetails.Visible = True
@@ -332,7 +332,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             clsSelection.strReportName = vdgvR.Cells("strReportName").Value
             clsSelection.enmPayFrequency = DerivePayFrequency("")
 
-            clsEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.Report, intFKCompany, strSubject, strMessage)
+            clsEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.GlobalAutomatedReports, intFKCompany, strSubject, strMessage)
             ' Placeholders are filled before validation, so the check sees the final subject and
             ' body.
             clsEmail.ProcessEmailPlaceholders(True, clsSelection, strSubject, strMessage)
@@ -343,7 +343,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 If CheckEmailSubjectAndMessageIsValid(strSubject, strMessage, drCompany.strCompanyName, rlsBLL) Then
                     If drCompany.strEmailAddress = "" Then
                         blnSuccess = False
-                        rlsBLL.Add(New clsBLLMessage("Company email not specified", clsEnum.enmMessageType.Error))
+                        rlsBLL.Add(New clsBLLMessage("Company email not specified", BRASAVEL.clsEnum.enmMessageType.Error))
                     Else
 
                         clsEmail.SendEmail(intFKCompany, strSubject, strMessage, drCompany.strEmailAddress, rlsBLL, mlsCompanyAttachmentLocations)
@@ -367,7 +367,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             ' and returns False.
             If strSubject.Replace(" ", "") = "" Or strMessage.Replace(" ", "") = "" Then
                 blnSuccess = False
-                rlsBLL.Add(New clsBLLMessage("Failed to Send", strCompanyName, "No email subject/body has been assigned for this company", clsEnum.enmMessageType.Error, "https://www.talmevik.example/knowledgebase/email-message-maintenance/"))
+                rlsBLL.Add(New clsBLLMessage("Failed to Send", strCompanyName, "No email subject/body has been assigned for this company", BRASAVEL.clsEnum.enmMessageType.Error, "https://www.talmevik.example/knowledgebase/email-message-maintenance/"))
             End If
 
             Return blnSuccess
@@ -468,7 +468,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     clsSelect.intFKCompany = vintLastCoPK
                     clsSelect.strReportName = vdgvR.Cells("strReportName").Value
                     clsSelect.enmPayFrequency = DerivePayFrequency("")
-                    clsEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.Report, vintLastCoPK, strSubject, strMessage)
+                    clsEmailMessage.GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Company, GalneRen.Payroll.Enums.EmailFunction.GlobalAutomatedReports, vintLastCoPK, strSubject, strMessage)
                     clsEmail.ProcessEmailPlaceholders(True, clsSelect, strSubject, strMessage)
 
 
@@ -487,7 +487,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 Else
                     ' Invalid/No Email Address Assigned
                     clsBllEr.MessageDescription = "Invalid Company Email Address"
-                    clsBllEr.MessageType = clsEnum.enmMessageType.Error
+                    clsBllEr.MessageType = BRASAVEL.clsEnum.enmMessageType.Error
                     rlsBLLError.Add(clsBllEr)
 
                     ' Set those attachments not sent to empty

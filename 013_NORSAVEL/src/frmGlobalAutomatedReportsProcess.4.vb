@@ -117,7 +117,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     ' The template is looked up for the row's company on every pass, and the
                     ' placeholders are then filled for this employee.
                     objEmailMessage.GetEmailMessageByFeatureAndRecipient(Enums.Recipient.Employee,
-                                                                         Enums.EmailFunction.SETSendReport,
+                                                                         Enums.EmailFunction.GlobalAutomatedReports,
                                                                          vdgvR.Cells("lngFKCompany").Value,
                                                                          strEmailSubject, strEmailBody)
 
@@ -156,7 +156,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                                 Else
 
                                     objBLLMessage.MessageDescription = "Invalid Employee Email Address"
-                                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.msgError
+                                    objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error
                                     rlsBLLError.Add(objBLLMessage)
                                     blnReturn = False
 
@@ -180,13 +180,13 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                         ' Check to make sure this report doesnt contain "P45" in the name 
                         If vdgvR.Cells("strReportName").Value.ToString().ToLower().Contains("p45") = False Then
                             objBLLMessage.MessageDescription = "Processed " & _lngCounter & " of " & dstEmployees.Rows.Count
-                            objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.msgInfo
+                            objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Information
                             rlsBLLError.Add(objBLLMessage)
                             blnReturn = False
                         End If
                     Else
                         objBLLMessage.MessageDescription = "Successfully Sent "
-                        objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.msgInfo
+                        objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Information
                         rlsBLLError.Add(objBLLMessage)
                         blnReturn = True
                     End If
@@ -195,7 +195,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             Else
 
                 objBLLMessage.MessageDescription = "Report is company only. Cannot email to employee."
-                objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.msgError
+                objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error
                 rlsBLLError.Add(objBLLMessage)
                 blnReturn = False
 
@@ -218,7 +218,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             Else
 
                 objBLLMessage.MessageDescription = "Failed to Run Report"
-                objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.msgError
+                objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error
                 rlsBLLError.Add(objBLLMessage)
                 blnReturn = False
 
@@ -685,16 +685,16 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
         Try
 
             If radWeekly.Checked = True Then
-                DerivePayFrequency = Enums.PayFrequency.Weekly
+                DerivePayFrequency = Enums.PayFrequency.PayFrequencyWeekly
                 rstrPayFrequency = "Weekly"
             ElseIf radTwoWeekly.Checked = True Then
-                DerivePayFrequency = Enums.PayFrequency.BiWeekly
+                DerivePayFrequency = Enums.PayFrequency.PayFrequency2Weekly
                 rstrPayFrequency = "2-weekly"
             ElseIf radFourWeekly.Checked = True Then
-                DerivePayFrequency = Enums.PayFrequency.FourWeekly
+                DerivePayFrequency = Enums.PayFrequency.PayFrequency4Weekly
                 rstrPayFrequency = "4-weekly"
             Else
-                DerivePayFrequency = Enums.PayFrequency.Monthly
+                DerivePayFrequency = Enums.PayFrequency.PayFrequencyMonthly
                 rstrPayFrequency = "Monthly"
             End If
 

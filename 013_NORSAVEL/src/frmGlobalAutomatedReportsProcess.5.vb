@@ -491,7 +491,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             ' A new message object is made on each call, so failures for different employees add
             ' separate entries.
             objBLLMessage.MessageDescription = "Failed to Run Report"
-            objBLLMessage.MessageType = clsEnum.enmMessageType.Error
+            objBLLMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error
             rlsBLLError.Add(objBLLMessage)
 
             blnResult = False

@@ -20,7 +20,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
         Dim lblnSavedOK As Boolean
         Dim lstrSend As List(Of String) = New List(Of String)
-        Dim lcolMessages As List(Of clsMessage) = New List(Of clsMessage)
+        Dim lcolMessages As List(Of GalneRen.Generic.clsMessage) = New List(Of GalneRen.Generic.clsMessage)
 
         Dim lstrTitleLine As String
 

@@ -439,14 +439,14 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
                 ' we only want to show the lookup items < 7
                 ' *******************************************************************************
 
-                .Items.Add(New DataItem(qgEnumReportCategory.qgEnumReportCategoryPayroll, GetReportCategoryFromEnum(qgEnumReportCategory.qgEnumReportCategoryPayroll)))
-                .Items.Add(New DataItem(qgEnumReportCategory.qgEnumReportCategoryMonthEnd, GetReportCategoryFromEnum(qgEnumReportCategory.qgEnumReportCategoryMonthEnd)))
-                .Items.Add(New DataItem(qgEnumReportCategory.qgEnumReportCategoryYearEnd, GetReportCategoryFromEnum(qgEnumReportCategory.qgEnumReportCategoryYearEnd)))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportCategory.PayPeriodReport, GetReportCategoryFromEnum(GalneRen.Reports.Enums.ReportCategory.PayPeriodReport)))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportCategory.CompanyReport, GetReportCategoryFromEnum(GalneRen.Reports.Enums.ReportCategory.CompanyReport)))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportCategory.EmployeeReport, GetReportCategoryFromEnum(GalneRen.Reports.Enums.ReportCategory.EmployeeReport)))
                 ' The Pension category is listed only when the Bureau or Specialist flag is set.
                 If gobjGlobalData.Bureau Or gobjGlobalData.Specialist Then
-                    .Items.Add(New DataItem(qgEnumReportCategory.qgEnumReportCategoryPension, GetReportCategoryFromEnum(qgEnumReportCategory.qgEnumReportCategoryPension)))
+                    .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportCategory.AutoEnrolmentReport, GetReportCategoryFromEnum(GalneRen.Reports.Enums.ReportCategory.AutoEnrolmentReport)))
                 End If
-                .Items.Add(New DataItem(qgEnumReportCategory.qgEnumReportCategoryReminders, GetReportCategoryFromEnum(qgEnumReportCategory.qgEnumReportCategoryReminders)))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportCategory.RTIReport, GetReportCategoryFromEnum(GalneRen.Reports.Enums.ReportCategory.RTIReport)))
 
                 'Select the first item.
                 '**********************
@@ -497,30 +497,30 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                 'Add the items to the combo box
                 '***************************************************
-                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = qgEnumFeatureSet.qgEnumFeatureSetBronze Then
+                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
                     ' Export is offered only under the Bronze feature set, so the first action
                     ' depends on it. Under Bronze it is Export. Otherwise it is Print, or Save PDF
                     ' for Payslip 01.
-                    enumConversion.GetGlobalAutomatedReportActionFromEnum(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionExport, strReportAction)
-                    .Items.Add(New DataItem(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionExport, strReportAction))
+                    enumConversion.GetGlobalAutomatedReportActionFromEnum(GalneRen.Reports.Enums.ReportAction.Export, strReportAction)
+                    .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportAction.Export, strReportAction))
                 End If
 
                 'Several reports do not support a print option... 
 
                 objLookupAction = CType(Me.cboReport.SelectedItem, DataItem)
                 'The payslip report
-                If objLookupAction.ID <> qgEnumReportNumber.qgReportPayslip01 Then
+                If objLookupAction.ID <> glng_R15_PAYSLIPS Then
                     ' Print is offered for every report except Payslip 01. This reads cboReport's
                     ' selected item, so cboReport must have a selection before this runs.
-                    enumConversion.GetGlobalAutomatedReportActionFromEnum(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionPrint, strReportAction)
-                    .Items.Add(New DataItem(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionPrint, strReportAction))
+                    enumConversion.GetGlobalAutomatedReportActionFromEnum(GalneRen.Reports.Enums.ReportAction.Print, strReportAction)
+                    .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportAction.Print, strReportAction))
                 End If
 
-                enumConversion.GetGlobalAutomatedReportActionFromEnum(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionSavePdf, strReportAction)
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionSavePdf, strReportAction))
+                enumConversion.GetGlobalAutomatedReportActionFromEnum(GalneRen.Reports.Enums.ReportAction.Portal, strReportAction)
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportAction.Portal, strReportAction))
 
-                enumConversion.GetGlobalAutomatedReportActionFromEnum(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionEmail, strReportAction)
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportAction.qgLUGlobalAutomatedReportActionEmail, strReportAction))
+                enumConversion.GetGlobalAutomatedReportActionFromEnum(GalneRen.Reports.Enums.ReportAction.Email, strReportAction)
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportAction.Email, strReportAction))
 
                 'Select the first item.
                 '**********************
@@ -621,12 +621,12 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                         'Add the reports to the combo box.
                         '*********************************
-                        If objReportNumbers.Fields("lngReportNumber").Value = qgEnumReportNumber.qgReportFileDHS01 Then
+                        If objReportNumbers.Fields("lngReportNumber").Value = qgReports.qgReportFileDHS01 Then
                             ' We don't want to Automate this report
                         Else
                             ' Report 82 (Late Payment Warning Report) must not be added if the pay freq is not monthly
-                            If objReportNumbers.Fields("lngReportNumber").Value = qgEnumReportNumber.qgReportLatePaymentWarningReport Then
-                                If mintFKPayFrequency = qgEnumPayFreq.qgEnumPayFreqMonth Then
+                            If objReportNumbers.Fields("lngReportNumber").Value = glng_R82_IR_REMITTANCE Then
+                                If mintFKPayFrequency = modEnums.qgPayFrequencyEnum.qgPayFrequencyMonthly Then
                                     .Items.Add(New DataItem(objReportNumbers.Fields("lngReportNumber").Value, strReportName))
                                 End If
                             Else
@@ -715,9 +715,9 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                 'Add the items to the combo box
                 '***************************************************
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportRecipient.qgLUGlobalAutomatedReportRecipientCompanyandEmployee, "Company & Employee"))
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportRecipient.qgLUGlobalAutomatedReportRecipientCompany, "Company"))
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportRecipient.qgLUGlobalAutomatedReportRecipientEmployee, "Employee"))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportType.All, "Company & Employee"))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportType.Company, "Company"))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportType.Employee, "Employee"))
 
                 'Select the first item.
                 '**********************
@@ -768,8 +768,8 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                 'Add the items to the combo box
                 '***************************************************
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportRecipient.qgLUGlobalAutomatedReportRecipientCompany, "Company"))
-                .Items.Add(New DataItem(qgLUGlobalAutomatedReportRecipient.qgLUGlobalAutomatedReportRecipientEmployee, "Employee"))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportType.Company, "Company"))
+                .Items.Add(New DataItem(GalneRen.Reports.Enums.ReportType.Employee, "Employee"))
 
                 'Select the first item.
                 '**********************

@@ -558,7 +558,7 @@ PROC_ERR:
         Call Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
-    Private Sub cboFromPayPeriod_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboFromPayPeriod_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboFromPayPeriod.SelectedIndexChanged
 
         On Error GoTo PROC_ERR
 
@@ -629,7 +629,7 @@ PROC_ERR:
 
     End Sub
 
-    Private Sub cboToPayPeriod_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboToPayPeriod_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboToPayPeriod.SelectedIndexChanged
 
         On Error GoTo PROC_ERR
 

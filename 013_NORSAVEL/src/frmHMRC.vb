@@ -764,7 +764,7 @@ ErrLabel:
 
                                                     ' Each line is one pay record, not one employee, so
                                                     ' an employee appears once per exported pay.
-                                                    .WriteLine(strLine)
+                                                    lobjStreamWriter.WriteLine(strLine)
 
                                                 End If
                                             Next

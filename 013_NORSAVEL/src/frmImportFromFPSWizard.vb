@@ -263,7 +263,7 @@ Public Class frmImportFromFPSWizard
 
 #Region "Background Worker DoWork"
 
-    Private mlsMessage As New List(Of clsMessage)
+    Private mlsMessage As New List(Of GalneRen.Generic.clsMessage)
 
     Private mstrCurrentProcess As String = ""
 
@@ -412,7 +412,7 @@ Public Class frmImportFromFPSWizard
         Dim blnReturn As Boolean
         Try
             For Each objMessage In mlsMessage
-                If objMessage.MessageType = Enums.MessageType.ErrorMessage Then
+                If objMessage.MessageType = Enums.MessageType.Error Then
                     blnReturn = True
                     Exit For
                 End If
@@ -430,7 +430,7 @@ Public Class frmImportFromFPSWizard
         Dim blnReturn As Boolean
         Try
             For Each objMessage In mlsMessage
-                If objMessage.MessageType = Enums.MessageType.WarningMessage Then
+                If objMessage.MessageType = Enums.MessageType.Warning Then
                     blnReturn = True
                     Exit For
                 End If

@@ -267,8 +267,8 @@ Public Class frmInvoiceDashboard
 
         Try
             'Initialise filter values
-            mobjInvoiceFilters.dtmInvoiceDateFrom = clsDefaultColumnValues.dtm_DEFAULT_VALUE
-            mobjInvoiceFilters.dtmInvoiceDateTo = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            mobjInvoiceFilters.dtmInvoiceDateFrom = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            mobjInvoiceFilters.dtmInvoiceDateTo = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
             mobjInvoiceFilters.intInvoiceTotal = 0
 
             'Set values from conrols on the form
@@ -521,8 +521,8 @@ Public Class frmInvoiceDashboard
                 For Each objSelectedRow As DataGridViewRow In lstobjSelectedRows
                     ' Cells are looked up by the typed table's column names, so the grid columns
                     ' must carry the same names as vwInvoiceDashboard.
-                    If objBLLInvoice.GetPersonForCompanyByContactType(GalneRen.Generic.Enums.ContactType.InvoicePerson, objSelectedRow.Cells(dtInvoiceDashboard.lngPKCompanyColumn.ColumnName).Value, dtContact) Then
-                        Call GenerateInvoiceReport(objSelectedRow.Cells(dtInvoiceDashboard.lngPKInvoiceColumn.ColumnName).Value, GalneRen.Reports.Enums.ReportAction.Display, lstobjErrors)
+                    If objBLLInvoice.GetPersonForCompanyByContactType(GalneRen.Generic.Enums.ContactType.Invoice, objSelectedRow.Cells(dtInvoiceDashboard.lngPKCompanyColumn.ColumnName).Value, dtContact) Then
+                        Call GenerateInvoiceReport(objSelectedRow.Cells(dtInvoiceDashboard.lngPKInvoiceColumn.ColumnName).Value, GalneRen.Reports.Enums.ReportAction.PrintPreview, lstobjErrors)
                     Else
                         Call DisplayInformationMessage("Company does not have a Invoice Contact configured. Go to Company > Contacts to configure a contact.")
                     End If
@@ -884,7 +884,7 @@ Public Class frmInvoiceDashboard
         Try
             'Reset Filters
             mobjInvoiceFilters.intenmStatus = 0
-            mobjInvoiceFilters.dtmPaymentDue = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            mobjInvoiceFilters.dtmPaymentDue = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
 
             'Apply Filters
             Call ApplyFilters()
@@ -900,7 +900,7 @@ Public Class frmInvoiceDashboard
         Try
             'Set filters
             mobjInvoiceFilters.intenmStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Generated
-            mobjInvoiceFilters.dtmPaymentDue = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            mobjInvoiceFilters.dtmPaymentDue = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
 
 
             'Apply Filters
@@ -917,7 +917,7 @@ Public Class frmInvoiceDashboard
         Try
             'Set filters
             mobjInvoiceFilters.intenmStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Approved
-            mobjInvoiceFilters.dtmPaymentDue = clsDefaultColumnValues.dtm_DEFAULT_VALUE
+            mobjInvoiceFilters.dtmPaymentDue = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
 
             'Apply Filters
             Call ApplyFilters()
@@ -1072,7 +1072,7 @@ Public Class frmInvoiceDashboard
                             btnInvoiceCancel.Text = "Credit"
                             ' Accounting export is offered only for Sent and Paid invoices or a
                             ' multi-row selection, and only on the Specialist feature set.
-                            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Configuration.enmFeatureSets.Specialist Then
+                            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Specialist Then
                                 btnExportToAccounting.Visible = True
                             End If
 
@@ -1082,7 +1082,7 @@ Public Class frmInvoiceDashboard
                             btnInvoicePaid.Visible = False
                             btnInvoiceCancel.Visible = True
                             btnInvoiceCancel.Text = "Credit"
-                            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Configuration.enmFeatureSets.Specialist Then
+                            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Specialist Then
                                 btnExportToAccounting.Visible = True
                             End If
 
@@ -1107,7 +1107,7 @@ Public Class frmInvoiceDashboard
                         btnInvoiceSend.Left = btnInvoiceSend.Width + 18
                         blnShowCancelSendAndPaid = True
                         btnInvoiceCancel.Visible = False
-                        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Configuration.enmFeatureSets.Specialist Then
+                        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Specialist Then
                             btnExportToAccounting.Visible = True
                         End If
                     End If

@@ -173,17 +173,17 @@ Public Class frmInvoiceSelection
 #Region "Action"
 
     ''' <summary>
-    ''' Email maps to HTML, Print to Preview and anything else (Export) to XLS; always returns True.
+    ''' Email maps to Email, Print to PrintPreview and anything else (Excel) to Export; always returns True.
     ''' </summary>
     Private Function GetAction(ByRef rlngenmAction As GalneRen.Reports.Enums.ReportAction)
         Dim blnResponse As Boolean = True
         Try
             If rbEmail.Checked = True Then
-                rlngenmAction = GalneRen.Reports.Enums.ReportAction.HTML
+                rlngenmAction = GalneRen.Reports.Enums.ReportAction.Email
             ElseIf rbPrint.Checked = True Then
-                rlngenmAction = GalneRen.Reports.Enums.ReportAction.Preview
+                rlngenmAction = GalneRen.Reports.Enums.ReportAction.PrintPreview
             Else 'Excel
-                rlngenmAction = GalneRen.Reports.Enums.ReportAction.XLS
+                rlngenmAction = GalneRen.Reports.Enums.ReportAction.Export
             End If
 
         Catch ex As Exception
@@ -256,13 +256,9 @@ Public Class frmInvoiceSelection
 
                 'Distribute invoice
                 For Each drInvoice In mlsSelectedRows 'avoid doing this code for already sent invoices (may introduce new invoice numbers but better this than duplicates)
-                    ' Only Approved, Ready, PostProcessing and Dispatching invoices are
-                    ' distributed; any other status adds a "not approved" error and the loop moves
-                    ' on.
-                    If (drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Approved _
-                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Ready _
-                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.PostProcessing _
-                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Dispatching) Then
+                    ' Only Approved invoices are distributed; any other status adds a "not
+                    ' approved" error and the loop moves on.
+                    If (drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Approved) Then
                         ' A fresh table each time means Rows(0) below is this invoice's row, not
                         ' one left from an earlier pass.
                         dtbInvoice = New dstInvoice.tblInvoiceDataTable
@@ -290,7 +286,7 @@ Public Class frmInvoiceSelection
 
                         End If
                     Else
-                        mlsMessage.Add(New GalneRen.Generic.clsMessage("", drInvoice.Cells(dtbInvoices.strCompanyNameColumn.ColumnName).Value, "Invoice " + drInvoice.Cells(dtbInvoices.strInvoiceNumberColumn.ColumnName).Value + " not approved.", GalneRen.Generic.Enums.MessageType.Errors))
+                        mlsMessage.Add(New GalneRen.Generic.clsMessage("", drInvoice.Cells(dtbInvoices.strCompanyNameColumn.ColumnName).Value, "Invoice " + drInvoice.Cells(dtbInvoices.strInvoiceColumn.ColumnName).Value + " not approved.", GalneRen.Generic.Enums.MessageType.Error))
                     End If
                 Next
 
@@ -331,7 +327,7 @@ Public Class frmInvoiceSelection
 
                 LoadingPanel.processFailed("Invoice Distribution Failed")
                 LoadingPanel.ErrorFormTitle = "Invoice Distribution Errors"
-                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, clsEnum.enmMessageType.Errors))
+                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Error))
                 LoadingPanel.ErrorList = mlsBLLMessage
 
             Else

@@ -172,7 +172,7 @@ ErrorHandler:
             End If
             If Month(dtmToday) > Month(gobjGlobalData.RegistrationDetails.LicenseExpiryDate) And Year(dtmToday) = Year(gobjGlobalData.RegistrationDetails.LicenseExpiryDate) Then
                 lblExpiresMsg.Text = "Your Payroll Licence expired on " & FormatString(gobjGlobalData.RegistrationDetails.LicenseExpiryDate, "dd/MM/yyyy")
-                lblExpiresMsg.ForeColor = ColorTranslator.FromOle(vbRed)
+                lblExpiresMsg.ForeColor = ColorTranslator.FromOle(RGB(255, 0, 0))
             End If
         Else
 
@@ -188,7 +188,7 @@ ErrorHandler:
             ' This runs after the expiry block, so the demo text and red colour replace whatever
             ' that block set.
             lblExpiresMsg.Text = "This version is currently in Demonstration Mode"
-            lblExpiresMsg.ForeColor = ColorTranslator.FromOle(vbRed)
+            lblExpiresMsg.ForeColor = ColorTranslator.FromOle(RGB(255, 0, 0))
 
         End If
 

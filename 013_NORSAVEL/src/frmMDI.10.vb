@@ -66,7 +66,7 @@ Partial Friend Class frmMDI
 									' "230", so the limit is 230. Without one, the limit is 250.
 									strGroup3 = Mid(gobjGlobalData.RegistrationDetails.RegistrationPINGroup3, 3, 2)
 									If gobjGlobalData.AutoEnrolmentPIN Then
-										strGroup3 = Right("00" & CStr(CInt(strGroup3) - 2), 2) & "0"
+										strGroup3 = Microsoft.VisualBasic.Right("00" & CStr(CInt(strGroup3) - 2), 2) & "0"
 									Else
 										strGroup3 = strGroup3 & "0"
 									End If
@@ -99,7 +99,7 @@ Partial Friend Class frmMDI
 									' PIN, or 2500 without one.
 									strGroup3 = Mid(gobjGlobalData.RegistrationDetails.RegistrationPINGroup3, 3, 2)
 									If gobjGlobalData.AutoEnrolmentPIN Then
-										strGroup3 = Right("00" & CStr(CInt(strGroup3) - 2), 2) & "00"
+										strGroup3 = Microsoft.VisualBasic.Right("00" & CStr(CInt(strGroup3) - 2), 2) & "00"
 									Else
 										strGroup3 = strGroup3 & "00"
 									End If

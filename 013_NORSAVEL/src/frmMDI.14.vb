@@ -47,7 +47,7 @@ Partial Friend Class frmMDI
         With objReportValues
             .GlobalIRRem = True
             .GlobalReport = True
-            .ReportId = REPORTIDS.SUMMARYOFIRREMITTANCERPT
+            .ReportId = glng_R82_IR_REMITTANCE
             ' For example, combo text "2017/18" gives a TaxYear of "2017".
             .TaxYear = LeftString(cboTaxYear.Text, 4)
         End With
@@ -80,7 +80,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.P11COMBINED
+            .ReportId = glng_R12_P11_SUMMARY_SHEET
             .GlobalReport = True
         End With
 		InitReport(objReportValues, Nothing)
@@ -114,7 +114,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.PAYROLLSUMMARY
+            .ReportId = glng_R27_PAYROLL_SUMMARY
             .GlobalReport = True
         End With
         InitReport(objReportValues, Nothing)
@@ -143,7 +143,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
 		With objReportValues
-			.ReportId = REPORTIDS.EMPLOYEESSTARTEDBETWEEN
+			.ReportId = glng_R99_NEW_EMPLOYEES
 			.GlobalReport = True
 		End With
 		InitReport(objReportValues, Nothing)
@@ -172,7 +172,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
 		With objReportValues
-			.ReportId = REPORTIDS.DEPTDIVLOCTOTALSPERCOMPANY
+			.ReportId = glng_R87_COMPANY_TOTALS_NEW
 			.GlobalReport = True
 		End With
 		InitReport(objReportValues, Nothing)
@@ -206,7 +206,7 @@ ErrLabel:
 
 		Dim objreportValues As New clsReportValues
 		With objreportValues
-            .ReportId = REPORTIDS.P60
+            .ReportId = glng_R91_P60
 			.GlobalReport = True
 		End With
 
@@ -222,7 +222,7 @@ ErrLabel:
             ' before the call. Keep this assignment ahead of it.
             gObjReportValues = objreportValues
             ' objP60DataSet is still empty at this point.
-            RunReportDll(REPORTIDS.P60, objP60DataSet, True, Nothing)
+            RunReportDll(glng_R91_P60, objP60DataSet, True, Nothing)
         End If
 		objreportValues = Nothing
 
@@ -250,7 +250,7 @@ ErrLabel:
 
         Dim objreportValues As New clsReportValues
         With objreportValues
-            .ReportId = REPORTIDS.P60PRESSURESEAL
+            .ReportId = glng_R122_P60_PRESSURE_SEAL
             .GlobalReport = True
         End With
 
@@ -285,7 +285,7 @@ ErrLabel:
         'Initiate the report
         Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.BACSAUTHORISATION
+            .ReportId = glng_R70_BACS_AUTH
             .GlobalReport = True
             If Not objSelection Is Nothing Then
                 .SelectionActivity = True
@@ -313,7 +313,7 @@ ErrLabel:
 
 		Dim objReportValues As New clsReportValues
 		With objReportValues
-			.ReportId = REPORTIDS.STARTERDOCSNOTRECEIVED
+			.ReportId = glng_R168_START_DOC_NOT_RECEIVED
 			.GlobalReport = True
 		End With
 		InitReport(objReportValues, Nothing)
@@ -341,7 +341,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.Payslipsummary
+            .ReportId = glng_R64_PAYSLIP_SUMMARY
             .GlobalReport = True
         End With
 		InitReport(objReportValues, Nothing)
@@ -370,7 +370,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.P11INSURABLEEARNINGS
+            .ReportId = qgReports.P11INSURABLEEARNINGS
             .GlobalReport = True
         End With
         InitReport(objReportValues, Nothing)
@@ -399,7 +399,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.P11INC
+            .ReportId = qgReports.P11INC
             .GlobalReport = True
         End With
 		InitReport(objReportValues, Nothing)
@@ -430,7 +430,7 @@ ErrLabel:
 		'Set the reportId
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
-		objReportValues.ReportId = REPORTIDS.P14P60
+		objReportValues.ReportId = glng_R31_P14_P60S
 		objReportValues.GlobalReport = True
 		If gobjGlobalData.CrystalP60 Then
 			InitReport(objReportValues, Nothing)
@@ -463,7 +463,7 @@ ErrLabel:
 		'Set the reportId
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
-		objReportValues.ReportId = REPORTIDS.P14P60
+		objReportValues.ReportId = glng_R31_P14_P60S
 		objReportValues.GlobalReport = True
 		'Inform global report running that it's a duplicate P14/P60 report
 		gobjGlobalData.DuplicateP14P60 = True
@@ -500,14 +500,14 @@ ErrLabel:
 
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = REPORTIDS.P45LEFT
+            .ReportId = glng_R33_P45
             .GlobalReport = True
         End With
 		If gobjGlobalData.CrystalP45 Then
 			objReportValues.SSRS = False
 			InitReport(objReportValues, Nothing)
 		Else
-			RunReportDll(REPORTIDS.P45LEFT, dsP45, True, Nothing)
+			RunReportDll(glng_R33_P45, dsP45, True, Nothing)
         End If
 		objReportValues = Nothing
 
@@ -568,7 +568,7 @@ ErrLabel:
         With objReportValues
 
             .GlobalReport = True
-            .ReportId = REPORTIDS.PAYSLIPNOEMAIL
+            .ReportId = glng_R160_PAYSLIP_NO_EMAIL
         End With
         InitReport(objReportValues, Nothing)
         objReportValues = Nothing
@@ -596,7 +596,7 @@ ErrLabel:
 		gobjGlobalData.GlobalSpreadsheet = True
 		'load the select employee form
 		gObjReportValues = New clsReportValues
-        gObjReportValues.ReportId = REPORTIDS.PAYSPREADSHEET
+        gObjReportValues.ReportId = frmPaySpreadsheet.enumReports.enumPayrollSpreadSheet
 		frmSpreadSheet = New frmPaySpreadsheet
 		'Show as dialog
 		frmSpreadSheet.ShowDialog()
@@ -710,19 +710,19 @@ ErrLabel:
 			Select Case Index
 
 				Case 1
-					.ReportId = REPORTIDS.MESSAGESTATUSREPORT
+					.ReportId = qgReports.MESSAGESTATUSREPORT
 				Case 2
-					.ReportId = REPORTIDS.SUBMISSIONAUDITREPORT
+					.ReportId = qgReports.SUBMISSIONAUDITREPORT
 				Case 3
-					.ReportId = REPORTIDS.SUBMISSIONCONFIRMATIONREPORT
+					.ReportId = qgReports.SUBMISSIONCONFIRMATIONREPORT
 				Case 4
-					.ReportId = REPORTIDS.ERRORRESPONSEREPORT
+					.ReportId = qgReports.ERRORRESPONSEREPORT
 				Case 5
-					.ReportId = REPORTIDS.SUBMISSIONERRORREPORT
+					.ReportId = qgReports.SUBMISSIONERRORREPORT
 				Case 6
-					.ReportId = REPORTIDS.EMPLOYERPAYMENTREPORT
+					.ReportId = qgReports.EMPLOYERPAYMENTREPORT
                 Case 7
-                    .ReportId = REPORTIDS.PRECISIONPACKAGEERRORLOG
+                    .ReportId = qgReports.PRECISIONPACKAGEERRORLOG
 			End Select
         End With
 
@@ -915,7 +915,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         gObjReportValues = New clsReportValues
-        gObjReportValues.ReportId = REPORTIDS.PENSIONSUBEXPORTSPREADSHEET
+        gObjReportValues.ReportId = frmPaySpreadsheet.enumReports.enumPensionsUploadSpreadSheet
         gObjReportValues.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         ' The same spreadsheet form serves the global pay spreadsheet. Here, gObjReportValues
         ' carries this export's ReportId and the current company's key.
@@ -1087,7 +1087,7 @@ ErrLabel:
         Dim objReportValues As New clsReportValues
         With objReportValues
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = REPORTIDS.ALLLEFTEMPLOYEES
+            .ReportId = qgReports.ALLLEFTEMPLOYEES
         End With
         InitReport(objReportValues, Nothing)
         objReportValues = Nothing

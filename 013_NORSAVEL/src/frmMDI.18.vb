@@ -466,8 +466,8 @@ ErrLabel:
         ' PopDeptDivLocForRptVal. The File by Internet credentials are checked only when payslips
         ' are followed by RTI filing (YES_ALL or YES_EMP). Any other setting opens the payslip
         ' form directly.
-        If gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = RTIPayslip.YES_ALL Or _
-        gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = RTIPayslip.YES_EMP Then
+        If gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = qgRTIActionAfterPayslip.qgSubmitFPSXML Or _
+        gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = qgRTIActionAfterPayslip.qgCreateFPSXML Then
             ' A SenderId of Nothing compares equal to "" in VB, so it counts as missing.
             ' AuthenicationValue is trimmed first, so a value of spaces alone also counts as
             ' missing. Or evaluates both sides, so Trim runs even when SenderId is already blank.

@@ -28,7 +28,7 @@ Partial Friend Class frmMDI
         'set the values for the Totals report
         With lclsReports
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = enumReportId.qPayPeriodPensionDetails
+            .ReportId = glng_R60_PENSION_DETAILS
             ' CompanyId is already set for every node type. The branches only add the narrower
             ' employee or department/division/location scope. A node name shorter than three
             ' characters makes Substring throw, and ErrorHandler then shows that error.
@@ -77,7 +77,7 @@ ErrorHandler:
         'set the values for the Totals report
         With lclsReports
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = enumReportId.qPayPeriodPensionSummary
+            .ReportId = glng_R61_PENSION_SUMMARY
             If strNodeName.Substring(0, 3) = "Com" Then
                 lclsReports.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
             ElseIf strNodeName.Substring(0, 3) = "Emp" Then
@@ -168,7 +168,7 @@ ErrorHandler:
         'set the values for the Totals report
         With lclsReports
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = enumReportId.qPayPeriodRemittanceAdvice
+            .ReportId = glng_R82_IR_REMITTANCE
             If strNodeName.Substring(0, 3) = "Com" Then
                 lclsReports.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
             ElseIf strNodeName.Substring(0, 3) = "Emp" Then
@@ -259,7 +259,7 @@ ErrorHandler:
         'set the values for the Totals report
         With lclsReports
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = enumReportId.qPayPeriodSummary
+            .ReportId = glng_R27_PAYROLL_SUMMARY
             ' Only company and Level nodes change the scope here. An employee node gets no
             ' EmployeeId, so the report runs for the whole company.
             If strNodeName.Substring(0, 3) = "Com" Then
@@ -324,7 +324,7 @@ ErrorHandler:
             ' The tax year is the first four characters of cboTaxYear, as for the remittance
             ' print.
             .TaxYear = LeftString(cboTaxYear.Text, 4)
-            .ReportId = enumReportId.cyneTecTables
+            .ReportId = qgReports.cyneTecTables
 
         End With
 
@@ -370,7 +370,7 @@ ErrorHandler:
             objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         End If
         ' The P14 print uses the shared print-forms report id, not a P14-specific id.
-        objReport.ReportId = enumReportId.qPrintForms
+        objReport.ReportId = qgReports.qPrintForms
 
         ' 20050303 Fault 8659 - we need to call the P60 SP - this will trigger the P14 DLL
         ' which is called from the SP
@@ -426,7 +426,7 @@ ErrorHandler:
         End If
 
         '17/02/2012 - 6567
-        objReport.ReportId = enumReportId.qPrintForms
+        objReport.ReportId = qgReports.qPrintForms
 
         '20/02/2012 - Flags to say this is a duplicate print
         gobjGlobalData.DuplicateP14P60 = True
@@ -466,7 +466,7 @@ ErrorHandler:
 
         'set the values for the Totals report
         lobjReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-        lobjReport.ReportId = enumReportId.qEndOfYear
+        lobjReport.ReportId = qgReports.qEndOfYear
 
         InitReport(lobjReport, Nothing)
 
@@ -501,7 +501,7 @@ ErrorHandler:
 
         With objReport
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = enumReportId.qeoytotals
+            .ReportId = qgReports.qeoytotals
             ' TaxYear comes from a fixed date literal, not from cboTaxYear: LeftString gives
             ' "2018", CDbl makes 2018, minus 1 gives 2017, and CStr stores "2017".
             .TaxYear = CStr(CDbl(LeftString("2018-04-05", 4)) - 1)
@@ -534,7 +534,7 @@ ErrorHandler:
 
         'set the values for the Totals report
         objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-        objReport.ReportId = enumReportId.qEndOfYearSummary
+        objReport.ReportId = qgReports.qEndOfYearSummary
 
         'Call the report sp
         InitReport(objReport, Nothing)
@@ -599,7 +599,7 @@ ErrorHandler:
         Else
             objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         End If
-        objReport.ReportId = enumReportId.qP60Handsealed
+        objReport.ReportId = glng_R161_P60_HAND_SEAL
         'End SR19012006 Fault 10483 03/02/2006
         'Call the report sp
         InitReport(objReport, Nothing)
@@ -649,7 +649,7 @@ ErrorHandler:
             objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         End If
         ' The printed-seal and hand-sealed P60 handlers differ only in the report id they set.
-        objReport.ReportId = enumReportId.qP60Printed
+        objReport.ReportId = glng_R91_P60
         'End SR19012006 Fault 10483 03/02/2006
         'Call the report sp
         InitReport(objReport, Nothing)
@@ -696,25 +696,25 @@ ErrorHandler:
         Select Case Index
             Case 1 '21/01/2010
                 'FBI300 - Flag empty file after run. No md, dh, ... or f
-                lclsReports.ReportId = enumReportId.qTestFBI
+                lclsReports.ReportId = qgReports.qTestFBI
             Case 2
                 'End of Year FBI
-                lclsReports.ReportId = enumReportId.qTestEoYFbiRti
+                lclsReports.ReportId = qgReports.qTestEoYFbiRti
             Case 3
                 'Check FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = enumReportId.qSubmitFBIRTI
+                lclsReports.ReportId = qgReports.qSubmitFBIRTI
             Case 4
                 'Check FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = enumReportId.qViewFBIRTI
+                lclsReports.ReportId = qgReports.qViewFBIRTI
             Case 5
                 'Send FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = enumReportId.qSendFBIRTI
+                lclsReports.ReportId = qgReports.qSendFBIRTI
             Case 6
                 'View file sent to HMRC
                 '20/08/2012 - 7546 - Multiple Companies
@@ -722,13 +722,13 @@ ErrorHandler:
                 ' ReportId is assigned only when this folder exists on the local machine.
                 ' Otherwise the case changes nothing beyond MultiCompany.
                 If System.IO.Directory.Exists("C:\TALMEVIK Developer") Then
-                    lclsReports.ReportId = enumReportId.qCheckFBISent
+                    lclsReports.ReportId = qgReports.qCheckFBISent
                 End If
             Case 7
                 'Response Checker Software
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = enumReportId.hmrcResponseChecker
+                lclsReports.ReportId = qgReports.hmrcResponseChecker
             Case 8
                 'FBI WP
                 If strNodeName.Substring(0, 3) = "Emp" Then

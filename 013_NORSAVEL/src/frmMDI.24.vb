@@ -40,7 +40,7 @@ Partial Friend Class frmMDI
         Dim blnWrongEmployer As Boolean
         Dim objEmployees As clsEmployees
         Dim objEmployeesForCompanys As clsEmployeesForCompanys
-        Dim objEmployee As clsEmployee
+        Dim objEmployee As VELRERIX.clsEmployee
         Dim strCompanyName As String
         Dim strCompanyReportName As String
         Dim firstLine As Boolean
@@ -70,11 +70,11 @@ Partial Friend Class frmMDI
         Dim dtOldEffectiveDate As Date
         Dim lngP9Updated As Long
         Dim lngP9Updates As Long
-        Dim objCompany As clsCompany
-        Dim objEmployeeCompany As clsCompany
+        Dim objCompany As VELRERIX.clsCompany
+        Dim objEmployeeCompany As VELRERIX.clsCompany
         Dim objReportValues As clsReportValues
         Dim strProvider As String = ""
-        Dim objPreviousEmploymentInsert As clsPreviousEmployment
+        Dim objPreviousEmploymentInsert As VELRERIX.clsPreviousEmployment
         Dim strNewPeriodNo As String
         Dim strOldData As String = ""
         Dim TaxYear As String
@@ -83,7 +83,7 @@ Partial Friend Class frmMDI
         Dim strEmployeeNI As String
         Dim strFixedLine As String
         Dim lngTaxDistrictFK As Long
-        Dim objTaxDistrict As clsTaxDistrict
+        Dim objTaxDistrict As VELRERIX.clsTaxDistrict
         Dim objTaxDistricts As clsTaxDistricts
         Dim objPreviousEmployments As clsPreviousEmployments
         Dim objTaxDistrictUpdate As clsTaxDistricts
@@ -105,10 +105,10 @@ Partial Friend Class frmMDI
         strRemittanceReference = ""
 
         objEmployeesForCompanys = New clsEmployeesForCompanys
-        objEmployee = New clsEmployee
+        objEmployee = New VELRERIX.clsEmployee
         objCompanys = New clsCompanys
-        objCompany = New clsCompany
-        objEmployeeCompany = New clsCompany
+        objCompany = New VELRERIX.clsCompany
+        objEmployeeCompany = New VELRERIX.clsCompany
         strAnomalyEOY = ""
         strEmployer = ""
         strClientNumber = ""
@@ -119,7 +119,7 @@ Partial Friend Class frmMDI
         strAnomalyEmployee = ""
 
         objTaxDistricts = New clsTaxDistricts
-        objPreviousEmploymentInsert = New clsPreviousEmployment
+        objPreviousEmploymentInsert = New VELRERIX.clsPreviousEmployment
         objPreviousEmployments = New clsPreviousEmployments
         objTaxDistrictUpdate = New clsTaxDistricts
 
@@ -341,7 +341,7 @@ Partial Friend Class frmMDI
                                         ' comma-terminated list, e.g. "12,15,". Field 9 walks this
                                         ' list to search each company's employees.
                                         strCompanyReportName = strCompanyReportName & objCompany.PKCompany & ","
-                                        objEmployeeCompany = New clsCompany
+                                        objEmployeeCompany = New VELRERIX.clsCompany
                                         ' With more than one company loaded, every company whose
                                         ' district and TaxRef give the same reference is added, so
                                         ' one PAYE reference can cover several payrolls.

@@ -32,8 +32,8 @@ Partial Friend Class frmMDI
     Dim lngCounter2 As Long
     Dim lngCounter3 As Long
     Dim lngCompanyID As Long
-    Dim objCo As clsCompany
-    Dim objEmp As clsEmployee
+    Dim objCo As VELRERIX.clsCompany
+    Dim objEmp As VELRERIX.clsEmployee
     Dim frmP As frmProgress
     Dim objReportValues As clsReportValues
     Dim strPayErrorsRef As String
@@ -70,8 +70,8 @@ Partial Friend Class frmMDI
     strErrors = ""
 
     colEmpForCos = New clsEmployeesForCompanys
-    objEmp = New clsEmployee
-    objCo = New clsCompany
+    objEmp = New VELRERIX.clsEmployee
+    objCo = New VELRERIX.clsCompany
     strPayErrorsDetails = ""
     strPayErrorsCoName = ""
     strSurname = ""
@@ -94,7 +94,7 @@ Partial Friend Class frmMDI
 
       blnRecordsOK = True
       colCompanys2 = New clsCompanys
-      blnResult = gobjVELRERIX.TorteTecSelectEntities("Company", Components.Rec_Status, colCompanys2)
+      blnResult = gobjVELRERIX.TorteTecSelectEntities("Company", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colCompanys2)
 
 
       Dim lngTempFiNo As Integer

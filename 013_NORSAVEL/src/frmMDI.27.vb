@@ -182,7 +182,7 @@ Ensure your export files have been created using version 2.4.2 or later of the P
             strIRPRNumber = ""
             strNINumber = ""
             strTaxCode = ""
-            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Type1
+            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 
             ' Fields are read in file column order: tax office ref, company name, PAYE ref,
             ' forename, surname, NI number, payroll ID, leaver date, form type, student loan date
@@ -444,9 +444,9 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                         ' as plan type 1.
                         strParameterValue = Trim(strParameterValue.Replace("=", ""))
                         If strParameterValue = "02" Or strParameterValue = "2" Then
-                            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Type2
+                            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
                         Else
-                            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Type1
+                            intSLPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
                         End If
 
                 End Select

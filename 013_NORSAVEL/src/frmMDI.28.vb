@@ -221,7 +221,7 @@ Partial Friend Class frmMDI
             strNino = ""
             strClientNumber = ""
             ' Plan 1 applies unless field 12 says plan 2.
-            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Plan1
+            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 
             ' Fields are read in file order. Fields 3, 8, 14 and 15 are read and then dropped.
             For i = 1 To 15
@@ -559,11 +559,11 @@ Partial Friend Class frmMDI
                         ' instead hold the form type, and any other value flags the row.
                         If strString = "02" Or strString = "2" Then
 
-                            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Plan2
+                            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
 
                         ElseIf strString = "01" Or strString = "1" Then
 
-                            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.Plan1
+                            enmPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 
                         Else
 

@@ -25,7 +25,7 @@ Partial Friend Class frmMDI
 			DisplayValidationMessage("A company CMEC reference must be eneted to run this export.")
 			mnuCompanyMaintenance(qgCompanyTabNumberEnum.qgTabTaxNI)
 		Else
-			RunReportDll(qgReportsEnum.qgrptCMECReport, objDataSet, False, Nothing)
+			RunReportDll(glng_R178_CMEC_DEO, objDataSet, False, Nothing)
 			If Not objDataSet Is Nothing Then
 				' Tables(0) requires the report to return at least one table. Otherwise the error
 				' handler reports it.
@@ -47,7 +47,7 @@ ERROR_HANDLER:
 		With Err()
 			' Source is only replaced when it is the application name, so errors raised in other
 			' components keep their own source.
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.CMECReportToolStripMenuItem_Click"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.CMECReportToolStripMenuItem_Click"
 		End With
 		DisplayErrorMessage(Err)
 
@@ -101,7 +101,7 @@ ERROR_HANDLER:
 ERROR_HANDLER:
 
 		With Err()
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.mnuHelpOnlineSupport"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.mnuHelpOnlineSupport"
 		End With
 		DisplayErrorMessage(Err)
 
@@ -238,7 +238,7 @@ ERROR_HANDLER:
 ERROR_HANDLER:
 
 		With Err()
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.SetIrregularPaymentToolStripMenuItem_Click"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.SetIrregularPaymentToolStripMenuItem_Click"
 		End With
 
 		' Unlike the menu handlers that display errors, this one re-raises to its caller.
@@ -291,7 +291,7 @@ ERROR_HANDLER:
 
 ERROR_HANDLER:
 		With Err()
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.ProcessHoliday"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.ProcessHoliday"
 		End With
 
 		Err.Raise(Err.Number, Err.Source, Err.Description)
@@ -315,7 +315,7 @@ ERROR_HANDLER:
 		Dim objDataSet As New DataSet
 
 		Try
-			RunReportDll(qgReportsEnum.qgrptRTIGlobalCheck, objDataSet, False, Nothing)
+			RunReportDll(glng_R181_SSRS_RTI_DATA_CHECK, objDataSet, False, Nothing)
 		Catch ex As Exception
 			MsgBox("mnuRTIDataCheckToolStripMenuItem_Click " & ex.Message())
 		End Try
@@ -331,7 +331,7 @@ ERROR_HANDLER:
 		' A fresh report values object is made each time, so settings from an earlier report are
 		' not carried into this one.
 		gObjReportValues = New clsReportValues
-		gObjReportValues.ReportId = qgReportsEnum.qgrptPaySpreadsheet
+		gObjReportValues.ReportId = frmPaySpreadsheet.enumReports.enumPayrollSpreadSheet
 		gObjReportValues.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
 		gObjReportValues.EmployeeId = gobjGlobalData.CurrentEmployee.PKEmployee
 
@@ -348,7 +348,7 @@ ERROR_HANDLER:
 
 ERROR_HANDLER:
 		With Err()
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.mnuPopupPaySpreadsheet_Click"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.mnuPopupPaySpreadsheet_Click"
 		End With
 		DisplayErrorMessage(Err)
 
@@ -359,7 +359,7 @@ ERROR_HANDLER:
 		Dim objDataSet As New DataSet
 
 		Try
-			RunReportDll(qgReportsEnum.qgrptRTIFullPaymentSubmissionsFPS, objDataSet, False, Nothing)
+			RunReportDll(glng_R191_SSRS_RTI_FPS_SUBMISSIONS, objDataSet, False, Nothing)
 		Catch ex As Exception
 			MsgBox("mnuStatusRTIFullPaymentSubmissionsFPS_Click " & ex.Message())
 		End Try
@@ -371,7 +371,7 @@ ERROR_HANDLER:
 		Dim objDataSet As New DataSet
 
 		Try
-			RunReportDll(qgReportsEnum.qgrptRTIEmployerPaymentSubmissionsEPS, objDataSet, False, Nothing)
+			RunReportDll(glng_R192_SSRS_RTI_EPS_SUBMISSIONS, objDataSet, False, Nothing)
 		Catch ex As Exception
 			MsgBox("mnuStatusRTIEmployerPaymentSubmissionsEPS_Click " & ex.Message())
 		End Try
@@ -403,7 +403,7 @@ ERROR_HANDLER:
 			End If
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		End Try
 
@@ -415,7 +415,7 @@ ERROR_HANDLER:
 			SubmitFPSForEmployee()
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		End Try
 
@@ -481,7 +481,7 @@ ERROR_HANDLER:
 			End If
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		End Try
 
@@ -493,7 +493,7 @@ ERROR_HANDLER:
 			SubmitFPSForEmployee()
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		End Try
 
@@ -509,7 +509,7 @@ ERROR_HANDLER:
 			SubmitFPSForEmployee()
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		End Try
 
@@ -528,7 +528,7 @@ ERROR_HANDLER:
 
 ERROR_HANDLER:
 		With Err()
-			If UCase(.Source) = gcAPPLICATION_NAME Then .Source = "frmMDI.ElectronicP60"
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmMDI.ElectronicP60"
 		End With
 		DisplayErrorMessage(Err)
 
@@ -603,7 +603,7 @@ ERROR_HANDLER:
 
 		Catch ex As Exception
 			Err()
-			If UCase(Err.Source) = gcAPPLICATION_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
+			If UCase(Err.Source) = gstr_PROJECT_NAME Then Err.Source = "frmMDI." & MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 		Finally
 			RTIAllEmployeesAreClosedorUnpaid = blnAllClosedOrUnpaid
@@ -616,7 +616,7 @@ ERROR_HANDLER:
 		Dim objDataSet As New DataSet
 
 		Try
-			RunReportDll(qgReportsEnum.qgrptRTIGlobalCheck, objDataSet, False, Nothing)
+			RunReportDll(glng_R181_SSRS_RTI_DATA_CHECK, objDataSet, False, Nothing)
 		Catch ex As Exception
 			MsgBox("mnuFBIRTIDataCheck_Click " & ex.Message())
 		End Try
@@ -649,7 +649,7 @@ ERROR_HANDLER:
 
 				gobjVELRERIX.TorteTecUpdateEntity("Configuration", clsConfiguration)
 
-				RunReportDll(qgReportsEnum.qgrptQuarterlyTaxBill, objDataSet, True, Nothing)
+				RunReportDll(glng_R186_QUARTERLY_TAX_REPORT, objDataSet, True, Nothing)
 
 				' Configuration is re-read after the report so that only the flag is changed on
 				' the latest copy of the row. Writing back the copy loaded before the run would

@@ -294,7 +294,7 @@ TidyUpAndExit:
 	''' </summary>
 	Private Sub HMRCPayrollIDToStaffNumber()
 		Dim udtEmployees As New clsEmployees
-		Dim udtEmployee As New clsEmployee
+		Dim udtEmployee As New VELRERIX.clsEmployee
 		Dim rsChecking As ADODB.Recordset
 		Dim blnOK As Boolean
 		Dim strInputBox As String

@@ -140,7 +140,7 @@ err_Renamed:
     Private Sub EYUTotalsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EYUTotalsToolStripMenuItem.Click
         Dim dsTemp As New DataSet
         Try
-            Call RunReportDll(200, dsTemp)
+            Call RunReportDll(200, dsTemp, False)
         Catch ex As Exception
             MsgBox("EYUTotalsToolStripMenuItem_Click " & ex.Message)
         End Try
@@ -195,7 +195,7 @@ err_Renamed:
         End If
 
 
-        Call RunReportDll(201, dsTemp)
+        Call RunReportDll(201, dsTemp, False)
 
         Exit Sub
 err_Renamed:
@@ -350,7 +350,7 @@ err_Renamed:
         End If
 
 
-        Call RunReportDll(203, dsTemp)
+        Call RunReportDll(203, dsTemp, False)
 
         Exit Sub
 err_Renamed:
@@ -595,7 +595,7 @@ err_Renamed:
         End If
 
 
-        Call RunReportDll(210, dsTemp)
+        Call RunReportDll(210, dsTemp, False)
 
         Exit Sub
 err_Renamed:
@@ -618,7 +618,7 @@ err_Renamed:
         End If
 
 
-        Call RunReportDll(211, dsTemp)
+        Call RunReportDll(211, dsTemp, False)
 
         Exit Sub
 err_Renamed:
@@ -641,7 +641,7 @@ err_Renamed:
         End If
 
 
-        Call RunReportDll(212, dsTemp)
+        Call RunReportDll(212, dsTemp, False)
 
         Exit Sub
 err_Renamed:

@@ -341,7 +341,7 @@ PROC_ERR:
     Private Sub mnuNESTApproveForPayment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNESTApproveForPayment.Click
         Try
             Dim frmSub As New frmNESTPayPeriodSubmission
-            frmSub.SubmissionType = NESTSubmissionType.ApproveForPayment
+            frmSub.SubmissionType = NESTSubmissionType.ApprovePayment
             frmSub.ShowDialog()
 
         Catch ex As Exception
@@ -397,8 +397,8 @@ PROC_ERR:
         Try
             ' The activity list opens only for the Complete and Core feature sets. For any other
             ' set the click does nothing and shows no message.
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = FeatureSet.Complete Or _
-                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = FeatureSet.Core Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Or _
+                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
 
                 Dim frmChecklist As New frmUserActivity
                 ' Show is used rather than ShowDialog, so this window is modeless. Each click
@@ -459,9 +459,9 @@ PROC_ERR:
                 ' The provider, file type and submission type are set together before ShowDialog.
                 ' The Legal and General new members, Legal and General contributions and People's
                 ' Pension monthly handlers differ only in these three values.
-                .PensionProvider = PensionSyncDestination.LegalGeneral
-                .PensionFileType = PensionFileSubmissionType.NewMembers
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.NewMembers
+                .PensionProvider = PensionSyncDestination.LegalAndGeneral
+                .PensionFileType = PensionFileSubmissionType.PayPeriodMemberShip
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.Membership
                 .ShowDialog()
                 .Dispose()
             End With
@@ -473,9 +473,9 @@ PROC_ERR:
         Dim frmDB As New frmSubmitPensionSyncMembersAndConts
         Try
             With frmSubmitPensionSyncMembersAndConts
-                .PensionProvider = PensionSyncDestination.LegalGeneral
-                .PensionFileType = PensionFileSubmissionType.Contributions
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.Contributions
+                .PensionProvider = PensionSyncDestination.LegalAndGeneral
+                .PensionFileType = PensionFileSubmissionType.PayPeriodContributions
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.Contribution
                 .ShowDialog()
                 .Dispose()
             End With
@@ -490,7 +490,7 @@ PROC_ERR:
             With frmRetrievePensionSyncUpdates
                 ' The destination must be set before ShowDialog. Only the destination differs
                 ' between the Legal and General and People's Pension retrieval handlers.
-                .PensionSyncDestination = PensionSyncDestination.LegalGeneral
+                .PensionSyncDestination = PensionSyncDestination.LegalAndGeneral
                 .ShowDialog()
                 .Dispose()
             End With
@@ -517,8 +517,8 @@ PROC_ERR:
         Try
             With frmSubmitPensionSyncMembersAndConts
                 .PensionProvider = PensionSyncDestination.PeoplesPension
-                .PensionFileType = PensionFileSubmissionType.MonthlySubmission
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.MonthlySubmission
+                .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
                 .ShowDialog()
                 .Dispose()
             End With

@@ -100,9 +100,9 @@ ErrorHandler:
             ' instance. The properties and ShowDialog apply to that shared instance, and objForm
             ' is never shown.
             With frmSubmitPensionSyncMembersAndConts
-                .PensionProvider = PensionSyncDestination.NowPensions
-                .PensionFileType = PensionFileSubmissionType.NowPensionsMembersAndContributionsFile
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.NowPensionsMembersAndContributions
+                .PensionProvider = PensionSyncDestination.NOW
+                .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
                 .ShowDialog()
                 ' Disposing the default instance means the next access to
                 ' frmSubmitPensionSyncMembersAndConts builds a new one. Values set by another menu
@@ -121,7 +121,7 @@ ErrorHandler:
             ' This uses the default instance of frmRetrievePensionSyncUpdates, not objForm.
             ' PensionSyncDestination must be set on that same instance before ShowDialog.
             With frmRetrievePensionSyncUpdates
-                .PensionSyncDestination = PensionSyncDestination.NowPensions
+                .PensionSyncDestination = PensionSyncDestination.NOW
                 .ShowDialog()
                 .Dispose()
             End With
@@ -284,7 +284,7 @@ ErrorHandler:
 
         ' The empty DataSet and False/Nothing arguments are passed as they stand. The report
         ' runner receives no rows from this handler.
-        RunReportDll(eReportEnumerator.AEPayPeriodActivity, ds, False, Nothing)
+        RunReportDll(glng_R209_AUTO_ENROLMENT_ACTIVITY_HISTORY, ds, False, Nothing)
 
         Exit Sub
 
@@ -526,9 +526,9 @@ ErrorHandler:
             ' Scottish Widows, but the file type and submission type are the same values used
             ' there.
             With frmSubmitPensionSyncMembersAndConts
-                .PensionProvider = PensionSyncDestination.ScottishWidowsGroupPensions
-                .PensionFileType = PensionFileSubmissionType.NowPensionsMembersAndContributionsFile
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.NowPensionsMembersAndContributions
+                .PensionProvider = PensionSyncDestination.Scottish_Widows
+                .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
                 .ShowDialog()
                 .Dispose()
             End With
@@ -543,7 +543,7 @@ ErrorHandler:
             ' This uses the default instance. The destination differs from the NowPensions item
             ' only in its PensionSyncDestination value.
             With frmRetrievePensionSyncUpdates
-                .PensionSyncDestination = PensionSyncDestination.ScottishWidowsGroupPensions
+                .PensionSyncDestination = PensionSyncDestination.Scottish_Widows
                 .ShowDialog()
                 .Dispose()
             End With
@@ -561,7 +561,7 @@ ErrorHandler:
             ' below are only ever set to True here, and it is the Dispose at the end that returns
             ' them to the form's own defaults for the next opening.
             With frmCompanyBroughtForward
-                If gobjGlobalData.CurrentCompany.EmploymentAllowance = enmEmploymentAllowance.Yes Then
+                If gobjGlobalData.CurrentCompany.EmploymentAllowance = qgEmploymentAllowance.qgSet Then
                     .EnableEmploymentAllowance = True
                 End If
 
@@ -592,7 +592,7 @@ ErrorHandler:
             gObjReportValues = New clsReportValues
         End If
 
-        RunReportDll(eReportEnumerator.AEPayPeriodActivity, ds, False, Nothing)
+        RunReportDll(glng_R209_AUTO_ENROLMENT_ACTIVITY_HISTORY, ds, False, Nothing)
 
         Exit Sub
 
@@ -620,7 +620,7 @@ ErrorHandler:
             gObjReportValues = New clsReportValues
         End If
 
-        RunReportDll(eReportEnumerator.EmpAssess, ds, False, Nothing)
+        RunReportDll(glng_R203_AUTO_ENROLMENT_EMPLOYEE_ASSESSMENT, ds, False, Nothing)
 
         Exit Sub
 
@@ -642,8 +642,8 @@ ErrorHandler:
             ' new members and for contributions, so each menu item sets all three values.
             With frmSubmitPensionSyncMembersAndConts
                 .PensionProvider = PensionSyncDestination.Aviva
-                .PensionFileType = PensionFileSubmissionType.SetUpNewMembersFile
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.AvivaSetUpNewMembers
+                .PensionFileType = PensionFileSubmissionType.PayPeriodMemberShip
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.Membership
                 .ShowDialog()
                 .Dispose()
             End With
@@ -660,8 +660,8 @@ ErrorHandler:
             ' types.
             With frmSubmitPensionSyncMembersAndConts
                 .PensionProvider = PensionSyncDestination.Aviva
-                .PensionFileType = PensionFileSubmissionType.ProcessContributionsFile
-                .PensionSyncSubmissionType = PensionSyncSubmissionType.AvivaProcessContributions
+                .PensionFileType = PensionFileSubmissionType.PayPeriodContributions
+                .PensionSyncSubmissionType = PensionSyncSubmissionType.Contribution
                 .ShowDialog()
                 .Dispose()
             End With
@@ -716,7 +716,7 @@ ErrorHandler:
 
         Try
 
-            RunReportDll(eReportEnumerator.PayPeriodBenefitsInKindSummary, ds, False, Nothing)
+            RunReportDll(glng_R219_BENEFITS_IN_KIND_SUMMARY, ds, False, Nothing)
 
         Catch ex As Exception
             ' The handler name is prefixed to the message so the failing menu item can be
@@ -728,7 +728,7 @@ ErrorHandler:
     Private Sub MnuPayPeriodBenefitsInKindDetailToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MnuPayPeriodBenefitsInKindDetailToolStripMenuItem.Click
         Dim ds As New DataSet
         Try
-            RunReportDll(eReportEnumerator.PayPeriodBenefitsInKindDetail, ds, False, Nothing)
+            RunReportDll(glng_R220_BENEFITS_IN_KIND_DETAIL, ds, False, Nothing)
 
         Catch ex As Exception
             ' The handler name is prefixed to the message for the same reason as the summary

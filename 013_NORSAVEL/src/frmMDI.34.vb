@@ -26,7 +26,7 @@ Partial Friend Class frmMDI
 
 #Region " Miscellaneous Menu Event procedures "
 
-    Private Sub frmUploadPortalRecordsPendingSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmUploadPortalRecordsPendingSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frmUploadPortalRecordsPendingSync.Click
         Try
             OpenPortalSyncCompanyForm()
         Catch ex As Exception
@@ -80,7 +80,7 @@ Partial Friend Class frmMDI
         Try
             ' If this lookup fails, the user is offered the additions setup. A failed lookup does
             ' not stop the rest of this routine.
-            blnSuccess = objclsAdditionDeduction.GetAdditionByPaymentTypeAndCompany(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Payroll.Enums.PaymentType.OrdinaryAndBonusPay)
+            blnSuccess = objclsAdditionDeduction.GetAdditionByPaymentTypeAndCompany(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Payroll.Enums.PaymentType.Ordinary)
             If blnSuccess <> True Then
                 ShowOrdinaryPayMessageBox()
             End If
@@ -160,13 +160,13 @@ Partial Friend Class frmMDI
 
     End Sub
 
-    Private Sub DownloadNewRecordsFromPortalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DownloadNewRecordsFromPortalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadNewRecordsFromPortalToolStripMenuItem.Click
         Dim objDownloadRecordsForm As New frmPortalDownloadNewRecords
 
         Try
             ' Only the Portal feature set opens the download form. With any other feature set, the
             ' click does nothing and shows no message.
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Portal.Enums.FeatureSet.Portal Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal Then
                 With frmPortalDownloadNewRecords
                     .ShowDialog()
                     .Dispose()
@@ -179,14 +179,14 @@ Partial Friend Class frmMDI
 
     End Sub
 
-    Private Sub ProcessUpdatesFromPortalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProcessUpdatesFromPortalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessUpdatesFromPortalToolStripMenuItem.Click
         Dim objProcessUpdatesForm As New frmProcessUpdatesFromPortal
 
         Try
 
             ' Only the Portal feature set opens the updates form. With any other feature set, the
             ' click does nothing and shows no message.
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Portal.Enums.FeatureSet.Portal Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal Then
                 With frmProcessUpdatesFromPortal
                     .ShowDialog()
                     .Dispose()
@@ -247,7 +247,7 @@ Partial Friend Class frmMDI
 
         ' Synchronisation opens only for companies with portal synchronisation enabled. Otherwise
         ' the user is pointed to Company Maintenance.
-        If gobjGlobalData.CurrentCompany.enmPortalSynchronisation = GalneRen.Company.Enums.PortalSynchronisation.Enabled Then
+        If gobjGlobalData.CurrentCompany.enmPortalSynchronisation = GalneRen.Portal.Enums.PortalSynchronisation.SyncWithPortal Then
             Dim objForm As New frmPortalSychroniseCompany
 
             With objForm

@@ -152,7 +152,7 @@ Partial Friend Class frmMDI
         ' Only the payroll licence variants rename the mode options and menu items; other variants
         ' keep their designer captions.
         Select Case gobjGlobalData.CurrentVariant.VariantType
-            Case qgLicenceTypeQpayPayroll, qgLicenceTypeQpayPCMP, qgLicenceTypeQPayEnterprise, qgLicenceTypeQpayPayrollBulk
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
                 optQPay.Text = "&Payroll"
                 optCyneTec.Text = "&Calculator"
 
@@ -179,7 +179,7 @@ Partial Friend Class frmMDI
         UnsetEAForSingleDirectors(True)
 
         ' The data security check runs only for the Professional feature set.
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(qgFeatureSet.QgFeatureSetProfessional) Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(GalneRen.Generic.Enums.FeatureSet.Development) Then
 
             Call DataSecurityCheck()
 
@@ -232,11 +232,11 @@ PROC_ERR:
 
             ' Is User Level 1?
 
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(qgFeatureSet.qgFeatureSetStandard) Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(GalneRen.Generic.Enums.FeatureSet.Standard) Then
 
                 ' Is the user using the default ribbon style?
 
-                If gobjGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.RibbonBar Then
+                If gobjGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.Classic Then
 
                     '   Arrange the forms for default ribbon style
 
@@ -247,7 +247,7 @@ PROC_ERR:
                     Call Me.SetPayrollView()
 
 
-                ElseIf gobjGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.TaskView Then
+                ElseIf gobjGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.Modern Then
 
 
                     '   Arrange the forms for task view style
@@ -273,9 +273,9 @@ PROC_ERR:
 
                 MyActivitiesToolStripMenuItem.Visible = True
 
-                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(qgFeatureSet.qgFeatureSetStandard) Then
+                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(GalneRen.Generic.Enums.FeatureSet.Standard) Then
 
-                    If gobjGlobalData.CurrentConfiguration.enmUIStyle = CLng(qgUIStyle.qgUIStylePayrollView) Then
+                    If gobjGlobalData.CurrentConfiguration.enmUIStyle = CLng(GalneRen.PL.UserInterface.Enums.UIStyle.Classic) Then
 
                         MyActivitiesToolStripMenuItem.Visible = False
 

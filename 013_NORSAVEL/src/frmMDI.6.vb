@@ -139,7 +139,7 @@ Partial Friend Class frmMDI
 
         Try
             Select Case venmPLView
-                Case Enums.PLView.Activities
+                Case Enums.PLView.Activity
                     MessageBox.Show("Activity, lngPKCompany = " + vlngPKCompany.ToString)
                 Case Enums.PLView.Payroll
                     MessageBox.Show("Payroll, lngPKCompany = " + vlngPKCompany.ToString)
@@ -259,7 +259,7 @@ Partial Friend Class frmMDI
                 .WindowState = FormWindowState.Normal
             End With
 
-            gobjGlobalData.PLView = Enums.PLView.Activities
+            gobjGlobalData.PLView = Enums.PLView.Activity
 
             With Me
                 .MainMenu1.Enabled = True
@@ -350,7 +350,7 @@ Partial Friend Class frmMDI
                     fmrPayroll = New frmMain
                     MainMenu1.Enabled = True
                     tbrMain.Enabled = True
-                Case Enums.PLView.Activities
+                Case Enums.PLView.Activity
                     frmUserActivity = New frmUserActivity
                     MainMenu1.Enabled = False
                     tbrMain.Enabled = False

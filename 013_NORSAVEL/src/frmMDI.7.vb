@@ -324,7 +324,7 @@ Partial Friend Class frmMDI
 
         ' The conversion item is shown only for the vtGalraliaTALMEVIKPayroll variant. The HR
         ' toolkit items below follow the opposite rule.
-        If Not gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Then
+        If Not gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
             mnuAdminDataConversion(5).Visible = False
         Else
             mnuAdminDataConversion(5).Visible = True
@@ -332,7 +332,7 @@ Partial Friend Class frmMDI
 
         'MGEDEV-1235
         'MGEDEV-3553
-        If gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Then
+        If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
             mnuAdminExportHRToolkit.Visible = False
             mnuEmployeeImportHRToolkit.Visible = False
         Else
@@ -465,9 +465,9 @@ Partial Friend Class frmMDI
             '=========================================
             'TALMEVIK-899 Disable reports for alretix and lite
             '=========================================
-            If gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKLite Or _
-               gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Or _
-                gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKVelmeRaPayroll Then
+            If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantLite Or _
+               gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Or _
+                gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantVelmeRa Then
 
                 mnuGlobalReportsMenu.Visible = False
                 mnuReportsSeparator2.Visible = False
@@ -569,9 +569,9 @@ Partial Friend Class frmMDI
         '=========================================
         'TALMEVIK-899
         '=========================================
-        If gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKLite Or _
-            gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Or _
-            gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKVelmeRaPayroll Then
+        If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantLite Or _
+            gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Or _
+            gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantVelmeRa Then
             mnuHelp(6).Visible = False
 
         End If
@@ -625,7 +625,7 @@ Partial Friend Class frmMDI
 
         If gobjGlobalData.CurrentConfiguration.LatestDownloadedVersion <> "" Then
             strTempVersion = gobjGlobalData.CurrentConfiguration.LatestDownloadedVersion
-            If gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Then
+            If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
                 ' The marker is searched in the upper-cased text, so any casing of the folder name
                 ' matches. InStr is 1-based and returns 0 when the marker is absent.
                 intCarryOver = InStr(strTempVersion.ToUpper, "DOWNLOADS\GALRALIA", CompareMethod.Binary)
@@ -655,7 +655,7 @@ Partial Friend Class frmMDI
         End If
 
         '2007/02/20
-        If gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKInternal Then
+        If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantInternal Then
 
             mnuHelp(8).Enabled = True
 
@@ -704,7 +704,7 @@ Partial Friend Class frmMDI
             End If
         End If
 
-        If Not gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtTALMEVIKLite Then
+        If Not gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantLite Then
             GalraliaDatabaseSetupToolStripMenuItem.Visible = True
             ToolStripMenuItem8.Visible = True
         Else
@@ -1344,8 +1344,8 @@ Partial Friend Class frmMDI
 
         '* MGEDEV-1444 Additional features for Pension Sync
         '* MGEDEV-3103 (84, 88, 92, 143) - Feature Improvements for Pension Sync
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite _
-           And Not gobjGlobalData.CurrentVariant.VariantType = VariantTypeEnum.vtGalraliaTALMEVIKPayroll Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard _
+           And Not gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
             mnuInvoicing.Visible = True  'Added to show the Iinvoicing menu item in mDi screen in TALMEVIK_1CH_Monthly version
             If gobjGlobalData.CurrentUser.ProcessPortalUpdates = True Then 'MGEDEV-3104
                 mnuPortalSettings.Visible = True
@@ -1387,9 +1387,9 @@ Partial Friend Class frmMDI
         End If
 
         'MGEDEV-1495 - Adding My Activities Menu
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Or _
-             gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmMonthly Or _
-                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmYDA Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+             gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             MyActivitiesToolStripMenuItem.Visible = True
             MyActivitiesToolStripMenuItem.Enabled = True
             mnuAEHealthCheckToolStripMenuItem.Visible = True 'MGEDEV-1696 - AE HealthCheck
@@ -1401,15 +1401,15 @@ Partial Friend Class frmMDI
 
         'MGEDEV-3153
         UpliftPercentagesForToolStripMenuItem.Visible = False
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmMonthly Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             UpliftPercentagesForToolStripMenuItem.Visible = True
         End If
 
         'MGE-48
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmMonthly Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmYDA Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             ImportFromFPSToolStripMenuItem.Visible = True
         End If
 
@@ -1433,10 +1433,10 @@ Partial Friend Class frmMDI
         '=========================================
         'TALMEVIK-899
         '=========================================
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Or _
-            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmMonthly Or _
-            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmYDA Or _
-            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmAE Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
             mnuManageContacts.Visible = True
         End If
 
@@ -1446,7 +1446,7 @@ Partial Friend Class frmMDI
         ' TALMEVIK-1660
         '=========================================
         'On 20171013, the clients  asks that the My Activities menu item needs to be put back on the main menu
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
 
             '=========================================
             'TALMEVIK-1750
@@ -1456,7 +1456,7 @@ Partial Friend Class frmMDI
 
                 ' On the desktop view, Lite with UI style 1 also hides invoicing and toolbar item
                 ' 7, whatever was set for them above.
-                If gobjGlobalData.PLView = GalneRen.PL.UserInterface.Enums.PLView.PLV_DESKTOP Then
+                If gobjGlobalData.PLView = GalneRen.PL.UserInterface.Enums.PLView.Start Then
                     mnuInvoicing.Visible = False
                     tbrMain.Items(7).Visible = False
                 End If
@@ -1465,7 +1465,7 @@ Partial Friend Class frmMDI
         End If
 
         'TALMEVIK-2058
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             mnuEmployeeAbsence.Visible = True
         End If
 
@@ -1495,7 +1495,7 @@ Partial Friend Class frmMDI
         End If
 
         '' MGE-14 - Allows us to Submit the employment allowance within YTD
-        If gobjGlobalData.CurrentCompany.EmploymentAllowance = EY_EmploymentAllowance.enmEY_EmploymentAllowance_AllowanceSet Or gobjGlobalData.CurrentCompany.EmploymentAllowance = EY_EmploymentAllowance.enmEY_EmploymentAllowance_ZeroUsed Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = EY_EmploymentAllowance.enmEY_EmploymentAllowance_AllowanceSet Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = EY_EmploymentAllowance.enmEY_EmploymentAllowance_ZeroUsed Then
+        If gobjGlobalData.CurrentCompany.EmploymentAllowance = qgEmploymentAllowance.qgSet Or gobjGlobalData.CurrentCompany.EmploymentAllowance = qgEmploymentAllowance.qgSetandSubmittedInEPS Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = qgEmploymentAllowance.qgSet Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = qgEmploymentAllowance.qgSetandSubmittedInEPS Then
             mnuCompanyBroughtForward.Enabled = True
         Else
             mnuCompanyBroughtForward.Enabled = False
@@ -1504,7 +1504,7 @@ Partial Friend Class frmMDI
 
         '11414 - Gender Pay Gap Tool feature will be implemented on the TALMEVIK Payroll system in April 2018 - MGE-13
         GenderPayGapToolStripMenuItem.Visible = False
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = EnumFeatureSet.enmLite Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             GenderPayGapToolStripMenuItem.Visible = True
         End If
 

@@ -56,8 +56,8 @@ Partial Friend Class frmMDI
 
         Dim lobjBeneficiarysForChecking As clsBeneficiarys
 
-        Dim lobjPensionFund As clsPensionFund
-        Dim lobjBeneficiary As clsBeneficiary
+        Dim lobjPensionFund As VELRERIX.clsPensionFund
+        Dim lobjBeneficiary As VELRERIX.clsBeneficiary
 
         ' If this select fails, the menu keeps only its static items, because the old entries were
         ' already removed.
@@ -180,7 +180,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         Dim objLUTaxYears As clsLUTaxYears
-        Dim objLUTaxYear As clsLUTaxYear
+        Dim objLUTaxYear As VELRERIX.clsLUTaxYear
         Dim ValueCollection As Microsoft.VisualBasic.Collection
         Dim cmbTaxYear As System.Windows.Forms.ComboBox
 
@@ -194,7 +194,7 @@ ErrLabel:
         'based on a specific field
         ValueCollection.Add("lngSortOrder")
 
-        objLUTaxYear = New clsLUTaxYear
+        objLUTaxYear = New VELRERIX.clsLUTaxYear
         objLUTaxYears = New clsLUTaxYears
 
 
@@ -245,7 +245,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         Dim objLUPayFrequencys As clsLUPayFrequencys
-        Dim objLUPayFrequency As clsLUPayFrequency
+        Dim objLUPayFrequency As VELRERIX.clsLUPayFrequency
         Dim ValueCollection As Microsoft.VisualBasic.Collection
         Dim cmbPayFrequency As System.Windows.Forms.ComboBox
 
@@ -258,7 +258,7 @@ ErrLabel:
         'based on a specific field
         ValueCollection.Add("lngSortOrder")
 
-        objLUPayFrequency = New clsLUPayFrequency
+        objLUPayFrequency = New VELRERIX.clsLUPayFrequency
         objLUPayFrequencys = New clsLUPayFrequencys
 
         If gobjVELRERIX.TorteTecSelectEntities("LUPayFrequency", clsQTACBL.TorteTecFieldSelectionEnum.qgGoldFieldExact, objLUPayFrequencys, ValueCollection, clsQTACBL.TorteTecSortOrderEnum.qgGoldSortOrderUnknown) Then
@@ -395,28 +395,28 @@ ErrLabel:
         ' The first item added becomes the default, so order matters. Umbrella companies default
         ' to Umbrella and others to Gross to Net. P45 Check is offered only when optCyneTec is
         ' checked.
-        If CalcType = qgCalculationType.qgCalculationUmbrellaMethod Then
+        If CalcType = qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
 
 
             If Me.optCyneTec.Checked Then
 
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationUmbrellaMethod), "Umbrella"))
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationPAYEGrossToNet), "Gross to Net"))
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationPAYENetToGross), "Net to Gross"))
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationP45Check), "P45 Check"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeUmbrella), "Umbrella"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeGrossToNet), "Gross to Net"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeNetToGross), "Net to Gross"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeP45Check), "P45 Check"))
 
             Else
 
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationUmbrellaMethod), "Umbrella"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeUmbrella), "Umbrella"))
 
             End If
 
         Else
 
-            cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationPAYEGrossToNet), "Gross to Net"))
-            cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationPAYENetToGross), "Net to Gross"))
+            cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeGrossToNet), "Gross to Net"))
+            cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeNetToGross), "Net to Gross"))
             If Me.optCyneTec.Checked Then
-                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationType.qgCalculationP45Check), "P45 Check"))
+                cmbCalcType.Items.Add(New DataItem(CInt(qgCalculationTypeEnum.qgCalculationTypeP45Check), "P45 Check"))
             End If
 
         End If
@@ -451,7 +451,7 @@ ErrLabel:
         Dim objLUPayFrequencys As clsLUPayFrequencys
         objLUPayFrequencys = New clsLUPayFrequencys
 
-        Dim objLUPayFrequency As clsLUPayFrequency
+        Dim objLUPayFrequency As VELRERIX.clsLUPayFrequency
         Dim ValueCollection As Microsoft.VisualBasic.Collection
 
         Dim lngFKLUPaymentMethod As Integer

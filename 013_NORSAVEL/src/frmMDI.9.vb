@@ -37,7 +37,7 @@ Partial Friend Class frmMDI
 
             ' With no selection the type becomes Unknown and the controls are not repopulated.
             If cboCalcType.SelectedIndex = -1 Then
-                gobjGlobalData.CurrentEmployee.CalculationType = gePayEmployerPayeeMode.QgPay_Unknown
+                gobjGlobalData.CurrentEmployee.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUnknown
 
             Else
                 objDataItem = cboCalcType.Items(Me.cboCalcType.SelectedIndex)
@@ -46,13 +46,13 @@ Partial Friend Class frmMDI
                 ' The match is on the exact display text, except Umbrella, which ignores case. Any
                 ' other text leaves CalculationType unchanged but still repopulates the controls.
                 If sCalcType = "Gross to Net" Then
-                    gobjGlobalData.CurrentEmployee.CalculationType = gePayEmployerPayeeMode.QgPay_EmployerMode
+                    gobjGlobalData.CurrentEmployee.CalculationType = qgCalculationTypeEnum.qgCalculationTypeGrossToNet
                 ElseIf sCalcType = "Net to Gross" Then
-                    gobjGlobalData.CurrentEmployee.CalculationType = gePayEmployerPayeeMode.QgPay_EmployeeMode
+                    gobjGlobalData.CurrentEmployee.CalculationType = qgCalculationTypeEnum.qgCalculationTypeNetToGross
                 ElseIf sCalcType = "P45 Check" Then
-                    gobjGlobalData.CurrentEmployee.CalculationType = gePayEmployerPayeeMode.QgPay_P45Check
+                    gobjGlobalData.CurrentEmployee.CalculationType = qgCalculationTypeEnum.qgCalculationTypeP45Check
                 ElseIf UCase(sCalcType) = "UMBRELLA" Then
-                    gobjGlobalData.CurrentEmployee.CalculationType = gePayEmployerPayeeMode.QgPay_Umbrella
+                    gobjGlobalData.CurrentEmployee.CalculationType = qgCalculationTypeEnum.qgCalculationTypeUmbrella
                 End If
 
                 If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
@@ -503,7 +503,7 @@ ErrLabel:
 
         Dim objReportValues As New clsReportValues
 
-        objReportValues.ReportId = enuReports.QR_AuditReport
+        objReportValues.ReportId = glng_R59_AUDIT
 
         InitReport(objReportValues)
         objReportValues = Nothing
@@ -780,7 +780,7 @@ ErrLabel:
 
         Dim objReportValues As New clsReportValues
 
-        objReportValues.ReportId = enuReports.QR_PayrollStatus
+        objReportValues.ReportId = glng_R34_PAYROLL_STATUS
 
         InitReport(objReportValues)
         objReportValues = Nothing
@@ -800,7 +800,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         Dim objReportValues As New clsReportValues
-        objReportValues.ReportId = enuReports.QR_CompanyList
+        objReportValues.ReportId = glng_R106_COMPANY_LIST
         InitReport(objReportValues)
         objReportValues = Nothing
 

@@ -513,8 +513,8 @@ Partial Friend Class frmMain
                     gobjGlobalData.CurrentEmployee.ActiveAEPension = False
                     ' Added 15/11/2012
                     ' mark an unchanged employee as edited
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowState.qgRowCurrent Then
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowState.qgRowEdited
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                     ' END 15/11/2012
                     blnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

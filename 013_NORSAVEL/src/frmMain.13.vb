@@ -76,7 +76,7 @@ Partial Friend Class frmMain
             Case qgPayPeriodEnum.qgPayPeriodCurrent
                 mObjPay = New VELRERIX.clsPay
             Case qgPayPeriodEnum.qgPayPeriodFirst
-            Case qgPayPeriodEnum.qgPayPeriodSecond
+            Case qgPayPeriodEnum.qgPayPeriodnext
         End Select
 
         '************Now see non-initial data. i.e. PAY_DEDUCTION *************
@@ -250,8 +250,8 @@ Partial Friend Class frmMain
                         gobjGlobalData.CurrentEmployee.ActiveAEPension = False
 
                         ' Only a Normal row is marked Amended. Any other status is kept.
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Normal Then
-                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Amended
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         mblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
@@ -308,7 +308,7 @@ Partial Friend Class frmMain
             mblnUpdateSuccess = True
 
             'Foreign tax deduction to be populated based on caculation(manual or automatic). the value of the deduction put in to the payment screen for the employees with manual calc
-            If gobjGlobalData.CurrentEmployee.CalculationType = qgCalcTypeEnum.qgCalcTypeManual Or gobjGlobalData.CurrentEmployee.CalculationType = qgCalcTypeEnum.qgCalcTypeCheckPay Then
+            If gobjGlobalData.CurrentEmployee.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeManual Or gobjGlobalData.CurrentEmployee.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeP45Check Then
 
                 mcolAdditionDeductions = New clsAdditionDeductions
                 If gobjVELRERIX.TorteTecSelectEntity("AdditionDeduction", mObjEmpAddDeduction.FKAdditionDeduction, mcolAdditionDeductions) Then
@@ -404,8 +404,8 @@ Partial Friend Class frmMain
 
                         ' Temporary changes to bypass AE unqualified warnings
                         gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging = True
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Normal Then
-                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Amended
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
                         mblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                         ' End of temporary amendments
@@ -435,8 +435,8 @@ Partial Friend Class frmMain
                                     If mcolPensionFunds(1).QualifyingScheme = True And gobjGlobalData.CurrentEmployee.ActiveAEPension = False Then
 
                                         gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging = True
-                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Normal Then
-                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmRowStatus.Amended
+                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                         End If
                                         mblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee",
                                         gobjGlobalData.CurrentEmployee)
@@ -459,7 +459,7 @@ Partial Friend Class frmMain
         Next
 
 
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = qgFeatureSet.Enterprise Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
             ' When holidays come from the calendar, ReturnPayHolidayObject is skipped below.
             mblnEmployeeHolidaySet = SetEmployeeHolidayfromCalendar(vlngPayPeriod)
         End If
@@ -607,7 +607,7 @@ Partial Friend Class frmMain
             End If
 
 
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = qgFeatureSet.Enterprise Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
 
                 SetEmployeeAbsencefromCalendar()
             End If

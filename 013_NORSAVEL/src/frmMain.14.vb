@@ -34,7 +34,7 @@ Partial Friend Class frmMain
         Dim dblcashequivempofcar As Double
         Dim dblcashequivempforfuel As Double
         Dim dblcashequivvalue As Double
-        Dim enmPayFrequency As PayFrequency = PayFrequency.Monthly
+        Dim enmPayFrequency As GalneRen.Payroll.Enums.PayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly
         Dim intPeriodsInTaxYear As Integer
         Dim lngFKLUPayFrequency As Integer
         Dim objEmployeeCar As New BRASAVEL.clsPayCarBenefitInKind
@@ -90,7 +90,7 @@ Partial Friend Class frmMain
                 .dblAmountMadeGood = 0
                 .dblCashEquivalent = 0
                 .lngFKEmployeeBenefitInKind = rrowEmployeeBenefitInKind.lngPKEmployeeBenefitInKind
-                If rrowEmployeeBenefitInKind.lngenmBenefitInKindType = BenefitInKindType.Car Then
+                If rrowEmployeeBenefitInKind.lngenmBenefitInKindType = GalneRen.Payroll.Enums.BenefitsInKindType.F_CarsAndCarFuel Then
                     objEmployeeCarBenefitInKind.GetRowsByFKEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, rdtEmployeeCarBenefitInKind)
 
                     For Each rrowEmployeeCarBenefitInKind In rdtEmployeeCarBenefitInKind.Rows
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
 
                 ' Car benefits keep the per period total built from the car lines and are not
                 ' periodised a second time. Every other type spreads its own annual value.
-                If rrowEmployeeBenefitInKind.lngenmBenefitInKindType <> BenefitInKindType.Car Then
+                If rrowEmployeeBenefitInKind.lngenmBenefitInKindType <> GalneRen.Payroll.Enums.BenefitsInKindType.F_CarsAndCarFuel Then
                     .dblTaxableBenefit = CalculateTaxableBenefitThisPeriod(intPeriodsInTaxYear, lngPayPeriodIncrement, rrowEmployeeBenefitInKind.dblAnnualTaxableBenefit, .dblBFTaxableBenefit, vintTaxWM)
                 End If
 

@@ -60,7 +60,7 @@ Partial Friend Class frmMain
 		Dim payex As New PAYEX
 		Dim mstrMessage As String
 
-		Dim mobjEmployeeSPP As clsEmployeeSPP
+		Dim mobjEmployeeSPP As VELRERIX.clsEmployeeSPP
 		Dim lclsLastYearPays As clsLastYearPays
 		Dim dtmEndOfLastSPPWorked As Date
 		Dim lblExpected As Boolean

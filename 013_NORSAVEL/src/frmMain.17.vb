@@ -348,8 +348,8 @@ Partial Friend Class frmMain
             ' marked dirty so that the IrregularPayment flag is saved with the employee.
             If mcolPaySharedPLs.Item(mcolPaySharedPLs.Count).WeekNo = 39 Then
                 gobjGlobalData.CurrentEmployee.IrregularPayment = True
-                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = modGlobal.PORTAL_ROW_STATUS.PORTAL_ROW_EXISTS Then
-                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = modGlobal.PORTAL_ROW_STATUS.PORTAL_ROW_EXISTS_BUT_DIRTY
+                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
                 blnreturn = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
             End If

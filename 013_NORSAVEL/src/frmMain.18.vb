@@ -254,7 +254,7 @@ Partial Friend Class frmMain
             ' False.
             If mcolPaySMPs.Item(mcolPaySMPs.Count).WeekNo = 39 Then
                 gobjGlobalData.CurrentEmployee.IrregularPayment = True
-                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = lngenmPortalRowStatus.Retrieved Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = lngenmPortalRowStatus.ReturnedToPortal
+                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 CopyEmpSMPToPaySMP = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
             End If
         End If
@@ -285,7 +285,7 @@ ErrorHandler:
             .FKLUAEO = vobjEmployeeAEO.FKLUAEO
             .FKEmployeeAEO = vobjEmployeeAEO.PKEmployeeAEO
             'Loan Amount
-            If (gobjGlobalData.CurrentEmployee.LastPayStatus = lngenmPayStatus.FinalPayment Or gobjGlobalData.CurrentEmployee.LastPayStatus = lngenmPayStatus.TerminatedLTDP Or gobjGlobalData.CurrentEmployee.LastPayStatus = lngenmPayStatus.Terminated) And vobjEmployeeAEO.LoanAmount > 0 Then
+            If (gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusFinal Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusTerminatedLTDP Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qg_PS_Terminated) And vobjEmployeeAEO.LoanAmount > 0 Then
                 xcolPayAEOs = New clsPayAEOs
                 'this returns the loan deductions from the current employment period
                 If gobjVELRERIX.TorteTecSelectEntityByFK("PayAEO", "EmployeeAEO", vobjEmployeeAEO.PKEmployeeAEO, xcolPayAEOs, "") Then
@@ -329,7 +329,7 @@ ErrorHandler:
 
         ' Holiday pay credits are added to the first existing pay holiday, whatever its type,
         ' instead of creating a new row.
-        If mcolPayHolidays.Count > 0 And vdrEmployeeHoliday.lngenmAbsenceType = clsTBSTypes.gp_HolidayPayCredits Then
+        If mcolPayHolidays.Count > 0 And vdrEmployeeHoliday.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayCredits Then
             With mcolPayHolidays.Item(1)
                 .HolidayPayCreditsTaken += vdrEmployeeHoliday.dblHolidayPayCreditsTaken
             End With
@@ -346,17 +346,17 @@ ErrorHandler:
                     dblHolidayPayCreditsAccruedBF = drwPayHoliday.dblBFHolidayPayCreditsAccrued + drwPayHoliday.dblHolidayPayCreditsAccruedThisPeriod
                     dblHolidayPayCreditsAdjustmentBF = drwPayHoliday.dblBFHolCreditsAdjustment + drwPayHoliday.dblHolidayCreditsAdjustment
                 End If
-                If vdrEmployeeHoliday.lngenmAbsenceType = clsTBSTypes.gp_HolidayHours Then
+                If vdrEmployeeHoliday.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayHours Then
                     .HolidayHours = True
                     .HolsAllowance = gobjGlobalData.CurrentEmployee.HolsAllowance
                     .HolidayTaken = vdrEmployeeHoliday.dblHolidayHoursTaken
                     .BFHolidayTaken = dblHolidayTakenBF
-                ElseIf vdrEmployeeHoliday.lngenmAbsenceType = clsTBSTypes.gp_Holidays Then
+                ElseIf vdrEmployeeHoliday.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayDays Then
                     .HolidayHours = False
                     .HolsAllowance = gobjGlobalData.CurrentEmployee.HolsAllowance
                     .HolidayTaken = vdrEmployeeHoliday.dblHolidayTaken
                     .BFHolidayTaken = dblHolidayTakenBF
-                ElseIf vdrEmployeeHoliday.lngenmAbsenceType = clsTBSTypes.gp_HolidayPayCredits Then
+                ElseIf vdrEmployeeHoliday.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.HolidayCredits Then
                     ' A pay credits record carries no allowance or days taken, only credit
                     ' balances and the GP percentage.
                     .HolidayHours = False
@@ -397,7 +397,7 @@ ErrorHandler:
         With xobjPayAbsence
             ' Only the authorised absence type is marked authorised. Every other type is treated
             ' as unauthorised.
-            If vdrEmployeeAbsence.lngenmAbsenceType = clsTBSTypes.gp_AuthorisedAbsence Then
+            If vdrEmployeeAbsence.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday Then
                 .AbsenceAuthorised = True
             Else
                 .AbsenceAuthorised = False

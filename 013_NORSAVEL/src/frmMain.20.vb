@@ -51,8 +51,8 @@ Partial Friend Class frmMain
                     ' configuration is saved even when no variant matched.
                     If CType(gobjGlobalData.CurrentConfiguration, VELRERIX.clsConfiguration).DemoEndDate = #1/1/1800# Then
                         Select Case gobjGlobalData.CurrentVariant.VariantType
-                            Case VariantType.ePensionsStandard, VariantType.ePensionsPayroll, _
-                                  VariantType.ePayrollStandard, VariantType.eQPensions
+                            Case modEnums.qgAppVariantEnum.qgAppVariantDDPay, GalneRen.Payroll.Enums.VariantType.Galralia, _
+                                  GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.Pastel
                                 gobjGlobalData.CurrentConfiguration.DemoEndDate = _
                                 FormatString(CStr(DateAdd(DateInterval.Day, 45, dteToday)), "dd/MM/yyyy")
                         End Select

@@ -158,7 +158,7 @@ Partial Friend Class frmMain
             ' switch below reopen the current period rather than move on.
             If lngPayFrequency <> lngPayFreq Then
                 'Employee has changed pay frequency
-                gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpNewPayPeriod
+                gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusNone
                 mObjPay.PayWM = SetNewTaxWM(mObjPay.PayWM, objLUPayFrequencys.Item(1).PayFrequency, strEmployeesNINumber)
                 mObjPay.TaxWM = mObjPay.PayWM
                 gobjGlobalData.CurrentEmployee.LastPayWM = mObjPay.PayWM
@@ -507,7 +507,7 @@ Partial Friend Class frmMain
 
                 ' A leaver whose final payment was already processed in the last period of the
                 ' year (TaxWM equal to lngPayWMs) cannot be paid again this year.
-                If mObjPay.TaxWM = lngPayWMs And gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayProcessed Then
+                If mObjPay.TaxWM = lngPayWMs And gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
                     DisplayWarningMessage("Final payment after leaving should be entered in the first pay period of the following tax year")
                     Exit Function
                 End If
@@ -541,16 +541,16 @@ Partial Friend Class frmMain
             If (blnLeftCompany Or blnDeceased) And Not gobjGlobalData.BulkProcess Then
 
                 'Finds out whether a pay period is being processed after leaving
-                If blnDeceased And gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayCalculation Then
+                If blnDeceased And gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Then
 
                     objPayPeriods = New clsPays
                     If gobjVELRERIX.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, objPayPeriods) Then
                         If objPayPeriods.Count > 0 Then
-                            If objPayPeriods.Item(objPays.Count).PayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayProcessed Then
+                            If objPayPeriods.Item(objPays.Count).PayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
                                 objUpdateOldEmployeeStartObject = objPays.Item(objPays.Count).PayDate
                             Else
                                 If objPayPeriods.Count > 1 Then
-                                    If objPayPeriods.Item(objPays.Count - 1).PayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayProcessed Then
+                                    If objPayPeriods.Item(objPays.Count - 1).PayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
                                         objUpdateOldEmployeeStartObject = objPays.Item(objPays.Count - 1).PayDate
                                     End If
                                 End If
@@ -693,7 +693,7 @@ Partial Friend Class frmMain
                             ' For these statuses the last period of the year is worked out per
                             ' frequency. The week-based values 53, 54 and 56 are the same ones
                             ' tested after the period is populated.
-                            Case enumPayStatuses.clsPaySelectedEmpBonusArrearWage, enumPayStatuses.clsPaySelectedEmpFinalPayProcessed, enumPayStatuses.clsPaySelectedEmpFinalBasicWage, enumPayStatuses.clsPaySelectedEmpNewPayPeriod, enumPayStatuses.clsPaySelectedEmpFinalPayCalculation, enumPayStatuses.clsPaySelectedEmpPayslipPrinted
+                            Case modEnums.qgPayStatus.qgPayStatusBonusArrearWage, modEnums.qgPayStatus.qgPayStatusClosed, modEnums.qgPayStatus.qgPayStatusFinalBasicWage, modEnums.qgPayStatus.qgPayStatusNone, modEnums.qgPayStatus.qgPayStatusOpened, modEnums.qgPayStatus.qgPayStatusOpenandPaid
                                 Select Case gobjGlobalData.PayFrequency
                                     Case qgPayFrequencyEnum.qgPayFreqWeekly
                                         intLastPayDate = 53
@@ -713,13 +713,13 @@ Partial Friend Class frmMain
 
                                 ' A final payment already processed in that last period only
                                 ' produces a message; no period is populated.
-                                If gobjGlobalData.CurrentEmployee.LastPayWM = intLastPayDate And gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayProcessed Then
+                                If gobjGlobalData.CurrentEmployee.LastPayWM = intLastPayDate And gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
                                     DisplayInformationMessage(strFullName & " has already been paid for the last pay period in the current tax year")
                                 Else
                                     ' Every listed status except FinalPayProcessed reopens the
                                     ' current period. FinalPayProcessed moves on to the next one.
-                                    If gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpBonusArrearWage Or gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpFinalBasicWage Or _
-                                        gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpNewPayPeriod Or gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpFinalPayCalculation Or gobjGlobalData.CurrentEmployee.LastPayStatus = enumPayStatuses.clsPaySelectedEmpPayslipPrinted Then
+                                    If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusBonusArrearWage Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusFinalBasicWage Or _
+                                        gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusNone Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpenandPaid Then
                                         PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodCurrent)
                                     Else
                                         PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodnext)
@@ -749,7 +749,7 @@ Partial Friend Class frmMain
                             ' it: the next period is populated when the employee's LastTaxWM
                             ' differs from the pay record, otherwise the current one. No reloads
                             ' the previous period's values in load mode.
-                            Case enumPayStatuses.clsPaySelectedEmpPayslipCalculation
+                            Case modEnums.qgPayStatus.qgPayStatusOpened
                                 'pay period has not been closed so asks if you want to start again
                                 strMessage = strFullName & " has not been closed for this pay period." & vbCrLf & _
                                     "Do you want to start the pay period again for this employee ?"
@@ -772,9 +772,9 @@ Partial Friend Class frmMain
                                     PopulateEmployeesLastPayPeriod()
                                 End If
 
-                            Case enumPayStatuses.clsPayCalcLoaded
+                            Case modEnums.qgPayStatus.qgPayStatusOpenedandBackProcessed
                                 PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodFirst)
-                            Case enumPayStatuses.clsPayStatusFinalPayClosed
+                            Case modEnums.qgPayStatus.qgPayStatusClosed
                                 PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodnext)
                         End Select
                     End If
@@ -923,8 +923,8 @@ Partial Friend Class frmMain
                     cboNICCode.Text = strNEWNIC1Letter
                     gobjGlobalData.CurrentEmployee.FKLUNICode = intApprentice
                     'mark the employee so that the changes will be sent
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enumPortalRowStatus.clsPortalNoActionReqRowStatus Then
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enumPortalRowStatus.clsPortalMarkForUpdateRowStatus
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                     End If
                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) Then

@@ -54,7 +54,7 @@ Partial Friend Class frmMain
         If objPays.Count > 0 And blnSuccess = True Then
             mObjPay = GetLatestPayPeriodObject(objPays)
             Select Case gobjGlobalData.CurrentEmployee.LastPayStatus
-                Case qgLastPayStatusEnum.qgLastPayStatusCalculatedPaySlipNotPrinted
+                Case modEnums.qgPayStatus.qgLastPayStatusCalculatedPaySlipNotPrinted
                     Dim icolCheckPayNIsCols As clsPayNIs = New clsPayNIs
                     Dim blnPayNIsFound As Boolean
                     If gobjVELRERIX.TorteTecSelectPayNIsInDescOrder(mObjPay.PKPay, icolCheckPayNIsCols) Then
@@ -89,7 +89,7 @@ Partial Friend Class frmMain
                         Exit Function
                     End If
                     ' The Closed status is only in memory until the Pay update below succeeds.
-                    mObjPay.PayStatus = qgPayStatusEnum.qgPayStatusClosed
+                    mObjPay.PayStatus = modEnums.qgPayStatus.qgPayStatusClosed
                     'generate bacs reference if employee is paid by bacs
                     If gobjGlobalData.CurrentCompany.RTIEnabled And gobjGlobalData.CurrentCompany.BACSTELIP Then
 
@@ -113,7 +113,7 @@ Partial Friend Class frmMain
                     If blnSuccess Then
 
 
-                        gobjGlobalData.CurrentEmployee.LastPayStatus = qgLastPayStatusEnum.qgLastPayStatusPayClosed
+                        gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgLastPayStatusPayClosed
                         ' When opt-in is later than opt-out and the member is active, the opt-out
                         ' is cleared to 1/1/1800. The reverse case below clears the opt-in for an
                         ' inactive member. Equal dates change neither.
@@ -290,17 +290,17 @@ Partial Friend Class frmMain
 
                 ' The statuses below close nothing. The function still returns the select result
                 ' from the top, so it is True whenever that select succeeded.
-                Case qgLastPayStatusEnum.qgLastPayStatusPayClosed
+                Case modEnums.qgPayStatus.qgLastPayStatusPayClosed
                     If vblnDisplayErrorMessages Then DisplayInformationMessage("Employee pay record has already been closed for this pay period.")
-                Case qgLastPayStatusEnum.qgLastPayStatusCalculatedPaySlipPrinted, _
-                     qgLastPayStatusEnum.qgLastPayStatusPaySlipNotUpdated
+                Case modEnums.qgPayStatus.qgLastPayStatusCalculatedPaySlipPrinted, _
+                     modEnums.qgPayStatus.qgLastPayStatusPaySlipNotUpdated
 
-                Case qgLastPayStatusEnum.qgLastPayStatusCalculationNotSaved,
-                    qgLastPayStatusEnum.qgLastPayStatusNotCalculated
+                Case modEnums.qgPayStatus.qgLastPayStatusCalculationNotSaved,
+                    modEnums.qgPayStatus.qgLastPayStatusNotCalculated
                     If vblnDisplayErrorMessages Then DisplayInformationMessage("Employee requires re-calculation before closing.")
 
-                Case qgLastPayStatusEnum.qgLastPayStatusPaid, _
-                     qgLastPayStatusEnum.qgLastPayStatusSmallEmp
+                Case modEnums.qgPayStatus.qgLastPayStatusPaid, _
+                     modEnums.qgPayStatus.qgLastPayStatusSmallEmp
                     If vblnDisplayErrorMessages Then DisplayInformationMessage("The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility.")
 
             End Select
@@ -334,7 +334,7 @@ ErrHandler:
         ' statuses Closed, Closed, Paid give item 2. With an empty collection or every record
         ' Paid, the loop never sets blnSuccess False and Nothing is returned.
         For i = vcolPays.Count To 1 Step -1
-            If vcolPays.Item(i).PayStatus <> qgPayStatusEnum.qgPayStatusPaid Then
+            If vcolPays.Item(i).PayStatus <> modEnums.qgPayStatus.qgPayStatusPaid Then
                 blnSuccess = False
                 Exit For
             End If
@@ -418,7 +418,7 @@ ErrHandler:
 
         Count = 0
         For i = vcolPays.Count To 1 Step -1
-            If vcolPays.Item(i).PayStatus <> qgPayStatusEnum.qgPayStatusPaid Then
+            If vcolPays.Item(i).PayStatus <> modEnums.qgPayStatus.qgPayStatusPaid Then
                 Count = Count + 1
                 If Count = 2 Then Exit For
             End If

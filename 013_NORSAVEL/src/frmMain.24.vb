@@ -41,10 +41,10 @@ Partial Class frmMain
         If gobjGlobalData.CurrentEmployee.EJPostponementDate < vdtmPreviousPayReferenceStartDate Then
             lclsAutoEnrolHistorys = New VELRERIX.clsAutoEnrolHistorys
             If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", CInt(gobjGlobalData.CurrentEmployee.PKEmployee), lclsAutoEnrolHistorys, "") Then
-                If lclsAutoEnrolHistorys(lclsAutoEnrolHistorys.Count).AutoEnrolType = modEnums.qgAutoEnrolType2.qg8RejoinNotAssessed Or lclsAutoEnrolHistorys(lclsAutoEnrolHistorys.Count).AutoEnrolType = modEnums.qgAutoEnrolType2.qg9RejoinAssessed Then
+                If lclsAutoEnrolHistorys(lclsAutoEnrolHistorys.Count).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.Opt_In Or lclsAutoEnrolHistorys(lclsAutoEnrolHistorys.Count).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn Then
                     lblnHasBeenPostponed = True
                     For lintCount = lclsAutoEnrolHistorys.Count To 1 Step -1
-                        If lclsAutoEnrolHistorys(lintCount).AutoEnrolType = modEnums.qgAutoEnrolType2.qg7OptedOut Or lclsAutoEnrolHistorys(lintCount).AutoEnrolType = modEnums.qgAutoEnrolType2.qg6Assessed Then
+                        If lclsAutoEnrolHistorys(lintCount).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment Or lclsAutoEnrolHistorys(lintCount).AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsWorker Then
                             lblnHasBeenPostponed = False
                         End If
                     Next
@@ -259,7 +259,7 @@ PROC_ERR:
             ' basic pay to the adjustment mode.
             If mcolPaySAPs.Count > 0 Or mcolPaySMPs.Count > 0 Or mcolPaySPPs.Count > 0 Or mcolPayASPPs.Count > 0 Or mcolPaySharedPLs.Count > 0 Or mcolPaySicks.Count > 0 Or mObjPay.SAP > 0 Or mObjPay.SMP > 0 Or mObjPay.SPP > 0 Or mObjPay.SSP > 0 Then
                 Select Case BasicPayAdjustment
-                    Case modEnums.qgBasicPayAdjustment.qgShowStandardBasicpay
+                    Case modEnums.qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentReduceBasicPay
                         'Use QPay Mode
                         If gobjGlobalData.CurrentUser.QPayMode Then
                             mObjPay.BasicPay = ReturnStandardBasicPay()
@@ -280,14 +280,14 @@ PROC_ERR:
                         .BasicPay = CDbl(Me.txtBasicPay.Text)
                         .BasicHrs = CDbl(Me.txtBasicHours.Text)
                         .BasicRate = CDbl(Me.txtBasicRate.Text)
-                    Case modEnums.qgBasicPayAdjustment.qgShowBlankBasicpay
+                    Case modEnums.qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentZeroiseBasicPay
                         Me.txtBasicPay.Text = "0.00"
                         Me.txtBasicHours.Text = "0.00"
                         Me.txtBasicRate.Text = "0.00"
                         .BasicPay = CDbl(Me.txtBasicPay.Text)
                         .BasicHrs = CDbl(Me.txtBasicHours.Text)
                         .BasicRate = CDbl(Me.txtBasicRate.Text)
-                    Case modEnums.qgBasicPayAdjustment.qgHonlyModeNetValues
+                    Case modEnums.qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentNoAdjustment
                         ' In this mode the entered values are kept unchanged.
                         .BasicPay = CDbl(Me.txtBasicPay.Text)
                         .BasicHrs = CDbl(Me.txtBasicHours.Text)

@@ -9,7 +9,7 @@ Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 	
 	'UPGRADE_VB6: Procedure argument vdblAdditionTaxableYesNICableNo uses ByRef to ByVal conversion. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="1AABEFB3-DB4A-481E-A3B9-867FA9C7949C"'
-	Private Function SetPAYEProperties(ByRef robjPAYEX As PAYEX, ByVal vdblBasicPay As Double, ByVal vdblAdditionTaxableYesNICableYes As Double, ByVal vdblAdditionTaxableYesNICableNo As Double, ByVal vdblAdditionTaxableNoNICableYes As Double, ByVal vdblAdditionTaxableNoNICableNo As Double, ByVal vdblDeductionTaxAllowableYesNICAllowableYes As Double, ByVal vdblDeductionTaxAllowableYesNICAllowableNo As Double, ByVal vdblDeductionTaxAllowableNoNICAllowableYes As Double, ByVal vdblDeductionTaxAllowableNoNICAllowableNo As Double, ByVal vblnClearBFNI As Boolean, Optional ByVal vlngCalculationType As qgCalculationTypeEnum = qgCalculationTypeEnum.qgCalculationTypeGrossToNet) As Double
+	Private Function SetPAYEProperties(ByRef robjPAYEX As PAYEX, ByVal vdblBasicPay As Double, Optional ByVal vdblAdditionTaxableYesNICableYes As Double = 0, Optional ByVal vdblAdditionTaxableYesNICableNo As Double = 0, Optional ByVal vdblAdditionTaxableNoNICableYes As Double = 0, Optional ByVal vdblAdditionTaxableNoNICableNo As Double = 0, Optional ByVal vdblDeductionTaxAllowableYesNICAllowableYes As Double = 0, Optional ByVal vdblDeductionTaxAllowableYesNICAllowableNo As Double = 0, Optional ByVal vdblDeductionTaxAllowableNoNICAllowableYes As Double = 0, Optional ByVal vdblDeductionTaxAllowableNoNICAllowableNo As Double = 0, Optional ByVal vblnClearBFNI As Boolean = False, Optional ByVal vlngCalculationType As qgCalculationTypeEnum = qgCalculationTypeEnum.qgCalculationTypeGrossToNet) As Double
 		'******************************************************************
 		'**
 		'** Purpose:     Sets the various properties on the PAYE dll object
@@ -278,6 +278,156 @@ ErrorHandlerExit:
         With Err
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmMain.SetPAYEProperties"
             .Raise(Err.Number, .Source, Err.Description)
+        End With
+
+    End Function
+
+    ''' <summary>
+    ''' Calculates the pay on screen (mObjPay and its collections) through the PAYE engine and shows
+    ''' the results. The calculation type picks the route: umbrella companies work the employee's
+    ''' pay out of the company surplus first, net to gross solves the gross for the target net pay,
+    ''' and every other type is a gross to net run. The engine results are then copied into the pay
+    ''' object, with the employer holiday NI, the statutory pay reclaims and any attachment of
+    ''' earnings orders. Returns True once the pay has been calculated; nothing is saved here.
+    ''' </summary>
+    Public Function Calculate() As Boolean
+
+        Dim objPAYEX As PAYEX
+        Dim objPAYEData As New clsPAYEData
+        Dim lngCalculationType As Integer
+        Dim dblStatutory As Double
+
+        Dim dblAdditions As Double, dblAdditionsPensionable As Double, dblAdditionsGrossupable As Double
+        Dim dblAdditionTaxYesNICYes As Double, dblAdditionTaxYesNICNo As Double
+        Dim dblAdditionTaxNoNICYes As Double, dblAdditionTaxNoNICNo As Double
+        Dim dblAdditionHolidayCredits As Double, dblAdditionNotInclusiveNo As Double, dblAdditionNotInclusiveYes As Double
+        Dim dblAdditionHours As Double, dblAdditionsQualifying As Double, dblAdditionHolidayPay As Double
+
+        Dim dblDeductions As Double, dblDeductionsPensionable As Double
+        Dim dblDeductionTaxYesNICYes As Double, dblDeductionTaxYesNICNo As Double
+        Dim dblDeductionTaxNoNICYes As Double, dblDeductionTaxNoNICNo As Double
+        Dim dblForeignTaxDeduction As Double, dblDeductionsQualifying As Double
+
+        Dim dblPensionablePay As Double, dblPensionablePay2 As Double, dblPensionablePay3 As Double, dblPensionablePay4 As Double
+        Dim dblErPensionablePay As Double, dblErPensionablePay2 As Double, dblErPensionablePay3 As Double
+        Dim dblEeMain As Double, dblErMain As Double, dblEeAdd As Double, dblErAdd As Double
+        Dim dblEeNICRebate As Double, dblErNICRebate As Double
+        Dim dblAEEe As Double, dblAEEr As Double, dblAVCAEEe As Double
+        Dim blnAPP As Boolean, blnRefund As Boolean
+
+        Dim dblUmbrellaBasicPay As Double, dblUmbrellaHolidayCredit As Double, dblUmbrellaEmployersNIC As Double
+        Dim dblUmbrellaGrossProfit As Double, dblUmbrellaSurplusIncome As Double
+        Dim dblUmbrellaMPEE As Double, dblUmbrellaMPER As Double, dblUmbrellaMPEEFirst As Double, dblUmbrellaMPEESecond As Double
+        Dim dblUmbrellaNIEE As Double, dblUmbrellaNIER As Double, dblUmbrellaEmployeeEarnings As Double
+        Dim enmPensionCalculationOperation As GalneRen.AutoEnrolment.Enums.PensionCalculationOperation
+        Dim blnAutoEnrolled As Boolean
+
+        Dim dblAEODeductions As Double
+
+        On Error GoTo ErrLabel
+
+        Calculate = False
+
+        ' The licence, trial and employee checks come first; nothing is calculated when they fail.
+        If Not ValidateAll() Then Exit Function
+        If Not CheckDirStartDate(mObjPay) Then Exit Function
+
+        lngCalculationType = ReturnCalculationType()
+
+        If Not AnalyseAdditions(dblAdditions, dblAdditionsPensionable, dblAdditionsGrossupable, _
+                                dblAdditionTaxYesNICYes, dblAdditionTaxYesNICNo, dblAdditionTaxNoNICYes, dblAdditionTaxNoNICNo, _
+                                dblAdditionHolidayCredits, dblAdditionNotInclusiveNo, dblAdditionNotInclusiveYes, _
+                                dblAdditionHours, dblAdditionsQualifying, dblAdditionHolidayPay) Then
+            Call DisplayInformationMessage("Grossed-up additions can only be paid in a gross to net calculation.")
+            Exit Function
+        End If
+        Call AnalyseDeductions(dblDeductions, dblDeductionsPensionable, _
+                               dblDeductionTaxYesNICYes, dblDeductionTaxYesNICNo, dblDeductionTaxNoNICYes, dblDeductionTaxNoNICNo, _
+                               dblForeignTaxDeduction, dblDeductionsQualifying)
+
+        objPAYEX = New PAYEX
+        objPAYEX.PIN = "100000PX8003HX01"
+        objPAYEX.TaxYear = LeftString(gobjGlobalData.TaxYear, 4)
+
+        If lngCalculationType = qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
+            ' The umbrella run works the employee's earnings out of the company surplus and leaves
+            ' the engine set up for them.
+            If Not UmbrellaCompanyCalculation(dblUmbrellaBasicPay, dblUmbrellaHolidayCredit, dblUmbrellaEmployersNIC, _
+                                              dblUmbrellaGrossProfit, dblUmbrellaSurplusIncome, dblUmbrellaMPEE, dblUmbrellaMPER, _
+                                              dblPensionablePay, dblErPensionablePay, dblUmbrellaMPEEFirst, dblUmbrellaMPEESecond, _
+                                              enmPensionCalculationOperation, dblUmbrellaNIEE, dblUmbrellaNIER, _
+                                              dblUmbrellaEmployeeEarnings, objPAYEX, blnAutoEnrolled, blnRefund) Then
+                ' Auto enrolment ends the run early and has shown its own messages.
+                If Not blnAutoEnrolled Then
+                    Call DisplayWarningMessage("The umbrella company surplus for this period is negative.")
+                End If
+                Exit Function
+            End If
+            mObjPay.BasicPay = dblUmbrellaBasicPay
+            objPAYEX.BasicPay = dblUmbrellaBasicPay
+            objPAYEX.PAYE()
+        Else
+            dblStatutory = mObjPay.SMP + mObjPay.SPP + mObjPay.SAP + mObjPay.SharedPL + mObjPay.SSP
+            mObjPay.PensionablePay = ReturnPensionablePay(dblAdditionsPensionable - dblDeductionsPensionable, mObjPay.BasicPay, dblStatutory)
+
+            Call SetPAYEProperties(objPAYEX, mObjPay.BasicPay, _
+                                   dblAdditionTaxYesNICYes, dblAdditionTaxYesNICNo, dblAdditionTaxNoNICYes, dblAdditionTaxNoNICNo, _
+                                   dblDeductionTaxYesNICYes, dblDeductionTaxYesNICNo, dblDeductionTaxNoNICYes, dblDeductionTaxNoNICNo, _
+                                   False, lngCalculationType)
+            objPAYEX.TaxableBenefitTP = mObjPay.TaxableBenefitTP
+            objPAYEX.BFTaxableBenefit = mObjPay.BFTaxableBenefit
+
+            If Not TestPAYEDLLVersion(objPAYEX) Then Exit Function
+
+            ' Main and additional schemes take the pensionable pay; the auto enrolment scheme takes
+            ' the qualifying earnings.
+            dblPensionablePay = mObjPay.PensionablePay
+            dblPensionablePay2 = mObjPay.PensionablePay
+            dblErPensionablePay = mObjPay.PensionablePay
+            dblErPensionablePay2 = mObjPay.PensionablePay
+            Call ReturnAEPensionablePay(gobjGlobalData.CurrentEmployee.PKEmployee, _
+                                        mObjPay.BasicPay + dblStatutory + dblAdditionsQualifying - dblDeductionsQualifying, _
+                                        dblPensionablePay3, dblPensionablePay4)
+            dblErPensionablePay3 = dblPensionablePay3
+
+            Call CalculatePensionConts(dblPensionablePay, dblPensionablePay2, dblErPensionablePay, dblErPensionablePay2, objPAYEX, _
+                                       dblEeMain, dblErMain, dblEeAdd, dblErAdd, dblEeNICRebate, dblErNICRebate, blnAPP, _
+                                       dblAEEe, dblAEEr, dblPensionablePay3, dblErPensionablePay3, dblAVCAEEe, blnRefund)
+
+            If lngCalculationType = qgCalculationTypeEnum.qgCalculationTypeNetToGross Then
+                Call CalculateNetToGross(objPAYEX, True)
+            Else
+                objPAYEX.PAYE()
+            End If
+        End If
+
+        If objPAYEX.PAYErr <> 0 Then
+            Err.Raise(vbObjectError + 1, "frmMain.Calculate", "Error " & objPAYEX.PAYErr & " - " & GetPAYEDLLErrorDescription(objPAYEX.PAYErr) & " occurred in PAYE DLL")
+        End If
+
+        ' Attachment of earnings orders come off the net pay the engine has worked out.
+        If mcolPayAEOs.Count > 0 Then
+            Call AnalyseAEOs(dblAEODeductions, objPAYEX, mObjPay, 0)
+            objPAYEX.DedNoTaxNoNIC = objPAYEX.DedNoTaxNoNIC + dblAEODeductions
+            objPAYEX.NetPay = objPAYEX.NetPay - dblAEODeductions
+        End If
+
+        Call CopyPAYEData(objPAYEX, objPAYEData, False, dblUmbrellaEmployersNIC)
+        Call ProcessNIHoliday(objPAYEX, objPAYEData)
+        Call CalculateSMPSAPSPPReclaim(objPAYEX, objPAYEData)
+        Call UpdatePayObjectWithPAYEResults(objPAYEData, False)
+        Call PopulateResults(objPAYEData)
+
+        Calculated = True
+        HasBeenCalculated = True
+        Calculate = True
+
+        Exit Function
+
+ErrLabel:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "frmMain.Calculate"
+            DisplayErrorMessage(Err)
         End With
 
     End Function

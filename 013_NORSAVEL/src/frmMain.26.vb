@@ -31,13 +31,13 @@ Partial Friend Class frmMain
         Dim objForm As frmMDI
         Dim colEmployeeAdd As clsEmployeeAdditionDeductions
         Dim colAdds As clsAdditionDeductions
-        Dim objPayAdd As clsPayAdditionDeduction
-        Dim objEmpAdd As clsEmployeeAdditionDeduction
+        Dim objPayAdd As VELRERIX.clsPayAdditionDeduction
+        Dim objEmpAdd As VELRERIX.clsEmployeeAdditionDeduction
         Dim dblAmount As Double
         Dim dblAdditions As Double
         Dim lngHolidayFactor As Integer
         Dim lngNoPayWks As Integer
-        Dim frmMDIForms As FormCollection = My.Application.OpenForms
+        Dim frmMDIForms As FormCollection = Application.OpenForms
         objForm = frmMDIForms.Item("frmMDI")
 
         ' Returns True on every path that finishes; errors are raised to the caller instead.
@@ -246,7 +246,7 @@ Err_Handler:
         Dim blnOK As Boolean
         Dim objForm As frmMDI
         Dim objAdds As clsAdditionDeductions
-        Dim objPayAdd As clsPayAdditionDeduction
+        Dim objPayAdd As VELRERIX.clsPayAdditionDeduction
         Dim dblHolidayCredits As Double
         Dim dblHolidayPay As Double
         Dim dblAdditions As Double
@@ -261,7 +261,7 @@ Err_Handler:
         Dim dblQualifyingEarnings As Double
         Dim dblAmount As Double
         Dim dblHours As Double
-        Dim frmMDIForms As FormCollection = My.Application.OpenForms
+        Dim frmMDIForms As FormCollection = Application.OpenForms
         objForm = frmMDIForms.Item("frmMDI")
 
         dblAdditions = 0
@@ -536,10 +536,10 @@ Err_Handler:
         Dim objAdds As clsAdditionDeductions
         Dim dblAmount As Double
         Dim dblDeductionBF As Double
-        Dim objEmpAdd As clsEmployeeAdditionDeduction
+        Dim objEmpAdd As VELRERIX.clsEmployeeAdditionDeduction
         Dim dblTaxAllowableNICAllowable As Double
         Dim dblTaxAllowableNoNICAllowable As Double
-        Dim objPayAdd As clsPayAdditionDeduction
+        Dim objPayAdd As VELRERIX.clsPayAdditionDeduction
         Dim dblTaxAllowableYesNICAllowableYes As Double
         Dim dblTaxAllowableYesNICAllowableNo As Double
         Dim dblTaxAllowableNoNICAllowableYes As Double

@@ -309,8 +309,8 @@ Partial Friend Class frmMain
                         gobjGlobalData.CurrentEmployee.IrregularPayment = True
                         ' Only an unchanged portal row is marked as amended, so any other status
                         ' is kept.
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = TPortalRecordStatus.Unchanged Then _
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = TPortalRecordStatus.Amended
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then _
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                         lblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 

@@ -932,7 +932,7 @@ Partial Friend Class frmMain
         ' ContributionFailed only when the pension fund API is in use for the employee and either
         ' the employee has an active AE pension or that last row has a negative MPEE or MPER.
         If IsNothing(pension) Then
-            mObjPay.enmContributionSubmissionStatus = enmContributionSubmissionStatus.NotSet
+            mObjPay.enmContributionSubmissionStatus = GalneRen.Payroll.Enums.SubmissionStatus.None
         Else
             'Contribution submission when employer is not using bulkupload
             If IsPensionFundApiInUseForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee) And _
@@ -940,11 +940,11 @@ Partial Friend Class frmMain
                  pension.MPEE < 0 Or _
                  pension.MPER < 0) Then
 
-                mObjPay.enmContributionSubmissionStatus = enmContributionSubmissionStatus.ContributionFailed
+                mObjPay.enmContributionSubmissionStatus = GalneRen.Payroll.Enums.SubmissionStatus.Failed
 
             Else
 
-                mObjPay.enmContributionSubmissionStatus = enmContributionSubmissionStatus.NotSet
+                mObjPay.enmContributionSubmissionStatus = GalneRen.Payroll.Enums.SubmissionStatus.None
             End If
         End If
 
@@ -1062,15 +1062,15 @@ Partial Friend Class frmMain
                                     If Not gobjGlobalData.CurrentEmployee.ActiveAEPension And gobjGlobalData.CurrentEmployee.JobholderOptOut < #1/1/1901# And Not HasPensionBeenEnded(gobjGlobalData.CurrentEmployee.PKEmployee) Then
                                         'checks added for enrollment after ceased is false or not
                                         If Not gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging Or (gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging And mblnEnrolledAfterCeasedQualifyingScheme) Then
-                                            If gobjGlobalData.CurrentEmployee.AECategory = enmAECategory.AdditionalNonActiveMember Then
+                                            If gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EntitledWorker Then
                                                 If Not LatestAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, 9) Then
                                                     SetAutoEnrolHistory(lblnSavePay, dtmPRPStartDate, 9, mObjPay.PKPay, ldtmDefaultValue)
                                                 End If
-                                            ElseIf gobjGlobalData.CurrentEmployee.AECategory = enmAECategory.ActiveMember Then
+                                            ElseIf gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.NonEligibleJobholder Then
                                                 If Not LatestAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, 8) Then
                                                     SetAutoEnrolHistory(lblnSavePay, dtmPRPStartDate, 8, mObjPay.PKPay, ldtmDefaultValue)
                                                 End If
-                                            ElseIf gobjGlobalData.CurrentEmployee.AECategory = enmAECategory.NonEligibleWorker Then
+                                            ElseIf gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker Then
                                                 If Not LatestAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, 13) Then
                                                     ' The date for this history entry is chosen as
                                                     ' follows. If the employee is under 16 or 75 and

@@ -103,15 +103,15 @@ Partial Friend Class frmMain
                 'holiday taken (hours)
                 udtEmployeeHoliday.dblHolidayHoursTaken = objPayHoliday.HolidayTaken
                 'TFS20595 - if holiday type holiday then set absence
-                udtEmployeeHoliday.lngenmAbsenceType = CInt(EnumAbsenceTypes.Holiday_Hours)
+                udtEmployeeHoliday.lngenmAbsenceType = CInt(GalneRen.Payroll.Enums.AbsenceType.HolidayHours)
             ElseIf objPayHoliday.HolidayGPPer > 0 Then
                 'If user is enabled for GPP then what will have been uploaded will be in £ and the default type
-                udtEmployeeHoliday.lngenmAbsenceType = CInt(EnumAbsenceTypes.GPP_Holiday)
+                udtEmployeeHoliday.lngenmAbsenceType = CInt(GalneRen.Payroll.Enums.AbsenceType.HolidayCredits)
             Else
                 'holiday taken (days)
                 udtEmployeeHoliday.dblHolidayTaken = objPayHoliday.HolidayTaken
                 'TFS20595 - if holiday type holiday then set absence
-                udtEmployeeHoliday.lngenmAbsenceType = CInt(EnumAbsenceTypes.Holiday)
+                udtEmployeeHoliday.lngenmAbsenceType = CInt(GalneRen.Payroll.Enums.AbsenceType.HolidayDays)
             End If
 
             objPayHoliday = Nothing
@@ -163,7 +163,7 @@ Err_Handler:
                     ' Does End Date fall within the Pay reference period
                     If CDate2Julian(objEmployeePensionFund.PensionEndDate) >= CDate2Julian(vdtmPayReferenceStartDate) And CDate2Julian(objEmployeePensionFund.PensionEndDate) <= CDate2Julian(vdtmPayReferenceEndDate) Then
                         ' set AP001 History
-                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, EnumAEHistoryType.AP001, mObjPay.PKPay, CDate(objEmployeePensionFund.PensionEndDate))
+                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded, mObjPay.PKPay, CDate(objEmployeePensionFund.PensionEndDate))
                     Else
                         ' End dates before this pay reference period are recorded only when
                         ' HasPensionBeenEnded is False for the current employee. That check is
@@ -175,7 +175,7 @@ Err_Handler:
                             ' Check if PensionEndDate has already been processed.
                             If HasPensionBeenEnded(gobjGlobalData.CurrentEmployee.PKEmployee) = False Then
                                 ' set AP001 History
-                                SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, EnumAEHistoryType.AP001, mObjPay.PKPay, CDate(objEmployeePensionFund.PensionEndDate))
+                                SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded, mObjPay.PKPay, CDate(objEmployeePensionFund.PensionEndDate))
                             End If
                         End If
                     End If
@@ -212,7 +212,7 @@ Err_Handler:
         '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
 
         Dim blnReturn As Boolean = True
-        Dim objPayAbsence As clsPayAbsence
+        Dim objPayAbsence As VELRERIX.clsPayAbsence
         Dim udtEmployeeAbsence As dstEmployeeAbsence.tblEmployeeAbsenceRow
         Dim dtbEmployeeAbsence As New dstEmployeeAbsence.tblEmployeeAbsenceDataTable
         Dim dalEmployeeAbsence As New clsEmployeeAbsence
@@ -254,7 +254,7 @@ Err_Handler:
 
                 'Absence Type - TFS 10298 Part (ii) and 10680 Part (b)
                 If objPayAbsence.AbsenceAuthorised Then
-                    udtEmployeeAbsence.lngenmAbsenceType = CInt(EnumAbsenceTypes.Authorised_Leave)
+                    udtEmployeeAbsence.lngenmAbsenceType = CInt(GalneRen.Payroll.Enums.AbsenceType.AuthorisedHoliday)
                 Else
                     ' Any absence not flagged as authorised is stored with type mint_RTI_OFF
                     ' (10) instead of a named EnumAbsenceTypes value.
@@ -296,7 +296,7 @@ Err_Handler:
     ''' </summary>
     Private Function SavePayUserNotifications()
 
-        Dim objPayPensionFund As New clsPayPensionFund
+        Dim objPayPensionFund As New BRASAVEL.clsPayPensionFund
         Dim dtbPayPensionFund As New dstPayPensionFund.tblPayPensionFundDataTable
         Dim dsrPayPensionFund As dstPayPensionFund.tblPayPensionFundRow
         Dim strAvailableIssue As String = ""
@@ -343,10 +343,10 @@ Err_Handler:
         Dim objCompanyTwoWeeks As clsCompanyTwoWeeks
         Dim objCompanyWeeks As clsCompanyWeeks
         Dim strPayFrequency As String = ""
-        Dim objCompanyFourWeek As clsCompanyFourWeek
-        Dim objCompanyMonth As clsCompanyMonth
-        Dim objCompanyTwoWeek As clsCompanyTwoWeek
-        Dim objCompanyWeek As clsCompanyWeek
+        Dim objCompanyFourWeek As VELRERIX.clsCompanyFourWeek
+        Dim objCompanyMonth As VELRERIX.clsCompanyMonth
+        Dim objCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek
+        Dim objCompanyWeek As VELRERIX.clsCompanyWeek
         Dim blnReturn As Boolean = False
 
         'PRQA S 1040 1
@@ -453,10 +453,10 @@ Err_Handler:
         Dim objCompanyTwoWeeks As clsCompanyTwoWeeks
         Dim objCompanyWeeks As clsCompanyWeeks
         Dim strPayFrequency As String = ""
-        Dim objCompanyFourWeek As clsCompanyFourWeek
-        Dim objCompanyMonth As clsCompanyMonth
-        Dim objCompanyTwoWeek As clsCompanyTwoWeek
-        Dim objCompanyWeek As clsCompanyWeek
+        Dim objCompanyFourWeek As VELRERIX.clsCompanyFourWeek
+        Dim objCompanyMonth As VELRERIX.clsCompanyMonth
+        Dim objCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek
+        Dim objCompanyWeek As VELRERIX.clsCompanyWeek
         Dim blnReturn As Boolean = False
 
         'PRQA S 1040 1

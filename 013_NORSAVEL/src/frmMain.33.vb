@@ -30,7 +30,7 @@ Partial Friend Class frmMain
                     ldtmPostponeDate = vdtmPayReferenceStartDate
 
                     ' The enrolment row is written before the Date22 or Assessment row.
-                    SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, eEnumAEHistoryType.Enrolment, mObjPay.PKPay, gobjGlobalData.CurrentEmployee.OptInEnrolment)
+                    SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled, mObjPay.PKPay, gobjGlobalData.CurrentEmployee.OptInEnrolment)
 
                     ReturnDatesPrePostPonement(vdtmPayReferenceStartDate, vdtmPayReferenceEndDate, mObjPay.FKLUPayFrequency, ldtemReturnDateNextPeriod, ldtmReturnDateThisPeriod)
 
@@ -41,11 +41,11 @@ Partial Friend Class frmMain
                         ' a period starting 01/03/2024 gives 15/03/2024. DateAdd turns a 29
                         ' February birthday into 28 February in a non-leap year.
                         ldtmJob22Birthday = DateAdd(DateInterval.Year, vdtmPayReferenceStartDate.Year - gobjGlobalData.CurrentEmployee.DOB.Year, gobjGlobalData.CurrentEmployee.DOB.Date)
-                        SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, eEnumAEHistoryType.Date22, mObjPay.PKPay, ldtmAssesmentDate)
+                        SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22, mObjPay.PKPay, ldtmAssesmentDate)
                     Else
                         ' ldtmAssesmentDate is never reassigned, so every Date22 and Assessment
                         ' row here passes 1/1/1900.
-                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, eEnumAEHistoryType.Assessment, mObjPay.PKPay, ldtmAssesmentDate)
+                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsWorker, mObjPay.PKPay, ldtmAssesmentDate)
                     End If
                 Else
                     'assesment date is not in the future - store 22 birthday
@@ -55,10 +55,10 @@ Partial Friend Class frmMain
                     ' both ends.
                     If CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(vdtmPayReferenceEndDate) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(vdtmPayReferenceStartDate) Then
                         ldtmJob22Birthday = DateAdd(DateInterval.Year, vdtmPayReferenceStartDate.Year - gobjGlobalData.CurrentEmployee.DOB.Year, gobjGlobalData.CurrentEmployee.DOB.Date)
-                        SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, eEnumAEHistoryType.Date22, mObjPay.PKPay, ldtmAssesmentDate)
+                        SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22, mObjPay.PKPay, ldtmAssesmentDate)
                         lblnDone = True
                     Else
-                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, eEnumAEHistoryType.Assessment, mObjPay.PKPay, ldtmAssesmentDate)
+                        SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsWorker, mObjPay.PKPay, ldtmAssesmentDate)
                         lblnDone = True
                     End If
 
@@ -97,9 +97,9 @@ ErrHandler:
                     ' Enrolment seen decides. A later enrolment therefore clears an earlier cease.
                     ' With no history at all, the result is False.
                     Select Case lobjAutoEnrolHistory.AutoEnrolType
-                        Case eEnumAEHistoryType.CeaseMembership
+                        Case GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded
                             HasPensionBeenEnded = True
-                        Case eEnumAEHistoryType.Enrolment
+                        Case GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled
                             HasPensionBeenEnded = False
                     End Select
                 Next
@@ -130,7 +130,7 @@ ErrHandler:
             With lcolAutoEnrolHistorys
                 For Each lobjAutoEnrolHistory In .CollectionObj
                     Select Case lobjAutoEnrolHistory.AutoEnrolType
-                        Case eEnumAEHistoryType.Postpone
+                        Case GalneRen.AutoEnrolment.Enums.Activities.PostponementApplied
                             ' Any single Postpone record is enough, so the loop stops at the first
                             ' one.
                             JobHolderHasBeenPostponened = True
@@ -164,7 +164,7 @@ ErrHandler:
             With lcolAutoEnrolHistorys
                 For Each lobjAutoEnrolHistory In .CollectionObj
                     Select Case lobjAutoEnrolHistory.AutoEnrolType
-                        Case eEnumAEHistoryType.OptOut
+                        Case GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment
                             ' Gives the date of the first OptOut record found. The argument is
                             ' left unchanged when there is none.
                             rdtmDateOPtedOut = lobjAutoEnrolHistory.TypeDate
@@ -198,11 +198,11 @@ ErrHandler:
 
             With lcolAutoEnrolHistorys
                 For Each lobjAutoEnrolHistory In .CollectionObj
-                    If lobjAutoEnrolHistory.AutoEnrolType = eEnumAEHistoryType.Assessment Or _
-                        lobjAutoEnrolHistory.AutoEnrolType = eEnumAEHistoryType.Date22 Or _
-                        lobjAutoEnrolHistory.AutoEnrolType = eEnumAEHistoryType.Enrolment Or _
-                        lobjAutoEnrolHistory.AutoEnrolType = eEnumAEHistoryType.MasterAssessment Or _
-                        lobjAutoEnrolHistory.AutoEnrolType = eEnumAEHistoryType.Join_AE_DB_Reg_No_Contributions And gobjGlobalData.CurrentEmployee.QualTransferToAE Then
+                    If lobjAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsWorker Or _
+                        lobjAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22 Or _
+                        lobjAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Or _
+                        lobjAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled Or _
+                        lobjAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.DBTransitionalPeriodApplied And gobjGlobalData.CurrentEmployee.QualTransferToAE Then
                         EmployeHasBeenEnroled = True
                         Exit For
                     End If
@@ -321,9 +321,9 @@ ErrHandler:
                                     If Not HasBeenCalculated Then
                                         'This indicates the first time so the pay deduction amount will show.
                                         'If there is a new pay balance then reflect the difference in the loan amount
-                                        If gobjGlobalData.CurrentEmployee.LastPayStatus <> ePayStatus.lngStatus_CM_Started And _
-                                            gobjGlobalData.CurrentEmployee.LastPayStatus <> ePayStatus.lngStatus_CM_Complete And _
-                                            gobjGlobalData.CurrentEmployee.LastPayStatus <> ePayStatus.lngStatus_Cancelled Then
+                                        If gobjGlobalData.CurrentEmployee.LastPayStatus <> modEnums.qgPayStatus.qgPayStatusOpened And _
+                                            gobjGlobalData.CurrentEmployee.LastPayStatus <> modEnums.qgPayStatus.qgPayStatusClosed And _
+                                            gobjGlobalData.CurrentEmployee.LastPayStatus <> modEnums.qgPayStatus.qgPayStatusSuperseded Then
 
                                             lobjPayAdditionDeduction.Amount = CDbl(FormatString(ldblOutstandingBalance, mstr_CURRENCY_FORMAT))
                                         End If

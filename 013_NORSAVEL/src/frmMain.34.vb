@@ -24,8 +24,8 @@ Partial Friend Class frmMain
                                     ByVal vdblAdditions As Double, _
                                     ByVal vblnFoundPayHistory As Boolean) As Boolean
 
-        Dim objPayAEO As clsPayAEO
-        Dim objEmployeeAEO As clsEmployeeAEO
+        Dim objPayAEO As VELRERIX.clsPayAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
         Dim objLUAEOs As clsLUAEOs
         Dim colLUPayrollStatuss As clsLUPayrollStatuss
         Dim dblProtectedEarnings As Double
@@ -84,7 +84,7 @@ Partial Friend Class frmMain
 
                                 Dim objCompanyWeeks As New clsCompanyWeeks
                                 If gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(CInt(gobjGlobalData.CurrentEmployee.FKCompany), objCompanyWeeks) Then
-                                    For Each objCompanyWeek As clsCompanyWeek In objCompanyWeeks.CollectionObj
+                                    For Each objCompanyWeek As VELRERIX.clsCompanyWeek In objCompanyWeeks.CollectionObj
                                         If objCompanyWeek.WeekNumber = Pay.TaxWM Then
                                             dtmStartDate = objCompanyWeek.WeekStartDate
                                             dtmEndDate = objCompanyWeek.WeekEndDate
@@ -97,7 +97,7 @@ Partial Friend Class frmMain
 
                                 Dim objCompanyTwoWks As New clsCompanyTwoWeeks
                                 If gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(CInt(gobjGlobalData.CurrentEmployee.FKCompany), objCompanyTwoWks) Then
-                                    For Each objCompanyTwoWk As clsCompanyTwoWeek In objCompanyTwoWks.CollectionObj
+                                    For Each objCompanyTwoWk As VELRERIX.clsCompanyTwoWeek In objCompanyTwoWks.CollectionObj
                                         If objCompanyTwoWk.WeekNumber = Pay.TaxWM Then
                                             dtmStartDate = objCompanyTwoWk.WeekStartDate
                                             dtmEndDate = objCompanyTwoWk.WeekEndDate
@@ -110,7 +110,7 @@ Partial Friend Class frmMain
 
                                 Dim objCompanyFourWks As New clsCompanyFourWeeks
                                 If gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(CInt(gobjGlobalData.CurrentEmployee.FKCompany), objCompanyFourWks) Then
-                                    For Each objCompanyFourWk As clsCompanyFourWeek In objCompanyFourWks.CollectionObj
+                                    For Each objCompanyFourWk As VELRERIX.clsCompanyFourWeek In objCompanyFourWks.CollectionObj
                                         If objCompanyFourWk.WeekNumber = Pay.TaxWM Then
                                             dtmStartDate = objCompanyFourWk.WeekStartDate
                                             dtmEndDate = objCompanyFourWk.WeekEndDate
@@ -123,7 +123,7 @@ Partial Friend Class frmMain
 
                                 Dim objCompanyMonths As New clsCompanyMonths
                                 If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), objCompanyMonths) Then
-                                    For Each objCompanyMonth As clsCompanyMonth In objCompanyMonths.CollectionObj
+                                    For Each objCompanyMonth As VELRERIX.clsCompanyMonth In objCompanyMonths.CollectionObj
                                         If objCompanyMonth.MonthNumber = Pay.TaxWM Then
                                             dtmStartDate = objCompanyMonth.MonthStartDate
                                             dtmEndDate = objCompanyMonth.MonthEndDate
@@ -323,7 +323,7 @@ PROC_ERR:
 
         Dim objPays As New clsPays
         Dim objPaysOnEntity As New clsPays
-        Dim objPay As New clsPay
+        Dim objPay As New VELRERIX.clsPay
         Dim dblCalcedBalance As Double
 
         On Error GoTo PROC_ERR
@@ -357,7 +357,7 @@ PROC_ERR:
 
                         For Each objPay In objPaysOnEntity.CollectionObj
 
-                            If objPay.PayStatus = PayStatusEnum.qgPayStatusSaved And objPay.PayWM = objPays.Item(1).PayWM Then
+                            If objPay.PayStatus = modEnums.qgPayStatus.qgPayStatusSaved And objPay.PayWM = objPays.Item(1).PayWM Then
 
                                 HasBeenCalculated = False
                                 Exit For
@@ -463,7 +463,7 @@ PROC_ERR:
         Dim strStaffNo As String
 
         Dim lngMsgBoxRes As Integer
-        Dim objPay As clsPay
+        Dim objPay As VELRERIX.clsPay
 
         strPayFrequency = ""
         strStaffNo = ""
@@ -495,7 +495,7 @@ PROC_ERR:
             End Select
 
             ' A leaver always gets a new pay record, even for the current period.
-            If gobjGlobalData.CurrentEmployee.LastPayStatus = qgPayrollStatusLeft Then
+            If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayrollStatus.qgNICPayrollStatusLeft Then
                 .PKPay = -1
             End If
 
@@ -514,31 +514,31 @@ PROC_ERR:
             ' If the frequency is not matched, the increment stays 0 and the period does not
             ' advance.
             Select Case gobjGlobalData.PayFrequency
-                Case PayFrequencyEnum.qgPayFrequency1Week
+                Case qgPayFrequencyEnum.qgPayFrequencyWeekly
                     lngPayWMIncrement = 1
                     strPayFrequency = "Week"
 
-                Case PayFrequencyEnum.qgPayFrequency2Week
+                Case qgPayFrequencyEnum.qgPayFrequency2Weekly
                     lngPayWMIncrement = 2
                     strPayFrequency = "Week"
 
-                Case PayFrequencyEnum.qgPayFrequency4Week
+                Case qgPayFrequencyEnum.qgPayFrequency4Weekly
                     lngPayWMIncrement = 4
                     strPayFrequency = "Week"
 
-                Case PayFrequencyEnum.qgPayFrequency1Month
+                Case qgPayFrequencyEnum.qgPayFrequencyMonthly
                     lngPayWMIncrement = 1
                     strPayFrequency = "Month"
 
-                Case PayFrequencyEnum.qgPayFrequency3Monthly
+                Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
                     lngPayWMIncrement = 3
                     strPayFrequency = "Month"
 
-                Case PayFrequencyEnum.qgPayFrequency6Monthly
+                Case qgPayFrequencyEnum.qgPayFrequencyHalfYearly
                     lngPayWMIncrement = 6
                     strPayFrequency = "Month"
                 'rti quarterly
-                Case PayFrequencyEnum.qgPayFrequencyQuarterly
+                Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
                     ' The quarterly frequency advances by mint_RTI_UNPAID (12) periods rather than
                     ' 3.
                     lngPayWMIncrement = Me.mint_RTI_UNPAID
@@ -560,8 +560,8 @@ PROC_ERR:
                     ' Deceased and calculated-leaver employees stay on their last period instead
                     ' of advancing. Otherwise, for example, last PayWM 5 on a 2-weekly frequency
                     ' gives 7.
-                    If gobjGlobalData.CurrentEmployee.LastPayStatus = qgPayrollStatusDeceased Or _
-                    gobjGlobalData.CurrentEmployee.LastPayStatus = qgPayrollStatusCalcLeft Then
+                    If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayrollStatus.qgNICPayrollStatusDeceased Or _
+                    gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayrollStatus.qgNICPayrollStatusCalcLeft Then
                         .TaxWM = gobjGlobalData.CurrentEmployee.LastTaxWM
                         .PayWM = gobjGlobalData.CurrentEmployee.LastPayWM
                     Else
@@ -621,7 +621,7 @@ PROC_ERR:
 
             ' Brought-forward values are loaded for every new period and for leavers, but not when
             ' recalculating the current period of an employee still on the payroll.
-            If vlngPayPeriod <> qgPayPeriodEnum.qgPayPeriodCurrent Or gobjGlobalData.CurrentEmployee.LastPayStatus = qgPayrollStatusLeft Then
+            If vlngPayPeriod <> qgPayPeriodEnum.qgPayPeriodCurrent Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayrollStatus.qgNICPayrollStatusLeft Then
                 AssignBFValues(CInt(lngCurrPayWM))
             End If
 

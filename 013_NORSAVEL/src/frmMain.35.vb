@@ -94,7 +94,7 @@ Partial Friend Class frmMain
 
         'Update gross for tax in the pay table in the database - AE/MC
         '-------------------------------------------------------------
-        If gobjGlobalData.CurrentCompany.CalculationType = QTACPL.qgCalcType.qg_AEMC Then
+        If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeAEMC Then
             objPay.TaxGrs = robjPAYEData.GrossForTax
         Else
             objPay.TaxGrs = robjPAYEData.GrossForTax
@@ -761,10 +761,10 @@ Err_Handler:
 
             'Update employee table in db
             'Amended to ensure an add does not take place unnecesarily
-            If mobjEmployee.enmPortalRowStatus = qgRowStatusEnum.qg_rsAdded Then
+            If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate Then
                 ' The row was loaded from the database, so an Added status is turned into
                 ' Modified. This stops the update from inserting a second employee.
-                mobjEmployee.enmPortalRowStatus = qgRowStatusEnum.qg_rsModified
+                mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
 

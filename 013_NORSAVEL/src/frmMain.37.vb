@@ -348,7 +348,7 @@ ErrHandler:
                 ' 1234 (no decimal point) gives "123" & "0.00" = 1230.00. The tens-and-above
                 ' digits are kept and the units digit drops to 5 or 0, so this always rounds down
                 ' to a multiple of 5.
-                intDecimalPointPosition = InStr(1, vdblValueToRound, ".")
+                intDecimalPointPosition = InStr(1, CStr(vdblValueToRound), ".")
                 If intDecimalPointPosition = 0 Then
                     If CDbl(RightString(vdblValueToRound, 1)) >= 5 Then
                         strValueToReturn = LeftString(vdblValueToRound, Len(Trim(vdblValueToRound)) - 1) & "5.00"

@@ -18,6 +18,9 @@ Imports System.Xml.Schema
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
+    ' Position reached in the employee list by save-and-next; kept between clicks.
+    Private w As Integer
+
     ''' <summary>
     ''' Always asks whether to save. Yes saves as Final if calculated, otherwise as LeaveLocked. No
     ''' discards the calculation and releases the employee lock. Afterwards a cancelled AE pension
@@ -530,7 +533,7 @@ ErrorHandler:
 
         ldtToday = Today()
         ' Reset on every save, so a reason from an earlier save of this pay does not carry over.
-        mObjPay.LateSubmissionReason = modEnums.qgLateReason.qgLateReasonNotSet
+        mObjPay.LateSubmissionReason = modEnums.qgLateReasonForSubmission.qgeReasonNone
 
         ' Subcontractors never get a late reason. With MicroEmployerTempRelaxation the reason is
         ' fixed. Otherwise the user is asked only in QPay mode, when the pay date is before today
@@ -540,7 +543,7 @@ ErrorHandler:
                 If gobjGlobalData.CurrentEmployee.ImpracticalToReportWork = False _
                   And CDate2Julian(mObjPay.PayDate) < CDate2Julian(ldtToday) _
                   And gobjGlobalData.CurrentUser.QPayMode = True Then
-                    mObjPay.LateSubmissionReason = modEnums.qgLateReason.qgLateReasonNotSet
+                    mObjPay.LateSubmissionReason = modEnums.qgLateReasonForSubmission.qgeReasonNone
                     lfrmLateSubmissionReason = New frmLateSubmissionReason
                     lfrmLateSubmissionReason.Paydate = mObjPay.PayDate
                     lfrmLateSubmissionReason.ShowDialog()
@@ -548,7 +551,7 @@ ErrorHandler:
                     lfrmLateSubmissionReason = Nothing
                 End If
             Else
-                mObjPay.LateSubmissionReason = modEnums.qgLateReason.qgLateReasonInstalationOfQ1_13Payroll
+                mObjPay.LateSubmissionReason = modEnums.qgLateReasonForSubmission.qgeReasonProblemWithPayRollSoftware
             End If
         End If
 

@@ -234,14 +234,10 @@ LocalErr:
         Dim blnOk As Boolean
         Dim frmThis As frmMDI
         Dim col As System.Windows.Forms.FormCollection
-        With System.Windows.Forms.Application
-
-            col = .OpenForms
+        col = System.Windows.Forms.Application.OpenForms
             ' frmMDI is looked up by name among the open forms. If it is not open, frmThis is
             ' Nothing and the first use of it goes to LocalErr.
             frmThis = col.Item("frmMDI")
-
-        End With
 
         ' A right click only records the node. A left click on an employee records it below.
         If vblnRightButton Then

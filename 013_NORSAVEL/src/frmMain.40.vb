@@ -162,7 +162,7 @@ lngErrorHandler:
         eventArgs.Cancel = Cancel
 
     End Sub
-    Private Sub txtP45TaxableGross_TextChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtP45TaxableGross_TextChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtP45TaxableGross.TextChanged
 
         ' Text set while the form is being filled does not mark it dirty.
         If Me.Populated() = True Then
@@ -175,10 +175,10 @@ lngErrorHandler:
         End If
 
     End Sub
-    Private Sub txtP45TaxableGross_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtP45TaxableGross_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtP45TaxableGross.Enter
         SelectText(Me.txtP45TaxableGross, 0)
     End Sub
-    Private Sub txtP45TaxableGross_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtP45TaxableGross_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtP45TaxableGross.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         Dim strTooltipText As String = ""
         Dim blnIsClear As Boolean
@@ -201,7 +201,7 @@ lngErrorHandler:
             eventArgs.Handled = True
         End If
     End Sub
-    Private Sub txtP45TaxableGross_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub txtP45TaxableGross_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtP45TaxableGross.Validating
         Dim blnIsClear As Boolean
         Dim blnCancel As Boolean = eventArgs.Cancel
         Dim strTooltipText As String = ""
@@ -216,13 +216,13 @@ lngErrorHandler:
 
         eventArgs.Cancel = blnCancel
     End Sub
-    Private Sub txtP45TaxPaid_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtP45TaxPaid_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtP45TaxPaid.TextChanged
         Me.Dirty() = True
     End Sub
-    Private Sub txtP45TaxPaid_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtP45TaxPaid_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtP45TaxPaid.Enter
         SelectText(Me.txtP45TaxPaid, 0)
     End Sub
-    Private Sub txtP45TaxPaid_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtP45TaxPaid_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtP45TaxPaid.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 
         KeyAscii = ValidDigit(KeyAscii, False, True)
@@ -231,7 +231,7 @@ lngErrorHandler:
             eventArgs.Handled = True
         End If
     End Sub
-    Private Sub txtP45TaxPaid_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub txtP45TaxPaid_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtP45TaxPaid.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
         FormatNumber_Renamed(Me.txtP45TaxPaid, 2)

@@ -30,11 +30,11 @@ Partial Friend Class frmMain
         Dim intLastPKPay As Integer
         Dim intPay As Integer
         Dim colPayAEO As clsPayAEOs
-        Dim objPayAEO As clsPayAEO
-        Dim objEmployeeAEO As clsEmployeeAEO
+        Dim objPayAEO As VELRERIX.clsPayAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
         Dim blnPayAEOfound As Boolean
         Dim blnRestoreReturnStatus As Boolean
-        Dim objCurrentAEO As clsPayAEO
+        Dim objCurrentAEO As VELRERIX.clsPayAEO
 
         'Only Adjust for last Pay within the Payroll. Dont adjust if the Last Pay is WoC
         For intPay = 1 To vcolPays.Count - 1
@@ -141,8 +141,8 @@ PROC_ERR:
 
         On Error GoTo PROC_ERR
 
-        Dim objPayAEO As clsPayAEO
-        Dim objEmployeeAEO As clsEmployeeAEO
+        Dim objPayAEO As VELRERIX.clsPayAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
         Dim intEmployeeAEOCount As Integer
         Dim intEmployeeAEO As Integer
         Dim intPayAEOCount As Integer

@@ -47,9 +47,9 @@ Partial Friend Class frmMain
             objPayAEOs = New clsPayAEOs
             If gobjVELRERIX.TorteTecSelectPayAEOSForEmployeeAEO(vobjEmployeeAEO.PKEmployeeAEO, objPayAEOs) Then
 
-                If gobjGlobalData.CurrentEmployee.LastPayStatus = PaymentStatus.enuNotPaid Or _
-                gobjGlobalData.CurrentEmployee.LastPayStatus = PaymentStatus.enuPaymentError Or _
-                gobjGlobalData.CurrentEmployee.LastPayStatus = PaymentStatus.enuZeroNetPayWithTaxableBenefits Then
+                If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Or _
+                gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusPaymentError Or _
+                gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusZeroNetPayWithTaxableBenefits Then
 
                     ' With an end-of-year record and only one PayAEO, the brought-forward figures
                     ' come from the end-of-year record instead of an earlier pay.
@@ -408,7 +408,7 @@ YearChangedReset_Err:
                 Or mObjPay.SSP > 0 Then
 
             Select Case BasicPayAdjustment
-                Case BasicPayConstants.enuStandard
+                Case qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentReduceBasicPay
 
                     ' Phase 4 - add shared PL to grossToNet (when Qpay add mode)
 
@@ -433,13 +433,13 @@ YearChangedReset_Err:
                         txtBasicRate.Text = "0.00"
                     End If
 
-                Case BasicPayConstants.enuNoBasic
+                Case qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentZeroiseBasicPay
 
                     txtBasicPay.Text = "0.00"
                     txtBasicHours.Text = "0.00"
                     txtBasicRate.Text = "0.00"
 
-                Case BasicPayConstants.enuCustom
+                Case qgSSPBasicAdjustmentEnum.qgSSPBasicAdjustmentNoAdjustment
 
                     ' set default values for salary value, hours and rate
                     Call SetUpBasicPay()
@@ -486,7 +486,7 @@ PopulateGrossToNet_Err:
         Select Case gobjGlobalData.PayFrequency
             ' Frequencies not matched here keep the salary set above, with hours and rate left
             ' unchanged.
-            Case PayFrequencyConstants.enuWeekly, PayFrequencyConstants.enuMonthly, PayFrequencyConstants.enuFourWeekly
+            Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
                 ' If employee is salaried
                 If objEmployee.Salaried = True Then
                     ' do not populate hours and rate
@@ -505,7 +505,7 @@ PopulateGrossToNet_Err:
                 End If
 
             ' Ad hoc pay is a twelfth of Salary, e.g. 24000.00 gives 2000.00.
-            Case PayFrequencyConstants.enuAd_hoc
+            Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone
 
                 txtBasicHours.Text = "0.00"
                 txtBasicRate.Text = FormatString(0, "###################0.0000")

@@ -530,7 +530,7 @@ ErrLabel:
 
         On Error GoTo ErrLabel
 
-        If (gobjGlobalData.CurrentEmployee.LastPayStatus = qgLastPayStatusEnum.qgLastPayStatusLeft Or gobjGlobalData.CurrentEmployee.LastPayStatus = qgLastPayStatusEnum.qgLastPayStatusSuspended Or gobjGlobalData.CurrentEmployee.LastPayStatus = qgLastPayStatusEnum.qgLastPayStatusRejoin) And gobjGlobalData.CurrentEmployee.HolidayGPPer > 0 And Not HasBeenCalculated Then
+        If (gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgLastPayStatusLeft Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgLastPayStatusSuspended Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgLastPayStatusRejoin) And gobjGlobalData.CurrentEmployee.HolidayGPPer > 0 And Not HasBeenCalculated Then
             If mcolPayHolidays.Count > 0 Then
                 lobjPayHoliday = mcolPayHolidays.Item(1)
                 'UPGRADE_NOTE: Object lobjPayHoliday may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'

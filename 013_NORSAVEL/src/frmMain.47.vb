@@ -324,7 +324,7 @@ PopulateBasicPay_Error:
             ' Rule: Retrieve last Pay Rate entered before Pay End Date
 
             ''retrieve Tax Week /Month pay start and end date
-            ReturnPayPeriodStartAndEnd(vlngTaxWM, vlngPKEmployee, ldtePayPeriodStartDate, ldtePayPeriodEndDate, 0, GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.prptPaymentDate)
+            ReturnPayPeriodStartAndEnd(vlngTaxWM, vlngPKEmployee, ldtePayPeriodStartDate, ldtePayPeriodEndDate, 0, GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PRPisPayDate)
 
             For llngIndex = 1 To lclsPayHistorys.Count
                 lclsPayHistory = lclsPayHistorys.Item(llngIndex)

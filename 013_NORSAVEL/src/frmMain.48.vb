@@ -160,7 +160,7 @@ ErrLabel:
         ' The umbrella flag is derived from the calculation type and is left as it was when no
         ' company is selected.
         If gobjGlobalData.CurrentCompany IsNot Nothing Then
-            If gobjGlobalData.CurrentCompany.CalculationType = GalneRen.Licence.Constants.CalculationType.ITSummaryWithMinimumWage Then
+            If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeUmbrella Then
                 gobjGlobalData.CurrentConfiguration.UmbrellaCompany = True
             Else
                 gobjGlobalData.CurrentConfiguration.UmbrellaCompany = False
@@ -296,7 +296,7 @@ ErrLabel:
 			For Each lRow In ldst
 				' Only RTI off (mint_RTI_OFF) and RTI short-term sick rows are copied; other
 				' absence types are ignored here.
-				If lRow.lngenmAbsenceType = mint_RTI_OFF Or lRow.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.RTIShortTermSick Then
+				If lRow.lngenmAbsenceType = mint_RTI_OFF Or lRow.lngenmAbsenceType = GalneRen.Payroll.Enums.AbsenceType.SickPay Then
 					'end date in current period or start date in current period
 					If (lRow.dtmAbsenceEndDate >= mdtmCurrentPeriodStartDate And lRow.dtmAbsenceEndDate <= mdtmCurrentPeriodEndDate) Or (lRow.dtmAbsenceStartDate >= mdtmCurrentPeriodStartDate And lRow.dtmAbsenceStartDate <= mdtmCurrentPeriodEndDate) Then
                         CopyEmployeeAbsenceToPayAbsence(lRow)
@@ -453,7 +453,7 @@ ErrLabel:
             ' In the first period of a new absence, this period is processed in full. Otherwise
             ' only the period end date on the stored absence is moved on.
             If IsNewAbsenceInFirstPeriod(enmAbsenceType, dtmStartDate, dtmEndDate) Then
-                ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.ThisPeriod, dtmStartDate, dtmEndDate)
+                ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.FirstPeriod, dtmStartDate, dtmEndDate)
             Else
                 'We just need to adjust the daily rate etc for this period as it has already been added outside this period
                 objAbsence.UpdateEmployeeCurrentAbsenceWithThisPeriodEndDate(CInt(gobjGlobalData.CurrentCompany.PKCompany), CInt(gobjGlobalData.CurrentEmployee.PKEmployee), CInt(gobjGlobalData.CurrentEmployee.LastPayWM), enmAbsenceType, dtmEndDate, lstMessage)
@@ -463,7 +463,7 @@ ErrLabel:
             If gobjGlobalData.CurrentEmployee.LastPayWM = 0 Then
                 'Absence Could have ended in this period '
                 If BRASAVEL.clsEmployeeAbsence.IsPensionChangeRequiredForAbsenceEndingInFirstPeriod(CInt(gobjGlobalData.CurrentCompany.PKCompany), CInt(gobjGlobalData.CurrentEmployee.PKEmployee), enmAbsenceType, dtmStartDate, dtmEndDate) Then
-                    ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.LastPeriod, dtmStartDate, dtmEndDate)
+                    ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterEnd, dtmStartDate, dtmEndDate)
                 End If
             Else 'NOT IN FIRST PERIOD '
                 ' The stored dates are replaced with the bounds of the last paid period, so that
@@ -471,7 +471,7 @@ ErrLabel:
                 If BRASAVEL.clsEmployeeAbsence.IsPensionChangeRequiredForAbsenceEnding(CInt(gobjGlobalData.CurrentCompany.PKCompany), CInt(gobjGlobalData.CurrentEmployee.PKEmployee), CInt(gobjGlobalData.CurrentEmployee.LastPayWM), enmAbsenceType) Then
                     'PREVIOUS PERIOD EMPLOYEE WAS PAID STAT LEAVE BUT THERE ARE NO OUTSTANDING DAYS, THEREFORE RUN ONLY THE LAST PAY PERIOD TO CALC THE NEW PENSION CONTRIBUTIONS
                     objEmployee.GetStartAndEndPeriodByPeriodAndEmployee(CInt(gobjGlobalData.CurrentCompany.PKCompany), CInt(gobjGlobalData.CurrentEmployee.PKEmployee), CInt(gobjGlobalData.CurrentEmployee.LastPayWM), dtmStartDate, dtmEndDate)
-                    ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.LastPeriod, dtmStartDate, dtmEndDate)
+                    ProcessStatutoryLeaveErPensionContributions(enmAbsenceType, GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterEnd, dtmStartDate, dtmEndDate)
                 End If
             End If
         End If
@@ -500,19 +500,19 @@ ErrLabel:
 
         Try
             Select Case lngenmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.SMP
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
                     dtmStartDate = mcolPaySMPs.Item(1).SMPStartDate
                     dtmEndDate = mcolPaySMPs.Item(mcolPaySMPs.Count).SMPEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SAP
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
                     dtmStartDate = mcolPaySAPs.Item(1).SAPStartDate
                     dtmEndDate = mcolPaySAPs.Item(mcolPaySAPs.Count).SAPEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalLeavePartner
+                Case GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay
                     dtmStartDate = mcolPaySharedPLs.Item(1).SharedPLThisPeriodStartDate
                     dtmEndDate = mcolPaySharedPLs.Item(mcolPaySharedPLs.Count).SharedPLThisPeriodEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SPP
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     dtmStartDate = mcolPaySPPs.Item(1).SPPStartDate
                     dtmEndDate = mcolPaySPPs.Item(mcolPaySPPs.Count).SPPEndDate
 
@@ -534,21 +534,21 @@ ErrLabel:
 
         Try
             Select Case lngenmAbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.SMP
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
                     dtmStartDate = mcolPaySMPs.Item(1).SMPStartDate
                     dtmEndDate = mcolPaySMPs.Item(mcolPaySMPs.Count).SMPEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SAP
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
                     dtmStartDate = mcolPaySAPs.Item(1).SAPStartDate
                     dtmEndDate = mcolPaySAPs.Item(mcolPaySAPs.Count).SAPEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalLeavePartner
+                Case GalneRen.Payroll.Enums.AbsenceType.PartnerSharedParentalPay
                     ' Shared parental leave uses the this-period dates rather than the overall
                     ' leave dates used by the other types.
                     dtmStartDate = mcolPaySharedPLs.Item(1).SharedPLThisPeriodStartDate
                     dtmEndDate = mcolPaySharedPLs.Item(mcolPaySharedPLs.Count).SharedPLThisPeriodEndDate
 
-                Case GalneRen.Payroll.Enums.AbsenceType.SPP
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     dtmStartDate = mcolPaySPPs.Item(1).SPPStartDate
                     dtmEndDate = mcolPaySPPs.Item(mcolPaySPPs.Count).SPPEndDate
 

@@ -26,22 +26,22 @@ Partial Friend Class frmMain
             ' Later checks overwrite earlier ones, so when several collections have rows the
             ' result follows SPP, then SPL, then SAP, then SMP.
             If mcolPaySMPs.Count > 0 Then
-                lngenmAbsenceType = AbsenceType.SMP
+                lngenmAbsenceType = AbsenceType.MaternityPay
                 blnReturnCurrentAbsenceType = True
             End If
 
             If mcolPaySAPs.Count > 0 Then
-                lngenmAbsenceType = AbsenceType.SAP
+                lngenmAbsenceType = AbsenceType.AdoptionPay
                 blnReturnCurrentAbsenceType = True
             End If
 
             If mcolPaySharedPLs.Count > 0 Then
-                lngenmAbsenceType = AbsenceType.SPL
+                lngenmAbsenceType = AbsenceType.SharedParentalPay
                 blnReturnCurrentAbsenceType = True
             End If
 
             If mcolPaySPPs.Count > 0 Then
-                lngenmAbsenceType = AbsenceType.SPP
+                lngenmAbsenceType = AbsenceType.PaternityPay
                 blnReturnCurrentAbsenceType = True
             End If
 
@@ -197,9 +197,9 @@ Partial Friend Class frmMain
         Try
 
             ' Any other statutory period makes no change in a bulk run.
-            If lngenmStatutoryPeriod = StatutoryPeriod.FirstStatutoryPeriodOfLeave Then
+            If lngenmStatutoryPeriod = StatutoryPeriod.FirstPeriod Then
                 SetERPensionForFirstPeriodStatutoryLeaveForBulkProcess(lngenmAbsenceType, dtmStartDate, dtmEndDate)
-            ElseIf lngenmStatutoryPeriod = StatutoryPeriod.LastStatutoryPeriodOfAbasenceOnLeave Then
+            ElseIf lngenmStatutoryPeriod = StatutoryPeriod.PeriodAfterEnd Then
                 SetERPensionForPeriodAfterEndOfStatutoryLeaveForBulkProcess(lngenmAbsenceType, dtmStartDate, dtmEndDate)
             End If
 
@@ -350,8 +350,8 @@ Partial Friend Class frmMain
         On Error GoTo ErrLabel
 
 
-        Dim objNewPay As clsPay
-        Dim objPayAdditionDeduction As clsPayAdditionDeduction
+        Dim objNewPay As VELRERIX.clsPay
+        Dim objPayAdditionDeduction As VELRERIX.clsPayAdditionDeduction
         Dim objAdditionDeductions As clsAdditionDeductions, objPayAdditionDeductions As clsPayAdditionDeductions
 
         Dim objPays As New clsPays
@@ -370,7 +370,7 @@ Partial Friend Class frmMain
             blnFlagDoubleCreditDeduction = False
             If objPays.Count > 0 Then
                 ' The latest pay, the last item, is skipped when it is a calculated duplicate.
-                If Not objPays(objPays.Count).PayStatus = PayMonthStatus.CalculatedDuplicate Then
+                If Not objPays(objPays.Count).PayStatus = modEnums.qgPayStatus.qgPayStatusCalculatedDuplicate Then
                     objNewPay = GetLatestPayPeriodObject(objPays)
                     objNewPay.FKRTILog = -1
                     objPayAdditionDeductions = New clsPayAdditionDeductions
@@ -429,8 +429,8 @@ ErrLabel:
 
         On Error GoTo ErrLabel
 
-        Dim objEmployeeAEO As clsEmployeeAEO
-        Dim objPayAEO As clsPayAEO
+        Dim objEmployeeAEO As VELRERIX.clsEmployeeAEO
+        Dim objPayAEO As VELRERIX.clsPayAEO
         Dim blnEmployeeAEOsReturn As Boolean
         Dim objEmployeeAEOs As clsEmployeeAEOs
 

@@ -57,10 +57,10 @@ Partial Friend Class frmMain
         ' employee's last paid week is used instead.
         lngCurrentEmployeeWeek = mObjPay.TaxWM
 
-        If gobjGlobalData.CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbMonthEnd _
-            Or gobjGlobalData.CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbSysMonthEnd2 _
-            Or gobjGlobalData.CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbSysMonthEnd _
-            Or gobjGlobalData.CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbYearEnd Then
+        If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed _
+            Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusSuperseded _
+            Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayPeriodNextNotAdvancePeriod _
+            Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusYearEnd Then
 
             lngCurrentEmployeeWeek = gobjGlobalData.CurrentEmployee.LastPayWM
 
@@ -140,20 +140,20 @@ Partial Friend Class frmMain
             ' 4-weekly). Next adds one step, so week 10 on 2-weekly gives 12. Previous keeps the
             ' week but never lets it be 0.
             Select Case vlngPayPeriodenum
-                Case qgPayPeriodEnum.vbCurrentPayPeriod
+                Case qgPayPeriodEnum.qgPayPeriodCurrent
                     If .CurrentEmployee.StartPayWM > 0 Then
                         lngCurrentEmployeeWeek = .CurrentEmployee.StartPayWM
                     Else
                         lngCurrentEmployeeWeek = lngPayPeriodFreqtoCalcFromPayRateEffective
                     End If
-                Case qgPayPeriodEnum.vbNextPayPeriod
-                    If .CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbMonthEnd _
-                        Or .CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbSysMonthEnd Then
+                Case qgPayPeriodEnum.qgPayPeriodnext
+                    If .CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed _
+                        Or .CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayPeriodNextNotAdvancePeriod Then
                         lngCurrentEmployeeWeek = lngCurrentEmployeeWeek
                     Else
                         lngCurrentEmployeeWeek = lngCurrentEmployeeWeek + lngPayPeriodFreqtoCalcFromPayRateEffective
                     End If
-                Case qgPayPeriodEnum.vbPreviousPayPeriod
+                Case qgPayPeriodEnum.qgPayPeriodPrevious
                     lngCurrentEmployeeWeek = lngCurrentEmployeeWeek 'pick up the previous period
                     If lngCurrentEmployeeWeek = 0 Then
                         lngCurrentEmployeeWeek = 1
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
                         And dtmClosestDate >= dtmStartOfCurrentPeriod Then
 
                         If Not gobjGlobalData.BulkProcess And Not gobjGlobalData.BureauBulkPay Then
-                            gobjGlobalData.CurrentEmployee.LastPayStatus = PayPeriodEnumeration.vbMonthEnd
+                            gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed
                         End If
 
                     End If
@@ -323,8 +323,8 @@ Partial Friend Class frmMain
         End If
 
         ' A row locked from the portal is switched to LockedOverwrite before it is saved.
-        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalSyncStatus.LockedFromPortal Then
-            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalSyncStatus.LockedOverwrite
+        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
         ' This save runs even when no pay history was read. Its result replaces every earlier
         ' blnOK, so a failed lookup above does not show in the return value.

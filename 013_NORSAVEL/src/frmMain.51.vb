@@ -108,7 +108,7 @@ Partial Friend Class frmMain
         llngPayFrequencyVal = ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee, lstrPayFrequency)
 
         Select Case llngPayFrequencyVal
-            Case 2 'PayFrequencyEnum.Weekly
+            Case 2 'qgPayFrequencyEnum.qgPayFrequencyWeekly
                 lobjWeeksWorkedS = New VELRERIX.clsCompanyWeeks
                 If gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, lobjWeeksWorkedS) Then
                     For Each lobjWeeksWorked In lobjWeeksWorkedS.CollectionObj
@@ -118,7 +118,7 @@ Partial Friend Class frmMain
                         End If
                     Next
                 End If
-            Case 3 'PayFrequencyEnum.TwoWeekly
+            Case 3 'qgPayFrequencyEnum.qgPayFrequency2Weekly
                 lobjTwoWeeksWorkedS = New VELRERIX.clsCompanyTwoWeeks
                 If gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, lobjTwoWeeksWorkedS) Then
                     For Each lobjTwoWeeksWorked In lobjTwoWeeksWorkedS.CollectionObj
@@ -128,7 +128,7 @@ Partial Friend Class frmMain
                         End If
                     Next
                 End If
-            Case 4 'PayFrequencyEnum.FourWeekly
+            Case 4 'qgPayFrequencyEnum.qgPayFrequency4Weekly
                 lobjFourWeeksWorkedS = New VELRERIX.clsCompanyFourWeeks
                 If gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, lobjFourWeeksWorkedS) Then
                     For Each lobjFourWeeksWorked In lobjFourWeeksWorkedS.CollectionObj
@@ -138,7 +138,7 @@ Partial Friend Class frmMain
                         End If
                     Next
                 End If
-            Case Else 'Case PayFrequencyEnum.Monthly ' Monthly
+            Case Else 'Case qgPayFrequencyEnum.qgPayFrequencyMonthly ' Monthly
                 lobjMonthsWorkedS = New VELRERIX.clsCompanyMonths
                 If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(gobjGlobalData.CurrentCompany.PKCompany, lobjMonthsWorkedS) Then
                     For Each lobjMonthsWorked In lobjMonthsWorkedS.CollectionObj
@@ -197,29 +197,29 @@ Partial Friend Class frmMain
             .WorkplacePensions()
 
             Select Case gobjGlobalData.PayFrequency
-                Case PayFrequencyEnum.Weekly
+                Case qgPayFrequencyEnum.qgPayFrequencyWeekly
                     .PayFreq = "W"
                     .PayWks = mObjPay.NoWksPay
                     ' Thresholds are scaled by weeks paid over weeks in the frequency. For
                     ' example, a two-weekly threshold with PayWks 4 counts twice.
                     lintEarningsLimit = .WorkplacePensionQualEarnLETWeekly * .PayWks
                     lintUEL = .WorkplacePensionQualEarnUETWeekly * .PayWks
-                Case PayFrequencyEnum.TwoWeekly
+                Case qgPayFrequencyEnum.qgPayFrequency2Weekly
                     .PayFreq = "2"
                     .PayWks = mObjPay.NoWksPay
                     lintEarningsLimit = .WorkplacePensionQualEarnLET2Weekly * .PayWks / 2
                     lintUEL = .WorkplacePensionQualEarnUET2Weekly * .PayWks / 2
-                Case PayFrequencyEnum.FourWeekly
+                Case qgPayFrequencyEnum.qgPayFrequency4Weekly
                     .PayFreq = "4"
                     .PayWks = mObjPay.NoWksPay
                     lintEarningsLimit = .WorkplacePensionQualEarnLET4Weekly * .PayWks / 4
                     lintUEL = .WorkplacePensionQualEarnUET4Weekly * .PayWks / 4
-                Case PayFrequencyEnum.Monthly ' Monthly
+                Case qgPayFrequencyEnum.qgPayFrequencyMonthly ' Monthly
                     .PayFreq = "M"
                     .PayWks = 0
                     lintEarningsLimit = .WorkplacePensionQualEarnLETMonthly
                     lintUEL = .WorkplacePensionQualEarnUETMonthly
-                Case PayFrequencyEnum.Annually ' Annually
+                Case qgPayFrequencyEnum.qgPayFrequencyAnnually ' Annually
                     .PayFreq = "A"
                     .PayWks = 0
                     lintEarningsLimit = .WorkplacePensionQualEarnLETAnnually
@@ -461,25 +461,25 @@ Partial Friend Class frmMain
                 ' Reached when the first calculation gave non-zero employer NI.
                 If robjPAYEX.ERCalcAELowerAndUpper3 Then
                     Select Case gobjGlobalData.PayFrequency
-                        Case PayFrequencyEnum.Weekly ' Weekly
+                        Case qgPayFrequencyEnum.qgPayFrequencyWeekly ' Weekly
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETWeekly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETWeekly
-                        Case PayFrequencyEnum.TwoWeekly ' 2-Weekly
+                        Case qgPayFrequencyEnum.qgPayFrequency2Weekly ' 2-Weekly
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUET2Weekly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLET2Weekly
-                        Case PayFrequencyEnum.FourWeekly ' 4-Weekly
+                        Case qgPayFrequencyEnum.qgPayFrequency4Weekly ' 4-Weekly
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUET4Weekly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLET4Weekly
-                        Case PayFrequencyEnum.Monthly ' Monthly
+                        Case qgPayFrequencyEnum.qgPayFrequencyMonthly ' Monthly
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETMonthly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETMonthly
-                        Case PayFrequencyEnum.Quarterly ' Quarterly
+                        Case qgPayFrequencyEnum.qgPayFrequencyQuarterly ' Quarterly
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETQuarterly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETQuarterly
-                        Case PayFrequencyEnum.Biannually ' Bi-Annually
+                        Case qgPayFrequencyEnum.qgPayFrequencyHalfYearly ' Bi-Annually
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETBiannually
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETBiannually
-                        Case PayFrequencyEnum.Annually ' Annually
+                        Case qgPayFrequencyEnum.qgPayFrequencyAnnually ' Annually
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETAnnually
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETAnnually
                         Case Else

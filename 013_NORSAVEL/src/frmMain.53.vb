@@ -232,7 +232,7 @@ Partial Friend Class frmMain
                     ' The collection is 1-based, and the first item is the pay selected by
                     ' key.
                     vobjPay = vobjPays(1)
-                    vobjPay.PayStatus = ePayStatus.ssdSecondPayment
+                    vobjPay.PayStatus = modEnums.qgPayStatus.qgPayStatusSecondPayment
                     If gobjVELRERIX.TorteTecUpdateEntity("Pay", vobjPay) = False Then
                         vblnSaveOK = False
                     End If
@@ -487,7 +487,7 @@ Partial Friend Class frmMain
                     ' Under Formula2 with the user in QPayMode, CF accrued uses the row's own
                     ' period accrual. Otherwise it applies HolidayGPPer as a percentage of the
                     ' adjusted base.
-                    If gobjGlobalData.CurrentCompany.CalculationType = meCalculation.qgCalFormula2 And gobjGlobalData.CurrentUser.QPayMode Then
+                    If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeFormula2 And gobjGlobalData.CurrentUser.QPayMode Then
                         .CFHolidayCreditsAccrued = FormatString(mcolPayHolidays(1).BFHolidayPayCreditsAccrued + mcolPayHolidays(1).HolidayPayCreditsAccruedThisPeriod, mstr_CURRENCY_FORMAT)
                     Else
                         .CFHolidayCreditsAccrued = FormatString(mcolPayHolidays(1).BFHolidayPayCreditsAccrued + (vdblHolidayAccruedToDateThisYear * (gobjGlobalData.CurrentEmployee.HolidayGPPer / 100)), mstr_CURRENCY_FORMAT)
@@ -500,7 +500,7 @@ Partial Friend Class frmMain
                     If gobjVELRERIX.TorteTecSelectEntityByFK("CompanyExtension", "company", gobjGlobalData.CurrentCompany.PKCompany, vobjCoyExt) = True Then
                         ' Under Formula2, a company that does not show retained holiday pay
                         ' stores zero carried-forward accrued credits.
-                        If gobjGlobalData.CurrentCompany.CalculationType = meCalculation.qgCalFormula2 And vobjCoyExt(1).ShowRetainedHolidayPay = False Then
+                        If gobjGlobalData.CurrentCompany.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeFormula2 And vobjCoyExt(1).ShowRetainedHolidayPay = False Then
                             .CFHolidayCreditsAccrued = 0
                         End If
                     End If
@@ -518,8 +518,8 @@ Partial Friend Class frmMain
                     End If
 
                     'update user rowstatus if required
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatus.qgPortalRowDeleted Then
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatus.qgPortalNotVettedUpdate
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
 
                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = False Then
@@ -635,8 +635,8 @@ Partial Friend Class frmMain
         gobjGlobalData.CurrentEmployee.FPSSubmitted = False
 
         'update user rowstatus if required
-        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatus.qgPortalRowDeleted Then
-            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatus.qgPortalNotVettedUpdate
+        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         vblnOK3 = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

@@ -517,8 +517,8 @@ CalculateReliefAtSource_Err:
 
                     ' A portal row marked updated is moved to processed before the employee is
                     ' saved. Other statuses are saved unchanged.
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Generic.Constants.clsDefaultColumnValues.enmRowStatusType.updated Then
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Generic.Constants.clsDefaultColumnValues.enmRowStatusType.processed
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate Then
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent
                     End If
                     lblnOk = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 

@@ -76,15 +76,15 @@ Partial Friend Class frmMain
 
             Select Case modDeclarations.gobjGlobalData.PayFrequency
 
-                Case Enums.PayFrequency.Weekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly
 
                     .PensWks = .PensWks
 
-                Case Enums.PayFrequency.Fortnightly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly
 
                     .PensWks = CShort(.PensWks / 2)
 
-                Case Enums.PayFrequency.FourWeekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
 
                     .PensWks = CShort(.PensWks / 4)
 
@@ -383,19 +383,19 @@ Partial Friend Class frmMain
             Select Case modDeclarations.gobjGlobalData.PayFrequency
                 ' The engine expects W, 2, 4, M or A. Monthly, annual and any other frequency use
                 ' PayWks = 1, and an unrecognised frequency is sent as monthly.
-                Case Enums.PayFrequency.Weekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly
                     .PayFreq = "W"
                     .PayWks = mObjPay.NoWksPay
-                Case Enums.PayFrequency.Fortnightly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly
                     .PayFreq = "2"
                     .PayWks = mObjPay.NoWksPay
-                Case Enums.PayFrequency.FourWeekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
                     .PayFreq = "4"
                     .PayWks = mObjPay.NoWksPay
-                Case Enums.PayFrequency.Monthly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly
                     .PayFreq = "M"
                     .PayWks = 1
-                Case Enums.PayFrequency.Annually
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually
                     .PayFreq = "A"
                     .PayWks = 1
                 Case Else

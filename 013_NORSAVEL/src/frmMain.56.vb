@@ -80,7 +80,7 @@ Partial Friend Class frmMain
         Dim lrecPayDeductions As Object
 
         Dim Paye As New BELDAVO.PAYEX
-        Dim lenumAEPostponementState As modEnums.qgPostponementState = modEnums.qgPostponementState.qgUnset
+        Dim lenumAEPostponementState As modEnums.qgPostponementType = modEnums.qgPostponementType.qgNone
         Dim lclsPaySalSac As New BRASAVEL.clsPay
         Dim lclsCompany As New BRASAVEL.clsCompany
         Dim lblnCheckForPreviousRecords As Boolean = False
@@ -197,9 +197,9 @@ Partial Friend Class frmMain
 
         ' qgEE uses the caller's pensionable pay and qgPreFinance2010 uses the passed qualifying
         ' earnings. Any other type is rebuilt from basic pay and statutory payments.
-        If gobjGlobalData.CurrentEmployee.CalculationType = QTACAEIEUtilities.Enums.PensionCalculationType.qgEE Then
+        If gobjGlobalData.CurrentEmployee.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypeEE Then
             vdblrdblPensionablePay3 = rdblPensionablePay3
-        ElseIf gobjGlobalData.CurrentEmployee.CalculationType = QTACAEIEUtilities.Enums.PensionCalculationType.qgPreFinance2010 Then
+        ElseIf gobjGlobalData.CurrentEmployee.CalculationType = modEnums.qgCalculationTypeEnum.qgCalculationTypePreFinance2010 Then
             vdblrdblPensionablePay3 = vdblQualifyingEarnings
         Else
             vdblrdblPensionablePay3 = mObjPay.BasicPay + mObjPay.SMP + mObjPay.OSPP + mObjPay.SSP + mObjPay.SAP + mObjPay.SharedPL
@@ -228,13 +228,13 @@ Partial Friend Class frmMain
 
         ' Enrol events are only looked for when the last pay was paid, and only one dated exactly
         ' at this PRP start counts.
-        If gobjGlobalData.CurrentEmployee.LastPayStatus = QTACAEIEUtilities.Enums.LastPayPaidStatus.qgPaid Then
+        If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusPaid Then
             lclsAutoEnrolHistorys = New VELRERIX.clsAutoEnrolHistorys
             If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", CInt(gobjGlobalData.CurrentEmployee.PKEmployee), lclsAutoEnrolHistorys, "") Then
                 ' After Exit For, lclsAutoEnrolHistory holds the matched record, and the
                 ' cancellation step uses it.
                 For Each lclsAutoEnrolHistory In lclsAutoEnrolHistorys.CollectionObj
-                    If lclsAutoEnrolHistory.AutoEnrolType = QTACAEIEUtilities.Enums.AEHistoryType.qencEnrol Then
+                    If lclsAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Then
                         If lclsAutoEnrolHistory.TypeDate = ldtmPRPStartDate Then
                             lblnHasAutoEnrolEvent = True
                             Exit For
@@ -250,7 +250,7 @@ Partial Friend Class frmMain
             PopulateEmployeeAECategory(CInt(gobjGlobalData.CurrentEmployee.PKEmployee), ldtmPRPEndDate, Paye, vdblrdblPensionablePay3, rblnEJThisPeriod, lblnHasAutoEnrolEvent, GrossUpableQE, lblnEnrWorker)
         End If
         'Check for Re-enrolling 
-        If (gobjGlobalData.CurrentEmployee.AECategory = QTACAEIEUtilities.Enums.AECategory.qgWorker Or rblnEJThisPeriod) And lblnEnrWorker = True Then
+        If (gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker Or rblnEJThisPeriod) And lblnEnrWorker = True Then
             ' Three-year re-enrolment is only checked once the employer, EJ and worker
             ' postponement dates have all ended before this PRP end.
             If gobjGlobalData.CurrentEmployee.EmpPostponementEndDate < ldtmPRPEndDate Then
@@ -265,7 +265,7 @@ Partial Friend Class frmMain
         ' that enrolment. All AE pay pensions are dropped and the history record is kept in
         ' mobjAutoEnrolHistoryDeleted.
         If lblnHasAutoEnrolEvent = True Then
-            If gobjGlobalData.CurrentEmployee.AECategory <> QTACAEIEUtilities.Enums.AECategory.qgWorker Then
+            If gobjGlobalData.CurrentEmployee.AECategory <> GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker Then
                 If rblnEJThisPeriod = False Then
                     If lclsAutoEnrolHistory IsNot Nothing Then
                         mblnEnrollCancelled = True
@@ -314,17 +314,17 @@ Partial Friend Class frmMain
                                     ' later runs see it.
                                     If CDate2Julian(mObjPay.PayDate) < CDate2Julian(gobjGlobalData.CurrentCompany.DutyStart) Then
                                         gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging = True
-                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                         End If
                                         gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                     End If
                                 End If
-                                If gobjGlobalData.CurrentEmployee.AECategory = QTACAEIEUtilities.Enums.AECategory.qgWorker Or rblnEJThisPeriod = True Then
+                                If gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker Or rblnEJThisPeriod = True Then
 
                                     gobjGlobalData.CurrentEmployee.EJTriggeredDuringQualifyingPension = True
-                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                     End If
                                     gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                 End If
@@ -378,8 +378,8 @@ Partial Friend Class frmMain
                             And dtmDateEmpOptedOut <> CDate("#12:00:00 AM#") And gobjGlobalData.CurrentCompany.DutyStart <> #1/1/1800# Then
                             gobjGlobalData.CurrentEmployee.ActiveAEPension = False
                             gobjGlobalData.CurrentEmployee.ContractualEnrolment = #1/1/1800# 'Ensures that the employee does not trigger reenrolment.
-                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             End If
                             gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                             lintEnrollmentOptOut = 1
@@ -392,8 +392,8 @@ Partial Friend Class frmMain
                             If ldtmReenrolmentDate <= ldtmPRPEndDate And ldtmReenrolmentDate >= ldtmPRPStartDate And ldtmReenrolmentDate <> #1/1/1800# _
                                 And ldtmReenrolmentDate <> CDate("#12:00:00 AM#") And gobjGlobalData.CurrentCompany.DutyStart <> #1/1/1800# _
                                 And gobjGlobalData.CurrentEmployee.OptInEnrolment <> CDate("30/12/1899") And gobjGlobalData.CurrentEmployee.ActiveAEPension = False Then
-                                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                 End If
                                 gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                 mblnOptinNow = True
@@ -408,8 +408,8 @@ Partial Friend Class frmMain
                                 If ldtmReenrolmentDate < ldtmPRPStartDate And ldtmReenrolmentDate > #1/1/1901# And ldtmReenrolmentDate <> CDate("#12:00:00 AM#") _
                                     And gobjGlobalData.CurrentCompany.DutyStart <> #1/1/1800# And gobjGlobalData.CurrentEmployee.OptInEnrolment <> CDate("30/12/1899") _
                                     And lclsEmployeePensionFund.OptIn = 0 Then
-                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                     End If
                                     gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                     mblnOptinNow = True
@@ -431,7 +431,7 @@ Partial Friend Class frmMain
                                             ' found with True is enough on its own to give 3. The
                                             ' date and OptedOut tests only qualify the first
                                             ' lookup.
-                                            If dtmDateEmpOptedOut <= ldtmPRPEndDate And lclsEmployeePensionFund.OptedOut = True And DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, QTACAEIEUtilities.Enums.AEHistoryType.qgOptedIn, False, ldtmPRPStartDate) = False Or DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, QTACAEIEUtilities.Enums.AEHistoryType.qgOptedIn, True, ldtmPRPStartDate) = True Then
+                                            If dtmDateEmpOptedOut <= ldtmPRPEndDate And lclsEmployeePensionFund.OptedOut = True And DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.Opt_In, False, ldtmPRPStartDate) = False Or DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.Opt_In, True, ldtmPRPStartDate) = True Then
                                                 lintEnrollmentOptOut = 3
                                             Else
                                                 If lclsEmployeePensionFund.OptedOut = True Then
@@ -445,8 +445,8 @@ Partial Friend Class frmMain
 
                                         gobjGlobalData.CurrentEmployee.ActiveAEPension = False
                                         gobjGlobalData.CurrentEmployee.ContractualEnrolment = #1/1/1800# 'Ensures that the employee does not trigger reenrolment.
-                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                         End If
                                         gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                                         lclsEmployeePensionFund.OptIn = 0
@@ -587,7 +587,7 @@ Partial Friend Class frmMain
         ' After the For Each loops, lclsEmployeePensionFund holds the last employee pension fund
         ' visited, not necessarily an AE one. It is Nothing only if no loop ran.
         ' lenumAEPostponementState comes from the last AE fund.
-        If rblnStaged = True And lenumAEPostponementState = modEnums.qgPostponementState.qgUnset And Not (lclsEmployeePensionFund Is Nothing) Then
+        If rblnStaged = True And lenumAEPostponementState = modEnums.qgPostponementType.qgNone And Not (lclsEmployeePensionFund Is Nothing) Then
             If lclsEmployeePensionFund.DBTransitionalPeriod = True Then
                 blnSll = False
 
@@ -806,7 +806,7 @@ Partial Friend Class frmMain
                                         lblnCheckForPreviousRecords = True
                                     Else
                                         If (CDate2Julian(ldtmPRPEndDate) <= CDate2Julian(gobjGlobalData.CurrentEmployee.WorkerPostponeDate) Or CDate2Julian(ldtmPRPEndDate) <= CDate2Julian(gobjGlobalData.CurrentEmployee.EmpPostponementEndDate)) And blnSll = True And mblnOptinNow = False _
-                                            And lenumAEPostponementState = modEnums.qgPostponementState.qgUnset Then
+                                            And lenumAEPostponementState = modEnums.qgPostponementType.qgNone Then
                                             mblnPostponedWorker = True
                                             lblnAutoEnrolEmployee = False
                                             Reenrol = False
@@ -841,7 +841,7 @@ Partial Friend Class frmMain
                     If AutoEnrolPension(llngPF, ldtmPRPStartDate, ldtmPRPEndDate, blnSll, mblnOptinNow, lblnCheckForPreviousRecords, rblnEJThisPeriod) = True Then
                         ' Read as SecondPayment = 0, or (no enrol history at this PRP start And
                         ' SecondPayment > 0), because And binds tighter than Or.
-                        If SecondPayment = 0 Or DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, QTACAEIEUtilities.Enums.AEHistoryType.qgEnrol, False, ldtmPRPStartDate) = False And SecondPayment > 0 Then
+                        If SecondPayment = 0 Or DoesAutoEnrolHistoryTypeExistForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled, False, ldtmPRPStartDate) = False And SecondPayment > 0 Then
                             AddAEPensionToPayPension(lrecPensionFund2, lblnPayPensionAdded, lstrFKLUPensionSchemeTypeAE, lstrFKLUPensionSchemeTypeAEL, lstrFKLUPensionSchemeTypeAEClerical, lblnPaySalSacReads, ldblAEPay)
                             ' Restores the values saved on recalculation.
                             If lblnPayPensionSet = True Then
@@ -906,8 +906,8 @@ Partial Friend Class frmMain
                         ' Enrolment is saved at once, so the re-enrolment step further down can
                         ' still turn it off in the same call.
                         gobjGlobalData.CurrentEmployee.ActiveAEPension = True
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
                         gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                     Else
@@ -917,13 +917,13 @@ Partial Friend Class frmMain
 
             Else
                 If gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers = True And CDate2Julian(ldtmPRPEndDate) <= CDate2Julian(gobjGlobalData.CurrentEmployee.WorkerPostponeDate) _
-                             And llngPensionFundAE > 0 And lenumAEPostponementState = modEnums.qgPostponementState.qgUnset Then
+                             And llngPensionFundAE > 0 And lenumAEPostponementState = modEnums.qgPostponementType.qgNone Then
                 Else
                     If gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers = True And lblnReenrolEmployee <> True Then
                         'This will check if Pay is to be paid if the worker/new starter had opted in before qualifying.
-                        If ((gobjGlobalData.CurrentEmployee.ActiveAEPension = False And (gobjGlobalData.CurrentEmployee.AECategory = QTACAEIEUtilities.Enums.AECategory.qgWorker Or rblnEJThisPeriod = True)) _
+                        If ((gobjGlobalData.CurrentEmployee.ActiveAEPension = False And (gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker Or rblnEJThisPeriod = True)) _
                             Or (Not gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers = True And (gobjGlobalData.CurrentEmployee.ActiveAEPension = False)) _
-                            Or (gobjGlobalData.CurrentEmployee.ActiveAEPension = False And gobjGlobalData.CurrentEmployee.AECategory = QTACAEIEUtilities.Enums.AECategory.qgNewStarter And mblnOptinNow = True)) _
+                            Or (gobjGlobalData.CurrentEmployee.ActiveAEPension = False And gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.NotYetAssessed And mblnOptinNow = True)) _
                             And gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging = False Then
                             AddAEPensionToPayPension(lrecPensionFund2, lblnPayPensionAdded, lstrFKLUPensionSchemeTypeAE, lstrFKLUPensionSchemeTypeAEL, lstrFKLUPensionSchemeTypeAEClerical, lblnPaySalSacReads, ldblAEPay)
                         End If
@@ -961,7 +961,7 @@ Partial Friend Class frmMain
                     ' An opted-out flag is cleared when the worker postponement date falls in the
                     ' previous PRP.
                     If lclsEmployeePensionFund.OptedOut = True And (CDate2Julian(gobjGlobalData.CurrentEmployee.WorkerPostponeDate) >= CDate2Julian(ldtmLastPayRefPeriodStart) And _
-                                    CDate2Julian(gobjGlobalData.CurrentEmployee.WorkerPostponeDate) <= CDate2Julian(ldtmAENotPostPayDate)) And lenumAEPostponementState = modEnums.qgPostponementState.qgUnset Then
+                                    CDate2Julian(gobjGlobalData.CurrentEmployee.WorkerPostponeDate) <= CDate2Julian(ldtmAENotPostPayDate)) And lenumAEPostponementState = modEnums.qgPostponementType.qgNone Then
                         lclsEmployeePensionFund.OptedOut = False
                         gobjVELRERIX.TorteTecUpdateEntity("EmployeePensionFund", lclsEmployeePensionFund)
                     End If
@@ -971,8 +971,8 @@ Partial Friend Class frmMain
                 If lblnReenrolEmployee = True Then
                     If lclsEmployeePensionFund.AEPension = True Then
                         gobjGlobalData.CurrentEmployee.ActiveAEPension = False
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
                         gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
                         mblnAutoEnrolEmployee = False
@@ -992,8 +992,8 @@ Partial Friend Class frmMain
 
         ' Only a qgNoRow status is moved to qgUpdated, and any other portal status is kept. The
         ' same pattern comes before every Employee save here.
-        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgNoRow Then
-            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = QTACAEIEUtilities.Enums.PortalRowStatus.qgUpdated
+        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
         gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 

@@ -28,7 +28,7 @@ Partial Friend Class frmMain
 		'           : AE pension funds for reenrolment.
 		
 		On Error GoTo Err_ClearEmployeeForm
-		Dim objEmployeePensionFund As clsEmployeePensionFund
+		Dim objEmployeePensionFund As VELRERIX.clsEmployeePensionFund
 		
 		For	Each objEmployeePensionFund In mcolEmployeePensionFunds.CollectionObj
 			If objEmployeePensionFund.AEPension = True Then
@@ -202,12 +202,12 @@ Err_EmployeeQualifiesForAE:
 		'           : pension funds according to the action that was taken.
 		
 		On Error GoTo Err_ResetAEFields
-		Dim objEmployeePension As clsEmployeePensionFund
-		Dim objPayPensionFund As clsPayPensionFund
+		Dim objEmployeePension As VELRERIX.clsEmployeePensionFund
+		Dim objPayPensionFund As VELRERIX.clsPayPensionFund
 		
 		' Nothing is reset unless the company lets QTAC assess workers. Only the first set flag is
 		' handled, in the order opt-in, auto-enrol, pension end date, cancelled, opt-out.
-		If gobjGlobalData.CurrentCompany.AllowQtacToAssessWorkers = True Then
+		If gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers = True Then
 			If mblnOptinNow = True Then
 				mblnOptinNow = False
 				gobjGlobalData.CurrentEmployee.ActiveAEPension = False
@@ -326,7 +326,7 @@ Err_ResetAEFields:
 		' If several AE pensions exist, the last one in the collection is returned. If there are
 		' none, robjEmployeePension is left as passed.
 		ReturnCurrentAEPension = False
-		Dim objEmployeePension As New clsEmployeePensionFund
+		Dim objEmployeePension As New VELRERIX.clsEmployeePensionFund
 		
 		On Error GoTo Err_ReturnCurrentAEPension
 		

@@ -27,6 +27,11 @@ Partial Friend Class frmMain
         qgPayPeriodFirst = 0
         qgPayPeriodnext = 1
         qgPayPeriodCurrent = 2
+        ' Further periods that callers act on: the bureau bulk run, the next unpaid period and the
+        ' previous period.
+        qgPayPeriodBureauBulk = 3
+        qgPayPeriodNextUnpaid = 4
+        qgPayPeriodPrevious = 5
     End Enum
 
     Private Function IsPensionFundApiInUseForEmployee(ByVal vlngFKEmployee As Integer) As Boolean

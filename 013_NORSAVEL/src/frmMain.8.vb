@@ -83,13 +83,13 @@ Partial Friend Class frmMain
 
             ' An unmatched variant type leaves the label empty and the image index 0.
             Select Case gobjGlobalData.CurrentVariant.VariantType
-               Case modEnums.gePayrollGoldType.geTALMEVIK
+               Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                   strCompanyNode = "TALMEVIK"
                   llngImageIndex = 4
-               Case modEnums.gePayrollGoldType.geDD
+               Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                   strCompanyNode = "DD"
                   llngImageIndex = 5
-               Case modEnums.gePayrollGoldType.geGalralia
+               Case GalneRen.Payroll.Enums.VariantType.Galralia
                   strCompanyNode = "Galralia"
                   llngImageIndex = 7
             End Select

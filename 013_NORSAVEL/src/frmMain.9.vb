@@ -473,4 +473,59 @@ GetFirstEmployeeNodeKey_ERROR:
 
     End Function
 
+    Public Function GetSelectedDivDepLoc(ByVal vstrNodeKey As String) As String
+
+        'Purpose    :   Turn a tree view node key ("Level1_a", "Level2_a_b" or "Level3_a_b_c", as
+        '               PopulateTreeView builds them) into "Div12 Dep5 Loc7" text. Each key number is
+        '               tagged Div, Dep or Loc by the level the company shows at that position.
+
+        On Error GoTo GetSelectedDivDepLoc_ERROR
+
+        Dim lblnUseLevels As Boolean
+        Dim lblnLevel1 As Boolean
+        Dim lblnLevel2 As Boolean
+        Dim lblnLevel3 As Boolean
+        Dim lenmLevel1 As qgDisplayLevelsEnum
+        Dim lenmLevel2 As qgDisplayLevelsEnum
+        Dim lenmLevel3 As qgDisplayLevelsEnum
+        Dim lenmLevel As qgDisplayLevelsEnum
+        Dim lstrParts() As String
+        Dim lintPart As Integer
+        Dim lstrResult As String = ""
+
+        Call DetermineLevelsForTreeView(lblnUseLevels, lenmLevel1, lenmLevel2, lenmLevel3, lblnLevel1, lblnLevel2, lblnLevel3)
+
+        lstrParts = vstrNodeKey.Split("_"c)
+        For lintPart = 1 To UBound(lstrParts)
+            Select Case lintPart
+                Case 1
+                    lenmLevel = lenmLevel1
+                Case 2
+                    lenmLevel = lenmLevel2
+                Case Else
+                    lenmLevel = lenmLevel3
+            End Select
+
+            Select Case lenmLevel
+                Case qgDisplayLevelsEnum.qgDisplayLevelDivision
+                    lstrResult = lstrResult & " Div" & lstrParts(lintPart)
+                Case qgDisplayLevelsEnum.qgDisplayLevelDepartment
+                    lstrResult = lstrResult & " Dep" & lstrParts(lintPart)
+                Case qgDisplayLevelsEnum.qgDisplayLevelLocation
+                    lstrResult = lstrResult & " Loc" & lstrParts(lintPart)
+            End Select
+        Next
+
+        GetSelectedDivDepLoc = lstrResult.Trim
+
+        Exit Function
+
+GetSelectedDivDepLoc_ERROR:
+        With Err()
+            If UCase(.Source) = "NORSAVEL" Then .Source = "frmMain.GetSelectedDivDepLoc"
+            .Raise(.Number, .Source, .Description)
+        End With
+
+    End Function
+
 End Class

@@ -43,7 +43,7 @@ Partial Friend Class frmMain
             Or pstrCharacter = 8999 Or pstrCharacter = 8699 _
             Or pstrCharacter = 8694 _
             Or pstrCharacter = 8696 _
-            Or pstrCharacter = 8699 Or pstrCharacter = 8999 Or pstrCharacter = 8599 Or gobjGlobalData.DemoMode Or gobjVELRERIX.TorteTecSelectEntityCount(csEmployee, True) < gobjGlobalData.MaxEmployees Then
+            Or pstrCharacter = 8699 Or pstrCharacter = 8999 Or pstrCharacter = 8599 Or gobjGlobalData.DemoMode Or gobjVELRERIX.TorteTecSelectEntityCount("Employee", True) < gobjGlobalData.MaxEmployees Then
             gobjGlobalData.CurrentEmployee = Nothing
 
             gobjGlobalData.CurrentEmployee = New clsEmployee
@@ -64,7 +64,7 @@ ErrHand:
         With Err
             ' The generic source is replaced with this handler's name. A more specific source set
             ' deeper down is kept.
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.cmdNewEmployee_Click"
             End If
 
@@ -204,7 +204,7 @@ ErrHand:
         GoTo ExitHere
 ErrHand:
         With Err
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.txtTaxCode_Validate"
             End If
 
@@ -380,7 +380,7 @@ ExitHere:
         Dim pintNextAED As Integer
         Dim pstrAdditiondeductionstoremove As String = ""
 
-        If vobjEmployee.LastPayStatus = pencLastMonthNo.monthNoPayInMonthComplete Then
+        If vobjEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
 
             For i = 1 To rcolEmployeeAdditionDeductions.Count
                 With rcolEmployeeAdditionDeductions(i)
@@ -393,7 +393,7 @@ ExitHere:
 
             Do While Len(pstrAdditiondeductionstoremove) <> 0
                 pintNextAED = GetNextStr(pstrAdditiondeductionstoremove, ",")
-                blnSuccess = gobjVELRERIX.TorteTecDeleteEntity(csEmployeeAdditionDeduction, rcolEmployeeAdditionDeductions.Item(pintNextAED))
+                blnSuccess = gobjVELRERIX.TorteTecDeleteEntity("EmployeeAdditionDeduction", rcolEmployeeAdditionDeductions.Item(pintNextAED))
 
                 rcolEmployeeAdditionDeductions.Remove(pintNextAED)
             Loop
@@ -406,7 +406,7 @@ ErrHand:
 
         With Err
 
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.DeleteDeductionsWithNoBalance"
             End If
 
@@ -433,7 +433,7 @@ ErrHand:
         Dim j As Integer
         Dim k As Integer
 
-        If gobjVELRERIX.TorteTecSelectEntityByFK(csPayAdditionDeduction, csPay, vlngPKPay, pcolPayAdditionDeductions) Then
+        If gobjVELRERIX.TorteTecSelectEntityByFK("PayAdditionDeduction", "Pay", vlngPKPay, pcolPayAdditionDeductions) Then
             For i = 1 To pcolPayAdditionDeductions.Count
                 For k = 1 To rcolPayDeductions.Count
                     If pcolPayAdditionDeductions.Item(i).FKAdditionDeduction = rcolPayDeductions(k).FKAdditionDeduction Then
@@ -475,7 +475,7 @@ ErrHand:
 
         With Err
 
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.AdjustEmpAddDed"
             End If
 
@@ -499,7 +499,7 @@ ErrHand:
         blnSuccess = gobjVELRERIX.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, rcolPays)
 
         If rcolPays.Count > 0 Then
-            If gobjGlobalData.CurrentEmployee.LastPayStatus = pencLastMonthNo.monthNoCurrentMonthPay Or gobjGlobalData.CurrentEmployee.LastPayStatus = pencLastMonthNo.monthNoPayInMonthComplete Then
+            If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusClosed Then
                 AdjustAEOByPreviousPay(rcolEmployeeAEOs, rcolPayAEOs, rcolPays)
             End If
         End If
@@ -510,7 +510,7 @@ ErrHand:
 
         With Err
 
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.AdjustEmpAEO"
             End If
 
@@ -540,7 +540,7 @@ ErrHand:
 
         With Err
 
-            If UCase(.Source) = gcstrErrorIdentifier Then
+            If UCase(.Source) = gstr_PROJECT_NAME Then
                 .Source = "frmMain.AdjustAEOByEndOfYearPayAEO"
             End If
 

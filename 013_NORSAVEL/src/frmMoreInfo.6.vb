@@ -10,6 +10,23 @@ Imports TelreNia1718.clsPayroll
 Partial Friend Class frmMoreInfo
 	Inherits System.Windows.Forms.Form
 	
+	' Index of each brought-forward / carried-forward NI box (txtBFNI/txtCFNI); box 1 is index 0
+	Private Enum MoreDetRecord
+		MDUpper1 = 0
+		MDUpper2
+		MDUpper3
+		MDUpper4
+		MDUpper5
+		MDUpper6
+		MDUpper7
+		MDUpper8
+		MDUpper9
+		MDUpper10
+		MDUpper11
+		MDUpper12
+		MDUpper13
+	End Enum
+	
 	''' <summary>
 	''' Fills the carried-forward NI boxes for vstrTaxYear from the current period's PAYE data, the
 	''' optional additional-pay figures and the brought-forward boxes. It returns True once every

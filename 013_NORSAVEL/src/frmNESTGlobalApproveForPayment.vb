@@ -321,7 +321,7 @@ Public Class frmNESTGlobalApproveForPayment
 
                     'populate login details for NEST
                     'Checks for the login details of the company and if no login is returned then error message should be returned
-                    blnReturn = objAccount.GetRowsByAccountTypeForCompany(objdrvCompany.Item(0), GalneRen.Payroll.Enums.AccountType.NESTLogin, objdtAccessLoginByAccountTypeForCompany)
+                    blnReturn = objAccount.GetRowsByAccountTypeForCompany(objdrvCompany.Item(0), GalneRen.Payroll.Enums.AccountType.NEST, objdtAccessLoginByAccountTypeForCompany)
                     If blnReturn = True Then
                         ' A True return is taken to mean at least one login row exists, and only
                         ' the first row is used.
@@ -344,15 +344,15 @@ Public Class frmNESTGlobalApproveForPayment
                 ' Reset so the retrieval count starts again at 1.
                 lngCounter = 0
                 'Retrieve the Nest Transactions to check its Acknowledgement ID, Current Company's login and retrieve its response  
-                blnReturn = objNestTransaction.GetRowsBySubmissionTypeAndStatus(NESTSubmissionType.Strategy, NESTSubmissionStatus.AwaitingProcessing, dtNESTTransactions)
-                ' This covers every Strategy transaction still awaiting processing, for any
+                blnReturn = objNestTransaction.GetRowsBySubmissionTypeAndStatus(NESTSubmissionType.ApprovePayment, NESTSubmissionStatus.Pending, dtNESTTransactions)
+                ' This covers every approve-for-payment transaction still pending, for any
                 ' company, not only those selected on screen.
                 If blnReturn = True Then
                     For Each drNestTransaction In dtNESTTransactions.Rows
                         lngCounter += 1
                         mstrCurrentProcess = "Retrieving " & lngCounter.ToString & " of " & dtNESTTransactions.Rows.Count.ToString
                         bw.ReportProgress(100)
-                        blnReturn = objAccount.GetRowsByAccountTypeForCompany(drNestTransaction.lngFKCompany, GalneRen.Payroll.Enums.AccountType.NESTLogin, objdtAccessLoginByAccountTypeForCompany)
+                        blnReturn = objAccount.GetRowsByAccountTypeForCompany(drNestTransaction.lngFKCompany, GalneRen.Payroll.Enums.AccountType.NEST, objdtAccessLoginByAccountTypeForCompany)
                         If blnReturn = True Then
                             objdrAccessLoginByAccountTypeForCompany = CType(objdtAccessLoginByAccountTypeForCompany.Rows(0), dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyRow)
                             href = clsEncryption.EncodeUsernamePassword(objdrAccessLoginByAccountTypeForCompany.strUsername, objdrAccessLoginByAccountTypeForCompany.strPassword)

@@ -8,6 +8,7 @@ Public Class frmNESTGlobalContributions
 
 #Region "Declarations"
 
+    Private Const Module_Name As String = "frmNESTGlobalContributions."
     Private bw As New System.ComponentModel.BackgroundWorker
     ''' <summary>
     ''' Written on the worker thread and read in bw_Progress on the UI thread, so the text shown is
@@ -430,7 +431,7 @@ Public Class frmNESTGlobalContributions
                     ' no company filter, so it also covers companies not selected and transactions
                     ' from earlier runs.
                     intProgress = 0
-                    If objNestBLL.GetRowsBySubmissionTypeAndStatus(GalneRen.Pensions.Enums.NESTSubmissionType.UpdateContributions, GalneRen.Pensions.Enums.NESTSubmissionStatus.AwaitingResponse, dtbNestTransaction) Then
+                    If objNestBLL.GetRowsBySubmissionTypeAndStatus(GalneRen.Pensions.Enums.NESTSubmissionType.Contributions, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dtbNestTransaction) Then
 
                         For Each drNESTTransaction In dtbNestTransaction.Rows
                             intProgress += 1

@@ -383,7 +383,7 @@ Public Class frmNESTGlobalEnrolWorkers
 
                     Else
                         mblnSuccess = False
-                        mlsBLLMessage.Add(New clsBLLMessage("Company '" + item(1) + " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.enmError))
+                        mlsBLLMessage.Add(New clsBLLMessage("Company '" + item(1) + " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.Error))
                     End If
 
                 Next
@@ -397,7 +397,7 @@ Public Class frmNESTGlobalEnrolWorkers
 
                 ' This lookup takes every pending poll transaction, whatever company it belongs
                 ' to, and runs whether or not the submissions above succeeded.
-                If objNestTransaction.GetRowsBySubmissionTypeAndStatus(GalneRen.Pensions.Enums.NESTSubmissionType.Poll, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNestTransaction) = True Then
+                If objNestTransaction.GetRowsBySubmissionTypeAndStatus(GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveResponses, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNestTransaction) = True Then
 
                     For Each drNestTransaction In dstNestTransaction.Rows
 
@@ -423,10 +423,10 @@ Public Class frmNESTGlobalEnrolWorkers
                             If objCompany.GetCompanyRow(drNestTransaction.lngFKCompany, dstCompany) = True Then
                                 drCompany = CType(dstCompany.Rows(0), DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow)
                                 mblnSuccess = False
-                                mlsBLLMessage.Add(New clsBLLMessage("Company '" & drCompany.strCompanyName & " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.enmError))
+                                mlsBLLMessage.Add(New clsBLLMessage("Company '" & drCompany.strCompanyName & " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.Error))
                             Else
                                 mblnSuccess = False
-                                mlsBLLMessage.Add(New clsBLLMessage("Company PK'" & drNestTransaction.lngFKCompany.ToString & " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.enmError))
+                                mlsBLLMessage.Add(New clsBLLMessage("Company PK'" & drNestTransaction.lngFKCompany.ToString & " does not have NEST login details configured.", BRASAVEL.clsEnum.enmMessageType.Error))
                             End If
 
                         End If
@@ -475,7 +475,7 @@ Public Class frmNESTGlobalEnrolWorkers
 
                 'error occured on submission
                 Me.LoadingPanel.processFailed("Submission Failed")
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.enmError))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Error))
                 Me.LoadingPanel.ErrorList = mlsBLLMessage
 
             ElseIf mblnSuccess = False Then

@@ -104,7 +104,7 @@ Public Class frmNESTGlobalRetrieveResponses
         Try
 
             'Attempt to retrieve rows for the NEST account type and company primary key. If successful populate datatable with data
-            If objBLLAccount.GetRowsByAccountTypeForCompany(lngPKCompany, GalneRen.Payroll.Enums.AccountType.NestGlobal, objTableAccountLogin) Then
+            If objBLLAccount.GetRowsByAccountTypeForCompany(lngPKCompany, GalneRen.Payroll.Enums.AccountType.NEST, objTableAccountLogin) Then
                 ' Only the first login row is used when the company has several NEST Global
                 ' logins.
                 objRowAccountLogin = objTableAccountLogin.Rows(0)
@@ -356,14 +356,14 @@ Public Class frmNESTGlobalRetrieveResponses
 
     Private Sub btnViewErrors_Click(sender As Object, e As EventArgs) Handles btnViewErrors.Click
         Try
-            Dim frmErrors As New frmDisplayErrors
+            Dim frmErrors As New NORMEVEX.frmDisplayErrors
             With frmErrors
-                .AllowPrinting = True
-                .AllowExporting = True
+                .blnAllowPrinting = True
+                .blnAllowExporting = True
                 ' Passes the accumulated list, so the error form shows messages from every failed
                 ' row. For example, 2 failed rows with 3 messages each give 6 entries.
-                .BLLErrors = mlstBLLErrors
-                .FormTitle = "Retrieve Response Errors"
+                .BLLMessages = mlstBLLErrors
+                .strFormTitle = "Retrieve Response Errors"
                 .ShowDialog()
             End With
         Catch ex As Exception

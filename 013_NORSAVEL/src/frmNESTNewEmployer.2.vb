@@ -314,7 +314,7 @@ Partial Public Class frmNESTNewEmployer
             ' TALMEVIK is contacting NEST, Name and Details from TALMEVIK
 
             'Get the contact info
-            Dim blnResult As Boolean = objPerson.GetPersonForCompanyByContactType(GalneRen.Generic.Enums.ContactType.BenSchemeSubmitter, gobjGlobalData.CurrentCompany.PKCompany, dtPerson)
+            Dim blnResult As Boolean = objPerson.GetPersonForCompanyByContactType(GalneRen.Generic.Enums.ContactType.AutoEnrolment, gobjGlobalData.CurrentCompany.PKCompany, dtPerson)
 
             If blnResult Then
 
@@ -376,7 +376,7 @@ Partial Public Class frmNESTNewEmployer
         Try
 
             ' Get the account
-            If objAccounts.GetRowsByAccountTypeForCompany(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Payroll.Enums.AccountType.NESTAuth, dtAccount) Then
+            If objAccounts.GetRowsByAccountTypeForCompany(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Payroll.Enums.AccountType.NEST, dtAccount) Then
 
                 ' Only the first account row is used when the company has more than one.
                 rowAccount = dtAccount.Rows(0)
@@ -456,7 +456,7 @@ Partial Public Class frmNESTNewEmployer
 
     Private Sub btnBack_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnBack.Click
 
-        Call NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Prev)
+        Call NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Back)
 
     End Sub
 
@@ -640,7 +640,7 @@ Partial Public Class frmNESTNewEmployer
 
                 End If
 
-            ElseIf qgWizardAction = GalneRen.Payroll.Enums.WizardNavigation.Prev Then
+            ElseIf qgWizardAction = GalneRen.Payroll.Enums.WizardNavigation.Back Then
 
 
                 If pnlStep2.Visible = True Then

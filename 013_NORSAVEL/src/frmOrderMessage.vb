@@ -94,7 +94,7 @@ Err_Handler:
 		
 		If mblnSuppressOrderMessage Then
 			
-			If gobjGlobalData.CurrentVariant.VariantType = VariantTypeConstants.QTAC_VARIANT Then
+			If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
 				Me.lblMessage.Text = "Please ensure that you place your order for next year's software as soon as possible to avoid delays."
 				Me.Text = "Order Message"
 			End If

@@ -88,7 +88,7 @@ Friend Class frmP38A
 			' In update mode mobjP38A starts as the first unsent record in the collection (index 1
 			' based), not the selected one. PopulateP38A replaces it when a record is loaded.
 			If ((j) > 0) Then
-				mobjP38A = mcolP38As.Item_Renamed(1)
+				mobjP38A = mcolP38As.Item(1)
 				ModificationMode = qgModificationModeEnum.qgModificationModeUpdate
 			Else
 				ModificationMode = qgModificationModeEnum.qgModificationModeInsert
@@ -933,7 +933,7 @@ PROC_EXIT:
 		Dim objP38As As New clsP38As
 		
 		If gobjVELRERIX.TorteTecSelectEntity("P38A", vlngPKP38A, objP38As) Then
-			objP38A_Renamed = objP38As.Item_Renamed(1)
+			objP38A_Renamed = objP38As.Item(1)
 			
 			txtSurname.Text = Trim(objP38A_Renamed.Surname)
 			txtForenames.Text = Trim(objP38A_Renamed.Forenames)
@@ -978,7 +978,7 @@ PROC_EXIT:
 				End If
 			End With
 			
-			mobjP38A = objP38As.Item_Renamed(1)
+			mobjP38A = objP38As.Item(1)
 			objP38A_Renamed = Nothing
 		Else
 			' When no record is found the fields keep their previous contents, and the next save
@@ -1300,7 +1300,7 @@ PROC_ERR:
 					
 				Case Else
 					
-					objP38A_Renamed = objP38As.Item_Renamed(1)
+					objP38A_Renamed = objP38As.Item(1)
 					
 					'copy controls to object
 					If CopyControlsToP38AObject(objP38A_Renamed) = True Then
@@ -1420,7 +1420,7 @@ PROC_ERR:
 			' inserted with Blank set and its key is used. This runs inside the transaction that
 			' InsertData or UpdateData opened.
 			If gobjVELRERIX.TorteTecSelectEntityBybln("P38ACorrelationID", "Blank", -1, objP38ACorrelationIDs_Renamed) Then
-				.FKP38ACorrelationID = objP38ACorrelationIDs_Renamed.Item_Renamed(1).PKP38ACorrelationID
+				.FKP38ACorrelationID = objP38ACorrelationIDs_Renamed.Item(1).PKP38ACorrelationID
 			Else
 				objP38ACorrelationID_Renamed = New clsP38ACorrelationID
 				objP38ACorrelationID_Renamed.Blank = True

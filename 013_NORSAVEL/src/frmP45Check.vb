@@ -423,11 +423,11 @@ ErrLabel:
                         Select Case strSortOrder
 
                             Case UCase("Monthly")
-                                .Items.Add(New DataItem(CStr(enumCodesPayFrequecy.PayFrequencyMonthly), _
+                                .Items.Add(New DataItem(CStr(qgPayFrequencyEnum.qgPayFrequencyMonthly), _
                                                         objLUPayFrequency.PayFrequency))
 
                             Case UCase("Weekly")
-                                .Items.Add(New DataItem(CStr(enumCodesPayFrequecy.PayFrequencyWeekly), _
+                                .Items.Add(New DataItem(CStr(qgPayFrequencyEnum.qgPayFrequencyWeekly), _
                                                         objLUPayFrequency.PayFrequency))
 
                         End Select
@@ -440,23 +440,23 @@ ErrLabel:
                         ' returned, with Monthly sorted before Weekly.
                         Select Case gobjGlobalData.PayFrequency
 
-                            Case enumCodesPayFrequecy.PayFrequencyMonthly
+                            Case qgPayFrequencyEnum.qgPayFrequencyMonthly
                                 .SelectedIndex = 0 '---Monthly
 
                             ' Quarterly, annual, irregular and cumulative payrolls are checked as
                             ' Monthly.
-                            Case enumCodesPayFrequecy.PayFrequencyQuarterly, _
-                                 enumCodesPayFrequecy.PayFrequencyAnnually, _
-                                 enumCodesPayFrequecy.PayFrequencyIrregular, _
-                                 enumCodesPayFrequecy.PayFrequencyCumulative
+                            Case qgPayFrequencyEnum.qgPayFrequencyQuarterly, _
+                                 qgPayFrequencyEnum.qgPayFrequencyAnnually, _
+                                 qgPayFrequencyEnum.qgPayFrequencyNone, _
+                                 qgPayFrequencyEnum.qgPayFrequencyHalfYearly
 
                                 .SelectedIndex = 0 '---Monthly
 
                             ' Bi-weekly and four-weekly payrolls are checked as Weekly. Frequency
                             ' codes not listed here leave the combo with no selection.
-                            Case enumCodesPayFrequecy.PayFrequencyWeekly, _
-                                 enumCodesPayFrequecy.PayFrequencyBiWeekly, _
-                                 enumCodesPayFrequecy.PayFrequencyFourWeekly
+                            Case qgPayFrequencyEnum.qgPayFrequencyWeekly, _
+                                 qgPayFrequencyEnum.qgPayFrequency2Weekly, _
+                                 qgPayFrequencyEnum.qgPayFrequency4Weekly
 
                                 .SelectedIndex = 1 '---Weekly
 
@@ -534,7 +534,7 @@ ErrLabel:
         ' 06/11/2008        Moved code from form
 
 
-        Call SelectText(Me.txtPayWM, enumSelectTextDirectionFlag.SelectTextSelectAllText)
+        Call SelectText(Me.txtPayWM)
 
     End Sub
     Private Sub txtPayWM_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtPayWM.KeyPress
@@ -601,7 +601,7 @@ ErrLabel:
         ' 06/11/2008        Moved code from form
 
 
-        Call SelectText(Me.txtTaxCode, enumSelectTextDirectionFlag.SelectTextSelectAllText)
+        Call SelectText(Me.txtTaxCode)
 
     End Sub
     Private Sub txtTaxCode_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTaxCode.KeyPress
@@ -666,7 +666,7 @@ ErrLabel:
                 ' open.
                 If intKeyCode = K_F2 Then
                     Me.txtTaxCode.Text = GetTaxCode(LeftString(.cboTaxYear.Text, 4))
-                    Call SelectText(Me.txtTaxCode, enumSelectTextDirectionFlag.SelectTextSelectAllText)
+                    Call SelectText(Me.txtTaxCode)
                 End If
             End With
 
@@ -729,7 +729,7 @@ ErrLabel:
             End If
         Else
             ValidatePayWM = False
-            SelectText(txtPayWM, enumSelectTextDirectionFlag.SelectTextSelectAllText)
+            SelectText(txtPayWM)
         End If
 
         Exit Function
@@ -929,7 +929,7 @@ ErrLabel:
                 If Not IsValidTaxCode(Me.txtTaxCode.Text) Then
 
                     DisplayValidationMessage("Invalid Tax Code")
-                    SelectText(Me.txtTaxCode, enumSelectTextDirectionFlag.SelectTextSelectAllText)
+                    SelectText(Me.txtTaxCode)
                     ' Cancel keeps focus in the tax code box until the code is valid or cleared.
                     .Cancel = True
 

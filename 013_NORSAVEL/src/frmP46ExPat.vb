@@ -705,13 +705,13 @@ ErrLabel:
 				If radSLoanPlan1.Checked Then
 					' The plan type is stored on the employee record, not the declaration.
 					' Clearing the student-loan box resets the employee to plan 1.
-					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = TALMEVIKEnumerations.eStudentLoanPlanType.qgStudentLoanPlan1
+					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 				ElseIf radSLoanPlan2.Checked Then
-					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = TALMEVIKEnumerations.eStudentLoanPlanType.qgStudentLoanPlan2
+					gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
 				End If
 			Else
 				.SLoan = False
-				gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = TALMEVIKEnumerations.eStudentLoanPlanType.qgStudentLoanPlan1
+				gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
 			End If
 			'update the student loan plan type on the employee record
 			blnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
@@ -855,9 +855,9 @@ ErrLabel:
 				' The dd/MM/yyyy format matches the ##/##/#### mask of mecDateJoin.
 				mecDateJoin.Text = FormatString(CStr(cP46ExPatDeclarations(1).StartDate), "dd/MM/yyyy")
 			End If
-			If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = TALMEVIKEnumerations.eStudentLoanPlanType.qgStudentLoanPlan1 Then
+			If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1 Then
 				radSLoanPlan1.Checked = True
-			ElseIf gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = TALMEVIKEnumerations.eStudentLoanPlanType.qgStudentLoanPlan2 Then
+			ElseIf gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
 				radSLoanPlan2.Checked = True
 			End If
 

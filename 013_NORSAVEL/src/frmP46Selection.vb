@@ -10,6 +10,14 @@ Imports VELRERIX
 Friend Class frmP46Selection
     Inherits System.Windows.Forms.Form
 
+    ' P46 class stored on the declaration: the number of the declaration that applies (1 to 4)
+    Private Enum qgP46Class
+        P46Class1 = 1
+        P46Class2
+        P46Class3
+        P46Class4
+    End Enum
+
     '---------------------------------------------------------------------------------------
     ' Module    : frmP46Selection
     ' Date      : 14/02/2008

@@ -266,7 +266,7 @@ ErrLabel:
 
         ClearEditLineAbsence()
         SetDefaultValues()
-        PopulateCombos(qgCboEntityEnum.qgCboAbsences, cboAbsences)
+        PopulateCombos(qgCboEntityEnum.qgAbsences, cboAbsences)
 
         DirtyAbsence = True
         Dirty = True
@@ -451,7 +451,7 @@ ErrLabel:
                 ' The linked employee holiday row is only deleted in the full bureau feature set,
                 ' and only when a link exists (key above zero). A failure only warns, and the pay
                 ' holiday is still cleared.
-                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = QSharedNS.qgFeatureSets.fsFullBureau Then
+                If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
 
                     If mcolPayHolidays.Item(intKey).FKEmployeeHoliday > 0 Then
                         If Not colEmployeeHoliday.DeleteEmployeeHolidayRow(mcolPayHolidays.Item(intKey).FKEmployeeHoliday) Then
@@ -471,7 +471,7 @@ ErrLabel:
             ElseIf strAbsence = mstr_ABSENCE_AUTHORISED OrElse strAbsence = mstr_ABSENCE_UNAUTHORISED Then
                 intAbsenceKey = CInt(lvwAbsences.FocusedItem.SubItems(1).Tag)
                 If Not blnOK Then
-                    If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = QSharedNS.qgFeatureSets.fsFullBureau Then
+                    If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
                         If Not colEmployeeAbsence.DeleteEmployeeAbsenceRow(mcolPayAbsences.Item(intKey).FKEmployeeAbsence) Then
                             DisplayWarningMessage("Failed to delete corresponding employee absence")
                         End If

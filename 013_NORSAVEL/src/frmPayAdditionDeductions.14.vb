@@ -152,7 +152,7 @@ cmdClose_Click_Error:
         Call ClearControlsForAddNew(qgEmployeeFormTabsEnum.qgPayAdditionDeductionTabAdditions)
         ' Insert lists the available additions; after a save, delete or undo the combo lists this
         ' pay's own additions instead.
-        Call PopulateCombos(qgCboEntityEnum.qgCboAdditions, cboAdditionDescription)
+        Call PopulateCombos(qgCboEntityEnum.qgCompanyAddition, cboAdditionDescription)
         If cboAdditionDescription.Items.Count > 0 Then
             cboAdditionDescription.SelectedIndex = 0
         End If
@@ -189,7 +189,7 @@ cmdAddNewAddition_Click_Error:
             mcolPayAdditions.Remove(lngPosition)
 
             ' The combo is refilled so it lists only the additions that remain.
-            Call PopulateCombos(qgCboEntityEnum.qgCboPayAdditions, cboAdditionDescription)
+            Call PopulateCombos(qgCboEntityEnum.qgPayAddition, cboAdditionDescription)
             Call ClearEditLineAddition()
             Call RefreshAdditions()
             ' Deleting also drops any unsaved edit-line changes, so the addition is no longer
@@ -214,7 +214,7 @@ cmdDeleteAddition_Click_Error:
 
         ' With items left the list is redrawn. With none left the edit line and combo are emptied.
         If mcolPayAdditions.Count > 0 Then
-            Call PopulateCombos(qgCboEntityEnum.qgCboPayAdditions, cboAdditionDescription)
+            Call PopulateCombos(qgCboEntityEnum.qgPayAddition, cboAdditionDescription)
             Call RefreshAdditions()
         Else
             ' With Populated False, clearing the combo does not run the SelectedIndexChanged work.
@@ -432,7 +432,7 @@ cmdUndoAddition_Click_Error:
                 ' it raises picks an existing row rather than loading a company addition.
                 ModificationModeAddition = qgModificationModeEnum.qgModificationModeUpdate
 
-                Call PopulateCombos(qgCboEntityEnum.qgCboPayAdditions, cboAdditionDescription)
+                Call PopulateCombos(qgCboEntityEnum.qgPayAddition, cboAdditionDescription)
                 Call RefreshAdditions()
 
                 objPayAdditionDeduction = Nothing
@@ -501,7 +501,7 @@ cmdSaveAddition_Click_Error:
         Call ShowControlColourcbo(cboDeductionDescription, qgControlTypeEnum.qgControlTypeEdit)
         Call ShowControlColourTextBox(txtDeductionAmount, qgControlTypeEnum.qgControlTypeEdit)
 
-        Call PopulateCombos(qgCboEntityEnum.qgCboDeductions, cboDeductionDescription)
+        Call PopulateCombos(qgCboEntityEnum.qgCompanydeduction, cboDeductionDescription)
         If cboDeductionDescription.Items.Count > 0 Then
             cboDeductionDescription.SelectedIndex = 0
         End If
@@ -550,7 +550,7 @@ cmdAddNewDeduction_Click_Error:
                 Call DisplayWarningMessage("Set the amount for this period to zero if you do not want to take this deduction in this period.")
             Else
                 mcolPayDeductions.Remove(lngPosition)
-                Call PopulateCombos(qgCboEntityEnum.qgCboPayDeductions, cboDeductionDescription) 'repopulate the combo as the option is no longer available for splitting
+                Call PopulateCombos(qgCboEntityEnum.qgPaydeduction, cboDeductionDescription) 'repopulate the combo as the option is no longer available for splitting
                 Call ClearEditLineDeduction()
                 Call RefreshDeductions()
                 DirtyDeduction = False
@@ -574,7 +574,7 @@ cmdDeleteDeduction_Click_Error:
 
         ' With items left the list is redrawn. With none left the edit line and combo are emptied.
         If mcolPayDeductions.Count > 0 Then
-            Call PopulateCombos(qgCboEntityEnum.qgCboPayDeductions, cboDeductionDescription) 'repopulate the combo as the option is no longer available for splitting
+            Call PopulateCombos(qgCboEntityEnum.qgPaydeduction, cboDeductionDescription) 'repopulate the combo as the option is no longer available for splitting
             Call RefreshDeductions()
         Else
             ' With Populated False, clearing the combo does not run the SelectedIndexChanged work.
@@ -707,7 +707,7 @@ cmdUndoDeduction_Click_Error:
                 ' Pension figures are recalculated after every deduction change, before the lists
                 ' are redrawn.
                 Call RefreshPension()
-                Call PopulateCombos(qgCboEntityEnum.qgCboPayDeductions, cboDeductionDescription)
+                Call PopulateCombos(qgCboEntityEnum.qgPaydeduction, cboDeductionDescription)
                 Call RefreshDeductions()
 
                 objPayAdditionDeduction = Nothing

@@ -238,12 +238,12 @@ LocalErr:
         objTemp2 = New VELRERIX.clsAdditionDeductions
 
         Select Case vlngEntity
-            Case qgCboEntityEnum.qgAdditionCboEntity
+            Case qgCboEntityEnum.qgCompanyAddition
                 'Additions Combo
                 strTable = "Additions"
                 objTemp = New VELRERIX.clsAdditionDeductions
                 OurReturnStatus = gobjVELRERIX.TorteTecSelectAdditionsForCompany(gobjGlobalData.CurrentCompany.PKCompany, objTemp)
-            Case qgCboEntityEnum.PayAdditionsCboEntity
+            Case qgCboEntityEnum.qgPayAddition
                 'Pay Additions Combo
                 objTemp = New VELRERIX.clsAdditionDeductions
                 For lngCount = 1 To mcolPayAdditions.Count()
@@ -258,13 +258,13 @@ LocalErr:
                     ' LocalErr.
                     gobjVELRERIX.CopyTableObjectValues("AdditionDeduction", objtstAdditionDeduction.Item(1), objTemp.Item(lngCount))
                 Next
-            Case qgCboEntityEnum.qgDeductionCboEntity
+            Case qgCboEntityEnum.qgCompanydeduction
                 'Deductions Combo
                 strTable = "Deduction"
                 objTemp2 = New VELRERIX.clsAdditionDeductions
 
                 OurReturnStatus = gobjVELRERIX.TorteTecSelectDeductionsForCompany(gobjGlobalData.CurrentCompany.PKCompany, objTemp2)
-            Case qgCboEntityEnum.PayDeductionsCboEntity
+            Case qgCboEntityEnum.qgPaydeduction
                 'Pay Deductions Combo
                 objTemp2 = New VELRERIX.clsAdditionDeductions
                 For lngCount = 1 To mcolPayDeductions.Count()
@@ -280,7 +280,7 @@ LocalErr:
             .Items.Clear()
 
             Select Case vlngEntity
-                Case qgCboEntityEnum.qgAdditionCboEntity, qgCboEntityEnum.PayAdditionsCboEntity
+                Case qgCboEntityEnum.qgCompanyAddition, qgCboEntityEnum.qgPayAddition
 
                     'Need not be dealing with sorting as it can be sorted via the DBGrid
                     For Each objAddition In objTemp.CollectionObj
@@ -296,7 +296,7 @@ LocalErr:
                     objAdditionDeductionTemp = Nothing
                     objtstAdditionDeduction = Nothing
 
-                Case qgCboEntityEnum.qgDeductionCboEntity, qgCboEntityEnum.PayDeductionsCboEntity
+                Case qgCboEntityEnum.qgCompanydeduction, qgCboEntityEnum.qgPaydeduction
 
                     Dim boolAdd As Boolean
                     For Each objDeduction In objTemp2.CollectionObj
@@ -318,7 +318,7 @@ LocalErr:
                     objAdditionDeductionTemp = Nothing
                     objtstDeductionDeduction = Nothing
 
-                Case qgCboEntityEnum.qgAbsenceCboEntity
+                Case qgCboEntityEnum.qgAbsences
                     ' Tag is reassigned after each Add, so only the last assignment remains on the
                     ' combo.
                     .Items.Add(mstr_ABSENCE_AUTHORISED)
@@ -374,12 +374,12 @@ LocalErr:
         For Each TALMEVIKControl In Me.Controls
             boolProcess = False
             Select Case vtab
-                Case qgEmployeeFormTabsEnum.qgAdditionsTab
+                Case qgEmployeeFormTabsEnum.qgPayAdditionDeductionTabAdditions
                     ' Names are matched after a three-letter prefix, so "txtAdditionAmount" has
                     ' "Addition" at characters 4 to 11. Any tab other than these two clears
                     ' nothing.
                     If Mid(TALMEVIKControl.Name, 4, 8) = "Addition" Then boolProcess = True
-                Case qgEmployeeFormTabsEnum.qgDeductionTab
+                Case qgEmployeeFormTabsEnum.qgPayAdditionDeductionTabDeductions
                     If Mid(TALMEVIKControl.Name, 4, 9) = "Deduction" Then boolProcess = True
             End Select
             If LeftString(TALMEVIKControl.Name, 3) = "chk" Then Debug.Print(TALMEVIKControl.Name)

@@ -204,9 +204,9 @@ CalculateSSP_Error:
 		blnSuccess = gobjVELRERIX.TorteTecSelectCompanyPensionFunds(gobjGlobalData.CurrentCompany.PKCompany, objPensionFunds)
 
 		'Populate Scheme Type combo
-		Call PopulatePensionScheme(modEnums.qgLookupsEnum.qgloScheme, cboSchemeType.Item(modEnums.qgPensionFunds.qgPensionMain), True, False)
+		Call PopulatePensionScheme(modEnums.qgLookupsEnum.qgloScheme, cboSchemeType.Item(modEnums.qgPensionFundType.qgPensionMain), True, False)
 
-		With cboFundName(modEnums.qgPensionFunds.qgPensionMain)
+		With cboFundName(modEnums.qgPensionFundType.qgPensionMain)
 			' A "(None)" entry keyed -1 always goes first, so index 0 means no fund. Items are
 			' appended, not replaced, so a second call would list each fund twice.
 			.Items.Add(New DataItem(CStr(-1), "(None)"))
@@ -218,7 +218,7 @@ CalculateSSP_Error:
 		'
 		' Add to the Additional combo control collection
 		'
-		With cboFundName(modEnums.qgPensionFunds.qgPensionAdditional)
+		With cboFundName(modEnums.qgPensionFundType.qgPensionAdditional)
 			.Items.Add(New DataItem(CStr(-1), "(None)"))
 			For Each objPensionFund In objPensionFunds.CollectionObj
 				.Items.Add(New DataItem(CStr(objPensionFund.PKPensionFund), objPensionFund.PensionFundName))
@@ -241,7 +241,7 @@ CalculateSSP_Error:
 
 		objPensionFunds = Nothing
 		objPensionFund = Nothing
-		Call PopulatePensionScheme(modEnums.qgLookupsEnum.qgloScheme, cboSchemeType.Item(modEnums.qgPensionFunds.qgPensionAdditional), False, True)
+		Call PopulatePensionScheme(modEnums.qgLookupsEnum.qgloScheme, cboSchemeType.Item(modEnums.qgPensionFundType.qgPensionAdditional), False, True)
 
 		PopulatePensionCbos = True
 		Exit Function
@@ -271,9 +271,9 @@ PopulatePensionCbos_Error:
 			' Additional carries on to the last row of the arrays. Additional2 starts at the
 			' Additional row.
 			Case qgPensionFundType.qgPensionMain, qgPensionFundType.qgPensionAdditional
-				lngStart = modEnums.qgPensionFunds.qgPensionMain
+				lngStart = modEnums.qgPensionFundType.qgPensionMain
 			Case qgPensionFundType.qgPensionAdditional2
-				lngStart = modEnums.qgPensionFunds.qgPensionAdditional
+				lngStart = modEnums.qgPensionFundType.qgPensionAdditional
 			Case qgPensionFundType.qgPensionAE
 				blnAEPension = True
 		End Select

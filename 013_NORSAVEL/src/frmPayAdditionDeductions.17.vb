@@ -456,4 +456,104 @@ PROC_ERR:
 
     End Function
 
+    ''' <summary>
+    ''' Fills the main (slot 0) or additional (slot 1) pension controls from a saved pay pension
+    ''' record, the reverse of PopulatePensionFundCollection.
+    ''' </summary>
+    Private Function PopulatePension(ByVal vblnMainPensionFund As Boolean, ByVal vobjPayPensionFund As VELRERIX.clsPayPensionFund) As Boolean
+
+        Dim intFieldIndex As Integer
+
+        On Error GoTo PROC_ERR
+
+        If vblnMainPensionFund Then
+            intFieldIndex = 0
+        Else
+            intFieldIndex = 1
+        End If
+
+        With vobjPayPensionFund
+            cboFundName(intFieldIndex).SelectedIndex = modGeneric.GetListIndexFromItemDataCbo(cboFundName(intFieldIndex), .FKPensionFund)
+            cboSchemeType(intFieldIndex).SelectedIndex = modGeneric.GetListIndexFromItemDataCbo(cboSchemeType(intFieldIndex), .FKLUPensionSchemeType)
+            txtSchemeReference(intFieldIndex).Text = .EmployeeSchemeRef
+
+            If .EmployeePercentage Then
+                chkEmployeePercentage(intFieldIndex).CheckState = System.Windows.Forms.CheckState.Checked
+                txtEmployeeValue(intFieldIndex).Text = FormatString(.EePercent, mstr_CURRENCY_FORMAT)
+            Else
+                chkEmployeePercentage(intFieldIndex).CheckState = System.Windows.Forms.CheckState.Unchecked
+                txtEmployeeValue(intFieldIndex).Text = FormatString(.MPEE, mstr_CURRENCY_FORMAT)
+            End If
+
+            If .EmployerPercentage Then
+                chkEmployerPercentage(intFieldIndex).CheckState = System.Windows.Forms.CheckState.Checked
+                txtEmployerValue(intFieldIndex).Text = FormatString(.ErPercent, mstr_CURRENCY_FORMAT)
+            Else
+                chkEmployerPercentage(intFieldIndex).CheckState = System.Windows.Forms.CheckState.Unchecked
+                txtEmployerValue(intFieldIndex).Text = FormatString(.MPER, mstr_CURRENCY_FORMAT)
+            End If
+
+            ' Limits and the employer NI rebate flag belong to the main fund only.
+            If vblnMainPensionFund Then
+                If .Limits Then
+                    chkLimits.CheckState = System.Windows.Forms.CheckState.Checked
+                Else
+                    chkLimits.CheckState = System.Windows.Forms.CheckState.Unchecked
+                End If
+                If .EmployerPaysEeNIRebate Then
+                    chkErPaysEe.CheckState = System.Windows.Forms.CheckState.Checked
+                Else
+                    chkErPaysEe.CheckState = System.Windows.Forms.CheckState.Unchecked
+                End If
+            End If
+        End With
+
+        PopulatePension = True
+        Exit Function
+
+PROC_ERR:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = "frmPayAdditionDeduction.PopulatePension"
+            End If
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+
+    End Function
+
+    ''' <summary>
+    ''' A ticked percentage box on the row limits its value to 0 to 100. Fixed amounts pass.
+    ''' </summary>
+    Private Function ValidateEeErValue(ByVal vintIndex As Integer) As Boolean
+
+        On Error GoTo PROC_ERR
+
+        ValidateEeErValue = True
+
+        If chkEmployeePercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Checked And IsNumericNet(txtEmployeeValue(vintIndex).Text) Then
+            If CDbl(txtEmployeeValue(vintIndex).Text) < 0 Or CDbl(txtEmployeeValue(vintIndex).Text) > 100 Then
+                DisplayWarningMessage("Percentage must be between 0% and 100%")
+                ValidateEeErValue = False
+            End If
+        End If
+
+        If chkEmployerPercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Checked And IsNumericNet(txtEmployerValue(vintIndex).Text) Then
+            If CDbl(txtEmployerValue(vintIndex).Text) < 0 Or CDbl(txtEmployerValue(vintIndex).Text) > 100 Then
+                DisplayWarningMessage("Percentage must be between 0% and 100%")
+                ValidateEeErValue = False
+            End If
+        End If
+
+        Exit Function
+
+PROC_ERR:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = "frmPayAdditionDeduction.ValidateEeErValue"
+            End If
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+
+    End Function
+
 End Class

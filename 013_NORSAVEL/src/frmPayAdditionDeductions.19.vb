@@ -231,7 +231,7 @@ Partial Friend Class frmPayAdditionDeductions
         ' 2, four-weekly with TaxWM 4, and monthly with TaxWM 1. All but weekly also need NoWksPay
         ' = 1. Otherwise it keeps the Date default of 1/1/0001.
         Select Case gobjGlobalData.PayFrequency
-            Case Is = enumPayFrequency.pfWeekly
+            Case Is = qgPayFrequencyEnum.qgPayFrequencyWeekly
                 objCoWeeks = New clsCompanyWeeks
                 gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCoWeeks)
                 For Each objCoWeek In objCoWeeks.CollectionObj
@@ -243,7 +243,7 @@ Partial Friend Class frmPayAdditionDeductions
                 Next
                 objCoWeeks = Nothing
 
-            Case Is = enumPayFrequency.pfTwoWeekly
+            Case Is = qgPayFrequencyEnum.qgPayFrequency2Weekly
                 objCoTwoWeeks = New clsCompanyTwoWeeks
                 gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCoTwoWeeks)
                 For Each objCoTwoWeek In objCoTwoWeeks.CollectionObj
@@ -257,7 +257,7 @@ Partial Friend Class frmPayAdditionDeductions
                 Next
                 objCoTwoWeeks = Nothing
 
-            Case Is = enumPayFrequency.pfFourWeekly
+            Case Is = qgPayFrequencyEnum.qgPayFrequency4Weekly
                 objCoFourWeeks = New clsCompanyFourWeeks
                 gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCoFourWeeks)
                 For Each objCoFourWeek In objCoFourWeeks.CollectionObj
@@ -271,7 +271,7 @@ Partial Friend Class frmPayAdditionDeductions
                 Next
                 objCoFourWeeks = Nothing
 
-            Case Is = enumPayFrequency.pfMonthly
+            Case Is = qgPayFrequencyEnum.qgPayFrequencyMonthly
                 objCoMonths = New clsCompanyMonths
                 gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCoMonths)
                 For Each objCoMonth In objCoMonths.CollectionObj
@@ -534,7 +534,7 @@ ErrLabel:
 
         Select Case lngOptionButtonValue
 
-            Case qgOptPayAdjustment.PreviousBasicPayLessSSP
+            Case qgOptPayAdjustment.qgReduceBasicPayBySSP
                 'Previous Amount Less SSP paid this period
                 If Populated = True Then
                     If gobjGlobalData.CurrentUser.QPayMode = True Then
@@ -563,14 +563,14 @@ ErrLabel:
                     txtNewBasic.Text = txtBasicPay.Text
                 End If
 
-            Case qgOptPayAdjustment.UseZeroValue
+            Case qgOptPayAdjustment.qgDoNotPayBasicPay
                 'Use Zero Value
                 dblNewBasicPay = FormatString("0.00", mstr_CURRENCY_FORMAT)
 
                 txtNewBasic.Text = FormatString(dblNewBasicPay, mstr_CURRENCY_FORMAT)
                 txtBasicPay.Text = FormatString(dblNewBasicPay, mstr_CURRENCY_FORMAT)
 
-            Case qgOptPayAdjustment.UsePreviousBasicPay
+            Case qgOptPayAdjustment.qgBasicPayAsEntered
                 If gobjGlobalData.CurrentUser.QPayMode = True Then
 
                     dblNewBasicPay = FormatString(CDbl(mObjPay.BasicPay), mstr_CURRENCY_FORMAT)

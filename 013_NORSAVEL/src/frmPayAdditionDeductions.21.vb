@@ -23,7 +23,7 @@ Partial Friend Class frmPayAdditionDeductions
         Dim objCompanyExtension As clsCompanyExtensions
 
         Select Case vlngState
-            Case qgFormStateEnum.qgFormStateNormal
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdUndo.Enabled = False
                 cmdClose.Enabled = True
 
@@ -36,7 +36,7 @@ Partial Friend Class frmPayAdditionDeductions
                 ShowControlColourTextBox(txtTotalPayments, qgControlTypeEnum.qgControlTypedisplay)
 
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 If DirtyAddition Or DirtyDeduction Or DirtyPay Or DirtyPension Or DirtyAbsence Or DirtyPay Or DirtyStudentLoan Then
                     cmdUndo.Enabled = True
                 Else

@@ -24,7 +24,7 @@ Partial Friend Class frmPayAdditionDeductions
         Cursor.Current = Cursors.WaitCursor
 
         objCustomers = New clsCustomers
-        Dim objCustomer As clsCustomer
+        Dim objCustomer As VELRERIX.clsCustomer
         blnResult = gobjVELRERIX.TorteTecSelectEntityByFK("Customer", "Company", gobjGlobalData.CurrentCompany.PKCompany, objCustomers)
 
         ' An empty result clears the combo and tells the user. Otherwise the first code is
@@ -72,7 +72,7 @@ Err_Handler:
         Cursor.Current = Cursors.WaitCursor
 
         objBillingRates = New clsBillingRates
-        Dim objBillingRate As clsBillingRate
+        Dim objBillingRate As VELRERIX.clsBillingRate
         blnResult = gobjVELRERIX.TorteTecSelectEntityByFK("BillingRate", "Customer", vlngPKCustomer, objBillingRates)
 
         If objBillingRates.Count > 0 Then
@@ -109,13 +109,13 @@ Err_Handler:
 
         Dim blnResult As Boolean
         Dim objCustomers As clsCustomers
-        Dim objCustomer As clsCustomer
+        Dim objCustomer As VELRERIX.clsCustomer
 
         ' Returns "" when the customer is not among the active records or when the lookup fails.
         PopulateCurrentCustomerCode = ""
 
         objCustomers = New clsCustomers
-        If gobjVELRERIX.TorteTecSelectEntities("Customer", ActiveFieldsOnly, objCustomers) Then
+        If gobjVELRERIX.TorteTecSelectEntities("Customer", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionCodeOnly, objCustomers) Then
 
             For Each objCustomer In objCustomers.CollectionObj
                 If objCustomer.PKCustomer = vlngPKCustomer Then
@@ -146,14 +146,14 @@ Err_Handler:
 
         Dim blnResult As Boolean
         Dim objBillingRates As clsBillingRates
-        Dim objBillingRate As clsBillingRate
+        Dim objBillingRate As VELRERIX.clsBillingRate
 
         ' Returns "" when the billing rate is not among the active records or when the lookup
         ' fails.
         PopulateCurrentBillingRateCode = ""
 
         objBillingRates = New clsBillingRates
-        If gobjVELRERIX.TorteTecSelectEntities("BillingRate", ActiveFieldsOnly, objBillingRates) Then
+        If gobjVELRERIX.TorteTecSelectEntities("BillingRate", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionCodeOnly, objBillingRates) Then
 
             For Each objBillingRate In objBillingRates.CollectionObj
                 If objBillingRate.PKBillingRate = vlngPKBillingRate Then

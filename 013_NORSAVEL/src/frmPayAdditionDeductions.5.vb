@@ -8,14 +8,14 @@ Partial Friend Class frmPayAdditionDeductions
         On Error GoTo ErrorHandler
 
         Select Case vlngState
-            Case qgFormStateEnum.qgFormStateReadOnly
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdUndoStudentLoan.Enabled = False
                 cmdSaveStudentLoan.Enabled = False
                 ' In read-only state, Close is enabled only while Dirty is True. Edit state always
                 ' disables it.
                 cmdClose.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 cmdUndoStudentLoan.Enabled = True
                 cmdSaveStudentLoan.Enabled = True
                 cmdClose.Enabled = False
@@ -57,12 +57,12 @@ ErrorHandler:
 
         vobjForm = Application.OpenForms("frmMDI")
         Select Case vlngState
-            Case qgFormStateEnum.qgFormStateReadOnly
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdUndoPay.Enabled = False
                 cmdSavePay.Enabled = False
                 cmdClose.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 cmdUndoPay.Enabled = True
                 cmdSavePay.Enabled = True
                 cmdClose.Enabled = False
@@ -183,7 +183,7 @@ ErrorHandler:
 
         Select Case vlngState
 
-            Case qgFormStateEnum.qgFormStateReadOnly
+            Case qgFormStateEnum.qgFormStateDefault
                 ' In read-only state the list stays usable and keeps its selection visible. Delete
                 ' is allowed only when at least one deduction exists.
                 With lvwDeduction
@@ -202,7 +202,7 @@ ErrorHandler:
                 cmdSaveDeduction.Enabled = False
                 cmdClose.Enabled = Dirty
 
-            Case qgFormStateEnum.qgFormStateEdit
+            Case qgFormStateEnum.qgFormStateModification
                 ' While editing, the list is disabled so the selected deduction cannot change
                 ' before save or undo.
                 With lvwDeduction

@@ -328,7 +328,7 @@ ErrLabel:
                                                     If cboAbsences.Text = mstr_ABSENCE_SICK_LEAVE Or cboAbsences.Text = mstr_ABSENCE_AUTHORISED Or cboAbsences.Text = mstr_ABSENCE_UNAUTHORISED Or cboAbsences.Text = mstr_ABSENCE_HOLIDAY Then
                                                         dteDate = DateAdd(DateInterval.Month, -3, .MonthStartDate)
                                                     Else
-                                                        dteDate = DateAdd(DateInterval.Month, "-1", .MonthStartDate)
+                                                        dteDate = DateAdd(DateInterval.Month, -1, .MonthStartDate)
                                                     End If
 
                                                     If CDate(objControl.Text) < dteDate Then

@@ -478,11 +478,11 @@ PopulateGLCodeCombo_ERR:
 		'Addition code
 
 		'Populate all addition and deduction descriptions from the LUCompanyAddition table
-		Call PopulateCombos(qgCboEntityEnum.qgComboAdditionDescription, Me.cboAdditionDescription)
+		Call PopulateCombos(qgCboEntityEnum.qgCompanyAddition, Me.cboAdditionDescription)
 		'get collection of Company Additions
 		Call SetCompanyAdditionsCollection()
 		'Deduction code
-		Call PopulateCombos(qgCboEntityEnum.qgComboDeductionDescription, Me.cboDeductionDescription)
+		Call PopulateCombos(qgCboEntityEnum.qgCompanydeduction, Me.cboDeductionDescription)
 		'get collection of Company Deductions
 		Call SetCompanyDeductionsCollection()
 
@@ -636,7 +636,7 @@ PopulateFormWithData_ERR:
 		End If
 
 		'FB3152 - calculate holiday pay start and end date
-		Call ReturnPayPeriodStartAndEnd(CInt(mObjPay.TaxWM), CInt(mObjPay.FKEmployee), mdtmStartPayPeriod, mdtmEndPayPeriod, 0, Enums.PayPeriodPRPType.EmployeeStatutoryPayGrouping)
+		Call ReturnPayPeriodStartAndEnd(CInt(mObjPay.TaxWM), CInt(mObjPay.FKEmployee), mdtmStartPayPeriod, mdtmEndPayPeriod, 0, Enums.PayPeriodPRPType.PayPeriod)
 
 		Call PopulateEmployeeControls()
 

@@ -41,7 +41,7 @@ Partial Class frmPayAdditionDeductions
         ' The combo is filled only once. The SelectedIndex values below depend on its order: 0
         ' authorised, 1 unauthorised, 2 sick, 3 maternity, 4 paternity, 5 adoption, 6 holiday.
         ' Shared parental is matched by text instead.
-        If cboAbsences.Items.Count = 0 Then PopulateCombos(qgCboEntityEnum.qgCboEntityAbsence, cboAbsences)
+        If cboAbsences.Items.Count = 0 Then PopulateCombos(qgCboEntityEnum.qgAbsences, cboAbsences)
 
         With lvwAbsences
             If .Items.Count > 0 Then

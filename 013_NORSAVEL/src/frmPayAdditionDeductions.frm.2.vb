@@ -326,7 +326,7 @@ EventExitSub:
         'Only recalculate if the fields are populated
         On Error GoTo ErrorHandler
 
-        Dim objPaySick As clsPaySick
+        Dim objPaySick As VELRERIX.clsPaySick
 
         ' Waiting days and SSP are worked out only with both dates entered, sick leave selected
         ' and at least one sick record. In insert mode nothing is recalculated.
@@ -582,7 +582,7 @@ ErrorHandler:
 
     Private Sub txtAverageWeeklySAP_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAverageWeeklySAP.Leave
         Dim dblHMRCAPRate As Double
-        Dim objItem As clsPaySAP
+        Dim objItem As VELRERIX.clsPaySAP
 
 
         Dim blnPopulated As Boolean
@@ -646,7 +646,7 @@ ErrorHandler:
 
     Private Sub txtAverageWeeklySMP_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAverageWeeklySMP.Leave
         Dim dblHMRCAPRate As Double
-        Dim objItem As clsPaySMP
+        Dim objItem As VELRERIX.clsPaySMP
 
 
         Dim blnPopulated As Boolean
@@ -694,7 +694,7 @@ ErrorHandler:
     End Sub
 
     Private Sub txtAverageWeeklySPP_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAverageWeeklySPP.Leave
-        Dim objItem As clsPaySPP
+        Dim objItem As VELRERIX.clsPaySPP
         Dim dblHMRCAPRate As Double
 
         Dim blnPopulated As Boolean

@@ -669,7 +669,7 @@ EventExitSub:
 		If Me.Populated Then
 			' The SSP pay adjustment is recalculated on every change, but only once the form is
 			' populated. The values set while loading do not trigger it.
-			CalculatePayAdjustment(qgOptPayAdjustment.chkSSP)
+			CalculatePayAdjustment(qgOptPayAdjustment.qgReduceBasicPayBySSP)
 			Dirty = True
 			DirtyPay = True
 		End If

@@ -566,9 +566,9 @@ ErrLabel:
 
                 ' Any state other than plan 2 checked is saved as plan 1.
                 If Me.optPlanType2.Checked Then
-                    gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgStudentLoanPlanTypeEnum.qgStudentLoadPlanType2
+                    gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2
                 Else
-                    gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = qgStudentLoanPlanTypeEnum.qgStudentLoanPlanType1
+                    gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
                 End If
 
             End If
@@ -595,7 +595,7 @@ ErrLabel:
         If lvwAbsences.Items.Count > 0 Then
             'Required if the underlying data has been added to but exactly how far back the collection of items
             'is replentished is not known.
-            PopulateCombos(qgCboEntityEnum.qgCboEntityEnumAbsence, cboAbsences)
+            PopulateCombos(qgCboEntityEnum.qgAbsences, cboAbsences)
 
             'If anything is done to the screen, it must be a modification - the case where the screen just
             'vanishes because there are no Absences to record should not be considered.

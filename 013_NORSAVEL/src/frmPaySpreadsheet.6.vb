@@ -7,6 +7,15 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmPaySpreadsheet
     Inherits System.Windows.Forms.Form
 
+    ' Spreadsheet ids (gObjReportValues.ReportId) that this form builds: the pay spreadsheet 1, the
+    ' employee cost spreadsheet 2, the pension submission export 4 and the gross/net comparison 5.
+    Friend Enum enumReports
+        enumPayrollSpreadSheet = 1
+        enumCostingReport = 2
+        enumPensionsUploadSpreadSheet = 4
+        enumCompareNetGrossSpreadSheet = 5
+    End Enum
+
 #Region "DOC CONTROLS"
     '----------------------------------------------------------------------------------------'
     ' DOC CONTROLS AND NOTES FOR 'frmPaySpreadsheet'
@@ -526,7 +535,7 @@ Err_Routine:
         strCode = ""
 
         Select Case modReports.gObjReportValues.ReportId
-            Case modReports.enumReports.enumPayrollSpreadSheet '1
+            Case enumReports.enumPayrollSpreadSheet '1
                 ' The last code depends on UseSystemDate, so it must agree with the date or tax
                 ' period controls shown by EnableControls.
                 If EmployeeOnly Then
@@ -552,7 +561,7 @@ Err_Routine:
             Case 2
                 ' Costing Report ' TM20021210 QA Report - Company > PayAdditionTekLink > PayrollTekLink > Pay
                 strCode = "02,03,06,18,05,04"
-            Case modReports.enumReports.enumCompareNetGrossSpreadSheet
+            Case enumReports.enumCompareNetGrossSpreadSheet
                 strCode = "02,03,06,18,05,39,04,35"
             Case enumReports.enumPensionsUploadSpreadSheet
                 strCode = "02,03,06,18,05,39,04,35"
@@ -581,7 +590,7 @@ Err_Routine:
 
         ' TM20010502 Fault 3829 - test for vtr variation.
         Select Case modReports.gObjReportValues.ReportId
-            Case modReports.enumReports.enumPayrollSpreadSheet
+            Case enumReports.enumPayrollSpreadSheet
                 ' TM20010502 Fault 3829 - this is used in the vtr payspreadsheet so it is passed into the BuildPaySpreadsheet function.
                 If chkOneSpreadsheet(ControlIndex).CheckState = CheckState.Checked Then
                     OneSpreadsheet = True
@@ -598,7 +607,7 @@ Err_Routine:
 
                 blnSuccess = BuildPaySpreadsheet(rstrOneSpreadsheetToPrint, blnGrossFlag)
 
-            Case modReports.enumReports.enumCostingReport
+            Case enumReports.enumCostingReport
                 ' Title, header and rows are appended to the same string in this order. Any step
                 ' returning False leaves CreateFile False, and only missing costing rows give a
                 ' message.
@@ -613,7 +622,7 @@ Err_Routine:
                     End If
                 End If
 
-            Case modReports.enumReports.enumPensionsUploadSpreadSheet
+            Case enumReports.enumPensionsUploadSpreadSheet
                 ' The pension upload has a header but no title line.
                 If BuildFileHeader(rstrOneSpreadsheetToPrint) Then
                     If BuildStringPenSubExport(rstrOneSpreadsheetToPrint, vstrPensionFundName) Then
@@ -621,7 +630,7 @@ Err_Routine:
                     End If
                 End If
 
-            Case modReports.enumReports.enumCompareNetGrossSpreadSheet
+            Case enumReports.enumCompareNetGrossSpreadSheet
                 If BuildFileHeader(rstrOneSpreadsheetToPrint) Then
                     ' AE20070628 Fault #11557
                     blnSuccess = BuildCompareGrossNetPay(rstrOneSpreadsheetToPrint)

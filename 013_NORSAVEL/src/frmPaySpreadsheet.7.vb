@@ -116,7 +116,6 @@ ErrHand:
 	''' </summary>
 	Public Function ReturnFileName(ByRef rstrFileName As String, ByVal vstrPensionFundName As String) As Boolean
 		
-		Dim rsttitleListViews As clsTitleListViews
 		Dim rstrCompanyName As String
 		
 		Dim rstrFilterText As String
@@ -144,7 +143,7 @@ ErrHand:
 		
 		Select Case gObjReportValues.ReportId
 			
-			Case eReports.PaeSpreadsheet
+			Case enumReports.enumPayrollSpreadSheet
 				If Me.OneSpreadsheet Then
 					If cboSection.Text = "(None)" Then
 						' When the first chkAllPayFreq box is checked, the name uses the fixed
@@ -215,11 +214,11 @@ ErrHand:
 					rstrFileName = rstrCompanyName & " " & mstrPayFrequency & " " & cboStart.Text & " - " & cboEnd.Text & " " & gobjGlobalData.CurrentEmployee.StaffNo & " " & gobjGlobalData.CurrentEmployee.Surname & " " & gobjGlobalData.CurrentEmployee.Forenames & " Pay Spreadsheet.csv"
 				End If
 				
-			Case eReports.PaeCostSpreadsheet
+			Case enumReports.enumCostingReport
 				
 				rstrFileName = rstrCompanyName & " " & mstrPayFrequency & " " & cboStart.Text & " - " & cboEnd.Text & " Employee Cost.csv"
 				
-			Case eReports.Pension
+			Case enumReports.enumPensionsUploadSpreadSheet
 				
 				' The client number is used in place of the company name whenever it is not empty.
 				If Len(gobjGlobalData.CurrentCompany.ClientNumber) > 0 Then

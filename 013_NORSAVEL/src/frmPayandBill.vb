@@ -1305,11 +1305,11 @@ ErrLabel:
 
 		Dim objCustomer As New clsCustomer
 		Dim objCustomers As clsCustomers
-		Dim objErrors As clsQTACErrors
+		Dim objErrors As VELRERIX.clsTALMEVIKErrors
 		Dim blnOK As Boolean
 
 		If CopyControlsToCustomerObject(objCustomer) Then
-			objErrors = New clsQTACErrors
+			objErrors = New VELRERIX.clsTALMEVIKErrors
 			blnOK = True
 		Else
 			blnOK = False
@@ -1349,7 +1349,7 @@ ErrLabel:
 
 		Dim objCustomers As clsCustomers
 		Dim objCustomer As clsCustomer
-		Dim objErrors As clsQTACErrors
+		Dim objErrors As VELRERIX.clsTALMEVIKErrors
 		Dim blnOK As Boolean
 		Dim blnCopied As Boolean
 
@@ -1368,7 +1368,7 @@ ErrLabel:
 				Case 1
 					objCustomer = objCustomers.Item(1)
 					If CopyControlsToCustomerObject(objCustomer) Then
-						objErrors = New clsQTACErrors
+						objErrors = New VELRERIX.clsTALMEVIKErrors
 						blnCopied = True
 					Else
 						blnCopied = False
@@ -1825,7 +1825,7 @@ ErrLabel:
 		On Error GoTo ErrLabel
 
 		Dim objBillingRate As clsBillingRate
-		Dim objErrors As clsQTACErrors
+		Dim objErrors As VELRERIX.clsTALMEVIKErrors
 		Dim blnOK As Boolean
 
 		For	Each objBillingRate In mcolBillingRates.CollectionObj

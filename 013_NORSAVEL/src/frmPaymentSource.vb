@@ -658,10 +658,10 @@ ErrLabel:
                 mobjPaymentSource = mcolPaymentSources.item(lst.SelectedIndex + 1)
                 ' The text is written untrimmed here, unlike an insert, which trims it.
                 mobjPaymentSource.PaymentSource = txtPaymentSource.Text
-                ' Rows with WebUpload status are marked WebModified when changed; other statuses
+                ' Rows with Sent status are marked SendAndUpdate when changed; other statuses
                 ' are left as they are.
-                If mobjPaymentSource.enmPortalStatus = PortalStatusEnum.WebUpload Then
-                    mobjPaymentSource.enmPortalStatus = PortalStatusEnum.WebModified
+                If mobjPaymentSource.enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    mobjPaymentSource.enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
                 vblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("PaymentSource", mobjPaymentSource)
             Else
@@ -712,8 +712,8 @@ ErrLabel:
             .FKCompany = gobjGlobalData.CurrentCompany.PKCompany
 
             ' Same portal status rule as UpdateData.
-            If .enmPortalStatus = PortalStatusEnum.WebUpload Then
-                .enmPortalStatus = PortalStatusEnum.WebModified
+            If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
         End With
 

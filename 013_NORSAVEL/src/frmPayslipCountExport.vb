@@ -117,7 +117,7 @@ ErrLabel:
 
         Dim intCounter As Integer
         Dim objSections As clsSections
-        Dim objSection As New clsSection
+        Dim objSection As New VELRERIX.clsSection
         Dim colUseFields As Collection
         Dim colCriteriaFields As Collection
         Dim objItem As DataItem

@@ -175,6 +175,173 @@ ErrLabel:
     Exit Sub
 
   End Sub
+  ''' <summary>
+  ''' Fills cboBeneficiary with "(None)" (ID -1) as item 0, then every beneficiary flagged for
+  ''' pensions, so index 0 always means no beneficiary.
+  ''' </summary>
+  Private Function PopulateBeneficiaryCombo() As Boolean
+
+    Dim lobjCurrentBeneficiary As VELRERIX.clsBeneficiary
+    Dim lobjCursor As Cursor
+
+    On Error GoTo ErrLabel
+
+    lobjCursor = Cursor.Current
+    Cursor.Current = Cursors.WaitCursor
+
+    mcolBeneficiarys = New VELRERIX.clsBeneficiarys
+
+    With cboBeneficiary
+      .Items.Clear()
+      .Items.Add(New DataItem(-1, "(None)"))
+      If gobjVELRERIX.TorteTecSelectEntities("Beneficiary", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolBeneficiarys, , clsQTACBL.TorteTecSortOrderEnum.qgAscending) Then
+        For Each lobjCurrentBeneficiary In mcolBeneficiarys.CollectionObj
+          If lobjCurrentBeneficiary.Pensions Then
+            .Items.Add(New DataItem(lobjCurrentBeneficiary.PKBeneficiary, lobjCurrentBeneficiary.Beneficiary))
+          End If
+        Next lobjCurrentBeneficiary
+      End If
+    End With
+
+    PopulateBeneficiaryCombo = True
+
+    Cursor.Current = lobjCursor
+    Exit Function
+
+ErrLabel:
+    With Err
+      If UCase(.Source) = "NORSAVEL" Then
+        .Source = "frmPensionMaintenance.PopulateBeneficiaryCombo"
+      End If
+      .Raise(.Number, .Source, .Description)
+    End With
+
+  End Function
+
+  ''' <summary>
+  ''' Replaces mcolAEGroups with the AE groups of the form's company. The return value is the
+  ''' select result.
+  ''' </summary>
+  Private Function PopulateAEGroups() As Boolean
+
+    On Error GoTo ErrLabel
+
+    mcolAEGroups = New VELRERIX.clsAEGroups
+    PopulateAEGroups = gobjVELRERIX.TorteTecSelectEntityByFK("AEGroup", "Company", mobjCompany.PKCompany, mcolAEGroups, "")
+    Exit Function
+
+ErrLabel:
+    With Err
+      If UCase(.Source) = "NORSAVEL" Then
+        .Source = "frmPensionMaintenance.PopulateAEGroups"
+      End If
+      .Raise(.Number, .Source, .Description)
+    End With
+
+  End Function
+
+  ''' <summary>
+  ''' Fills cboAEGroup from mcolAEGroups with each group's key and name.
+  ''' </summary>
+  Private Function PopulateAEGroupCombo() As Boolean
+
+    Dim lobjAEGroup As VELRERIX.clsAEGroup
+
+    On Error GoTo ErrLabel
+
+    With cboAEGroup
+      .Items.Clear()
+      For Each lobjAEGroup In mcolAEGroups.CollectionObj
+        .Items.Add(New DataItem(lobjAEGroup.PKAEGroup, lobjAEGroup.AEGroup))
+      Next lobjAEGroup
+    End With
+
+    PopulateAEGroupCombo = True
+    Exit Function
+
+ErrLabel:
+    With Err
+      If UCase(.Source) = "NORSAVEL" Then
+        .Source = "frmPensionMaintenance.PopulateAEGroupCombo"
+      End If
+      .Raise(.Number, .Source, .Description)
+    End With
+
+  End Function
+
+  ''' <summary>
+  ''' Replaces mcolPaymentSources with the payment sources of the form's company. The return value
+  ''' is the select result.
+  ''' </summary>
+  Private Function PopulatePaymentSources() As Boolean
+
+    On Error GoTo ErrLabel
+
+    mcolPaymentSources = New VELRERIX.clsPaymentSources
+    PopulatePaymentSources = gobjVELRERIX.TorteTecSelectEntityByFK("PaymentSource", "Company", mobjCompany.PKCompany, mcolPaymentSources, "")
+    Exit Function
+
+ErrLabel:
+    With Err
+      If UCase(.Source) = "NORSAVEL" Then
+        .Source = "frmPensionMaintenance.PopulatePaymentSources"
+      End If
+      .Raise(.Number, .Source, .Description)
+    End With
+
+  End Function
+
+  ''' <summary>
+  ''' Fills cboPaymentSource from mcolPaymentSources with each source's key and name.
+  ''' </summary>
+  Private Function PopulatePaymentSourceCombo() As Boolean
+
+    Dim lobjPaymentSource As VELRERIX.clsPaymentSource
+
+    On Error GoTo ErrLabel
+
+    With cboPaymentSource
+      .Items.Clear()
+      For Each lobjPaymentSource In mcolPaymentSources.CollectionObj
+        .Items.Add(New DataItem(lobjPaymentSource.PKPaymentSource, lobjPaymentSource.PaymentSource))
+      Next lobjPaymentSource
+    End With
+
+    PopulatePaymentSourceCombo = True
+    Exit Function
+
+ErrLabel:
+    With Err
+      If UCase(.Source) = "NORSAVEL" Then
+        .Source = "frmPensionMaintenance.PopulatePaymentSourceCombo"
+      End If
+      .Raise(.Number, .Source, .Description)
+    End With
+
+  End Function
+
+  ''' <summary>
+  ''' Fills cboEmployeeReferenceTypeForComms with the reference types a pension provider API takes
+  ''' (the value is the enum number).
+  ''' </summary>
+  Private Function PopulateEmployeeReferenceTypeForComms() As Boolean
+
+    Dim lobjComboBox As New NORMEVEX.clsComboBox
+
+    lobjComboBox.cboControl = cboEmployeeReferenceTypeForComms
+    PopulateEmployeeReferenceTypeForComms = lobjComboBox.PopulateEmployeeReferenceTypeForComms(lobjComboBox)
+
+  End Function
+
+  ''' <summary>
+  ''' Qualifying earnings as pensionable pay applies to a qualifying scheme only.
+  ''' </summary>
+  Private Sub EnableQualEarnControls()
+
+    chkQualEarnAsPenPay.Enabled = chkQualifyingScheme.Checked
+
+  End Sub
+
   Private Sub PopulateCompanyListFaster()
 
     'Purpose : This function will populate the company list.

@@ -682,7 +682,7 @@ ModificationDeleteData_Error:
                   For Each dr In dt.Rows
 
 
-                    objPay.UpdatePensionContributionSubmissionStatusByPensionFundAndFKLUPayFrequencyAndTaxWM(mcolPensionFunds(mlngCurrentPensionFund + 1).PKPensionFund, dr.lngPKLUPayFrequency, dr.lngMaxTaxWM, SubmissionStatus.Ready)
+                    objPay.UpdatePensionContributionSubmissionStatusByPensionFundAndFKLUPayFrequencyAndTaxWM(mcolPensionFunds(mlngCurrentPensionFund + 1).PKPensionFund, dr.lngPKLUPayFrequency, dr.lngMaxTaxWM, GalneRen.Payroll.Enums.SubmissionStatus.Unsubmitted)
 
                   Next
 

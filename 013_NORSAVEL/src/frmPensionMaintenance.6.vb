@@ -621,7 +621,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub chkErPaysEesNIRebate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub chkErPaysEesNIRebate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkErPaysEesNIRebate.CheckStateChanged
 		
 		Dirty = True
 		
@@ -633,7 +633,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub chkIRAPP_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub chkIRAPP_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkIRAPP.CheckStateChanged
 		
 		Dirty = True
 		
@@ -795,7 +795,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub txtEePercentage_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtEePercentage_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEePercentage.Enter
 
 		SelectText(txtEePercentage, 0)
 		
@@ -833,7 +833,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub txtEePercentage_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub txtEePercentage_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtEePercentage.Validating
 		
 		Dim Cancel As Boolean = eventArgs.Cancel
 		
@@ -860,7 +860,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub txtErPercentage_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtErPercentage_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtErPercentage.Enter
 
 		SelectText(txtErPercentage, 0)
 		
@@ -893,7 +893,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub txtErPercentage_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub txtErPercentage_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtErPercentage.Validating
 		
 		Dim Cancel As Boolean = eventArgs.Cancel
 		
@@ -912,19 +912,19 @@ LocalErr:
 		eventArgs.Cancel = Cancel
 	End Sub
 	
-	Private Sub txtSCONCOMPNumber_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtSCONCOMPNumber_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSCONCOMPNumber.TextChanged
 		
 		Dirty = True
 		
 	End Sub
 	
-	Private Sub txtSCONCOMPNumber_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtSCONCOMPNumber_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSCONCOMPNumber.Enter
 
 		SelectText(txtSCONCOMPNumber, 0)
 		
 	End Sub
 	
-	Private Sub txtSCONCOMPNumber_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtSCONCOMPNumber_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtSCONCOMPNumber.KeyPress
 		
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 		
@@ -940,7 +940,7 @@ LocalErr:
 		
 	End Sub
 	
-	Private Sub txtSCONCOMPNumber_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub txtSCONCOMPNumber_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtSCONCOMPNumber.Validating
 		
 		Dim Cancel As Boolean = eventArgs.Cancel
 		
@@ -954,13 +954,13 @@ LocalErr:
 		eventArgs.Cancel = Cancel
 	End Sub
 	
-	Private Sub txtSCONCOMPSuffix_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtSCONCOMPSuffix_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSCONCOMPSuffix.TextChanged
 		
 		Dirty = True
 		
 	End Sub
 	
-	Private Sub txtSCONCOMPSuffix_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtSCONCOMPSuffix_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSCONCOMPSuffix.Enter
 
 		SelectText(txtSCONCOMPSuffix, 0)
 		

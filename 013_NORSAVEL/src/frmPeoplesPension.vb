@@ -304,7 +304,7 @@ Public Class frmPeoplesPension
 
             Select Case venmExportType
 
-                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoples
+                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoplesAssess
                     rbFullFilePeoples.Checked = True
                     pnlFullFilePeoples.BackColor = Color.FromArgb(238, 238, 238)
 
@@ -328,7 +328,7 @@ Public Class frmPeoplesPension
 
     End Sub
     Private Sub rbFullFilePeoples_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbFullFilePeoples.Click
-        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoples)
+        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoplesAssess)
     End Sub
 
     Private Sub rbFullFilePayrollAssess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbFullFilePayrollAssess.Click

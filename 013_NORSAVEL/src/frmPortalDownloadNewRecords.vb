@@ -220,7 +220,7 @@ Public Class frmPortalDownloadNewRecords
         Me._dtTempNewRecordSummary.Clear()
 
         ' Get latest stats for new worker entry
-        objBLL.GetTempNewRecordSummaryRowsByEnumProcessState(GalneRen.Portal.Enums.ProcessState.NotProcessed, Me._dtTempNewRecordSummary)
+        objBLL.GetTempNewRecordSummaryRowsByEnumProcessState(GalneRen.Payroll.Enums.SyncProcessState.None, Me._dtTempNewRecordSummary)
 
         ' Repopulate DGV
         Call PopulateDGV()
@@ -590,7 +590,7 @@ Public Class frmPortalDownloadNewRecords
             Call Me.OpenSelectionForm()
             ' The selection dialog must finish first, because the worker reads
             ' _lngenmSyncSelection when it runs.
-            Call RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Accepted)
+            Call RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Accept)
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -634,7 +634,7 @@ Public Class frmPortalDownloadNewRecords
         Try
 
             Call Me.OpenSelectionForm()
-            Call RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Rejected)
+            Call RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Reject)
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -770,7 +770,7 @@ Public Class frmPortalDownloadNewRecords
         Dim objDownloadTempNewRecord As New CyteFen.Complex.clsDownloadNewRecords
 
         If dtTempNewRecord.Rows.Count > 0 Then
-            If Me._lngenmSyncState = GalneRen.Payroll.Enums.SyncState.Accepted Then
+            If Me._lngenmSyncState = GalneRen.Payroll.Enums.SyncState.Accept Then
                 objDownloadTempNewRecord.ProcessAcceptedTempNewRecord(gobjGlobalData.CurrentUser.PKUser, dtTempNewRecord, mlsBLLMessage)
             Else
                 objDownloadTempNewRecord.ProcessRejectedTempNewRecords(gobjGlobalData.CurrentUser.PKUser, dtTempNewRecord, mlsBLLMessage)

@@ -127,9 +127,9 @@ Friend Class frmPortalSettingsActivateLink
                         lblActivationStatus_body.Visible = True
 
                         If ActivateLink() Then
-                            ' The portal login is saved here only when no TALMEVIK portal
+                            ' The portal login is saved here only when no Portal
                             ' credential account exists yet.
-                            If bllAccount.IsAccountTypeAlreadyPresent(GalneRen.Payroll.Enums.AccountType.TALMEVIK, GalneRen.Payroll.Enums.CredentialType.PortalCredentials, 0, 0) = False Then
+                            If bllAccount.IsAccountTypeAlreadyPresent(GalneRen.Payroll.Enums.AccountType.Portal, GalneRen.Payroll.Enums.CredentialType.DB, 0, 0) = False Then
                                 If Not bllAccount.SavePortalLogin(txtUsername.Text, txtPassword.Text, mlsBLLMessage) Then
                                     imgActivateStatus.Image = My.Resources.FailureTickPurple_30x30
                                     lblActivationStatus_body.Text = "Unable to store Portal credentials"
@@ -215,7 +215,7 @@ Friend Class frmPortalSettingsActivateLink
 
         Dim lstMessage As New List(Of String)
         Dim objBLLMessage = New clsBLLMessage
-        Dim sharedMessage As New List(Of clsMessage)
+        Dim sharedMessage As New List(Of GalneRen.Generic.clsMessage)
 
         Try
 
@@ -245,7 +245,7 @@ Friend Class frmPortalSettingsActivateLink
 
         Dim blnCommitTransaction As Boolean = False
         Dim objBLLMessage As New clsBLLMessage
-        Dim sharedMessage As New List(Of clsMessage)
+        Dim sharedMessage As New List(Of GalneRen.Generic.clsMessage)
 
         Try
 
@@ -401,7 +401,7 @@ Friend Class frmPortalSettingsActivateLink
         ' Only the first configuration row is updated. An empty configuration table throws here,
         ' and DoWork's handler catches it.
         drwConfiguration = dtConfiguration.Rows(0)
-        drwConfiguration.lngenmPortalActivationStatus = GalneRen.Payroll.Enums.PortalActivationState.Activated
+        drwConfiguration.lngenmPortalActivationStatus = GalneRen.Portal.Enums.PortalActivationStatus.Active
         bllConfiguration.SaveRow(drwConfiguration, decError, lstBLLMessage)
 
     End Sub
@@ -424,7 +424,7 @@ Friend Class frmPortalSettingsActivateLink
         If e.Cancelled Then
             Me.LoadingPanel.processMessages("Synchronisation Cancelled")
         ElseIf Not (e.Error Is Nothing) Then
-            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, clsEnum.enmMessageType.FatalError))
+            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, clsEnum.enmMessageType.Error))
             Me.LoadingPanel.processMessages("Synchronisation Failed")
         Else
             Me.LoadingPanel.processMessages("Synchronisation Successful")

@@ -272,7 +272,7 @@ Public Class frmPortalSychroniseAll
                 ' The pending rows are read only when the download returned no error or warning.
                 ' After a failure the table stays empty and the completed handler takes the
                 ' Cancelled branch.
-                objTemp.GetTempNewRecordSummaryRowsByEnumProcessState(SyncProcessState.PendingSync, _dtNewRecords)
+                objTemp.GetTempNewRecordSummaryRowsByEnumProcessState(SyncProcessState.None, _dtNewRecords)
             End If
 
             ' ProgressChanged is raised on the UI thread and needs WorkerReportsProgress set to
@@ -390,7 +390,7 @@ Public Class frmPortalSychroniseAll
                 e.Cancel = True
             Else
                 Dim objTemp As New BRASAVEL.clsTempUpdate
-                objTemp.GetTempUpdateRowsByenmProcessState(SyncProcessState.PendingSync, _dtUpdates)
+                objTemp.GetTempUpdateRowsByenmProcessState(SyncProcessState.None, _dtUpdates)
             End If
 
             ' As with new records, progress 100 is reported whether or not the download returned
@@ -475,7 +475,7 @@ Public Class frmPortalSychroniseAll
             objTempUpdate = New BRASAVEL.clsTempUpdate
             ' Re-reads the pending update rows from the local temp store. It is these rows, not
             ' the count shown above, that decide whether the upload may start.
-            objTempUpdate.GetTempUpdateRowsByenmProcessState(SyncProcessState.PendingSync, _dtUpdates)
+            objTempUpdate.GetTempUpdateRowsByenmProcessState(SyncProcessState.None, _dtUpdates)
 
             ' Local changes are uploaded only when this update step counts as a success and no
             ' update rows are still pending after the re-read. Otherwise the local-change row is
@@ -634,7 +634,7 @@ Public Class frmPortalSychroniseAll
         '   16/08/13    Initial Version
         ' =====================================================================================================
         Try
-            Dim frm As New NORMEVEX.frmDisplayErrors("Submission Errors", True, True, GalneRen.Payroll.Enums.VariantType.Boolean, mlsBLLMessage)
+            Dim frm As New NORMEVEX.frmDisplayErrors("Submission Errors", True, True, GalneRen.Payroll.Enums.VariantType.TALMEVIK, mlsBLLMessage)
             frm.Show()
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -671,7 +671,7 @@ Public Class frmPortalSychroniseAll
         objTempNewRecordSummary = New BRASAVEL.clsTempNewRecord
         ' Clearing before the refill keeps the count below to the rows that are still pending.
         _dtNewRecords.Clear()
-        objTempNewRecordSummary.GetTempNewRecordSummaryRowsByEnumProcessState(SyncProcessState.PendingSync, _dtNewRecords)
+        objTempNewRecordSummary.GetTempNewRecordSummaryRowsByEnumProcessState(SyncProcessState.None, _dtNewRecords)
 
         'If we have processed all records then update the label to reflect completion 
         If _dtNewRecords.Count = 0 Then
@@ -700,13 +700,13 @@ Public Class frmPortalSychroniseAll
 
         Dim intErrors As Integer
         Dim intWarnings As Integer
-        ' Warnings count as failure as much as errors do. Information and enmNone messages do not,
+        ' Warnings count as failure as much as errors do. Information and Urgent (untyped) messages do not,
         ' and an empty list returns False.
         intErrors = (From objErrors In lsMessages
-                        Where objErrors.MessageType = BRASAVEL.clsEnum.enmMessageType.enmError).Count
+                        Where objErrors.MessageType = BRASAVEL.clsEnum.enmMessageType.Error).Count
         ' Returns the number of objects that are located in blMessage where the field is the same type
         intWarnings = (From objWarnings In lsMessages
-                        Where objWarnings.MessageType = BRASAVEL.clsEnum.enmMessageType.enmWarning).Count
+                        Where objWarnings.MessageType = BRASAVEL.clsEnum.enmMessageType.Warning).Count
 
         If intErrors > 0 Then
             Return True
@@ -739,16 +739,16 @@ Public Class frmPortalSychroniseAll
         Dim intInformation As Integer
         Dim intError As Integer
         intErrors = (From objErrors In lsMessages
-                      Where objErrors.MessageType = BRASAVEL.clsEnum.enmMessageType.enmError).Count
+                      Where objErrors.MessageType = BRASAVEL.clsEnum.enmMessageType.Error).Count
         ' Returns the number of objects that are located in blMessage where the field is the same type
         intWarnings = (From objWarnings In lsMessages
-                        Where objWarnings.MessageType = BRASAVEL.clsEnum.enmMessageType.enmWarning).Count
+                        Where objWarnings.MessageType = BRASAVEL.clsEnum.enmMessageType.Warning).Count
         intInformation = (From objInfo In lsMessages
-                         Where objInfo.MessageType = BRASAVEL.clsEnum.enmMessageType.enmInformation).Count
+                         Where objInfo.MessageType = BRASAVEL.clsEnum.enmMessageType.Information).Count
         intError = (From objNone In lsMessages
-                         Where objNone.MessageType = BRASAVEL.clsEnum.enmMessageType.enmNone).Count
+                         Where objNone.MessageType = BRASAVEL.clsEnum.enmMessageType.Urgent).Count
 
-        ' Only the first non-zero count is reported, checked in the order errors, enmNone,
+        ' Only the first non-zero count is reported, checked in the order errors, Urgent,
         ' warnings, information. For example 2 errors and 3 warnings give "2 errors encountered
         ' during processing." An empty list gives "0 messages returned."
         If intErrors > 0 Then
@@ -797,7 +797,7 @@ Public Class frmPortalSychroniseAll
 
         Try
             ' Show is modeless, so several message windows can stay open beside this form.
-            Dim frm As New NORMEVEX.frmDisplayErrors(strTitle, True, True, GalneRen.Payroll.Enums.VariantType.Boolean, lsMessages)
+            Dim frm As New NORMEVEX.frmDisplayErrors(strTitle, True, True, GalneRen.Payroll.Enums.VariantType.TALMEVIK, lsMessages)
             frm.Show()
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -868,7 +868,7 @@ Public Class frmPortalSychroniseAll
         '06/04/2020 - Get rows again, so we can view the updated number or determine whether to process
         objTempUpdate = New BRASAVEL.clsTempUpdate
         _dtUpdates.Clear()
-        objTempUpdate.GetTempUpdateRowsByenmProcessState(SyncProcessState.PendingSync, _dtUpdates)
+        objTempUpdate.GetTempUpdateRowsByenmProcessState(SyncProcessState.None, _dtUpdates)
 
         'If we have processed all records then update the label to reflect completion 
         If _dtUpdates.Rows.Count = 0 Then

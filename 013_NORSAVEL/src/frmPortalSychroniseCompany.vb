@@ -482,7 +482,7 @@ Public Class frmPortalSychroniseCompany
 
     Private Function IsErrorOrWarning(lsMessages As List(Of clsBLLMessage)) As Boolean
 
-        ' Only Error and Warning count as failure. Message and Information entries leave the step
+        ' Only Error and Warning count as failure. Urgent and Information entries leave the step
         ' successful.
         Dim intErrors As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Error).Count
         Dim intWarnings As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Warning).Count
@@ -498,14 +498,14 @@ Public Class frmPortalSychroniseCompany
     End Function
 
     ''' <summary>
-    ''' Builds the summary text, with error count first, then Message, then Warning, then
+    ''' Builds the summary text, with error count first, then Urgent, then Warning, then
     ''' Information. For example, 2 errors and 3 warnings give "2 errors encountered during
-    ''' processing.", and an empty list gives "0 messages returned.". Message entries are reported
+    ''' processing.", and an empty list gives "0 messages returned.". Urgent (untyped) entries are reported
     ''' as "warnings".
     ''' </summary>
     Private Function GetErrorMessage(lsMessages As List(Of clsBLLMessage)) As String
         Dim intErrors As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Error).Count
-        Dim intMessages As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Message).Count
+        Dim intMessages As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Urgent).Count
         Dim intWarnings As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Warning).Count
         Dim intInformation As Integer = lsMessages.Where(Function(M) M.MessageType = clsEnum.enmMessageType.Information).Count
 

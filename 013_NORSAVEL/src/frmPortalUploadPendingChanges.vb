@@ -120,7 +120,7 @@ Friend Class frmPortalUploadPendingChanges
             Else
                 ' The reason is added to the shared message list so that the completed handler can
                 ' show it alongside "Synchronisation Cancelled".
-                mlsBLLMessage.Add(New clsBLLMessage("Portal link has not been activated.", enmMessageType.Info))
+                mlsBLLMessage.Add(New clsBLLMessage("Portal link has not been activated.", enmMessageType.Information))
                 e.Cancel = True
                 Exit Sub
             End If

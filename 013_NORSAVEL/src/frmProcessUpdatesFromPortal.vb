@@ -24,7 +24,7 @@ Public Class frmProcessUpdatesFromPortal
     Private mstrProgress As String = ""
     Private mobjDataGridView As NORMEVEX.clsDataGridView
 
-    Private _lngenmSyncState As GalneRen.Payroll.Enums.SyncState = GalneRen.Payroll.Enums.SyncState.Statuses ' Assign to Statuses meaning the status enum
+    Private _lngenmSyncState As GalneRen.Payroll.Enums.SyncState = GalneRen.Payroll.Enums.SyncState.None ' None until Accept or Reject is chosen
 
 
     Private _blnPopulated As Boolean
@@ -198,7 +198,7 @@ Public Class frmProcessUpdatesFromPortal
                 ' call's return value.
                 _dtTempUpdate = New DORVAVO.Datasets.Standard.dstTempUpdate.tblTempUpdateDataTable()
 
-                If objTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.TempUpdates, _dtTempUpdate) Then
+                If objTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.None, _dtTempUpdate) Then
                     PopulateDGV()
                 End If
                 pnlDownloading.Visible = False
@@ -219,9 +219,9 @@ Public Class frmProcessUpdatesFromPortal
         Try
             ' _lngenmSyncSelection holds whatever the last selection dialog returned. For any
             ' value other than Selected or AllPages nothing is processed.
-            If _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.Selected Then
+            If _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRows Then
                 ProcessSelectedTempUpdates()
-            ElseIf _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.AllPages Then
+            ElseIf _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.AllRows Then
                 ProcessAllTempUpdates()
             End If
 
@@ -270,7 +270,7 @@ Public Class frmProcessUpdatesFromPortal
                     LoadingPanel1.ErrorList = mlsBLLMessage
                     LoadingPanel1.processMessages("Updates suspended")
                 ElseIf Not e.Error Is Nothing Then
-                    mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Err))
+                    mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Error))
                     LoadingPanel1.ErrorList = mlsBLLMessage
                     LoadingPanel1.processFailed("An error has occured during the process")
                 Else
@@ -544,7 +544,7 @@ Public Class frmProcessUpdatesFromPortal
             OpenSelectionForm()
             ' The selection must be made before the worker starts, because bwProcess_Work reads
             ' _lngenmSyncSelection.
-            RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Accepted)
+            RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Accept)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -589,7 +589,7 @@ Public Class frmProcessUpdatesFromPortal
         Try
             OpenSelectionForm()
 
-            RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Rejected)
+            RunTempUpdatesBackgroundWorker(GalneRen.Payroll.Enums.SyncState.Reject)
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -752,11 +752,11 @@ Public Class frmProcessUpdatesFromPortal
 
             ' Every row found in the Complete state is reported to the portal as Accepted, keyed
             ' by lngWFKTempUpdate. This happens whatever the user originally chose for that row.
-            If objBLLTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.Complete, dtTempUpdate) Then
+            If objBLLTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.Processed, dtTempUpdate) Then
 
                 For Each drTempUpdate In dtTempUpdate
 
-                    objPortal.BuildlsTempUpdateProcessState(lsTempUpdateProcessState, GalneRen.Payroll.Enums.SyncState.Accepted, drTempUpdate.lngWFKTempUpdate)
+                    objPortal.BuildlsTempUpdateProcessState(lsTempUpdateProcessState, GalneRen.Payroll.Enums.SyncState.Accept, drTempUpdate.lngWFKTempUpdate)
 
                 Next
 
@@ -794,7 +794,7 @@ Public Class frmProcessUpdatesFromPortal
 
 
             If objPortal.UpdateListOfTempUpdateProcessStateInPortal(lsTempUpdateProcessState, gobjGlobalData.CurrentUser.PKUser, lsBLLMessage) Then
-                objPortal.UpdateListOfTempUpdateProcessStateInLocalDB(lsTempUpdateProcessState, GalneRen.Payroll.Enums.SyncProcessState.PortalUpdated, lsBLLMessage)
+                objPortal.UpdateListOfTempUpdateProcessStateInLocalDB(lsTempUpdateProcessState, GalneRen.Payroll.Enums.SyncProcessState.UpdatedInPortal, lsBLLMessage)
             End If
 
         Catch ex As Exception

@@ -63,11 +63,11 @@ Public Class frmProcessUpdatesSelection
     ''' whenever either button changes.
     ''' </summary>
     Private Sub radProcessSelected_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radProcessSelected.CheckedChanged
-        _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRecordsOnly
+        _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRows
     End Sub
 
     Private Sub radProcessAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radProcessAll.CheckedChanged
-        _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.AllRecords
+        _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.AllRows
     End Sub
 
     Private Sub btnMainAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMainAction.Click

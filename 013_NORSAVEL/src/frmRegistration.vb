@@ -286,7 +286,7 @@ EventErr:
         'If User has not registered with HideXML or RTI flag active then add.
         If mblnNoPreviousPIN = True Then
             Dim objUsers As New clsUsers
-            gobjVELRERIX.TorteTecSelectEntities("User", , objUsers)
+            gobjVELRERIX.TorteTecSelectEntities("User", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objUsers)
             gobjGlobalData.CurrentUser.HideXMLMsg = True
             gobjGlobalData.CurrentUser.RTIUIEnabled = True
             For Each objUser As clsUser In objUsers.CollectionObj
@@ -299,7 +299,7 @@ EventErr:
             Next
             Dim objUserCompanys As New clsUserCompanys
             Dim objUserCompany As clsUserCompany
-            gobjVELRERIX.TorteTecSelectEntities("UserCompany", , objUserCompanys)
+            gobjVELRERIX.TorteTecSelectEntities("UserCompany", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objUserCompanys)
             If Not gobjGlobalData.CurrentUserCompany Is Nothing Then
                 gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = clsUserCompany.RTIAction.xmlmsg
                 gobjGlobalData.CurrentUserCompany.RTIActionAfterP32 = clsUserCompany.RTIAction.xmlmsg
@@ -358,9 +358,9 @@ EventErr:
                     gobjGlobalData.CurrentCompany.DutyStart = #1/1/1800#
                     gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers = False
                     gobjGlobalData.CurrentCompany.FKAEPensionSchemeType = 0
-                    If gobjGlobalData.CurrentCompany.enmPortalRowStatus = clsPortal.PortalRowStatusEnumeration.NewConfirmed Then
+                    If gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
                         'If AE is cancelled from the company, leave it set as an update
-                        gobjGlobalData.CurrentCompany.enmPortalRowStatus = clsPortal.PortalRowStatusEnumeration.UpdateConfirmed
+                        gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
 
                     gobjVELRERIX.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
@@ -379,9 +379,9 @@ EventErr:
                                     ' is saved once for each fund deleted.
                                     gobjVELRERIX.TorteTecDeleteEntity("EmployeePensionFund", objEPF)
                                     objEmp.ActiveAEPension = False
-                                    If objEmp.enmPortalRowStatus = clsPortal.PortalRowStatusEnumeration.NewConfirmed Then
+                                    If objEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
                                         'If AE is cancelled from the company, leave it set as an update
-                                        objEmp.enmPortalRowStatus = clsPortal.PortalRowStatusEnumeration.UpdateConfirmed
+                                        objEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                     End If
 
                                     gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmp)
@@ -521,7 +521,7 @@ EventErr:
             End If
         Else
             Me.ModificationMode = modEnums.qgModificationModeEnum.qgModificationModeInsert
-            If gobjGlobalData.CurrentVariant.VariantType = clsVariant.VariantTypeEnum.BasicPayroll Then
+            If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
                 lblSpecial.Text = "Commercial Payroll"
                 lblManagement.Text = "Business Payroll"
 
@@ -632,7 +632,7 @@ EventErr:
         lblMaxCompanies.Text = strCompanyMax
         lblAutoEnrolment.Text = strAutoEnrolment
 
-        If gobjGlobalData.CurrentVariant.VariantType = clsVariant.VariantTypeEnum.BasicPayroll Then
+        If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
             lblSpecial.Text = "Commercial Payroll"
             lblManagement.Text = "Business Payroll"
 
@@ -647,7 +647,7 @@ EventErr:
 
         If gobjGlobalData.RegistrationDetails Is Nothing = True Then
             strMonth = Month(vdatToday)
-            lngDay = LastDayOfMonth(MonthName(Month(vdatToday)))
+            lngDay = LastDayOfMonth(MonthName(Month(vdatToday)), IsLeapYear(Year(vdatToday) + 1))
             lngYear = Year(vdatToday) + 1
 
             lngMonth = Month(vdatToday)
@@ -665,7 +665,7 @@ EventErr:
             ' A stored registration with an empty group 1 counts as having no previous PIN. The
             ' new expiry is also written into RegistrationDetails.
             strMonth = Month(vdatToday)
-            lngDay = LastDayOfMonth(MonthName(Month(vdatToday)))
+            lngDay = LastDayOfMonth(MonthName(Month(vdatToday)), IsLeapYear(Year(vdatToday) + 1))
             lngYear = Year(vdatToday) + 1
 
             lngMonth = Month(vdatToday)
@@ -1245,7 +1245,7 @@ EventErr:
                             ' concatenation because & binds more loosely than arithmetic. Right
                             ' then keeps the last two digits. For example, 8603 gives 3 - 2 = 1,
                             ' then "01", then "010", which is 10.
-                            strEmployeeCount = Right("00" & CInt(strEmployeeCount) - 2, 2) & "0"
+                            strEmployeeCount = Microsoft.VisualBasic.Right("00" & CInt(strEmployeeCount) - 2, 2) & "0"
                         Else
                             strEmployeeCount = strEmployeeCount & "0"
                         End If
@@ -1292,7 +1292,7 @@ EventErr:
                         ' gives 3 - 2 = 1, then "01", which is also 100.
                         strEmployeeCount = Mid(gobjGlobalData.RegistrationDetails.RegistrationPINGroup3, 3, 2)
                         If gobjGlobalData.AutoEnrolmentPIN Then
-                            strEmployeeCount = Right("00" & CInt(strEmployeeCount) - 2, 2) & "00"
+                            strEmployeeCount = Microsoft.VisualBasic.Right("00" & CInt(strEmployeeCount) - 2, 2) & "00"
                         Else
                             strEmployeeCount = strEmployeeCount & "00"
                         End If

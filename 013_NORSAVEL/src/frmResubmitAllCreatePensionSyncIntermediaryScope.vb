@@ -93,7 +93,7 @@ Public Class frmResubmitAllCreatePensionSyncIntermediaryScope
                     Next
                 Else
                     objBLLMessage = New UKBLL1718.clsBLLMessage
-                    objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Errored
+                    objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Error
                     objBLLMessage.MessageTitle = "Intermediary Required"
                     objBLLMessage.MessageDescription = "Please set up an Intermediary Account before proceeding."
                     objBLLMessage.MessageLocation = "IntermediaryScope"
@@ -106,7 +106,7 @@ Public Class frmResubmitAllCreatePensionSyncIntermediaryScope
                 End If
             Else
                 objBLLMessage = New UKBLL1718.clsBLLMessage
-                objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Errored
+                objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Error
                 objBLLMessage.MessageTitle = "Error"
                 objBLLMessage.MessageDescription = "Error retrieving companies using pensionsync."
                 objBLLMessage.MessageLocation = "IntermediaryScope"
@@ -155,7 +155,7 @@ Public Class frmResubmitAllCreatePensionSyncIntermediaryScope
             End If
         Else
             objBLLMessage = New UKBLL1718.clsBLLMessage
-            objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Errored
+            objBLLMessage.MessageType = UKBLL1718.clsEnum.enmMessageType.Error
             objBLLMessage.MessageTitle = "Authorization Error"
             objBLLMessage.MessageDescription = "Error Authorizing Intermediary"
             ' Failures are labelled "IntermediaryScope" whichever company failed, so they cannot
@@ -175,7 +175,7 @@ Public Class frmResubmitAllCreatePensionSyncIntermediaryScope
             Me.pnlLoading.ErrorList = Me.lsBLLMessage
             Me.pnlLoading.processMessages("Submission Suspended")
         ElseIf e.Error IsNot Nothing Then
-            Me.lsBLLMessage.Add(New UKBLL1718.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, UKBLL1718.clsEnum.enmMessageType.Errored))
+            Me.lsBLLMessage.Add(New UKBLL1718.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, UKBLL1718.clsEnum.enmMessageType.Error))
             Me.pnlLoading.ErrorList = Me.lsBLLMessage
             Me.pnlLoading.processFailed("Submission Failed")
         Else

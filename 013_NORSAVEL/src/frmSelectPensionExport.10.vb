@@ -49,6 +49,7 @@ Partial Public Class frmSelectPensionExport
         Dim intScheme As Integer
         Dim intPayPRP As Integer
         Dim lngResult As Long
+        Dim blnOK As Boolean
         Dim objAutoEnrolHistory As VELRERIX.clsAutoEnrolHistory
         Dim objBeneficiary As VELRERIX.clsBeneficiary
         Dim objBeneficiaryType As VELRERIX.clsBeneficiaryType
@@ -207,7 +208,7 @@ Partial Public Class frmSelectPensionExport
             objEmployees = New VELRERIX.clsEmployees
             objLUPayrollStatuss = New VELRERIX.clsLUPayrollStatuss
             blnOK = gobjVELRERIX.TorteTecSelectEntities("LUPayrollStatus", _
-                                                        torteTecFieldSelection, _
+                                                        VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, _
                                                         objLUPayrollStatuss, _
                                                         Nothing, _
                                                         VELRERIX.clsQTACBL.TorteTecSortOrderEnum.TorteTecSortNone)
@@ -216,7 +217,7 @@ Partial Public Class frmSelectPensionExport
             End If
             objLUTitles = New VELRERIX.clsLUTitles
             blnOK = gobjVELRERIX.TorteTecSelectEntities("LUTitle", _
-                                                        torteTecFieldSelection, _
+                                                        VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, _
                                                         objLUTitles, _
                                                         Nothing, _
                                                         VELRERIX.clsQTACBL.TorteTecSortOrderEnum.TorteTecSortNone)
@@ -226,7 +227,7 @@ Partial Public Class frmSelectPensionExport
             End If
             objPaymentSources = New VELRERIX.clsPaymentSources
             blnOK = gobjVELRERIX.TorteTecSelectEntities("PaymentSource", _
-                                                        torteTecFieldSelection, _
+                                                        VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, _
                                                         objPaymentSources, _
                                                         Nothing, _
                                                         VELRERIX.clsQTACBL.TorteTecSortOrderEnum.TorteTecSortNone)
@@ -236,7 +237,7 @@ Partial Public Class frmSelectPensionExport
             End If
             objAEGroups = New VELRERIX.clsAEGroups
             blnOK = gobjVELRERIX.TorteTecSelectEntities("AEGroup", _
-                                                        torteTecFieldSelection, _
+                                                        VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, _
                                                         objAEGroups, _
                                                         Nothing, _
                                                         VELRERIX.clsQTACBL.TorteTecSortOrderEnum.TorteTecSortNone)

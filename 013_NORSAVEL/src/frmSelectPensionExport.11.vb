@@ -433,7 +433,7 @@ ErrLabel:
 
 #End Region
 
-    Private Sub lst_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lst_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lst.SelectedIndexChanged
         ' **************************************************************
         ' Purpose: This function is fired when the lst changes
         ' ***************************************************************
@@ -458,7 +458,7 @@ ErrLabel:
         End If
     End Sub
 
-    Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdView.Click
         ' **************************************************************
         ' Purpose: This event is fired when the user clicks on the cmdView button
         ' ***************************************************************

@@ -39,7 +39,7 @@ Partial Public Class frmSelectPensionExport
         Dim dblStartOT As Date
         Dim intPeriodCounter As Integer
         Dim intPayPeriodLimit As Integer
-        Dim enmOldRecordType As qgPensionNOWRecordType
+        Dim enmOldRecordType As modEnums.qgPensionNOWRecordType
         Dim intMapCounter1 As Integer
         Dim intRecordCount As Integer
         Dim objAutoEnrolHistory As clsAutoEnrolHistory
@@ -124,7 +124,7 @@ Partial Public Class frmSelectPensionExport
         strFileName = ""
         strFileContents = ""
         strSeparateContractPayrollId = ""
-        enmOldRecordType = qgPensionNOWRecordType.qgPensionNOWRecordTypeNone
+        enmOldRecordType = modEnums.qgPensionNOWRecordType.qgPensionNOWRecordTypeNone
         strAEStatusDate = ""
         strNOWCode = ""
         strNOWERCode = ""
@@ -242,7 +242,7 @@ Partial Public Class frmSelectPensionExport
 
                                     ' calc all start and end dates for payperiod adn pay freq and create datr for pay period
 
-                                    If ReturnPayPeriodStartAndEnd(objPay.TaxWM, objEmployee.PKEmployee, datcurrdate, datprevdate, 0, PayPeriodPRPType.Standard) = True Then
+                                    If ReturnPayPeriodStartAndEnd(objPay.TaxWM, objEmployee.PKEmployee, datcurrdate, datprevdate, 0, PayPeriodPRPType.PayPeriod) = True Then
                                         ' The period date is written under the PAYSTART column. In
                                         ' a custom date format "/" is the culture's date
                                         ' separator.
@@ -392,7 +392,7 @@ Partial Public Class frmSelectPensionExport
                                         ' The first enrolment entry in collection order gives the
                                         ' enrolment date. Later ones are ignored.
                                         For Each objAutoEnrolHistory In objAutoEnrolHistorys.CollectionObj
-                                            If objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolementHistoryTypeEnum.qgTypeEnrolment Then
+                                            If objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.EmployeeAutoEnroled Then
                                                 strStartDate = objAutoEnrolHistory.TypeDate.ToString("dd/MM/yyyy")
 
                                                 Exit For

@@ -436,11 +436,11 @@ Partial Public Class frmSelectPensionExport
 
                     'AE Status
                     Select Case objEmployee.AECategory
-                        Case enmAECategory.Eligible
+                        Case qgAECategory.qgEligibleJobholder
                             strAECategory = "Eligible"
-                        Case enmAECategory.Entitled
+                        Case qgAECategory.qgEntitledWorker
                             strAECategory = "Entitled"
-                        Case enmAECategory.NonEligible
+                        Case qgAECategory.qgNonEligibleJobholder
                             strAECategory = "Non-Eligible"
                         Case Else
                             strAECategory = "Not Applicable"
@@ -466,7 +466,7 @@ Partial Public Class frmSelectPensionExport
                         If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", objEmployee.PKEmployee, objAutoEnrolHistorys) Then
                             For Each objAutoEnrolHistory In objAutoEnrolHistorys.CollectionObj
                                 'If auto enrolment status of employee is enrolled OR leaver OR transfer in OR opt in within 32 days THEN use engagementdate
-                                If objAutoEnrolHistory.AutoEnrolType = enmAutoEnrolType.PplEnrolled Or objAutoEnrolHistory.AutoEnrolType = enmAutoEnrolType.PplTransfer Or objAutoEnrolHistory.AutoEnrolType = enmAutoEnrolType.PplOptOut Or objAutoEnrolHistory.AutoEnrolType = enmAutoEnrolType.OptInAfter32Days Or (objAutoEnrolHistory.AutoEnrolType = enmAutoEnrolType.Leaver And objEmployee.QualTransferToAE = True) Then
+                                If objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.EmployeeAutoEnroled Or objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.EmpInQualifyingSchemePriorToStaging Or objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.DateOptOut Or objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.EnrolmentOccurredAfterOptIn Or (objAutoEnrolHistory.AutoEnrolType = qgAutoEnrolment.PensionEndDate And objEmployee.QualTransferToAE = True) Then
                                     strEmployeeAEDate = objAutoEnrolHistory.TypeDate.ToString("dd/MM/yyyy")
                                     Exit For
                                 End If

@@ -389,17 +389,17 @@ Partial Public Class frmSelectPensionExport
                         ' And binds tighter than Or, so QualTransferToAE is tested only for
                         ' MigratedWorker. The other four types are "Eligible" on their own. Only
                         ' this branch sets the AE date.
-                        If objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.JobHolder Or _
-                           objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.EntitledWorker Or _
-                           objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.NonEligibleJobholder Or _
-                           objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.GrandFather Or _
-                           objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.MigratedWorker And objEmp.QualTransferToAE Then
+                        If objAEHistory.AutoEnrolType = qgAutoEnrolment.EmployeeAutoEnroled Or _
+                           objAEHistory.AutoEnrolType = qgAutoEnrolment.qgAutoEnrolManualOptIn Or _
+                           objAEHistory.AutoEnrolType = qgAutoEnrolment.EnrolmentOccurredAfterOptIn Or _
+                           objAEHistory.AutoEnrolType = qgAutoEnrolment.qgAutoEnrolEnrolledbeforestaging Or _
+                           objAEHistory.AutoEnrolType = qgAutoEnrolment.EmpInQualifyingSchemePriorToStaging And objEmp.QualTransferToAE Then
                             strAEStatus = "Eligible"
                             dtmTemp1 = objAEHistory.TypeDate
                             strAEDate = dtmTemp1.ToString("dd/MM/yyyy")
-                        ElseIf objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.CurrentEntitled Then
+                        ElseIf objAEHistory.AutoEnrolType = qgAutoEnrolment.EmployeeAssessedasEntitledWorker Then
                             strAEStatus = "Entitled"
-                        ElseIf objAEHistory.AutoEnrolType = AutoEnrolTypeEnum.CurrentNonEligibleJobHolder Then
+                        ElseIf objAEHistory.AutoEnrolType = qgAutoEnrolment.EmployeeAssessedasNonEligibleJobholder Then
                             strAEStatus = "Non-Eligible"
                         Else
                             strAEStatus = "Not Applicable"

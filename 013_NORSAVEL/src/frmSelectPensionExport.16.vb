@@ -368,10 +368,10 @@ Partial Public Class frmSelectPensionExport
                                                lstrTitle <> "Dr" And
                                                lstrTitle <> "Sir" Then
 
-                                                If lobjEmployee.Gender = Gender.Male Then
+                                                If lobjEmployee.Gender = qgGenderEnum.qgGenderMale Then
 
                                                     lstrTitle = "Mr"
-                                                ElseIf lobjEmployee.Gender = Gender.Female Then
+                                                ElseIf lobjEmployee.Gender = qgGenderEnum.qgGenderFemale Then
 
                                                     lstrTitle = "Ms"
                                                 End If
@@ -442,7 +442,7 @@ Partial Public Class frmSelectPensionExport
                                         lstrDOB = lobjEmployee.DOB.ToString("yyyy-MM-dd")
 
                                         ' Any gender other than male is exported as "F".
-                                        If lobjEmployee.Gender = Gender.Male Then
+                                        If lobjEmployee.Gender = qgGenderEnum.qgGenderMale Then
                                             lstrGender = "M"
                                         Else
                                             lstrGender = "F"
@@ -542,7 +542,7 @@ Partial Public Class frmSelectPensionExport
                                             lstrEligibleJobholder = "0"
 
                                         Else
-                                            If lobjEmployee.AECategory = AECategoryEnum.Jobholder Then
+                                            If lobjEmployee.AECategory = qgAECategory.qgEligibleJobholder Then
 
                                                 lstrAutoEnrolMethod = "1"
                                                 If lobjEmployee.OptInEnrolment.ToString("yyyy-MM-dd") > "1900-01-01" Then
@@ -563,7 +563,7 @@ Partial Public Class frmSelectPensionExport
                                                 End If
 
 
-                                            ElseIf lobjEmployee.AECategory = AECategoryEnum.WorkerPostpone Then
+                                            ElseIf lobjEmployee.AECategory = qgAECategory.qgNonEligibleJobholder Then
 
                                                 lstrAutoEnrolMethod = "2"
                                                 If lobjEmployee.OptInEnrolment.ToString("yyyy-MM-dd") > "1900-01-01" Then
@@ -574,7 +574,7 @@ Partial Public Class frmSelectPensionExport
                                                     lstrEligibleJobholder = "0"
                                                 End If
 
-                                            ElseIf lobjEmployee.AECategory = AECategoryEnum.MembershipOnly Then
+                                            ElseIf lobjEmployee.AECategory = qgAECategory.qgEntitledWorker Then
 
 
                                                 lstrAutoEnrolMethod = "3"
@@ -586,7 +586,7 @@ Partial Public Class frmSelectPensionExport
                                                     lstrEligibleJobholder = "0"
                                                 End If
 
-                                            ElseIf lobjEmployee.AECategory = AECategoryEnum.Excluded Or lobjEmployee.AECategory = AECategoryEnum.Unknown Then
+                                            ElseIf lobjEmployee.AECategory = qgAECategory.qgNotSet Or lobjEmployee.AECategory = qgAECategory.qgDOBMissing Then
 
                                                 lstrAutoEnrolMethod = ""
                                                 lstrEligibleJobholder = "0"

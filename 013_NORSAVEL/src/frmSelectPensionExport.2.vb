@@ -218,13 +218,13 @@ Partial Public Class frmSelectPensionExport
             ' AECategory as it was.
             If robjAutoEnrolHistory.GetMostRecentAutoEnrolHistoryRowByFKEmployee(CInt(vobjEmployee.PKEmployee), rdstAutoEnrolHistory, rrowAutoEnrolHistory) Then
                 If rrowAutoEnrolHistory.lngAutoEnrolType = 0 Or rrowAutoEnrolHistory.lngAutoEnrolType = 1 Or rrowAutoEnrolHistory.lngAutoEnrolType = 12 Then
-                    vobjEmployee.AECategory = CInt(enmAutoEnrolmentCategory.EligibleJobholder)
+                    vobjEmployee.AECategory = CInt(GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EligibleJobholder)
                 ElseIf rrowAutoEnrolHistory.lngAutoEnrolType = 8 Then
-                    vobjEmployee.AECategory = CInt(enmAutoEnrolmentCategory.NonEligibleJobholder)
+                    vobjEmployee.AECategory = CInt(GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.NonEligibleJobholder)
                 ElseIf rrowAutoEnrolHistory.lngAutoEnrolType = 9 Then
-                    vobjEmployee.AECategory = CInt(enmAutoEnrolmentCategory.EntitledWorker)
+                    vobjEmployee.AECategory = CInt(GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EntitledWorker)
                 ElseIf rrowAutoEnrolHistory.lngAutoEnrolType = 13 Then
-                    vobjEmployee.AECategory = CInt(enmAutoEnrolmentCategory.Worker)
+                    vobjEmployee.AECategory = CInt(GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker)
                 End If
             End If
 
@@ -239,14 +239,14 @@ Partial Public Class frmSelectPensionExport
                 vobjEmployee.AECategory = CInt(BRASAVEL.clsEmployee.GetAECategoryFromEarningsAndDOB(dblGrossPay, vstrPayFrequency, vobjEmployee.DOB))
             End If
             Select Case vobjEmployee.AECategory
-                Case enmAutoEnrolmentCategory.EntitledWorker
+                Case GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EntitledWorker
                     strWorkerCategory = "Entitled Worker"
-                Case enmAutoEnrolmentCategory.EligibleJobholder
+                Case GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EligibleJobholder
                     strWorkerCategory = "Eligible Jobholder"
                     blnEligibleJobholder = True
-                Case enmAutoEnrolmentCategory.NonEligibleJobholder
+                Case GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.NonEligibleJobholder
                     strWorkerCategory = "Non-Eligible Jobholder"
-                Case enmAutoEnrolmentCategory.Worker
+                Case GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.Worker
                     strWorkerCategory = "Worker"
                 Case Else
                     strWorkerCategory = ""

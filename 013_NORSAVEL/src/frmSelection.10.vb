@@ -11,7 +11,6 @@ Partial Friend Class frmSelection
 
         On Error GoTo Err_Handler
         Dim strNINO As String
-        Dim ObjEmploymentHistory As clsEmploymentHistory
 
         With gObjReportValues
 
@@ -141,7 +140,6 @@ EventExit:
         ' ** Don't want to localise this message
 
         Dim intActualMonthNumber As Integer
-        Dim eReportValue As modEnums.qgReportValue
 
         Dim mcolCompanyTwoWeeks As clsCompanyTwoWeeks
         Dim mcolCompanyFourWeeks As clsCompanyFourWeeks
@@ -323,7 +321,6 @@ Err_Handler:
         Dim mblnOK As Boolean
         Dim objDataItem As DataItem
         Dim objclsCompanyExtension As clsCompanyExtensions
-        Dim mobjLUReport As clsLUReport
         Dim eCursor As Cursor = Cursor.Current
 
         ' You do not want to display pension scheme companys for Bacs and Deptember.
@@ -332,8 +329,6 @@ Err_Handler:
         lngCompanyIndexSelected = 0
         lngCompanyIndex = 0
         Dim blnOK1, blnOK2 As Boolean
-        Dim mobjScheme As clsLUScheme
-        Dim mobjSchemeExt As clsLUSchemeExtension
         Dim strBureauSpecialist As String
         Dim blnCheckBureau, blnCheckSpecialist As Boolean
         blnCheckBureau = gobjGlobalData.Bureau
@@ -439,7 +434,6 @@ Err_Handler:
         Dim mcolCompanys As clsCompanys
         Dim objDataItem As DataItem
         Dim objclsCompanyExtension As clsCompanyExtensions
-        Dim mobjLUReport As clsLUReport
         Dim eCursor As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         Dim rstAllCompanysForUser As ADODB.Recordset = New ADODB.Recordset()
@@ -448,8 +442,6 @@ Err_Handler:
         lngCompanyIndexSelected = 0
         lngCompanyIndex = 0
         Dim blnOK1, blnOK2 As Boolean
-        Dim mobjScheme As clsLUScheme
-        Dim mobjSchemeExt As clsLUSchemeExtension
         Dim strBureauSpecialist As String
         Dim blnCheckBureau, blnCheckSpecialist As Boolean
         blnCheckBureau = gobjGlobalData.Bureau

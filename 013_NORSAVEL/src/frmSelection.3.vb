@@ -365,7 +365,7 @@ ErrorHandler:
             objPrinterSetup = Nothing
 
         ElseIf gObjReportValues.ReportId = 92 Or gObjReportValues.ReportId = 93 Or gObjReportValues.ReportId = 120 Or _
-            gObjReportValues.ReportId = 35 Or gobjGlobalData.UseQtacPrinterForm Then 'IT PAYM AND PRESENCE
+            gObjReportValues.ReportId = 35 Or gobjGlobalData.UseTalmevikPrinterForm Then 'IT PAYM AND PRESENCE
             'Call a new form to setup printing on these by using Word rather than Crystal
             Call objPrinterSetup.ShowDialog()
             objPrinterSetup = Nothing
@@ -464,7 +464,7 @@ ErrorHandler:
             If gobjGlobalData.CurrentCompany.RTIEnabled = True And gobjGlobalData.CurrentCompany.RTIOnboarded = False Then
                 'It is onboarding
                 objCompanies = New VELRERIX.clsCompanys
-                blnResult = gobjVELRERIX.QTACSelectCompaniesWithSameTaxRef(gobjGlobalData.CurrentCompany.FKTaxDistrict, gobjGlobalData.CurrentCompany.TaxRef, objCompanies)
+                blnResult = gobjVELRERIX.TALMEVIKSelectCompaniesWithSameTaxRef(gobjGlobalData.CurrentCompany.FKTaxDistrict, gobjGlobalData.CurrentCompany.TaxRef, objCompanies)
                 If objCompanies.Count > 1 Then
                     'Groups of companys exist...
                     'So we check for over 250 in a group.

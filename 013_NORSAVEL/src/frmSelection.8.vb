@@ -201,37 +201,37 @@ Partial Friend Class frmSelection
                     ' gObjReportValues, so the action is set even if the user never touches the
                     ' buttons.
                     Select Case gObjReportValues.ReportId
-                        Case modEnums.qgReportsEnum.QgrepP32
+                        Case glng_R82_IR_REMITTANCE
                             Select Case gobjGlobalData.CurrentUserCompany.RTIActionAfterP32
-                                Case modEnums.enumRTIAction.NoAction
+                                Case modEnums.qgRTIActionAfterPayslip.qgNoAction
                                     optRTINoAction.Checked = True
-                                    gObjReportValues.RTIActionAfterP32Report = modEnums.enumRTIAction.NoAction
-                                Case modEnums.enumRTIAction.CreateXML
+                                    gObjReportValues.RTIActionAfterP32Report = modEnums.qgRTIActionAfterPayslip.qgNoAction
+                                Case modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
                                     optRTICreateXML.Checked = True
-                                    gObjReportValues.RTIActionAfterP32Report = modEnums.enumRTIAction.CreateXML
-                                Case modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterP32Report = modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
+                                Case modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                                     optRTISubmitXML.Checked = True
-                                    gObjReportValues.RTIActionAfterP32Report = modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterP32Report = modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                                 ' An unrecognised stored action falls back to SubmitXMLToFBI.
                                 Case Else
-                                    gObjReportValues.RTIActionAfterP32Report = modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterP32Report = modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                             End Select
                         Case Else
                             Select Case gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip
-                                Case modEnums.enumRTIAction.NoAction
+                                Case modEnums.qgRTIActionAfterPayslip.qgNoAction
                                     optRTINoAction.Checked = True
-                                    gObjReportValues.RTIActionAfterPayslip = modEnums.enumRTIAction.NoAction
-                                Case modEnums.enumRTIAction.CreateXML
+                                    gObjReportValues.RTIActionAfterPayslip = modEnums.qgRTIActionAfterPayslip.qgNoAction
+                                Case modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
                                     optRTICreateXML.Checked = True
-                                    gObjReportValues.RTIActionAfterPayslip = modEnums.enumRTIAction.CreateXML
-                                Case modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterPayslip = modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
+                                Case modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                                     optRTISubmitXML.Checked = True
-                                    gObjReportValues.RTIActionAfterPayslip = modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterPayslip = modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                                 ' An unrecognised stored action falls back to SubmitXMLToFBI, and
                                 ' that button is checked.
                                 Case Else
                                     optRTISubmitXML.Checked = True
-                                    gObjReportValues.RTIActionAfterPayslip = modEnums.enumRTIAction.SubmitXMLToFBI
+                                    gObjReportValues.RTIActionAfterPayslip = modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                             End Select
                     End Select
                     ' The RTI group takes the same position as grpP45Part1, so the two share one
@@ -245,11 +245,11 @@ Partial Friend Class frmSelection
                     ' CreateXML and SubmitXMLToFBI both tick the box; NoAction or any unrecognised
                     ' value leaves it unticked.
                     Select Case gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip
-                        Case modEnums.enumRTIAction.NoAction
+                        Case modEnums.qgRTIActionAfterPayslip.qgNoAction
                             chkCreateRTIFPSGlobalPayslip.Checked = False
-                        Case modEnums.enumRTIAction.CreateXML
+                        Case modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
                             chkCreateRTIFPSGlobalPayslip.Checked = True
-                        Case modEnums.enumRTIAction.SubmitXMLToFBI
+                        Case modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                             chkCreateRTIFPSGlobalPayslip.Checked = True
                         Case Else
                             chkCreateRTIFPSGlobalPayslip.Checked = False
@@ -263,11 +263,11 @@ Partial Friend Class frmSelection
                     chkCreateRTIEPSAfterP32Report.BringToFront()
                     ' Same mapping as the payslip box, but driven by the P32 setting.
                     Select Case gobjGlobalData.CurrentUserCompany.RTIActionAfterP32
-                        Case modEnums.enumRTIAction.NoAction
+                        Case modEnums.qgRTIActionAfterPayslip.qgNoAction
                             chkCreateRTIEPSAfterP32Report.Checked = False
-                        Case modEnums.enumRTIAction.CreateXML
+                        Case modEnums.qgRTIActionAfterPayslip.qgCreateFPSXML
                             chkCreateRTIEPSAfterP32Report.Checked = True
-                        Case modEnums.enumRTIAction.SubmitXMLToFBI
+                        Case modEnums.qgRTIActionAfterPayslip.qgSubmitFPSXML
                             chkCreateRTIEPSAfterP32Report.Checked = True
                         Case Else
                             chkCreateRTIEPSAfterP32Report.Checked = False

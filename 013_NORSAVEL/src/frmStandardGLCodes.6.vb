@@ -98,7 +98,7 @@ Friend Partial Class frmStandardGLCodes
             ' The existence check matches on strGLCode only, so the description has no effect on
             ' whether a row is inserted.
             lstrSQL = "select * from tblGeneralLedger where lngFKCompany = " & gobjGlobalData.CurrentCompany.PKCompany & " and strGLCode = '" & lstrGLCode(lModCounter) & "'"
-            lblnOk = gobjVELRERIX.TorteTecSelectRecordset(lstrSQL, lrecGLCode, EnumCursorLocationTypes.adUseClient)
+            lblnOk = gobjVELRERIX.TorteTecSelectRecordset(lstrSQL, lrecGLCode, CursorLocationEnum.adUseClient)
 
             ' BOF and EOF both being true means the query returned no rows. Only then is the row
             ' inserted.

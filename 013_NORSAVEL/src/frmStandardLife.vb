@@ -335,19 +335,19 @@ Public Class frmStandardLife
 
             Select Case venmExportType
 
-                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionFullFile
+                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoplesAssess
                     Me.rbFullFileStandard.Checked = True
                     Me.pnlFullFilePeoples.BackColor = Color.FromArgb(238, 238, 238)
 
-                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionJoinFile
+                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePayrollAssess
                     Me.rbJoinFile.Checked = True
                     Me.pnlFullFilePayrollAssess.BackColor = Color.FromArgb(238, 238, 238)
 
-                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionNewMemberMaintenance
+                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.Maintenance
                     Me.rbNewMembers.Checked = True
                     Me.pnlMaintenance.BackColor = Color.FromArgb(238, 238, 238)
 
-                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionContributions
+                Case GalneRen.Pensions.Enums.PeoplesPensionExportType.Contributions
                     Me.rbContributions.Checked = True
                     Me.pnlContributions.BackColor = Color.FromArgb(238, 238, 238)
 
@@ -365,20 +365,20 @@ Public Class frmStandardLife
     ''' Click, so SetExportType cannot re-enter itself.
     ''' </summary>
     Private Sub rbFullFilePeoples_Click(sender As Object, e As EventArgs) Handles rbFullFileStandard.Click
-        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionFullFile)
+        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePeoplesAssess)
     End Sub
 
     Private Sub rbFullFilePayrollAssess_Click(sender As Object, e As EventArgs) Handles rbJoinFile.Click
-        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionJoinFile)
+        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.FullFilePayrollAssess)
 
     End Sub
 
     Private Sub rbMaintenance_Click(sender As Object, e As EventArgs) Handles rbNewMembers.Click
-        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionNewMemberMaintenance)
+        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.Maintenance)
     End Sub
 
     Private Sub rbContributions_Click(sender As Object, e As EventArgs) Handles rbContributions.Click
-        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.PeoplesPensionContributions)
+        SetExportType(GalneRen.Pensions.Enums.PeoplesPensionExportType.Contributions)
     End Sub
     Private Sub lnkNotificationClose_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkNotificationClose.LinkClicked
         Me.pnlNotification.Hide()

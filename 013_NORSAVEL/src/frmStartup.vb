@@ -29,7 +29,7 @@ Public Class frmStartup
         DisplayFormIcon(Me)
 
         'Hide payroll lite demo radio button if on payroll lite
-        If gobjGlobalData.CurrentVariant.VariantType = enumVariantType.Lite Then
+        If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantLite Then
             radPayrollLiteDemo.Visible = False
         End If
 
@@ -147,9 +147,9 @@ ErrHandler:
         Try
             ' Only the two variants listed open a page. Any other variant does nothing.
             Select Case gobjGlobalData.CurrentVariant.VariantType
-                Case GalneRen.enumVariantType.Standard
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     GalneRen.clsWeb.DisplayWebPage("https://www.payroll-vendor.example/knowledgebase/standard-update-guide/")
-                Case GalneRen.enumVariantType.Galralia
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     GalneRen.clsWeb.DisplayWebPage("https://www.payroll-vendor.example/knowledgebase/galralia-update-guide/")
             End Select
 

@@ -148,7 +148,7 @@ Public Class frmStatutoryLeaveErPensionContributions
             pnlNotification.Visible = False
             ' After leave ends, lblInfo carries the whole question, so the first-period question
             ' and further-info labels are hidden.
-            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterPayControlsShown Then
+            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterEnd Then
                 lblQuestion.Visible = False
                 lblFurtherInfo.Visible = False
             End If
@@ -163,9 +163,9 @@ Public Class frmStatutoryLeaveErPensionContributions
 
     Private Sub PopulateLabels()
         Try
-            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.FirstPeriodOfStatutoryPay Then
+            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.FirstPeriod Then
                 PopulateLabelsForFirstPeriodOfStatutoryPay()
-            ElseIf StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterPayControlsShown Then
+            ElseIf StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterEnd Then
                 PopulateLabelsForPeriodAfterEndOfStatutoryPay()
             End If
 
@@ -234,13 +234,13 @@ Public Class frmStatutoryLeaveErPensionContributions
         Try
             ' Absence types not listed here return "", so the question ends at "for the ".
             Select Case Me.AbsenceType
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryMaternityAbsence
+                Case GalneRen.Payroll.Enums.AbsenceType.MaternityPay
                     lstrLabel = "39 weeks of paid maternity leave?"
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryAdoptionAbsence
+                Case GalneRen.Payroll.Enums.AbsenceType.AdoptionPay
                     lstrLabel = "39 weeks of paid adoption leave?"
-                Case GalneRen.Payroll.Enums.AbsenceType.StatutoryPaternityAbsence
+                Case GalneRen.Payroll.Enums.AbsenceType.PaternityPay
                     lstrLabel = "2 weeks of paid paternity leave?"
-                Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalLeaveAbsence
+                Case GalneRen.Payroll.Enums.AbsenceType.SharedParentalPay
                     lstrLabel = "period of paid shared parental pay leave?"
             End Select
         Catch ex As Exception
@@ -274,9 +274,9 @@ Public Class frmStatutoryLeaveErPensionContributions
         Try
             ' For any other period nothing is saved. The message list stays empty, so the result
             ' is reported as a success.
-            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.FirstPeriodOfStatutoryPay Then
+            If StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.FirstPeriod Then
                 lclsEmployeePensionFund.SaveERPensionForStatutoryLeave(Me.ERPensionContribution, AbsenceType, Me.StartDate, Me.EndDate, gobjGlobalData.CurrentEmployee.PKEmployee, llstMessages)
-            ElseIf StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterPayControlsShown Then
+            ElseIf StatutoryPeriod = GalneRen.Payroll.Enums.StatutoryPeriod.PeriodAfterEnd Then
                 lclsEmployeePensionFund.UpdateERPensionFromEmployeeAbsence(_drEmployeeAbsence, gobjGlobalData.CurrentEmployee.PKEmployee, llstMessages)
             End If
 

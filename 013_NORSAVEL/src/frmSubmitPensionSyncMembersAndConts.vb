@@ -225,14 +225,14 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
             ' Only LGPS contributions keep the From/To range and the 4-weekly and monthly list.
             ' Every other case shows a single tax period.
-            If Me.mlngPensionProvider = PensionSyncDestination.LGPS And Me.mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
+            If Me.mlngPensionProvider = PensionSyncDestination.LegalAndGeneral And Me.mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
                 objComboBox.PopulateLUPayFrequencys4WeeklyAndMonthly(objComboBox)
             Else
 
                 objComboBox.PopulateLUPayFrequencys(objComboBox)
 
                 ' Default Pay Frequency For NOW4Pensions
-                If Me.mlngPensionProvider = PensionSyncDestination.NowPensions Then
+                If Me.mlngPensionProvider = PensionSyncDestination.NOW Then
                     ' The Text set here is ignored by the frequency handler while loading.
                     ' PopulatePayPeriods below then builds periods for Monthly.
                     Me.cboPayFrequency.Text = "Monthly"
@@ -445,7 +445,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
         Try
 
-            If objBLLPensionSyncTransaction.GetPendingPensionSyncTransactionByCompanyStatusAndDestination(gobjGlobalData.CurrentCompany.PKCompany, PensionSyncTransactionStatusType.ToBeSubmitted, Me.PensionProvider, dtPendingTransaction) Then
+            If objBLLPensionSyncTransaction.GetPendingPensionSyncTransactionByCompanyStatusAndDestination(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Payroll.Enums.SubmissionStatus.Pending, Me.PensionProvider, dtPendingTransaction) Then
 
                 blnSubmissionPending = True
 
@@ -475,7 +475,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
             'If weekly or 4-weekly is selected, determine if any weeks are still unpaid
             'If not then all can be submitted
 
-            If Me.PensionProvider = PensionSyncDestination.LGPS And (enmPayFrequency = PayFrequency.CalendarFourWeekly Or enmPayFrequency = PayFrequency.CalendarMonthly Or enmPayFrequency = PayFrequency.CalendarTwoWeekly) Then
+            If Me.PensionProvider = PensionSyncDestination.LegalAndGeneral And (enmPayFrequency = PayFrequency.PayFrequency4Weekly Or enmPayFrequency = PayFrequency.PayFrequencyMonthly Or enmPayFrequency = PayFrequency.PayFrequency2Weekly) Then
 
                 objPayFrequency.GetPayFrequencyEnumFromDescription("Weekly", True, enmPayFrequency)
                 If objBLLPensionSyncTransaction.GetPendingPensionSyncTransactionByCompanyPayPeriod(gobjGlobalData.CurrentCompany.PKCompany, CInt(Me.cboPayPeriodTo.Text), enmPayFrequency, dtPendingTransaction) Then
@@ -511,9 +511,9 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
                     ' Only row 0 is inspected. The ByRef type is left unchanged when nothing is
                     ' pending.
-                    If dtPendingTransaction(0).lngenmFilesubmissionType = GalneRen.Pensions.Enums.PensionFileSubmissionType.MembersAuto Then
+                    If dtPendingTransaction(0).lngenmFilesubmissionType = GalneRen.Pensions.Enums.PensionFileSubmissionType.PayPeriodMemberShip Then
                         renmPensionSyncSubmissionType = GalneRen.Pensions.Enums.PensionSyncSubmissionType.Membership
-                    ElseIf dtPendingTransaction(0).lngenmFilesubmissionType = GalneRen.Pensions.Enums.PensionFileSubmissionType.ContributionsAuto Then
+                    ElseIf dtPendingTransaction(0).lngenmFilesubmissionType = GalneRen.Pensions.Enums.PensionFileSubmissionType.PayPeriodContributions Then
                         renmPensionSyncSubmissionType = GalneRen.Pensions.Enums.PensionSyncSubmissionType.Contribution
                     Else : renmPensionSyncSubmissionType = GalneRen.Pensions.Enums.PensionSyncSubmissionType.None
                     End If
@@ -743,7 +743,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
                     'Submit
 
-                    If IsAnotherPensionFundWithSameSchemeReferenceAndPayFrequency(strSelectedPayFrequency, intEnd) And (mlngPensionProvider = PensionSyncDestination.ThePeoplesPensions Or mlngPensionProvider = PensionSyncDestination.Nest Or mlngPensionProvider = PensionSyncDestination.NewportCCPensions) Then
+                    If IsAnotherPensionFundWithSameSchemeReferenceAndPayFrequency(strSelectedPayFrequency, intEnd) And (mlngPensionProvider = PensionSyncDestination.PeoplesPension Or mlngPensionProvider = PensionSyncDestination.Nest Or mlngPensionProvider = PensionSyncDestination.NewportCCPensions) Then
 
                         If blnAdditionalPensionsRequiringSubmission Then
                             If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 1 Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 2 Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 4 Then ' NORSAVEL or TALMEVIK Plus or Pensions 1718
@@ -782,9 +782,9 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
                             ' LGPS and NowPensions contributions send the whole intStart to intEnd
                             ' range. Every other combination sends only the end period.
-                            If (mlngPensionProvider = PensionSyncDestination.LGPS And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution) Then
+                            If (mlngPensionProvider = PensionSyncDestination.LegalAndGeneral And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution) Then
                                 blnReturn = objPensionSync.SubmitMembershipAndContributionsByPeriodRangeToPensionSync(gobjGlobalData.CurrentCompany.PKCompany, intStart, intEnd, intPensionFund, drPensionFund.lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intBeneficiary, Me.chkTestMode.Checked, Me.chkDoNotDeliver.Checked, intPensionSyncTransactionID, strJobID, mlsBLLMessage)
-                            ElseIf (mlngPensionProvider = PensionSyncDestination.NowPensions And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution) Then
+                            ElseIf (mlngPensionProvider = PensionSyncDestination.NOW And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution) Then
                                 blnReturn = objPensionSync.SubmitMembershipAndContributionsByPeriodRangeToPensionSync(gobjGlobalData.CurrentCompany.PKCompany, intStart, intEnd, intPensionFund, drPensionFund.lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intBeneficiary, Me.chkTestMode.Checked, Me.chkDoNotDeliver.Checked, intPensionSyncTransactionID, strJobID, mlsBLLMessage)
                             Else
 
@@ -845,7 +845,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
                 Else
 
-                    mlsBLLMessage.Add(New clsBLLMessage("Could not locate beneficiary.", clsEnum.enmMessageType.Failure))
+                    mlsBLLMessage.Add(New clsBLLMessage("Could not locate beneficiary.", clsEnum.enmMessageType.Error))
                     e.Cancel = True
 
 
@@ -853,7 +853,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
             Else
                 'Pension Provider unknown
-                mlsBLLMessage.Add(New clsBLLMessage("Could not find Pension Sync destination code.", clsEnum.enmMessageType.Failure))
+                mlsBLLMessage.Add(New clsBLLMessage("Could not find Pension Sync destination code.", clsEnum.enmMessageType.Error))
                 e.Cancel = True
             End If
 
@@ -919,7 +919,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
         ElseIf e.Error IsNot Nothing Then
             ' The message text is "message - inner exception", with an empty inner part when there
             ' is none.
-            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & If(e.Error.InnerException IsNot Nothing, e.Error.InnerException.ToString, ""), clsEnum.enmMessageType.Failure))
+            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & If(e.Error.InnerException IsNot Nothing, e.Error.InnerException.ToString, ""), clsEnum.enmMessageType.Error))
             Me.LoadingPanel.ErrorList = mlsBLLMessage
             Me.LoadingPanel.processFailed("Submission Failed")
             btnSubmit.Enabled = False
@@ -995,7 +995,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
             Me.LoadingPanel.processMessages("Submission Suspended")
             btnSubmit.Enabled = False
         ElseIf e.Error IsNot Nothing Then
-            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & If(e.Error.InnerException IsNot Nothing, e.Error.InnerException.ToString, ""), clsEnum.enmMessageType.Failure))
+            mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & If(e.Error.InnerException IsNot Nothing, e.Error.InnerException.ToString, ""), clsEnum.enmMessageType.Error))
             Me.LoadingPanel.ErrorList = mlsBLLMessage
             Me.LoadingPanel.processFailed("Submission Failed")
             btnSubmit.Enabled = False
@@ -1087,7 +1087,7 @@ Public Class frmSubmitPensionSyncMembersAndConts
 
                     ' Unlike submission, a feature set other than 1, 2 or 4 does not block the
                     ' preview. It falls back to the single-file preview.
-                    If IsAnotherPensionFundWithSameSchemeReferenceAndPayFrequency(strSelectedPayFrequency, intPayPeriodEnd) And (mlngPensionProvider = PensionSyncDestination.ThePeoplesPensions Or mlngPensionProvider = PensionSyncDestination.Nest Or mlngPensionProvider = PensionSyncDestination.NewportCCPensions) Then
+                    If IsAnotherPensionFundWithSameSchemeReferenceAndPayFrequency(strSelectedPayFrequency, intPayPeriodEnd) And (mlngPensionProvider = PensionSyncDestination.PeoplesPension Or mlngPensionProvider = PensionSyncDestination.Nest Or mlngPensionProvider = PensionSyncDestination.NewportCCPensions) Then
                         If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 1 Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 2 Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 4 Then ' NORSAVEL or TALMEVIK Plus or Pensions 1718
                             blnReturn = objPensionSync.PreviewMembershipAndContributionsFileMultiPension(Me.dtPensionFundAndLastPaidPeriod, gobjGlobalData.CurrentCompany.PKCompany, intPayPeriodEnd, intPayFrequency, dtPensionFund(0).lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intPensionFund, mlsBLLMessage)
                         Else
@@ -1095,14 +1095,14 @@ Public Class frmSubmitPensionSyncMembersAndConts
                         End If
                     Else
 
-                        If mlngPensionProvider = PensionSyncDestination.LGPS And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
+                        If mlngPensionProvider = PensionSyncDestination.LegalAndGeneral And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
                             If strSelectedPayFrequency = "4-weekly" Then
                                 ' Here the 4-weekly adjustment applies only to LGPS contributions.
                                 ' The NowPensions branch below passes the start period unchanged.
                                 intPayPeriodStart = intPayPeriodStart - 3
                             End If
                             blnReturn = objPensionSync.PreviewMembershipAndContributionsFileByPeriodRange(gobjGlobalData.CurrentCompany.PKCompany, intPayPeriodStart, intPayPeriodEnd, intPayFrequency, dtPensionFund(0).lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intPensionFund, mlsBLLMessage)
-                        ElseIf mlngPensionProvider = PensionSyncDestination.NowPensions And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
+                        ElseIf mlngPensionProvider = PensionSyncDestination.NOW And mlngPensionSyncSubmissionType = PensionSyncSubmissionType.Contribution Then
                             blnReturn = objPensionSync.PreviewMembershipAndContributionsFileByPeriodRange(gobjGlobalData.CurrentCompany.PKCompany, intPayPeriodStart, intPayPeriodEnd, intPayFrequency, dtPensionFund(0).lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intPensionFund, mlsBLLMessage)
                         Else
                             blnReturn = objPensionSync.PreviewMembershipAndContributionsFile(gobjGlobalData.CurrentCompany.PKCompany, intPayPeriodEnd, intPayFrequency, dtPensionFund(0).lngFKBeneficiary, Me.mlngPensionProvider, Me.mlngPensionFileType, intPensionFund, mlsBLLMessage)

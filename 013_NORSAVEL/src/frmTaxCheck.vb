@@ -61,7 +61,7 @@ Public Class frmTaxCheck
 
             intRecordsFound = mdtPayCheckTax.Rows.Count
 
-            If gobjGlobalData.CurrentVariant.VariantType = clsEnum.enmVariantType.ALDERIA Then 'ALDERIA Software variant
+            If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantAlderia Then 'ALDERIA Software variant
                 SupportPhone = "01632 960111"
             End If
 
@@ -205,7 +205,7 @@ Public Class frmTaxCheck
             If txtExportFile.Text.Trim() = "" Then
                 ' Added to the form-level list rather than a local one, so Export can show it in
                 ' the notification.
-                mlsBLLMessage.Add(New clsBLLMessage("Export error", "", "An export file must be specified", clsEnum.enmMessageType.OKOnly))
+                mlsBLLMessage.Add(New clsBLLMessage("Export error", "", "An export file must be specified", clsEnum.enmMessageType.Information))
                 blnSuccess = False
             End If
 

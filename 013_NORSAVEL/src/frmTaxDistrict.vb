@@ -382,7 +382,7 @@ ErrLabel:
                 ' In insert mode, any stored district with the same trimmed number is a duplicate.
                 ' Every district is read for this check.
                 If Me.ModificationMode = qgModificationModeEnum.qgModificationModeInsert Then
-                    If gobjVELRERIX.TorteTecSelectEntities("taxDistrict", clsTaxDistricts.qgeTaxDistrictFieldSelection.qgeTaxDistrictFieldSelectionAll, vcolTaxDistrict, Nothing, clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending) Then
+                    If gobjVELRERIX.TorteTecSelectEntities("taxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, vcolTaxDistrict, Nothing, clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending) Then
                         For Each Objcoltaxdistrict In vcolTaxDistrict.CollectionObj
                             If Objcoltaxdistrict.TaxDistrict = vstrText Then
                                 DisplayValidationMessage("Tax District already exists.")
@@ -394,7 +394,7 @@ ErrLabel:
                         Next
                     End If
                 Else
-                    If gobjVELRERIX.TorteTecSelectEntities("taxDistrict", clsTaxDistricts.qgeTaxDistrictFieldSelection.qgeTaxDistrictFieldSelectionAll, vcolTaxDistrict, Nothing, clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending) Then
+                    If gobjVELRERIX.TorteTecSelectEntities("taxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, vcolTaxDistrict, Nothing, clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending) Then
                         For Each Objcoltaxdistrict In vcolTaxDistrict.CollectionObj
                             ' In update mode the row being edited is skipped by comparing its key
                             ' with the selected list item's Tag. This needs a selected item.
@@ -507,7 +507,7 @@ ErrLabel:
         vcolSelectionFields.Add(vobjtaxDistrict.TaxDistrict)
         ' Get required data
         vblnSuccess = gobjVELRERIX.TorteTecSelectEntities("taxDistrict", _
-                                                         clsTaxDistricts.qgeTaxDistrictFieldSelection.qgeTaxDistrictFieldSelectionList, _
+                                                         clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsMain, _
                                                          mcolTaxDistricts, vcolOrderFields, _
                                                          clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending)
         With lvwTaxDistrict

@@ -112,6 +112,166 @@ ErrorHandler:
         End With
 
     End Sub
+    ''' <summary>
+    ''' Fills every tab with the tax year's rates, as the PAYE engine holds them: tax bands and
+    ''' rates, NI tables, SSP, the maternity, paternity, adoption and shared parental pay rates,
+    ''' minimum wage, student loan and workplace pension thresholds. The engine's rates-only
+    ''' request (PAYErr 32767) is used for tax, NI and student loan, so no pay is calculated.
+    ''' </summary>
+    Private Sub ShowRates()
+
+        On Error GoTo ErrorHandler
+
+        Dim objPAYE As New BELDAVO.PAYEX
+        Dim intIndex As Integer
+
+        objPAYE.TaxYear = TaxYear
+
+        ' Tax bands and rates, Scottish and rest of UK
+        objPAYE.PAYErr = 32767
+        objPAYE.Tax()
+        If objPAYE.PAYErr <> 0 Then Err.Raise(vbObjectError + 1, "frmTaxRates.ShowRates", "Error " & objPAYE.PAYErr & " - " & GetPAYEDLLErrorDescription(objPAYE.PAYErr) & " occurred in PAYE DLL")
+        Dim lblTaxBands() As System.Windows.Forms.Label = {lblRestOfUKTaxBand1, lblRestOfUKTaxBand2, lblRestOfUKTaxBand3, lblRestOfUKTaxBand4}
+        Dim lblTaxRates() As System.Windows.Forms.Label = {lblRestOfUKTaxRate1, lblRestOfUKTaxRate2, lblRestOfUKTaxRate3, lblRestOfUKTaxRate4, lblRestOfUKTaxRate5}
+        Dim lblSTaxBands() As System.Windows.Forms.Label = {lblScottishTaxBand1, lblScottishTaxBand2, lblScottishTaxBand3, lblScottishTaxBand4}
+        Dim lblSTaxRates() As System.Windows.Forms.Label = {lblScottishTaxRate1, lblScottishTaxRate2, lblScottishTaxRate3, lblScottishTaxRate4, lblScottishTaxRate5}
+        For intIndex = 0 To 3
+            lblTaxBands(intIndex).Text = CStr(objPAYE.TaxBand(intIndex))
+            lblSTaxBands(intIndex).Text = CStr(objPAYE.STaxBand(intIndex))
+        Next intIndex
+        For intIndex = 0 To 4
+            lblTaxRates(intIndex).Text = CStr(objPAYE.TaxRate(intIndex))
+            lblSTaxRates(intIndex).Text = CStr(objPAYE.STaxRate(intIndex))
+        Next intIndex
+        lblSubcontractorNetRate.Text = CStr(objPAYE.SCRate)
+        lblSubcontractorHigherRate.Text = CStr(objPAYE.SCIRate)
+        lblEmergencyTaxCode.Text = objPAYE.EmergencyTaxCode
+        lblBasicRatePointer.Text = CStr(objPAYE.Gpointer)
+        lblOverridingRegulatoryLimit.Text = CStr(objPAYE.MaxRate)
+        lblTaxRebateLimit.Text = CStr(objPAYE.RebLimit)
+
+        ' NI bands and rates
+        objPAYE.PAYErr = 32767
+        objPAYE.NIC()
+        If objPAYE.PAYErr <> 0 Then Err.Raise(vbObjectError + 1, "frmTaxRates.ShowRates", "Error " & objPAYE.PAYErr & " - " & GetPAYEDLLErrorDescription(objPAYE.PAYErr) & " occurred in PAYE DLL")
+        If TaxYear >= 2016 Then
+            PopulateStdNI2016Onwards(objPAYE)
+        Else
+            PopulateStdNI(objPAYE)
+        End If
+        PopulateCOSRS(objPAYE)
+
+        ' SSP
+        objPAYE.SSPRATES()
+        lblPIWLinkDays.Text = CStr(objPAYE.SSPPIWLinkDays)
+        lblWaitingDays.Text = CStr(objPAYE.SSPWaitingDays)
+        lblMaxWeeksSSP.Text = CStr(objPAYE.SSPMaxWeeksSSPPayable)
+        lblSSPThreshold.Text = objPAYE.SSPEarnThresh.ToString("0.00")
+        lblSSPRate.Text = objPAYE.SSPWklyRate.ToString("0.00")
+        lblSSPReclaim.Text = CStr(objPAYE.SSPReclaimRate)
+        lblSSPRBurse.Text = CStr(objPAYE.SSPReimburseThresh)
+
+        ' Maternity, paternity, additional paternity, adoption and shared parental pay
+        objPAYE.SMPRATES()
+        lblSMPPrior.Text = CStr(objPAYE.SMPPriorWeeksofEmployment)
+        lblSMPMaxHigher.Text = CStr(objPAYE.SMPWeeksatHigherRate)
+        lblSMPStd.Text = CStr(objPAYE.SMPWeeksatStandardRate)
+        lblSMPMaxWksatStdRateAfterDate.Text = CStr(objPAYE.SMPWeeksatStandardRate2)
+        lblSMPKITDays.Text = CStr(objPAYE.SMPMaxKITDays)
+        lblSMPLower.Text = objPAYE.SMPLower.ToString("0.00")
+        lblSMPHigher.Text = CStr(objPAYE.SMPHigher)
+        lblSERClaim.Text = CStr(objPAYE.SMPSERReclaim)
+        lblSERComp.Text = CStr(objPAYE.SMPSERNIComp)
+        lblNoSERClaim.Text = CStr(objPAYE.SMPNoSERReclaim)
+        lblNoSERComp.Text = CStr(objPAYE.SMPNoSERNIComp)
+
+        objPAYE.SPPRATES()
+        lblSPPPrior.Text = CStr(objPAYE.SPPPriorWeeksofEmployment)
+        lblSPPStd.Text = CStr(objPAYE.SPPWeeksatStandardRate)
+        lblSPPKITDays.Text = CStr(objPAYE.SPPMaxKITDays)
+        lblSPPLower.Text = objPAYE.SPPLower.ToString("0.00")
+        lblSPPHigher.Text = CStr(objPAYE.SPPHigher)
+
+        objPAYE.SPPARATES()
+        lblSPPAPrior.Text = CStr(objPAYE.SPPAPriorWeeksofEmployment)
+        lblSPPAStd.Text = CStr(objPAYE.SPPAWeeksatStandardRate)
+        lblSPPAKITDays.Text = CStr(objPAYE.SPPAMaxKITDays)
+        lblSPPALower.Text = objPAYE.SPPALower.ToString("0.00")
+        lblSPPAHigher.Text = CStr(objPAYE.SPPAHigher)
+
+        objPAYE.SAPRATES()
+        lblSAPPrior.Text = CStr(objPAYE.SAPPriorWeeksofEmployment)
+        lblSAPMaxHigher.Text = CStr(objPAYE.SAPWeeksatHigherRate)
+        lblSAPStd.Text = CStr(objPAYE.SAPWeeksatStandardRate)
+        lblSAPMaxWksatStdRateAfterDate.Text = CStr(objPAYE.SAPWeeksatStandardRate2)
+        lblSAPKITDays.Text = CStr(objPAYE.SAPMaxKITDays)
+        lblSAPLower.Text = objPAYE.SAPLower.ToString("0.00")
+        lblSAPHigher.Text = CStr(objPAYE.SAPHigher)
+
+        objPAYE.SharedParentalPayRates()
+        lblShPPPrior.Text = CStr(objPAYE.SharedParentalPayPriorWeeksofEmployment)
+        lblShPPStd.Text = CStr(objPAYE.SharedParentalPayWeeksatStandardRate)
+        lblShPPSplitDays.Text = CStr(objPAYE.SharedParentalPayMaxSplitDays)
+        lblShPPLower.Text = objPAYE.SharedParentalPayLower.ToString("0.00")
+        lblShPPHigher.Text = CStr(objPAYE.SharedParentalPayHigher)
+
+        ' National minimum and living wage
+        objPAYE.NMWRATES()
+        lblNMWAge25andOlder.Text = objPAYE.NMWAge25andOlder.ToString("0.00")
+        lblNMWAge21to24.Text = objPAYE.NMWAge21to24.ToString("0.00")
+        lblNMWAge18to20.Text = objPAYE.NMWAge18to20.ToString("0.00")
+        lblNMWAgeUnder18.Text = objPAYE.NMWAgeUnder18.ToString("0.00")
+        lblNMWAgeApprentice.Text = objPAYE.NMWAgeApprentice.ToString("0.00")
+        lblNLW30Sept.Text = objPAYE.NLWPreOct.ToString("0.00")
+        lblNLW1Oct.Text = objPAYE.NLWPostOct.ToString("0.00")
+        lblNMWApprenticePreOct.Text = objPAYE.NMWApprenticePreOct.ToString("0.00")
+        lblNMWApprenticePostOct.Text = objPAYE.NMWApprenticePostOct.ToString("0.00")
+
+        ' Student loan thresholds and rates (a monthly rates-only request)
+        objPAYE.PayFreq = "M"
+        objPAYE.PayWks = 1
+        objPAYE.SLoanInd = 1
+        objPAYE.PAYErr = 32767
+        objPAYE.SLoan()
+        lblSLoanAnnualThreshPlan1.Text = objPAYE.SLoanAnnualThreshPlan1.ToString("0.00")
+        lblSLoanRecoveryRatePlan1.Text = CStr(objPAYE.SLoanRecoveryRatePlan1)
+        lblSLoanAnnualThreshPlan2.Text = objPAYE.SLoanAnnualThreshPlan2.ToString("0.00")
+        lblSLoanRecoveryRatePlan2.Text = CStr(objPAYE.SLoanRecoveryRatePlan2)
+
+        ' Workplace pension qualifying earnings and auto enrolment trigger
+        objPAYE.WorkplacePensions()
+        lblWPenQELETAnnual.Text = CStr(objPAYE.WorkplacePensionQualEarnLETAnnually)
+        lblWPenQELETWeekly.Text = CStr(objPAYE.WorkplacePensionQualEarnLETWeekly)
+        lblWPenQELETMonthly.Text = CStr(objPAYE.WorkplacePensionQualEarnLETMonthly)
+        lblWPenQELET2Weekly.Text = CStr(objPAYE.WorkplacePensionQualEarnLET2Weekly)
+        lblWPenQELET4Weekly.Text = CStr(objPAYE.WorkplacePensionQualEarnLET4Weekly)
+        lblWPenQELETQuarterly.Text = CStr(objPAYE.WorkplacePensionQualEarnLETQuarterly)
+        lblWPenQELETBiannual.Text = CStr(objPAYE.WorkplacePensionQualEarnLETBiannually)
+        lblWPenQEUETAnnual.Text = CStr(objPAYE.WorkplacePensionQualEarnUETAnnually)
+        lblWPenQEUETWeekly.Text = CStr(objPAYE.WorkplacePensionQualEarnUETWeekly)
+        lblWPenQEUETMonthly.Text = CStr(objPAYE.WorkplacePensionQualEarnUETMonthly)
+        lblWPenQEUET2Weekly.Text = CStr(objPAYE.WorkplacePensionQualEarnUET2Weekly)
+        lblWPenQEUET4Weekly.Text = CStr(objPAYE.WorkplacePensionQualEarnUET4Weekly)
+        lblWPenQEUETQuarterly.Text = CStr(objPAYE.WorkplacePensionQualEarnUETQuarterly)
+        lblWPenQEUETBiannual.Text = CStr(objPAYE.WorkplacePensionQualEarnUETBiannually)
+        lblWPenAutoEnroleTrigAnnual.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTriggerAnnually)
+        lblWPenAutoEnroleTrigWeekly.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTriggerWeekly)
+        lblWPenAutoEnroleTrigMonthly.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTriggerMonthly)
+        lblWPenAutoEnroleTrig2Weekly.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTrigger2Weekly)
+        lblWPenAutoEnroleTrig4Weekly.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTrigger4Weekly)
+        lblWPenAutoEnroleTrigQuarterly.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTriggerQuarterly)
+        lblWPenAutoEnroleTrigBiannual.Text = CStr(objPAYE.WorkplacePensionAutoEnroleTriggerBiannually)
+
+        Exit Sub
+
+ErrorHandler:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "frmTaxRates.ShowRates"
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+
+    End Sub
+
     Private Sub tabRates_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tabRates.SelectedIndexChanged
         Static intRatesIndex As Short = tabRates.SelectedIndex
 

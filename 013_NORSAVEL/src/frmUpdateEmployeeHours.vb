@@ -128,25 +128,25 @@ Public Class frmUpdateEmployeeHours
     Private Sub EnableByPayFrequency(ByVal lngenmLUPayFrequency As GalneRen.Payroll.Enums.PayFrequency)
         Try
             Select Case lngenmLUPayFrequency
-                Case Enums.PayFrequency.Weekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly
                     lblWeekly.Enabled = True
                     txtWeekly.Enabled = True
-                Case Enums.PayFrequency.FortNightly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly
                     lbl2Weekly.Enabled = True
                     txt2Weekly.Enabled = True
-                Case Enums.PayFrequency.FourWeekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
                     lbl4Weekly.Enabled = True
                     txt4Weekly.Enabled = True
-                Case Enums.PayFrequency.Monthly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly
                     lblMonthly.Enabled = True
                     txtMonthly.Enabled = True
-                Case Enums.PayFrequency.Quarterly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly
                     lblQuarterly.Enabled = True
                     txtQuarterly.Enabled = True
-                Case Enums.PayFrequency.SixMonthly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly
                     lblHalfYearly.Enabled = True
                     txtHalfYearly.Enabled = True
-                Case Enums.PayFrequency.Annual
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually
                     lblAnnually.Enabled = True
                     txtAnnually.Enabled = True
             End Select
@@ -184,23 +184,23 @@ Public Class frmUpdateEmployeeHours
     Private Sub UpdateEmployeHoursbyPayFrequency(ByVal lngenmLUPayFrequency As GalneRen.Payroll.Enums.PayFrequency, ByVal lsBLLMessage As List(Of clsBLLMessage))
         Try
             Select Case lngenmLUPayFrequency
-                Case Enums.PayFrequency.Weekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly
                     ' Weekly, 2-weekly and 4-weekly pass the entered hours through unchanged, with
                     ' a multiplier of 1.
                     UpdateStdHours(txtWeekly, lblWeeklyUpdateMessage, lngenmLUPayFrequency, 1, lsBLLMessage)
-                Case Enums.PayFrequency.FortNightly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly
                     UpdateStdHours(txt2Weekly, lbl2WeeklyUpdateMessage, lngenmLUPayFrequency, 1, lsBLLMessage)
-                Case Enums.PayFrequency.FourWeekly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
                     UpdateStdHours(txt4Weekly, lbl4WeeklyUpdateMessage, lngenmLUPayFrequency, 1, lsBLLMessage)
-                Case Enums.PayFrequency.Monthly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly
                     ' Monthly, quarterly, half-yearly and annual all use the same 52.18
                     ' multiplier.
                     UpdateStdHours(txtMonthly, lblMonthlyUpdateMessage, lngenmLUPayFrequency, 52.18D, lsBLLMessage)
-                Case Enums.PayFrequency.Quarterly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly
                     UpdateStdHours(txtQuarterly, lblQuarterlyUpdateMessage, lngenmLUPayFrequency, 52.18D, lsBLLMessage)
-                Case Enums.PayFrequency.SixMonthly
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly
                     UpdateStdHours(txtHalfYearly, lblHalfYearlyUpdateMessage, lngenmLUPayFrequency, 52.18D, lsBLLMessage)
-                Case Enums.PayFrequency.Annual
+                Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually
                     UpdateStdHours(txtAnnually, lblAnnuallyUpdateMessage, lngenmLUPayFrequency, 52.18D, lsBLLMessage)
             End Select
         Catch ex As Exception
@@ -236,7 +236,7 @@ Public Class frmUpdateEmployeeHours
                 Else
                     ' A failure is recorded and the loop goes on with the remaining frequencies.
                     ' It is not raised as an exception.
-                    lsBLLMessage.Add(New clsBLLMessage("Failed to update " + EnumConversion.clsEnumConversion.GetPayFrequencyConstantFromEnum(lngenmPayFrequency) + " Employees.", clsEnum.enmMessageType.Errormessage))
+                    lsBLLMessage.Add(New clsBLLMessage("Failed to update " + EnumConversion.clsEnumConversion.GetPayFrequencyConstantFromEnum(lngenmPayFrequency) + " Employees.", clsEnum.enmMessageType.Error))
                 End If
             End If
         Catch ex As Exception

@@ -77,7 +77,7 @@ Public Class frmUserActivity
         lblFirstElement.Select()
 
         ' The paged grid helper drives dgvActivity and the buttons inside pnlPaging.
-        objDataGridView = New NORMEVEX.clsDataGridView(GalneRen.PL.DataGridView.Enums.DataGridViewType.PagedDataGridView, dgvActivity, pnlPaging, 1)
+        objDataGridView = New NORMEVEX.clsDataGridView(GalneRen.PL.DataGridView.Enums.DataGridViewType.UserWorkScheduleSummary, dgvActivity, pnlPaging, 1)
 
         objDALPagingFilters = New DORVAVO.clsDALFilters
         ' Page numbers are 1-based.
@@ -715,7 +715,7 @@ Public Class frmUserActivity
             blnResult = GetActivity(dtActivity)
 
             If blnResult Then
-                dtActivity(0).lngenmProgress = GalneRen.WorkManagement.Enums.ActivityProgress.InProgress
+                dtActivity(0).lngenmProgress = GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress
 
                 ' The start time is stamped only the first time. Returning an activity to In
                 ' Progress keeps its original start.
@@ -729,7 +729,7 @@ Public Class frmUserActivity
 
                 If blnResult Then
                     'Activity has been updated. Now create activity detail
-                    blnResult = bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.InProgress, _
+                    blnResult = bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress, _
                                                                                       GetActivityPKFromSelectedRow(), _
                                                                                       GetAssignedToPKFromSelectedRow())
                     If blnResult Then
@@ -770,7 +770,7 @@ Public Class frmUserActivity
             blnResult = GetActivity(vdtActivity)
 
             If blnResult Then
-                vdtActivity(0).lngenmProgress = GalneRen.WorkManagement.Enums.ActivityProgress.InProgress
+                vdtActivity(0).lngenmProgress = GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress
 
                 If vdtActivity(0).dtmActualStart <= GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
                     vdtActivity(0).dtmActualStart = Date.Now()
@@ -780,7 +780,7 @@ Public Class frmUserActivity
 
                 If blnResult Then
                     'Activity has been updated. Now create activity detail
-                    blnResult = bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.InProgress, _
+                    blnResult = bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress, _
                                                                                       GetActivityPKFromSelectedRow(), _
                                                                                       GetAssignedToPKFromSelectedRow())
                     If blnResult Then
@@ -817,7 +817,7 @@ Public Class frmUserActivity
 
             If blnResult Then
                 dtActivity(0).lngenmProgress = GalneRen.WorkManagement.Enums.ActivityProgress.Complete
-                dtActivity(0).lngenmState = GalneRen.WorkManagement.Enums.ActivityState.Completed
+                dtActivity(0).lngenmState = GalneRen.WorkManagement.Enums.ActivityState.Complete
                 dtActivity(0).dtmActualEnd = Date.Now()
                 ' Duration in hours. For example, a start of 09:00 and an end of 11:30 gives 2.5.
                 dtActivity(0).dblActualDuration = (dtActivity(0).dtmActualEnd - dtActivity(0).dtmActualStart).TotalHours
@@ -893,7 +893,7 @@ Public Class frmUserActivity
 
         Try
 
-            bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.InProgress, _
+            bllActivityDetail.SaveActivityDetail(GalneRen.WorkManagement.Enums.ActivityProgress.In_Progress, _
                                                                                       GetActivityPKFromSelectedRow(), _
                                                                                       GetAssignedToPKFromSelectedRow())
             DisplayActionButtons()
@@ -1093,7 +1093,7 @@ Public Class frmUserActivity
             Case GalneRen.WorkManagement.Enums.Action.Invoice
                 ' Builds the company's to-be-created invoice from today. Success marks the
                 ' activity complete directly. On failure, only the first message is shown.
-                objInvoicingFilters.intenmInvoiceStatus = GalneRen.Invoicing.Enums.InvoiceStatus.ToBeCreated
+                objInvoicingFilters.intenmInvoiceStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Building
                 objInvoicingFilters.intFKCompany = intPKCompany
                 objInvoicingFilters.dtmDateToAutoPopulateFrom = Date.Now
 

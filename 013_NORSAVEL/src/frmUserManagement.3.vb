@@ -227,10 +227,10 @@ ResetCurrentUsertoLatest_Error:
                 'set the action after payslip viewing
                 If Not lngCurrentUser.FBIAllowed Then
                     ' Users without FBIAllowed get NoAction after payslip viewing. Users with it
-                    ' are asked to confirm.
-                    objUserCompany.RTIActionAfterPayslip = enumACTIONAFTERPAYSLIP.NoAction
+                    ' get the FPS XML created for them to confirm.
+                    objUserCompany.RTIActionAfterPayslip = qgRTIActionAfterPayslip.qgNoAction
                 Else
-                    objUserCompany.RTIActionAfterPayslip = enumACTIONAFTERPAYSLIP.AskToConfirm
+                    objUserCompany.RTIActionAfterPayslip = qgRTIActionAfterPayslip.qgCreateFPSXML
                 End If
 
                 With objUserCompany
@@ -327,14 +327,14 @@ Initialise_Error:
             Call EnableContainerControls(True, Me, Me.fraGlobalSettings)
         End If
 
-        ' States other than Current and New leave both buttons as they were.
+        ' States other than Default and Modification leave both buttons as they were.
         Select Case vlngState
-            Case qgFormStateEnum.qgFormStateEnumCurrent
+            Case qgFormStateEnum.qgFormStateDefault
                 cmdSave.Enabled = False
 
                 cmdAddNewUser.Enabled = True
 
-            Case qgFormStateEnum.qgFormStateEnumNew
+            Case qgFormStateEnum.qgFormStateModification
 
                 cmdSave.Enabled = True
                 cmdAddNewUser.Enabled = True

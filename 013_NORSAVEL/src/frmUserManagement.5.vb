@@ -146,7 +146,7 @@ TRAP_ERROR:
         On Error GoTo ErrLabel
 
 
-        lblnOK = gobjVELRERIX.TorteTecSelectEntities("User", qgFieldSelect, lobjUsers, Nothing, 0)
+        lblnOK = gobjVELRERIX.TorteTecSelectEntities("User", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, lobjUsers, Nothing, 0)
 
         'UPGRADE_WARNING: Couldn't resolve default property of object lobjUsers.CollectionObj. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         For Each lobjUser In lobjUsers.CollectionObj

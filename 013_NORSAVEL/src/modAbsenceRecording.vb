@@ -242,7 +242,7 @@ PROC_ERR:
                                         objPay.PayDate <= dtmDateSearch Then
                                     'Found pay record for this period just before the actual sickness period
                                     'DONT COUNT PENSION RECORDS!!!
-                                    If .PayStatus <> qgPayStatusEnum.qgPayStatusPensionPaid Then
+                                    If .PayStatus <> modEnums.qgPayStatus.qgPayStatusPensionPaid Then
                                         dblNewEENi = 0
                                         cllPayNIs = New clsPayNIs
                                         ' Earnings are the sum of NIGrs over every PayNI row
@@ -336,7 +336,7 @@ PROC_ERR:
                             For Each objPay In cllPays.CollectionObj
                                 With objPay
                                     If objPay.PayDate <= dtmDateSearch And _
-                                            objPay.PayStatus <> qgPayStatusEnum.qgPayStatusPensionPaid Then
+                                            objPay.PayStatus <> modEnums.qgPayStatus.qgPayStatusPensionPaid Then
                                         'Found pay record for this period just before the actual sickness period
                                         blnFound = True
 
@@ -671,7 +671,7 @@ PROC_ERR:
                                         objPay.PayDate <= dtmDateSearch Then
                                     'Found pay record for this period just before the actual sickness period
                                     'DONT COUNT PENSION RECORDS!!!
-                                    If .PayStatus <> qgPayStatusEnum.qgPayStatusPensionPaid Then
+                                    If .PayStatus <> modEnums.qgPayStatus.qgPayStatusPensionPaid Then
                                         dblNewEENi = 0
                                         cllPayNIs = New clsPayNIs
                                         If gobjVELRERIX.TorteTecSelectEntityByFK("PayNI", "Pay", objPay.PKPay, cllPayNIs) = True Then
@@ -850,7 +850,7 @@ PROC_ERROR:
                                         objPay.PayDate <= dtmDateSearch Then
                                     'Found pay record for this period just before the actual sickness period
                                     'DONT COUNT PENSION RECORDS!!!
-                                    If .PayStatus <> qgPayStatusEnum.qgPayStatusPensionPaid Then
+                                    If .PayStatus <> modEnums.qgPayStatus.qgPayStatusPensionPaid Then
                                         dblNewEENi = 0
                                         cllPayNIs = New clsPayNIs
                                         If gobjVELRERIX.TorteTecSelectEntityByFK("PayNI", "Pay", objPay.PKPay, cllPayNIs) = True Then

@@ -155,7 +155,7 @@ ErrLabel:
 			' The new key is taken from the latest department row rather than from the insert, so
 			' the insert must stay directly before this select.
 			obj_Departments = New clsDepartments
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("department", , obj_Departments)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("department", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_Departments)
 			
 			' The ByRef list is replaced and reloaded so later lines in the run find the new
 			' department instead of inserting it again.
@@ -206,7 +206,7 @@ ErrLabel:
 				
 			End With
 			obj_LUBanks = New clsLUBanks
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", , obj_LUBanks)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_LUBanks)
 			
 			' The list is passed by value, so it is cleared and refilled in place, letting the
 			' caller's list see the new bank.
@@ -254,7 +254,7 @@ ErrLabel:
 				
 			End With
 			obj_Divisions = New clsDivisions
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("Division", , obj_Divisions)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("Division", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_Divisions)
 			
 			rcolDivisions = New clsDivisions
 			Call SelectDivisionRecords(rcolDivisions)
@@ -300,7 +300,7 @@ ErrLabel:
 			End With
 			
 			obj_LUTitles = New clsLUTitles
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("LUTitle", , obj_LUTitles)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("LUTitle", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_LUTitles)
 			
 			rcolLUTitles = Nothing
 			rcolLUTitles = New clsLUTitles
@@ -347,7 +347,7 @@ ErrLabel:
 				
 			End With
 			obj_Locations = New clsLocations
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("Location", , obj_Locations)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("Location", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_Locations)
 			
 			rcolLocations = New clsLocations
 			Call SelectLocationRecords(rcolLocations)
@@ -476,7 +476,7 @@ ErrLabel:
 				
 			End With
 			obj_BankAccounts = New clsBankAccounts
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("BankAccount", , obj_BankAccounts)
+			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("BankAccount", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_BankAccounts)
 			
 			rcolBankAccounts.Clear()
 			Call SelectBankAccountRecords(rcolBankAccounts)
@@ -1238,7 +1238,7 @@ ErrLabel:
 						
 					End If
 					objLUVPDBNames = New clsLUVPDBNames
-					blnOK = gobjVELRERIX.TorteTecSelectEntityLatest("LUVPDBName", , objLUVPDBNames)
+					blnOK = gobjVELRERIX.TorteTecSelectEntityLatest("LUVPDBName", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objLUVPDBNames)
 					
 					If vstrField <> "" Then
 						'updates rcolLUVPDBNames

@@ -2839,3 +2839,9 @@ Module modConstants
     Public glng_COLOUR_DISABLED_BACKGROUND As Integer = System.Drawing.ColorTranslator.ToOle(System.Drawing.SystemColors.Control)
     Public glng_COLOUR_HIGHLIGHTED_FOREGROUND As Integer = System.Drawing.ColorTranslator.ToOle(System.Drawing.SystemColors.WindowText)
 End Module
+
+' Text constants that callers reach as StringConstants.X.
+Friend Class StringConstants
+    ' The tax district a new bureau company template starts on: none is named, so the template starts with none chosen.
+    Public Const BureauTaxDistrictDefault As String = ""
+End Class

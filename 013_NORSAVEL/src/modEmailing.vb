@@ -243,7 +243,6 @@ Module modEmailing
             With document.SecuritySettings
                 .UserPassword = vstrPDFPassword
                 .OwnerPassword = vstrPDFPassword
-                .PermitAccessibilityExtractContent = True
                 .PermitAnnotations = True
                 .PermitAssembleDocument = True
                 .PermitExtractContent = True

@@ -337,7 +337,7 @@ HandleException:
 
         ' Local vars
         Dim lclsEmployees As clsEmployees
-        Dim lclsEmployee As clsEmployee
+        Dim lclsEmployee As VELRERIX.clsEmployee
         Dim lblnEmployeeReturned As Boolean
 
         On Error GoTo HandleException
@@ -358,7 +358,7 @@ HandleException:
             rlngValidationCount = rlngValidationCount + 1
 
             If vlngPKEmployee = -1 Then
-                lclsEmployee = New clsEmployee
+                lclsEmployee = New VELRERIX.clsEmployee
 
                 ' JUST CREATE VALIDATION RECORDS
 
@@ -546,7 +546,7 @@ HandleException:
 
         Dim lclsEmployees As clsEmployees
         Dim lblnEmployeeReturned As Boolean
-        Dim lclsEmployee As clsEmployee
+        Dim lclsEmployee As VELRERIX.clsEmployee
 
         On Error GoTo HandleException
 
@@ -555,7 +555,7 @@ HandleException:
         rlngValidationCount = rlngValidationCount + 1
 
         If vlngPKEmployee = -1 Then
-            lclsEmployee = New clsEmployee
+            lclsEmployee = New VELRERIX.clsEmployee
 
             InsertEOYValidation(lclsEmployee, _
                                 gobjGlobalData.CurrentCompany.PKCompany, _
@@ -839,10 +839,8 @@ HandleException:
         Dim larrorderings(3) As Object
         Dim larrorderings2(0) As Object
         Dim larrOrderingFlags2() As Integer = {0}
-        Dim lclsP14s As clsP14s = Nothing
         Dim lclsP14XMLs As clsP14XMLs = Nothing
-        Dim lclsEmployer As clsEmployers = Nothing
-        Dim lclsP38A As clsP38A = Nothing
+        Dim lclsP38A As VELRERIX.clsP38A = Nothing
         Dim larrListPosition As Integer
         Dim larrRelatedListPosition As Integer
         Dim larrRelatedListPosition2 As Integer
@@ -850,7 +848,6 @@ HandleException:
         Dim lblnEmployerFound As Boolean = Nothing
         Dim lblnP38AFound As Boolean = Nothing
 
-        Dim lclsP14 As clsP14 = Nothing
 
         Dim lblnP14found As Boolean = Nothing
 
@@ -865,7 +862,6 @@ HandleException:
         Dim lclsPayrollView As VELRERIX.clsPayrollView = Nothing
         Dim lclsP38AView As VELRERIX.clsP38AView = Nothing
 
-        Dim lclsP11DViews As clsP11DViews = Nothing
 
         Dim larrPKP14Count As Integer = Nothing
         Dim larrPKP11DCount As Integer = Nothing
@@ -926,7 +922,7 @@ HandleException:
                 ' default. The row is stored only when TransmitLive is set.
                 lclsP38ACorrelationIDs = New VELRERIX.clsP38ACorrelationIDs
 
-                lclsP38A = New clsP38A
+                lclsP38A = New VELRERIX.clsP38A
 
                 If gobjVELRERIX.TorteTecSelectEntityBybln("P38ACorrelationID", "Blank", -1, lclsP38ACorrelationIDs) Then
                     lclsP38A.FKP38ACorrelationID = lclsP38ACorrelationIDs.Item(1).PKP38ACorrelationID

@@ -169,7 +169,8 @@ PROC_EXIT:
 
 PROC_ERR:
         ' On any error the function returns its default, False.
-        ErrorHandler(Err, "modFBI.BuildWNUCollection")
+        If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modFBI.BuildWNUCollection"
+        Call DisplayErrorMessage(Err)
         GoTo PROC_EXIT
     End Function
 

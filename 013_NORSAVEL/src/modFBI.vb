@@ -233,7 +233,6 @@ ErrLabel:
         Dim lcolCompanys As VELRERIX.clsCompanys
         Dim lcolFBIRegistrations As VELRERIX.clsFBIRegistrations
         Dim lcolP14XMLs As clsP14XMLs
-        Dim lcolP35XMLs As clsP35XMLs
         Dim lcolContact As VELRERIX.clsContacts
         Dim lobjEmployee As VELRERIX.clsEmployee
         Dim lstrCompany As String

@@ -607,8 +607,8 @@ ErrHandler:
 
 13630:		On Error GoTo ErrHandler
 
-13635:		strDirectory = gobjGlobalData.AppSettings.ExecutableDirectory
-13640:		strEXEFileName = gobjGlobalData.AppSettings.ExecutableName & ".exe"
+13635:		strDirectory = My.Application.Info.DirectoryPath
+13640:		strEXEFileName = My.Application.Info.AssemblyName & ".exe"
 13645:		strFilename = strDirectory & "\" & strEXEFileName
 13650:		objFileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(strFilename)
 13655:		strMajor = objFileVersionInfo.FileMajorPart

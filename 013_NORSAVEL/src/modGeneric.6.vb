@@ -140,7 +140,7 @@ Partial Module modGeneric
         '   **********************************************************
 
         Dim lobjCompanyWeeks As New clsCompanyWeeks
-        Dim lobjCompanyWeek As New clsCompanyWeek
+        Dim lobjCompanyWeek As New VELRERIX.clsCompanyWeek
         Dim llngWeekNo As Integer
 
         On Error GoTo RaiseError
@@ -265,7 +265,7 @@ RaiseError:
         '   **********************************************************
 
         Dim lobjCompanyMonths As New clsCompanyMonths
-        Dim lobjCompanyMonth As New clsCompanyMonth
+        Dim lobjCompanyMonth As New VELRERIX.clsCompanyMonth
         Dim llngMonthNo As Integer
 
         On Error GoTo RaiseError
@@ -314,7 +314,7 @@ RaiseError:
         Dim llngMonthNo As Integer
         Dim lintPayFreqNo As Integer
         Dim lobjCompanyMonths As New clsCompanyMonths
-        Dim lobjCompanyMonth As New clsCompanyMonth
+        Dim lobjCompanyMonth As New VELRERIX.clsCompanyMonth
 
         On Error GoTo RaiseError
         'RUN THE SQL OR BL CODE
@@ -382,7 +382,7 @@ RaiseError:
         Dim llngWeekNo As Integer
         Dim lintPayFreqNo As Integer
         Dim lobjCompanyWeeks As New clsCompanyWeeks
-        Dim lobjCompanyWeek As New clsCompanyWeek
+        Dim lobjCompanyWeek As New VELRERIX.clsCompanyWeek
 
         On Error GoTo RaiseError
         'RUN THE SQL OR BL CODE
@@ -448,7 +448,7 @@ RaiseError:
         Dim llngWeekNo As Integer
         Dim lintPayFreqNo As Integer
         Dim lobjCompanyTwoWeeks As New clsCompanyTwoWeeks
-        Dim lobjCompanyTwoWeek As New clsCompanyTwoWeek
+        Dim lobjCompanyTwoWeek As New VELRERIX.clsCompanyTwoWeek
 
         On Error GoTo RaiseError
         'RUN THE SQL OR BL CODE
@@ -511,7 +511,7 @@ RaiseError:
         Dim llngWeekNo As Integer
         Dim lintPayFreqNo As Integer
         Dim lobjCompanyFourWeeks As New clsCompanyFourWeeks
-        Dim lobjCompanyFourWeek As New clsCompanyFourWeek
+        Dim lobjCompanyFourWeek As New VELRERIX.clsCompanyFourWeek
 
         On Error GoTo RaiseError
         'RUN THE SQL OR BL CODE

@@ -199,15 +199,15 @@ Partial Module modGeneric
 
         Select Case vlngEnumPayFrequency
 
-            Case enumPayFrequency.Weekly
+            Case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly
 
                 rstrPayFrequencyAbriviation = "W"
 
-            Case enumPayFrequency.TwoWeekly
+            Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly
 
                 rstrPayFrequencyAbriviation = "T"
 
-            Case enumPayFrequency.FourWeekly
+            Case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly
 
                 rstrPayFrequencyAbriviation = "F"
 
@@ -239,12 +239,12 @@ ErrLabel:
 
         Dim objclsCompanyTwoWeeks As clsCompanyTwoWeeks
         Dim mlngPayWeekNo As Integer
-        Dim lobjclsCompanyTwoWeek As clsCompanyTwoWeek
+        Dim lobjclsCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek
 
         On Error GoTo ErrLabel
 
         objclsCompanyTwoWeeks = New clsCompanyTwoWeeks
-        lobjclsCompanyTwoWeek = New clsCompanyTwoWeek
+        lobjclsCompanyTwoWeek = New VELRERIX.clsCompanyTwoWeek
 
         ' Get all the weeks for the company.
         mlngPayWeekNo = 0
@@ -290,13 +290,13 @@ ErrLabel:
 
         Dim objclsCompanyFourWeeks As clsCompanyFourWeeks
         Dim mlngPayWeekNo As Integer
-        Dim lobjclsCompanyFourWeek As clsCompanyFourWeek
+        Dim lobjclsCompanyFourWeek As VELRERIX.clsCompanyFourWeek
 
         On Error GoTo ErrLabel
 
 
         objclsCompanyFourWeeks = New clsCompanyFourWeeks
-        lobjclsCompanyFourWeek = New clsCompanyFourWeek
+        lobjclsCompanyFourWeek = New VELRERIX.clsCompanyFourWeek
 
         ' Get all the weeks for the company.
         mlngPayWeekNo = 0
@@ -443,13 +443,13 @@ ErrLabel:
 
     Public Function GetPayFrequencyPKFromDescription(ByVal vstrPayFrequencyDesciption As String) As Integer
 
-        Dim objclsLUPayFrequency As clsLUPayFrequency
+        Dim objclsLUPayFrequency As BRASAVEL.clsLUPayFrequency
         Dim lrowvwLUPayFrequencyKeyFields As dstxLUPayFrequencyKeyFields.vwLUPayFrequencyKeyFieldsRow
         Dim ldstvwLUPayFrequencyKeyFields As dstxLUPayFrequencyKeyFields.vwLUPayFrequencyKeyFieldsDataTable
         Dim lintPKLUPayFrequency As Integer
 
         ' Instatiate the objects.
-        objclsLUPayFrequency = New clsLUPayFrequency
+        objclsLUPayFrequency = New BRASAVEL.clsLUPayFrequency
         ldstvwLUPayFrequencyKeyFields = New dstxLUPayFrequencyKeyFields.vwLUPayFrequencyKeyFieldsDataTable
 
         ' Get the Pay Frequency Description.

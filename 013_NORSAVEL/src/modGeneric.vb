@@ -1,6 +1,6 @@
 Partial Module modGeneric
     Function ValidAlphaNumeric(ByVal vintKeyAscii As Short, ByVal vblnForceUppercase As Boolean, _
-        ByVal vblnAllowSpaces As Boolean) As Short
+        Optional ByVal vblnAllowSpaces As Boolean = False) As Short
 
         On Error GoTo ErrSection
 
@@ -657,5 +657,163 @@ ErrSection:
             .Raise(Err.Number, .Source, Err.Description)
         End With
     End Function
+
+#Region "Messages and control helpers"
+    Public Function DisplayErrorMessage(ByVal vobjErr As ErrObject) As MsgBoxResult
+        ' Shows the standard error message for the error in vobjErr and appends it to the error log.
+
+        Dim strError As String
+
+        With vobjErr
+            strError = "Problem description: " & .Description & vbNewLine & "Problem occurred in: " & .Source & vbNewLine & vbNewLine & "Please note this information then contact the help desk."
+        End With
+
+        strError = " *** An error occurred at " & Now() & " *** " & vbNewLine & strError
+
+        WriteErrorLog(strError, vobjErr.Source)
+
+        If gobjGlobalData Is Nothing Then
+            Return MsgBox(strError, MsgBoxStyle.Critical, My.Application.Info.Title)
+        Else
+            Return MsgBox(strError, MsgBoxStyle.Critical, gobjGlobalData.ApplicationTitle)
+        End If
+
+    End Function
+
+    Public Function DisplayValidationMessage(ByVal vstrValidationMessage As String) As MsgBoxResult
+
+        Return MsgBox(vstrValidationMessage, MsgBoxStyle.Exclamation, gobjGlobalData.ApplicationTitle)
+
+    End Function
+
+    Public Function DisplayInformationMessage(ByVal vstrInformationMessage As String) As MsgBoxResult
+
+        Return MsgBox(vstrInformationMessage, MsgBoxStyle.Information, gobjGlobalData.ApplicationTitle)
+
+    End Function
+
+    Public Function DisplayWarningMessage(ByVal vstrWarningMessage As String) As MsgBoxResult
+
+        Return MsgBox(vstrWarningMessage, MsgBoxStyle.Exclamation, gobjGlobalData.ApplicationTitle)
+
+    End Function
+
+    Public Sub SelectText(ByRef robjTextBox As TextBox, Optional ByVal vlngCurrentTabNumber As Integer = 0)
+        ' Selects all the text in a text box and records the control name and tab page number.
+
+        robjTextBox.SelectAll()
+
+        ' A tab control receiving focus is not recorded as the last control.
+        If Left(UCase(robjTextBox.Name), 3) = "TAB" Then Exit Sub
+
+        gobjGlobalData.LastControlName = robjTextBox.Name
+        gobjGlobalData.LastTab = vlngCurrentTabNumber
+
+    End Sub
+
+    Public Function ValidAlpha(ByVal vintKeyAscii As Short, Optional ByVal vblnForceUppercase As Boolean = False, Optional ByVal vblnAllowSpaces As Boolean = False) As Short
+
+        On Error GoTo ErrSection
+
+        If vblnForceUppercase Then
+            vintKeyAscii = Asc(UCase(Chr(vintKeyAscii)))
+        End If
+
+        ValidAlpha = vintKeyAscii
+
+        ' Codes up to 26 are control keys and pass through unchanged.
+        If vintKeyAscii > 26 Then
+            If InStr(1, "ABCDEFGHIJKLMNOPQRSTUVWXYZ", UCase(Chr(vintKeyAscii))) = 0 Then
+                ValidAlpha = 0
+                If vblnAllowSpaces And vintKeyAscii = 32 Then ValidAlpha = 32
+            End If
+        End If
+
+        Exit Function
+
+ErrSection:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "modGeneric.ValidAlpha"
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+    End Function
+
+    Public Function ValidDigit(ByVal vintKeyAscii As Short, Optional ByVal vblnAllowSigns As Boolean = False, Optional ByVal vblnAllowDecimals As Boolean = False) As Short
+
+        On Error GoTo ErrSection
+
+        Dim strValidChars As String = "0123456789"
+        Dim ctlActive As Control
+
+        If vblnAllowSigns Then strValidChars = strValidChars & "+-"
+        If vblnAllowDecimals Then strValidChars = strValidChars & "."
+
+        ValidDigit = vintKeyAscii
+
+        ' Codes up to 26 are control keys and pass through unchanged.
+        If vintKeyAscii > 26 Then
+            If InStr(1, strValidChars, Chr(vintKeyAscii)) = 0 Then ValidDigit = 0
+        End If
+
+        ' Only one decimal point in the control being typed into.
+        If vblnAllowDecimals And Chr(vintKeyAscii) = "." Then
+            ctlActive = Form.ActiveForm
+            Do While TypeOf ctlActive Is ContainerControl
+                If CType(ctlActive, ContainerControl).ActiveControl Is Nothing Then Exit Do
+                ctlActive = CType(ctlActive, ContainerControl).ActiveControl
+            Loop
+            If Not ctlActive Is Nothing Then
+                If Occurances(ctlActive.Text, ".") = 1 Then ValidDigit = 0
+            End If
+        End If
+
+        Exit Function
+
+ErrSection:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "modGeneric.ValidDigit"
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+    End Function
+
+    Public Function ClearControls(ByRef rctlContainer As Control) As Boolean
+        ' Clears the entry controls of a form (or container) and of every container on it.
+
+        On Error GoTo ErrSection
+
+        Dim ctlCurrent As Control
+
+        For Each ctlCurrent In rctlContainer.Controls
+            If TypeOf ctlCurrent Is TextBox Or TypeOf ctlCurrent Is MaskedTextBox Then
+                ctlCurrent.Text = ""
+            ElseIf TypeOf ctlCurrent Is ComboBox Then
+                CType(ctlCurrent, ComboBox).SelectedIndex = -1
+            ElseIf TypeOf ctlCurrent Is CheckBox Then
+                CType(ctlCurrent, CheckBox).CheckState = CheckState.Unchecked
+            ElseIf ctlCurrent.HasChildren Then
+                ClearControls(ctlCurrent)
+            End If
+        Next
+
+        Return True
+
+ErrSection:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "modGeneric.ClearControls"
+            .Raise(Err.Number, .Source, Err.Description)
+        End With
+    End Function
+
+    Public Sub SetCursor()
+        ' Switches between the wait cursor and the default cursor: called before and after a long task.
+
+        If Cursor.Current Is Cursors.WaitCursor Then
+            Cursor.Current = Cursors.Default
+        Else
+            Cursor.Current = Cursors.WaitCursor
+        End If
+
+    End Sub
+#End Region
 
 End Module

@@ -35,7 +35,7 @@ Partial Module modMain
 
         Dim objPays As clsPays = New clsPays
         Dim objAutoEnrolHistorys As New clsAutoEnrolHistorys
-        Dim objAutoEnrolmentHistory As New clsAutoEnrolHistory
+        Dim objAutoEnrolmentHistory As New VELRERIX.clsAutoEnrolHistory
         ' Set when the employee already has an AE fund. When no AE fund exists, one is recreated
         ' from an open pay instead.
         Dim blnPensionFundDefinitionClosed As Boolean = False
@@ -117,15 +117,15 @@ Partial Module modMain
 
                                 ' Only a row in the current portal state is flagged as changed.
                                 ' Other portal states are left as they are.
-                                If robjEmployee.enmPortalRowStatus = enmPortalRowStatus.CurrentPortalValue Then
-                                    robjEmployee.enmPortalRowStatus = enmPortalRowStatus.ChangesPortalValue
+                                If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                    robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                 End If
 
                                 ' The employee is saved before the fund records are changed.
                                 blnUpdate = gobjVELRERIX.TorteTecUpdateEntity("Employee", robjEmployee)
 
                                 Dim objExistingEmployeePensionFunds As New clsEmployeePensionFunds
-                                Dim objExistingEmployeePensionFund As clsEmployeePensionFund
+                                Dim objExistingEmployeePensionFund As VELRERIX.clsEmployeePensionFund
                                 If gobjVELRERIX.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", vlngPKEmployee, objExistingEmployeePensionFunds, "") Then
                                     For Each objExistingEmployeePensionFund In objExistingEmployeePensionFunds.CollectionObj
                                         If objExistingEmployeePensionFund.AEPension Then
@@ -143,10 +143,10 @@ Partial Module modMain
                                                 ' other restored type resets the fund to not opted
                                                 ' in.
                                                 renmOptIn = qgOptInStatus.qgOptInPrevPeriod
-                                                objExistingEmployeePensionFund.OptIn = OptIn.OptedIn
+                                                objExistingEmployeePensionFund.OptIn = qgOptInStatus.qgOptInPrevPeriod
                                             Else
                                                 renmOptIn = qgOptInStatus.qgNotOptedIn
-                                                objExistingEmployeePensionFund.OptIn = OptIn.NotOptedIn
+                                                objExistingEmployeePensionFund.OptIn = qgOptInStatus.qgNotOptedIn
                                             End If
                                             blnUpdate = gobjVELRERIX.TorteTecUpdateEntity("EmployeePensionFund", objExistingEmployeePensionFund)
                                         End If
@@ -160,7 +160,7 @@ Partial Module modMain
 
                                     Dim objExistingPays As New clsPays
                                     Dim lngCounter As Long
-                                    Dim objCurrentPayPensionFund As clsPayPensionFund
+                                    Dim objCurrentPayPensionFund As VELRERIX.clsPayPensionFund
                                     Dim lngPKPensionFund As Long
                                     If gobjVELRERIX.TorteTecSelectPayForEmployee(vlngPKEmployee, objExistingPays) Then
                                         For lngCounter = objExistingPays.Count To 1 Step -1
@@ -169,7 +169,7 @@ Partial Module modMain
                                             ' after the rolled-back pay supplies the fund. The
                                             ' Exit For below ensures at most one fund is
                                             ' recreated.
-                                            If objExistingPays.Item(lngCounter).PayStatus <> PayStatus.ClosedCompletedPayStatus And CDate2Julian(dtmPayDate) <= CDate2Julian(objExistingPays.Item(lngCounter).PayDate()) Then
+                                            If objExistingPays.Item(lngCounter).PayStatus <> modEnums.qgPayStatus.qgPayStatusClosed And CDate2Julian(dtmPayDate) <= CDate2Julian(objExistingPays.Item(lngCounter).PayDate()) Then
                                                 Dim objExistingPayPensionFunds As New clsPayPensionFunds
                                                 If gobjVELRERIX.TorteTecSelectEntityByFK("PayPensionFund", "Pay", objExistingPays.Item(lngCounter).PKPay, objExistingPayPensionFunds, "") Then
                                                     For Each objCurrentPayPensionFund In objExistingPayPensionFunds.CollectionObj
@@ -206,7 +206,7 @@ Partial Module modMain
                                                 If gobjVELRERIX.TorteTecSelectEntity("PensionFund", lngPKPensionFund, objPensionFund) Then
 
                                                 End If
-                                                Dim objExistingEmployeePensionFund1 As New clsEmployeePensionFund
+                                                Dim objExistingEmployeePensionFund1 As New VELRERIX.clsEmployeePensionFund
                                                 With objExistingEmployeePensionFund1
                                                     .EmployeePercentage = True
                                                     .EePercent = objPensionFund.Item(1).EePercentage
@@ -216,7 +216,7 @@ Partial Module modMain
                                                     .FKPensionFund = objPensionFund.Item(1).PKPensionFund
                                                     ' Banded funds take the A type, net pay funds the B
                                                     ' type, and all other funds the H type.
-                                                    If objPensionFund.Item(1).ECONSCONSelection = PensionFundType.Banded Then
+                                                    If objPensionFund.Item(1).ECONSCONSelection = modEnums.qgPensionSelectionEnum.qgPensionSelectionCOSR Then
                                                         .FKLUPensionSchemeType = lngSSLUPensionFundTypePKLUPensionSchemeType
                                                     ElseIf objPensionFund.Item(1).NetPayArrangement Then
                                                         .FKLUPensionSchemeType = lngNPLUPensionFundTypePKLUPensionSchemeType
@@ -269,7 +269,7 @@ Partial Module modMain
                                 End If
 
                                 Dim objExistingEmployeePensionFunds As New clsEmployeePensionFunds
-                                Dim objExistingEmployeePensionFund As clsEmployeePensionFund
+                                Dim objExistingEmployeePensionFund As VELRERIX.clsEmployeePensionFund
 
                                 If gobjVELRERIX.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", vlngPKEmployee, objExistingEmployeePensionFunds, "") Then
                                     For Each objExistingEmployeePensionFund In objExistingEmployeePensionFunds.CollectionObj
@@ -285,7 +285,7 @@ Partial Module modMain
                                                 objExistingEmployeePensionFund.OptedOut = True
                                                 rblnPensionOptedOut = True
                                             End If
-                                            objExistingEmployeePensionFund.OptIn = OptIn.NotOptedIn
+                                            objExistingEmployeePensionFund.OptIn = qgOptInStatus.qgNotOptedIn
                                             renmOptIn = qgOptInStatus.qgNotOptedIn
                                             If (CDate2Julian(dtmPRPEndDate) < CDate2Julian(objExistingEmployeePensionFund.PensionEndDate())) And vblnClearDates Then
                                                 objExistingEmployeePensionFund.PensionEndDate = #1/1/1800#
@@ -306,7 +306,7 @@ Partial Module modMain
 
                             Case qgAutoEnrolment.qgAutoEnrolCertifiedDeferring
 
-                                robjEmployee.AECategory = AutoEnrolmentCategory.Certified
+                                robjEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.NotYetAssessed
 
                                 ' For a retiree the scan stops with no active pension.
                                 ' blnARecordDeleted is then still True unless a not-assessed
@@ -321,11 +321,11 @@ Partial Module modMain
                             ' Changes the category only; the scan continues.
                             Case qgAutoEnrolment.qgAutoEnrolNonJobholderdetected
 
-                                robjEmployee.AECategory = AutoEnrolmentCategory.Eligible
+                                robjEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EligibleJobholder
 
                             Case qgAutoEnrolment.qgAutoEnrolEnrolledbutnotleftmailingset
 
-                                robjEmployee.AECategory = AutoEnrolmentCategory.Entitled
+                                robjEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EntitledWorker
 
                         End Select
 
@@ -377,7 +377,7 @@ Partial Module modMain
                 End If
 
                 Dim objExistingEmployeePensionFunds As New clsEmployeePensionFunds
-                Dim objExistingEmployeePensionFund As clsEmployeePensionFund
+                Dim objExistingEmployeePensionFund As VELRERIX.clsEmployeePensionFund
                 If gobjVELRERIX.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", vlngPKEmployee, objExistingEmployeePensionFunds, "") Then
                     For Each objExistingEmployeePensionFund In objExistingEmployeePensionFunds.CollectionObj
                         ' Funds in the DB transitional period keep their opt-out state.
@@ -390,8 +390,8 @@ Partial Module modMain
                 End If
             End If
 
-            If robjEmployee.enmPortalRowStatus = enmPortalRowStatus.CurrentPortalValue Then
-                robjEmployee.enmPortalRowStatus = enmPortalRowStatus.ChangesPortalValue
+            If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
             ' The employee is saved again here so that changes made in the Else branch and

@@ -40,7 +40,7 @@ Partial Module modMain
 
             ' Check the company has a paydate frequency stored because we can't do anything until that is set.
             Select Case gobjGlobalData.PayFrequency
-                Case QPayFrequencyEnum.QPayFrequency2Weekly
+                Case qgPayFrequencyEnum.qgPayFrequency2Weekly
                     rclsCompanyTwoWeeks = New clsCompanyTwoWeeks
                     blnOK = gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, rclsCompanyTwoWeeks)
                     If blnOK Then
@@ -68,7 +68,7 @@ Partial Module modMain
                     End If
 
 
-                Case QPayFrequencyEnum.QPayFrequency4Weekly
+                Case qgPayFrequencyEnum.qgPayFrequency4Weekly
                     rclsCompanyFourWeeks = New clsCompanyFourWeeks
                     blnOK = gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, rclsCompanyFourWeeks)
                     If blnOK Then
@@ -88,7 +88,7 @@ Partial Module modMain
                         End If
                     End If
 
-                Case QPayFrequencyEnum.QPayFrequencyWeekly
+                Case qgPayFrequencyEnum.qgPayFrequencyWeekly
                     rclsCompanyWeeks = New clsCompanyWeeks
                     blnOK = gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, rclsCompanyWeeks)
                     If blnOK Then
@@ -129,7 +129,7 @@ Partial Module modMain
             Select Case gobjGlobalData.PayFrequency
                 ' All week-based frequencies share the tax year's PeriodWeeks list, unlike the
                 ' company branch, which keeps a separate table per frequency.
-                Case QPayFrequencyEnum.QPayFrequency2Weekly, QPayFrequencyEnum.QPayFrequency4Weekly, QPayFrequencyEnum.QPayFrequencyWeekly
+                Case qgPayFrequencyEnum.qgPayFrequency2Weekly, qgPayFrequencyEnum.qgPayFrequency4Weekly, qgPayFrequencyEnum.qgPayFrequencyWeekly
                     rclsPeriodWeeks = New clsPeriodWeeks
                     blnOK = gobjVELRERIX.TorteTecSelectPeriodWeeksForTaxYear(rlngPKTaxYear, rclsPeriodWeeks)
                     If blnOK Then
@@ -278,13 +278,13 @@ PROC_ERR:
             vfrmMain.Pay.PayslipMessage = rstrMessage
 
             Select Case gobjGlobalData.CurrentVariant.VariantType
-                Case QBaseVariantTypeEnum.VBVariantTypeTALMEVIKCalculation
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     rstrCalcTypeName = "TALMEVIK"
-                Case QBaseVariantTypeEnum.VBVariantTypeDDCalculation
+                Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                     rstrCalcTypeName = "DD"
-                Case QBaseVariantTypeEnum.VBVariantTypeGalraliaCalculation
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     rstrCalcTypeName = "Galralia"
-                Case QBaseVariantTypeEnum.VBVariantTypePastelCalculation
+                Case GalneRen.Payroll.Enums.VariantType.Pastel
                     rstrCalcTypeName = "Pastel"
             End Select
 

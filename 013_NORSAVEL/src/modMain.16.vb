@@ -97,7 +97,7 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim objEmpDeductions As New clsEmployeeAdditionDeductions
-        Dim objEmpDeductionTemp As clsEmployeeAdditionDeduction
+        Dim objEmpDeductionTemp As VELRERIX.clsEmployeeAdditionDeduction
 
         'Fetch All Employee Deductions
         OutstandingLoans = gobjVELRERIX.TorteTecSelectEmployeeDeductions(vlngPKEmployee, objEmpDeductions)
@@ -181,7 +181,7 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim objPayNIDetailsTEMP As clsPayNIs
-        Dim objPayNI As clsPayNI
+        Dim objPayNI As VELRERIX.clsPayNI
         Dim objFrmMainColl As FormCollection = Application.OpenForms
         Dim frmMainOpen As frmMain = (CType(objFrmMainColl("frmMain"), frmMain))
 
@@ -492,7 +492,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        Dim objContactTemp As New clsContact
+        Dim objContactTemp As New VELRERIX.clsContact
         Dim objContactsCheck As clsContacts
 
         objContactTemp.FKLUTitle = gobjGlobalData.CurrentEmployee.FKLUTitle
@@ -640,48 +640,48 @@ ErrHandler:
 
         Select Case vlngENUMType
 
-            Case qgEnumTypesEnum.qgEnumHeaderClass
+            Case GovEnumTypes.GovEnumTypesMsgQualifier
 
                 Select Case vlngEnumValue
-                    Case qgHeaderClass.qgHeaderClassRequest
+                    Case GovMsgQualifier.GovMsgQualifierRequest
                         rstrReturn = "request"
-                    Case qgHeaderClass.qgHeaderClassAck
+                    Case GovMsgQualifier.GovMsgQualifierAcknowledgement
                         rstrReturn = "acknowledgement"
-                    Case qgHeaderClass.qgHeaderClassError
+                    Case GovMsgQualifier.GovMsgQualifierError
                         rstrReturn = "error"
-                    Case qgHeaderClass.qgHeaderClassPoll
+                    Case GovMsgQualifier.GovMsgQualifierPoll
                         rstrReturn = "poll"
-                    Case qgHeaderClass.qgHeaderClassResponse
+                    Case GovMsgQualifier.GovMsgQualifierResponse
                         rstrReturn = "response"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumAction
+            Case GovEnumTypes.GovEnumTypesMsgFunction
 
                 Select Case vlngEnumValue
-                    Case qga_Action_Enum.add
+                    Case GovMsgFunction.GovMsgFunctionAdd
                         rstrReturn = "add"
-                    Case qga_Action_Enum.delete
+                    Case GovMsgFunction.GovMsgFunctionDelete
                         rstrReturn = "delete"
-                    Case qga_Action_Enum.list
+                    Case GovMsgFunction.GovMsgFunctionList
                         rstrReturn = "list"
-                    Case qga_Action_Enum.read
+                    Case GovMsgFunction.GovMsgFunctionRead
                         rstrReturn = "read"
-                    Case qga_Action_Enum.submit
+                    Case GovMsgFunction.GovMsgFunctionSubmit
                         rstrReturn = "submit"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumFileType
+            Case GovEnumTypes.GovEnumTypesTransformation
 
                 Select Case vlngEnumValue
-                    Case qgFileType.qgFileTypeEnum.HTML
+                    Case GovMsgTransformation.GovMsgTransformationHTML
                         rstrReturn = "HTML"
-                    Case qgFileType.qgFileTypeEnum.text
+                    Case GovMsgTransformation.GovMsgTransformationText
                         rstrReturn = "text"
-                    Case qgFileType.qgFileTypeEnum.XML
+                    Case GovMsgTransformation.GovMsgTransformationXML
                         rstrReturn = "XML"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumIncludeIR35
+            Case GovEnumTypes.GovEnumTypesYesNo
 
                 Select Case vlngEnumValue
                     ' Under Option Strict Off, True is compared as the integer -1 and False as 0.
@@ -693,63 +693,63 @@ ErrHandler:
                         rstrReturn = "no"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumHomeWork
+            Case GovEnumTypes.GovEnumTypesHomeWork
 
                 Select Case vlngEnumValue
-                    Case qgHomeWork.qgHomeWorkEnumHome
+                    Case qgWorkHomeType.qgWorkHomeTypeHome
                         rstrReturn = "home"
-                    Case qgHomeWork.qgHomeWorkEnumWork
+                    Case qgWorkHomeType.qgWorkHomeTypeWork
                         rstrReturn = "work"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumSignType
+            Case GovEnumTypes.GovEnumTypesAuthRole
 
                 Select Case vlngEnumValue
-                    Case qgSignTypeEnum.intermediary
+                    Case GovMsgRole.GovMsgRoleInter
                         rstrReturn = "intermediary"
-                    Case qgSignTypeEnum.principal
+                    Case GovMsgRole.GovMsgRolePrincipal
                         rstrReturn = "principal"
-                    Case qgSignTypeEnum.witness
+                    Case GovMsgRole.GovMsgRoleWitness
                         rstrReturn = "witness"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumSignScheme
+            Case GovEnumTypes.GovEnumTypesAuthMethod
 
                 Select Case vlngEnumValue
-                    Case qgSignSchemeEnum.clear
+                    Case GovMsgMethod.GovMsgMethodClear
                         rstrReturn = "clear"
-                    Case qgSignSchemeEnum.MD5
+                    Case GovMsgMethod.GovMsgMethodMD5
                         rstrReturn = "MD5"
-                    Case qgSignSchemeEnum.W3Csigned
+                    Case GovMsgMethod.GovMsgMethodW3C
                         rstrReturn = "W3Csigned"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumDueRate
+            Case GovEnumTypes.GovEnumTypesDeclaration
 
                 Select Case vlngEnumValue
-                    Case qgDueRateEnum.areDue
+                    Case GovDeclaration.GovDeclarationAreDue
                         rstrReturn = "are due"
-                    Case qgDueRateEnum.areNotDue
+                    Case GovDeclaration.GovDeclarationAreNotDue
                         rstrReturn = "are not due"
                 End Select
 
-            Case qgEnumTypesEnum.qgEnumPeriod
+            Case GovEnumTypes.GovEnumTypesGovW1M1Ind
 
                 Select Case vlngEnumValue
-                    Case qgPeriodEnum.week
+                    Case GovW1M1Ind.GovW1M1IndWeek
                         rstrReturn = "week"
-                    Case qgPeriodEnum.month
+                    Case GovW1M1Ind.GovW1M1IndMonth
                         rstrReturn = "month"
                 End Select
 
             ' This maps the same values and texts as qgEnumDueRate, only listed in the other
             ' order.
-            Case qgEnumTypesEnum.qgEnumNotDueRate
+            Case GovEnumTypes.GovEnumTypesGovP11D
 
                 Select Case vlngEnumValue
-                    Case qgDueRateEnum.areNotDue
+                    Case GovDeclaration.GovDeclarationAreNotDue
                         rstrReturn = "are not due"
-                    Case qgDueRateEnum.areDue
+                    Case GovDeclaration.GovDeclarationAreDue
                         rstrReturn = "are due"
                 End Select
 

@@ -15,7 +15,7 @@ Imports Microsoft.Office.Interop
 
 Module modMain
 
-    Public Function InsertAuditRecord(ByVal vlngFKCompany As Integer, ByVal vlngFKEmployee As Integer, ByVal vstrChangeDescription As String, ByVal vstrOldValue As String, ByVal vstrNewValue As String, ByVal vstrUserName As String, ByVal vblnProcessing As Boolean) As Boolean
+    Public Function InsertAuditRecord(ByVal vlngFKCompany As Integer, ByVal vlngFKEmployee As Integer, ByVal vstrChangeDescription As String, ByVal vstrOldValue As String, ByVal vstrNewValue As String, ByVal vstrUserName As String, Optional ByVal vblnProcessing As Boolean = False) As Boolean
         'Purpose :  This function inserts record in Audit table.
         On Error GoTo LocalError
 
@@ -27,7 +27,7 @@ Module modMain
 
         End If
 
-        Dim objAudit = New clsAudit
+        Dim objAudit = New VELRERIX.clsAudit
         With objAudit
             .FKCompany = vlngFKCompany
             .FKEmployee = vlngFKEmployee

@@ -370,13 +370,13 @@ Module modMain
             objConfigurations = New clsConfigurations
             ' The collection is 1-based; the first configuration row becomes the current
             ' configuration. If the select fails, CurrentConfiguration keeps its earlier value.
-            If gobjVELRERIX.TorteTecSelectEntities("Configuration", qgFFSV, objConfigurations) Then
+            If gobjVELRERIX.TorteTecSelectEntities("Configuration", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objConfigurations) Then
                 gobjGlobalData.CurrentConfiguration = objConfigurations(1)
             End If
 
             objLUTaxYears = New clsLUTaxYears
             ' Takes the latest tax-year row as the working tax year.
-            If gobjVELRERIX.TorteTecSelectEntityLatest("LUTaxYear", qgFFSV, objLUTaxYears) Then
+            If gobjVELRERIX.TorteTecSelectEntityLatest("LUTaxYear", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objLUTaxYears) Then
                 gobjGlobalData.TaxYear = objLUTaxYears(1).TaxYear
             End If
 
@@ -423,22 +423,22 @@ Module modMain
                 ' The splash shown depends on the variant; the matching Select further down closes
                 ' the same form.
                 Select Case gobjGlobalData.CurrentVariant.VariantType
-                    Case enmVariantType.qgVTStand
+                    Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                         frmSplash.Show()
                         lngHandle = frmSplash.Handle.ToInt32
                         strReportHistory = My.Application.Info.DirectoryPath & "\TalmevikHelp.chm"
 
-                    Case enmVariantType.qgVTDiamond
+                    Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                         frmSplashDD.Show()
                         lngHandle = frmSplashDD.Handle.ToInt32
                         strReportHistory = My.Application.Info.DirectoryPath & "\DDPayHelp.chm"
 
-                    Case enmVariantType.qgVTGalralia
+                    Case GalneRen.Payroll.Enums.VariantType.Galralia
                         frmSplashGalralia.Show()
                         lngHandle = frmSplashGalralia.Handle.ToInt32
                         strReportHistory = My.Application.Info.DirectoryPath & "\GalraliaPayHelp.chm"
 
-                    Case enmVariantType.qgVTPastel
+                    Case GalneRen.Payroll.Enums.VariantType.Pastel
                         frmSplashPastel.Show()
                         lngHandle = frmSplashPastel.Handle.ToInt32
                         strReportHistory = My.Application.Info.DirectoryPath & "\PastelPayHelp.chm"
@@ -446,13 +446,13 @@ Module modMain
                 End Select
 
                 Select Case gobjGlobalData.CurrentVariant.VariantType
-                    Case enmVariantType.qgVTStand
+                    Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                         strReportHistory = My.Application.Info.DirectoryPath & "\TalmevikHelp.chm"
 
-                    Case enmVariantType.qgVTDiamond
+                    Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                         strReportHistory = My.Application.Info.DirectoryPath & "\DDPayHelp.chm"
 
-                    Case enmVariantType.qgVTGalralia
+                    Case GalneRen.Payroll.Enums.VariantType.Galralia
                         strReportHistory = My.Application.Info.DirectoryPath & "\GalraliaPayHelp.chm"
 
                 End Select
@@ -486,18 +486,18 @@ Module modMain
                 ' The database is newer than this executable. The user may open the update guide,
                 ' an audit record is written, and the application ends whatever the answer.
                 If lngEXEMinorVersion < lngDatabaseMinorVersion Then
-                    If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTGalralia Then
+                    If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
                         strMsg = "The database version is more recent than the EXE version." & vbCrLf & vbCrLf & "You are running an old EXE version."
                         strPINOSVersion = "0117 4960111"
                     Else
-                        If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTDiamond Then
+                        If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantDDPay Then
                             strMsg = "The database version is more recent than the EXE version." & vbCrLf _
                                                  & "You are running an old EXE version." & vbCrLf & vbCrLf _
                                                  & "Please contact the Help Desk on 0808 1570222 for the latest version of the EXE program."
 
 
                         Else
-                            If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTPastel Then
+                            If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Pastel Then
                                 strMsg = "The database version is more recent than the EXE version." & vbCrLf _
                                                      & "You are running an old EXE version." & vbCrLf & vbCrLf _
                                                      & "Please contact the Help Desk on 0161 4960333 for the latest version of the EXE program."
@@ -534,7 +534,7 @@ Module modMain
                         End If
                         frmHMRC1 = New frmHMRC
 
-                        If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTGalralia Then
+                        If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
                             ShellExecute(frmHMRC1.Handle.ToInt32, "open", "http://www.payroll.example/knowledgebase/update-guide/", vbNullString, "", 0)
                             frmHMRC1 = Nothing
                         Else
@@ -630,7 +630,7 @@ Module modMain
 
                         ' Configuration is re-read because the upgrade may have changed it.
                         objConfigurations = New clsConfigurations
-                        If gobjVELRERIX.TorteTecSelectEntities("Configuration", qgFFSV, objConfigurations) Then
+                        If gobjVELRERIX.TorteTecSelectEntities("Configuration", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objConfigurations) Then
                             gobjGlobalData.CurrentConfiguration = objConfigurations(1)
                         End If
 
@@ -652,19 +652,19 @@ Module modMain
                         ' the database level with the executable. A warning and audit record
                         ' follow, then the application ends.
                         If lngEXEMinorVersion <> lngDatabaseMinorVersion Then
-                            If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTGalralia Then
+                            If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
                                 strMsg = "The database version is older than the EXE version." & vbCrLf _
                                                      & "Please contact the Help Desk on 0117 4960111 for the latest version of the Database Upgrade program."
 
 
                             Else
-                                If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTDiamond Then
+                                If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantDDPay Then
                                     strMsg = "The database version is older than the EXE version." & vbCrLf _
                                                          & "Please contact the Help Desk on 0808 1570222 for the latest version of the Database Upgrade program."
 
 
                                 Else
-                                    If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTPastel Then
+                                    If gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Pastel Then
                                         strMsg = "The database version is older than the EXE version." & vbCrLf _
                                                                  & "Please contact the Help Desk on 0161 4960333 for the latest version of the Database Upgrade program."
 
@@ -805,16 +805,16 @@ Module modMain
 
             ' Closes the splash opened for the same variant earlier.
             Select Case gobjGlobalData.CurrentVariant.VariantType
-                Case enmVariantType.qgVTStand
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     frmSplash.Close()
 
-                Case enmVariantType.qgVTDiamond
+                Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                     frmSplashDD.Close()
 
-                Case enmVariantType.qgVTGalralia
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     frmSplashGalralia.Close()
 
-                Case enmVariantType.qgVTPastel
+                Case GalneRen.Payroll.Enums.VariantType.Pastel
                     frmSplashPastel.Close()
 
 
@@ -899,7 +899,7 @@ Module modMain
                 ' Not registered, or PIN not valid.
                 objCompanys = New clsCompanys
 
-                gobjVELRERIX.TorteTecSelectEntities("company", qgFFSV, objCompanys)
+                gobjVELRERIX.TorteTecSelectEntities("company", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objCompanys)
 
                 ' With no companies, the start-up form runs first. Supervisor users are then
                 ' marked as logged in, since no sign-on screen is shown on this path.
@@ -910,7 +910,7 @@ Module modMain
                     frmStartup1 = Nothing
 
 
-                    If gobjVELRERIX.TorteTecSelectEntities("User", qgFFSV, objUsers) Then
+                    If gobjVELRERIX.TorteTecSelectEntities("User", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objUsers) Then
 
                         For Each objUser In objUsers.CollectionObj
 
@@ -950,8 +950,8 @@ Module modMain
                         If gobjGlobalData.CurrentConfiguration.DemoEndDate = #1/1/1800# Then
                             Select Case gobjGlobalData.CurrentVariant.VariantType
 
-                                Case enmVariantType.qgVTStand, enmVariantType.qgVTDiamond,
-                                        enmVariantType.qgVTGalralia, enmVariantType.qgVTPastel
+                                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, modEnums.qgAppVariantEnum.qgAppVariantDDPay,
+                                        GalneRen.Payroll.Enums.VariantType.Galralia, GalneRen.Payroll.Enums.VariantType.Pastel
                                     ' Only the four listed variants get an end date. Another
                                     ' variant leaves the marker, but the configuration is still
                                     ' saved.
@@ -962,7 +962,7 @@ Module modMain
                             Call gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration)
                         End If
 
-                        If gobjVELRERIX.TorteTecSelectEntities("User", qgFFSV, objUsers) Then
+                        If gobjVELRERIX.TorteTecSelectEntities("User", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objUsers) Then
                             For Each objUser In objUsers.CollectionObj
                                 If objUser.Supervisor Then
                                     Call SetUserToLoggedIn(objUser)
@@ -1075,7 +1075,7 @@ Module modMain
 
                 If gobjGlobalData.RegistrationDetails.LicenseExpiryDate < CDate("01/05/" & Left("2018-04-05", 4)) Then
 
-                    If gobjGlobalData.CurrentConfiguration.SuppressOrderMessage = True Or Not (gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTStand) Then
+                    If gobjGlobalData.CurrentConfiguration.SuppressOrderMessage = True Or Not (gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.TALMEVIK) Then
                         'Do nothing
                     Else
                         Dim frmoe As New frmOrderMessage
@@ -1100,21 +1100,21 @@ Module modMain
 
             Select Case gobjGlobalData.CurrentVariant.VariantType
 
-                Case enmVariantType.qgVTStand
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     strMailerCreationProgram = "TALMEVIK"
 
 
                 ' Diamond never runs either version-responder launch, because blnMailer is cleared
                 ' here.
-                Case enmVariantType.qgVTDiamond
+                Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                     strMailerCreationProgram = "DIAMOND"
                     ' now force blnMailer to false so that the code will always ignore the bulletin, as we don't want to send them the bulletin
                     blnMailer = False
 
-                Case enmVariantType.qgVTGalralia
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     strMailerCreationProgram = "GALRALIA"
 
-                Case enmVariantType.qgVTPastel
+                Case GalneRen.Payroll.Enums.VariantType.Pastel
                     strMailerCreationProgram = "PASTEL"
 
             End Select
@@ -1155,7 +1155,7 @@ Module modMain
             End If
             'no need to show the bulletin if it is diamond
             ' there is code placed earlier in this subroutine that always sets the bulletin to false for diamond so the code will fall past the section below to display the bulletin
-            If gobjGlobalData.CurrentVariant.VariantType = enmVariantType.qgVTDiamond Then
+            If gobjGlobalData.CurrentVariant.VariantType = modEnums.qgAppVariantEnum.qgAppVariantDDPay Then
             Else
                 ' Same arguments as above, with "BULLETIN" in the otherwise empty field.
                 If blnMailer Then

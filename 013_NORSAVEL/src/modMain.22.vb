@@ -42,7 +42,7 @@ Partial Module modMain
         ' is split into bits.
         Dim lngDayArray(6) As Integer
         Dim lngloop As Integer
-        Dim OldEmployee As clsEmployee
+        Dim OldEmployee As VELRERIX.clsEmployee
         'NB we are only looping through changes from one employee to another so LngTicketnumbers and strINvoice nos and lngEmployee nos are not looped through
         '************************************************************
         'This loops through each changed field in table
@@ -63,7 +63,7 @@ Partial Module modMain
                 ' On INSERT this fresh object is never replaced, so every "old" value logged for a
                 ' new employee is this object's initial value, and every field is written whether
                 ' or not it is set.
-                OldEmployee = New clsEmployee
+                OldEmployee = New VELRERIX.clsEmployee
                 If strAuditAction = "INSERT" Then
                     blnOK = InsertAuditRecord(vobjCompany.PKCompany, vobjEmployee.PKEmployee, "*** - New Employee: " & vobjEmployee.Forenames & " " & vobjEmployee.Surname & " Inserted ***", "", "", gobjGlobalData.CurrentUser.UserName, True)
 

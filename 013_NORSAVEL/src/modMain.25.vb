@@ -64,10 +64,10 @@ ErrLabel:
         Dim enuFourWeeks As clsCompanyFourWeeks
         Dim enuTwoWeeks As clsCompanyTwoWeeks
         Dim enuWeeks As clsCompanyWeeks
-        Dim objMonth As clsCompanyMonth
-        Dim objFourWeek As clsCompanyFourWeek
-        Dim objTwoWeek As clsCompanyTwoWeek
-        Dim objWeek As clsCompanyWeek
+        Dim objMonth As VELRERIX.clsCompanyMonth
+        Dim objFourWeek As VELRERIX.clsCompanyFourWeek
+        Dim objTwoWeek As VELRERIX.clsCompanyTwoWeek
+        Dim objWeek As VELRERIX.clsCompanyWeek
         Dim intTaxWeekMonth As Integer
 
         On Error GoTo ErrLabel

@@ -308,7 +308,7 @@ ErrLabel:
         UpdatePrintAssistantRecord = gobjVELRERIX.TorteTecSelectPayForEmployee(vlngPKEmployee, lcolPays)
 
         If lcolPays.Count > 0 Then
-            If lcolPays(1).PayStatus <> PayStatusEnum.qgstBacsFailed Then
+            If lcolPays(1).PayStatus <> modEnums.qgPayStatus.qgPayStatusBacsFailed Then
                 lobjPay = lfrmMain.GetLatestPayPeriodObject(lcolPays)
                 lobjPay.PrintAssistantRecord = vblnPrintAssistantRecordValue
                 gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay)
@@ -412,8 +412,8 @@ ErrLabel:
             ' Cleared so the reseed happens only once. The row status only moves from unchanged to
             ' updated, and any other status is left as it is.
             gobjGlobalData.CurrentEmployee.RecalcHolCredits = False
-            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalRowStatus.prsUnchanged Then
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalRowStatus.prsUpdated
+            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
             ReturnPayHolidayObject = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
         ElseIf colPayHolidays.Count = 0 Then
@@ -430,8 +430,8 @@ ErrLabel:
             robjPayHoliday.StartDate = DateNotDefined()
             robjPayHoliday.EndDate = DateNotDefined()
             gobjGlobalData.CurrentEmployee.RecalcHolCredits = False
-            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalRowStatus.prsUnchanged Then
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = enmPortalRowStatus.prsUpdated
+            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
             ReturnPayHolidayObject = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
             lfrmMain.Pay.CFHolsTaken = gobjGlobalData.CurrentEmployee.HolsTaken

@@ -18,7 +18,7 @@ Public Function FixCompanyWeeks()
     Dim Log As New BRASAVEL.clsExecutionLog
     
     ' Only the GOLD variant rebuilds the weeks. Every other variant reports success straight away.
-    If gobjGlobalData.CurrentVariant.VariantType <> GalneRen.Payroll.Enums.VariantType.GOLD Then
+    If gobjGlobalData.CurrentVariant.VariantType <> GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
         Return True
     End If
     
@@ -102,7 +102,7 @@ Public Function FixCompanyWeeks()
         Log.SaveRow("#FixCompanyWeeks", lngResultID, messages)
         
         If messages.Count > 0 Then
-            Dim formDisplayErrors As New NORMEVEX.frmDisplayErrors("Setting Execution Log", True, True, GalneRen.Payroll.Enums.VariantType.STANDARD, messages)
+            Dim formDisplayErrors As New NORMEVEX.frmDisplayErrors("Setting Execution Log", True, True, GalneRen.Payroll.Enums.VariantType.TALMEVIK, messages)
             formDisplayErrors.Show()
         End If
         

@@ -363,7 +363,7 @@ ErrLabel:
                         .LockedDate = #1/1/1800#
                         ' An employee already exported is marked modified, so the unlock counts as
                         ' a change since that export.
-                        If objEmployee.enmPortalRowStatus = enmPortalRowStatus.rsExported Then objEmployee.enmPortalRowStatus = enmPortalRowStatus.rsModified
+                        If objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         ' A failed update makes the overall result False, but the loop carries on
                         ' and the audit record is still written.
                         If gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployee) = False Then

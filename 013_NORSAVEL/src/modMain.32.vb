@@ -86,7 +86,7 @@ Partial Module modMain
         If Not gobjGlobalData.PayAllCompanies Then
             mblnOK = gobjVELRERIX.TorteTecPurgeAnomalies(CInt(gobjGlobalData.CurrentUser.PKUser), mlngWarningCount)
         End If
-        Debug.Print("After purging anomalies report: " & Timer)
+        Debug.Print("After purging anomalies report: " & DateAndTime.Timer)
         Debug.Print("Elapsed time: " & Second(Now) - mlngSeconds)
         Debug.Print("")
 
@@ -190,7 +190,7 @@ Partial Module modMain
 
                                         Dim colCompanyWeeks As New clsCompanyWeeks
                                         If gobjVELRERIX.TorteTecSelectCompanyWeeksForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyWeeks) Then
-                                            For Each objCompanyWeek As clsCompanyWeek In colCompanyWeeks.CollectionObj
+                                            For Each objCompanyWeek As VELRERIX.clsCompanyWeek In colCompanyWeeks.CollectionObj
                                                 If objCompanyWeek.WeekNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyWeek.WeekEndDate
                                                     Exit For
@@ -203,7 +203,7 @@ Partial Module modMain
 
                                         Dim colCompanyTwoWeeks As New clsCompanyTwoWeeks
                                         If gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyTwoWeeks) Then
-                                            For Each objCompanyTwoWeek As clsCompanyTwoWeek In colCompanyTwoWeeks.CollectionObj
+                                            For Each objCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek In colCompanyTwoWeeks.CollectionObj
                                                 If objCompanyTwoWeek.WeekNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyTwoWeek.WeekEndDate
                                                     Exit For
@@ -216,7 +216,7 @@ Partial Module modMain
 
                                         Dim colCompanyFourWeeks As New clsCompanyFourWeeks
                                         If gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyFourWeeks) Then
-                                            For Each objCompanyFourWeek As clsCompanyFourWeek In colCompanyFourWeeks.CollectionObj
+                                            For Each objCompanyFourWeek As VELRERIX.clsCompanyFourWeek In colCompanyFourWeeks.CollectionObj
                                                 If objCompanyFourWeek.WeekNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyFourWeek.WeekEndDate
                                                     Exit For
@@ -229,7 +229,7 @@ Partial Module modMain
 
                                         Dim colCompanyMonths As New clsCompanyMonths
                                         If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyMonths) Then
-                                            For Each objCompanyMonth As clsCompanyMonth In colCompanyMonths.CollectionObj
+                                            For Each objCompanyMonth As VELRERIX.clsCompanyMonth In colCompanyMonths.CollectionObj
                                                 If objCompanyMonth.MonthNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyMonth.MonthEndDate
                                                     Exit For
@@ -242,7 +242,7 @@ Partial Module modMain
 
                                         Dim colCompanyMonths As New clsCompanyMonths
                                         If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyMonths) Then
-                                            For Each objCompanyMonth As clsCompanyMonth In colCompanyMonths.CollectionObj
+                                            For Each objCompanyMonth As VELRERIX.clsCompanyMonth In colCompanyMonths.CollectionObj
                                                 If objCompanyMonth.MonthNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyMonth.MonthEndDate
                                                     Exit For
@@ -255,7 +255,7 @@ Partial Module modMain
 
                                         Dim colCompanyMonths As New clsCompanyMonths
                                         If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyMonths) Then
-                                            For Each objCompanyMonth As clsCompanyMonth In colCompanyMonths.CollectionObj
+                                            For Each objCompanyMonth As VELRERIX.clsCompanyMonth In colCompanyMonths.CollectionObj
                                                 If objCompanyMonth.MonthNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyMonth.MonthEndDate
                                                     Exit For
@@ -268,7 +268,7 @@ Partial Module modMain
 
                                         Dim colCompanyMonths As New clsCompanyMonths
                                         If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), colCompanyMonths) Then
-                                            For Each objCompanyMonth As clsCompanyMonth In colCompanyMonths.CollectionObj
+                                            For Each objCompanyMonth As VELRERIX.clsCompanyMonth In colCompanyMonths.CollectionObj
                                                 If objCompanyMonth.MonthNumber = vlngPayPeriod Then
                                                     mdatPayDate = objCompanyMonth.MonthEndDate
                                                     Exit For
@@ -423,7 +423,7 @@ Partial Module modMain
                                         'For a company, Payall ahead processing can put the user into a tax year ahead of the current tax year and for certain companies this could cause an error when bringing back the 
                                         'minimum levels of contributions etc. with the Payall being in the tax year ahead.
 
-                                        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = qgFeatureSpecial.qgFeatureSpecialNEST Then
+                                        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
 
                                             ' mblnNESTCalculationChecksOK is local, so the NEST
                                             ' checks run once per call. They run on the first
@@ -469,8 +469,8 @@ Partial Module modMain
 
                                                 ' Only an unchanged row is marked edited, so any
                                                 ' other portal status already set is kept.
-                                                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusUnchanged Then
-                                                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = qgPortalRowStatusEnum.qgPortalRowStatusEdited
+                                                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                                 End If
 
                                                 ' The update result is not checked; the warning

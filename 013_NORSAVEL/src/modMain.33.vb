@@ -47,7 +47,7 @@ Partial Module modMain
             Dim pintloop As Integer
 
             For pintloop = 1 To pobjPayHistorys.Count
-                Dim pobjPayHistory As clsPayHistory = pobjPayHistorys(pintloop)
+                Dim pobjPayHistory As VELRERIX.clsPayHistory = pobjPayHistorys(pintloop)
                 ' A change counts if a history record starts after the period start and on or
                 ' before the period end. A record starting exactly on the period start does not
                 ' count.
@@ -131,7 +131,7 @@ PROC_ERR:
 
         On Error GoTo PROC_ERR
 
-        Dim pobjTempUser As clsUser
+        Dim pobjTempUser As VELRERIX.clsUser
         Dim pstrCurrentUser As String
         Dim pstrOtherUsers As String
 

@@ -49,13 +49,13 @@ LocalError:
         End If
         ' Any variant not listed gets the same title as the first case.
         Select Case gobjGlobalData.CurrentVariant.VariantType
-            Case enumVariantType.TALMEVIK
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                 gobjGlobalData.ApplicationTitle = "TALMEVIK Payroll Bureau" & " 2017-2018"
-            Case enumVariantType.Commercial
+            Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                 gobjGlobalData.ApplicationTitle = "Commercial Payroll" & " 2017-2018"
-            Case enumVariantType.GalraliaAccount
+            Case GalneRen.Payroll.Enums.VariantType.Galralia
                 gobjGlobalData.ApplicationTitle = "Galralia Payroll" & " Bureau 2017-2018"
-            Case enumVariantType.PastelAccount
+            Case GalneRen.Payroll.Enums.VariantType.Pastel
                 gobjGlobalData.ApplicationTitle = "Pastel Payroll" & " Bureau 2017-2018"
             Case Else
                 gobjGlobalData.ApplicationTitle = "TALMEVIK Payroll Bureau" & " 2017-2018"
@@ -97,7 +97,7 @@ LocalError:
         End If
 
         Select Case gobjGlobalData.CurrentVariant.VariantType
-            Case enumVariantType.TALMEVIK
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                 gobjGlobalData.ApplicationTitle = "TALMEVIK Payroll Specialist" & " 2017-2018"
             Case Else
                 gobjGlobalData.ApplicationTitle = "TALMEVIK Payroll Specialist" & " 2017-2018"

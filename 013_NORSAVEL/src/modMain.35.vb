@@ -125,7 +125,7 @@ Partial Module modMain
                 ' parallel run.
                 lfrmMain.cboCompany.BackColor = System.Drawing.ColorTranslator.FromOle(&H80C0FF)
             Else
-                lfrmMain.cboCompany.BackColor = System.Windows.Forms.SystemColors.Window
+                lfrmMain.cboCompany.BackColor = System.Drawing.SystemColors.Window
             End If
         End If
 

@@ -77,19 +77,19 @@ Partial Module modMain
 					Case 1
 						robjEmployee.BFAlreadyPayingIntoAEScheme = dtmAEDate
 						strAutoEnrolHistoryType = "EnrolmentDateBF"
-						enTypeOfDate = Activities.DueDateCreation
+						enTypeOfDate = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled
 					Case 2
 						robjEmployee.EmpPostponementEndDate = dtmAEDate
 						strAutoEnrolHistoryType = "PostponementDateBF"
-						enTypeOfDate = Activities.RevisedPostponementDate
+						enTypeOfDate = GalneRen.AutoEnrolment.Enums.Activities.PostponementApplied
 					Case 3
 						robjEmployee.DateEmpLastOptedOut = dtmAEDate
 						strAutoEnrolHistoryType = "LastOptOutDateBF"
-						enTypeOfDate = Activities.ProcessOptOutandReassess
+						enTypeOfDate = GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment
 					Case 4
 						robjEmployee.DateEmpCeasedContribs = dtmAEDate
 						strAutoEnrolHistoryType = "PensionEndDateBF"
-						enTypeOfDate = Activities.EmployeeLeft
+						enTypeOfDate = GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded
 				End Select
 
 				If intCount > 1 Then
@@ -143,7 +143,7 @@ Partial Module modMain
 		blnResult = True
 		On Error GoTo ErrLabel
 
-		If (gobjGlobalData.CurrentCompany.DutyStart <> #1/1/1800# And gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers) Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityReenrolment Then
+		If (gobjGlobalData.CurrentCompany.DutyStart <> #1/1/1800# And gobjGlobalData.CurrentCompany.AllowTalmevikToAssessWorkers) Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeReenrolled Then
 			objHistorys = New clsAutoEnrolHistorys
 
 			'Check if there is dtm set for this FKPay
@@ -176,27 +176,27 @@ Partial Module modMain
 				.Modified = Now
 				.SubmissionSent = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
 				.LetterSent = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
-				If vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityPostponedFindPayrollDate Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityVoluntaryJoiner Then
-					.enmSubmissionStatus = enumStatus.NotRequired
-					.enmLetterStatus = enumStatus.NoneRequired
+				If vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.PostponementApplied Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.Opt_In Then
+					.enmSubmissionStatus = GalneRen.Payroll.Enums.SubmissionStatus.None
+					.enmLetterStatus = GalneRen.Pensions.Enums.LetterStatus.None
 					gobjGlobalData.CurrentEmployee.AEEmployeeEligibleDate = CDate(vdtmdate)
 				Else
-					If vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityAgedAssessmentEligible Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityAgedAssessmentNotEligible Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityImportFileProcess Then
-						gobjGlobalData.CurrentEmployee.AECategory = enumAssessmentType.Existing
-						.enmSubmissionStatus = enumStatus.NotRequired
-						.enmLetterStatus = enumStatus.NoneRequired
+					If vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsWorker Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedAsNonEligibleJobholder Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging Then
+						gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EligibleJobholder
+						.enmSubmissionStatus = GalneRen.Payroll.Enums.SubmissionStatus.None
+						.enmLetterStatus = GalneRen.Pensions.Enums.LetterStatus.None
 						gobjGlobalData.CurrentEmployee.AEEmployeeEligibleDate = CDate(vdtmdate)
 					Else
-						If vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityConfirmEntitlementToOptIn Then
-							.enmLetterStatus = enumStatus.NoneRequired
+						If vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAssessedasEntitledWorker Then
+							.enmLetterStatus = GalneRen.Pensions.Enums.LetterStatus.None
 							gobjGlobalData.CurrentEmployee.AEEmployeeEligibleDate = CDate(vdtmdate)
-							gobjGlobalData.CurrentEmployee.AECategory = enumAssessmentType.Existing
+							gobjGlobalData.CurrentEmployee.AECategory = GalneRen.AutoEnrolment.Enums.AutoEnrolmentCategory.EligibleJobholder
 						Else
-							If vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolEarningsUpdateCeasedActive Then
-								.enmLetterStatus = enumStatus.NoneRequired
+							If vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.RemovedActiveMember Then
+								.enmLetterStatus = GalneRen.Pensions.Enums.LetterStatus.None
 							Else
-								If vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolActivityEmployeeStarterwithRegularEarnings Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolChangeinCircumstancesStarter Or vintAutoEnrolType = enumAutoEnrolActivity.AutoEnrolFTCFirstAssessment And IsThisAEFirstAssessment(gobjGlobalData.CurrentEmployee.PKEmployee) Then
-									.enmLetterStatus = enumStatus.NoneRequired
+								If vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.Triggered Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.Re_Triggered Or vintAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.UncheckedRA And IsThisAEFirstAssessment(gobjGlobalData.CurrentEmployee.PKEmployee) Then
+									.enmLetterStatus = GalneRen.Pensions.Enums.LetterStatus.None
 								End If
 							End If
 						End If
@@ -243,7 +243,7 @@ ErrLabel:
 
 		If objAutoEnrolBLL.GetRowsByFKEmployee(lngPKEmployee, tblAutoEnrolHistory) Then
 			If tblAutoEnrolHistory.Rows.Count = 1 Then
-				If tblAutoEnrolHistory.Item(0).lngAutoEnrolType = enumAutoEnrolActivity.AutoEnrolEarningsUpdateCeasedActive Then
+				If tblAutoEnrolHistory.Item(0).lngAutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.RemovedActiveMember Then
 					Return True
 				Else
 					Return False
@@ -392,7 +392,7 @@ ErrLabel:
 		Dim blnResult As Boolean
 		Dim blnLoggedOn As Boolean
 		Dim objUsers As clsUsers
-		Dim objUser As clsUser
+		Dim objUser As VELRERIX.clsUser
 		Dim strAnotherUser As String
 		Dim strResult As String
 
@@ -632,7 +632,7 @@ ErrLabel:
 		End If
 
 		Select Case gobjGlobalData.CurrentVariant.VariantType
-			Case enumVariantType.Trial, enumVariantType.CyneTecOnly, enumVariantType.Payroll
+			Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
 				ofrmMDI.optCyneTec.Text = "CALCULATOR"
 				ofrmMDI.optCyneTec.BackColor = Color.LimeGreen
 				ofrmMDI.optQPay.Text = "Payroll"

@@ -21,7 +21,7 @@ Partial Module modMain
         ByVal vlngFKEmployee As Integer _
         ) As Boolean
 
-        Dim objP46Declaration As New clsP46Declaration
+        Dim objP46Declaration As New VELRERIX.clsP46Declaration
 
         On Error GoTo ErrLabel
         With objP46Declaration
@@ -67,7 +67,7 @@ CleanUpAndExit:
 
         On Error GoTo ErrLabel
 
-        Dim objHolidayAddition As clsAdditionDeduction
+        Dim objHolidayAddition As VELRERIX.clsAdditionDeduction
         Dim colAddition As New clsAdditionDeductions
 
         ' The first match in collection order wins. rblnAdditionFound is never set back to False,
@@ -145,10 +145,10 @@ CleanUpAndExit:
         Dim objCompanyMonths As clsCompanyMonths
         Dim objCompanyWeeks As clsCompanyWeeks
         Dim objLUPayFrequencys As clsLUPayFrequencys
-        Dim objCompanyTwoWeek As clsCompanyTwoWeek
-        Dim objCompanyFourWeek As clsCompanyFourWeek
-        Dim objCompanyMonth As clsCompanyMonth
-        Dim objCompanyWeek As clsCompanyWeek
+        Dim objCompanyTwoWeek As VELRERIX.clsCompanyTwoWeek
+        Dim objCompanyFourWeek As VELRERIX.clsCompanyFourWeek
+        Dim objCompanyMonth As VELRERIX.clsCompanyMonth
+        Dim objCompanyWeek As VELRERIX.clsCompanyWeek
 
         Dim lstrPayFrequency As String
 

@@ -331,22 +331,22 @@ ErrLabel:
                     bllPay.GetPreviousPeriodPayslipDate(gobjGlobalData.CurrentCompany.PKCompany, strPayFrequency, vlngCurrentPayPeriod, dtmPreviousPaydate)
 
                     'Get transaction information from the previous period 
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Success, dstNESTTransactions, dtmPreviousPaydate)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer, GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, dstNESTTransactions, dtmPreviousPaydate)
 
                     ' The same table is passed to each query. If any one of the four submission
                     ' types has no successful row since that date, one prompt is shown.
                     If dstNESTTransactions.Rows.Count = 0 Then blnRetrieveInformationDetails = True
 
                     'Request for Result Submission : last pay period against last successful interface
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.ResultRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Success, dstNESTTransactions, dtmPreviousPaydate)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveResponses, GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, dstNESTTransactions, dtmPreviousPaydate)
 
                     If dstNESTTransactions.Rows.Count = 0 Then blnRetrieveInformationDetails = True
 
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.UpdateRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Success, dstNESTTransactions, dtmPreviousPaydate)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveSetupdetails, GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, dstNESTTransactions, dtmPreviousPaydate)
 
                     If dstNESTTransactions.Rows.Count = 0 Then blnRetrieveInformationDetails = True
 
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.OptOutRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Success, dstNESTTransactions, dtmPreviousPaydate)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatusAndDateCreated(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.RetrieveOptOut, GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, dstNESTTransactions, dtmPreviousPaydate)
 
                     If dstNESTTransactions.Rows.Count = 0 Then blnRetrieveInformationDetails = True
 
@@ -406,7 +406,7 @@ ErrLabel:
 
                 If bllPension.IsActiveNESTScheme(gobjGlobalData.CurrentCompany.PKCompany, dtmPayslipDate) Then
                     'Employee Enrolment
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.EnrolEmployees, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNESTTransactions)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNESTTransactions)
                     If dstNESTTransactions.Rows.Count > 0 Then
 
                         DisplayWarningMessage("Still awaiting results of Employee Enrolment from NEST. Do you want to retrieve these results now?")
@@ -414,7 +414,7 @@ ErrLabel:
 
                             frmNESTSubmission = New frmNESTPayPeriodSubmission
                             With frmNESTSubmission
-                                .SubmissionType = GalneRen.Pensions.Enums.NESTSubmissionType.EnrolEmployees
+                                .SubmissionType = GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers
                                 .ShowDialog()
                             End With
 
@@ -423,7 +423,7 @@ ErrLabel:
                     End If
 
                     'Approve for Payment - submission 
-                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.ApproveforPayment, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNESTTransactions)
+                    bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNESTTransactions)
                     ' The enrolment and payment checks are independent, so the user can get two
                     ' prompts and two forms in a row.
                     If dstNESTTransactions.Rows.Count > 0 Then
@@ -431,7 +431,7 @@ ErrLabel:
 
                             frmNESTSubmission = New frmNESTPayPeriodSubmission
                             With frmNESTSubmission
-                                .SubmissionType = GalneRen.Pensions.Enums.NESTSubmissionType.ApproveforPayment
+                                .SubmissionType = GalneRen.Pensions.Enums.NESTSubmissionType.ApprovePayment
                                 .ShowDialog()
                             End With
                             NESTUpdateContributionsChecks = True
@@ -472,7 +472,7 @@ ErrLabel:
                     If gobjGlobalData.CurrentCompany.NestRetrieveCurrentSetupDetails = False Then 'has the first calculation processed
                         'BUG 1098
                         'Check to see if request pending
-                        If (bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Success, dstNestTransaction) = False) Then
+                        If (bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer, GalneRen.Pensions.Enums.NESTSubmissionStatus.Successful, dstNestTransaction) = False) Then
 
                             ' Reached when no successful set-up request is on record.
                             If MsgBox("Current Scheme Details have to be retrieved before processing the payroll. Do you want to retrieve these details now?", MsgBoxStyle.YesNo, "Retrieve Setup Details") = MsgBoxResult.Yes Then
@@ -487,7 +487,7 @@ ErrLabel:
                             End If
                         Else 'Build in the acknowledgment for Set Up Details
                             'Check to see if the acknowledgment has been received
-                            If (bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpRequest, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNestTransaction) = False) Then
+                            If (bllNestTransaction.GetRowsByCompanyAndSubmissionTypeAndStatus(gobjGlobalData.CurrentCompany.PKCompany, GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer, GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, dstNestTransaction) = False) Then
                                 ' Reached when a successful set-up request exists but the pending
                                 ' query returns False.
                                 If MsgBox("Still awaiting results of Scheme Set Up from NEST. Do you want to retrieve these details now?", MsgBoxStyle.YesNo, "Retrieve Setup Details") = MsgBoxResult.Yes Then

@@ -111,7 +111,7 @@ Partial Module modMain
                                 ' The first employee's pay frequency and last pay period are used
                                 ' as both the start and end period of the filing, so one employee
                                 ' stands in for the whole company.
-                                If Not SubmitRTIDocument(qgRTISubmissionTypeEnum.rti_pay_frequency_change, gobjGlobalData.CurrentCompany, objOLLEmployees.Item(1).FKLUPayFrequency, objOLLEmployees.Item(1).LastPayWM, objOLLEmployees.Item(1).LastPayWM, True, False, objOLLEmployees, lngFPSNumber, useXML:=False, hasNewStarters:=False, blnEmployeesChanged, False, -1) Then
+                                If Not SubmitRTIDocument(qgRTISubmissionTypeEnum.rti_pay_frequency_change, gobjGlobalData.CurrentCompany, objOLLEmployees.Item(1).FKLUPayFrequency, objOLLEmployees.Item(1).LastPayWM, objOLLEmployees.Item(1).LastPayWM, True, False, objOLLEmployees, lngFPSNumber, False, False, blnEmployeesChanged, False, -1) Then
                                     modGeneric.DisplayWarningMessage("Failed to build EPS.")
                                     ' If the filing cannot be built, the company's previous
                                     ' allowance setting is saved back, so the cleared flag never
@@ -409,11 +409,11 @@ ERROR_HANDLER:
             ' Net pay takes precedence when both arrangements are flagged. Relief at source is the
             ' fallback when neither is set.
             If vobjPensionFund.NetPayArrangement Then
-                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.net_pay
+                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.NetPay
             ElseIf vobjPensionFund.SalaryExchange Then
-                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.salary_exchange
+                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.SalaryExchange
             Else
-                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.relief_at_source
+                ReturnPensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.BasicRateTaxRelief
             End If
 
         Catch objException As Exception

@@ -44,10 +44,10 @@ Partial Module modMain
 
         ' Only the reduced feature set honours the configured UI style. Every other feature set is
         ' forced to Enterprise.
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = Enums.qgEnumFeatureSet.qgEnumFeatureSetReduced Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             objGlobalData.UIStyle = gobjGlobalData.CurrentConfiguration.enmUIStyle
         Else
-            objGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.Enterprise
+            objGlobalData.UIStyle = GalneRen.PL.UserInterface.Enums.UIStyle.Classic
         End If
 
         'Retrieve Global Tax Year

@@ -226,7 +226,7 @@ RunPastelMigration_Error:
     ''' *
     ''' * Returns True if successful, else False
     ''' ******************************************************************************
-    Public Function InsertReportPayAnomalyRecord(ByVal vstrEmployee As String, ByVal vstrStaffNumber As String, ByVal vstrAnomalyDescription As String, ByVal vstrCompanyName As String, ByVal vstrClientCode As String, ByVal vstrCompanyExtended As String) As Boolean
+    Public Function InsertReportPayAnomalyRecord(ByVal vstrEmployee As String, ByVal vstrStaffNumber As String, ByVal vstrAnomalyDescription As String, ByVal vstrCompanyName As String, ByVal vstrClientCode As String, Optional ByVal vstrCompanyExtended As String = "") As Boolean
 
         Dim lobjReportPayAnomaly As VELRERIX.clsReportPayAnomaly
 

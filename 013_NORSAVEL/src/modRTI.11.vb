@@ -23,10 +23,10 @@ Partial Module modRTI
         Dim mdblEmpeePenContribnsPaidYTD As Double = 0
         Dim mdblEmpeePenContribnsNotPaidYTD As Double = 0
 
-        Dim mobjLUPensionSchemeType As clsLUPensionSchemeType
-        Dim mobjPay As clsPay
-        Dim mobjPayPensionFund As clsPayPensionFund
-        Dim mobjPensionFund As clsPensionFund
+        Dim mobjLUPensionSchemeType As VELRERIX.clsLUPensionSchemeType
+        Dim mobjPay As VELRERIX.clsPay
+        Dim mobjPayPensionFund As VELRERIX.clsPayPensionFund
+        Dim mobjPensionFund As VELRERIX.clsPensionFund
 
         ' These flags are set only by default AE funds. They decide whether AlreadyPaidEEPension
         ' is added to a YTD total.

@@ -235,7 +235,7 @@ Partial Module modRTI
             eleCar.appendChild(eleCashEquivalent)
 
             'Car available to has been set
-            If drPayCarBenefitInKind.dtmAvailableTo > clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
+            If drPayCarBenefitInKind.dtmAvailableTo > DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
 
               '<AvailTo></AvailTo>*C*
               eleAvailTo = rxdocGovTalk.createElement("AvailTo")
@@ -254,7 +254,7 @@ Partial Module modRTI
               eleCar.appendChild(elefreefuel)
 
               'Only add Provided if > DEFAULT_VALUE
-              If drPayCarBenefitInKind.dtmDateFreeFuelProvided > clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
+              If drPayCarBenefitInKind.dtmDateFreeFuelProvided > DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
 
                 '<Provided></Provided>*E*
                 eleprovided = rxdocGovTalk.createElement("Provided")
@@ -271,7 +271,7 @@ Partial Module modRTI
               elefreefuel.appendChild(xeleCashEquivalent)
 
               'Only add Withdrawn if > DEFAULT_VALUE
-              If drPayCarBenefitInKind.dtmDateFreeFuelWithdrawn > clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
+              If drPayCarBenefitInKind.dtmDateFreeFuelWithdrawn > DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
 
                 '<Withdrawn></Withdrawn>*E*
                 eleWithdrawn = rxdocGovTalk.createElement("Withdrawn")

@@ -81,7 +81,7 @@ Partial Module modRTI
             If Not gobjGlobalData.RTILogTotals Is Nothing Then
 
                 Dim pclsRTILogs As New clsRTILogs
-                Dim pclsRTILog As clsRTILog
+                Dim pclsRTILog As VELRERIX.clsRTILog
                 If gobjVELRERIX.TorteTecSelectEntity("RTILog", vlngPKRTILog, pclsRTILogs) Then
                     ' Only the first row returned is updated.
                     pclsRTILog = pclsRTILogs.Item(1)
@@ -173,8 +173,8 @@ Partial Module modRTI
         Dim xtxtBuildingSocRef As MSXML2.IXMLDOMText = Nothing
         Dim pclsBankAccounts As clsBankAccounts
         Dim pclsLUBanks As clsLUBanks
-        Dim pclsBankAccount As clsBankAccount
-        Dim pclsLUBank As clsLUBank
+        Dim pclsBankAccount As VELRERIX.clsBankAccount
+        Dim pclsLUBank As VELRERIX.clsLUBank
         Dim rblnOK As Boolean = True
 
         Try
@@ -274,7 +274,7 @@ Partial Module modRTI
 
         Dim dblApprenticeLevyCreditYTD As Double
 
-        Dim pclsEOYTotal As New clsEOYTotal
+        Dim pclsEOYTotal As New BRASAVEL.clsEOYTotal
 
         Try
 
@@ -282,7 +282,7 @@ Partial Module modRTI
             ' ApprenticeshipLevy element.
             If rblnApprenticeLevySet = False Then
                 'If already submitted to HMRC then no need to do any calculations
-                If gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = Companies.ApprenticeLevy.SetupForSubmission Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = Companies.ApprenticeLevy.ReadyForSubmission Then
+                If gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.Claiming Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.ClaimingAndPaying Then
                     'ApprenticeLevyDueYTD  = insert this from Excel spreadsheet for now 
                     'ApprenticeLevyAnnualAllowance  = insert this from Excel spreadsheet for now
                     'LevyDueYTD = returned from tblApprenticeLevy - ensure that Brought Forward Levy Paid is accounted for
@@ -385,7 +385,7 @@ Partial Module modRTI
 
         Dim rdblcurrentApprenticeLevyAllowance As Double = 0
         Dim rblnOK As Boolean = False
-        Dim pclsEOYTotal As New clsEOYTotal
+        Dim pclsEOYTotal As New BRASAVEL.clsEOYTotal
 
         Dim pclsApprenticeLevy As New clsApprenticeLevy
         Dim rdblCummulativeSupportDue As Double

@@ -151,7 +151,7 @@ Partial Module modRTI
                 ' tax month 3 on the 10th of tax month 4 adds TaxMonth 3, while the same
                 ' submission made on the 20th omits it. The check reads the clock at run time, so
                 ' resending later can change the output.
-                If intCalendarMonth = vintMonthNumber + 1 And Day(Now) >= 6 And Day(Now) <= 19 Then
+                If intCalendarMonth = vintMonthNumber + 1 And Microsoft.VisualBasic.Day(Now) >= 6 And Microsoft.VisualBasic.Day(Now) <= 19 Then
 
                     eleRecoverableAmountPeriodInstance = rxdocGovTalk.createElement("TaxMonth")
                     txtRecoverableAmountPeriodInstance = rxdocGovTalk.createTextNode(vintMonthNumber.ToString)

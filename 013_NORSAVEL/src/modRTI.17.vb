@@ -23,7 +23,7 @@ Partial Module modRTI
         Try
 
             'should we run this check?
-            If gobjGlobalData.CurrentCompany.CessationDate > "01/01/1900" And (gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = modEnums.eApprenticeLevyClaimStatus.eAppAllINoClaimLinkedAccount Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = modEnums.eApprenticeLevyClaimStatus.eAppAllINoClaimNotLinkedAccount) Then
+            If gobjGlobalData.CurrentCompany.CessationDate > "01/01/1900" And (gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.Claiming Or gobjGlobalData.CurrentCompany.enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.ClaimingAndPaying) Then
                 ' Monthly boundaries are used whatever the company's pay frequency, and
                 ' vlngPeriodEnd is treated as a month number. If the lookup fails, the check is
                 ' skipped silently and the function passes.

@@ -650,7 +650,7 @@ LocalErr:
     End Function
 
     Public Function MoreThan250EmployeesInCompanies(ByVal vcolCompanys As clsCompanys, ByRef rstrPKsOfCompaniesWithSameTaxRef As String) As Boolean
-        Dim objcompany As clsCompany
+        Dim objcompany As VELRERIX.clsCompany
         Dim vintNoOfEmployeePerComp As Integer = 0
         Dim vintTotalNoOfEmployeesForCompanys As Integer = 0
         Dim vstrCompanyPK As String = ""

@@ -186,12 +186,12 @@ ErrHand:
         Dim vintPayFrequencyAnnual As Integer
         Dim vintPayFrequencyHalfYearly As Integer
         Dim intSubcontractorRows As Integer
-        Dim objEmployee As clsEmployee
+        Dim objEmployee As VELRERIX.clsEmployee
         Dim frmProgress As frmProgress
-        Dim objPay As clsPay
+        Dim objPay As VELRERIX.clsPay
         Dim colPayNIs As clsPayNIs
         Dim colPays As clsPays
-        Dim objPayNI As clsPayNI
+        Dim objPayNI As VELRERIX.clsPayNI
         Dim strSQL As String = ""
         Dim strFromDate As String = ""
         Dim strToDate As String = ""
@@ -326,9 +326,9 @@ ErrHand:
 
                                 If blnProcessEmployee Then
 
-                                    objPay = New clsPay
+                                    objPay = New VELRERIX.clsPay
                                     colPays = New clsPays
-                                    objPayNI = New clsPayNI
+                                    objPayNI = New VELRERIX.clsPayNI
                                     colPayNIs = New clsPayNIs
                                     ' Selecting employees to be sent
                                     If Not vblnCompanyOnBoarded Then

@@ -365,7 +365,7 @@ Partial Module modRTI
 
                         'OCCUPATIONAL PENSION DETAILS - ONLY GO UNDER STARTER ELEMENT IF A NEW STARTER
                         'START OF 1314 Modifications
-                        If gobjGlobalData.CurrentCompany.SchemeType = TypeOfScheme.OPS Then
+                        If gobjGlobalData.CurrentCompany.SchemeType = modEnums.qgSchemeTypeEnum.qgSchemeTypePensionOnly Then
 
                             mL_eleOccPension = rxdocGovTalk.createElement("OccPension")
                             If .SpouseBereaved = True Then

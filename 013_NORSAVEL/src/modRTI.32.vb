@@ -321,7 +321,7 @@ Partial Module modRTI
 
 					' OccPension, and the Bereaved and Amount elements inside it, exist only for
 					' companies on the occupational pension scheme type.
-					If modDeclarations.gobjGlobalData.CurrentCompany.SchemeType = TALMEVIKConstants.enmSchemeTypes.qstOccupationalPension Then
+					If modDeclarations.gobjGlobalData.CurrentCompany.SchemeType = modEnums.qgSchemeTypeEnum.qgSchemeTypePensionOnly Then
 						xeleOccPension = rxdocGovTalk.createElement("OccPension")
 
 						If xobjEmployee.SpouseBereaved Then

@@ -75,8 +75,8 @@ Partial Friend Module modRTI
                                            ByVal vlngPeriodStart As Long, ByVal vlngPeriodEnd As Long) As Integer
         Dim lcolPays As clsPays
         Dim llngLastProcessedCompany As Integer
-        Dim lobjPay As clsPay
-        Dim lobjEmployee As clsEmployee
+        Dim lobjPay As VELRERIX.clsPay
+        Dim lobjEmployee As VELRERIX.clsEmployee
         Dim ldtmWeekPayDate As Date
         Dim lstrLogMessage As String = ""
         Dim lrecset As ADODB.Recordset
@@ -203,19 +203,19 @@ errHandler:
         Dim ltblMonth As Datasets.Standard.dstCompanyMonth.tblCompanyMonthDataTable
         Dim ltblTwoWeek As Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable
         Dim ltblWeek As Datasets.Standard.dstCompanyWeek.tblCompanyWeekDataTable
-        Dim lobjCompanyFourWeek As clsCompanyFourWeek
-        Dim lobjCompanyMonth As clsCompanyMonth
-        Dim lobjCompanyTwoWeek As clsCompanyTwoWeek
-        Dim lobjCompanyWeek As clsCompanyWeek = New clsCompanyWeek
+        Dim lobjCompanyFourWeek As BRASAVEL.clsCompanyFourWeek
+        Dim lobjCompanyMonth As BRASAVEL.clsCompanyMonth
+        Dim lobjCompanyTwoWeek As BRASAVEL.clsCompanyTwoWeek
+        Dim lobjCompanyWeek As BRASAVEL.clsCompanyWeek = New BRASAVEL.clsCompanyWeek
 
         ltblWeek = New Datasets.Standard.dstCompanyWeek.tblCompanyWeekDataTable
-        lobjCompanyTwoWeek = New clsCompanyTwoWeek
+        lobjCompanyTwoWeek = New BRASAVEL.clsCompanyTwoWeek
         ltblTwoWeek = New Datasets.Standard.dstCompanyTwoWeek.tblCompanyTwoWeekDataTable
-        lobjCompanyFourWeek = New clsCompanyFourWeek
+        lobjCompanyFourWeek = New BRASAVEL.clsCompanyFourWeek
         ltblFourWeek = New Datasets.Standard.dstCompanyFourWeek.tblCompanyFourWeekDataTable
-        lobjCompanyMonth = New clsCompanyMonth
+        lobjCompanyMonth = New BRASAVEL.clsCompanyMonth
         ltblMonth = New Datasets.Standard.dstCompanyMonth.tblCompanyMonthDataTable
-        Dim lobjLUPayFrequency As clsLUPayFrequency = New clsLUPayFrequency
+        Dim lobjLUPayFrequency As BRASAVEL.clsLUPayFrequency = New BRASAVEL.clsLUPayFrequency
 
         On Error GoTo errHandler
 
@@ -224,11 +224,11 @@ errHandler:
         lobjLUPayFrequency.GetEnumFromPK(lenmPayFrequency, vlngPKLUPayFrequency)
 
         Select Case lenmPayFrequency
-            Case Enums.PayFrequency.Weekly
+            Case Enums.PayFrequency.PayFrequencyWeekly
                 lobjCompanyWeek.GetCompanyWeekByCompanyWeekNumber(ltblWeek, vlngPKCompany, vlngPayPeriod)
                 lrowWeek = CType(ltblWeek.Rows(0), Datasets.Standard.dstCompanyWeek.tblCompanyWeekRow)
                 rdtmPayDate = lrowWeek.dtmPayDate
-            Case Enums.PayFrequency.TwoWeekly
+            Case Enums.PayFrequency.PayFrequency2Weekly
                 lobjCompanyTwoWeek.GetCompanyTwoWeekByCompanyWeekNumber(ltblTwoWeek, vlngPKCompany, vlngPayPeriod)
                 ' If the company has no two-weekly row for this period, the weekly row with
                 ' the same period number is used instead.
@@ -240,7 +240,7 @@ errHandler:
                     lrowWeek = CType(ltblWeek.Rows(0), Datasets.Standard.dstCompanyWeek.tblCompanyWeekRow)
                     rdtmPayDate = lrowWeek.dtmPayDate
                 End If
-            Case Enums.PayFrequency.FourWeekly
+            Case Enums.PayFrequency.PayFrequency4Weekly
                 lobjCompanyFourWeek.GetCompanyFourWeekByCompanyWeekNumber(ltblFourWeek, vlngPKCompany, vlngPayPeriod)
                 ' The four-weekly case falls back to the weekly table in the same way as the
                 ' two-weekly case.
@@ -252,7 +252,7 @@ errHandler:
                     lrowWeek = CType(ltblWeek.Rows(0), Datasets.Standard.dstCompanyWeek.tblCompanyWeekRow)
                     rdtmPayDate = lrowWeek.dtmPayDate
                 End If
-            Case Enums.PayFrequency.Monthly
+            Case Enums.PayFrequency.PayFrequencyMonthly
                 lobjCompanyMonth.GetCompanyMonthByCompanyMonthNumber(ltblMonth, vlngPKCompany, vlngPayPeriod)
                 lrowMonth = CType(ltblMonth.Rows(0), Datasets.Standard.dstCompanyMonth.tblCompanyMonthRow)
                 rdtmPayDate = lrowMonth.dtmPayDate

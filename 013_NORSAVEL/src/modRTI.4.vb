@@ -32,9 +32,9 @@ Partial Module modRTI
         Dim objEmployeeSharedPLs As clsEmployeeSharedPLs
         Dim lobjTitles As clsLUTitles
         Dim objPartnerDetailss As clsPartnerDetailss
-        Dim lobjEmployeeSharedPL As clsEmployeeSharedPL
-        Dim lobjTitle As clsLUTitle
-        Dim lobjPartner As clsPartnerDetails
+        Dim lobjEmployeeSharedPL As VELRERIX.clsEmployeeSharedPL
+        Dim lobjTitle As VELRERIX.clsLUTitle
+        Dim lobjPartner As VELRERIX.clsPartnerDetails
         Dim strLine1 As String
         Dim strLine2 As String
         Dim strLine3 As String
@@ -95,7 +95,7 @@ Partial Module modRTI
         Try
             blnOK = True
 
-            Dim objEmployee As clsEmployee
+            Dim objEmployee As VELRERIX.clsEmployee
             objEmployee = vobjEmployee
             ' Each optional part is built only when its source field has text. The append phase
             ' tests the text node, not the element, to decide what is written.
@@ -466,7 +466,7 @@ Partial Module modRTI
         Try
             ablnOK = True
 
-            Dim objEmployee As clsEmployee
+            Dim objEmployee As VELRERIX.clsEmployee
             objEmployee = vobjEmployee
 
             eleEmployment = rxdocGovTalk.createElement("Employment")

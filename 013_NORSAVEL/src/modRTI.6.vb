@@ -88,13 +88,13 @@ Partial Module modRTI
         Dim blnHasErrors As Boolean = False
         Dim objCompany As clsCompanys
         Dim objCompanies As clsCompanys
-        Dim objEmployeePensionFund As clsEmployeePensionFund
+        Dim objEmployeePensionFund As VELRERIX.clsEmployeePensionFund
         Dim objEmployeePensionFunds As clsEmployeePensionFunds
         Dim objNICodes As clsLUNICodes
-        Dim objNICode As clsLUNICode
+        Dim objNICode As VELRERIX.clsLUNICode
         Dim strNICodeLetter As String = ""
         Dim objPensionFunds As clsPensionFunds
-        Dim objPensionFund As clsPensionFund
+        Dim objPensionFund As VELRERIX.clsPensionFund
         Dim intPensionFundID As Integer = 0
         Dim blnEmployeeHasIllustrativePensionAmounts As Boolean
 
@@ -156,7 +156,7 @@ Partial Module modRTI
                                 ' failing fund adds one to the count and overwrites the message,
                                 ' but only one log entry is written after the loop, with the last
                                 ' message.
-                                If (objPensionFunds.Item(1).SCONCOSR.Length = 0) And objPensionFunds.Item(1).DefaultAEPension = False And (objPensionFunds.Item(1).ECONSCONSelection = enumEconSconCosr.SCON) Then
+                                If (objPensionFunds.Item(1).SCONCOSR.Length = 0) And objPensionFunds.Item(1).DefaultAEPension = False And (objPensionFunds.Item(1).ECONSCONSelection = qgPensionSelectionEnum.qgPensionSelectionCOSR) Then
                                     blnOK = False
                                     rstrErrorMessage = "Employees with an NI Code Letter of D, E, I, K, L, N, O or V must supply an SCON."
                                     rintValidationCount = rintValidationCount + 1

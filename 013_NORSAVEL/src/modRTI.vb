@@ -200,15 +200,15 @@ Partial Module modRTI
                                       ByVal vlngPKLUPayFrequency As Long, _
                                       ByVal vintPeriodStart As Integer, _
                                       ByVal vintPeriodEnd As Integer, _
-                                      ByVal vblnScheduleSubmission As Boolean, _
-                                      ByVal vblnSubmissionForCurrentEmployee As Boolean, _
-                                      ByVal vcolEmployees As clsEmployees, _
-                                      ByRef rlngPKRTILog As Long, _
-                                      ByVal vblnCreateAndSubmitXML As Boolean, _
-                                      ByVal vblnGlobalRTI As Boolean, _
-                                      ByRef rblnAnomaliesOccured As Boolean, _
-                                      ByVal vblnCalculateEYUYTDFigures As Boolean, _
-                                      ByVal vlngPKEYU As Integer) As Boolean
+                                      Optional ByVal vblnScheduleSubmission As Boolean = False, _
+                                      Optional ByVal vblnSubmissionForCurrentEmployee As Boolean = False, _
+                                      Optional ByVal vcolEmployees As clsEmployees = Nothing, _
+                                      Optional ByRef rlngPKRTILog As Long = 0, _
+                                      Optional ByVal vblnCreateAndSubmitXML As Boolean = True, _
+                                      Optional ByVal vblnGlobalRTI As Boolean = False, _
+                                      Optional ByRef rblnAnomaliesOccured As Boolean = False, _
+                                      Optional ByVal vblnCalculateEYUYTDFigures As Boolean = False, _
+                                      Optional ByVal vlngPKEYU As Integer = -1) As Boolean
 
         Const cstrPROCEDURE_NAME As String = mstr_MODULE_NAME & "." & "SubmitRTIDocument"
 
@@ -219,7 +219,7 @@ Partial Module modRTI
         Dim frmMain As frmMain
         Dim intEmployee As Integer
         Dim lngPKEmployee As Long
-        Dim objEmployee As clsEmployee
+        Dim objEmployee As VELRERIX.clsEmployee
         Dim objFormCollection As System.Windows.Forms.FormCollection
         Dim frmTemp As frmFBIMain
         Dim frmSubmit As frmSubmission

@@ -663,7 +663,7 @@ Partial Module modReports
 
                                 ' lngFKLUPayFrequency keeps its default of 0 when this lookup
                                 ' query fails.
-                                If gobjVELRERIX.TorteTecSelectEntities("LUPayFrequency", QQUERYMTLUID, objLUPayFrequencys, Nothing, 0) Then
+                                If gobjVELRERIX.TorteTecSelectEntities("LUPayFrequency", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objLUPayFrequencys, Nothing, 0) Then
                                     'Success.
                                     Call IdentifyLUPayFrequencyRecord(strPayFrequency, objLUPayFrequencys, lngFKLUPayFrequency)
                                 End If
@@ -791,7 +791,7 @@ Partial Module modReports
                                 strPayFrequency = gObjReportValues.PayFrequency
                                 objLUPayFrequencys = New VELRERIX.clsLUPayFrequencys
 
-                                If gobjVELRERIX.TorteTecSelectEntities("LUPayFrequency", QQUERYMTLUID, objLUPayFrequencys, Nothing, 0) Then
+                                If gobjVELRERIX.TorteTecSelectEntities("LUPayFrequency", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objLUPayFrequencys, Nothing, 0) Then
                                     'Success.
                                     Call IdentifyLUPayFrequencyRecord(strPayFrequency, objLUPayFrequencys, lngFKLUPayFrequency)
                                 End If

@@ -29,7 +29,7 @@ Partial Module modReports
 	''' </summary>
 	Public Function InitReportSSRS(ByVal vobjReportValues As clsReportValues, Optional ByVal vobjCalcAuditRpt As clsCalcAuditRpt = Nothing) As Boolean
 
-		Dim cnnTorteTec As ADODB.Connection = New ADODB.ConnectionClass
+		Dim cnnTorteTec As ADODB.Connection = New ADODB.Connection
 		Dim lngMajor As Long
 		Dim lngMinor As Long
 
@@ -77,15 +77,15 @@ Partial Module modReports
 			UpdatePrintedFlags()
 
 			'BUG 13966
-			If gObjReportValues.ReportId = modEnums.qgReports.qgreportHMRCRemittance Then
+			If gObjReportValues.ReportId = glng_R82_IR_REMITTANCE Then
 				BuildIRPayArray()
 				SaveIRPaymentsArray()
 			End If
 			'BUG 14051
-		ElseIf (gObjReportValues.ReportId = modEnums.qgReports.qgreportP45DuplicateLeaversList) And _
+		ElseIf (gObjReportValues.ReportId = qgReports.qgreportP45DuplicateLeaversList) And _
 				Not mblnBureauDetails Then
 
-		ElseIf gObjReportValues.ReportId = modEnums.qgReports.qgreportHighestPaidEmployeesList Then
+		ElseIf gObjReportValues.ReportId = qgReports.qgreportHighestPaidEmployeesList Then
 
 		Else
 
@@ -135,23 +135,23 @@ ErrSection:
 		On Error GoTo ErrSection
 
 		Select Case vlngReportId
-			Case modEnums.qgReports.qgreportPayslipSummaryGS, modEnums.qgReports.qgReportPayslipSummaryGSFTSN, modEnums.qgReports.qgreportP14P60NIListGS, modEnums.qgReports.qgreportPayrollCostsGS, _
-					modEnums.qgReports.qgreportTaxAbstractListGS, modEnums.qgReports.qgreportYearToDateListGS, modEnums.qgReports.qgReportNicCatListGS, modEnums.qgReports.qgReportPayslipDeductionsGS, _
-					modEnums.qgReports.qgreportDeductionsListGS, modEnums.qgReports.qgreportPayrollPrint, modEnums.qgReports.qgreportPaymentsListPrintGS, modEnums.qgReports.qreportLAEYTotalGS, _
-					modEnums.qgReports.qgreport3BreakdownListGS, modEnums.qgReports.qgreportLatePaymentsListGS, modEnums.qgReports.qgreportLatePaymentsTotalGS, modEnums.qgReports.qreportDebitCards, _
-					modEnums.qgReports.qgreportTempEmplNumChangeListGS, modEnums.qgReports.qgreportCostCentreSummaryLAGS, modEnums.qgReports.qreportPayPackagePaymentModel, modEnums.qgReports.qreportLeaversPerEntityPerPayPeriod, _
-					modEnums.qgReports.qgreportPensionChangeListGS, modEnums.qgReports.qgreportLatePensionsListGS, modEnums.qgReports.qgreportHolidayPayListGS, modEnums.qgReports.qgreportLoanAmendmentListGS, _
-					modEnums.qgReports.qreportPensionEligibilityCheck, modEnums.qgReports.qgreportPensionSummaryGS, modEnums.qgReports.qgreportMPSListGS, modEnums.qgReports.qgReportACC01List, modEnums.qgReports.qgReportbrmCard, _
-					modEnums.qgReports.qgrepoHMRCPensionsPayHead, modEnums.qgReports.qgReportEmployerAEObyPayType, modEnums.qgReports.qgReportAECompliance, _
-					modEnums.qgReports.qgReportLeaversPayITD, modEnums.qgReports.qgReportP37, modEnums.qgReports.qgReportPayrollTaxACC, modEnums.qgReports.qgReportPayitd, modEnums.qgReports.qgreportpensionsreferencelist, modEnums.qgReports.qgreportEmployerAE, _
-					modEnums.qgReports.qgreportCostCentreSummaryList, modEnums.qgReports.qgreportCostCentreSummaryLLP, modEnums.qgReports.qgrepoHMRCPensionsPayHead, _
-					modEnums.qgReports.qgreportSingleScheme, modEnums.qgReports.qgreportPensionChangeList, modEnums.qgReports.qgreportLatePensionsList, modEnums.qgReports.qgHMRCTaxList, modEnums.qgReports.qgHMRCTaxMAL, modEnums.qgReports.qgHMRCTaxJS, modEnums.qgReports.qgreportCostCentreSummaryListGS
+			Case qgReports.qgreportPayslipSummaryGS, qgReports.qgReportPayslipSummaryGSFTSN, qgReports.qgreportP14P60NIListGS, qgReports.qgreportPayrollCostsGS, _
+					qgReports.qgreportTaxAbstractListGS, qgReports.qgreportYearToDateListGS, qgReports.qgReportNicCatListGS, qgReports.qgReportPayslipDeductionsGS, _
+					qgReports.qgreportDeductionsListGS, qgReports.qgreportPayrollPrint, qgReports.qgreportPaymentsListPrintGS, qgReports.qreportLAEYTotalGS, _
+					qgReports.qgreport3BreakdownListGS, qgReports.qgreportLatePaymentsListGS, qgReports.qgreportLatePaymentsTotalGS, qgReports.qreportDebitCards, _
+					qgReports.qgreportTempEmplNumChangeListGS, qgReports.qgreportCostCentreSummaryLAGS, qgReports.qreportPayPackagePaymentModel, qgReports.qreportLeaversPerEntityPerPayPeriod, _
+					qgReports.qgreportPensionChangeListGS, qgReports.qgreportLatePensionsListGS, qgReports.qgreportHolidayPayListGS, qgReports.qgreportLoanAmendmentListGS, _
+					qgReports.qreportPensionEligibilityCheck, qgReports.qgreportPensionSummaryGS, qgReports.qgreportMPSListGS, qgReports.qgReportACC01List, qgReports.qgReportbrmCard, _
+					qgReports.qgrepoHMRCPensionsPayHead, qgReports.qgReportEmployerAEObyPayType, qgReports.qgReportAECompliance, _
+					qgReports.qgReportLeaversPayITD, qgReports.qgReportP37, qgReports.qgReportPayrollTaxACC, qgReports.qgReportPayitd, qgReports.qgreportpensionsreferencelist, qgReports.qgreportEmployerAE, _
+					qgReports.qgreportCostCentreSummaryList, qgReports.qgreportCostCentreSummaryLLP, qgReports.qgrepoHMRCPensionsPayHead, _
+					qgReports.qgreportSingleScheme, qgReports.qgreportPensionChangeList, qgReports.qgreportLatePensionsList, qgReports.qgHMRCTaxList, qgReports.qgHMRCTaxMAL, qgReports.qgHMRCTaxJS, qgReports.qgreportCostCentreSummaryListGS
 
 				robjCrystalReport.PrintOptions.PaperOrientation = CrystalDecisions.[Shared].PaperOrientation.Landscape
 
 			' If the company extension lookup fails, the orientation is left unchanged. Only the
 			' first extension item's BACSListDates decides the orientation.
-			Case modEnums.qgReports.qgreportP14P60NIListGS_CE
+			Case qgReports.qgreportP14P60NIListGS_CE
 				Dim objCompanyExtension As New clsCompanyExtensions
 
 				If gobjVELRERIX.TorteTecSelectEntityByFK("CompanyExtension", "Company", gobjGlobalData.CurrentCompany.PKCompany, objCompanyExtension, "") Then
@@ -162,7 +162,7 @@ ErrSection:
 					End If
 				End If
 
-			Case modEnums.qgReports.qgReportPayslipSummary
+			Case glng_R64_PAYSLIP_SUMMARY
 				' When IgnorePaperOrientation is set, the payslip summary keeps its saved
 				' orientation.
 				If Not gobjGlobalData.IgnorePaperOrientation Then

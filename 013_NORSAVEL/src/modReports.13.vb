@@ -45,141 +45,141 @@ Partial Module modReports
                             ' listed at all, keep the box position set in the report design but
                             ' still show it.
                             Select Case gObjReportValues.ReportId
-                                Case modGlobalConstants.enmAuditType.vbCSM
+                                Case qgReports.vbCSM
                                     objBoxObject.Bottom = 584
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbASDReportNoOutput
+                                Case qgReports.vbASDReportNoOutput
                                     objBoxObject.Bottom = 944
                                     objBoxObject.Top = 360
-                                Case modGlobalConstants.enmAuditType.vbQTCSMFileRetParamReport
+                                Case qgReports.vbQTCSMFileRetParamReport
                                     objBoxObject.Bottom = 892
                                     objBoxObject.Top = 360
-                                Case modGlobalConstants.enmAuditType.vbASDReportValErros
+                                Case qgReports.vbASDReportValErros
                                     objBoxObject.Bottom = 744
                                     objBoxObject.Top = 114
-                                Case modGlobalConstants.enmAuditType.vbASDValidationReport, 
-                                    modGlobalConstants.enmAuditType.vbASDValidationPooledReport,
-                                    modGlobalConstants.enmAuditType.vbASDEmailReportByEmpNo
+                                Case qgReports.vbASDValidationReport, 
+                                    qgReports.vbASDValidationPooledReport,
+                                    qgReports.vbASDEmailReportByEmpNo
                                     objBoxObject.Bottom = 750
                                     objBoxObject.Top = 120
-                                Case modGlobalConstants.enmAuditType.vbQTCSMValidationReport
+                                Case qgReports.vbQTCSMValidationReport
                                     objBoxObject.Bottom = 1058
                                     objBoxObject.Top = 476
-                                Case modGlobalConstants.enmAuditType.vbCSMLiveReports
+                                Case qgReports.vbCSMLiveReports
                                     objBoxObject.Bottom = 720
                                     objBoxObject.Top = 57
-                                Case modGlobalConstants.enmAuditType.vbASDErrorReport
+                                Case qgReports.vbASDErrorReport
                                     objBoxObject.Bottom = 1079
                                     objBoxObject.Top = 480
-                                Case modGlobalConstants.enmAuditType.vbASDSchemeTransferReports
+                                Case qgReports.vbASDSchemeTransferReports
                                     objBoxObject.Bottom = 1079
                                     objBoxObject.Top = 480
-                                Case modGlobalConstants.enmAuditType.vbASDStepChangeReport
+                                Case qgReports.vbASDStepChangeReport
                                     objBoxObject.Bottom = 1109
                                     objBoxObject.Top = 525
-                                Case modGlobalConstants.enmAuditType.vbSALGroupPensionReport
-                                Case modGlobalConstants.enmAuditType.vbASDAdminPeriodReport
+                                Case qgReports.vbSALGroupPensionReport
+                                Case qgReports.vbASDAdminPeriodReport
                                     objBoxObject.Bottom = 1064
                                     objBoxObject.Top = 480
-                                Case modGlobalConstants.enmAuditType.vbQTCSMPayContValidationReport
+                                Case qgReports.vbQTCSMPayContValidationReport
                                     objBoxObject.Bottom = 725
                                     objBoxObject.Top = 120
-                                Case modGlobalConstants.enmAuditType.vbASDSingleErrorReport
+                                Case qgReports.vbASDSingleErrorReport
                                     objBoxObject.Bottom = 1034
                                     objBoxObject.Top = 450
-                                Case modGlobalConstants.enmAuditType.vbASDSingleNoErrorReport
+                                Case qgReports.vbASDSingleNoErrorReport
                                     objBoxObject.Bottom = 1034
                                     objBoxObject.Top = 450
-                                Case modGlobalConstants.enmAuditType.vbASDGroupErrorReport
+                                Case qgReports.vbASDGroupErrorReport
                                     objBoxObject.Bottom = 1245
                                     objBoxObject.Top = 646
-                                Case modGlobalConstants.enmAuditType.vbCSMTransfersReports
-                                Case modGlobalConstants.enmAuditType.vbSAWTSEmployerReport
+                                Case qgReports.vbCSMTransfersReports
+                                Case qgReports.vbSAWTSEmployerReport
                                     objBoxObject.Bottom = 759
                                     objBoxObject.Top = 360
-                                Case modGlobalConstants.enmAuditType.vbASDEarlyWarningLetterReports
+                                Case qgReports.vbASDEarlyWarningLetterReports
                                     objBoxObject.Bottom = 1033
                                     objBoxObject.Top = 450
-                                Case modGlobalConstants.enmAuditType.vbSAWTSReport
+                                Case qgReports.vbSAWTSReport
                                     objBoxObject.Bottom = 1280
                                     objBoxObject.Top = 675
-                                Case modGlobalConstants.enmAuditType.vbASDContActivateReports
+                                Case qgReports.vbASDContActivateReports
                                     objBoxObject.Bottom = 1033
                                     objBoxObject.Top = 450
-                                Case modGlobalConstants.enmAuditType.vbASDSchemeDataFromPaymentFile
+                                Case qgReports.vbASDSchemeDataFromPaymentFile
                                     objBoxObject.Bottom = 530
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbASDInvalidCostCentreReport
+                                Case qgReports.vbASDInvalidCostCentreReport
                                     objBoxObject.Bottom = 1123
                                     objBoxObject.Top = 493
-                                Case modGlobalConstants.enmAuditType.vbASDSchemeDataFromASDFile
-                                Case modGlobalConstants.enmAuditType.vbASDGMPFUpload
+                                Case qgReports.vbASDSchemeDataFromASDFile
+                                Case qgReports.vbASDGMPFUpload
                                     objBoxObject.Bottom = 974
                                     objBoxObject.Top = 442
-                                Case modGlobalConstants.enmAuditType.vbPEAReports
+                                Case qgReports.vbPEAReports
                                     objBoxObject.Bottom = 532
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbGWAPayRates
+                                Case qgReports.vbGWAPayRates
                                     objBoxObject.Bottom = 840
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbGWAPartTimeSelection
+                                Case qgReports.vbGWAPartTimeSelection
                                     objBoxObject.Bottom = 562
                                     objBoxObject.Top = 30
-                                Case modGlobalConstants.enmAuditType.vbGWAEligibleEmpsCSM
+                                Case qgReports.vbGWAEligibleEmpsCSM
                                     objBoxObject.Bottom = 720
                                     objBoxObject.Top = 90
-                                Case modGlobalConstants.enmAuditType.vbGWAEligibleEmps
+                                Case qgReports.vbGWAEligibleEmps
                                     objBoxObject.Bottom = 689
                                     objBoxObject.Top = 90
-                                Case modGlobalConstants.enmAuditType.vbGWALiabilityReport
+                                Case qgReports.vbGWALiabilityReport
                                     objBoxObject.Bottom = 599
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbMPEImportReport
+                                Case qgReports.vbMPEImportReport
                                     objBoxObject.Bottom = 822
                                     objBoxObject.Top = 238
-                                Case modGlobalConstants.enmAuditType.vbGovTalkEmailed
+                                Case qgReports.vbGovTalkEmailed
                                     objBoxObject.Bottom = 584
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbEAGroupLevelMembersFile
+                                Case qgReports.vbEAGroupLevelMembersFile
                                     objBoxObject.Bottom = 599
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbASDExpectedPayrollRecency, 
-                                    modGlobalConstants.enmAuditType.vbASDReturnFileRecency,
-                                    modGlobalConstants.enmAuditType.vbASDActivityRecency, 
-                                    modGlobalConstants.enmAuditType.vbASDContributionRecency,
-                                    modGlobalConstants.enmAuditType.vbASDLeftSchemes, 
-                                    modGlobalConstants.enmAuditType.vbTALMEVIKTimeline
+                                Case qgReports.vbASDExpectedPayrollRecency, 
+                                    qgReports.vbASDReturnFileRecency,
+                                    qgReports.vbASDActivityRecency, 
+                                    qgReports.vbASDContributionRecency,
+                                    qgReports.vbASDLeftSchemes, 
+                                    qgReports.vbTALMEVIKTimeline
                                     objBoxObject.Bottom = 524
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbASDListOfWorkers
+                                Case qgReports.vbASDListOfWorkers
                                     objBoxObject.Bottom = 1110
                                     objBoxObject.Top = 480
-                                Case modGlobalConstants.enmAuditType.vbASDInvalidAEAssessment
+                                Case qgReports.vbASDInvalidAEAssessment
                                     objBoxObject.Bottom = 480
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbERASDErrorReport
+                                Case qgReports.vbERASDErrorReport
                                     objBoxObject.Bottom = 1034
                                     objBoxObject.Top = 450
-                                Case modGlobalConstants.enmAuditType.vbERASDValErrorReport
+                                Case qgReports.vbERASDValErrorReport
                                     objBoxObject.Bottom = 1245
                                     objBoxObject.Top = 646
-                                Case modGlobalConstants.enmAuditType.vbERLiveReports
-                                Case modGlobalConstants.enmAuditType.vbERSPAReports
+                                Case qgReports.vbERLiveReports
+                                Case qgReports.vbERSPAReports
                                     objBoxObject.Bottom = 720
                                     objBoxObject.Top = 120
-                                Case modGlobalConstants.enmAuditType.vbERUPAFReports, 
-                                    modGlobalConstants.enmAuditType.vbERASDTimelineReport,
-                                    modGlobalConstants.enmAuditType.vbERWASReports
+                                Case qgReports.vbERUPAFReports, 
+                                    qgReports.vbERASDTimelineReport,
+                                    qgReports.vbERWASReports
                                     objBoxObject.Bottom = 600
                                     objBoxObject.Top = 0
-                                Case modGlobalConstants.enmAuditType.vbEROARPayrollEnquiry
+                                Case qgReports.vbEROARPayrollEnquiry
                                     objBoxObject.Bottom = 700
                                     objBoxObject.Top = 100
-                                Case modGlobalConstants.enmAuditType.vbASDHMRCResponse
+                                Case qgReports.vbASDHMRCResponse
                                     objBoxObject.Bottom = 1425
                                     objBoxObject.Top = 855
-                                Case modGlobalConstants.enmAuditType.vbErrorReportNoErrors
-                                Case modGlobalConstants.enmAuditType.vbEROGIReports
+                                Case qgReports.vbErrorReportNoErrors
+                                Case qgReports.vbEROGIReports
                             End Select
                         End If
                     ElseIf objBoxObject.Name = "BoxEmp" Then

@@ -135,37 +135,37 @@ Partial Module modReports
         ' the data from mrstReportData and, for some queries, mrstSubReportData. blnSuccess is set
         ' only when the layout was created. A case that builds nothing leaves it False.
         Select Case gObjReportValues.ReportId
-            Case qgReportTypeCompanyDetails
+            Case glng_R01_COMPANY_DETAILS
                 If BuildRecordset("qryReportCompanyDetails", blnSinglePrinter) Then
                     Dim rprCompanyDetails As New rptcompanydetails
                     mobjReport = rprCompanyDetails
                     blnSuccess = True
                 End If
-            Case qgReportTypeDivisionsList
+            Case glng_R02_DIVISIONS_LIST
                 If BuildRecordset("qryReportDivisionsList", blnSinglePrinter) Then
                     Dim rprDivision As New rptdivisionslist
                     mobjReport = rprDivision
                     blnSuccess = True
                 End If
-            Case qgReportTypeLocationsList
+            Case glng_R03_LOCATIONS_LIST
                 If BuildRecordset("qryReportLocationsList", blnSinglePrinter) Then
                     Dim rprLocation As New rptlocationslist
                     mobjReport = rprLocation
                     blnSuccess = True
                 End If
-            Case qgreportTypeDepartmentsList
+            Case glng_R04_DEPARTMENTS_LIST
                 If BuildRecordset("qryReportDepartmentsList", blnSinglePrinter) Then
                     Dim rprDepartment As New rptdepartmentlist
                     mobjReport = rprDepartment
                     blnSuccess = True
                 End If
-            Case qgreportTypePDList
+            Case glng_R05_PAYMENTS_AND_DEDUCTIONS_LIST
                 If BuildRecordset("qryReportPaymentsDeductionsList", blnSinglePrinter) Then
                     Dim rprPDList As New rptpaymentsdeductionslist
                     mobjReport = rprPDList
                     blnSuccess = True
                 End If
-            Case qgreportTypeNewEmp
+            Case glng_R06_NEW_EMPLOYEE_FORM
                 ' HideReports forces blnSinglePrinter for the new employee form.
                 If gobjGlobalData.HideReports Then
                     blnSinglePrinter = True
@@ -175,7 +175,7 @@ Partial Module modReports
                     mobjReport = rprNewEmployeeForm
                     blnSuccess = True
                 End If
-            Case qgreportTypeEmpRecordCard
+            Case glng_R07_EMPLOYEE_RECORD_CARD
                 If BuildRecordset("qryReportEmployeeRecordCard", blnSinglePrinter) Then
                     Dim rprEmpRecordCard As New rptemployeerecordcard
                     mobjReport = rprEmpRecordCard
@@ -185,7 +185,7 @@ Partial Module modReports
                     SetGroupBy("qryReportEmployeeRecordCard", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportTypeEmpStat
+            Case glng_R08_EMPLOYEE_STATUS
                 If BuildRecordset("qryReportEmployeeStatus", blnSinglePrinter) Then
                     Dim rprEmpStatusGBrp As New rptemployeestatusgroupby
                     mobjReport = rprEmpStatusGBrp
@@ -210,7 +210,7 @@ Partial Module modReports
                     SetGroupBy("qryReportEmployeeStatus", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportTypeP11NIonly
+            Case glng_R10_P11_NI_DEDUCTION_SHEET
                 If BuildRecordset("qryReportP11NI", blnSinglePrinter) Then
                     Dim rprP11NI As New rptp11ni
                     mobjReport = rprP11NI
@@ -218,7 +218,7 @@ Partial Module modReports
                     P11NIinit(DirectCast(mobjReport, rptp11ni))
                     blnSuccess = True
                 End If
-            Case qgreportTypeP11Taxonly
+            Case glng_R11_P11_TAX_DEDUCTION_SHEET
                 If BuildRecordset("qryReportP11Tax", blnSinglePrinter) Then
                     Dim rprP11Tax As New rptp11tax
                     mobjReport = rprP11Tax
@@ -226,7 +226,7 @@ Partial Module modReports
                     P11taxinit(DirectCast(mobjReport, rptp11tax))
                     blnSuccess = True
                 End If
-            Case qgreportTypep11NITax
+            Case glng_R12_P11_SUMMARY_SHEET
                 If BuildRecordset("qryReportP11Combo", blnSinglePrinter) Then
                     Dim rprP11Combo As New rptp11combo
                     mobjReport = rprP11Combo
@@ -234,7 +234,7 @@ Partial Module modReports
                     P11comboinit(DirectCast(mobjReport, rptp11combo))
                     blnSuccess = True
                 End If
-            Case qgreportTypeCalculationAudit
+            Case glng_R13_CALCULATION_AUDIT_REPORT
                 If BuildRecordset("qryReportCalculationAudit", blnSinglePrinter) Then
                     Dim rprCalculationAudit As New rptcalculationaudit
                     mobjReport = rprCalculationAudit
@@ -247,7 +247,7 @@ Partial Module modReports
                     End If
                     blnSuccess = True
                 End If
-            Case qgreportTypePayslip
+            Case glng_R15_PAYSLIPS
                 If BuildRecordset("qryReportPayslip", blnSinglePrinter) Then
                     ' These message boxes appear only when a folder named "TALMEVIK DEV MSG"
                     ' exists in the application directory. They trace progress and change nothing.
@@ -268,7 +268,7 @@ Partial Module modReports
                     PayslipInit(DirectCast(mobjReport, rptpayslip))
                     blnSuccess = True
                 End If
-            Case qgreportTypePayrollLabels
+            Case glng_R16_PAYROLL_LABELS
                 If BuildRecordset("qryReportPayrollLabels", blnSinglePrinter) Then
                     Dim rprPayrollLabels As New rptpayrolllabels
                     mobjReport = rprPayrollLabels
@@ -277,7 +277,7 @@ Partial Module modReports
                     PayrollLabelsinit(DirectCast(mobjReport, rptpayrolllabels))
                     blnSuccess = True
                 End If
-            Case qgreportTypeCashReceiptLists
+            Case glng_R17_CASH_RECEIPT_LIST
                 If BuildRecordset("qryReportCashReceiptList", blnSinglePrinter) Then
                     Dim rprCashReceiptList As New rptcashreceiptlistgroupby
                     mobjReport = rprCashReceiptList
@@ -298,7 +298,7 @@ Partial Module modReports
                     CashReceiptInit(DirectCast(mobjReport, rptcashreceiptlistgroupby))
                     blnSuccess = True
                 End If
-            Case qgreportTypeChequeLists
+            Case glng_R20_CHEQUE_LIST
                 If BuildRecordset("qryReportChequeList", blnSinglePrinter) Then
                     Dim rprChequeListGroupBy As New rptchequelistgroupby
                     mobjReport = rprChequeListGroupBy
@@ -321,7 +321,7 @@ Partial Module modReports
                     ChequeListInit(DirectCast(mobjReport, rptchequelistgroupby))
                     blnSuccess = True
                 End If
-            Case qgreportTypeGiro
+            Case glng_R21_BANK_GIROS
                 If BuildRecordset("qryReportGiros", blnSinglePrinter) Then
                     Dim rprGiro As New rptgiros
                     mobjReport = rprGiro
@@ -346,7 +346,7 @@ Partial Module modReports
                     ' False.
                     TranCodeInit(DirectCast(mobjReport, rptgiros))
                 End If
-            Case qgreportTypeGiroList
+            Case glng_R22_BANK_GIRO_LIST
                 If BuildRecordset("qryReportGiroList", blnSinglePrinter) Then
                     Dim rprGiroList As New rptgirolist
                     mobjReport = rprGiroList
@@ -354,7 +354,7 @@ Partial Module modReports
                     GiroListInit(DirectCast(mobjReport, rptgirolist))
                     blnSuccess = True
                 End If
-            Case qgreportTypePayslipCheque
+            Case glng_R23_AUTOPAY_SUBMISSION
                 'now called automated payment file
                 If BuildRecordset("qryReportPaymethodMain", blnSinglePrinter) Then
                     ' Exactly one record selects the rptpaymethodmain2 layout. Any other count,
@@ -374,7 +374,7 @@ Partial Module modReports
 
                 End If
 
-            Case qgreportTypeBACSList
+            Case glng_R24_BACS_FILE_LISTING
                 Dim rprBACSList As rptbacslist
                 Dim rprBACSList2 As rptbacslist2
 
@@ -457,7 +457,7 @@ Partial Module modReports
                                             gobjGlobalData.FileName = strHoldCompanyName.Replace("/", "") & " " & strPeriodStartEnd & " " & strFileNameDate & ".csv"
                                             ' blnSuccess holds only the result for the last
                                             ' company's file.
-                                            blnSuccess = PrepareBacsFile(qgBacsFormatAddAll, rstStartEndDates)
+                                            blnSuccess = PrepareBacsFile(modEnums.qgBACSFormatEnum.qgTALMEVIK, rstStartEndDates)
                                         End If
                                         rstReportData.MoveNext()
                                     End While
@@ -498,7 +498,7 @@ Partial Module modReports
                     'no deduction records
                 End If
 
-            Case qgreportTypeBOBSList
+            Case glng_R25_BOBS_LIST
                 If BuildRecordset("qryReportBOBSList", blnSinglePrinter) Then
                     Dim rprBOBSList As New rptbobslist
                     mobjReport = rprBOBSList
@@ -517,7 +517,7 @@ Partial Module modReports
                     SetGroupBy("qryReportBOBSList", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportCoinAnalysis
+            Case glng_R26_COIN_ANALYSIS
                 If BuildRecordset("qryReportCoinAnalysis", blnSinglePrinter) Then
                     ' SortByStaffName picks the by-name layout. Both coin analysis layouts use the
                     ' same suppression positions.
@@ -558,7 +558,7 @@ Partial Module modReports
                     SetGroupBy("qryReportCoinAnalysis", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportTypePayrollSummary
+            Case glng_R27_PAYROLL_SUMMARY
                 If BuildRecordset("qryReportPayrollSummary", blnSinglePrinter) Then
                     ' The payroll summary layouts pair sections 4/14, 5/13 and 6/12, in both font
                     ' sizes.
@@ -602,7 +602,7 @@ Partial Module modReports
                         blnSuccess = True
                     End If
                 End If
-            Case qgreportPaymentDeductionAnalysis
+            Case glng_R28_PAYMENTS_AND_DEDUCTIONS_ANALYSIS
                 If BuildRecordset("qryReportPaymentDeductionAnalysis", blnSinglePrinter) Then
                     Dim rprPayDeductAnal As New rptpaymentdeductionanalysis
                     mobjReport = rprPayDeductAnal
@@ -619,7 +619,7 @@ Partial Module modReports
                     End If
                     blnSuccess = True
                 End If
-            Case qgreportCompanyTotals
+            Case glng_R29_COMPANY_TOTALS
                 If BuildRecordset("qryReportCompanyTotals", blnSinglePrinter) Then
                     'populate temp tbl with GL Codes entered in Other tab
                     PopulateTempGLCode(mrstReportData)
@@ -649,7 +649,7 @@ Partial Module modReports
                         End Select
                     End If
                 End If
-            Case qgreportTypeP14P60
+            Case glng_R31_P14_P60S
                 colForm = Application.OpenForms
                 ' The selected node is read from the main form's company tree by control name.
                 ' frmMain must be open with a node selected, or this line fails and goes to L8.
@@ -710,7 +710,7 @@ Partial Module modReports
                     gobjGlobalData.CompanyTab = 0
                 End If
 
-            Case qgreportTypeP35
+            Case glng_R32_P35_CONT_SHEET
                 colForm = Application.OpenForms
                 tvwCompany = colForm.Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
                 strSelectedNodeName = tvwCompany.SelectedNode.Name
@@ -750,7 +750,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypeP45
+            Case glng_R33_P45
                 ' #1/1/1800# is the stored date of birth that the message treats as not entered.
                 ' The check applies only to single runs, not global ones.
                 If gobjGlobalData.CurrentEmployee.DOB = #1/1/1800# And gObjReportValues.GlobalReport = False Then
@@ -804,7 +804,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypePayrollStatus
+            Case glng_R34_PAYROLL_STATUS
                 ' These maintenance reports always open in preview, with blnSinglePrinter forced
                 ' True.
                 gObjReportValues.PrintPreview = True
@@ -818,7 +818,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportSecurityPayslip
+            Case glng_R35_SECURITY_PAYSLIPS
                 If BuildRecordset("qryReportSecurityPayslip", blnSinglePrinter) Then
                     If gobjGlobalData.CurrentCompany.PrintSecurityPayslipBoxes = True Then
                         Dim rprSecurityPayslip As New rptsecuritypayslip
@@ -832,14 +832,14 @@ Partial Module modReports
                     SetGroupBy("qryReportSecurityPayslip", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportTypeAutomatedFaxList
+            Case glng_R36_FAXPAY_LIST
                 If BuildRecordset("qryReportPaymethodMain", blnSinglePrinter) Then
                     Dim rprFaxMain As New rptpaymethodmain
                     mobjReport = rprFaxMain
                     FaxPayInit(rprFaxMain)
                     blnSuccess = True
                 End If
-            Case qgreportTypeAutomatedTelephoneList
+            Case glng_R37_TELEPAY_LIST
                 If BuildRecordset("qryReportPaymethodMain", blnSinglePrinter) Then
                     Dim rprTeleMain As New rptpaymethodmain
                     mobjReport = rprTeleMain
@@ -847,7 +847,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeAddressPayslip
+            Case glng_R38_ADDRESS_PAYSLIPS
                 If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
                     MsgBox("build recordset ")
                 End If
@@ -870,7 +870,7 @@ Partial Module modReports
                     AddressPayslipInit(DirectCast(mobjReport, rptaddresspayslip))
                     blnSuccess = True
                 End If
-            Case qgReportTypePressureSealPayslip
+            Case glng_R39_PRESSURE_SEAL_PAYSLIPS
                 If BuildRecordset("qryReportPressureSealPayslip", blnSinglePrinter) Then
                     Dim rprPressureSealPayslip As New rptpressuresealpayslip
                     mobjReport = rprPressureSealPayslip
@@ -880,7 +880,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypePension
+            Case glng_R40_PENSIONS_SCHEME_TYPES
                 If BuildRecordset("qryReportPensions", blnSinglePrinter) Then
                     Dim rprPension As New rptpension
                     mobjReport = rprPension
@@ -889,19 +889,19 @@ Partial Module modReports
 
             ' This layout is created without BuildRecordset, so success does not depend on any
             ' data. RatesSheet and FundDedPay below work the same way.
-            Case qgreportTypeP45Check
+            Case glng_R41_P45_CALCULATION_AUDIT_REPORT
                 Dim rprP45Check As New rptp45check
                 mobjReport = rprP45Check
                 P45Checkinit(rprP45Check)
                 blnSuccess = True
 
-            Case qgreportTypeRatesSheet
+            Case glng_R43_RATES
                 Dim rprRates As New rptrates
                 mobjReport = rprRates
                 RatesInit(rprRates)
                 blnSuccess = True
 
-            Case qgreportTypeRateGroupBy
+            Case glng_R44_PAY_RATES
                 If BuildRecordset("qryReportPayRates", blnSinglePrinter) Then
                     Dim rprPayRatesGroupBy As New rptpayratesgroupby
                     mobjReport = rprPayRatesGroupBy
@@ -923,28 +923,28 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypePayFlow
+            Case glng_R45_PAYFLOW
                 If BuildRecordset("qryReportPayflow", blnSinglePrinter) Then
                     Dim rprPayflow As New rptpayflow
                     mobjReport = rprPayflow
                     blnSuccess = True
                 End If
 
-            Case qgreportDetailedDecBalance
+            Case glng_R46_DETAILED_DEC_BALANCE
                 If BuildRecordset("qryReportDetailedDecBalance", blnSinglePrinter) Then
                     Dim rprdetaileddecbalance As New rptdetaileddecbalance
                     mobjReport = rprdetaileddecbalance
                     blnSuccess = True
                 End If
 
-            Case qgreportDecBalanceSummary
+            Case glng_R47_DEC_BALANCE_SUMMARY
                 If BuildRecordset("qryReportDecBalanceSummary", blnSinglePrinter) Then
                     Dim rprdecbalancesummary As New rptdecbalancesummary
                     mobjReport = rprdecbalancesummary
                     blnSuccess = True
                 End If
 
-            Case qgreportUserPrivileges
+            Case glng_R48_USER_PRIVILEGES
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -954,7 +954,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypePaymentSummary
+            Case glng_R49_PAYMENT_SUMMARY
                 If BuildRecordset("qryReportPaymentSummary", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprPaymentSummaryGBrp2 As New rptpaymentsummarygroupby2
@@ -995,7 +995,7 @@ Partial Module modReports
                     End If
 
                 End If
-            Case qgreportTypeNewMessages
+            Case glng_R50_ANOMALIES
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1007,7 +1007,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeHolidayG
+            Case glng_R51_HOLIDAY
                 If BuildRecordset("qryReportHoliday", blnSinglePrinter) Then
                     Dim rprHolidayGroupby As New rptholidaygroupby
                     mobjReport = rprHolidayGroupby
@@ -1028,7 +1028,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTempBulkPayment
+            Case glng_R52_TEMP_BULK_PAYMENT
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1039,7 +1039,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTempHolMaint
+            Case glng_R53_TEMP_HOLIDAY_MAINTENANCE
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1050,7 +1050,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportPayslipCyneTec
+            Case glng_R54_PAYSLIPS_CYNETEC
                 Dim rprPayslipCynetec As rptpayslipCynetec
                 If BuildRecordset("qryReportPayslip", blnSinglePrinter) Then
                     rprPayslipCynetec = New rptpayslipCynetec
@@ -1059,7 +1059,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTempTaxCodeUplift
+            Case glng_R55_TEMP_TAX_CODE_UPLIFT
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1069,7 +1069,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportDetailedAEO
+            Case glng_R57_DETAILED_AEO
 
                 If BuildRecordset("qryReportDetailedAEO", blnSinglePrinter) Then
                     Dim rprdetailedaeo As New rptdetailedaeo
@@ -1077,14 +1077,14 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeAEOSummary
+            Case glng_R58_AEO_SUMMARY
                 If BuildRecordset("qryReportAEOSummary", blnSinglePrinter) Then
                     Dim rpraeosummary As New rptaeosummary
                     mobjReport = rpraeosummary
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeAudit
+            Case glng_R59_AUDIT
                 If gObjReportValues.CSVEmpImport Then blnSinglePrinter = True
                 If BuildRecordset("qryReportAudit", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
@@ -1100,7 +1100,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypePensionDetails
+            Case glng_R60_PENSION_DETAILS
                 If BuildRecordset("qryReportPensionDetails", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprpendetail2 As New rptpensiondetails2
@@ -1117,7 +1117,7 @@ Partial Module modReports
                         blnSuccess = True
                     End If
                 End If
-            Case qgReportTypePensionSummary
+            Case glng_R61_PENSION_SUMMARY
                 If BuildRecordset("qryReportPensionSummary", blnSinglePrinter) Then
                     Dim rprPenSum As New rptpensionsummary
                     mobjReport = rprPenSum
@@ -1127,7 +1127,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportImportAnomaly
+            Case glng_R62_IMPORT_ANOMALY
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1138,7 +1138,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeBatch
+            Case glng_R63_BATCH
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -1151,7 +1151,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypePayslipSummary
+            Case glng_R64_PAYSLIP_SUMMARY
                 If BuildRecordset("qryReportPayslipSummary", blnSinglePrinter) Then
                     Dim rprPayslipSum As New rptpayslipsummary
                     mobjReport = rprPayslipSum
@@ -1193,7 +1193,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
                 'linkedsubs MenuitemPayslipSumDepartment_Click etc
-            Case qgReportTypePayslipSummaryDeptTotal, qgReportTypePayslipSummaryDivTotal, qgReportTypePayslipSummaryLocTotal
+            Case glng_R65_PAYSLIP_SUMMARY_DIV_DEPT_LOC
                 If BuildRecordset("qryReportPayslipSummary", blnSinglePrinter) Then
                     ' All three totals variants choose the layout from GroupByLvl1 alone.
                     ' "Company", or any other name not listed, leaves blnSuccess False.
@@ -1217,7 +1217,7 @@ Partial Module modReports
                             blnSuccess = True
                     End Select
                 End If
-            Case qgReportTypeGLExport
+            Case glng_R66_GL_EXPORT
                 If BuildRecordset("qryReportGLExport", blnSinglePrinter) Then
                     Dim lngOldStartDate As Long = gObjReportValues.TaxPeriodStart
                     Dim lngOldEndDate As Long = gObjReportValues.TaxPeriodEnd
@@ -1245,7 +1245,7 @@ Partial Module modReports
                         blnSuccess = True
                     End If
                 End If
-            Case qgreportTypeAutomatedPaymentList
+            Case glng_R67_AUTOMATED_PAYMENT_LIST
                 If BuildRecordset("qryReportAutomatedPaymentList", blnSinglePrinter) Then
                     frmBACS = New frmBACS
                     With frmBACS
@@ -1265,7 +1265,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeAutoPayList
+            Case glng_R68_AUTOPAY_LIST
                 If BuildRecordset("qryReportAutoPayList", blnSinglePrinter) Then
 
                     Dim rprAutoPayList As New rptautopaylist
@@ -1273,7 +1273,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeEmpList
+            Case glng_R69_EMPLOYEE_LIST
                 If BuildRecordset("qryReportEmployeeList", blnSinglePrinter) Then
                     ' Here font size 6 selects rptemployeelistgroupby and other sizes select
                     ' rptemployeelistgroupby2, the opposite of the other reports.
@@ -1316,7 +1316,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypeBacsAuth
+            Case glng_R70_BACS_AUTH
                 blnSuccess = False
                 objContacts = New clsContacts
                 ' A company whose FKContactBureau is not above 0 gets the warning without any
@@ -1354,7 +1354,7 @@ Partial Module modReports
                     frmCompany.Show()
                 End If
 
-            Case qgreportTypeHolCredit
+            Case glng_R71_HOLIDAY_CREDITS
                 If BuildRecordset("qryReportHolidayCredits", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprHolidayCredits2 As New rptholidaycredits2
@@ -1397,7 +1397,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypeAverHours
+            Case glng_R72_AVERAGE_HOURS
                 If BuildRecordset("qryReportAverageHours", blnSinglePrinter) Then
                     Dim rpraverHours As New rptaveragehours
                     mobjReport = rpraverHours
@@ -1406,7 +1406,7 @@ Partial Module modReports
                     AverageHoursInit(DirectCast(mobjReport, rptaveragehours))
                     blnSuccess = True
                 End If
-            Case qgreportTypeDeptCostingSummary
+            Case glng_R73_DEPT_COSTING_SUMMARY
                 If BuildRecordset("qryReportDeptCostingSummary", blnSinglePrinter) Then
                     Dim rprDepCostSummary As New rptdeptcostingsummary
                     mobjReport = rprDepCostSummary
@@ -1415,14 +1415,14 @@ Partial Module modReports
 
                     blnSuccess = True
                 End If
-            Case qgreportTypeEmployeeCost
+            Case glng_R74_DEPT_COSTING_TOTALS
                 If BuildRecordset("qryReportDeptCostingTotals", blnSinglePrinter) Then
                     Dim rprDepCostTotals As New rptdeptcostingtotals
                     mobjReport = rprDepCostTotals
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeEmpCostAnalysis
+            Case glng_R75_EMPLOYEE_COST
                 If BuildRecordset("qryReportEmployeeCost", blnSinglePrinter) Then
                     Dim rprempcost As New rptemployeecost
                     mobjReport = rprempcost
@@ -1431,7 +1431,7 @@ Partial Module modReports
                     EmployeeCostInit(DirectCast(mobjReport, rptemployeecost))
                     blnSuccess = True
                 End If
-            Case qgreportTypeEmployeeNotes
+            Case glng_R76_EMPLOYEE_NOTES
                 If BuildRecordset("qryReportEmployeeNotes", blnSinglePrinter) Then
                     Dim rprEmpNotes As New rptemployeenotes
                     mobjReport = rprEmpNotes
@@ -1441,7 +1441,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypePayrollLabels38mm
+            Case glng_R77_PAYROLL_LABELS_38MM
                 If BuildRecordset("qryReportPayrollLabels", blnSinglePrinter) Then
                     Dim rprPayrollLabels38mm As New rptpayrolllabels38mm
                     mobjReport = rprPayrollLabels38mm
@@ -1451,7 +1451,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeP35Summary
+            Case glng_R78_P35_SUMMARY
                 'drill down from p35 report replaces GoTo report
                 colForm = Application.OpenForms
                 tvwCompany = colForm.Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
@@ -1487,7 +1487,7 @@ Partial Module modReports
                         End If
                     End If
                 End If
-            Case qgreportTypeEmprAbsencebyD
+            Case glng_R79_EMPLOYEE_ABSENCE
                 If BuildRecordset("qryReportEmployeeAbsenceByDate", blnSinglePrinter) Then
                     Dim rprEmprAbsencebyD As New rptemployeeabsencebydate
                     mobjReport = rprEmprAbsencebyD
@@ -1496,10 +1496,10 @@ Partial Module modReports
                 End If
 
 
-            Case qgreportTypeEmprAbsencebyA
+            Case qgReports.qgreportTypeEmprAbsencebyA
                 blnSuccess = False
 
-            Case qgreportTypeEmpSYTD
+            Case glng_R81_STATUTORY_YEAR_TO_DATE
                 If BuildRecordset("qryReportStatutoryYearToDate", blnSinglePrinter) Then
                     Dim rprEmpSYTD As New rptstatutoryyeartodate
                     mobjReport = rprEmpSYTD
@@ -1522,7 +1522,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeIRRemittance
+            Case glng_R82_IR_REMITTANCE
                 ' The first quarterly tax run reuses this report under the name "Quarterly Tax
                 ' Report".
                 If gObjReportValues.QuarterlyTaxReportFirst = True Then gObjReportValues.ReportName = "Quarterly Tax Report"
@@ -1534,7 +1534,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypePSealPayslipOPHZ1
+            Case glng_R83_PRESSURE_SEAL_PAYSLIP_OPHZ1
                 If BuildRecordset("qryReportPressureSealPayslipOPHZ1", blnSinglePrinter) Then
                     If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
                         MsgBox("create instance of payslip ")
@@ -1568,7 +1568,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeEmpAbsencebyType
+            Case glng_R84_EMPLOYEE_ABSENCE_BY_TYPE
                 If BuildRecordset("qryEmployeeAbsenceByType", blnSinglePrinter) Then
                     Dim rprEmployeeAbsencebyType As New rptemployeeabsencebytype
                     mobjReport = rprEmployeeAbsencebyType
@@ -1576,7 +1576,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeAbsencebyPayP
+            Case glng_R85_ABSENCE_BY_PAY_PERIOD
                 If BuildRecordset("qryAbsenceByPayPeriod", blnSinglePrinter) Then
                     Dim rprAbsencebyPayPeriod As New rptabsencebypayperiod
                     mobjReport = rprAbsencebyPayPeriod
@@ -1597,7 +1597,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportPensionSummaryOriginal
+            Case glng_R86_PENSION_SUMMARY_ORIGINAL
                 If BuildRecordset("qryReportPensionSummaryOriginal", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprPensionSummaryOriginal2 As New rptpensionsummaryoriginal2
@@ -1617,7 +1617,7 @@ Partial Module modReports
                         blnSuccess = True
                     End If
                 End If
-            Case qgreportCompanyTotalsNew
+            Case glng_R87_COMPANY_TOTALS_NEW
                 If BuildRecordset("qryReportCompanyTotals", blnSinglePrinter) Then
                     Select Case gObjReportValues.GroupByLvl1
                         Case "Company"
@@ -1643,7 +1643,7 @@ Partial Module modReports
                     End Select
                 End If
 
-            Case qgReportTypeDetailedHolidayCredits
+            Case glng_R88_DETAILED_HOLIDAY_CREDITS
                 If BuildRecordset("qryReportDetailedHolidayCredits", blnSinglePrinter) Then
                     Dim rprDetailedHolidayCredit As New rptdetailedholidaycredit
                     mobjReport = rprDetailedHolidayCredit
@@ -1652,7 +1652,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeEOYValidation
+            Case glng_R89_EOY_VALIDATION
                 blnSinglePrinter = True
                 gObjReportValues.PrintPreview = True
 
@@ -1665,7 +1665,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeEmployeeAddressList
+            Case glng_R90_EMPLOYEE_ADDRESS_LIST
                 If BuildRecordset("qryReportEmployeeAddressList", blnSinglePrinter) Then
                     Dim rprEmployeeAddressList As New rptemployeeaddresslist
                     mobjReport = rprEmployeeAddressList
@@ -1684,7 +1684,7 @@ Partial Module modReports
                     SetGroupBy("qryReportEmployeeAddressList", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgReportTypeP60
+            Case glng_R91_P60
 
                 colForm = Application.OpenForms
                 tvwCompany = colForm.Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
@@ -1762,7 +1762,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgReportTypeSageSecurityPayslip
+            Case glng_R92_SAGE_SECURITY_PAYSLIP
                 If BuildRecordset("qryReportSageSecurityPayslip", blnSinglePrinter) Then
                     Dim rprSageSecurityPayslip As New rptsagesecuritypayslip
                     mobjReport = rprSageSecurityPayslip
@@ -1771,7 +1771,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeSageSecurityAddressPayslip
+            Case glng_R93_SAGE_SECURITY_ADDRESS_PAYSLIP
                 If BuildRecordset("qryReportSageSecurityAddressPayslip", blnSinglePrinter) Then
                     Dim rprSageSecurityAddressPayslip As New rptsagesecurityaddresspayslip
                     mobjReport = rprSageSecurityAddressPayslip
@@ -1779,16 +1779,16 @@ Partial Module modReports
                     SageAddressInit(rprSageSecurityAddressPayslip)
                     blnSuccess = True
                 End If
-            Case qgreportTypeDepartmentCostTotal
+            Case glng_R94_DEPARTMENT_COST_TOTAL
                 If BuildRecordset("qryReportDepartmentCostTotal", blnSinglePrinter) Then
                     Dim rprDepartmentCostTotal As New rptdepartmentcosttotal
                     mobjReport = rprDepartmentCostTotal
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeOccHoursCostDetails
+            Case qgReports.qgreportTypeOccHoursCostDetails
 
-            Case qgReportTypeEmployeeDetailsList
+            Case glng_R96_EMPLOYEE_DETAILS_LIST
                 If BuildRecordset("qryReportEmployeeDetailsList", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprEmployeeDetailList2 As New rptemployeedetailslist2
@@ -1828,7 +1828,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgReportTypeHolidayCreditsSummary
+            Case glng_R97_HOLIDAY_CREDITS_SUMMARY
                 If BuildRecordset("qryReportHolidayCreditsSummary", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprHolidayCreditssummary2 As New rptholidaycreditssummary2
@@ -1871,7 +1871,7 @@ Partial Module modReports
 
             Case 98
 
-            Case qgReportTypeNewEmployees
+            Case glng_R99_NEW_EMPLOYEES
                 If BuildRecordset("qryReportNewEmployees", blnSinglePrinter) Then
                     Dim rprNewEmployees As New rptnewemployees
                     mobjReport = rprNewEmployees
@@ -1879,7 +1879,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypePayHistory
+            Case glng_R100_PAY_HISTORY
                 If BuildRecordset("qryReportPayHistory", blnSinglePrinter) Then
                     Dim rprPayHistory As New rptpayhistory
                     mobjReport = rprPayHistory
@@ -1887,7 +1887,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeTaxYTD
+            Case glng_R101_TAX_YTD
                 If BuildRecordset("qryReportTaxYTD", blnSinglePrinter) Then
                     ' SetPopularPayPeriodForReport runs after the data is read and before the
                     ' layout is created.
@@ -1913,7 +1913,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeNIYTD
+            Case glng_R102_NI_YTD
                 If BuildRecordset("qryReportNIYTD", blnSinglePrinter) Then
                     SetPopularPayPeriodForReport()
 
@@ -1936,9 +1936,9 @@ Partial Module modReports
                     SetGroupBy("qryReportNIYTD", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgReportTypeMonLedger
+            Case qgReports.qgReportTypeMonLedger
 
-            Case qgReportTypeWFTCSLoanYTD
+            Case glng_R104_WFTC_SLOAN_YTD
                 If BuildRecordset("qryReportWFTCSLoanYTD", blnSinglePrinter) Then
                     SetPopularPayPeriodForReport()
 
@@ -1962,7 +1962,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypePaymentsList
+            Case glng_R105_PAYMENTS_LIST
                 If BuildRecordset("qryReportPaymentsList", blnSinglePrinter) Then
                     Dim rprPaymentsList As New rptpaymentslist
                     mobjReport = rprPaymentsList
@@ -1970,14 +1970,14 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportCompanyList
+            Case glng_R106_COMPANY_LIST
                 If BuildRecordset("qryReportCompanyList", blnSinglePrinter) Then
                     Dim rprCompanyList As New rptcompanylist
                     mobjReport = rprCompanyList
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeMailerPayslip
+            Case glng_R107_MAILER_PAYSLIP
                 If BuildRecordset("qryReportMailerPayslip", blnSinglePrinter) Then
                     If gobjGlobalData.NewMailerPayslip Then
                         Dim rprmailerpayslip2 As New rptmailerpayslip2
@@ -1993,7 +1993,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportTypeIRBACS
+            Case glng_R108_IR_BACS
                 blnSinglePrinter = True
                 ' This case only writes a file with BuildIRFile from the recordset and never shows
                 ' a report, so it always returns False.
@@ -2003,7 +2003,7 @@ Partial Module modReports
                 End If
                 blnSuccess = False
 
-            Case qgReportTypeFBIP35
+            Case glng_R109_FBI_P35
                 blnSinglePrinter = True
                 If BuildRecordset("qryReportFBIP35", blnSinglePrinter) Then
                     Dim rprFBIP35 As New rptfbip35
@@ -2011,7 +2011,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeEOYStatus
+            Case glng_R110_EOY_STATUS
                 If BuildRecordset("qryReportEOYStatus", blnSinglePrinter) Then
                     Dim rprEOYStats As New rpteoystatus
                     mobjReport = rprEOYStats
@@ -2020,21 +2020,21 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeP38A
+            Case glng_R111_P38A_DETAILS
                 If BuildRecordset("qryReportP38ADetails", blnSinglePrinter) Then
                     Dim rprP38A As New rptp38adetails
                     mobjReport = rprP38A
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeP38AStat
+            Case glng_R112_P38A_STATUS
                 If BuildRecordset("qryReportP38AStatus", blnSinglePrinter) Then
                     Dim rprP38AStatus As New rptp38astatus
                     mobjReport = rprP38AStatus
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeEmployeeEmail
+            Case glng_R113_EMPLOYEE_EMAIL
                 If BuildRecordset("qryReportEmployeeEmail", blnSinglePrinter) Then
                     Dim rprEmployeeEmail As New rptemployeeemail
                     mobjReport = rprEmployeeEmail
@@ -2042,7 +2042,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeJSAPayslip
+            Case glng_R114_MULTI_PERIOD_PAYLSIP
                 If BuildRecordset("qryReportJSAPayslip", blnSinglePrinter) Then
                     ' A single tax period uses rptjsaEmailPayslip2. A range of periods uses
                     ' rptjsaEmailPayslip.
@@ -2059,7 +2059,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgReportTypeStatusP45_1 '3 version 9
+            Case glng_R115_STATUS_P45_PART_1 '3 version 9
                 If BuildRecordset("qryReportStatusP451", blnSinglePrinter) Then
                     Dim rprStatusP451 As New rptstatusp451
                     mobjReport = rprStatusP451
@@ -2068,7 +2068,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStatusP45_3 '3 version 9
+            Case glng_R116_STATUS_P45_PART_3 '3 version 9
                 If BuildRecordset("qryReportStatusP453", blnSinglePrinter) Then
                     Dim rprStatusP453 As New rptstatusp453
                     mobjReport = rprStatusP453
@@ -2077,7 +2077,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStatusP46    '3 version 9
+            Case glng_R117_STATUS_P46    '3 version 9
                 If BuildRecordset("qryReportStatusP46", blnSinglePrinter) Then
                     Dim rprStatusP46 As New rptstatusp46
                     mobjReport = rprStatusP46
@@ -2086,7 +2086,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeUserDefined   '3 version 9
+            Case glng_R118_USER_DEFINED_LABELS   '3 version 9
                 If BuildRecordset("qryReportUserDefined", blnSinglePrinter) Then
                     Dim rprUserDefined As New rptuserdefined
                     mobjReport = rprUserDefined
@@ -2094,7 +2094,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStatusWNU   '3 version 9
+            Case glng_R119_STATUS_WNU   '3 version 9
                 If BuildRecordset("qryReportStatusWNU", blnSinglePrinter) Then
                     Dim rprStatusWNU As New rptstatuswnu
                     mobjReport = rprStatusWNU
@@ -2104,7 +2104,7 @@ Partial Module modReports
                 End If
 
 
-            Case qgReportTypeJSAMonthlyEmail
+            Case glng_R120_JSA_MONTHLY
                 If BuildRecordset("qryReportJSAMonthly", blnSinglePrinter) Then
                     Dim rprJSAMonthlyEmail As New rptjsamonthlyEmail
                     mobjReport = rprJSAMonthlyEmail
@@ -2121,7 +2121,7 @@ Partial Module modReports
                 End If
 
             ' Audit2 always uses rptaudit, whatever the font size.
-            Case qgReportTypeAudit2
+            Case glng_R121_AUDIT_COMPANY_IMPORT
                 If gObjReportValues.CSVEmpImport Then blnSinglePrinter = True
                 If BuildRecordset("qryReportAudit", blnSinglePrinter) Then
                     Dim rptaudit2 As New rptaudit
@@ -2132,7 +2132,7 @@ Partial Module modReports
                 End If
 
 
-            Case qgReportTypeSelfSeal
+            Case glng_R123_SELF_SEAL_PAYSLIP_MAILER_QC21
                 If BuildRecordset("qryReportAddressPayslip", blnSinglePrinter) Then
                     ' Both self-seal layouts read the address payslip query. SelfSeal2 picks the
                     ' second layout.
@@ -2150,7 +2150,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeP38ADecl
+            Case glng_R124_P38A_DECLARATION
                 If BuildRecordset("qryReportP38ADeclaration", blnSinglePrinter) Then
                     Dim rprP38aDecl As New rptp38adeclaration
 
@@ -2160,7 +2160,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgrepotTypeFBIResponse
+            Case glng_R125_FBI_RESPONSE
                 If BuildRecordset("qryReportFBIResponse", blnSinglePrinter) Then
                     Dim rprFBIResponse As New rptfbiresponse
                     mobjReport = rprFBIResponse
@@ -2169,27 +2169,27 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeCisMonthlyReturn
+            Case glng_R127_CIS_MONTHLY_RETURN
                 If BuildRecordset("qryReportCISMonthlyReturn", blnSinglePrinter) Then
                     Dim rprDeclare As New rptcisdeclarations
                     mobjReport = rprDeclare
                     CisdeclareInit(DirectCast(mobjReport, rptcisdeclarations))
                     blnSuccess = True
                 End If
-            Case qgreportCisVerification
+            Case glng_R128_CIS_VERIFICATION
                 If BuildRecordset("qryReportCISVerification", blnSinglePrinter) Then
                     Dim rprCISVerification As New rptcisverification
                     mobjReport = rprCISVerification
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStatusMonthlyReturn
+            Case glng_R129_STATUS_MONTHLY_RETURN
                 If BuildRecordset("qryReportStatusMonthlyReturn", blnSinglePrinter) Then
                     Dim rprStatusMR As New rptstatusmonthlyreturn
                     mobjReport = rprStatusMR
                     blnSuccess = True
                 End If
-            Case qgReportTypeStatusCisVerification
+            Case glng_R130_STATUS_VERIFICATION
                 If BuildRecordset("qryReportStatusVerification", blnSinglePrinter) Then
                     Dim rprStatusVeri As New rptstatusverification
 
@@ -2197,20 +2197,20 @@ Partial Module modReports
                     StatusCisVeriInit(DirectCast(mobjReport, rptstatusverification))
                     blnSuccess = True
                 End If
-            Case qgReportTypeJobCosting
+            Case glng_R131_JOB_COSTING
                 If BuildRecordset("qryReportJobCosting", blnSinglePrinter) Then
                     Dim rprJobCosting As New rptjobcosting
                     mobjReport = rprJobCosting
                     blnSuccess = True
                 End If
-            Case qgReportTypeCisDeclarations
+            Case glng_R132_CIS_DECLARATIONS
                 If BuildRecordset("qryReportCISDeclarations", blnSinglePrinter) Then
                     Dim rprDeclarations As New rptcismonthlyreturn
                     mobjReport = rprDeclarations
                     CisMonthlyReturnInit(DirectCast(mobjReport, rptcismonthlyreturn))
                     blnSuccess = True
                 End If
-            Case qgReportTypeCisDedStat
+            Case glng_R133_CIS_DED_STAT
                 If BuildRecordset("qryReportCISDedStat", blnSinglePrinter) Then
                     Dim rprCisDedStat As New rptcisdedstat
                     mobjReport = rprCisDedStat
@@ -2218,7 +2218,7 @@ Partial Module modReports
 
                     blnSuccess = True
                 End If
-            Case qgReportTypeCeridianPayslip
+            Case glng_R134_CERIDIAN_PAYSLIP
                 If BuildRecordset("qryReportCeridianPayslip", blnSinglePrinter) Then
                     Dim rprRornCeridianful As New rptceridianpayslip
                     mobjReport = rprRornCeridianful
@@ -2226,7 +2226,7 @@ Partial Module modReports
                     CeridianInit(DirectCast(mobjReport, rptceridianpayslip))
                     blnSuccess = True
                 End If
-            Case qgreportTypePaySlipCheque2
+            Case glng_R135_PAYSLIP_CHEQUE
                 If BuildRecordset("qryReportPayslipCheque2", blnSinglePrinter) Then
                     objCompanyExts = New clsCompanyExtensions
                     If gobjVELRERIX.TorteTecSelectEntityByFK("CompanyExtension", "Company", gobjGlobalData.CurrentCompany.PKCompany, objCompanyExts, "") Then
@@ -2244,7 +2244,7 @@ Partial Module modReports
                     PayslipChequeinit(rprPayslipCheque)
                     blnSuccess = True
                 End If
-            Case qgreportTypeRetentionG
+            Case glng_R136_RETENTION
                 ' The retention reports reuse the holiday credits queries with their own layouts.
                 If BuildRecordset("qryReportHolidayCredits", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
@@ -2287,7 +2287,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypeRetentionSummary
+            Case glng_R137_RETENTION_SUMMARY
                 If BuildRecordset("qryReportHolidayCreditsSummary", blnSinglePrinter) Then
                     If gObjReportValues.FontSize = 6 Then
                         Dim rprRetentionsumm2 As New rptretentionsummary2
@@ -2328,7 +2328,7 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgreportTypeRetentionDetail
+            Case glng_R138_RETENTION_DETAIL
 
                 If BuildRecordset("qryReportDetailedHolidayCredits", blnSinglePrinter) Then
 
@@ -2338,7 +2338,7 @@ Partial Module modReports
                     SetGroupBy("qryReportDetailedHolidayCredits", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportMacProPayslip
+            Case glng_R139_UMBRELLA_PAYLSIP
                 If BuildRecordset("qryReportMacProPayslip", blnSinglePrinter) Then
                     Dim rprmacpropayslip As New rptpayslipmacpro
                     mobjReport = rprmacpropayslip
@@ -2347,7 +2347,7 @@ Partial Module modReports
                     SetGroupBy("qryReportMacProPayslip", mobjReport.DataDefinition.Groups)
                     blnSuccess = True
                 End If
-            Case qgreportTaxException
+            Case glng_R140_TAX_CODE_EXCEPTIONS
                 If BuildRecordset("qryReportTaxException", blnSinglePrinter) Then
                     Dim rprTaxException As New rpttaxexception
                     mobjReport = rprTaxException
@@ -2355,7 +2355,7 @@ Partial Module modReports
                     TaxExceptionInit(DirectCast(mobjReport, rpttaxexception))
                     blnSuccess = True
                 End If
-            Case qgreportSalaryException
+            Case glng_R141_SALARY_CODE_EXCEPTIONS
                 If BuildRecordset("qryReportSalaryException", blnSinglePrinter) Then
                     Dim rprSalaryException As New rptsalaryexception
                     mobjReport = rprSalaryException
@@ -2365,7 +2365,7 @@ Partial Module modReports
                 End If
 
 
-            Case qgreportNIException
+            Case glng_R142_NI_CODE_EXCEPTIONS
                 If BuildRecordset("qryReportNIException", blnSinglePrinter) Then
                     Dim rprNIException As New rptniexception
                     mobjReport = rprNIException
@@ -2374,7 +2374,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportpayException
+            Case glng_R143_PAY_CODE_EXCEPTIONS
                 If BuildRecordset("qryReportPayException", blnSinglePrinter) Then
                     Dim rprPayException As New rptpayexception
                     mobjReport = rprPayException
@@ -2383,14 +2383,14 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportFundDedPay
+            Case glng_R144_FUNDING_DEDUCTIONS_PAYMENTS
                 Dim rprFundDedPay As New rptfunddedpay
                 mobjReport = rprFundDedPay
 
                 FundDedPayInit(DirectCast(mobjReport, rptfunddedpay))
                 blnSuccess = True
 
-            Case qgreportP46
+            Case glng_R145_P46
                 If BuildRecordset("qryReportP46", blnSinglePrinter) Then
                     Dim rprP46 As New rptp46
                     mobjReport = rprP46
@@ -2398,21 +2398,21 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgreportGlobalCompanyList
+            Case glng_R146_GLOBAL_COMPANY_LIST
                 If BuildRecordset("qryReportGlobalCompanyList", blnSinglePrinter) Then
                     Dim rprglobalCompanyList As New rptglobalcompanylist
                     mobjReport = rprglobalCompanyList
 
                     blnSuccess = True
                 End If
-            Case qgReportTypeGLCode
+            Case glng_R147_GL_CODE
                 If BuildRecordset("qryReportGLCode", blnSinglePrinter) Then
                     Dim rprGLCode As New rptglcode
                     mobjReport = rprGLCode
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeTempBulkEmpAddDed
+            Case glng_R148_BULK_EMP_ADD_DED
                 gObjReportValues.PrintPreview = True
                 'hit report again
                 blnSinglePrinter = True
@@ -2422,7 +2422,7 @@ Partial Module modReports
                     empBulkAddDed(rprTempBulkEmpAddDed)
                     blnSuccess = True
                 End If
-            Case qgreportTypePayslipCL95
+            Case glng_R149_PAYSLIP_CL_95
                 If BuildRecordset("qryReportPayslipCL95", blnSinglePrinter) Then
                     Dim rprPayslipCL95 As New rptpayslipcl95
                     mobjReport = rprPayslipCL95
@@ -2440,7 +2440,7 @@ Partial Module modReports
                     blnSuccess = True
 
                 End If
-            Case qgreportGlobalEmpRecordCard
+            Case glng_R151_LEAVER_EMPLOYEE_RECORD_CARD
                 If BuildRecordset("qryReportEmployeeRecordCard", blnSinglePrinter) Then
                     Dim rprEmployeeRecordCard As New rptemployeerecordcard
                     mobjReport = rprEmployeeRecordCard
@@ -2448,7 +2448,7 @@ Partial Module modReports
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotifications
+            Case glng_R152_MESSAGE_RECEIPT_UNMATCHED_COMPANY
                 If BuildRecordset("qryReportMessageNotifications", blnSinglePrinter) Then
                     Dim rprMessageNotifications As New rptmessagenotifications
                     mobjReport = rprMessageNotifications
@@ -2457,56 +2457,56 @@ Partial Module modReports
                 End If
             ' These notification variants share one query and one layout. Nothing in this function
             ' tells them apart.
-            Case qgReportTypeMessageNotificationTax
+            Case glng_R153_MESSAGE_RECEIPT_UNMATCHED_EMPLOYEE
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsTax As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsTax
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationLeavers
+            Case glng_R154_MESSAGE_RECEIPT_P6
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsLeavers As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsLeavers
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationErs
+            Case glng_R155_MESSAGE_RECEIPT_P9
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsErs As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsErs
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationTaxAndJobs  '19/12/17
+            Case qgReports.qgReportTypeMessageNotificationTaxAndJobs  '19/12/17
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsTaxAndJobs As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsTaxAndJobs
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationPensionScheme
+            Case glng_R156_MESSAGE_RECEIPT_SL1
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsPensionScheme As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsPensionScheme
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationAllRounder
+            Case glng_R157_MESSAGE_RECEIPT_SL2
                 If BuildRecordset("qryReportMessageNotificationUpdate", blnSinglePrinter) Then
                     Dim rprMessageNotificationsAllRounder As New rptmessagenotificationupdate
                     mobjReport = rprMessageNotificationsAllRounder
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeMessageNotificationNewPay
+            Case glng_R158_MESSAGE_RECEIPT_NOTIFICATIONS
                 If BuildRecordset("qryReportMessageNotifications", blnSinglePrinter) Then
                     Dim rprMessages As New rptmessagenotifications
                     mobjReport = rprMessages
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeCypherSealPayslip
+            Case glng_R159_CYPHER_SEAL_PAYSLIP
                 If BuildRecordset("qryReportCypherSealPayslip", blnSinglePrinter) Then
                     Dim rprCypherSeal As New rptcyphersealpayslip
                     mobjReport = rprCypherSeal
@@ -2514,14 +2514,14 @@ Partial Module modReports
                     cypherinit(DirectCast(mobjReport, rptcyphersealpayslip))
                     blnSuccess = True
                 End If
-            Case qgReportTypePayslipNoEmail
+            Case glng_R160_PAYSLIP_NO_EMAIL
                 If BuildRecordset("qryReportPayslipNotEmailed", blnSinglePrinter) Then
                     Dim rprPayslipNoEmail As New rptpayslipnoemail
                     mobjReport = rprPayslipNoEmail
                     PayslipNoEmailInit(rprPayslipNoEmail)
                     blnSuccess = True
                 End If
-            Case qgReportTypeHandSeal
+            Case glng_R161_P60_HAND_SEAL
                 Dim rprHandseal As New rpthandsealps60
                 colForm = Application.OpenForms
                 tvwCompany = colForm.Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
@@ -2554,7 +2554,7 @@ Partial Module modReports
                     End If
 
                 End If
-            Case qgReportTypeP66
+            Case glng_R162_P60_PRESSURE_SEAL
                 colForm = Application.OpenForms
                 tvwCompany = colForm.Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
                 strSelectedNodeName = tvwCompany.SelectedNode.Name
@@ -2590,20 +2590,20 @@ Partial Module modReports
                     End If
                 End If
 
-            Case qgReportTypeP45PlainPaper
+            Case glng_R163_P45_PLAIN_PAPER
                 If BuildRecordset("qryReportP45PlainPaper", blnSinglePrinter) Then
                     Dim rprP45PlainPaper As New rptp45plainpaper
                     mobjReport = rprP45PlainPaper
                     blnSuccess = True
 
                 End If
-            Case qgReportTypeP46Expat
+            Case glng_R164_P46_EX_PAT
                 If BuildRecordset("qryReportP46ExPat", blnSinglePrinter) Then
                     Dim rprP46Expat As New rptp46expat
                     mobjReport = rprP46Expat
                     blnSuccess = True
                 End If
-            Case qgReportTypeStatusP46Expat '3 version 9
+            Case glng_R165_P46_EX_PAT_STATUS '3 version 9
                 If BuildRecordset("qryReportStatusP46ExPat", blnSinglePrinter) Then
                     Dim rprStatusP46Expat As New rptstatusp46expat
                     mobjReport = rprStatusP46Expat
@@ -2611,7 +2611,7 @@ Partial Module modReports
 
                     blnSuccess = True
                 End If
-            Case qgreportTypeNiNumExcept
+            Case glng_R166_NI_NUMBER_EXCEPTION
                 If BuildRecordset("qryReportNINumberException", blnSinglePrinter) Then
                     Dim rprNiNumEx As New rptninumberexception
                     mobjReport = rprNiNumEx
@@ -2620,14 +2620,14 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStartDocsNotReceived
+            Case glng_R168_START_DOC_NOT_RECEIVED
                 If BuildRecordset("qryReportStartDocNotReceived", blnSinglePrinter) Then
                     Dim rptstartdoc As New rptstartdocsnotreceived
                     mobjReport = rptstartdoc
                     blnSuccess = True
                 End If
 
-            Case qgReportTypeStatusP45_3Pension 'changed from P46 for 2012 release
+            Case glng_R169_P46_PENSION_STATUS 'changed from P46 for 2012 release
                 If BuildRecordset("qryReportStatusP6Pension", blnSinglePrinter) Then
                     Dim rprStatusP46Pension As New rptstatusp46pension
                     mobjReport = rprStatusP46Pension
@@ -2638,7 +2638,7 @@ Partial Module modReports
                 End If
 
 
-            Case qgreportErLiability
+            Case glng_R170_EMPLOYER_LIABILITY
                 ' mblnErLiability is raised while the recordset is built and lowered after a
                 ' successful build.
                 mblnErLiability = True
@@ -2650,7 +2650,7 @@ Partial Module modReports
                     blnSuccess = True
                     mblnErLiability = False
                 End If
-            Case qgReportTypeMachineSeal
+            Case glng_R171_MACHINE_SEAL
                 If BuildRecordset("qryReportAddressPayslip", blnSinglePrinter) Then
                     Dim rprMachSeal As New rptMachineSeal
                     mobjReport = rprMachSeal
@@ -2659,7 +2659,7 @@ Partial Module modReports
                     blnSuccess = True
                 End If
 
-            Case qgReportTypePDVChanges
+            Case glng_R173_PDV_CHANGES
                 blnSinglePrinter = True 'used to be false - was not showing preview screen
                 If BuildRecordset("qryReportPDVChanges", blnSinglePrinter) Then
                     Dim rptPDVChanges As New rptPDVChanges
@@ -2672,8 +2672,8 @@ Partial Module modReports
             ' This export runs as the IR remittance report. ReportId and GlobalReport are
             ' overwritten on gObjReportValues and are not restored here. HMRCPaymentsExport is
             ' reset after the case ends.
-            Case qgReportTypeHMRCPayment
-                gObjReportValues.ReportId = qgreportTypeIRRemittance
+            Case glng_R190_HMRC_PAYMENTS_EXPORT
+                gObjReportValues.ReportId = glng_R82_IR_REMITTANCE
                 gObjReportValues.GlobalReport = True
                 gObjReportValues.HMRCPaymentsExport = True
                 If BuildRecordset("qryReportIRRemittance", blnSinglePrinter) Then
@@ -2968,7 +2968,7 @@ Partial Module modReports
         ' default printer is set to strPrinter and the saved paper size is applied again.
         ' strPrinter holds a name only when the saved-settings branch ran. After the WinDefPrinter
         ' branch, strPrinter is still empty and intPaperSizeAttrib is still 0.
-        If lngMajorMinorVersion <> 99 And (gObjReportValues.ReportId = qgreportSecurityPayslip Or gObjReportValues.ReportId = qgReportTypeSageSecurityPayslip) Then
+        If lngMajorMinorVersion <> 99 And (gObjReportValues.ReportId = glng_R35_SECURITY_PAYSLIPS Or gObjReportValues.ReportId = glng_R92_SAGE_SECURITY_PAYSLIP) Then
             SetWinDefaultPrinter(strPrinter, False)
             For intPrinter = 0 To objPD.PrinterSettings.PaperSizes.Count - 1
                 If intPaperSizeAttrib = objPD.PrinterSettings.PaperSizes(intPrinter).RawKind Then

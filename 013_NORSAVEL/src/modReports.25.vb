@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports NORSAVEL.clsReportValues
-Imports NORSAVEL.modEnums.qgBACSFormatEnum
+Imports VELRERIX.modEnums.qgBACSFormatEnum
 Imports VELRERIX
 Imports NORMEVEX.clsCertificateValues
 
@@ -65,7 +65,6 @@ Partial Module modReports
         Dim vstrActualProcessingDate As String = ""
         Dim vblnRecalculateParent As Boolean
         Dim vblnProceedWithRecalc As Boolean
-        Dim vauddis As New clsAuddis()
         Dim vrstData As ADODB.Recordset
         Dim vblnSortOnSortCode As Boolean
         Dim vblnHSBCPaymentReportingRequired As Boolean

@@ -469,16 +469,16 @@ ErrorTrap:
 
         Dim lngPKSection As Integer
         Dim blnSuccess As Boolean
-        Dim objCompany As clsCompany
+        Dim objCompany As VELRERIX.clsCompany
         Dim colCompanies As clsCompanys
-        Dim colReports As clsReports
+        Dim colReports As VELRERIX.clsReports
         Dim colSections As clsSections
         Dim colTaxDistricts As clsTaxDistricts
 
         On Error GoTo ErrorTrap
 
         blnSuccess = False
-        objCompany = New clsCompany
+        objCompany = New VELRERIX.clsCompany
         colSections = New clsSections
         If gobjVELRERIX.TorteTecSelectEntities("Section", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAllFields, colSections, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgsoNone) Then
 
@@ -506,7 +506,7 @@ ErrorTrap:
             .FKBankAccount = gobjGlobalData.CurrentCompany.FKBankAccount
             .FKLUBACSFileFormat = gobjGlobalData.CurrentCompany.FKLUBACSFileFormat
             .FKLUPayFrequency = gobjGlobalData.CurrentCompany.FKLUPayFrequency
-            colReports = New clsReports
+            colReports = New VELRERIX.clsReports
             blnSuccess = gobjVELRERIX.TorteTecSelectEntities("Report", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAllFields, colReports, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgsoNone)
             .FKPayslipReport = colReports.Item(1).PKReport
 

@@ -66,7 +66,7 @@ Partial Module modReports
                     'Open the pcs file for output.
                     FileOpen(mlngFreefile, rstrFilePath, OpenMode.Output)
                     'Concatenate 'UHL2B and the process date in the form yy followed by ddd to print the title record.
-                    rstrHobsDate = DateDiff(DateInterval.Day, CDate("01/01/" & Year(gObjReportValues.ProcessingDate)), gObjReportValues.ProcessingDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
+                    rstrHobsDate = DateDiff(DateInterval.Day, CDate("01/01/" & Year(gObjReportValues.ProcessingDate)), CDate(gObjReportValues.ProcessingDate), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
                     ' CDate on "01/01/" gives 1 January whichever order the culture reads day and
                     ' month. The day count is 1-based and padded to three digits, so the 36th day
                     ' of the year becomes "036".
@@ -355,10 +355,10 @@ ErrLabel:
         ' Both processing dates come from the clock at the time of writing, not from
         ' ProcessingDate. Each is yy followed by a three-digit day of the year, and the second
         ' date's day number is the first one plus three.
-        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & Yearday(Now()), 3) & " "
+        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & DatePart(DateInterval.DayOfYear, Now()), 3) & " "
 
         ' Second Processing Date
-        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & (Yearday(Now()) + 3), 3)
+        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & (DatePart(DateInterval.DayOfYear, Now()) + 3), 3)
 
         'Added Settlement Days hardcode to 0.
         rstrPCSForenote = rstrPCSForenote & "0000000"

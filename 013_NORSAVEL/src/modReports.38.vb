@@ -156,7 +156,7 @@ ErrLabel:
     End Function
     Public Function UpdateInsertStatutoryValues(ByRef rcolEOYTotals As clsEoytotals, ByVal vlngPKCompany As Integer) As Boolean
 
-      Dim lobjEOYTotal As clsEOYTotal
+      Dim lobjEOYTotal As VELRERIX.clsEOYTotal
       Dim lblnRecordMatched As Boolean
       ' Declared with one element, but months 1 to 12 are read from it, so GetMonthlyTotals has to
       ' resize it or an index error is raised.
@@ -186,7 +186,7 @@ ErrLabel:
 
           '-- if no update then insert
           If lblnRecordMatched = False Then
-            lobjEOYTotal = New clsEOYTotal
+            lobjEOYTotal = New VELRERIX.clsEOYTotal
             Call UpdateEOYTotalFromArray(lobjEOYTotal, lvarEOYTotals, lintIndex)
             ' The row copy does not set the company or month, so a new entry needs both set here
             ' before it is inserted.

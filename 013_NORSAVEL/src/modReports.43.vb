@@ -56,7 +56,7 @@ Partial Module modReports
                         ' loop carries on. The company collection is read from index 1.
                         If gobjVELRERIX.TorteTecSelectEntity("Company", .FKCompany, objCompanys) Then
                             blnRetVal = InsertReportPayAnomalyRecord(.Surname & ", " & .Forenames, .StaffNo, "Employee Deceased", _
-                                                                    objCompanys.Company(1).CompanyName, objCompanys.Company(1).ClientNumber, "")
+                                                                    objCompanys.Item(1).CompanyName, objCompanys.Item(1).ClientNumber, "")
                         End If
                     End With
                 Next

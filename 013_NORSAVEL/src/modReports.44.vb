@@ -759,19 +759,19 @@ ErrorHandler:
 
             ' Any other frequency is treated as Monthly.
             Select Case iLngPayFrequency
-                Case gePayFrequency.Weekly
+                Case modEnums.qgPayFrequencyEnum.qgPayFrequencyWeekly
                     sPayFreq = "Weekly"
                     lngStartPeriod = 1
                     lngEndPeriod = 52
-                Case gePayFrequency.TwoWeekly
+                Case modEnums.qgPayFrequencyEnum.qgPayFrequency2Weekly
                     sPayFreq = "2-weekly"
                     lngStartPeriod = 2
                     lngEndPeriod = 54
-                Case gePayFrequency.FourWeekly
+                Case modEnums.qgPayFrequencyEnum.qgPayFrequency4Weekly
                     sPayFreq = "4-weekly"
                     lngStartPeriod = 4
                     lngEndPeriod = 56
-                Case gePayFrequency.Monthly
+                Case modEnums.qgPayFrequencyEnum.qgPayFrequencyMonthly
                     sPayFreq = "Monthly"
                     lngStartPeriod = 1
                     lngEndPeriod = 12
@@ -781,7 +781,7 @@ ErrorHandler:
                     lngEndPeriod = 12
             End Select
 
-            sAction = gePayAction.Update
+            sAction = modEnums.qgPayActionEnum.qgPayActionPay
 
             If modMain.GetMostPopularPayPeriodForPayFreq(sPayFreq, lngLoop, sAction, 0) Then
                 gObjReportValues.TaxPeriodEnd = lngLoop

@@ -501,13 +501,13 @@ PopulatePayslipDeducionTable_Error:
             ' operation of its pay's last row. Salary exchange takes priority over a net pay
             ' arrangement.
             If mdrDataRow("blnSalaryExchange") = True Then
-                mobjTempPayslipPensions.PensionCalculationOperation = qgPensionCalculationCodeEnum.qgPensionCalculationSalaryExchange
+                mobjTempPayslipPensions.PensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.SalaryExchange
 
             ElseIf mdrDataRow("blnNetPayArrangement") = True Then
-                mobjTempPayslipPensions.PensionCalculationOperation = qgPensionCalculationCodeEnum.qgPensionCalculationNetPayArrangement
+                mobjTempPayslipPensions.PensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.NetPay
 
             Else
-                mobjTempPayslipPensions.PensionCalculationOperation = qgPensionCalculationCodeEnum.qgPensionCalculationDeduction
+                mobjTempPayslipPensions.PensionCalculationOperation = GalneRen.AutoEnrolment.Enums.PensionCalculationOperation.BasicRateTaxRelief
             End If
 
             mlngUnion = mlngUnion + 1

@@ -36,7 +36,7 @@ Partial Module modReports
     Private Function UpdateEOYTotalsForSelectedPeriodsx(ByVal vlngPKCompany As Long, ByVal vdblTotalTaxandNIDuethisPeriod As Double, ByVal vdblSubContractorTax As Double, ByVal vblnSetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns As Boolean, ByRef rdblHMRCTotalDue As Double, ByRef rdblAlreadyPaid As Double, ByRef rdblNowDue As Double) As Boolean
         Dim mblnReturnValue As Boolean
         Dim mobjEOYTotals As New clsEoytotals
-        Dim mobjEOYTotal As New clsEOYTotal
+        Dim mobjEOYTotal As New VELRERIX.clsEOYTotal
 
         mblnReturnValue = True
         Try
@@ -108,7 +108,7 @@ Partial Module modReports
     Private Function UpdateEOYTotalsForSelectedPeriods(ByVal vlngPKCompany As Long, ByVal vdblTotalTaxandNIDuethisPeriod As Double, ByVal vdblSubContractorTax As Double, ByVal vblnSetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns As Boolean) As Boolean
         Dim mblnReturnValue As Boolean
         Dim mobjEOYTotals As New clsEoytotals
-        Dim mobjEOYTotal As New clsEOYTotal
+        Dim mobjEOYTotal As New VELRERIX.clsEOYTotal
 
         mblnReturnValue = True
         Try
@@ -150,7 +150,7 @@ Partial Module modReports
     Private Function UpdateEOYTotalsForSelectedPeriodsOriginal(ByVal vlngPKCompany As Long, ByVal vdblTotalTaxandNIDuethisPeriod As Double, ByVal vdblSubContractorTax As Double) As Boolean
         Dim mblnReturnValue As Boolean
         Dim mobjEOYTotals As New clsEoytotals
-        Dim mobjEOYTotal As New clsEOYTotal
+        Dim mobjEOYTotal As New VELRERIX.clsEOYTotal
 
         mblnReturnValue = True
         Try
@@ -276,7 +276,7 @@ Partial Module modReports
     Private Function UpdateEOYTotalsStatutory(ByVal vlngPKCompany As Long, ByVal vlngMonthNumber As Long, ByVal vdblSMPRecovery As Double, ByVal vdblSMPNICOMP As Double, ByVal vdblOSPPRecoveryThisPeriod As Double, ByVal vdblOSPPNICompThisPeriod As Double, ByVal vdblASPPRecoveryThisPeriod As Double, ByVal vdblASPPNICompThisPeriod As Double, ByVal vdblSHPPRecoveryThisPeriod As Double, ByVal vdblSHPPNICompThisPeriod As Double, ByVal vdblSAPRecoveryThisPeriod As Double, ByVal vdblSAPNICompThisPeriod As Double) As Boolean
         Dim mblnReturnValue As Boolean
         Dim mobjEOYTotals As New clsEoytotals
-        Dim mobjEOYTotal As New clsEOYTotal
+        Dim mobjEOYTotal As New VELRERIX.clsEOYTotal
 
         mblnReturnValue = True
         Try

@@ -17,7 +17,7 @@ Partial Module modReports
     ''' </summary>
     Public Function UpdateP32ReportRun(ByVal vlngPKCompany As Integer) As Boolean
         Dim objEOYTotals As clsEoytotals
-        Dim objEoyTotal As clsEOYTotal
+        Dim objEoyTotal As VELRERIX.clsEOYTotal
 
         On Error GoTo UpdateP32ReportRun_Error
 

@@ -28,11 +28,11 @@ Partial Module modReports
         Dim lclsAutoEnrolHistorys As New clsAutoEnrolHistorys
         Dim lclsEmployeeAdditionDeductions As clsEmployeeAdditionDeductions
         Dim lclsAdditionDeductions As clsAdditionDeductions
-        Dim lclsAutoEnrolHistory As New clsAutoEnrolHistory
-        Dim lclsEmployeeAdditionDeduction As clsEmployeeAdditionDeduction
+        Dim lclsAutoEnrolHistory As New VELRERIX.clsAutoEnrolHistory
+        Dim lclsEmployeeAdditionDeduction As VELRERIX.clsEmployeeAdditionDeduction
         Dim lclsLUPayFrequencys As clsLUPayFrequencys
         Dim lclsPayHistorys As clsPayHistorys
-        Dim lclsPayHistory As clsPayHistory
+        Dim lclsPayHistory As VELRERIX.clsPayHistory
         Dim ldtmPensionEnrolmentDate As Date = #1/1/1800#
         Dim ldtmDateToCalculateCategory As Date
 

@@ -125,7 +125,7 @@ ErrHandler:
 
         ' The audit trail report uses its own dialog. Other reports show the selection form unless
         ' it is suppressed or the report is a dummy. Cancelling either dialog stops the build.
-        If gObjReportValues.ReportId = enumReporting.AuditTrail And Not vblnSuppressfrmSelection Then
+        If gObjReportValues.ReportId = glng_R59_AUDIT And Not vblnSuppressfrmSelection Then
             objFrm = New frmAuditTrail()
             With objFrm
                 .ShowDialog()
@@ -139,7 +139,7 @@ ErrHandler:
             End If
         End If
 
-        If gObjReportValues.ReportId = enumReporting.CompanyPayrollStatutoryLiability And blnProceed Then
+        If gObjReportValues.ReportId = qgReports.CompanyPayrollStatutoryLiability And blnProceed Then
             'if this is the Auto enrolment EOY report then build it using the common Process or else we have no data!
             lngLastCompany = gObjReportValues.CompanyId
             BuildStatPaymentsRS(gObjReportValues, False, gobjGlobalData.CurrentCompany.PKCompany)
@@ -334,7 +334,7 @@ ErrHandler:
 
                 gObjReportValues.TaxPeriodStart = lngPeriodStart
                 gObjReportValues.TaxPeriodEnd = lngPeriodEnd
-                gObjReportValues.ReportId = enumReporting.EmployerLiability
+                gObjReportValues.ReportId = glng_R170_EMPLOYER_LIABILITY
                 gObjReportValues.PrintPreview = blnSingleYearReport
                 gObjReportValues.TaxYear = strVarholder
 
@@ -342,13 +342,13 @@ ErrHandler:
 
             Select Case gObjReportValues.ReportId
 
-                Case enumReporting.AllP14s, enumReporting.AllP60s, enumReporting.P14sPanelAll, enumReporting.P60sPanelAll
+                Case qgReports.AllP14s, qgReports.AllP60s, qgReports.P14sPanelAll, qgReports.P60sPanelAll
 
                     ' These tables are filled before the report query is executed below.
                     PopulateP14P60Table()
 
 
-                Case enumReporting.PayslipsAll, enumReporting.PayslipsPanelAll, enumReporting.PayslipChequesAll
+                Case qgReports.PayslipsAll, qgReports.PayslipsPanelAll, qgReports.PayslipChequesAll
 
                     'no point in calling these when there are no payslips...
                     PopulatePayslipAdditionTable()
@@ -432,8 +432,8 @@ ErrHandler:
                         End If
                     End If
 
-                    If gObjReportValues.ReportId = enumReporting.PayslipsAll Or gObjReportValues.ReportId = enumReporting.PayslipsPanelAll Or
-                        gObjReportValues.ReportId = enumReporting.PayslipChequesAll Then
+                    If gObjReportValues.ReportId = qgReports.PayslipsAll Or gObjReportValues.ReportId = qgReports.PayslipsPanelAll Or
+                        gObjReportValues.ReportId = qgReports.PayslipChequesAll Then
                         ' The tax week/month column comes last so that each employee's pay periods
                         ' print in sequence.
                         strOrderBySQL = strOrderBySQL & " , lngTaxWm "
@@ -631,7 +631,7 @@ ErrHandler:
         ' The selection form is closed only when it could have been shown. The audit trail report
         ' uses its own form instead.
         If Not vblnSuppressfrmSelection And Not gObjReportValues.DummyReport Then
-            If gObjReportValues.ReportId <> enumReporting.AuditTrail Then
+            If gObjReportValues.ReportId <> glng_R59_AUDIT Then
                 objfrmSelection.Close()
                 objfrmSelection = Nothing
             End If

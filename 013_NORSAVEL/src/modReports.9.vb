@@ -1,5 +1,7 @@
 Option Explicit On
 
+Imports NORSAVEL.qgReports
+
 Partial Module modReports
 
 #Region "ReportsBrowser"

@@ -71,7 +71,7 @@ AddSubReportSortOrder_Error:
 
         On Error GoTo Err_Handler
 
-        Dim lobjCompany As clsCompany
+        Dim lobjCompany As VELRERIX.clsCompany
 
         lobjCompany = gobjGlobalData.CurrentCompany
 
@@ -79,7 +79,7 @@ AddSubReportSortOrder_Error:
         ' Report ids not listed here leave the SQL unchanged and still return True.
         Select Case vlngReportId
 
-            Case gcenumReports.reportPayslips, gcenumReports.reportNewPayrollEmployees, gcenumReports.reportStartLeaver, gcenumReports.reportAddjustmentPayments, gcenumReports.reportVariances, gcenumReports.reportEMI, gcenumReports.reportOTPLabelsPayslipsPensions
+            Case qgReports.reportPayslips, qgReports.reportNewPayrollEmployees, qgReports.reportStartLeaver, qgReports.reportAddjustmentPayments, qgReports.reportVariances, qgReports.reportEMI, qgReports.reportOTPLabelsPayslipsPensions
                 'Payslips (older), EMI Report, Variances, New Payroll Employees, Start, Leaver, Adjustment Payments and Payslip Labels,OTP Payslips
                 If Not gObjReportValues.SSRS Then
                     ' The flags are tested in this order and the first true one wins. If none is
@@ -93,7 +93,7 @@ AddSubReportSortOrder_Error:
                     End If
                 End If
 
-            Case gcenumReports.reportPayrollHistory
+            Case qgReports.reportPayrollHistory
                 'Payroll History
                 If lobjCompany.SortByCurrentTaxPeriod = True Then
                     ' Pay date is the last key so that each employee's history lists in date
@@ -106,17 +106,17 @@ AddSubReportSortOrder_Error:
                 End If
 
             ' These reports always use this fixed order, whatever the company's sort setting.
-            Case gcenumReports.reportWorkingYearToDateFT, gcenumReports.reportWorkingYearToDatePT, _
-                    gcenumReports.reportYearToDateFT, gcenumReports.reportYearToDatePT, gcenumReports.reportTimeAnalysisFTPT, gcenumReports.reportNEWYearToDateZeroReport
+            Case qgReports.reportWorkingYearToDateFT, qgReports.reportWorkingYearToDatePT, _
+                    qgReports.reportYearToDateFT, qgReports.reportYearToDatePT, qgReports.reportTimeAnalysisFTPT, qgReports.reportNEWYearToDateZeroReport
                 'Working Year - To Date Report, New Year - To Date Report, Year - To Date Report, NEW Year - to Date Zero report
                 rstrSQl = rstrSQl & " ORDER BY tblEmployee.strSurname,tblEmployee.strForenames,tblLUPayFrequency.strPayFrequency,tblPay.lngTaxWM"
 
 
-            Case gcenumReports.reportHolidayBalances, gcenumReports.reportLiverpool
+            Case qgReports.reportHolidayBalances, qgReports.reportLiverpool
                 'Employee Holiday Entitlement and Amendment Shot Test
                 rstrSQl = rstrSQl & " ORDER BY tblEmployee.PKEmployee"
 
-            Case gcenumReports.reportCUSTBLSelectWhoToPay
+            Case qgReports.reportCUSTBLSelectWhoToPay
                 'Select Who To Pay Companies Report
                 rstrSQl = rstrSQl & " ORDER BY tblCompany.lngPKCompany ASC"
 

@@ -360,6 +360,30 @@ namespace BRASAVEL
         #region Other Methods
 
         /// <summary>
+        /// Loads the company's pending submissions for one correlation ID.
+        /// </summary>
+        public bool GetRowsRTILogPendingSubmissions(ref List<DORVAVO.Lists.StoredProcedure.RTILogPendingSubmissions> rlsRTILogPendingSubmissions, int vlngFKCompany, string vstrCorrelationID)
+        {
+            bool blnRtn = true;
+            clsDALRTILog objDALRTILog = new clsDALRTILog();
+            try
+            {
+                blnRtn = objDALRTILog.SelectRowsRTILogPendingSubmissions(ref rlsRTILogPendingSubmissions, vlngFKCompany, vstrCorrelationID);
+            }
+            catch (SqlException sqlExc)
+            {
+                blnRtn = false;
+                throw sqlExc;
+            }
+            catch (Exception exc)
+            {
+                blnRtn = false;
+                throw exc;
+            }
+            return blnRtn;
+        }
+
+        /// <summary>
         /// Loads the log rows linked to company vintFK into the caller's table.
         /// </summary>
         public bool GetRowsByFKCompany(int vintFK, ref dstRTILog.tblRTILogDataTable rdtRTILog)

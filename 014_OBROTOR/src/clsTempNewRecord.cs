@@ -412,6 +412,52 @@ namespace BRASAVEL
         }
         // ***************************************************************
 
+        public Boolean GetTempNewRecordSummaryRowsByEnumProcessState(int venm,
+            ref DORVAVO.Datasets.Extended.dstxTempNewRecordsSummary.vwTempNewRecordsSummaryDataTable rdtTempNewRecordSummary)
+        {
+            bool blnSuccess = true;
+            clsDALTempNewRecord clsDALTempNewRecord = new clsDALTempNewRecord();
+            try
+            {
+                blnSuccess = clsDALTempNewRecord.SelectTempNewRecordSummaryByEnumProcessState(venm, ref rdtTempNewRecordSummary);
+            }
+            catch (SqlException exSQL)
+            {
+                blnSuccess = false;
+                throw exSQL;
+            }
+            catch (Exception exDotNET)
+            {
+                blnSuccess = false;
+                throw exDotNET;
+            }
+            return blnSuccess;
+        }
+        // ***************************************************************
+
+        public Boolean GetTempNewRecordSummaryRowsByEnumProcessStateAndWPKCompany(int venm, int lngWPKCompany,
+            ref DORVAVO.Datasets.Extended.dstxTempNewRecordsSummary.vwTempNewRecordsSummaryDataTable rdtTempNewRecordSummary)
+        {
+            bool blnSuccess = true;
+            clsDALTempNewRecord clsDALTempNewRecord = new clsDALTempNewRecord();
+            try
+            {
+                blnSuccess = clsDALTempNewRecord.SelectTempNewRecordSummaryByEnumProcessStateAndWPKCompany(venm, lngWPKCompany, ref rdtTempNewRecordSummary);
+            }
+            catch (SqlException exSQL)
+            {
+                blnSuccess = false;
+                throw exSQL;
+            }
+            catch (Exception exDotNET)
+            {
+                blnSuccess = false;
+                throw exDotNET;
+            }
+            return blnSuccess;
+        }
+        // ***************************************************************
+
         public static string GetCompanyRelatedEntityDescription(Int64 lngWFKCompany)
         {
             clsTempNewRecord clsTempNewRecord = new clsTempNewRecord();

@@ -88,6 +88,30 @@ namespace NORMEVEX
             return blnRetVal;
         }
 
+        /// <summary>
+        /// The companies of the section, in the given order.
+        /// </summary>
+        public bool PopulateCompaniesBySection(clsListBox vobjList, DORVAVO.clsEnum.enmCompanyKeyFieldsOrder venmOrder, int vintPKSection)
+        {
+            bool blnRetVal = true;
+
+            BRASAVEL.clsCompany objCompany = new BRASAVEL.clsCompany();
+            DORVAVO.Datasets.Standard.dstCompanyKeyFields.vwCompanyKeyFieldsDataTable dtbCompanyKeyFields = new DORVAVO.Datasets.Standard.dstCompanyKeyFields.vwCompanyKeyFieldsDataTable();
+
+            try
+            {
+                blnRetVal = objCompany.GetCompanyRowsForKeyFieldsBySection(ref dtbCompanyKeyFields, venmOrder, vintPKSection);
+                SetDataSource(vobjList, dtbCompanyKeyFields);
+            }
+            catch (Exception ex)
+            {
+                blnRetVal = false;
+                throw ex;
+            }
+
+            return blnRetVal;
+        }
+
         private void SetDataSource(clsListBox vobjList, DORVAVO.Datasets.Standard.dstCompanyKeyFields.vwCompanyKeyFieldsDataTable vdtbCompanyKeyFields)
         {
             vobjList.lstControl.DataSource = vdtbCompanyKeyFields;

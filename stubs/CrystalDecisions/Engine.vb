@@ -320,6 +320,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
   Public Class Group
     Public Property ConditionField As FieldDefinition
+    Public ReadOnly Property GroupOptions As New GroupOptions
+  End Class
+
+  Public Class GroupOptions
+    Public Property Condition As Integer
   End Class
 
   Public Class ReportDefinition

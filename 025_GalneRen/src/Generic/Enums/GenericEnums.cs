@@ -95,7 +95,13 @@ namespace GalneRen.Generic.Enums
         Standard = 0,
         Development = 1,
         Automatic = 2,
-        Portal = 3
+        Portal = 3,
+        // Further feature sets that callers act on as their own cases.
+        Specialist = 4,
+        FostersPort = 5,
+        FostersPortStarSuite = 6,
+        FostersStarSuite = 7,
+        FostersSelect = 8
     }
 
     /// <summary>

@@ -206,6 +206,11 @@ namespace GalneRen.Payroll.Enums
         /// Specifies a PensionSync Account.
         /// </summary>
         PensionSync = 3,
+
+        /// <summary>
+        /// Specifies a database login (never offered in the account type list).
+        /// </summary>
+        DB = 4,
     }
 
     /// <summary>

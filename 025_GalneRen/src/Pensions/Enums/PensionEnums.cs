@@ -151,7 +151,9 @@ namespace GalneRen.Pensions.Enums
          PensionPlayEarningsBasedRule,
          Employer,
          PensionProvider,
-         End_User_PensionPlan
+         End_User_PensionPlan,
+         TPT,
+         NewportCCPensions
      }
 
     public enum OptOutViaAPI

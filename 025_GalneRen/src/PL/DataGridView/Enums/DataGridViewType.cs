@@ -28,6 +28,7 @@ namespace GalneRen.PL.DataGridView.Enums
         PayrollEmployee,
         LinkedUsers,
         RedeclarationOfCompliance,
-        AEUpliftPensionsByPensionFund
+        AEUpliftPensionsByPensionFund,
+        TempNewRecord
     }
 }

@@ -1,0 +1,168 @@
+''' <summary>
+''' Reports > Pay Period > Export Journals > Sage 50 Accounts. Takes the pay frequency, the pay
+''' period range and the export folder, keeps the folder as the configuration's Sage journal path
+''' and runs the Sage Journal Export report (188) for the current company over that range.
+''' </summary>
+Public Class frmSageJournalExport
+    Inherits System.Windows.Forms.Form
+
+    Private Const mstr_MODULE_NAME As String = "frmSageJournalExport"
+
+    Private Sub frmSageJournalExport_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ShowHelp(Me)
+        End If
+    End Sub
+
+    Private Sub frmSageJournalExport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Call Initialise()
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    Private Function Initialise() As Boolean
+        On Error GoTo ErrLabel
+        Call DisplayFormIcon(Me)
+        PopulateForm()
+        Initialise = True
+        Exit Function
+
+ErrLabel:
+        With Err()
+            If UCase$(.Source) = "NORSAVEL" Then
+                .Source = mstr_MODULE_NAME & ".Initialise"
+            End If
+            Call .Raise(.Number, .Source, .Description)
+        End With
+    End Function
+
+    Private Sub PopulateForm()
+
+        On Error GoTo ErrLabel
+
+        Dim objPayFrequencys As clsLUPayFrequencys
+        Dim objPayFrequency As clsLUPayFrequency
+        Dim pstrPayFrequency As String
+
+        objPayFrequencys = New clsLUPayFrequencys
+        Call SelectLUPayFrequencyRecords(objPayFrequencys)
+
+        ' As for the MBS export, Monthly is the default unless the current employee's frequency is
+        ' in the list.
+        pstrPayFrequency = "Monthly"
+        For Each objPayFrequency In objPayFrequencys.CollectionObj
+            cboPayFrequency.Items.Add(New DataItem(objPayFrequency.PKLUPayFrequency, objPayFrequency.PayFrequency))
+            If objPayFrequency.PKLUPayFrequency = gobjGlobalData.CurrentEmployee.FKLUPayFrequency Then
+                pstrPayFrequency = objPayFrequency.PayFrequency
+            End If
+        Next
+        cboPayFrequency.Text = pstrPayFrequency
+
+        ' A single-period export of the employee's last tax period is offered.
+        txtFrom.Text = gobjGlobalData.CurrentEmployee.LastTaxWM
+        txtTo.Text = gobjGlobalData.CurrentEmployee.LastTaxWM
+
+        lblDestination.Text = gobjGlobalData.CurrentConfiguration.SageJournalPath
+
+        Exit Sub
+
+ErrLabel:
+        With Err()
+            If UCase$(.Source) = "NORSAVEL" Then
+                .Source = mstr_MODULE_NAME & ".PopulateForm"
+            End If
+            Call .Raise(.Number, .Source, .Description)
+        End With
+    End Sub
+
+    Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
+
+        On Error GoTo ErrLabel
+
+        Dim frmSF As frmSelectFolder
+
+        If lblDestination.Text <> "" Then gobjGlobalData.FilePath = lblDestination.Text
+        frmSF = New frmSelectFolder
+        With frmSF
+            .SetFileName = False
+            .ShowDialog()
+        End With
+        frmSF.Close()
+        frmSF = Nothing
+
+        lblDestination.Text = gobjGlobalData.FilePath
+
+        Exit Sub
+
+ErrLabel:
+        With Err()
+            If UCase$(.Source) = "NORSAVEL" Then
+                .Source = mstr_MODULE_NAME & ".cmdSearch_Click"
+            End If
+        End With
+        Call DisplayErrorMessage(Err())
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cmdExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExport.Click
+
+        On Error GoTo ErrLabel
+
+        'Default if only one period entered
+        If txtFrom.Text <> "" And txtTo.Text = "" Then
+            txtTo.Text = txtFrom.Text
+        End If
+
+        If txtFrom.Text = "" Or txtTo.Text = "" Then
+            Call DisplayWarningMessage("Pay Period must be entered before an export can be performed.")
+            Exit Sub
+        End If
+
+        If lblDestination.Text = "" Then
+            Call DisplayWarningMessage("Select the folder the Sage journal is exported to.")
+            Exit Sub
+        End If
+
+        ' The folder is kept on the configuration, where the export is written and where the next
+        ' export starts.
+        If gobjGlobalData.CurrentConfiguration.SageJournalPath <> lblDestination.Text Then
+            gobjGlobalData.CurrentConfiguration.SageJournalPath = lblDestination.Text
+            gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration)
+        End If
+
+        lblExporting.Text = "Exporting - Please wait..."
+        Application.DoEvents()
+
+        gObjReportValues = New clsReportValues
+        With gObjReportValues
+            .ReportId = glng_R188_SAGE_JOURNAL_EXPORT
+            .SageJournal = True
+            .GlobalReport = False
+            .CompanyId = CInt(gobjGlobalData.CurrentCompany.PKCompany)
+            .CompanyName = gobjGlobalData.CurrentCompany.CompanyName
+            .PayFrequency = cboPayFrequency.Text
+            .TaxPeriodStart = CInt(txtFrom.Text)
+            .TaxPeriodEnd = CInt(txtTo.Text)
+        End With
+        Call InitReport(gObjReportValues, Nothing)
+
+        lblExporting.Text = ""
+
+        Exit Sub
+
+ErrLabel:
+        lblExporting.Text = ""
+        With Err()
+            If UCase$(.Source) = "NORSAVEL" Then
+                .Source = mstr_MODULE_NAME & ".cmdExport_Click"
+            End If
+        End With
+        Call DisplayErrorMessage(Err())
+    End Sub
+
+End Class
