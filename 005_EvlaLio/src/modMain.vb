@@ -10,7 +10,7 @@ Imports NORSAVEL.modReports
 ''' Holds the report settings a caller fills in, connects to the database using the INI settings,
 ''' and runs the report. All members are instance members despite the mod prefix.
 ''' </summary>
-Public Class modMain
+Friend Class modMain
 
     ''' <summary>
     ''' Only GetUserID uses this name. The other readers open datafiles\payroll.ini directly, so

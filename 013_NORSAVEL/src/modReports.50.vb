@@ -52,13 +52,12 @@ Partial Module modReports
         Dim objFrmMain As frmMain
         Dim objFrmMDI As frmMDI
         Dim vblnShowWaiting As Boolean
+        Dim objReportValues As New EvlaLio.modMain
         Dim currentNodeKey As String = ""
-        ' The report runs on this program's own global data, so what it sets (FBITest, PKSection ...) is read back below.
         Dim objDestination As clsGlobalData = gobjGlobalData
 
 
         Dim objReportValues2 As New clsReportValues
-        Dim objSavedReportValues As clsReportValues
 
         vblnGo = True
         Dim TopNode As String = ""
@@ -533,6 +532,7 @@ Partial Module modReports
         If vblnGo = True And mblnReportCancelled = False Then
             vblnGo = True
 
+            With objReportValues
                 objReportValues2.GlobalReport = gObjReportValues.GlobalReport
 
                 objReportValues2.PayslipMessage = gObjReportValues.PayslipMessage
@@ -567,8 +567,10 @@ Partial Module modReports
                 End If
 
 
-                ' The report is run through SSRS with objReportValues2, not gObjReportValues.
+                ' The engine is told to run the report through SSRS. The values object is handed
+                ' to the module instance, and gObjReportValues itself is not passed.
                 objReportValues2.SSRS = True
+                .ReportValues = objReportValues2
 
 
                 objDestination.Bureau = gobjGlobalData.Bureau
@@ -591,22 +593,19 @@ Partial Module modReports
                 objDestination.TaxYear = gobjGlobalData.TaxYear
                 objDestination.PayslipNameFormat = gobjGlobalData.PayslipNameFormat
 
+                .GlobalData = objDestination
 
                 ' The report run's result is what this function returns unless the RTI step below
                 ' replaces it.
-                ' The report runs in this program: InitReportSSRS makes objReportValues2 the current report values
-                ' for the run; the caller's gObjReportValues is put back afterwards.
-                objSavedReportValues = gObjReportValues
-                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-                Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.DateSeparator = "/"
-                Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongDatePattern = "dd/MM/yyyy"
-                Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
-                vblnGo = InitReportSSRS(objReportValues2)
+                ' RunReport makes these values the program's gObjReportValues; the caller's are put back after.
+                Dim objSavedReportValues As clsReportValues = gObjReportValues
+                vblnGo = .RunReport()
                 gObjReportValues = objSavedReportValues
                 ' The pay frequency chosen during the run is copied back so the RTI step can
                 ' resolve its key.
-                gObjReportValues.PayFrequency = objReportValues2.PayFrequency
+                gObjReportValues.PayFrequency = .mObjReportValues.PayFrequency
 
+            End With
             ' Preview is switched back on after every run, so the next report starts in preview
             ' unless it is changed again.
             gObjReportValues.PrintPreview = True
@@ -764,6 +763,7 @@ Partial Module modReports
             vblnGo = False
         End If
 
+        objReportValues = Nothing
         objDestination = Nothing
         objReportValues2 = Nothing
         ' The thread culture is set back to en-GB with dd/MM/yyyy dates after every non-error run.
