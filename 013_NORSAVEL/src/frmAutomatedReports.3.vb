@@ -250,5 +250,20 @@ PROC_ERR:
 		Dirty = True
 	End Sub
 
+	Private Sub chkReport_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkEmployeeAbsenceByDate.CheckStateChanged, _
+		chkAbsenceByPayPeriod.CheckStateChanged, chkAbsenceByPayPeriodYTD.CheckStateChanged, chkAddDedAnalysis.CheckStateChanged, chkAddDedAnalysisYTD.CheckStateChanged, _
+		chkBACSList.CheckStateChanged, chkCalculationAudit.CheckStateChanged, chkCashReceiptList.CheckStateChanged, chkChequeList.CheckStateChanged, chkCoinAnalysis.CheckStateChanged, _
+		chkCompanyDivDepLocTotals.CheckStateChanged, chkCompanyDivDepLocTotalsYTD.CheckStateChanged, chkDetailedAEOs.CheckStateChanged, chkEmployeeAbsenceByType.CheckStateChanged, _
+		chkEmployeeDecrementingBalances.CheckStateChanged, chkEmployeeList.CheckStateChanged, chkEmployeeP11sCombo.CheckStateChanged, chkEmployeeP11sNIC.CheckStateChanged, _
+		chkEmployeeP11sTax.CheckStateChanged, chkIRRemittance.CheckStateChanged, chkNIYeartoDate.CheckStateChanged, chkPaymentSummary.CheckStateChanged, chkPayrollSummary.CheckStateChanged, _
+		chkPayrollSummaryYTD.CheckStateChanged, chkPayslip.CheckStateChanged, chkPensionDetails.CheckStateChanged, chkPensionDetailsYTD.CheckStateChanged, chkPensionSummary.CheckStateChanged, _
+		chkPensionSummaryYTD.CheckStateChanged, chkStatutoryYearToDate.CheckStateChanged, chkStudentLoanYeartoDate.CheckStateChanged, chkTaxYearToDate.CheckStateChanged
+		Dirty = True
+	End Sub
+
+	Private Sub cboPayPeriod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPayPeriod.SelectedIndexChanged
+		Dirty = True
+	End Sub
+
 
 End Class

@@ -488,6 +488,58 @@ ErrLabel:
         e.Cancel = blnCancel
     End Sub
 
+    Private Sub mecBFLastPIWEndDate_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles mecBFLastPIWEndDate.Enter
+        SelectMaskedEditText(mecBFLastPIWEndDate, 4)
+    End Sub
+
+    Private Sub mecBFLastPIWEndDate_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mecBFLastPIWEndDate.GotFocus
+        SelectMaskedEditText(mecBFLastPIWEndDate, 0)
+    End Sub
+
+    Private Sub mecBFLastPIWEndDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mecBFLastPIWEndDate.TextChanged
+        Dirty = True
+        If Populated Then
+            DirtyPayParam = True
+        End If
+    End Sub
+
+    Private Sub mecBFLastPIWEndDate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mecBFLastPIWEndDate.Validating
+        Dim blnCancel As Boolean = e.Cancel
+        If ValidateControl("mecBFLastPIWEndDate") = False Then
+            blnCancel = True
+        End If
+        e.Cancel = blnCancel
+    End Sub
+
+    Private Sub txtBFSSPWeeksPaid_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBFSSPWeeksPaid.Enter
+        SelectText(txtBFSSPWeeksPaid, 4)
+    End Sub
+
+    Private Sub txtBFSSPWeeksPaid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBFSSPWeeksPaid.KeyPress
+        Dim iAsc As Short
+        ' Whole weeks only: ValidDigit returns 0 for any other key, which is then not typed.
+        iAsc = ValidDigit(Asc(e.KeyChar), False, False)
+        e.KeyChar = Chr(iAsc)
+        If iAsc = 0 Then
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub txtBFSSPWeeksPaid_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBFSSPWeeksPaid.TextChanged
+        Dirty = True
+        If Populated Then
+            DirtyPayParam = True
+        End If
+    End Sub
+
+    Private Sub txtBFSSPWeeksPaid_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBFSSPWeeksPaid.Validating
+        Dim blnCancel As Boolean = e.Cancel
+        If ValidateControl("txtBFSSPWeeksPaid") = False Then
+            blnCancel = True
+        End If
+        e.Cancel = blnCancel
+    End Sub
+
     ''' <summary>
     ''' After a valid edit, a date in either scheme field ticks its matching check box.
     ''' </summary>

@@ -67,7 +67,7 @@ PROC_ERR:
         GoTo PROC_EXIT
     End Sub
 
-    Private Sub SetTALMEVIKSystemDateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetTALMEVIKSystemDateToolStripMenuItem.Click
+    Private Sub SetTALMEVIKSystemDateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetTALMEVIKSystemDateToolStripMenuItem.Click, SetQTACSystemDateToolStripMenuItem.Click
         Dim frmADD As New frmSetTALMEVIKSystemDate
         frmADD.ShowDialog()
     End Sub

@@ -193,6 +193,68 @@ Partial Friend Class frmMain
         SelectedTreeViewNode = tvwCompany.SelectedNode.Name
     End Sub
 
+    Private Sub tvwCompany_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvwCompany.NodeMouseClick
+        Try
+            tvwCompany_NodeClick(e.Node, e.Button = MouseButtons.Right)
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The right button shows the employee pop-up menu, its items set for the selected node.
+    ''' </summary>
+    Private Sub tvwCompany_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvwCompany.MouseUp
+        Try
+            If e.Button = MouseButtons.Right Then
+                EnablePopupMenus()
+                frmMDI.mnuPopupEmployee.Show(tvwCompany, e.Location)
+            End If
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A double click on an employee loads them, as the toolbar's Load Employee does.
+    ''' </summary>
+    Private Sub tvwCompany_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvwCompany.DoubleClick
+        Try
+            If EmployeeOperationAllowed() Then
+                LoadEmployee()
+            End If
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    Private Sub tvwCompany_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvwCompany.GotFocus
+        Try
+            EnablePopupMenus()
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    Private Sub cmdViewNote_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdViewNote.Click
+        Try
+            Dim frmNotes As New frmEmployeeNotes
+            frmNotes.ShowDialog()
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
+    Private Sub cmdMoreInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMoreInfo.Click
+        Try
+            Dim frmInfo As New frmMoreInfo
+            frmInfo.AdditionalPayNI = mobjAdditionalPayNI
+            frmInfo.ShowDialog()
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
     Private Sub rbBureauAdministrationError_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbBureauAdministrationError.CheckedChanged
         ChargableCheckboxEnabling()
     End Sub

@@ -442,6 +442,12 @@ Partial Public Class frmNESTNewEmployer
     ''' Standard Control Procedures
     ''***************************************************************
 
+    Private Sub frmNESTNewEmployer_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
+
+        Call Initialise()
+
+    End Sub
+
     Private Sub btnNext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnNext.Click
 
         Call NavigateWizard(GalneRen.Payroll.Enums.WizardNavigation.Next)

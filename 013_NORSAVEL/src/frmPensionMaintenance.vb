@@ -103,6 +103,11 @@
 
     Private mblnSalaryExchangeChanged As Boolean
 
+    ''' <summary>
+    ''' Set by a tax relief option's CheckedChanged, so the click that caused it does not run it again.
+    ''' </summary>
+    Private mblnTaxReliefChanged As Boolean
+
     Private mcolAEGroups As VELRERIX.clsAEGroups
 
     Private mcolPaymentSources As VELRERIX.clsPaymentSources
