@@ -256,9 +256,13 @@ Public Class frmInvoiceSelection
 
                 'Distribute invoice
                 For Each drInvoice In mlsSelectedRows 'avoid doing this code for already sent invoices (may introduce new invoice numbers but better this than duplicates)
-                    ' Only Approved invoices are distributed; any other status adds a "not
-                    ' approved" error and the loop moves on.
-                    If (drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Approved) Then
+                    ' Only Approved, Ready, PostProcessing and Dispatching invoices are
+                    ' distributed; any other status adds a "not approved" error and the loop moves
+                    ' on.
+                    If (drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Approved _
+                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Ready _
+                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.PostProcessing _
+                    Or drInvoice.Cells(dtbInvoices.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Dispatching) Then
                         ' A fresh table each time means Rows(0) below is this invoice's row, not
                         ' one left from an earlier pass.
                         dtbInvoice = New dstInvoice.tblInvoiceDataTable

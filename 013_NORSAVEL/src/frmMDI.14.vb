@@ -250,7 +250,7 @@ ErrLabel:
 
         Dim objreportValues As New clsReportValues
         With objreportValues
-            .ReportId = glng_R122_P60_PRESSURE_SEAL
+            .ReportId = glng_R162_P60_PRESSURE_SEAL
             .GlobalReport = True
         End With
 
@@ -370,7 +370,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = qgReports.P11INSURABLEEARNINGS
+            .ReportId = glng_R10_P11_NI_DEDUCTION_SHEET
             .GlobalReport = True
         End With
         InitReport(objReportValues, Nothing)
@@ -399,7 +399,7 @@ ErrLabel:
 		'Initiate the report
 		Dim objReportValues As New clsReportValues
         With objReportValues
-            .ReportId = qgReports.P11INC
+            .ReportId = glng_R11_P11_TAX_DEDUCTION_SHEET
             .GlobalReport = True
         End With
 		InitReport(objReportValues, Nothing)
@@ -1087,7 +1087,7 @@ ErrLabel:
         Dim objReportValues As New clsReportValues
         With objReportValues
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-            .ReportId = qgReports.ALLLEFTEMPLOYEES
+            .ReportId = glng_R151_LEAVER_EMPLOYEE_RECORD_CARD
         End With
         InitReport(objReportValues, Nothing)
         objReportValues = Nothing

@@ -324,7 +324,7 @@ ErrorHandler:
             ' The tax year is the first four characters of cboTaxYear, as for the remittance
             ' print.
             .TaxYear = LeftString(cboTaxYear.Text, 4)
-            .ReportId = qgReports.cyneTecTables
+            .ReportId = glng_R43_RATES
 
         End With
 
@@ -369,8 +369,7 @@ ErrorHandler:
         Else
             objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         End If
-        ' The P14 print uses the shared print-forms report id, not a P14-specific id.
-        objReport.ReportId = qgReports.qPrintForms
+        objReport.ReportId = glng_R31_P14_P60S
 
         ' 20050303 Fault 8659 - we need to call the P60 SP - this will trigger the P14 DLL
         ' which is called from the SP
@@ -426,7 +425,7 @@ ErrorHandler:
         End If
 
         '17/02/2012 - 6567
-        objReport.ReportId = qgReports.qPrintForms
+        objReport.ReportId = glng_R31_P14_P60S
 
         '20/02/2012 - Flags to say this is a duplicate print
         gobjGlobalData.DuplicateP14P60 = True
@@ -649,7 +648,7 @@ ErrorHandler:
             objReport.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         End If
         ' The printed-seal and hand-sealed P60 handlers differ only in the report id they set.
-        objReport.ReportId = glng_R91_P60
+        objReport.ReportId = glng_R162_P60_PRESSURE_SEAL
         'End SR19012006 Fault 10483 03/02/2006
         'Call the report sp
         InitReport(objReport, Nothing)
@@ -696,25 +695,25 @@ ErrorHandler:
         Select Case Index
             Case 1 '21/01/2010
                 'FBI300 - Flag empty file after run. No md, dh, ... or f
-                lclsReports.ReportId = qgReports.qTestFBI
+                lclsReports.ReportId = glng_R110_EOY_STATUS
             Case 2
                 'End of Year FBI
-                lclsReports.ReportId = qgReports.qTestEoYFbiRti
+                lclsReports.ReportId = glng_R112_P38A_STATUS
             Case 3
                 'Check FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = qgReports.qSubmitFBIRTI
+                lclsReports.ReportId = glng_R115_STATUS_P45_PART_1
             Case 4
                 'Check FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = qgReports.qViewFBIRTI
+                lclsReports.ReportId = glng_R116_STATUS_P45_PART_3
             Case 5
                 'Send FBI file
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = qgReports.qSendFBIRTI
+                lclsReports.ReportId = glng_R117_STATUS_P46
             Case 6
                 'View file sent to HMRC
                 '20/08/2012 - 7546 - Multiple Companies
@@ -722,13 +721,13 @@ ErrorHandler:
                 ' ReportId is assigned only when this folder exists on the local machine.
                 ' Otherwise the case changes nothing beyond MultiCompany.
                 If System.IO.Directory.Exists("C:\TALMEVIK Developer") Then
-                    lclsReports.ReportId = qgReports.qCheckFBISent
+                    lclsReports.ReportId = glng_R165_P46_EX_PAT_STATUS
                 End If
             Case 7
                 'Response Checker Software
                 '20/08/2012 - 7546 - Multiple Companies
                 lclsReports.MultiCompany = True
-                lclsReports.ReportId = qgReports.hmrcResponseChecker
+                lclsReports.ReportId = glng_R169_P46_PENSION_STATUS
             Case 8
                 'FBI WP
                 If strNodeName.Substring(0, 3) = "Emp" Then

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Reports > Pay Period > Export Journals > Sage 50 Accounts. Takes the pay frequency, the pay
 ''' period range and the export folder, keeps the folder as the configuration's Sage journal path
-''' and runs the Sage Journal Export report (188) for the current company over that range.
+''' and runs the GL export (66) for the current company over that range, with Sage50Export set so
+''' that deductions are exported negative, as Sage 50 takes them.
 ''' </summary>
 Public Class frmSageJournalExport
     Inherits System.Windows.Forms.Form
@@ -140,7 +141,7 @@ ErrLabel:
 
         gObjReportValues = New clsReportValues
         With gObjReportValues
-            .ReportId = glng_R188_SAGE_JOURNAL_EXPORT
+            .ReportId = glng_R66_GL_EXPORT
             .SageJournal = True
             .GlobalReport = False
             .CompanyId = CInt(gobjGlobalData.CurrentCompany.PKCompany)
@@ -149,7 +150,9 @@ ErrLabel:
             .TaxPeriodStart = CInt(txtFrom.Text)
             .TaxPeriodEnd = CInt(txtTo.Text)
         End With
+        gobjGlobalData.Sage50Export = True
         Call InitReport(gObjReportValues, Nothing)
+        gobjGlobalData.Sage50Export = False
 
         lblExporting.Text = ""
 

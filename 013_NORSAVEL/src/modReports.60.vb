@@ -308,8 +308,6 @@ Friend Enum qgReports
     vbErrorReportNoErrors
     vbEROGIReports
     qgReportFileDHS01
-    P11INSURABLEEARNINGS
-    P11INC
     MESSAGESTATUSREPORT
     SUBMISSIONAUDITREPORT
     SUBMISSIONCONFIRMATIONREPORT
@@ -318,19 +316,9 @@ Friend Enum qgReports
     EMPLOYERPAYMENTREPORT
     PRECISIONPACKAGEERRORLOG
     PENSIONSUBEXPORTSPREADSHEET
-    ALLLEFTEMPLOYEES
-    cyneTecTables
-    qPrintForms
     qEndOfYear
     qeoytotals
     qEndOfYearSummary
-    qTestFBI
-    qTestEoYFbiRti
-    qSubmitFBIRTI
-    qViewFBIRTI
-    qSendFBIRTI
-    qCheckFBISent
-    hmrcResponseChecker
 End Enum
 
 Partial Module modReports

@@ -33,7 +33,10 @@ namespace GalneRen.Invoicing.Enums
         Cancelled = 7,
         Credited = 8,
         Interim = 9,
-        GeneratedForCorrectionOnly = 10
+        GeneratedForCorrectionOnly = 10,
+        Ready = 11,
+        PostProcessing = 12,
+        Dispatching = 13
     }
 
     /// <summary>
