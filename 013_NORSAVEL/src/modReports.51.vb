@@ -24,6 +24,7 @@ Partial Module modReports
     ''' </summary>
     Public Function GenerateInvoiceReport(ByVal vlngPKInvoice As Integer, ByVal venmReportAction As GalneRen.Reports.Enums.ReportAction, ByVal rlsMessage As Generic.List(Of GalneRen.Generic.clsMessage)) As Object
 
+        Dim mobjReportFunctions As New EvlaLio.modMain
         Dim mblnProcessOK As Boolean = True
         Dim mdstInvoice As dstInvoice.tblInvoiceDataTable
         Dim mdrInvoice As dstInvoice.tblInvoiceRow
@@ -105,6 +106,7 @@ Partial Module modReports
                 ' "INV" + "0042" + "" gives "INV0042". It is used in the PDF path and in the email
                 ' subject.
                 mstrInvoiceRef = mdrInvoice.strInvoicePrefix & mdrInvoice.strInvoiceNumber & mdrInvoice.strInvoiceSuffix
+                With mobjReportFunctions
 
                     If venmReportAction = GalneRen.Reports.Enums.ReportAction.Print Then
                         mobjReportValues.PrintPreview = False
@@ -133,6 +135,9 @@ Partial Module modReports
 
                     mobjReportValues.SSRS = True
 
+                    ' ReportValues and GlobalData must both be assigned before RunReport.
+                    .ReportValues = mobjReportValues
+
                     ' The report runs on the application-wide gobjGlobalData, so it uses the same user,
                     ' company, printer, paper and tax year context.
                     mobjGlobalData.Bureau = gobjGlobalData.Bureau
@@ -154,12 +159,13 @@ Partial Module modReports
 
                     mobjGlobalData.TaxYear = gobjGlobalData.TaxYear
 
+                    .GlobalData = mobjGlobalData
+
                     ' The export has to finish before the email loop, because each email attaches
                     ' the file at mstrPath.
-                    ' The report runs in this program with mobjReportValues; the caller's gObjReportValues
-                    ' is put back afterwards.
+                    ' RunReport makes mobjReportValues the program's gObjReportValues; the caller's are put back after.
                     objSavedReportValues = gObjReportValues
-                    InitReportSSRS(mobjReportValues)
+                    .RunReport()
                     gObjReportValues = objSavedReportValues
 
                     If venmReportAction = GalneRen.Reports.Enums.ReportAction.Email Then
@@ -182,6 +188,7 @@ Partial Module modReports
 
                     End If
 
+                End With
 
                 ' A single failed email stops the invoice being marked as sent, even if other
                 ' contacts received it. A preview never changes the status.
