@@ -6,8 +6,11 @@ Imports Xunit
 
 ''' <summary>
 ''' The rules that the forms' field handlers put in force on leaving a field or on an edit, as the
-''' events reach them. With no SQL Server the forms load empty (the load reports the failure).
+''' events reach them. With no SQL Server the forms load empty (the load reports the failure). The
+''' program's state is global (gobjGlobalData): the classes that set it share one collection, so
+''' they run one at a time.
 ''' </summary>
+<Collection("Program state")>
 Public Class HandlerTests
 
     Shared Sub New()

@@ -14,6 +14,7 @@ Imports Xunit
 ''' the header data, the IR header, the employment figures, then the IRmark worked out over the
 ''' text and written into it; and the field checks the FPS validation rests on.
 ''' </summary>
+<Collection("Program state")>
 Public Class RTITests
 
     Private Const FPS_NAMESPACE As String = "http://www.govtalk.gov.uk/taxation/PAYE/RTI/FullPaymentSubmission/17-18/1"

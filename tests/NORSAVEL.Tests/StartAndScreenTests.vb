@@ -8,6 +8,7 @@ Imports Xunit
 ''' The start of the program, and the screens that work on data handed to them rather than read from
 ''' SQL Server: the DEO (CMEC) export and the tax rates.
 ''' </summary>
+<Collection("Program state")>
 Public Class StartAndScreenTests
 
     Shared Sub New()
