@@ -28,7 +28,7 @@ Public Class RTITests
         gobjGlobalData.FBIType = qgFBIType.qgFBI_RTI_FPS
         ' ReturnIRMark and CompressEmployees keep their working files in the program's xml folder,
         ' which they name "xml" and "XML": one folder on Windows, so here the second name links to it.
-        Dim strProgram As String = NORSAVEL.My.Application.Info.DirectoryPath
+        Dim strProgram As String = AppDomain.CurrentDomain.BaseDirectory
         Directory.CreateDirectory(Path.Combine(strProgram, "xml"))
         If Not Directory.Exists(Path.Combine(strProgram, "XML")) Then
             Process.Start("ln", "-s xml """ & Path.Combine(strProgram, "XML") & """").WaitForExit()

@@ -3,7 +3,10 @@ Imports System.Windows.Forms
 Imports NORSAVEL
 Imports Xunit
 
-''' <summary>Runs alone: the other test classes set the program's gobjGlobalData as they start.</summary>
+''' <summary>
+''' Runs alone: the other test classes set the program's gobjGlobalData as they start. The folder is
+''' the test's own: the program's My.Application.Info names whichever assembly first asks for it.
+''' </summary>
 <CollectionDefinition("ReportBridge", DisableParallelization:=True)>
 Public Class ReportBridgeCollection
 End Class
@@ -24,7 +27,7 @@ Public Class ReportBridgeTests
         gobjGlobalData = New clsGlobalData With {.CurrentCompany = New VELRERIX.clsCompany With {.PKCompany = 7},
             .CurrentVariant = New VELRERIX.clsVariant, .CurrentConfiguration = New VELRERIX.clsConfiguration}
         gObjReportValues = New clsReportValues
-        Dim strData As String = Path.Combine(NORSAVEL.My.Application.Info.DirectoryPath, "datafiles")
+        Dim strData As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "datafiles")
         Directory.CreateDirectory(strData)
         File.WriteAllLines(Path.Combine(strData, "payroll.ini"),
                            {"[Database]", "Datasource=127.0.0.1", "DatabaseName=BRIDGE1718", "UserID=sa", "ConnectionTimeout=2"})
