@@ -308,7 +308,7 @@ Public Class LoadingPanel
 
     ''' <summary>
     ''' ErrorList must be assigned first, because Where on Nothing throws ArgumentNullException.
-    ''' Precedence runs Error or Exception, then Warning, then Information. A list with none of
+    ''' Precedence runs Error or Critical, then Warning, then Information. A list with none of
     ''' these, including an empty list, falls through to processComplete, with the title as the
     ''' first message and the other two blank.
     ''' </summary>
@@ -318,7 +318,7 @@ Public Class LoadingPanel
         ' Each count enumerates the whole list again.
         Dim intWarningCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Warning).Count()
         Dim intInformationCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Information).Count()
-        Dim intExceptionCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Error).Count()
+        Dim intExceptionCount As Integer = m_ErrorList.Where(Function(objMessage) objMessage.MessageType = clsEnum.enmMessageType.Critical).Count()
         ' If errors appear or an exception occurs, display error panel
         If intErrorCount > 0 Then DisplayErrorPanel(strMessageTitle) Else If intExceptionCount > 0 Then DisplayErrorPanel(strMessageTitle) Else If intWarningCount > 0 Then DisplayWarningPanel(strMessageTitle) Else If intInformationCount > 0 Then DisplayInformationPanel(strMessageTitle) Else processComplete(strMessageTitle, "", "")
     End Sub

@@ -579,9 +579,9 @@ Partial Friend Class frmCSVEmployeeImport
                                 If objCurrentEmployeeObj.LastPayWM = 0 And objCurrentEmployeeObj.LastTaxWM = 0 Then
                                     objCurrentEmployeeObj.LastPayStatus = 0
                                 End If
-                                ' A row waiting with SyncToPortal is moved to Ready before
-                                ' saving. Invalid rows are not saved, so they keep their
-                                ' status.
+                                ' A row already sent to the portal is marked to be sent as
+                                ' an update before saving. Invalid rows are not saved, so
+                                ' they keep their status.
                                 If objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then objCurrentEmployeeObj.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                                 ' The created counter counts only successful inserts.

@@ -14,7 +14,7 @@ Friend Class frmConfigureEmailMessage
     Inherits System.Windows.Forms.Form
 
     Private Const mstr_MODULE_NAME As String = "frmConfigureEmailMessage"
-    Private Const mstrNORSAVEL As String = "NORSAVEL"
+    Private Const mstrNORSAVEL As String = gstr_PROJECT_NAME
     Const mbln_DEBUG_MODE As Boolean = False
 
     Private Const mstr_DATE_MASK As String = "##/##/####"

@@ -113,8 +113,8 @@ ErrHandler:
         Me.lblProcessRecordsFromPortal.Visible = False
         Me.chkProcessPortalUpdates.Visible = False
 
-        ' The portal option is shown only for the PayrollAndHR feature set on a non-production
-        ' variant. Its stored value is still loaded and saved when it is hidden.
+        ' The portal option is shown only for the Portal feature set on a variant other than
+        ' TALMEVIK. Its stored value is still loaded and saved when it is hidden.
         If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal And gobjGlobalData.CurrentVariant.VariantType <> GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
             Me.lblProcessRecordsFromPortal.Visible = True
             Me.chkProcessPortalUpdates.Visible = True

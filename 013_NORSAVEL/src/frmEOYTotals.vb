@@ -760,7 +760,8 @@ ReturnEOYTotalObjectByMonth_Err:
         End If
 
 
-        ' Only a row in the Inserted state moves to Updated. Any other status is left as it is.
+        ' Only a row already sent to the portal is marked to be sent as an update. Any other status
+        ' is left as it is.
         If objEOYTotal.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
             objEOYTotal.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If

@@ -9,8 +9,6 @@ Imports System.Data.SqlClient
 Friend Class frmEmailPayslips
 #Region "Class Member Variables"
     Private Const mstr_MODULE_NAME As String = "frmEmailPayslips"
-    ' The payslip report used whenever payslips are emailed or exported.
-    Private Const mlng_EMAIL_PAYSLIP_REPORT As Integer = 195
     Private mblnPopulated As Boolean
     Private mlngLastMsgTxtWithFocus As Integer
     Private mstrConnection As String = gobjGlobalData.ConnectionString
@@ -615,10 +613,10 @@ Friend Class frmEmailPayslips
                 lrowEmployee.Cells("Status").Value = "Generating Payslip..."
                 Application.DoEvents()
 
-                lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, CInt(lrowEmployee.Cells("lngPKEmployee").Value), lstrSurname & "-" & lstrForenames, CStr(lrowEmployee.Cells("strStaffNo").Value & ""), mlng_EMAIL_PAYSLIP_REPORT, menmPayFrequency, CStr(mintPeriodFrom), CStr(mintPeriodTo))
+                lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, CInt(lrowEmployee.Cells("lngPKEmployee").Value), lstrSurname & "-" & lstrForenames, CStr(lrowEmployee.Cells("strStaffNo").Value & ""), glng_R195_SSRS_SAGE_SELF_SEAL_PAYSLIP_BOXED, menmPayFrequency, CStr(mintPeriodFrom), CStr(mintPeriodTo))
                 lstrPath = lstrDirectory & lstrFileName
 
-                GeneratePDFExport(lstrPath, mlng_EMAIL_PAYSLIP_REPORT, cboPayFrequency.Text, mintPeriodFrom, mintPeriodTo, gobjGlobalData.CurrentCompany.PKCompany, CInt(lrowEmployee.Cells("lngPKEmployee").Value), radSendAll.Checked)
+                GeneratePDFExport(lstrPath, glng_R195_SSRS_SAGE_SELF_SEAL_PAYSLIP_BOXED, cboPayFrequency.Text, mintPeriodFrom, mintPeriodTo, gobjGlobalData.CurrentCompany.PKCompany, CInt(lrowEmployee.Cells("lngPKEmployee").Value), radSendAll.Checked)
 
                 If IO.File.Exists(lstrPath) Then
                     If chkPasswordProtect.Checked And CStr(lrowEmployee.Cells("strEmployeePassword").Value & "") <> "" Then
@@ -680,9 +678,9 @@ Friend Class frmEmailPayslips
         Next
         Application.DoEvents()
 
-        lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, "", "", mlng_EMAIL_PAYSLIP_REPORT, menmPayFrequency, CStr(mintPeriodFrom), CStr(mintPeriodTo))
+        lstrFileName = BRASAVEL.Classes.Functions.clsReport.GetPDFFileName(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentCompany.ClientNumber, gobjGlobalData.CurrentCompany.CompanyName, 0, "", "", glng_R195_SSRS_SAGE_SELF_SEAL_PAYSLIP_BOXED, menmPayFrequency, CStr(mintPeriodFrom), CStr(mintPeriodTo))
         lstrPath = lstrDirectory & lstrFileName
-        GeneratePDFExport(lstrPath, mlng_EMAIL_PAYSLIP_REPORT, cboPayFrequency.Text, mintPeriodFrom, mintPeriodTo, gobjGlobalData.CurrentCompany.PKCompany, 0, radSendAll.Checked)
+        GeneratePDFExport(lstrPath, glng_R195_SSRS_SAGE_SELF_SEAL_PAYSLIP_BOXED, cboPayFrequency.Text, mintPeriodFrom, mintPeriodTo, gobjGlobalData.CurrentCompany.PKCompany, 0, radSendAll.Checked)
 
         If Not IO.File.Exists(lstrPath) Then
             For Each lrowEmployee In dgvEmailEmployees.Rows

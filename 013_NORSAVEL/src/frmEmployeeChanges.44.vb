@@ -373,29 +373,15 @@ ErrLabel:
     End Sub
 
     ''' <summary>
-    ''' Turns a pay frequency name from the LUPayFrequency table into its qgPayFrequencyEnum value;
-    ''' an unknown name gives qgPayFrequencyNone.
+    ''' Turns a pay frequency name from the LUPayFrequency table into its qgPayFrequencyEnum value
+    ''' (GalneRen's PayFrequency has the same numbers); an unknown name gives qgPayFrequencyNone.
     ''' </summary>
     Private Sub ReturnPayFreqAsEnum(ByVal vstrPayFrequency As String, ByRef rlngPayFrequency As Integer)
 
-        Select Case UCase(Trim(vstrPayFrequency))
-            Case "MONTHLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyMonthly
-            Case "WEEKLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyWeekly
-            Case "2-WEEKLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequency2Weekly
-            Case "4-WEEKLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequency4Weekly
-            Case "QUARTERLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyQuarterly
-            Case "HALF-YEARLY"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyHalfYearly
-            Case "ANNUAL"
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyAnnually
-            Case Else
-                rlngPayFrequency = qgPayFrequencyEnum.qgPayFrequencyNone
-        End Select
+        Dim enmPayFrequency As GalneRen.Payroll.Enums.PayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone
+
+        Call New GalneRen.Payroll.clsPayFrequency().GetPayFrequencyEnumFromDescription(vstrPayFrequency, True, enmPayFrequency)
+        rlngPayFrequency = enmPayFrequency
 
     End Sub
 

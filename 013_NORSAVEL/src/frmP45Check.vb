@@ -443,7 +443,7 @@ ErrLabel:
                             Case qgPayFrequencyEnum.qgPayFrequencyMonthly
                                 .SelectedIndex = 0 '---Monthly
 
-                            ' Quarterly, annual, irregular and cumulative payrolls are checked as
+                            ' Quarterly, annual, unset and half-yearly payrolls are checked as
                             ' Monthly.
                             Case qgPayFrequencyEnum.qgPayFrequencyQuarterly, _
                                  qgPayFrequencyEnum.qgPayFrequencyAnnually, _

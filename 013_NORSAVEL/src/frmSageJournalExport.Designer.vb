@@ -31,12 +31,8 @@ Partial Class frmSageJournalExport
         Me.txtFrom = New System.Windows.Forms.TextBox
         Me.cboPayFrequency = New System.Windows.Forms.ComboBox
         Me.lblPayFrequency = New System.Windows.Forms.Label
-        Me.grpFileLocation = New System.Windows.Forms.GroupBox
-        Me.lblDestination = New System.Windows.Forms.Label
-        Me.cmdSearch = New System.Windows.Forms.Button
         Me.lblExporting = New System.Windows.Forms.Label
         Me.grpPayPeriod.SuspendLayout()
-        Me.grpFileLocation.SuspendLayout()
         Me.SuspendLayout()
         '
         'cmdClose
@@ -123,37 +119,6 @@ Partial Class frmSageJournalExport
         Me.lblPayFrequency.TabIndex = 62
         Me.lblPayFrequency.Text = "Select Pay Frequency"
         '
-        'grpFileLocation
-        '
-        Me.grpFileLocation.Controls.Add(Me.lblDestination)
-        Me.grpFileLocation.Controls.Add(Me.cmdSearch)
-        Me.grpFileLocation.ForeColor = System.Drawing.SystemColors.InfoText
-        Me.grpFileLocation.Location = New System.Drawing.Point(14, 195)
-        Me.grpFileLocation.Name = "grpFileLocation"
-        Me.grpFileLocation.Size = New System.Drawing.Size(340, 55)
-        Me.grpFileLocation.TabIndex = 30
-        Me.grpFileLocation.TabStop = False
-        Me.grpFileLocation.Text = "Export Folder"
-        '
-        'lblDestination
-        '
-        Me.lblDestination.BackColor = System.Drawing.SystemColors.Info
-        Me.lblDestination.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblDestination.Location = New System.Drawing.Point(8, 22)
-        Me.lblDestination.Name = "lblDestination"
-        Me.lblDestination.Size = New System.Drawing.Size(280, 20)
-        Me.lblDestination.TabIndex = 0
-        '
-        'cmdSearch
-        '
-        Me.cmdSearch.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmdSearch.Location = New System.Drawing.Point(294, 18)
-        Me.cmdSearch.Name = "cmdSearch"
-        Me.cmdSearch.Size = New System.Drawing.Size(38, 28)
-        Me.cmdSearch.TabIndex = 1
-        Me.cmdSearch.Text = "..."
-        Me.cmdSearch.UseVisualStyleBackColor = True
-        '
         'lblExporting
         '
         Me.lblExporting.AutoSize = True
@@ -170,7 +135,6 @@ Partial Class frmSageJournalExport
         Me.CancelButton = Me.cmdClose
         Me.ClientSize = New System.Drawing.Size(368, 335)
         Me.Controls.Add(Me.lblExporting)
-        Me.Controls.Add(Me.grpFileLocation)
         Me.Controls.Add(Me.lblPayFrequency)
         Me.Controls.Add(Me.cboPayFrequency)
         Me.Controls.Add(Me.grpPayPeriod)
@@ -182,7 +146,6 @@ Partial Class frmSageJournalExport
         Me.Text = "Export Journals to Sage 50 Accounts"
         Me.grpPayPeriod.ResumeLayout(False)
         Me.grpPayPeriod.PerformLayout()
-        Me.grpFileLocation.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -196,8 +159,5 @@ Partial Class frmSageJournalExport
     Friend WithEvents txtFrom As System.Windows.Forms.TextBox
     Friend WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
     Friend WithEvents lblPayFrequency As System.Windows.Forms.Label
-    Friend WithEvents grpFileLocation As System.Windows.Forms.GroupBox
-    Friend WithEvents lblDestination As System.Windows.Forms.Label
-    Friend WithEvents cmdSearch As System.Windows.Forms.Button
     Friend WithEvents lblExporting As System.Windows.Forms.Label
 End Class

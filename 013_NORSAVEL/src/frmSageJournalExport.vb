@@ -1,8 +1,7 @@
 ''' <summary>
-''' Reports > Pay Period > Export Journals > Sage 50 Accounts. Takes the pay frequency, the pay
-''' period range and the export folder, keeps the folder as the configuration's Sage journal path
-''' and runs the GL export (66) for the current company over that range, with Sage50Export set so
-''' that deductions are exported negative, as Sage 50 takes them.
+''' Reports > Pay Period > Export Journals > Sage 50 Accounts. Takes the pay frequency and the pay
+''' period range and runs the GL export (66) for the current company over that range, with
+''' Sage50Export set so that deductions are exported negative, as Sage 50 takes them.
 ''' </summary>
 Public Class frmSageJournalExport
     Inherits System.Windows.Forms.Form
@@ -65,8 +64,6 @@ ErrLabel:
         txtFrom.Text = gobjGlobalData.CurrentEmployee.LastTaxWM
         txtTo.Text = gobjGlobalData.CurrentEmployee.LastTaxWM
 
-        lblDestination.Text = gobjGlobalData.CurrentConfiguration.SageJournalPath
-
         Exit Sub
 
 ErrLabel:
@@ -76,34 +73,6 @@ ErrLabel:
             End If
             Call .Raise(.Number, .Source, .Description)
         End With
-    End Sub
-
-    Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
-
-        On Error GoTo ErrLabel
-
-        Dim frmSF As frmSelectFolder
-
-        If lblDestination.Text <> "" Then gobjGlobalData.FilePath = lblDestination.Text
-        frmSF = New frmSelectFolder
-        With frmSF
-            .SetFileName = False
-            .ShowDialog()
-        End With
-        frmSF.Close()
-        frmSF = Nothing
-
-        lblDestination.Text = gobjGlobalData.FilePath
-
-        Exit Sub
-
-ErrLabel:
-        With Err()
-            If UCase$(.Source) = "NORSAVEL" Then
-                .Source = mstr_MODULE_NAME & ".cmdSearch_Click"
-            End If
-        End With
-        Call DisplayErrorMessage(Err())
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -122,18 +91,6 @@ ErrLabel:
         If txtFrom.Text = "" Or txtTo.Text = "" Then
             Call DisplayWarningMessage("Pay Period must be entered before an export can be performed.")
             Exit Sub
-        End If
-
-        If lblDestination.Text = "" Then
-            Call DisplayWarningMessage("Select the folder the Sage journal is exported to.")
-            Exit Sub
-        End If
-
-        ' The folder is kept on the configuration, where the export is written and where the next
-        ' export starts.
-        If gobjGlobalData.CurrentConfiguration.SageJournalPath <> lblDestination.Text Then
-            gobjGlobalData.CurrentConfiguration.SageJournalPath = lblDestination.Text
-            gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration)
         End If
 
         lblExporting.Text = "Exporting - Please wait..."
