@@ -130,6 +130,11 @@ ErrSection:
         End With
     End Function
 
+    Function Yearday(ByVal vdatDate As Date) As Integer
+        ' The day of the year, 1 for 1 January.
+        Yearday = DatePart(DateInterval.DayOfYear, vdatDate)
+    End Function
+
     Function IsDateWithinTaxYear(ByVal vstrTaxYear As String, ByVal vdtmDateToCheck As Date) As Boolean
         Dim dtmTYStart As Date
         Dim dtmTYEnd As Date

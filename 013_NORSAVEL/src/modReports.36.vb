@@ -86,10 +86,10 @@ Partial Module modReports
 
                         ' The first date is the two-digit year and three-digit day of the year,
                         ' the second is that day plus three. For day 45 they read "045" and "048".
-                        strTitleLine = strTitleLine & "HDR1A" & VB.Right("000000" & gobjGlobalData.CurrentCompany.APACSBACSNumber, 6) & "S  1" & strBacsNo & UCase(gObjReportValues.SubmissionNo) & VB.Right("0000" & gObjReportValues.SectionNumber, 4) & VB.Right("0000" & gObjReportValues.SequenceNumber, 4) & VB.Space(7) & VB.Right(VB.Year(Now), 2) & VB.Right("000" & CInt(DatePart(DateInterval.DayOfYear, Now)), 3) & " " & VB.Right(VB.Year(Now), 2) & VB.Right("000" & DatePart(DateInterval.DayOfYear, Now) + 3, 3) & "0000000" & VB.Space(20) & vbNewLine
+                        strTitleLine = strTitleLine & "HDR1A" & VB.Right("000000" & gobjGlobalData.CurrentCompany.APACSBACSNumber, 6) & "S  1" & strBacsNo & UCase(gObjReportValues.SubmissionNo) & VB.Right("0000" & gObjReportValues.SectionNumber, 4) & VB.Right("0000" & gObjReportValues.SequenceNumber, 4) & VB.Space(7) & VB.Right(VB.Year(Now), 2) & VB.Right("000" & CInt(Yearday(Now)), 3) & " " & VB.Right(VB.Year(Now), 2) & VB.Right("000" & Yearday(Now) + 3, 3) & "0000000" & VB.Space(20) & vbNewLine
                         strTitleLine = strTitleLine & "HDR2F0040000100" & VB.Space(35) & "00" & VB.Space(28) & vbNewLine
 
-                        strTitleLine = strTitleLine & "UHL1 " & VB.Right(VB.Year(gObjReportValues.ProcessingDate), 2) & VB.Right("000" & CInt(DatePart(DateInterval.DayOfYear, CDate(gObjReportValues.ProcessingDate))), 3) & "999999    000000001 DAILY  004               " & Left(UCase(gObjReportValues.Reference) & Space(25), 25)
+                        strTitleLine = strTitleLine & "UHL1 " & VB.Right(VB.Year(gObjReportValues.ProcessingDate), 2) & VB.Right("000" & CInt(Yearday(gObjReportValues.ProcessingDate)), 3) & "999999    000000001 DAILY  004               " & Left(UCase(gObjReportValues.Reference) & Space(25), 25)
 
                         PrintLine(mlngFreefile, strTitleLine)
 

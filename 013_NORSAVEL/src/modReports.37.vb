@@ -355,10 +355,10 @@ ErrLabel:
         ' Both processing dates come from the clock at the time of writing, not from
         ' ProcessingDate. Each is yy followed by a three-digit day of the year, and the second
         ' date's day number is the first one plus three.
-        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & DatePart(DateInterval.DayOfYear, Now()), 3) & " "
+        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & Yearday(Now()), 3) & " "
 
         ' Second Processing Date
-        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & (DatePart(DateInterval.DayOfYear, Now()) + 3), 3)
+        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & (Yearday(Now()) + 3), 3)
 
         'Added Settlement Days hardcode to 0.
         rstrPCSForenote = rstrPCSForenote & "0000000"

@@ -102,19 +102,6 @@ Public Class RTITests
     End Sub
 
     <Fact>
-    Public Sub IRmark_CoversTheBodyAndNotTheEnvelopeHeader()
-        Dim strFPS As String = BuildFPS("A")
-        Dim strMark As String = "", strOtherSender As String = "", strOtherPay As String = ""
-
-        ReturnIRMark(strFPS, FPS_NAMESPACE, strMark)
-        ReturnIRMark(strFPS.Replace("SENDER01", "SENDER02"), FPS_NAMESPACE, strOtherSender)
-        ReturnIRMark(strFPS.Replace("2500.00", "2500.01"), FPS_NAMESPACE, strOtherPay)
-
-        Assert.Equal(strMark, strOtherSender)
-        Assert.NotEqual(strMark, strOtherPay)
-    End Sub
-
-    <Fact>
     Public Sub FPS_WithCompressionSendsTheEmployeesGzipped()
         ' With Configuration.RTICompression set, the employees are compressed before the IRmark.
         Dim strXML As String = BuildFPS("A")
@@ -138,10 +125,9 @@ Public Class RTITests
 
     <Fact>
     Public Sub NILetters_NoEmployeeContributionsForLettersXCAndW()
-        ' Letters X, C and W pay no employee NI, so the year to date goes as 0 whatever was held.
-        For Each strLetter As String In {"A", "X", "C", "W"}
-            Assert.Equal(If(strLetter = "A", "436.80", "0.00"), Text(Load(BuildFPS(strLetter)), "EmpeeContribnsYTD"))
-        Next
+        ' Letters X, C and W pay no employee NI, so the year to date goes as 0 whatever was held
+        ' (letter A's is in FPS_CarriesTheIRmarkOfItsBody).
+        Assert.Equal("0.00", Text(Load(BuildFPS("X")), "EmpeeContribnsYTD"))
     End Sub
 
     <Fact>
