@@ -274,33 +274,64 @@ Public Module modEnums
         qgBatchInputTypeAdditionAmount
         qgBatchInputTypeDeductionAmount
         qgBatchInputTypeOther
-        ' Further members that callers act on.
-        qgBatchInputPayWeek
-        qgBatchInputEEMEC
-        qgBatchInputNone
-        qgBatchInputHours
-        qgBatchInputHoliday
-        qgBatchInputTaxCode
-        qgBatchInputCTB
-        qgBatchInputSortCode
-        qgBatchInputAccountNo
-        qgBatchInputPayRate
-        qgBatchInputPayRatePayOnly
-        qgBatchInputBillingRate
-        qgBatchInputPayHolidayPay
-        qgBatchInputHolidayDay
-        qgBatchInputPayRateWeekly
-        qgBatchInputBasicPay
-        qgBatchInputNoWksPay
-        qgBatchInputPayslipMsg
-        qgBatchInputTopUpHolPay
         qgBatchInputTypeAD
+        ' Further members that callers act on. These are the stored lngBatchExtraInputType codes
+        ' (enumTempBatchInputTypes below), not positions after the members above.
+        qgBatchInputPayWeek = enumTempBatchInputTypes.TaxWM
+        qgBatchInputEEMEC = enumTempBatchInputTypes.PensionRefunds
+        qgBatchInputNone = enumTempBatchInputTypes.EmployeeNumber
+        qgBatchInputHours = enumTempBatchInputTypes.BasicPayHours
+        qgBatchInputOther = enumTempBatchInputTypes.HolidayHours ' HOLHOURS, held in Amount
+        qgBatchInputHoliday = 3 ' HOL HOURS, held in Hours
+        qgBatchInputTaxCode = enumTempBatchInputTypes.TaxCode
+        qgBatchInputCTB = enumTempBatchInputTypes.W1M1
+        qgBatchInputSortCode = enumTempBatchInputTypes.SortCode
+        qgBatchInputAccountNo = enumTempBatchInputTypes.BankAccNum
+        qgBatchInputPayRate = enumTempBatchInputTypes.HourlyRate
+        qgBatchInputPayRatePayOnly = enumTempBatchInputTypes.Salary
+        qgBatchInputBillingRate = enumTempBatchInputTypes.Rate
+        qgBatchInputPayHolidayPay = enumTempBatchInputTypes.HolidayPay
+        qgBatchInputHolidayDay = enumTempBatchInputTypes.HolidayDays
+        qgBatchInputPayRateWeekly = enumTempBatchInputTypes.StandardHours
+        qgBatchInputBasicPay = enumTempBatchInputTypes.BasicPay
+        qgBatchInputNoWksPay = enumTempBatchInputTypes.NoWeeks
+        qgBatchInputPayslipMsg = enumTempBatchInputTypes.PayslipMessage
+        qgBatchInputTopUpHolPay = enumTempBatchInputTypes.HolAcc
         ' Other names that callers use for the members above.
-        qgBatchInputOther = qgBatchInputTypeOther
         qgBatchInputTypeAdd = qgBatchInputTypeAdditionAmount
         qgBatchInputTypeDeduct = qgBatchInputTypeDeductionAmount
         qgBatchInputTypeHours = qgBatchInputTypeAdditionHours
         qgBatchInputTypeOT = qgBatchInputTypeAdditionHours
+    End Enum
+
+    ''' <summary>
+    ''' The lngBatchExtraInputType codes a TempBatchInput row carries, as the batch screens write
+    ''' and test them literally (1 HOURS, 2 HOLHOURS, 3 HOL HOURS, 4 TAX ... 20 pay week). The
+    ''' numbers of CompanyRef/EmployeeNumber (0), PayslipMessage (19) and PensionRefunds (21) are
+    ''' not used literally anywhere; they are only kept apart from the others.
+    ''' </summary>
+    Public Enum enumTempBatchInputTypes
+        CompanyRef = 0
+        EmployeeNumber = 0
+        BasicPayHours = 1
+        HolidayHours = 2
+        TaxCode = 4
+        SortCode = 5
+        BankAccNum = 6
+        Salary = 7
+        HourlyRate = 8
+        HolidayPay = 9
+        BasicPay = 10
+        Rate = 12
+        HolAcc = 13
+        W1M1 = 14
+        HolidayDays = 15
+        StandardHours = 16
+        NoWeeks = 17
+        VariableName = 18
+        PayslipMessage = 19
+        TaxWM = 20
+        PensionRefunds = 21
     End Enum
 
     Public Enum qgPayActionEnum
@@ -1132,8 +1163,6 @@ Public Module modEnums
         qgPayStatusAbsentSMP
         qgPayStatusAbsentSSP
         ' Further members for an employee's LastPayStatus (which holds the values of this enum).
-        qgLastPayStatusFirstPayInProgress
-        qgLastPayStatusCalculatedPaySlipNotPrinted
         qgLastPayStatusCalculatedPaySlipPrinted
         qgLastPayStatusCalculationNotSaved
         qgLastPayStatusPaySlipNotUpdated
@@ -1149,6 +1178,8 @@ Public Module modEnums
         qgLastPayStatusNotCalculated = qgPayStatusNone
         qgLastPayStatusPaid = qgPayStatusOpenandPaid
         qgLastPayStatusPayClosed = qgPayStatusClosed
+        qgLastPayStatusFirstPayInProgress = qgPayStatusOpened
+        qgLastPayStatusCalculatedPaySlipNotPrinted = qgPayStatusOpenandPaid
         qgPayStatusNotcreated = qgPayStatusNone
         qgPayStatusFinal = qgPayStatusClosed
         qgPayStatusSaved = qgPayStatusOpened

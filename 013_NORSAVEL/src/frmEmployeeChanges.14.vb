@@ -639,9 +639,10 @@ ErrLabel:
 					mobjEmployee.WorkerPostponeDate = dtpPostponement.Value
 				End If
 				
-				' A row still marked Current is marked Synchronised before the final update.
+				' A row still marked Sent (in step with the portal) is marked to be sent again
+				' before the final update, as elsewhere in this form.
 				If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
-					mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent
+					mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 				End If
 				' The result of this update decides whether the transaction is committed or rolled
 				' back.

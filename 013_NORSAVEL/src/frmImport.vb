@@ -855,7 +855,7 @@ ErrLabel:
             ' BASIC and HOURS are tested before the header switch. The field after such a
             ' SHORTCODE is read as the value whatever its header, and the code is then cleared.
             If rstrShortCode = "BASIC" Then
-                .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputBasicPay
+                .BatchExtraInputType = enumTempBatchInputTypes.BasicPay
                 If Len(vstrField) = 0 Then
                     rblnNoValue = True
                 Else
@@ -868,7 +868,7 @@ ErrLabel:
                 End If
                 rstrShortCode = ""
             ElseIf rstrShortCode = "HOURS" Then
-                .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputHours
+                .BatchExtraInputType = enumTempBatchInputTypes.BasicPayHours
                 If Len(vstrField) = 0 Then
                     rblnNoValue = True
                 Else
@@ -908,7 +908,7 @@ ErrLabel:
                         If gobjVELRERIX.TorteTecSelectCompanyByClientNumber(vstrField, objCompanys) Then
                             gobjGlobalData.CurrentCompany = objCompanys.Item(1)
                             rcolEmployeesForCompanys = New VELRERIX.clsEmployeesForCompanys
-                            .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputNone
+                            .BatchExtraInputType = enumTempBatchInputTypes.CompanyRef
 
                             PopulateBatchInput4Column = gobjVELRERIX.TorteTecSelectEmployeesForCompany(objCompanys.Item(1).PKCompany, True, rcolEmployeesForCompanys)
 
@@ -917,7 +917,7 @@ ErrLabel:
 
                         End If
                     Case mstr_EMPLOYEE_NO
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputNone
+                        .BatchExtraInputType = enumTempBatchInputTypes.EmployeeNumber
                         ' A leaver keeps their PK so the anomaly report can show their name. An
                         ' unknown staff number sets -1, which also makes later employee lookups on
                         ' the same line fail.
@@ -936,7 +936,7 @@ ErrLabel:
                         End If
 
                     Case "TAXWM"
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayWeek
+                        .BatchExtraInputType = enumTempBatchInputTypes.TaxWM
                         If Len(vstrField) = 0 Then
                             rblnNoValue = True
                         Else
@@ -964,19 +964,19 @@ ErrLabel:
                         'This can be blank or have a value.
                         If Len(vstrField) > 0 Then
                             .Value = vstrField
-                            .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputBillingRate
+                            .BatchExtraInputType = enumTempBatchInputTypes.Rate
                         End If
                     Case "VARNAME"
                         'This can be blank or have a value.
                         If Len(vstrField) > 0 Then
                             .VarName = vstrField
-                            .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputOther
+                            .BatchExtraInputType = enumTempBatchInputTypes.VariableName
 
                         End If
 
 
                     Case "HOLACC"
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputTopUpHolPay
+                        .BatchExtraInputType = enumTempBatchInputTypes.HolAcc
                         If Len(vstrField) = 0 Then
                             rblnNoValue = True
                         Else
@@ -988,7 +988,7 @@ ErrLabel:
                             End If
                         End If
                     Case "HPAY"
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayHolidayPay
+                        .BatchExtraInputType = enumTempBatchInputTypes.HolidayPay
                         If Len(vstrField) = 0 Then
                             rblnNoValue = True
                         Else
@@ -1000,7 +1000,7 @@ ErrLabel:
                             End If
                         End If
                     Case "HOLHOURS"
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputHoliday
+                        .BatchExtraInputType = enumTempBatchInputTypes.HolidayHours
                         If Len(vstrField) = 0 Then
                             rblnNoValue = True
                         Else
@@ -1013,7 +1013,7 @@ ErrLabel:
                         End If
 
                     Case "NOWEEKS"
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputNoWksPay
+                        .BatchExtraInputType = enumTempBatchInputTypes.NoWeeks
                         If Len(vstrField) = 0 Then
                             rblnNoValue = True
                         Else
@@ -1141,7 +1141,7 @@ ErrLabel:
                 Case "EMP NAME"
                     'the import file always comes with EMP NO, so this column is ignored
                 Case mstr_EMPLOYEE_NO
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputNone
+                    .BatchExtraInputType = enumTempBatchInputTypes.EmployeeNumber
                     If Not IdentifyEmployeeRecordByStaffNo(vstrField, vcolEmployeesForCompanys, lngEmployeeNumber, blnLeaver) Then
                         If blnLeaver Then
                             rstrErrorMsg = "Employee is a Leaver. "
@@ -1157,7 +1157,7 @@ ErrLabel:
                     End If
 
                 Case "HOURS"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputHours
+                    .BatchExtraInputType = enumTempBatchInputTypes.BasicPayHours
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     ElseIf IsNumericNet(vstrField) Then
@@ -1192,7 +1192,7 @@ ErrLabel:
                         rblnError = True
                     End If
                 Case "TAX"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputTaxCode
+                    .BatchExtraInputType = enumTempBatchInputTypes.TaxCode
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1204,7 +1204,7 @@ ErrLabel:
                         End If
                     End If
                 Case "W1M1"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputCTB
+                    .BatchExtraInputType = enumTempBatchInputTypes.W1M1
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1218,7 +1218,7 @@ ErrLabel:
                         End If
                     End If
                 Case "SORT"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputSortCode
+                    .BatchExtraInputType = enumTempBatchInputTypes.SortCode
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1234,7 +1234,7 @@ ErrLabel:
                         End If
                     End If
                 Case "ACC"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputAccountNo
+                    .BatchExtraInputType = enumTempBatchInputTypes.BankAccNum
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1251,7 +1251,7 @@ ErrLabel:
                         End If
                     End If
                 Case "SAL"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayRatePayOnly
+                    .BatchExtraInputType = enumTempBatchInputTypes.Salary
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1265,7 +1265,7 @@ ErrLabel:
 
 
                 Case "HRRATE"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayRate
+                    .BatchExtraInputType = enumTempBatchInputTypes.HourlyRate
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1278,7 +1278,7 @@ ErrLabel:
                         End If
                     End If
                 Case "HPAY"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayHolidayPay
+                    .BatchExtraInputType = enumTempBatchInputTypes.HolidayPay
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1291,7 +1291,7 @@ ErrLabel:
                     End If
 
                 Case "TAXWM"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayWeek
+                    .BatchExtraInputType = enumTempBatchInputTypes.TaxWM
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1310,7 +1310,7 @@ ErrLabel:
                         End If
                     End If
                 Case "HOL DAYS"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputHolidayDay
+                    .BatchExtraInputType = enumTempBatchInputTypes.HolidayDays
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1323,7 +1323,7 @@ ErrLabel:
                     End If
 
                 Case "STD HRS"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayRateWeekly
+                    .BatchExtraInputType = enumTempBatchInputTypes.StandardHours
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1335,7 +1335,7 @@ ErrLabel:
                         End If
                     End If
                 Case "BASIC"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputBasicPay
+                    .BatchExtraInputType = enumTempBatchInputTypes.BasicPay
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1347,7 +1347,7 @@ ErrLabel:
                         End If
                     End If
                 Case "NOWEEKS"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputNoWksPay
+                    .BatchExtraInputType = enumTempBatchInputTypes.NoWeeks
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1359,7 +1359,7 @@ ErrLabel:
                         End If
                     End If
                 Case "PAYSLIPMSG"
-                    .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputPayslipMsg
+                    .BatchExtraInputType = enumTempBatchInputTypes.PayslipMessage
                     If Len(vstrField) = 0 Then
                         rblnNoValue = True
                     Else
@@ -1373,7 +1373,7 @@ ErrLabel:
                     ' 8. If either part is blank, the whole entry is marked no-value, so "12.50~"
                     ' drops the EE amount as well.
                     If strColumnHeader.Contains("-EE-ER-AE-REF") Then
-                        .BatchExtraInputType = modEnums.qgBatchInputType.qgBatchInputEEMEC
+                        .BatchExtraInputType = enumTempBatchInputTypes.PensionRefunds
                         .Value = strColumnHeader.Replace("-EE-ER-AE-REF", "")
                         strEEPensionRefund = GetNextStr(vstrField, "~")
                         strERPensionRefund = GetNextStr(vstrField, "~")

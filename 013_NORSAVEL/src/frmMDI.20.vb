@@ -239,7 +239,7 @@ ErrHandler:
             ' Only the payroll variants relabel the two mode buttons. Other variants keep their
             ' current text and colour.
             Select Case gobjGlobalData.CurrentVariant.VariantType
-                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     optQPay.Text = "PAYROLL"
                     optQPay.BackColor = Color.LimeGreen
 
@@ -343,7 +343,7 @@ ErrHandler:
 
         ' Change labels
         Select Case gobjGlobalData.CurrentVariant.VariantType
-            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                 optCyneTec.Text = "CALCULATOR"
                 optCyneTec.BackColor = Color.LimeGreen
 

@@ -397,8 +397,8 @@ PROC_ERR:
         Try
             ' The activity list opens only for the Complete and Core feature sets. For any other
             ' set the click does nothing and shows no message.
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Or _
-                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Complete Or _
+                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Core Then
 
                 Dim frmChecklist As New frmUserActivity
                 ' Show is used rather than ShowDialog, so this window is modeless. Each click

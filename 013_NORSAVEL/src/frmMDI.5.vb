@@ -152,7 +152,7 @@ Partial Friend Class frmMDI
         ' Only the payroll licence variants rename the mode options and menu items; other variants
         ' keep their designer captions.
         Select Case gobjGlobalData.CurrentVariant.VariantType
-            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
+            Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                 optQPay.Text = "&Payroll"
                 optCyneTec.Text = "&Calculator"
 
@@ -179,7 +179,7 @@ Partial Friend Class frmMDI
         UnsetEAForSingleDirectors(True)
 
         ' The data security check runs only for the Professional feature set.
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(GalneRen.Generic.Enums.FeatureSet.Development) Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = CLng(GalneRen.Generic.Enums.FeatureSet.Professional) Then
 
             Call DataSecurityCheck()
 

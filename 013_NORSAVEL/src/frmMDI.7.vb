@@ -1344,7 +1344,7 @@ Partial Friend Class frmMDI
 
         '* MGEDEV-1444 Additional features for Pension Sync
         '* MGEDEV-3103 (84, 88, 92, 143) - Feature Improvements for Pension Sync
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard _
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite _
            And Not gobjGlobalData.CurrentVariant.VariantType = GalneRen.Payroll.Enums.VariantType.Galralia Then
             mnuInvoicing.Visible = True  'Added to show the Iinvoicing menu item in mDi screen in TALMEVIK_1CH_Monthly version
             If gobjGlobalData.CurrentUser.ProcessPortalUpdates = True Then 'MGEDEV-3104
@@ -1387,9 +1387,9 @@ Partial Friend Class frmMDI
         End If
 
         'MGEDEV-1495 - Adding My Activities Menu
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-             gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Or _
+             gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Monthly Or _
+                gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.YDA Then
             MyActivitiesToolStripMenuItem.Visible = True
             MyActivitiesToolStripMenuItem.Enabled = True
             mnuAEHealthCheckToolStripMenuItem.Visible = True 'MGEDEV-1696 - AE HealthCheck
@@ -1401,15 +1401,15 @@ Partial Friend Class frmMDI
 
         'MGEDEV-3153
         UpliftPercentagesForToolStripMenuItem.Visible = False
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Monthly Then
             UpliftPercentagesForToolStripMenuItem.Visible = True
         End If
 
         'MGE-48
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Monthly Or _
+           gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.YDA Then
             ImportFromFPSToolStripMenuItem.Visible = True
         End If
 
@@ -1433,9 +1433,9 @@ Partial Friend Class frmMDI
         '=========================================
         'TALMEVIK-899
         '=========================================
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
-            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Or _
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Or _
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Monthly Or _
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.YDA Or _
             gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
             mnuManageContacts.Visible = True
         End If
@@ -1446,7 +1446,7 @@ Partial Friend Class frmMDI
         ' TALMEVIK-1660
         '=========================================
         'On 20171013, the clients  asks that the My Activities menu item needs to be put back on the main menu
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Then
 
             '=========================================
             'TALMEVIK-1750
@@ -1465,7 +1465,7 @@ Partial Friend Class frmMDI
         End If
 
         'TALMEVIK-2058
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Then
             mnuEmployeeAbsence.Visible = True
         End If
 
@@ -1504,7 +1504,7 @@ Partial Friend Class frmMDI
 
         '11414 - Gender Pay Gap Tool feature will be implemented on the TALMEVIK Payroll system in April 2018 - MGE-13
         GenderPayGapToolStripMenuItem.Visible = False
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Lite Then
             GenderPayGapToolStripMenuItem.Visible = True
         End If
 

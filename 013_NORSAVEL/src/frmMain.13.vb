@@ -459,7 +459,7 @@ Partial Friend Class frmMain
         Next
 
 
-        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
+        If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Enterprise Then
             ' When holidays come from the calendar, ReturnPayHolidayObject is skipped below.
             mblnEmployeeHolidaySet = SetEmployeeHolidayfromCalendar(vlngPayPeriod)
         End If
@@ -607,7 +607,7 @@ Partial Friend Class frmMain
             End If
 
 
-            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Development Then
+            If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Enterprise Then
 
                 SetEmployeeAbsencefromCalendar()
             End If

@@ -632,7 +632,7 @@ ErrLabel:
 		End If
 
 		Select Case gobjGlobalData.CurrentVariant.VariantType
-			Case GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK, GalneRen.Payroll.Enums.VariantType.TALMEVIK
+			Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
 				ofrmMDI.optCyneTec.Text = "CALCULATOR"
 				ofrmMDI.optCyneTec.BackColor = Color.LimeGreen
 				ofrmMDI.optQPay.Text = "Payroll"

@@ -101,7 +101,14 @@ namespace GalneRen.Generic.Enums
         FostersPort = 5,
         FostersPortStarSuite = 6,
         FostersStarSuite = 7,
-        FostersSelect = 8
+        FostersSelect = 8,
+        Lite = 9,
+        Monthly = 10,
+        YDA = 11,
+        Professional = 12,
+        Enterprise = 13,
+        Complete = 14,
+        Core = 15
     }
 
     /// <summary>
