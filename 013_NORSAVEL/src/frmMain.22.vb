@@ -541,7 +541,7 @@ Partial Friend Class frmMain
             If (blnLeftCompany Or blnDeceased) And Not gobjGlobalData.BulkProcess Then
 
                 'Finds out whether a pay period is being processed after leaving
-                If blnDeceased And gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusSavedAndEmpChanged Then
+                If blnDeceased And gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Then
 
                     objPayPeriods = New clsPays
                     If gobjVELRERIX.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, objPayPeriods) Then
@@ -693,7 +693,7 @@ Partial Friend Class frmMain
                             ' For these statuses the last period of the year is worked out per
                             ' frequency. The week-based values 53, 54 and 56 are the same ones
                             ' tested after the period is populated.
-                            Case modEnums.qgPayStatus.qgPayStatusBonusArrearWage, modEnums.qgPayStatus.qgPayStatusClosed, modEnums.qgPayStatus.qgPayStatusFinalBasicWage, modEnums.qgPayStatus.qgPayStatusNone, modEnums.qgPayStatus.qgPayStatusSavedAndEmpChanged, modEnums.qgPayStatus.qgPayStatusOpenandPaid
+                            Case modEnums.qgPayStatus.qgPayStatusBonusArrearWage, modEnums.qgPayStatus.qgPayStatusClosed, modEnums.qgPayStatus.qgPayStatusFinalBasicWage, modEnums.qgPayStatus.qgPayStatusNone, modEnums.qgPayStatus.qgPayStatusOpened, modEnums.qgPayStatus.qgPayStatusOpenandPaid
                                 Select Case gobjGlobalData.PayFrequency
                                     Case qgPayFrequencyEnum.qgPayFreqWeekly
                                         intLastPayDate = 53
@@ -719,7 +719,7 @@ Partial Friend Class frmMain
                                     ' Every listed status except FinalPayProcessed reopens the
                                     ' current period. FinalPayProcessed moves on to the next one.
                                     If gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusBonusArrearWage Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusFinalBasicWage Or _
-                                        gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusNone Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusSavedAndEmpChanged Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpenandPaid Then
+                                        gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusNone Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpened Or gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusOpenandPaid Then
                                         PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodCurrent)
                                     Else
                                         PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodnext)
@@ -774,7 +774,7 @@ Partial Friend Class frmMain
 
                             Case modEnums.qgPayStatus.qgPayStatusOpenedandBackProcessed
                                 PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodFirst)
-                            Case modEnums.qgPayStatus.qgPayStatusSuperseded
+                            Case modEnums.qgPayStatus.qgPayStatusClosed
                                 PopulateEmployeesPayPeriod(qgPayPeriodEnum.qgPayPeriodnext)
                         End Select
                     End If

@@ -537,10 +537,10 @@ PROC_ERR:
                 Case qgPayFrequencyEnum.qgPayFrequencyHalfYearly
                     lngPayWMIncrement = 6
                     strPayFrequency = "Month"
-                ' First written as a second quarterly name ('rti quarterly'), apart from the 3-monthly
-                ' one above. It advances a whole year, as the annual frequency does in frmMain.36.
-                Case qgPayFrequencyEnum.qgPayFrequencyAnnually
-                    ' Advances by mint_RTI_UNPAID (12) periods.
+                'rti quarterly
+                Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
+                    ' The quarterly frequency advances by mint_RTI_UNPAID (12) periods rather than
+                    ' 3.
                     lngPayWMIncrement = Me.mint_RTI_UNPAID
                     strPayFrequency = "Month" 'used to set dialog info
             End Select
