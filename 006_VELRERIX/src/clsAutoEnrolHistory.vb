@@ -6,17 +6,6 @@ Public Class clsAutoEnrolHistory
 	
 	'## CONSTANTS
 	Const mstr_MODULE_NAME As String = "clsAutoEnrolHistory"
-
-	' AutoEnrolType holds the GalneRen.AutoEnrolment.Enums.Activities numbers; other names that callers use for them.
-	Public Enum AutoEnrolTypeEnum
-		enumAE = 0 ' EmployeeAutoEnrolled
-		enumIn = 2 ' EnrolmentOccurredAfterOptIn
-		enumWWQE = 3 ' EmpInQualifyingSchemePriorToStaging
-		enumCESSATED = 6 ' PensionContributionsEnded
-		enumOptOut = 7 ' EmployeeOptedOutofAutoEnrolment
-		enumMNE = 10 ' EmployeeContractuallyEnrolled
-		enumOptIn = 18 ' Opt_In
-	End Enum
 	
 	'## MEMBER VARIABLES
 	Private mlngPKAutoEnrolHistory As Long

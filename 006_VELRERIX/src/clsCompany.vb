@@ -15,37 +15,15 @@ Public Class clsCompany
 	Private Const mstr_MODULE_NAME As String = "clsCompany"
 
 	' Values of the properties below as frmCompany stores them.
-	Public Enum EnumYesNoApprenticeLevyClaimStatus
-		CURRENT = 1
-		HISTORICAL = 2
-	End Enum
-
 	Public Enum EnumYesNoSchemeType
 		Normal = qgSchemeTypeEnum.qgSchemeTypeNormal
 		Employee_Benefit_Trust = qgSchemeTypeEnum.qgSchemeTypeEmployee
 		Pension_Scheme = qgSchemeTypeEnum.qgSchemeTypePensionOnly
 	End Enum
 
-	Public Enum EffectiveDateOptionTypes
-		DAY_BEFORE_START_DATE = 0
-		START_DATE = 1
-		PAY_PERIOD_START_DATE = 2
-	End Enum
-
 	Public Enum enmNetToGrossPensionOperationTypes
 		INCLUDE_IN_GROSS = 1
 		DEDUCT_FROM_NET = 2
-	End Enum
-
-	' 0 payslip date, 1 end of the pay period.
-	Public Enum enmPayPeriodPensionRelevantPeriodType
-		PAYSLIP_DATE = 0
-		END_DATE = 1
-	End Enum
-
-	Public Enum enmYesNo
-		No = 0
-		Yes = 1
 	End Enum
 	''' <summary>
 	''' Long in VB.NET is the 64-bit Int64, so these keys and counters can hold values above

@@ -34,12 +34,6 @@ Public Class clsEmployee
 		QgMatrix = qgBusinessType.qgBusinessTypeMatrix
 	End Enum
 
-	Public Enum enmAECategory
-		qgAutoEnrolEntitledWorker = qgAECategory.qgEntitledWorker
-		qgAutoEnrolNonEligibleJobholder = qgAECategory.qgNonEligibleJobholder
-		qgAutoEnrolEligibleJobholder = qgAECategory.qgEligibleJobholder
-	End Enum
-
 	' PaymentType: 0 salary, 1 additional payment (the import's N / Y).
 	Public Enum PaymentTypes
 		qgSalary = 0
@@ -57,28 +51,6 @@ Public Class clsEmployee
 		qgEmplDormant = qgPayStatus.qgEmplDormant
 		qgEmplPaidPartWeek = qgPayStatus.qgEmplPaidPartWeek
 		qgEmplVariableAmounts = qgPayStatus.qgEmplVariableAmounts
-	End Enum
-
-	' enmPortalRowStatus holds the portal row status: 0 new (send and create), 1 sent, 2 changed (send and update).
-	Public Enum enmPortalRowStatusEnum
-		stateNoChange = 1
-		stateUpdate = 2
-	End Enum
-
-	Public Enum PortalRowStatusEnum
-		NoChange = 1
-		Changes = 2
-	End Enum
-
-	Public Enum enmPortalRowStatusArb
-		DefaultInsert = 0
-		PortalUpdate = 2
-	End Enum
-
-	' enmStudentLoanPlanType: 0 plan 1, 1 plan 2.
-	Public Enum enmStudentLoanPlanTypeEnum
-		STUDENT_LOAN_PLAN_1 = 0
-		STUDENT_LOAN_PLAN_2 = 1
 	End Enum
 
 

@@ -30,16 +30,6 @@ Public Class frmBeneficiaries
         qgFormStateModification = 1
     End Enum
 
-    ''' <summary>
-    ''' The running variant as CurrentVariant.VariantType holds it (DisplayFormIcon).
-    ''' </summary>
-    Private Enum qgVariantTypeEnum
-        qgVariantDefault = 0
-        qgVariantDD = 1
-        qgVariantGalralia = 2
-        qgVariantPastel = 3
-    End Enum
-
     Public Property Initialised() As Boolean
         Get
             Initialised = mblnInitialised
@@ -144,14 +134,14 @@ ErrLabel:
         frmCurrent = rfrmCurrent
         With gobjGlobalData.CurrentVariant
             Select Case .VariantType
-                Case qgVariantTypeEnum.qgVariantDefault
+                Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     rfrmCurrent.Icon = New System.Drawing.Icon(My.Application.Info.DirectoryPath & _
                                 "\TALMEVIK.ico")
-                Case qgVariantTypeEnum.qgVariantDD
+                Case modEnums.qgAppVariantEnum.qgAppVariantDDPay
                     rfrmCurrent.Icon = frmSplashDD.Icon
-                Case qgVariantTypeEnum.qgVariantGalralia
+                Case GalneRen.Payroll.Enums.VariantType.Galralia
                     rfrmCurrent.Icon = frmSplashGalralia.Icon
-                Case qgVariantTypeEnum.qgVariantPastel
+                Case GalneRen.Payroll.Enums.VariantType.Pastel
                     rfrmCurrent.Icon = frmSplashPastel.Icon
             End Select
         End With

@@ -133,7 +133,7 @@ Partial Friend Class frmCompany
 
             Call EnableEmpAllowance(vobjCompany)
 
-            If (.enmApprenticeLevyClaimStatus = clsCompany.EnumYesNoApprenticeLevyClaimStatus.CURRENT Or .enmApprenticeLevyClaimStatus = clsCompany.EnumYesNoApprenticeLevyClaimStatus.HISTORICAL) Then
+            If (.enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.Claiming Or .enmApprenticeLevyClaimStatus = BRASAVEL.clsApprenticeLevy.enumApprenticeLevyClaimStatus.ClaimingAndPaying) Then
                 chkApprenticeLevyClaimStatus.Checked = True
             Else
                 chkApprenticeLevyClaimStatus.Checked = False
@@ -353,7 +353,7 @@ Partial Friend Class frmCompany
                 Me.radPRPAlignRelevantPayPeriod.Checked = True
                 ' Payslip date versus pay period end only applies when the period is not aligned
                 ' to the tax period. When it is aligned, these two radios keep whatever they held.
-                If .enmPayPeriodPRPType = clsCompany.enmPayPeriodPensionRelevantPeriodType.END_DATE Then
+                If .enmPayPeriodPRPType = GalneRen.AutoEnrolment.Enums.PayPeriodPRPType.PayPeriod Then
                     Me.radAlignPayslipDate.Checked = False
                     Me.radAlignPayPeriodEnd.Checked = True
                 Else
@@ -890,11 +890,11 @@ Partial Friend Class frmCompany
             Dim audit As Boolean = True 'Supported.GPR-821
             ' audit is always True, so each branch is a plain equality test on
             ' EffectiveDateOption. An unmatched option changes no radio.
-            If audit = (.EffectiveDateOption = clsCompany.EffectiveDateOptionTypes.PAY_PERIOD_START_DATE) Then
+            If audit = (.EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Start_Of_Pay_Period) Then
                 radEffectiveDateStartOfPayPeriod.Checked = True
-            ElseIf audit = (.EffectiveDateOption = clsCompany.EffectiveDateOptionTypes.START_DATE) Then
+            ElseIf audit = (.EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Join_Date) Then
                 radEffectiveDateStartDate.Checked = True
-            ElseIf audit = (.EffectiveDateOption = clsCompany.EffectiveDateOptionTypes.DAY_BEFORE_START_DATE) Then
+            ElseIf audit = (.EffectiveDateOption = GalneRen.Generic.Constants.colEffectiveDateOptions.Start_Of_Tax_Year) Then
                 radEffectiveDateDayBefore.Checked = True
             End If
 
@@ -918,7 +918,7 @@ Partial Friend Class frmCompany
                 chkBasicPlusHolidayInUmbrellaEarnings.CheckState = CheckState.Unchecked
             End If
 
-            If .enmPortalSynchronisation = clsCompany.enmYesNo.Yes Then
+            If .enmPortalSynchronisation = GalneRen.Portal.Enums.PortalSynchronisation.SyncWithPortal Then
                 chkSynchroniseWithPortal.Checked = True
             Else
                 chkSynchroniseWithPortal.Checked = False

@@ -393,10 +393,10 @@ ErrLabel:
         End With
         If mcolPaySAPs.Count > 0 Then
             ' Week 39 is the last SAP week. Paying it marks the employee as having an irregular
-            ' payment and saves the record, turning a PortalUpdate row back to DefaultInsert.
+            ' payment and saves the record, turning a SendAndUpdate row back to SendAndCreate.
             If mcolPaySAPs.Item(mcolPaySAPs.Count).WeekNo = 39 Then
                 gobjGlobalData.CurrentEmployee.IrregularPayment = True
-                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = VELRERIX.clsEmployee.enmPortalRowStatusArb.PortalUpdate Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = VELRERIX.clsEmployee.enmPortalRowStatusArb.DefaultInsert
+                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate
                 blnContinue = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
             End If
         End If

@@ -58,8 +58,8 @@ Partial Friend Class frmMain
             If gobjGlobalData.MultiPeriodCalcCompleted Then
                 ' Only a row with no pending change is marked for update, so a pending insert or
                 ' other portal state is not overwritten.
-                If mobjEmployee.enmPortalRowStatus = clsEmployee.enmPortalRowStatusEnum.stateNoChange Then
-                    mobjEmployee.enmPortalRowStatus = clsEmployee.enmPortalRowStatusEnum.stateUpdate
+                If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
 
                 gobjGlobalData.CurrentEmployee = mobjEmployee
@@ -104,8 +104,8 @@ Partial Friend Class frmMain
             gobjGlobalData.CurrentEmployee.AECategory = mintAECategoryCancel
             gobjGlobalData.CurrentEmployee.ActiveAEPension = mblnActiveAEPensionCancel
 
-            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = clsEmployee.enmPortalRowStatusEnum.stateNoChange Then
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = clsEmployee.enmPortalRowStatusEnum.stateUpdate
+            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
             gblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

@@ -240,8 +240,8 @@ ErrLabel:
 
             ' Only a NoChange status is raised to Changes; any other portal status is kept as it
             ' is.
-            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = clsEmployee.PortalRowStatusEnum.NoChange Then
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = clsEmployee.PortalRowStatusEnum.Changes
+            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
             ' The return value is the result of saving the employee, so a lock that succeeded in

@@ -147,8 +147,8 @@ Partial Public Class frmSelectPensionExport
                                 If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Pay", objPay.PKPay, objAutoEnrolHistorys, "") Then
                                     For Each objAutoEnrolHistory In objAutoEnrolHistorys.CollectionObj
                                         ' Check Auto enrol status.
-                                        If objAutoEnrolHistory.AutoEnrolType = clsAutoEnrolHistory.AutoEnrolTypeEnum.enumIn _
-                                        Or objAutoEnrolHistory.AutoEnrolType = clsAutoEnrolHistory.AutoEnrolTypeEnum.enumAE Or objAutoEnrolHistory.AutoEnrolType = clsAutoEnrolHistory.AutoEnrolTypeEnum.enumWWQE Or objAutoEnrolHistory.AutoEnrolType = clsAutoEnrolHistory.AutoEnrolTypeEnum.enumMNE Or (objAutoEnrolHistory.AutoEnrolType = clsAutoEnrolHistory.AutoEnrolTypeEnum.enumOptIn And objEmployee.QualTransferToAE) Then
+                                        If objAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn _
+                                        Or objAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled Or objAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging Or objAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled Or (objAutoEnrolHistory.AutoEnrolType = GalneRen.AutoEnrolment.Enums.Activities.Opt_In And objEmployee.QualTransferToAE) Then
                                             blnAutoEnrolHistory = True
 
                                             Exit For
@@ -311,15 +311,15 @@ Partial Public Class frmSelectPensionExport
                             For Each objAutoEnrolHistory In objAutoEnrolHistorys.CollectionObj
                                 ' Check Auto enrol status.
                                 Select Case objAutoEnrolHistory.AutoEnrolType
-                                    Case clsAutoEnrolHistory.AutoEnrolTypeEnum.enumIn, clsAutoEnrolHistory.AutoEnrolTypeEnum.enumAE, clsAutoEnrolHistory.AutoEnrolTypeEnum.enumMNE, clsAutoEnrolHistory.AutoEnrolTypeEnum.enumWWQE, (clsAutoEnrolHistory.AutoEnrolTypeEnum.enumOptIn And objEmployee.QualTransferToAE)
+                                    Case GalneRen.AutoEnrolment.Enums.Activities.EnrolmentOccurredAfterOptIn, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolled, GalneRen.AutoEnrolment.Enums.Activities.EmployeeContractuallyEnrolled, GalneRen.AutoEnrolment.Enums.Activities.EmpInQualifyingSchemePriorToStaging, (GalneRen.AutoEnrolment.Enums.Activities.Opt_In And objEmployee.QualTransferToAE)
                                         strAEDate = "AE"
                                         dtmTypeDate = objAutoEnrolHistory.TypeDate
                                         strAEDateCF = dtmTypeDate.ToString("yyyy-MM-dd")
-                                    Case clsAutoEnrolHistory.AutoEnrolTypeEnum.enumOptOut
+                                    Case GalneRen.AutoEnrolment.Enums.Activities.EmployeeOptedOutofAutoEnrolment
                                         strAEDate = "OPTIN"
                                         dtmTypeDate = objAutoEnrolHistory.TypeDate
                                         strAEDateCF = dtmTypeDate.ToString("yyyy-MM-dd")
-                                    Case clsAutoEnrolHistory.AutoEnrolTypeEnum.enumCESSATED
+                                    Case GalneRen.AutoEnrolment.Enums.Activities.PensionContributionsEnded
                                         strAEDate = "WWQE"
                                         dtmTypeDate = objAutoEnrolHistory.TypeDate
                                         strAEDateCF = dtmTypeDate.ToString("yyyy-MM-dd")
