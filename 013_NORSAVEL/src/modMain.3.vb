@@ -17,7 +17,7 @@ Public Function FixCompanyWeeks()
     Dim blnSuccess As Boolean = True
     Dim Log As New BRASAVEL.clsExecutionLog
     
-    ' Only the GOLD variant rebuilds the weeks. Every other variant reports success straight away.
+    ' Only the TALMEVIK variant rebuilds the weeks. Every other variant reports success straight away.
     If gobjGlobalData.CurrentVariant.VariantType <> GalneRen.Payroll.Enums.VariantType.TALMEVIK Then
         Return True
     End If

@@ -535,7 +535,7 @@ Partial Module modMain
                                 ' the period limit. The company two-week list is used only under
                                 ' other feature sets. The weekly case has no such feature set
                                 ' test.
-                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
+                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
                                     Call objclsPensionFund.GetPayReferencePeriod(clsConstTaxYear.clsDates.dtmTaxYearStart, datTaxYearStart, datMaxStartDate, vlngFKLUPayFrequency, lngReturnedPostponedPeriod + intPostCount, vlngPKEmployee, intPRPDefinition, vlngenmPayPeriodPRPType, gobjGlobalData.CurrentCompany.PKCompany, blnWholeMonthAdjusted)
                                     rdtmPostponementDate = FormatString(datMaxStartDate, DateFormat())
                                 Else
@@ -668,7 +668,7 @@ Partial Module modMain
                                     blnWholeMonthAdjusted = True
                                 End If
 
-                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
+                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
                                     Call objclsPensionFund.GetPayReferencePeriod(clsConstTaxYear.clsDates.dtmTaxYearStart, datTaxYearStart, datMaxStartDate, vlngFKLUPayFrequency, lngReturnedPostponedPeriod + intPostCount, vlngPKEmployee, intPRPDefinition, vlngenmPayPeriodPRPType, gobjGlobalData.CurrentCompany.PKCompany, blnWholeMonthAdjusted)
                                     rdtmPostponementDate = FormatString(datMaxStartDate, DateFormat())
                                 Else
@@ -831,7 +831,7 @@ Partial Module modMain
 
                                 ' As in the two- and four-weekly cases, these feature sets bypass
                                 ' the company month list.
-                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
+                                If blnWholeMonthAdjusted Or gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
 
                                     'calculating the PostponedPeriod date in context of change of PRP type
                                     'code changed is passed the adjusted lngPostponedPeriod to GetPayReferencePeriod

@@ -42,7 +42,7 @@ Partial Module modMain
         'temp fix
         gobjGlobalData.RTILiveURL = "https://transaction-engine.tax.service.gov.uk/submission"
 
-        ' Only the reduced feature set honours the configured UI style. Every other feature set is
+        ' Only the Standard feature set honours the configured UI style. Every other feature set is
         ' forced to Classic.
         If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Standard Then
             objGlobalData.UIStyle = gobjGlobalData.CurrentConfiguration.enmUIStyle
