@@ -28,6 +28,8 @@ namespace AutoEnrolmentControlCentre
         /// </summary>
         int intImageHeightThreshold = 140;
 
+        bool m_blnLoaded;
+
         bool m_MessagePanelVisible;
         public bool MessagePanelVisible
         {
@@ -167,6 +169,8 @@ namespace AutoEnrolmentControlCentre
         /// </summary>
         private void LoadingPanel_Load(object sender, EventArgs e)
         {
+            if (m_blnLoaded) return;
+            m_blnLoaded = true;
             populateControls();
             resizeControls();
             SetFormStyle();
