@@ -970,7 +970,7 @@ namespace AutoEnrolmentControlCentre
                                         blnReturn = objEmail.PasswordProtectPDF(strPDFDirectory + strPDFFilename, strPDFPassword);
                                     }
 
-                                    blnReturn = objEmail.SendEmailToCompanyContact(vintPK, strSubject, strBody, ref rlsBLLMessage, strPDFDirectory + strPDFFilename);
+                                    blnReturn = blnReturn && objEmail.SendEmailToCompanyContact(vintPK, strSubject, strBody, ref rlsBLLMessage, strPDFDirectory + strPDFFilename);
                                     if (blnReturn)
                                     {
                                         objBLLMessage = new clsBLLMessage();
@@ -1076,9 +1076,8 @@ namespace AutoEnrolmentControlCentre
                                 {
                                     clsSelectionEmailReport objSelectionReport = new clsSelectionEmailReport();
 
-                                    // The company key comes from the first row of the full input
-                                    // table, not from the filtered employee row.
-                                    objSelectionReport.intFKCompany = vdtAELetters[0].lngPKCompany;
+                                    // The company key comes from the filtered employee row.
+                                    objSelectionReport.intFKCompany = dtAEL[0].lngPKCompany;
                                     objSelectionReport.intPKEmployee = vintPK;
                                     objSelectionReport.intReportID = ReportID.AutoEnrolmentLetter;
                                     objSelectionReport.strReportName = "Auto Enrolment Letter";
@@ -1110,7 +1109,7 @@ namespace AutoEnrolmentControlCentre
                                             blnReturn = objEmail.PasswordProtectPDF(strPDFDirectory + strPDFFilename, strPDFPassword);
                                         }
 
-                                        blnReturn = objEmail.SendEmail(dtAEL[0].lngPKCompany, strSubject, strBody, dtAEL[0].strEmployeeEmail, ref rlsBLLMessage, strPDFDirectory + strPDFFilename);
+                                        blnReturn = blnReturn && objEmail.SendEmail(dtAEL[0].lngPKCompany, strSubject, strBody, dtAEL[0].strEmployeeEmail, ref rlsBLLMessage, strPDFDirectory + strPDFFilename);
                                         if (blnReturn)
                                         {
                                             objBLLMessage = new clsBLLMessage();
