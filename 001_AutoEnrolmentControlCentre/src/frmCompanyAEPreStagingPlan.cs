@@ -1076,7 +1076,14 @@ namespace AutoEnrolmentControlCentre
         private void btnViewPensionPlaypenCostAnalysis_Click(object sender, EventArgs e)
         {
             // The button is visible only while drPensionPlaypenTransaction is set.
-            System.Diagnostics.Process.Start(drPensionPlaypenTransaction.strResultsURI);
+            if (drPensionPlaypenTransaction.strResultsURI.Length > 0)
+            {
+                System.Diagnostics.Process.Start(drPensionPlaypenTransaction.strResultsURI);
+            }
+            else
+            {
+                MessageBox.Show("Results link has not yet been received.");
+            }
         }
 
         private void imgCompanyAESettings_Click(object sender, EventArgs e)
