@@ -284,7 +284,11 @@ namespace AutoEnrolmentControlCentre
         {
             InitialiseControls();
             setFormDesign();
-            GetAutoEnrolmentLetterTemplates();
+            if (!GetAutoEnrolmentLetterTemplates())
+            {
+                this.Close();
+                return;
+            }
             PopulateControls();
         }
 
@@ -330,6 +334,7 @@ namespace AutoEnrolmentControlCentre
             }
             catch (Exception ex)
             {
+                blnSuccess = false;
                 objMessage = new QTACPL.Message.clsMessage();
                 objMessage.DisplayExceptionError(ex);
             }
@@ -502,31 +507,31 @@ namespace AutoEnrolmentControlCentre
                 switch (cboFontSize.Text)
                 {
                     case "8pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 8);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 8);
                         break;
                     case "9pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 9);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 9);
                         break;
                     case "10pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 10);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 10);
                         break;
                     case "11pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 11);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 11);
                         break;
                     case "12pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 12);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 12);
                         break;
                     case "14pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 14);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 14);
                         break;
                     case "16pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 16);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 16);
                         break;
                     case "18pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 18);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 18);
                         break;
                     case "20pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 20);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.FontFamily, 20);
                         break;
                 }
 
