@@ -473,31 +473,31 @@ namespace AutoEnrolmentControlCentre
                 switch (cboFontSize.Text)
                 {
                     case "8pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 8, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 8, GraphicsUnit.Point);
                         break;
                     case "9pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 9, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 9, GraphicsUnit.Point);
                         break;
                     case "10pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 10, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 10, GraphicsUnit.Point);
                         break;
                     case "11pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 11, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 11, GraphicsUnit.Point);
                         break;
                     case "12pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 12, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 12, GraphicsUnit.Point);
                         break;
                     case "14pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 14, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 14, GraphicsUnit.Point);
                         break;
                     case "16pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 16, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 16, GraphicsUnit.Point);
                         break;
                     case "18pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 18, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 18, GraphicsUnit.Point);
                         break;
                     case "20pt":
-                        txtLetter.SelectionFont = new Font(txtLetter.Font.ToString(), 20, GraphicsUnit.Point);
+                        txtLetter.SelectionFont = new Font(txtLetter.Font.Name, 20, GraphicsUnit.Point);
                         break;
                 }
                 txtLetter.SelectionStart = (txtLetter.SelectionStart) + (txtLetter.SelectionLength);
