@@ -156,7 +156,7 @@ namespace PortalShared.General
                     // do the request
                     strPostData = vobjUserSession.strRefreshToken;
                     // The refresh token is sent as the PUT body and the email address identifies
-                    // the user. When the helper returns false, the method still returns true, and
+                    // the user. When the helper returns false, the method returns false, and
                     // the only trace is whatever the helper added to rlsBLLMessage.
                     if (objAPIHelper.PostObjectData(objDeAuthenticateRequest, "User/Logout", vobjUserSession.strEmailAddress, "PUT", ref strPostData, ref strWebResponse, ref strDataResult, ref strEntityName, ref rlsBLLMessage))
                     {
@@ -204,6 +204,10 @@ namespace PortalShared.General
                             // without adding any message.
                             blnAPIPassed = false;
                         }
+                    }
+                    else
+                    {
+                        blnAPIPassed = false;
                     }
                 }
             }
