@@ -47,7 +47,7 @@ namespace OBROTOR.Functions
                             DateTime time2 = rdtDateidFromTable.Rows[0].Field<DateTime>("dtmPayDate");
                             num4 = DateTime.DaysInMonth(time2.Year, rdtDateidFromTable.Rows[0].Field<DateTime>("dtmPayDate").Month);
                             // When the pay date is the last day of its month, the period becomes
-                            // that whole calendar month. For example, a pay date of 30/06 gives
+                            // whole calendar months ending with that month. For example, a pay date of 30/06 gives
                             // 30-1=29 days back, so the start is 01/06.
                             if (num4 == rdtDateidFromTable.Rows[0].Field<DateTime>("dtmPayDate").Day)
                             {
@@ -55,7 +55,7 @@ namespace OBROTOR.Functions
                                 num4--;
                                 num4 *= -1;
                                 time3 = rdtDateidFromTable.Rows[0].Field<DateTime>("dtmPayDate");
-                                rdtmStartPRP = time3.AddDays((double) num4);
+                                rdtmStartPRP = time3.AddDays((double) num4).AddMonths(1 - rintNumberOfMonths);
                             }
                             else
                             {
@@ -104,7 +104,7 @@ namespace OBROTOR.Functions
                             vintTaxPeriod -= 8;
                             rdtmEndPRP = Convert.ToDateTime("05/" + vintTaxPeriod + "/" + str2);
                             vintTaxPeriod -= rintNumberOfMonths;
-                            rdtmStartPRP = Convert.ToDateTime("06/" + vintTaxPeriod + "/" + str2);
+                            rdtmStartPRP = vintTaxPeriod > 0 ? Convert.ToDateTime("06/" + vintTaxPeriod + "/" + str2) : Convert.ToDateTime("06/" + (vintTaxPeriod + 12) + "/" + str);
                         }
                     }
                 }
