@@ -73,9 +73,10 @@ namespace BRASAVEL
                 //Create new row ready for inserting into table
                 dstAEGroup.tblAEGroupRow drwAEGroup = (dstAEGroup.tblAEGroupRow)dtbAEGroup.NewRow();
 
-                // Only the local company key and the name are set here. lngWFKCompany keeps
-                // whatever value the new row already holds.
+                // Both the local and the W company keys are set, so the row can be found by either
+                // GetRowsByFKCompany or GetRowsByWFKCompany.
                 drwAEGroup.lngFKCompany = vintFKCompany;
+                drwAEGroup.lngWFKCompany = Convert.ToInt32(vintWPKCompany);
                 drwAEGroup.strAEGroup = "(None)";
 
 
