@@ -164,10 +164,10 @@ namespace OBROTOR
                         // date.
                         if (this.CreateAutoEnrolHistory(vobjSelectionAEHealthCheck.intPKEmployee, dtmRequiredTypeDate, DraleRix.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE, DraleRix.AutoEnrolment.Enums.Activities.Start, ref robjMessage))
                         {
-                            // This audit text is the same as the DB Transitional Period case even
-                            // though this branch writes a Start activity record, so the audit
-                            // trail cannot tell the two repairs apart by description alone.
-                            blnSuccess = objAudit.CreateAudit(vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.intFKCompany, "Create DB Transitional Period AE History Record in AE HealthCheck", "", "", false, ref robjMessage);
+                            // This audit text names the enrolment repair this branch writes, so
+                            // the audit trail can tell it apart from the DB Transitional Period
+                            // repair.
+                            blnSuccess = objAudit.CreateAudit(vobjSelectionAEHealthCheck.intPKEmployee, vobjSelectionAEHealthCheck.intFKCompany, "Create Enrolment AE History Record in AE HealthCheck", "", "", false, ref robjMessage);
                         }
                         else
                         {
