@@ -329,6 +329,7 @@ namespace OBROTOR
             dstAccount.tblAccountDataTable tblAccountDataTable = new dstAccount.tblAccountDataTable();
             dstAccountCompany.tblAccountCompanyDataTable tblAccountCompanyDataTable = new dstAccountCompany.tblAccountCompanyDataTable();
             dstAccountCompany.tblAccountCompanyRow tblAccountCompanyRow;
+            SqlConnection cnn = null;
 
             Int32 intPKCredential = 0;
             Int32 intPKAccount = 0;
@@ -343,7 +344,7 @@ namespace OBROTOR
                 objclsConnection.GetConnectionString(ref strConn);
                 
                 //create the connection
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 // The transaction belongs to this connection. The connection and transaction are
@@ -418,6 +419,10 @@ namespace OBROTOR
                 if (rtrn != null) { rtrn.Rollback(); }
                 throw Ex;
             }
+            finally
+            {
+                if (cnn != null) { cnn.Dispose(); }
+            }
 
             return blnRetVal;
         }
@@ -444,6 +449,7 @@ namespace OBROTOR
             dstAccount.tblAccountDataTable tblAccountDataTable = new dstAccount.tblAccountDataTable();
             dstAccountBureau.tblAccountBureauDataTable tblAccountBureauDataTable = new dstAccountBureau.tblAccountBureauDataTable();
             dstAccountBureau.tblAccountBureauRow tblAccountBureauRow;
+            SqlConnection cnn = null;
 
             int intPKCredential = 0;
             int intPKAccount = 0;
@@ -459,7 +465,7 @@ namespace OBROTOR
                 objclsConnection.GetConnectionString(ref strConn);
 
                 //create the connection
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 rtrn = cnn.BeginTransaction();
@@ -527,6 +533,10 @@ namespace OBROTOR
                 if (rtrn != null) { rtrn.Rollback(); }
                 throw Ex;
             }
+            finally
+            {
+                if (cnn != null) { cnn.Dispose(); }
+            }
 
             return blnRetVal;
         }
@@ -553,6 +563,7 @@ namespace OBROTOR
             dstAccount.tblAccountDataTable tblAccountDataTable = new dstAccount.tblAccountDataTable();
             dstAccountDB.tblAccountDBDataTable tblAccountDBDataTable = new dstAccountDB.tblAccountDBDataTable();
             dstAccountDB.tblAccountDBRow tblAccountDBRow;
+            SqlConnection cnn = null;
 
             int intPKCredential = 0;
             int intPKAccount = 0;
@@ -567,7 +578,7 @@ namespace OBROTOR
                 objclsConnection.GetConnectionString(ref strConn);
 
                 //create the connection
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 rtrn = cnn.BeginTransaction();
@@ -633,6 +644,10 @@ namespace OBROTOR
             {
                 if (rtrn != null) { rtrn.Rollback(); }
                 throw Ex;
+            }
+            finally
+            {
+                if (cnn != null) { cnn.Dispose(); }
             }
 
             return blnRetVal;        
