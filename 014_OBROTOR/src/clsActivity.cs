@@ -337,6 +337,11 @@ namespace OBROTOR
                                 blnReturn = false;
                             }
                         }
+                        else
+                        {
+                            strTrans.Commit();
+                            blnReturn = true;
+                        }
                     }
                     else
                     {
@@ -456,6 +461,11 @@ namespace OBROTOR
                                 strTrans.Rollback();
                                 blnReturn = false;
                             }
+                        }
+                        else
+                        {
+                            strTrans.Commit();
+                            blnReturn = true;
                         }
                     }
                     else
@@ -1728,13 +1738,13 @@ namespace OBROTOR
                     break;
 
                 case DraleRix.Payroll.Enums.PayFrequency.Monthly:
-                    if (intReturn < 12)
+                    if ((intReturn + vintIncrement) <= 12)
                     {
                         intReturn += vintIncrement;
                     } 
                     else
                     {
-                        intReturn = vintIncrement;
+                        intReturn = intReturn + vintIncrement - 12;
                     }
                     break;
 
@@ -1908,14 +1918,13 @@ namespace OBROTOR
 
                 else if (vdtActivity[0].lngenmRecurringType == (int)RecurringType.SpecificDayInMonth)
                 {
-                    // Rebuilds the current month's date on the stored day number. That day must
-                    // exist in the due date's month, or the DateTime constructor throws; for
-                    // example, day 31 with an April due date.
-                    DateTime dtmNextMonth = new DateTime(vdtActivity[0].dtmDueDate.Year, vdtActivity[0].dtmDueDate.Month, vdtActivity[0].lngDayInMonth);
+                    // Rebuilds the first of the due date's month, so the stored day number need
+                    // not exist in that month; for example, day 31 with an April due date.
+                    DateTime dtmNextMonth = new DateTime(vdtActivity[0].dtmDueDate.Year, vdtActivity[0].dtmDueDate.Month, 1);
 
-                    // dtmNextMonth.Day is the stored day number. It is passed again so the target
-                    // month gets the intended day, not one clipped by AddMonths.
-                    vdtActivity[0].dtmDueDate = objClsDate.GetDateOfSpecifiedDayInMonth(dtmNextMonth.AddMonths(intIncrement), dtmNextMonth.Day);
+                    // The stored day number is passed so the target month gets the intended day,
+                    // not one clipped by AddMonths.
+                    vdtActivity[0].dtmDueDate = objClsDate.GetDateOfSpecifiedDayInMonth(dtmNextMonth.AddMonths(intIncrement), vdtActivity[0].lngDayInMonth);
                     blnReturn = SetPayslipDateBasedOnDueDate(ref vdtActivity, intIncrement, vintPKCompany);
                     vdtActivity[0].lngPayWM = IncrementPayWM(vdtActivity, strPayFrequency, intIncrement);
                 }
@@ -2157,12 +2166,14 @@ namespace OBROTOR
                 {
                     if (vobjRecurringPeriodSelection == null) //section activity
                     {
+                        objClsLuPayFrequency.GetDescriptionFromPK(ref strPayFreq, vdrActivity.lngFKLUPayFrequency);
+
                         if (vdrSectionActivity != null)
                         {
                             if (objClsSection.GetFirstCompanyInSectionByCompanyName(
-                                Convert.ToInt32(vobjRecurringPeriodSelection), ref drCompany))
+                                vdrSectionActivity.lngFKSection, ref drCompany))
                             {
-                                blnReturn = objClsPay.GetPayslipDateFromPayPeriod(vobjRecurringPeriodSelection.strPayFrequency,
+                                blnReturn = objClsPay.GetPayslipDateFromPayPeriod(strPayFreq,
                                     vdrActivity.lngPayWM, drCompany.lngPKCompany, ref dtmPayslipDate);
 
                                 if (!blnReturn)
@@ -2178,8 +2189,8 @@ namespace OBROTOR
                         }
                         else
                         {
-                            blnReturn = objClsPay.GetPayslipDateFromPayPeriod(vobjRecurringPeriodSelection.strPayFrequency,
-                                vdrActivity.lngPayWM, vobjRecurringPeriodSelection.intPKCompany, ref dtmPayslipDate);
+                            blnReturn = objClsPay.GetPayslipDateFromPayPeriod(strPayFreq,
+                                vdrActivity.lngPayWM, vdrCompanyActivity.lngFKCompany, ref dtmPayslipDate);
                         }
 
                         if (vdrSectionActivity != null)
@@ -2194,8 +2205,8 @@ namespace OBROTOR
                     else
                     {
                         // The series call reports problems through lsBLLMessages and its return
-                        // value. Neither is passed out of this method.
-                        SaveActivityAndSubsequentActivities(vdtmDueDateSeed, vobjRecurringPeriodSelection.lngFKLUPayFrequency,
+                        // value. Only the return value is passed out of this method.
+                        blnReturn = SaveActivityAndSubsequentActivities(vdtmDueDateSeed, vobjRecurringPeriodSelection.lngFKLUPayFrequency,
                             vobjRecurringPeriodSelection, vdrActivity, vdrCompanyActivity, vdrSectionActivity, ref lsBLLMessages);
                     }
                 }
