@@ -327,8 +327,8 @@ namespace BRASAVEL
 												   ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccessful = true;
-            // SaveRow talks to the DAL directly, so unlike InsertRow and UpdateRow it writes
-            // without running clsAverageWeeklyEarningsValidate, and rlsBLLMessage is never filled.
+            // SaveRow goes through InsertRow and UpdateRow, so the row is checked by
+            // clsAverageWeeklyEarningsValidate and any errors are collected in rlsBLLMessage.
             clsDALAverageWeeklyEarnings dalAverageWeeklyEarnings = new clsDALAverageWeeklyEarnings();
 
             try
@@ -337,12 +337,12 @@ namespace BRASAVEL
                 if (vdrAverageWeeklyEarnings.lngPKAverageWeeklyEarnings > 0)
                 {
                     // Update the record.
-                    blnSuccessful = dalAverageWeeklyEarnings.UpdateRow(vdrAverageWeeklyEarnings);
+                    blnSuccessful = UpdateRow(vdrAverageWeeklyEarnings, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Insert the record.
-                    blnSuccessful = dalAverageWeeklyEarnings.InsertRow(vdrAverageWeeklyEarnings, ref rintPKRowJustInserted);
+                    blnSuccessful = InsertRow(vdrAverageWeeklyEarnings, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException e)
@@ -370,7 +370,7 @@ namespace BRASAVEL
 					ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccessful = true;
-            // The transactional save also skips validation and writes through the caller's
+            // The transactional save also validates the row and writes through the caller's
             // connection and transaction.
             clsDALAverageWeeklyEarnings dalAverageWeeklyEarnings = new clsDALAverageWeeklyEarnings();
 
@@ -380,12 +380,12 @@ namespace BRASAVEL
                 if (vdrAverageWeeklyEarnings.lngPKAverageWeeklyEarnings > 0)
                 {
                     // Update the record.
-                    blnSuccessful = dalAverageWeeklyEarnings.UpdateRow(vdrAverageWeeklyEarnings, ref rcnn, ref rtrn);
+                    blnSuccessful = UpdateRow(vdrAverageWeeklyEarnings, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     // Insert the record.
-                    blnSuccessful = dalAverageWeeklyEarnings.InsertRow(vdrAverageWeeklyEarnings, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccessful = InsertRow(vdrAverageWeeklyEarnings, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException e)
