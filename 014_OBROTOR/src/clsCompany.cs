@@ -491,19 +491,19 @@ namespace OBROTOR
                 blnReturnValue = objAEGroup.InsertNoneRow(vintPKCompany, vintWPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
 
                 //associate a new PaymentSource with that company
-                blnReturnValue = objPaymentSource.InsertNoneRow(vintPKCompany, vintWPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturnValue &= objPaymentSource.InsertNoneRow(vintPKCompany, vintWPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
 
                 // Associate a new department with that company
-                blnReturnValue = objDepartment.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturnValue &= objDepartment.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
 
                 // Associate a new Division with that company
-                blnReturnValue = objDivision.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturnValue &= objDivision.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
 
                 // Associate a new Location with that company
-                blnReturnValue = objLocation.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturnValue &= objLocation.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
 
                 // Associate a new GL with that company
-                blnReturnValue = objGeneralLedger.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                blnReturnValue &= objGeneralLedger.InsertNoneRow(vintPKCompany, ref intCompanyPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
             }
             catch (SqlException ex)
             {
@@ -855,6 +855,7 @@ namespace OBROTOR
                  // A C# cast from an integer to an enum does not check the range. An out-of-range
                  // stored value yields an enum value with no named member instead of an error.
                  renmEmailDeliveryMethod = (EmailDeliveryMethod)drCompany.lngEmailDeliveryMethodEnum;
+                 blnReturnValue = true;
             }
             catch (Exception ex)
             {
@@ -1390,7 +1391,7 @@ namespace OBROTOR
         /// <returns></returns>
         public Boolean CreateCompanyAndRelatedRecords(ref dstCompany.tblCompanyRow drCompany, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            Boolean blnReturnValue = true;
+            Boolean blnReturnValue = false;
 
             clsPortalCompany objPortalCompany = new clsPortalCompany();
             clsCompany objCompany = new clsCompany();
