@@ -320,9 +320,9 @@ namespace BRASAVEL
         ///</summary>
         public bool SaveRow(dstCompanyAELetters.tblCompanyAELettersRow vdrCompanyAELetters, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // This method calls the data layer directly and does not run ValidateCompanyAELetters.
-            // rlsBLLMessage gets no validation messages here, and a false result can only come
-            // from the data layer.
+            // This method calls InsertRow or UpdateRow, which run ValidateCompanyAELetters first.
+            // Validation messages are added to rlsBLLMessage, and a false result can come from
+            // validation or from the data layer.
             bool blnOk = true;
             clsDALCompanyAELetters objClsDALCompanyAELetters = new clsDALCompanyAELetters();
             try
@@ -332,13 +332,13 @@ namespace BRASAVEL
                 // below until the database assigns one.
                 if (vdrCompanyAELetters.lngPKCompanyAELetters > 0)
                 {
-                    blnOk = objClsDALCompanyAELetters.UpdateRow(vdrCompanyAELetters);
+                    blnOk = UpdateRow(vdrCompanyAELetters, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only the insert path writes rintPKRowJustInserted. After an update, the
                     // caller's value stays as it was passed in.
-                    blnOk = objClsDALCompanyAELetters.InsertRow(vdrCompanyAELetters, ref rintPKRowJustInserted);
+                    blnOk = InsertRow(vdrCompanyAELetters, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException oraEx)
@@ -359,7 +359,7 @@ namespace BRASAVEL
         ///</summary>
         public bool SaveRow(dstCompanyAELetters.tblCompanyAELettersRow vdrCompanyAELetters, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // Validation is not run here either. The caller owns rcnn and rtrn, so committing or
+            // Validation is run here as well. The caller owns rcnn and rtrn, so committing or
             // rolling back after a false result or an exception is up to the caller.
             bool blnOk = true;
             clsDALCompanyAELetters objClsDALCompanyAELetters = new clsDALCompanyAELetters();
@@ -370,11 +370,11 @@ namespace BRASAVEL
                 // transaction.
                 if (vdrCompanyAELetters.lngPKCompanyAELetters > 0)
                 {
-                    blnOk = objClsDALCompanyAELetters.UpdateRow(vdrCompanyAELetters, ref rcnn, ref rtrn);
+                    blnOk = UpdateRow(vdrCompanyAELetters, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnOk = objClsDALCompanyAELetters.InsertRow(vdrCompanyAELetters, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnOk = InsertRow(vdrCompanyAELetters, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException oraEx)
