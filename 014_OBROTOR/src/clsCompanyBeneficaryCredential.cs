@@ -371,18 +371,24 @@ namespace OBROTOR
         {
             //Variables
             bool blnDAReturn = true;
-            // SaveRow does not call the validator, unlike InsertRow and UpdateRow. rlsBLLMessage
-            // is passed in but never changed here.
+            // SaveRow calls the validator, like InsertRow and UpdateRow. A false result stops the
+            // save, and its messages stay in rlsBLLMessage.
+            clsCompanyBeneficaryCredentialValidate clsCompanyBeneficaryCredentialValidate
+                = new clsCompanyBeneficaryCredentialValidate();
             QUAVOLIX.clsDALCompanyBeneficaryCredential clsDALCompanyBeneficaryCredential
                 = new QUAVOLIX.clsDALCompanyBeneficaryCredential();
 
             //Business rules
             try
             {
+                if (!clsCompanyBeneficaryCredentialValidate.ValidateCompanyBeneficaryCredential(vdrCompanyBeneficaryCredential, ref rlsBLLMessage))
+                {
+                    blnDAReturn = false;
+                }
                 // Any key above zero is treated as an existing row, so zero or a negative key
                 // inserts. For example, key 15 updates row 15, while key 0 inserts and writes the
                 // new key to rintPKRowJustInserted.
-                if (vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0)
+                else if (vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0)
                 {
                     blnDAReturn = clsDALCompanyBeneficaryCredential.UpdateRow(vdrCompanyBeneficaryCredential);
                 }
@@ -426,17 +432,23 @@ namespace OBROTOR
         {
             //Variables
             bool blnDAReturn = true;
-            // SaveRow does not validate here either. Both branches use the caller's connection and
+            // SaveRow validates here too. Both branches use the caller's connection and
             // transaction, and the caller still commits or rolls back.
+            clsCompanyBeneficaryCredentialValidate clsCompanyBeneficaryCredentialValidate
+                = new clsCompanyBeneficaryCredentialValidate();
             QUAVOLIX.clsDALCompanyBeneficaryCredential clsDALCompanyBeneficaryCredential
                 = new QUAVOLIX.clsDALCompanyBeneficaryCredential();
 
             //Business rules
             try
             {
+                if (!clsCompanyBeneficaryCredentialValidate.ValidateCompanyBeneficaryCredential(vdrCompanyBeneficaryCredential, ref rlsBLLMessage))
+                {
+                    blnDAReturn = false;
+                }
                 // Zero or a negative key means a new row. For example, key 3 updates row 3 and key
                 // 0 inserts.
-                if (vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0)
+                else if (vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0)
                 {
                     blnDAReturn = clsDALCompanyBeneficaryCredential.UpdateRow(vdrCompanyBeneficaryCredential, ref rcnn, ref rtrn);
                 }
