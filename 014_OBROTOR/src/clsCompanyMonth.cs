@@ -446,9 +446,8 @@ namespace OBROTOR
                     drCompanyMonth.dtmMonthEndDate = dr.dtmMonthEndDate;
                     drCompanyMonth.dtmPayDate = dr.dtmPayDate;
 
-                    // Each result overwrites the one before, so the return value reflects only the
-                    // last month saved.
-                    blnFunctionSucceeded = clsCompanyMonth.SaveRow(drCompanyMonth, ref intPK, ref rlsBLLMessage, ref rcnn, ref rtrn);
+                    // Every month is saved, and the return value is false if any save failed.
+                    blnFunctionSucceeded = clsCompanyMonth.SaveRow(drCompanyMonth, ref intPK, ref rlsBLLMessage, ref rcnn, ref rtrn) && blnFunctionSucceeded;
                 }
             }
             #region Exceptions
@@ -476,8 +475,8 @@ namespace OBROTOR
 
         /// <summary>
         /// Gives the pay date of the company month that contains the date. The hour and minute of
-        /// the input are kept. vintPKLUTaxYear and vintPKCompany are not used, and months are
-        /// looked up across all companies.
+        /// the input are kept. vintPKLUTaxYear is not used, and only the months of vintPKCompany
+        /// are matched.
         /// </summary>
         public bool GetPayslipDateFromDateWithinPeriod(DateTime dtmDateInPeriod, ref DateTime dtmPayslipDate, int vintPKLUTaxYear, int vintPKCompany)
         {
@@ -510,10 +509,10 @@ namespace OBROTOR
                 {
                     if (blnFunctionSucceeded)
                     {
-                        // The start date is compared exclusively, so a date equal to a month's
-                        // start date is not matched. With no matching row, FirstOrDefault returns
+                        // The start date is compared inclusively, so a date equal to a month's
+                        // start date is matched. With no matching row, FirstOrDefault returns
                         // null and reading it throws.
-                        dtmPayslipDate = dtCompanyMonth.AsEnumerable().Where(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault().dtmPayDate;
+                        dtmPayslipDate = dtCompanyMonth.AsEnumerable().Where(d => d.lngFKCompany == vintPKCompany && d.dtmMonthStartDate <= dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault().dtmPayDate;
 
                         // The stored pay date is taken as midnight, so adding the hour and minute
                         // of the input keeps its time of day.
@@ -575,9 +574,9 @@ namespace OBROTOR
                         }
                         else
                         {
-                            // Otherwise the month with start date < date <= end date is used. A
+                            // Otherwise the month with start date <= date <= end date is used. A
                             // missing match throws a null reference.
-                            rdtmPayPeriodEndDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).dtmMonthEndDate;
+                            rdtmPayPeriodEndDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate <= dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).dtmMonthEndDate;
                         }
                     }
                     #endregion
