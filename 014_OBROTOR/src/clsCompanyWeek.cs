@@ -483,8 +483,13 @@ namespace BRASAVEL
                         // week dates. It must match an lngWeekNumber stored for the company.
                         intTaxWeek = cDate.GetTaxWeekNumberFromDate(dtmDateInPeriod);
                         // If no row has this week number and company, FirstOrDefault returns null
-                        // and reading dtmPayDate throws.
-                        dtmPayslipDate = dtCompanyWeek.Where(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany).FirstOrDefault().dtmPayDate;
+                        // and false is returned.
+                        dstCompanyWeek.tblCompanyWeekRow drWeek = dtCompanyWeek.Where(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany).FirstOrDefault();
+                        if (drWeek == null)
+                        {
+                            return false;
+                        }
+                        dtmPayslipDate = drWeek.dtmPayDate;
                         // Carries the time of day of the given date over onto the stored pay date.
                         dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
                         dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
@@ -738,9 +743,8 @@ namespace BRASAVEL
                     else
                     {
                         // IndexOf returns -1 for a null row and 0 for the first row. Because the
-                        // test is > 0, week 1 never matches here and falls through to the next
-                        // branch.
-                        if(dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) > 0) 
+                        // test is >= 0, week 1 also matches here.
+                        if(dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) >= 0) 
                         {
                             // The row was found by an equal pay date, so this test always holds
                             // and the else branch below never runs.
