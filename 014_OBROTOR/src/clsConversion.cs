@@ -954,7 +954,7 @@ namespace OBROTOR
                 drEmployee.lngFKLUTitle = GetLocalDBFieldValueFromPortalField<int>("strTitle", (string)objEmployeeDeserialize.strTitle);
                 drEmployee.lngFKLUNICode=GetLocalDBFieldValueFromPortalField<int>("strNICode",(string)(objEmployeeDeserialize.strNICode));
 
-                drEmployee.lngFKLUNICode = GetLocalDBFieldValueFromPortalField<int>("lngenmPayrollStatus", objEmployeeDeserialize.lngenmPayFrequency.ToString());
+                drEmployee.lngFKLUPayFrequency = GetLocalDBFieldValueFromPortalField<int>("lngenmPayFrequency", objEmployeeDeserialize.lngenmPayFrequency.ToString());
                 
             }
             catch (Exception ex)
