@@ -200,10 +200,9 @@ namespace BRASAVEL
             {
                 // Only the first matching row is used. If several divisions share the same WPK
                 // value, the rest are ignored.
-                if (objDivision.GetRowsByWPKDivision(lngWPKDivision, ref dt))
+                if (objDivision.GetRowsByWPKDivision(lngWPKDivision, ref dt) && dt.Rows.Count > 0)
                 {
-                    // If the lookup reports success but brings back no rows, indexing dt[0]
-                    // throws, and that exception goes on to the caller.
+                    // If the lookup reports success but brings back no rows, 0 is returned.
                     intReturn = dt[0].lngPKDivision;
                 }
             }
