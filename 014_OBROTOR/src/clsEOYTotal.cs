@@ -38,10 +38,10 @@ namespace OBROTOR
                     // is inserted.
                     drEOYTotal.lngFKCompany = vintPKCompany;
                     drEOYTotal.lngMonthNumber = intCount;
-                    // blnReturn is overwritten on each pass, so the method reports only the result
-                    // of the month-twelve insert. A validation failure in an earlier month does
+                    // blnReturn keeps any earlier failure, so the method reports false if any
+                    // month fails. A validation failure in an earlier month does
                     // not stop the loop.
-                    blnReturn = objEOYTotal.InsertRow(drEOYTotal, ref intPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                    blnReturn = objEOYTotal.InsertRow(drEOYTotal, ref intPK, ref rlsBLLMessage, ref rcnn, ref rtrnCompany) && blnReturn;
 
                 }
 
