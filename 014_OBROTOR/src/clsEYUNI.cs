@@ -288,8 +288,8 @@ namespace BRASAVEL
         }//End of UpdateRow
 
         /// <summary>
-        /// Chooses update when lngPKEYUNI is above zero and insert otherwise; this path does not
-        /// run the validator.
+        /// Chooses update when lngPKEYUNI is above zero and insert otherwise; this path first
+        /// runs the validator.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
@@ -301,7 +301,11 @@ namespace BRASAVEL
 
             try
             {
-                if (vdrEYUNI.lngPKEYUNI > 0)
+                if (!new clsEYUNIValidate().ValidateEYUNI(vdrEYUNI, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrEYUNI.lngPKEYUNI > 0)
                 {
                     blnRtn = clsDALEYUNI.UpdateRow(vdrEYUNI);
                 }
@@ -328,7 +332,7 @@ namespace BRASAVEL
         }//End of SaveRow
 
         /// <summary>
-        /// Transactional SaveRow with the same key test and no validation.
+        /// Transactional SaveRow with the same key test and the same validation.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstEYUNI.tblEYUNIRow vdrEYUNI,
             ref int rintPKRowJustInserted,
@@ -342,7 +346,11 @@ namespace BRASAVEL
 
             try
             {
-                if (vdrEYUNI.lngPKEYUNI > 0)
+                if (!new clsEYUNIValidate().ValidateEYUNI(vdrEYUNI, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrEYUNI.lngPKEYUNI > 0)
                 {
                     blnRtn = clsDALEYUNI.UpdateRow(vdrEYUNI, ref rcnn, ref rtrn);
                 }
