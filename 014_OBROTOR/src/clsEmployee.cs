@@ -1614,9 +1614,11 @@ namespace OBROTOR
                         }
                         else if (vdtmDOB >= Convert.ToDateTime("06/04/1953") && vdtmDOB <= Convert.ToDateTime("05/05/1953"))
                         {
-                            // The band from 06/05/1953 to 05/06/1953 has no branch, so those dates
-                            // fall through to 68.
                             intRetirementAge = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/07/2016"));
+                        }
+                        else if (vdtmDOB >= Convert.ToDateTime("06/05/1953") && vdtmDOB <= Convert.ToDateTime("05/06/1953"))
+                        {
+                            intRetirementAge = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/11/2016"));
                         }
                         else if (vdtmDOB >= Convert.ToDateTime("06/06/1953") && vdtmDOB <= Convert.ToDateTime("05/07/1953"))
                         {
@@ -1711,6 +1713,10 @@ namespace OBROTOR
                         else if (vdtmDOB >= Convert.ToDateTime("06/02/1954") && vdtmDOB <= Convert.ToDateTime("05/03/1954"))
                         {
                             intRetirementAge = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/07/2019"));
+                        }
+                        else if (vdtmDOB >= Convert.ToDateTime("06/03/1954") && vdtmDOB <= Convert.ToDateTime("05/04/1954"))
+                        {
+                            intRetirementAge = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/09/2019"));
                         }
                         else if (vdtmDOB >= Convert.ToDateTime("06/04/1954") && vdtmDOB <= Convert.ToDateTime("05/05/1954"))
                         {
@@ -1973,6 +1979,10 @@ namespace OBROTOR
                         {
                             blnRetired = true;
                         }
+                        else if (vdtmDOB >= Convert.ToDateTime("06/05/1953") && vdtmDOB <= Convert.ToDateTime("05/06/1953") && vdtmPayDate >= Convert.ToDateTime("06/11/2016"))
+                        {
+                            blnRetired = true;
+                        }
                         else if (vdtmDOB >= Convert.ToDateTime("06/06/1953") && vdtmDOB <= Convert.ToDateTime("05/07/1953") && vdtmPayDate >= Convert.ToDateTime("06/03/2017"))
                         {
                             blnRetired = true;
@@ -2077,6 +2087,10 @@ namespace OBROTOR
                             blnRetired = true;
                         }
                         else if (vdtmDOB >= Convert.ToDateTime("06/02/1954") && vdtmDOB <= Convert.ToDateTime("05/03/1954") && vdtmPayDate >= Convert.ToDateTime("06/07/2019"))
+                        {
+                            blnRetired = true;
+                        }
+                        else if (vdtmDOB >= Convert.ToDateTime("06/03/1954") && vdtmDOB <= Convert.ToDateTime("05/04/1954") && vdtmPayDate >= Convert.ToDateTime("06/09/2019"))
                         {
                             blnRetired = true;
                         }
@@ -2779,10 +2793,10 @@ namespace OBROTOR
                     }
                 }
                 
-                if (rdtEmployeesForEmailP60ByCompany.Rows.Count == 0)
+                if (rdtEmployeesForEmailP60ByCompany.Rows.Count == 0 && vlngFKDivision <= 0 && vlngFKDepartment <= 0 && vlngFKLocation <= 0 && vlngFKEmployee <= 0)
                 {
-                    // Replaces the caller's table reference with the full set; this also happens
-                    // when filters were given but matched nothing.
+                    // Replaces the caller's table reference with the full set when no filter was
+                    // given.
                     rdtEmployeesForEmailP60ByCompany = dtEmployeesForEmailP60ByCompany;
                 }
 
