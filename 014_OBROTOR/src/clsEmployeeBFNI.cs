@@ -374,10 +374,12 @@ namespace OBROTOR
         {
             //Variables
             bool blnDAReturn = true;
-            // SaveRow does not call the validator, unlike InsertRow and UpdateRow. rlsBLLMessage
-            // is passed in but never changed here.
+            // SaveRow calls the validator first, like InsertRow and UpdateRow. Any messages it
+            // adds stay in rlsBLLMessage for the screen.
             QUAVOLIX.clsDALEmployeeBFNI clsDALEmployeeBFNI
                 = new QUAVOLIX.clsDALEmployeeBFNI();
+            clsEmployeeBFNIValidate clsEmployeeBFNIValidate
+                = new clsEmployeeBFNIValidate();
 
             //Business rules
             try
@@ -385,7 +387,11 @@ namespace OBROTOR
                 // Any key above zero is treated as an existing row, so zero or a negative key
                 // inserts. For example, key 42 updates row 42, while key 0 or -1 inserts and
                 // writes the new key to rintPKRowJustInserted.
-                if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
+                if (!clsEmployeeBFNIValidate.ValidateEmployeeBFNI(vdrEmployeeBFNI, ref rlsBLLMessage))
+                {
+                    blnDAReturn = false;
+                }
+                else if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
                 {
                     blnDAReturn = clsDALEmployeeBFNI.UpdateRow(vdrEmployeeBFNI);
                 }
@@ -429,17 +435,23 @@ namespace OBROTOR
         {
             //Variables
             bool blnDAReturn = true;
-            // SaveRow does not validate here either. The caller's connection and transaction are
+            // SaveRow validates here too. The caller's connection and transaction are
             // used for both branches, and the caller still commits or rolls back.
             QUAVOLIX.clsDALEmployeeBFNI clsDALEmployeeBFNI
                 = new QUAVOLIX.clsDALEmployeeBFNI();
+            clsEmployeeBFNIValidate clsEmployeeBFNIValidate
+                = new clsEmployeeBFNIValidate();
 
             //Business rules
             try
             {
                 // Zero or a negative key means a new row. For example, key 7 updates row 7 and key
                 // 0 inserts.
-                if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
+                if (!clsEmployeeBFNIValidate.ValidateEmployeeBFNI(vdrEmployeeBFNI, ref rlsBLLMessage))
+                {
+                    blnDAReturn = false;
+                }
+                else if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
                 {
                     blnDAReturn = clsDALEmployeeBFNI.UpdateRow(vdrEmployeeBFNI, ref rcnn, ref rtrn);
                 }
