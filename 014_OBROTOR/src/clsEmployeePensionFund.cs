@@ -405,6 +405,11 @@ namespace OBROTOR
 
                 QUAVOLIX.clsDALEmployeePensionFund clsDALEmployeePensionFund = new QUAVOLIX.clsDALEmployeePensionFund();
                 bool blnSuccess;
+                clsEmployeePensionFundValidate clsEmployeePensionFundValidate = new clsEmployeePensionFundValidate();
+                if (!clsEmployeePensionFundValidate.ValidateEmployeePensionFund(vdrEmployeePensionFund, ref rlsBLLMessage))
+                {
+                    return false;
+                }
                 //Do update or insert of row here
                 if (vdrEmployeePensionFund.lngPKEmployeePensionFund > 0)
                 {
@@ -416,8 +421,7 @@ namespace OBROTOR
                     // happens.
                     blnSuccess = clsDALEmployeePensionFund.InsertRow(vdrEmployeePensionFund, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }                
-                // The flag is only the DAL's result, since there is no validation step in this
-                // overload.
+                // Validation failures return false above, so the flag here is the DAL's result.
                 return blnSuccess;
             }
             catch (SqlException Ex)
