@@ -472,9 +472,8 @@ namespace OBROTOR
                 objCSVFile = new FileInfo(vstrCSVPath);
                 objExcelPackage = new ExcelPackage(objNewFile);
                 objExcelTextFormat.Delimiter = Convert.ToChar(",");
-                // The line end is a lone "\r", so "\r\n" lines split there, and the "\n" that is
-                // left starts the next line's first value.
-                objExcelTextFormat.EOL = "\r";
+                // The line end is the Environment.NewLine written by the exports above.
+                objExcelTextFormat.EOL = Environment.NewLine;
 
                 //set author 
                 objExcelPackage.Workbook.Properties.Author = "Sample Software Co";
