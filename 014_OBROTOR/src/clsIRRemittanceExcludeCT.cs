@@ -302,8 +302,8 @@ namespace OBROTOR
         }//End of UpdateRow
 
         /// <summary>
-        /// Chooses update or insert from the row's key; unlike InsertRow and UpdateRow it never
-        /// calls the validator, so rlsBLLMessage is not filled here.
+        /// Chooses update or insert from the row's key; like InsertRow and UpdateRow it calls the
+        /// validator first, so rlsBLLMessage is filled when validation fails.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstIRRemittanceExcludeCT.tblIRRemittanceExcludeCTRow vdrIRRemittanceExcludeCT,
             ref int rintPKRowJustInserted,
@@ -319,13 +319,13 @@ namespace OBROTOR
                 // key, such as the temporary one a new DataTable row may get, leads to an insert.
                 if (vdrIRRemittanceExcludeCT.lngPKReportIRRemittance > 0)
                 {
-                    blnRtn = clsDALIRRemittanceExcludeCT.UpdateRow(vdrIRRemittanceExcludeCT);
+                    blnRtn = UpdateRow(vdrIRRemittanceExcludeCT, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only the insert branch sets rintPKRowJustInserted; after an update it keeps
                     // its incoming value.
-                    blnRtn = clsDALIRRemittanceExcludeCT.InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted);
+                    blnRtn = InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
 
                 return blnRtn;
@@ -345,7 +345,7 @@ namespace OBROTOR
         }//End of SaveRow
 
         /// <summary>
-        /// Transactional form of SaveRow with the same key rule and the same lack of validation.
+        /// Transactional form of SaveRow with the same key rule and the same validation.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstIRRemittanceExcludeCT.tblIRRemittanceExcludeCTRow vdrIRRemittanceExcludeCT,
             ref int rintPKRowJustInserted,
@@ -361,11 +361,11 @@ namespace OBROTOR
             {
                 if (vdrIRRemittanceExcludeCT.lngPKReportIRRemittance > 0)
                 {
-                    blnRtn = clsDALIRRemittanceExcludeCT.UpdateRow(vdrIRRemittanceExcludeCT, ref rcnn, ref rtrn);
+                    blnRtn = UpdateRow(vdrIRRemittanceExcludeCT, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRtn = clsDALIRRemittanceExcludeCT.InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRtn = InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
 
                 return blnRtn;
