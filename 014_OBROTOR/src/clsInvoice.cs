@@ -1015,7 +1015,11 @@ namespace OBROTOR
                         drInvoice.lngenmStatus = (int)InvoiceStatus.Approved;
 
                         //Update the invoice row with the approved details...
-                        objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                        blnSuccess = objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccess = false;
                     }
 
                 }
@@ -1064,7 +1068,11 @@ namespace OBROTOR
                         drInvoice.lngenmStatus = (int)InvoiceStatus.Sent;
 
                         //Update the invoice row with the sent details...
-                        objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                        blnSuccess = objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccess = false;
                     }
 
                 }
@@ -1253,7 +1261,11 @@ namespace OBROTOR
                         drInvoice.lngenmStatus = (int)InvoiceStatus.Paid;
 
                         //Update the invoice row with the Paid details...
-                        objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                        blnSuccess = objInvoice.SaveRow(drInvoice, ref lintPKInvoice, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccess = false;
                     }
 
                 }
@@ -1287,8 +1299,8 @@ namespace OBROTOR
             dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyDataTable dtCompanyCharge = new dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyDataTable();
             clsInvoiceItem objInvoiceItem = new clsInvoiceItem();
             dstInvoiceItem.tblInvoiceItemDataTable dtInvoiceItem = new dstInvoiceItem.tblInvoiceItemDataTable();
-            // One row object is reused for every charge. Fields set for an earlier charge type,
-            // such as quantity and rate, stay on the row when a later fixed-price charge is saved.
+            // A fresh row object is made for each charge, so no fields carry over between
+            // charges.
             dstInvoiceItem.tblInvoiceItemRow drInvoiceItem = (dstInvoiceItem.tblInvoiceItemRow)dtInvoiceItem.NewRow();
 
             int lintPKInvoiceItem = 0;
@@ -1303,6 +1315,8 @@ namespace OBROTOR
                     //loop through the datatable
                     foreach (dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyRow drCompanyCharge in dtCompanyCharge)
                     {
+                        drInvoiceItem = (dstInvoiceItem.tblInvoiceItemRow)dtInvoiceItem.NewRow();
+
                         // Fixed-price charges copy the amount straight to the subtotal, with no
                         // quantity or rate.
                         if (drCompanyCharge.lngenmAmountType == (int)AmountType.FixedPrice)
