@@ -324,8 +324,8 @@ namespace BRASAVEL
 		public bool SaveRow(dstLUAEODeduction.tblLUAEODeductionRow vdrLUAEODeduction, ref int rintPKRowJustInserted,
 			ref List<clsBLLMessage> rlsBLLMessage)
 		{
-			// Unlike the SaveRow methods for payment methods, this one calls the data layer
-			// directly. No validation runs, and rlsBLLMessage is not touched on this path.
+			// This goes through UpdateRow and InsertRow, so the row is validated first and any
+			// validation messages are collected in rlsBLLMessage.
 			bool success = true;
 			clsDALLUAEODeduction objclsDALLUAEODeduction = new clsDALLUAEODeduction(); 
 			try
@@ -334,13 +334,13 @@ namespace BRASAVEL
 				// insert, so -1 is only one of the values that insert.
 				if (vdrLUAEODeduction.lngPKLUAEODeduction > 0)
 				{
-					success = objclsDALLUAEODeduction.UpdateRow(vdrLUAEODeduction);
+					success = UpdateRow(vdrLUAEODeduction, ref rlsBLLMessage);
 				}
 				else
 				{
 					// rintPKRowJustInserted is assigned only here. On the update path it keeps the
 					// value the caller passed in.
-					success = objclsDALLUAEODeduction.InsertRow(vdrLUAEODeduction, ref rintPKRowJustInserted);
+					success = InsertRow(vdrLUAEODeduction, ref rintPKRowJustInserted, ref rlsBLLMessage);
 				}
 			}
 			catch (SqlException sqlExcep)
@@ -368,7 +368,7 @@ namespace BRASAVEL
 		public bool SaveRow(dstLUAEODeduction.tblLUAEODeductionRow vdrLUAEODeduction, ref int rintPKRowJustInserted, 
 			ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
 		{
-			// This also writes without validation, but it uses the caller's connection and
+			// This also validates before writing, and it uses the caller's connection and
 			// transaction for both the update and the insert.
 			bool success = true;
 			clsDALLUAEODeduction objclsDALLUAEODeduction = new clsDALLUAEODeduction(); 
@@ -378,11 +378,11 @@ namespace BRASAVEL
 				// means update, and 0 or below means insert.
 				if (vdrLUAEODeduction.lngPKLUAEODeduction > 0)
 				{
-					success = objclsDALLUAEODeduction.UpdateRow(vdrLUAEODeduction, ref rcnn, ref rtrn);
+					success = UpdateRow(vdrLUAEODeduction, ref rlsBLLMessage, ref rcnn, ref rtrn);
 				}
 				else
 				{
-					success = objclsDALLUAEODeduction.InsertRow(vdrLUAEODeduction, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+					success = InsertRow(vdrLUAEODeduction, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
 				}
 			}
 			catch (SqlException sqlExcep)
