@@ -318,12 +318,11 @@ namespace OBROTOR
 
                 foreach (DataRow dr in dtTable.Rows)
                 {
-                    // Every column name must be at least five characters long, because
-                    // Substring(0, 5) throws on shorter names and ends the copy with an exception.
+                    // Key columns are recognised by the first five characters of their names.
                     strCOlumnName = dr["COLUMN_NAME"].ToString();
 
                     // Don't copy over PK & FK columns!!
-                    if (strCOlumnName.Substring(0, 5) != "lngPK" && strCOlumnName.Substring(0, 5) != "lngFK")
+                    if (!strCOlumnName.StartsWith("lngPK", StringComparison.Ordinal) && !strCOlumnName.StartsWith("lngFK", StringComparison.Ordinal))
                     {
                         try
                         {
