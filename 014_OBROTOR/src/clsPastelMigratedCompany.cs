@@ -426,12 +426,18 @@ namespace BRASAVEL
 
             Boolean blnRetVal = true;
             clsDALPastelMigratedCompany objPastelMigratedCompany = new clsDALPastelMigratedCompany();
+            clsPastelMigratedCompanyValidate objValidate = new clsPastelMigratedCompanyValidate();
 
             try
             {
 
+                //Test the validity of the data
+                if (!objValidate.ValidatePastelMigratedCompany(vdrPastelMigratedCompany, ref rlsBLLMessage))
+                {
+                    blnRetVal = false;
+                }
                 //If the primary key has been set then do an update
-                if (vdrPastelMigratedCompany.lngPKPastelMigratedCompany > 0)
+                else if (vdrPastelMigratedCompany.lngPKPastelMigratedCompany > 0)
                 {
                     // No connection is given here, so the data layer handles its own connection
                     // and the update is not part of any caller transaction.
@@ -480,12 +486,18 @@ namespace BRASAVEL
 
             Boolean blnRetVal = true;
             clsDALPastelMigratedCompany objPastelMigratedCompany = new clsDALPastelMigratedCompany();
+            clsPastelMigratedCompanyValidate objValidate = new clsPastelMigratedCompanyValidate();
 
             try
             {
 
+                //Test the validity of the data
+                if (!objValidate.ValidatePastelMigratedCompany(vdrPastelMigratedCompany, ref rlsBLLMessage))
+                {
+                    blnRetVal = false;
+                }
                 //If the primary key has been set then do an update
-                if (vdrPastelMigratedCompany.lngPKPastelMigratedCompany > 0)
+                else if (vdrPastelMigratedCompany.lngPKPastelMigratedCompany > 0)
                 {
                     // The caller's connection and transaction are passed straight through by
                     // reference. This method never commits, rolls back or closes them, so the
