@@ -242,12 +242,10 @@ namespace OBROTOR
                     || (venmPayFrequency == DraleRix.Payroll.Enums.PayFrequency.fourWeekly)
                     )
                 {
-                    // Whole weeks since 06/04/2016, plus one, so that date itself gives week 1.
-                    // For example, 20/04/2016 is 14 days on, so 14 / 7 = 2 and the week is 3. The
-                    // string is parsed with the current culture, so 06/04/2016 is read as 6 April
-                    // only under a day/month date format. Dates before that base give zero or a
-                    // negative week.
-                    rlngTaxPeriod = Convert.ToInt32(Math.Truncate((vdtmDateToCheck - Convert.ToDateTime("06/04/2016")).TotalDays / 7)) + 1;
+                    // Whole weeks since the tax-year start, plus one, so that date itself gives
+                    // week 1. For example, a date 14 days on gives 14 / 7 = 2 and the week is 3.
+                    // Dates before that base give zero or a negative week.
+                    rlngTaxPeriod = Convert.ToInt32(Math.Truncate((vdtmDateToCheck - DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart).TotalDays / 7)) + 1;
 
                     // A 2-weekly period is rounded up to the even week that ends its fortnight.
                     // For example, week 3 becomes 4, and week 4 stays 4.
@@ -332,10 +330,10 @@ namespace OBROTOR
                     else if ((venmPayFrequency == DraleRix.Payroll.Enums.PayFrequency.halfYearly) && ((rlngTaxPeriod % 6) != 0))
                     {
                         // A half-yearly date before 6 October falls in period 6, and any later
-                        // date falls in period 12. The year comes from the fixed tax-year base,
+                        // date falls in period 12. The year comes from the current tax-year start,
                         // not from the date being checked, so dates in the next calendar year all
                         // land in period 12.
-                        if (vdtmDateToCheck < Convert.ToDateTime("06/10/" + Convert.ToDateTime("06/04/2016").Year.ToString()))
+                        if (vdtmDateToCheck < Convert.ToDateTime("06/10/" + DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.Year.ToString()))
                         {
                             rlngTaxPeriod = 6;
                         }
@@ -383,9 +381,9 @@ namespace OBROTOR
                     if (vdtmDateToCheck <= dtmTaxYearStartNextYear)
                     {
                         // A date on or before the next tax-year start is still counted from the
-                        // fixed 06/04/2016 base. Only dates after it restart at week 1 from the
+                        // start of the tax year before it. Only dates after it restart at week 1 from the
                         // next tax-year start. For example, 7 days after that start gives week 2.
-                        rlngTaxPeriod = Convert.ToInt32(Math.Truncate((vdtmDateToCheck - Convert.ToDateTime("06/04/2016")).TotalDays / 7)) + 1;
+                        rlngTaxPeriod = Convert.ToInt32(Math.Truncate((vdtmDateToCheck - dtmTaxYearStartNextYear.AddYears(-1)).TotalDays / 7)) + 1;
                     }
                     else
                     {
@@ -715,9 +713,9 @@ namespace OBROTOR
 
                                 break;
                             case (Int32)DraleRix.Payroll.Enums.MonthlyPayslipDateSetting.dayOfTheMonth:
-                                // Throws if the configured day does not exist in that month, for
-                                // example day 31 in April.
-                                dtmPayDate = new DateTime(dtmPeriodDate.Year, dtmPeriodDate.Month, drCompany.lngDayOfMonth);
+                                // A configured day that does not exist in that month, for
+                                // example day 31 in April, becomes the last day of the month.
+                                dtmPayDate = new DateTime(dtmPeriodDate.Year, dtmPeriodDate.Month, Math.Min(drCompany.lngDayOfMonth, DateTime.DaysInMonth(dtmPeriodDate.Year, dtmPeriodDate.Month)));
                                 break;
                             case (Int32)DraleRix.Payroll.Enums.MonthlyPayslipDateSetting.lastCalendarDay:
                                 dtmPayDate = objclsUtility.GetDateOfLastDayOfTheMonth(dtmPeriodDate);
