@@ -35,7 +35,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyWeek.GetLastCompanyWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyWeek);
                     if (dtCompanyWeek.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyWeek[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyWeek[0].dtmPayDate;
                     }
                     else
                     {
@@ -56,7 +56,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyTwoWeek.GetLastCompanyTwoWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyTwoWeek);
                     if (dtCompanyTwoWeek.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyTwoWeek[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyTwoWeek[0].dtmPayDate;
                     }
                     else
                     {
@@ -75,7 +75,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyFourWeek.GetLastCompanyFourWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyFourWeek);
                     if (dtCompanyFourWeek.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyFourWeek[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyFourWeek[0].dtmPayDate;
                     }
                     else
                     {
@@ -93,7 +93,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyMonth.GetLastCompanyMonthRowByDate(intPKCompany, vdtmDate, ref dtCompanyMonth);
                     if (dtCompanyMonth.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyMonth[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyMonth[0].dtmPayDate;
                     }
                     else
                     {
@@ -112,7 +112,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyMonth.GetLastCompanyMonthRowByDate(intPKCompany, vdtmDate, ref dtCompanyMonth);
                     if (dtCompanyMonth.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyMonth[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyMonth[0].dtmPayDate;
                     }
                     else
                     {
@@ -124,7 +124,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyMonth.GetLastCompanyMonthRowByDate(intPKCompany, vdtmDate, ref dtCompanyMonth);
                     if (dtCompanyMonth.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyMonth[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyMonth[0].dtmPayDate;
                     }
                     else
                     {
@@ -136,7 +136,7 @@ namespace OBROTOR
                     blnSQLSucceeded = objCompanyMonth.GetLastCompanyMonthRowByDate(intPKCompany, vdtmDate, ref dtCompanyMonth);
                     if (dtCompanyMonth.Rows.Count > 0)
                     {
-                        dtmPayDate = dtCompanyMonth[0].dtmPayDate;
+                        rdtmPayslipDate = dtCompanyMonth[0].dtmPayDate;
                     }
                     else
                     {
@@ -377,9 +377,9 @@ namespace OBROTOR
                 }
                 else
                 {
-                    // For the current tax year the result of GetStartAndEndOfPayPeriod is not
-                    // used, so this path always returns true unless it throws.
-                    GetStartAndEndOfPayPeriod(vintPKCompany, vintPeriodNumber, strPayFrequency, ref rdtmStartDate, ref rdtmEndDate, ref rdtmPayslipDateStart, ref rdtmPayslipDate);
+                    // For the current tax year the result of GetStartAndEndOfPayPeriod is
+                    // returned to the caller.
+                    blnSQLSucceeded = GetStartAndEndOfPayPeriod(vintPKCompany, vintPeriodNumber, strPayFrequency, ref rdtmStartDate, ref rdtmEndDate, ref rdtmPayslipDateStart, ref rdtmPayslipDate);
                 }
             }
             catch (System.Data.SqlClient.SqlException objException)
@@ -439,10 +439,10 @@ namespace OBROTOR
                     if (!blnSQLSucceeded)
                     {
                         blnSQLSucceeded = objCompanyWeek.GetLastCompanyWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyWeek);
-                        // This overwrites the last-row lookup's flag, so dtCompanyWeek must
-                        // already hold a row here or indexing row 0 throws. The tax year start
+                        // The projection runs only when the last-row lookup succeeded and
+                        // dtCompanyWeek holds a row. The tax year start
                         // plus one year is the start of the next tax year.
-                        blnSQLSucceeded = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.Weekly, ref intPeriodMuliplier);
+                        blnSQLSucceeded = blnSQLSucceeded && dtCompanyWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.Weekly, ref intPeriodMuliplier);
                         if (blnSQLSucceeded)
                         {
                             // The multiplier counts weeks past the last stored week end. For
@@ -469,9 +469,9 @@ namespace OBROTOR
                     if (blnSQLSucceeded == false)
                     {
                         blnSQLSucceeded = objCompanyTwoWeek.GetLastCompanyTwoWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyTwoWeek);
-                        // Same precondition as weekly: the two-week table must hold a row from the
+                        // As weekly, this projects only when the two-week table holds a row from the
                         // call above.
-                        blnSQLSucceeded = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.Biweekly, ref intPeriodMuliplier);
+                        blnSQLSucceeded = blnSQLSucceeded && dtCompanyTwoWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.Biweekly, ref intPeriodMuliplier);
                         if (blnSQLSucceeded)
                         {
                             // The two-week multiplier is also applied in 7-day steps.
@@ -497,9 +497,9 @@ namespace OBROTOR
                     if (blnSQLSucceeded == false)
                     {
                         blnSQLSucceeded = objCompanyFourWeek.GetLastCompanyFourWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyFourWeek);
-                        // Same precondition: the four-week table must hold a row from the call
+                        // As weekly, this projects only when the four-week table holds a row from the call
                         // above.
-                        blnSQLSucceeded = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.FourWeekly, ref intPeriodMuliplier);
+                        blnSQLSucceeded = blnSQLSucceeded && dtCompanyFourWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.FourWeekly, ref intPeriodMuliplier);
                         if (blnSQLSucceeded)
                         {
                             // The four-week multiplier is also applied in 7-day steps.
@@ -764,9 +764,10 @@ namespace OBROTOR
 
             try
             {
-                // blnSQLSucceeded starts as true and is never set false here. If either lookup
-                // fails, the method still returns true and rdtmLatestEndDate is left as the caller
+                // blnSQLSucceeded is set true only when both lookups succeed. If either lookup
+                // fails, the method returns false and rdtmLatestEndDate may be left as the caller
                 // passed it.
+                blnSQLSucceeded = false;
                 if (GetLatestPayMonthPeriodByFKCompany(vintFKCompany, ref intPayPeriod))
                 {
                     // Only the end date is wanted. The start and both payslip dates go into
