@@ -323,16 +323,21 @@ namespace OBROTOR
         public bool SaveRow(dstPayAbsence.tblPayAbsenceRow vdrPayAbsence, ref int rintPKRowJustInserted
             , ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow goes straight to the data layer without calling clsPayAbsenceValidate.
-            // rlsBLLMessage is left untouched and invalid values reach the database unchecked.
+            // SaveRow validates with clsPayAbsenceValidate first. An invalid row returns false
+            // with messages in rlsBLLMessage and never reaches the database.
             bool blnSuccess = true;
             QUAVOLIX.clsDALPayAbsence objclsDALPayAbsence = new QUAVOLIX.clsDALPayAbsence();
+            clsPayAbsenceValidate objclsPayAbsenceValidate = new clsPayAbsenceValidate();
 
             try
             {
                 // A key of zero or any negative value counts as new and is inserted. For example,
                 // 0 and -1 both insert, while 7 updates row 7.
-                if (vdrPayAbsence.lngPKPayAbsence > 0)
+                if (!objclsPayAbsenceValidate.ValidatePayAbsence(vdrPayAbsence, ref rlsBLLMessage))
+                {
+                    blnSuccess = false;
+                }
+                else if (vdrPayAbsence.lngPKPayAbsence > 0)
                 {
                     blnSuccess = objclsDALPayAbsence.UpdateRow(vdrPayAbsence);
                 }
@@ -368,15 +373,20 @@ namespace OBROTOR
             , ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This is the transactional SaveRow. It has the same insert-or-update split on the
-            // key, with no validation, and the caller keeps ownership of rcnn and rtrn.
+            // key, validates first, and the caller keeps ownership of rcnn and rtrn.
             bool blnSuccess = true;
             QUAVOLIX.clsDALPayAbsence objclsDALPayAbsence = new QUAVOLIX.clsDALPayAbsence();
+            clsPayAbsenceValidate objclsPayAbsenceValidate = new clsPayAbsenceValidate();
 
             try
             {
                 // The branch is chosen only by the sign of lngPKPayAbsence. The code does not
                 // check whether the row actually exists.
-                if (vdrPayAbsence.lngPKPayAbsence > 0)
+                if (!objclsPayAbsenceValidate.ValidatePayAbsence(vdrPayAbsence, ref rlsBLLMessage))
+                {
+                    blnSuccess = false;
+                }
+                else if (vdrPayAbsence.lngPKPayAbsence > 0)
                 {
                     blnSuccess = objclsDALPayAbsence.UpdateRow(vdrPayAbsence, ref rcnn, ref rtrn);
                 }
