@@ -376,18 +376,23 @@ namespace OBROTOR
         /// <returns>Boolean</returns>
         public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstPayAdditionDeduction.tblPayAdditionDeductionRow vdrPayAdditionDeduction, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Unlike InsertRow and UpdateRow, SaveRow calls no validator. rlsBLLMessage is
-            // accepted but never touched here, so rows saved through this path are written without
-            // ValidatePayAdditionDeduction.
+            // Like InsertRow and UpdateRow, SaveRow runs ValidatePayAdditionDeduction first and
+            // returns the reasons through rlsBLLMessage. A row that fails is never written.
             Boolean blnRetValue = true;
             clsDALPayAdditionDeduction clsDALPayAdditionDeduction = new clsDALPayAdditionDeduction();
+            clsPayAdditionDeductionValidate clsPayAdditionDeductionValidate = new clsPayAdditionDeductionValidate();
 
             try
             {
                 // The primary key picks the action. A key above zero means an existing row, so it
                 // is updated; a key of zero or below means a new row, so it is inserted. For
                 // example, key 0 inserts and key 57 updates row 57.
-                if (vdrPayAdditionDeduction.lngPKPayAdditionDeduction > 0)
+                if (!clsPayAdditionDeductionValidate.ValidatePayAdditionDeduction(vdrPayAdditionDeduction, ref rlsBLLMessage))
+                {
+                    blnRetValue = false;
+                }
+
+                else if (vdrPayAdditionDeduction.lngPKPayAdditionDeduction > 0)
                 {
                     // On the update path rintPKRowJustInserted is never assigned, so it keeps
                     // whatever the caller passed in.
@@ -429,16 +434,22 @@ namespace OBROTOR
         /// <returns>Boolean</returns>
         public Boolean SaveRow(QUAVOLIX.Datasets.Standard.dstPayAdditionDeduction.tblPayAdditionDeductionRow vdrPayAdditionDeduction, ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // Transactional form of SaveRow, with the same key rule and no validation. The caller
+            // Transactional form of SaveRow, with the same key rule and validation. The caller
             // owns rcnn and rtrn.
             Boolean blnRetValue = true;
             clsDALPayAdditionDeduction clsDALPayAdditionDeduction = new clsDALPayAdditionDeduction();
+            clsPayAdditionDeductionValidate clsPayAdditionDeductionValidate = new clsPayAdditionDeductionValidate();
 
             try
             {
                 // Same dispatch rule: a key above zero updates and anything else inserts, both
                 // under the caller's transaction.
-                if (vdrPayAdditionDeduction.lngPKPayAdditionDeduction > 0)
+                if (!clsPayAdditionDeductionValidate.ValidatePayAdditionDeduction(vdrPayAdditionDeduction, ref rlsBLLMessage))
+                {
+                    blnRetValue = false;
+                }
+
+                else if (vdrPayAdditionDeduction.lngPKPayAdditionDeduction > 0)
                 {
                     blnRetValue = clsDALPayAdditionDeduction.UpdateRow(vdrPayAdditionDeduction, ref rcnn, ref rtrn);
                 }
