@@ -246,9 +246,9 @@ namespace OBROTOR
                         drNew.lngFKPayFrequency = Int32.Parse(strNewValue);
                         break;
                     case "blnSalaried":
-                        // Only "1" gives true here; "True" gives false, which differs from
+                        // "1" or any casing of "True" gives true, the same as
                         // ApplyPayHistoryValue.
-                        drNew.blnSalaried = (strNewValue == "1") ? System.Convert.ToBoolean("True") : System.Convert.ToBoolean("False");
+                        drNew.blnSalaried = (strNewValue == "1" || strNewValue.Equals("True", StringComparison.OrdinalIgnoreCase));
                         break;
                     case "dblPayRate":
                         // A value that is not numeric leaves the default of 0.00 in place rather
