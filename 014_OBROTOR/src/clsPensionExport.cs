@@ -294,9 +294,13 @@ namespace OBROTOR
             try
             {
                 // A key above zero means the row is already stored, so it is updated. Zero or a
-                // negative key means it is new and is inserted. Unlike InsertRow and UpdateRow,
-                // this path skips validation.
-                if (vdrPensionExport.lngPKPensionExport > 0)
+                // negative key means it is new and is inserted. Like InsertRow and UpdateRow,
+                // this path validates first.
+                if (!new clsPensionExportValidate().ValidatePensionExport(vdrPensionExport, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrPensionExport.lngPKPensionExport > 0)
                 {
                     blnRtn = clsDALPensionExport.UpdateRow(vdrPensionExport);
                 }
@@ -335,9 +339,13 @@ namespace OBROTOR
             
             try
             {
-                // Same choice between update and insert as the method above, without validation,
+                // Same choice between update and insert as the method above, after validation,
                 // using the caller's transaction.
-                if (vdrPensionExport.lngPKPensionExport > 0)
+                if (!new clsPensionExportValidate().ValidatePensionExport(vdrPensionExport, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrPensionExport.lngPKPensionExport > 0)
                 {
                     blnRtn = clsDALPensionExport.UpdateRow(vdrPensionExport, ref rcnn, ref rtrn);
                 }
