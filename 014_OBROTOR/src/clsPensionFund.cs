@@ -3732,6 +3732,10 @@ namespace OBROTOR
                                 {
                                     rdtmPayReferencePeriodEnd = dtCompanyMonth[0].dtmPayDate;
                                 }
+                                else
+                                {
+                                    break;
+                                }
 
                                 switch (strPayFrequency)
                                 {
