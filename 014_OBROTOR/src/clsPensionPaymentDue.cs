@@ -255,8 +255,8 @@ namespace OBROTOR
 
         /// <summary>
         /// Decides between update and insert from the key. A key above 0 means the row already
-        /// exists; 0 or a negative key means insert. This overload calls the data layer directly,
-        /// so no validation runs and rlsBLLMessage is left unchanged.
+        /// exists; 0 or a negative key means insert. The row is validated first, and any
+        /// validation messages are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPensionPaymentDue.tblPensionPaymentDueRow vdrPensionPaymentDue, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage)
@@ -269,11 +269,11 @@ namespace OBROTOR
                 // rintPKRowJustInserted. For an update, rintPKRowJustInserted is not written.
                 if (vdrPensionPaymentDue.lngPKPensionPaymentDue > 0)
                 {
-                    blnRetVal = clsPensionPaymentDue.UpdateRow(vdrPensionPaymentDue);
+                    blnRetVal = this.UpdateRow(vdrPensionPaymentDue, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRetVal = clsPensionPaymentDue.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted);
+                    blnRetVal = this.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
@@ -291,7 +291,7 @@ namespace OBROTOR
 
         /// <summary>
         /// Transactional form of SaveRow, with the same key rule: above 0 updates, otherwise
-        /// inserts. It also skips validation and leaves rlsBLLMessage unchanged.
+        /// inserts. It also validates first and adds any messages to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPensionPaymentDue.tblPensionPaymentDueRow vdrPensionPaymentDue, ref int rintPKRowJustInserted, 
             ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
@@ -302,11 +302,11 @@ namespace OBROTOR
             {
                 if (vdrPensionPaymentDue.lngPKPensionPaymentDue > 0)
                 {
-                    blnRetVal = clsPensionPaymentDue.UpdateRow(vdrPensionPaymentDue, ref rcnn, ref rtrn);
+                    blnRetVal = this.UpdateRow(vdrPensionPaymentDue, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRetVal = clsPensionPaymentDue.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRetVal = this.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
