@@ -179,9 +179,15 @@ namespace OBROTOR
 			QUAVOLIX.clsDALPersonalRep acxDALPersonalRep = new QUAVOLIX.clsDALPersonalRep();
 
 			// A key above zero updates the existing row; zero or less inserts a new one and
-			// returns the new key in rintPKRowJustInserted. ValidatePersonalRep is not called on
-			// this path, so rlsBLLMessage stays as it was passed in.
-			if (vdrPersonalRep.lngPKPersonalRep > 0)
+			// returns the new key in rintPKRowJustInserted. ValidatePersonalRep runs first; a
+			// failed check returns false and adds its messages to rlsBLLMessage.
+			if (new clsPersonalRepValidate().ValidatePersonalRep(vdrPersonalRep, ref rlsBLLMessage) == false)
+			{
+
+				functionReturnValue = false;
+
+			}
+			else if (vdrPersonalRep.lngPKPersonalRep > 0)
 			{
 
 				functionReturnValue = acxDALPersonalRep.UpdateRow(vdrPersonalRep);
@@ -203,9 +209,15 @@ namespace OBROTOR
 			bool functionReturnValue = true;
 			QUAVOLIX.clsDALPersonalRep acxDALPersonalRep = new QUAVOLIX.clsDALPersonalRep();
 
-			// Same update-or-insert split, using the caller's connection and transaction. No
-			// validation runs here either.
-			if (vdrPersonalRep.lngPKPersonalRep > 0)
+			// Same update-or-insert split, using the caller's connection and transaction. The
+			// same validation runs first here too.
+			if (new clsPersonalRepValidate().ValidatePersonalRep(vdrPersonalRep, ref rlsBLLMessage) == false)
+			{
+
+				functionReturnValue = false;
+
+			}
+			else if (vdrPersonalRep.lngPKPersonalRep > 0)
 			{
 
 				functionReturnValue = acxDALPersonalRep.UpdateRow(vdrPersonalRep, ref rcnn, ref rtrn);
