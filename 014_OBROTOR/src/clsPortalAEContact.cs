@@ -95,34 +95,34 @@ namespace OBROTOR
         /// of data of rows was successful.</returns>
         public bool TransferPortalAEContactToAEContact(ref dstxPortalAEContact.vwPortalAEContactRow rdrAEContactPortal, ref dstAEContact.tblAEContactRow rdrAEContact)
         {
-            // Each column is tested on the destination row, not on the portal row. A column still
-            // null on the destination is set to 0 or an empty string, and the portal value is not
-            // copied. Only columns that already hold a value receive the portal value.
+            // Each column is tested on the portal row. A column null on the portal row is set to
+            // 0 or an empty string on the destination. Columns that hold a value on the portal
+            // row are copied to the destination.
             bool blnSuccess = true;
 
             try
             {
-                if (rdrAEContact.IsNull("lngFKLUTitle")) { rdrAEContact.lngFKLUTitle = 0; } else { rdrAEContact.lngFKLUTitle = rdrAEContactPortal.lngFKLUTitle; }
-                if (rdrAEContact.IsNull("lngContactType")) { rdrAEContact.lngContactType = 0; } else { rdrAEContact.lngContactType = rdrAEContactPortal.lngContactType; }
-                // Text columns use an empty string when the destination column is null.
-                if (rdrAEContact.IsNull("strSurname")) { rdrAEContact.strSurname = ""; } else { rdrAEContact.strSurname = rdrAEContactPortal.strSurname; }
-                if (rdrAEContact.IsNull("strForename")) { rdrAEContact.strForename = ""; } else { rdrAEContact.strForename = rdrAEContactPortal.strForename; }
-                if (rdrAEContact.IsNull("strEmail")) { rdrAEContact.strEmail = ""; } else { rdrAEContact.strEmail = rdrAEContactPortal.strEmail; }
-                if (rdrAEContact.IsNull("strTelephoneNumber")) { rdrAEContact.strTelephoneNumber = ""; } else { rdrAEContact.strTelephoneNumber = rdrAEContactPortal.strTelephoneNumber; }
+                if (rdrAEContactPortal.IsNull("lngFKLUTitle")) { rdrAEContact.lngFKLUTitle = 0; } else { rdrAEContact.lngFKLUTitle = rdrAEContactPortal.lngFKLUTitle; }
+                if (rdrAEContactPortal.IsNull("lngContactType")) { rdrAEContact.lngContactType = 0; } else { rdrAEContact.lngContactType = rdrAEContactPortal.lngContactType; }
+                // Text columns use an empty string when the portal column is null.
+                if (rdrAEContactPortal.IsNull("strSurname")) { rdrAEContact.strSurname = ""; } else { rdrAEContact.strSurname = rdrAEContactPortal.strSurname; }
+                if (rdrAEContactPortal.IsNull("strForename")) { rdrAEContact.strForename = ""; } else { rdrAEContact.strForename = rdrAEContactPortal.strForename; }
+                if (rdrAEContactPortal.IsNull("strEmail")) { rdrAEContact.strEmail = ""; } else { rdrAEContact.strEmail = rdrAEContactPortal.strEmail; }
+                if (rdrAEContactPortal.IsNull("strTelephoneNumber")) { rdrAEContact.strTelephoneNumber = ""; } else { rdrAEContact.strTelephoneNumber = rdrAEContactPortal.strTelephoneNumber; }
 
-                if (rdrAEContact.IsNull("strCompanyName")) { rdrAEContact.strCompanyName = ""; } else { rdrAEContact.strCompanyName = rdrAEContactPortal.strCompanyName; }
-                if (rdrAEContact.IsNull("strAddress1")) { rdrAEContact.strAddress1 = ""; } else { rdrAEContact.strAddress1 = rdrAEContactPortal.strAddress1; }
-                if (rdrAEContact.IsNull("strAddress2")) { rdrAEContact.strAddress2 = ""; } else { rdrAEContact.strAddress2 = rdrAEContactPortal.strAddress2; }
-                if (rdrAEContact.IsNull("strAddress3")) { rdrAEContact.strAddress3 = ""; } else { rdrAEContact.strAddress3 = rdrAEContactPortal.strAddress3; }
-                if (rdrAEContact.IsNull("strAddress4")) { rdrAEContact.strAddress4 = ""; } else { rdrAEContact.strAddress4 = rdrAEContactPortal.strAddress4; }
-                if (rdrAEContact.IsNull("strPostcode")) { rdrAEContact.strPostcode = ""; } else { rdrAEContact.strPostcode = rdrAEContactPortal.strPostcode; }
-                if (rdrAEContact.IsNull("strCountry")) { rdrAEContact.strCountry = ""; } else { rdrAEContact.strCountry = rdrAEContactPortal.strCountry; }
+                if (rdrAEContactPortal.IsNull("strCompanyName")) { rdrAEContact.strCompanyName = ""; } else { rdrAEContact.strCompanyName = rdrAEContactPortal.strCompanyName; }
+                if (rdrAEContactPortal.IsNull("strAddress1")) { rdrAEContact.strAddress1 = ""; } else { rdrAEContact.strAddress1 = rdrAEContactPortal.strAddress1; }
+                if (rdrAEContactPortal.IsNull("strAddress2")) { rdrAEContact.strAddress2 = ""; } else { rdrAEContact.strAddress2 = rdrAEContactPortal.strAddress2; }
+                if (rdrAEContactPortal.IsNull("strAddress3")) { rdrAEContact.strAddress3 = ""; } else { rdrAEContact.strAddress3 = rdrAEContactPortal.strAddress3; }
+                if (rdrAEContactPortal.IsNull("strAddress4")) { rdrAEContact.strAddress4 = ""; } else { rdrAEContact.strAddress4 = rdrAEContactPortal.strAddress4; }
+                if (rdrAEContactPortal.IsNull("strPostcode")) { rdrAEContact.strPostcode = ""; } else { rdrAEContact.strPostcode = rdrAEContactPortal.strPostcode; }
+                if (rdrAEContactPortal.IsNull("strCountry")) { rdrAEContact.strCountry = ""; } else { rdrAEContact.strCountry = rdrAEContactPortal.strCountry; }
 
                 // The company key, the web key and the portal row status follow the same rule. A
-                // null destination column stays at 0 instead of taking the portal value.
-                if (rdrAEContact.IsNull("lngFKCompany")) { rdrAEContact.lngFKCompany = 0; } else { rdrAEContact.lngFKCompany = rdrAEContactPortal.lngFKCompany; }
-                if (rdrAEContact.IsNull("lngWPKAEContact")) { rdrAEContact.lngWPKAEContact = 0; } else { rdrAEContact.lngWPKAEContact = rdrAEContactPortal.lngWPKAEContact; }
-                if (rdrAEContact.IsNull("lngenmPortalRowStatus")) { rdrAEContact.lngenmPortalRowStatus = 0; } else { rdrAEContact.lngenmPortalRowStatus = rdrAEContactPortal.lngenmPortalRowStatus; }
+                // null portal column gives 0 on the destination.
+                if (rdrAEContactPortal.IsNull("lngFKCompany")) { rdrAEContact.lngFKCompany = 0; } else { rdrAEContact.lngFKCompany = rdrAEContactPortal.lngFKCompany; }
+                if (rdrAEContactPortal.IsNull("lngWPKAEContact")) { rdrAEContact.lngWPKAEContact = 0; } else { rdrAEContact.lngWPKAEContact = rdrAEContactPortal.lngWPKAEContact; }
+                if (rdrAEContactPortal.IsNull("lngenmPortalRowStatus")) { rdrAEContact.lngenmPortalRowStatus = 0; } else { rdrAEContact.lngenmPortalRowStatus = rdrAEContactPortal.lngenmPortalRowStatus; }
 
             }
             catch (System.Data.SqlClient.SqlException oErr)
@@ -195,8 +195,8 @@ namespace OBROTOR
                 {
                     drAEContact = (dstAEContact.tblAEContactRow)dtAEContact.NewRow();
 
-                    // Defaults are applied before the transfer, so the null checks in the transfer
-                    // see whatever this step set.
+                    // Defaults are applied before the transfer, which then sets the columns from
+                    // the portal row.
                     SetDefaultsForNewAEContact(ref drAEContact);
                     blnSuccess = TransferPortalAEContactToAEContact(ref vdrPortalAEContact, ref drAEContact);
                 }
