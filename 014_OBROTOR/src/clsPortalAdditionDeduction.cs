@@ -100,9 +100,9 @@ namespace BRASAVEL
         }     
 
         /// <summary>
-        /// Copies portal values onto a local row field by field. Each check tests the local row
-        /// (rdrAdditionDeduction) for DBNull and writes a default there; otherwise it takes the
-        /// portal value.
+        /// Copies portal values onto a local row field by field. Each check tests the portal row
+        /// (rdrAdditionDeductionPortal) for DBNull and writes a default to the local row; otherwise
+        /// it takes the portal value.
         /// </summary>
         public bool TransferPortalAdditionDeductionToAdditionDeduction(
             ref dstxPortalAdditionDeduction.vwPortalAdditionDeductionRow rdrAdditionDeductionPortal, ref dstAdditionDeduction.tblAdditionDeductionRow rdrAdditionDeduction)
@@ -113,8 +113,8 @@ namespace BRASAVEL
                 #region Non Nullable Columns
 
                 // The null-or-copy pattern repeated below keeps every non-nullable column set
-                // before SaveRow. Example: a local row with a null lngFKCompany gets 0.
-                if (rdrAdditionDeduction.IsNull("lngFKCompany") == true)
+                // before SaveRow. Example: a portal row with a null lngFKCompany gives 0.
+                if (rdrAdditionDeductionPortal.IsNull("lngFKCompany") == true)
                 {
                     rdrAdditionDeduction.lngFKCompany = 0;
                 }
@@ -123,7 +123,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.lngFKCompany = rdrAdditionDeductionPortal.lngFKCompany;
                 }
 
-                if (rdrAdditionDeduction.IsNull("strDescription") == true)
+                if (rdrAdditionDeductionPortal.IsNull("strDescription") == true)
                 {
                     rdrAdditionDeduction.strDescription = "";
                 }
@@ -132,7 +132,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.strDescription = rdrAdditionDeductionPortal.strDescription;
                 }
 
-                if (rdrAdditionDeduction.IsNull("strShortDesc") == true)
+                if (rdrAdditionDeductionPortal.IsNull("strShortDesc") == true)
                 {
                     rdrAdditionDeduction.strShortDesc = "";
                 }
@@ -141,7 +141,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.strShortDesc = rdrAdditionDeductionPortal.strShortDesc;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnAddition") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnAddition") == true)
                 {
                     rdrAdditionDeduction.blnAddition = false;
                 }
@@ -150,7 +150,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnAddition = rdrAdditionDeductionPortal.blnAddition;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnTax") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnTax") == true)
                 {
                     rdrAdditionDeduction.blnTax = false;
                 }
@@ -159,7 +159,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnTax = rdrAdditionDeductionPortal.blnTax;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnNIC") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnNIC") == true)
                 {
                     rdrAdditionDeduction.blnNIC = false;
                 }
@@ -168,7 +168,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnNIC = rdrAdditionDeductionPortal.blnNIC;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnPension") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnPension") == true)
                 {
                     rdrAdditionDeduction.blnPension = false;
                 }
@@ -177,7 +177,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnPension = rdrAdditionDeductionPortal.blnPension;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnHoliday") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnHoliday") == true)
                 {
                     rdrAdditionDeduction.blnHoliday = false;
                 }
@@ -186,7 +186,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnHoliday = rdrAdditionDeductionPortal.blnHoliday;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnGrossUp") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnGrossUp") == true)
                 {
                     rdrAdditionDeduction.blnGrossUp = false;
                 }
@@ -195,7 +195,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnGrossUp = rdrAdditionDeductionPortal.blnGrossUp;
                 }
 
-                if (rdrAdditionDeduction.IsNull("dblMultiplier") == true)
+                if (rdrAdditionDeductionPortal.IsNull("decMultiplier") == true)
                 {
                     rdrAdditionDeduction.dblMultiplier = 0.00;
                 }
@@ -204,7 +204,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.dblMultiplier = Convert.ToDouble(rdrAdditionDeductionPortal.decMultiplier);
                 }
 
-                if (rdrAdditionDeduction.IsNull("dblOptionalRate") == true)
+                if (rdrAdditionDeductionPortal.IsNull("decOptionalRate") == true)
                 {
                     rdrAdditionDeduction.dblOptionalRate = 0.00;
                 }
@@ -213,7 +213,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.dblOptionalRate = Convert.ToDouble(rdrAdditionDeductionPortal.decOptionalRate);
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnReducingBalance") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnReducingBalance") == true)
                 {
                     rdrAdditionDeduction.blnReducingBalance = false;
                 }
@@ -222,7 +222,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnReducingBalance = rdrAdditionDeductionPortal.blnReducingBalance;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnCarryForwardDeficit") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnCarryForwardDeficit") == true)
                 {
                     rdrAdditionDeduction.blnCarryForwardDeficit = false;
                 }
@@ -231,7 +231,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnCarryForwardDeficit = rdrAdditionDeductionPortal.blnCarryForwardDeficit;
                 }
 
-                if (rdrAdditionDeduction.IsNull("lngPayslipPriority") == true)
+                if (rdrAdditionDeductionPortal.IsNull("lngPayslipPriority") == true)
                 {
                     rdrAdditionDeduction.lngPayslipPriority = 0;
                 }
@@ -240,7 +240,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.lngPayslipPriority = rdrAdditionDeductionPortal.lngPayslipPriority;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnBACSDeduction") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnBACSDeduction") == true)
                 {
                     rdrAdditionDeduction.blnBACSDeduction = false;
                 }
@@ -249,7 +249,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnBACSDeduction = rdrAdditionDeductionPortal.blnBACSDeduction;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnHolidayCredits") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnHolidayCredits") == true)
                 {
                     rdrAdditionDeduction.blnHolidayCredits = false;
                 }
@@ -258,7 +258,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnHolidayCredits = rdrAdditionDeductionPortal.blnHolidayCredits;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnHolidayPay") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnHolidayPay") == true)
                 {
                     rdrAdditionDeduction.blnHolidayPay = false;
                 }
@@ -267,7 +267,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnHolidayPay = rdrAdditionDeductionPortal.blnHolidayPay;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnCISDedn") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnCISDedn") == true)
                 {
                     rdrAdditionDeduction.blnCISDedn = false;
                 }
@@ -276,7 +276,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnCISDedn = rdrAdditionDeductionPortal.blnCISDedn;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnUmbrellaExp") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnUmbrellaExp") == true)
                 {
                     rdrAdditionDeduction.blnUmbrellaExp = false;
                 }
@@ -285,7 +285,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnUmbrellaExp = rdrAdditionDeductionPortal.blnUmbrellaExp;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnVar") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnVar") == true)
                 {
                     rdrAdditionDeduction.blnVar = false;
                 }
@@ -294,7 +294,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnVar = rdrAdditionDeductionPortal.blnVar;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnAttachableEarnings") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnAttachableEarnings") == true)
                 {
                     rdrAdditionDeduction.blnAttachableEarnings = false;
                 }
@@ -303,7 +303,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnAttachableEarnings = rdrAdditionDeductionPortal.blnAttachableEarnings;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnQualifyingEarnings") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnQualifyingEarnings") == true)
                 {
                     rdrAdditionDeduction.blnQualifyingEarnings = false;
                 }
@@ -312,7 +312,7 @@ namespace BRASAVEL
                     rdrAdditionDeduction.blnQualifyingEarnings = rdrAdditionDeductionPortal.blnQualifyingEarnings;
                 }
 
-                if (rdrAdditionDeduction.IsNull("blnSalaryExchange") == true)
+                if (rdrAdditionDeductionPortal.IsNull("blnSalaryExchange") == true)
                 {
                     rdrAdditionDeduction.blnSalaryExchange = false;
                 }
@@ -323,7 +323,7 @@ namespace BRASAVEL
                 #endregion
 
                 //lngWPKPortalAdditionDeduction
-                if (rdrAdditionDeduction.IsNull("lngWPKPortalAdditionDeduction") == true)
+                if (rdrAdditionDeductionPortal.IsNull("lngWPKAdditionDeduction") == true)
                 {
                     rdrAdditionDeduction.lngWPKAdditionDeduction = 0;
                 }
