@@ -102,7 +102,7 @@ namespace OBROTOR
 
             try
             {
-                if (rdrBeneficiary.IsNull("blnPensions"))
+                if (rdrBeneficiaryPortal.IsNull("blnPensions"))
                 {
                     rdrBeneficiary.blnPensions = false;
                 }
@@ -111,7 +111,7 @@ namespace OBROTOR
                     rdrBeneficiary.blnPensions = rdrBeneficiaryPortal.blnPensions;
                 }
 
-                if (rdrBeneficiary.IsNull("strBeneficiary"))
+                if (rdrBeneficiaryPortal.IsNull("strBeneficiary"))
                 {
                     rdrBeneficiary.strBeneficiary = "";
                 }
@@ -120,7 +120,7 @@ namespace OBROTOR
                     rdrBeneficiary.strBeneficiary = rdrBeneficiaryPortal.strBeneficiary;
                 }
 
-                if (rdrBeneficiary.IsNull("strAddress1"))
+                if (rdrBeneficiaryPortal.IsNull("strAddress1"))
                 {
                     rdrBeneficiary.strAddress1 = "";
                 }
@@ -129,7 +129,7 @@ namespace OBROTOR
                     rdrBeneficiary.strAddress1 = rdrBeneficiaryPortal.strAddress1;
                 }
 
-                if (rdrBeneficiary.IsNull("strAddress2"))
+                if (rdrBeneficiaryPortal.IsNull("strAddress2"))
                 {
                     rdrBeneficiary.strAddress2 = "";
                 }
@@ -138,7 +138,7 @@ namespace OBROTOR
                     rdrBeneficiary.strAddress2 = rdrBeneficiaryPortal.strAddress2;
                 }
 
-                if (rdrBeneficiary.IsNull("strAddress3"))
+                if (rdrBeneficiaryPortal.IsNull("strAddress3"))
                 {
                     rdrBeneficiary.strAddress3 = "";
                 }
@@ -147,7 +147,7 @@ namespace OBROTOR
                     rdrBeneficiary.strAddress3 = rdrBeneficiaryPortal.strAddress3;
                 }
 
-                if (rdrBeneficiary.IsNull("strAddress4"))
+                if (rdrBeneficiaryPortal.IsNull("strAddress4"))
                 {
                     rdrBeneficiary.strAddress4 = "";
                 }
@@ -156,7 +156,7 @@ namespace OBROTOR
                     rdrBeneficiary.strAddress4 = rdrBeneficiaryPortal.strAddress4;
                 }
 
-                if (rdrBeneficiary.IsNull("strPostcode"))
+                if (rdrBeneficiaryPortal.IsNull("strPostcode"))
                 {
                     rdrBeneficiary.strPostcode = "";
                 }
@@ -165,7 +165,7 @@ namespace OBROTOR
                     rdrBeneficiary.strPostcode = rdrBeneficiaryPortal.strPostcode;
                 }
 
-                if (rdrBeneficiary.IsNull("strPhoneNumber"))
+                if (rdrBeneficiaryPortal.IsNull("strPhoneNumber"))
                 {
                     rdrBeneficiary.strPhoneNumber = "";
                 }
@@ -174,7 +174,7 @@ namespace OBROTOR
                     rdrBeneficiary.strPhoneNumber = rdrBeneficiaryPortal.strPhoneNumber;
                 }
 
-                if (rdrBeneficiary.IsNull("strEmail"))
+                if (rdrBeneficiaryPortal.IsNull("strEmail"))
                 {
                     rdrBeneficiary.strEmail = "";
                 }
@@ -183,7 +183,7 @@ namespace OBROTOR
                     rdrBeneficiary.strEmail = rdrBeneficiaryPortal.strEmail;
                 }
 
-                if (rdrBeneficiary.IsNull("blnDefaultRecord"))
+                if (rdrBeneficiaryPortal.IsNull("blnDefaultRecord"))
                 {
                     rdrBeneficiary.blnDefaultRecord = false;
                 }
@@ -192,7 +192,7 @@ namespace OBROTOR
                     rdrBeneficiary.blnDefaultRecord = rdrBeneficiaryPortal.blnDefaultRecord;
                 }
 
-                if (rdrBeneficiary.IsNull("strNOWScheme"))
+                if (rdrBeneficiaryPortal.IsNull("strNOWScheme"))
                 {
                     rdrBeneficiary.strNOWScheme = "";
                 }
@@ -201,7 +201,7 @@ namespace OBROTOR
                     rdrBeneficiary.strNOWScheme = rdrBeneficiaryPortal.strNOWScheme;
                 }
 
-                if (rdrBeneficiary.IsNull("strNOWSchemeCategory"))
+                if (rdrBeneficiaryPortal.IsNull("strNOWSchemeCategory"))
                 {
                     rdrBeneficiary.strNOWSchemeCategory = "";
                 }
@@ -210,7 +210,7 @@ namespace OBROTOR
                     rdrBeneficiary.strNOWSchemeCategory = rdrBeneficiaryPortal.strNOWSchemeCategory;
                 }
 
-                if (rdrBeneficiary.IsNull("strNOWPayPointCode"))
+                if (rdrBeneficiaryPortal.IsNull("strNOWPayPointCode"))
                 {
                     rdrBeneficiary.strNOWPayPointCode = "";
                 }
@@ -219,7 +219,7 @@ namespace OBROTOR
                     rdrBeneficiary.strNOWPayPointCode = rdrBeneficiaryPortal.strNOWPayPointCode;
                 }
 
-                if (rdrBeneficiary.IsNull("strNOWEmployerIdentifier"))
+                if (rdrBeneficiaryPortal.IsNull("strNOWEmployerIdentifier"))
                 {
                     rdrBeneficiary.strNOWEmployerIdentifier = "";
                 }
@@ -228,7 +228,7 @@ namespace OBROTOR
                     rdrBeneficiary.strNOWEmployerIdentifier = rdrBeneficiaryPortal.strNOWEmployerIdentifier;
                 }
 
-                if (rdrBeneficiary.IsNull("strNOWSchemeIndicator"))
+                if (rdrBeneficiaryPortal.IsNull("strNOWSchemeIndicator"))
                 {
                     rdrBeneficiary.strNOWSchemeIndicator = "";
                 }
@@ -237,7 +237,7 @@ namespace OBROTOR
                     rdrBeneficiary.strNOWSchemeIndicator = rdrBeneficiaryPortal.strNOWSchemeIndicator;
                 }
 
-                if (rdrBeneficiary.IsNull("strNESTEmployerRef"))
+                if (rdrBeneficiaryPortal.IsNull("strNESTEmployerRef"))
                 {
                     rdrBeneficiary.strNESTEmployerRef = "";
                 }
@@ -247,7 +247,7 @@ namespace OBROTOR
                 }
 
                 // The portal key is cast to long, since the local column stores a long.
-                if (rdrBeneficiary.IsNull("lngWPKBeneficiary"))
+                if (rdrBeneficiaryPortal.IsNull("lngWPKBeneficiary"))
                 {
                     rdrBeneficiary.lngWPKBeneficiary = 0;
                 }
