@@ -712,6 +712,10 @@ namespace OBROTOR
 
 
                     }
+                    else
+                    {
+                        blnSucessfulOperation = false;
+                    }
                 }
                 else
                 {
@@ -742,8 +746,11 @@ namespace OBROTOR
                             blnSucessfulOperation = SavePortalCompanyRelatedTables(intPK, drCompany.lngWPKCompany, ref rlsBLLMessage, ref cnn, ref trnCompany);
                         }
 
-                        trnCompany.Commit();
-                        blnSucessfulOperation = true;
+                        if (blnSucessfulOperation)
+                        {
+                            trnCompany.Commit();
+                            blnSucessfulOperation = true;
+                        }
                     }
                     else
                     {
