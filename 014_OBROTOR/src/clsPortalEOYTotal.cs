@@ -385,20 +385,20 @@ namespace BRASAVEL
         public bool SetPortalEOYTotalAsSubmitted(int vlngPK, Int64 vlngWPK, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSubmitted = true;
-            clsEmployeePensionFund objEmployeePensionFund = new clsEmployeePensionFund();
-            Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable dtEmployeePensionFund =
-                new Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable();
-            Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow drwEmployeePensionFund;
+            clsEOYTotal objEOYTotal = new clsEOYTotal();
+            Datasets.Standard.dstEOYTotal.tblEOYTotalDataTable dtEOYTotal =
+                new Datasets.Standard.dstEOYTotal.tblEOYTotalDataTable();
+            Datasets.Standard.dstEOYTotal.tblEOYTotalRow drwEOYTotal;
             int intRowsAffected = 0;
 
             try
             {
-                if (objEmployeePensionFund.GetEmployeePensionFundRow(vlngPK, ref dtEmployeePensionFund))
+                if (objEOYTotal.GetEOYTotalRow(vlngPK, ref dtEOYTotal))
                 {
-                    drwEmployeePensionFund = (Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow)dtEmployeePensionFund.Rows[0];
-                    drwEmployeePensionFund.lngWPKEmployeePensionFund = (int)vlngWPK;
-                    drwEmployeePensionFund.lngenmPortalRowStatus = 1;
-                    blnSubmitted = objEmployeePensionFund.SaveRow(drwEmployeePensionFund, ref intRowsAffected, ref rlsBLLMessage);
+                    drwEOYTotal = (Datasets.Standard.dstEOYTotal.tblEOYTotalRow)dtEOYTotal.Rows[0];
+                    drwEOYTotal.lngWPKEOYTotal = (int)vlngWPK;
+                    drwEOYTotal.lngenmPortalRowStatus = 1;
+                    blnSubmitted = objEOYTotal.UpdateRow(drwEOYTotal, ref rlsBLLMessage);
                 }
                 else
                 {
