@@ -121,6 +121,8 @@ namespace OBROTOR
                 //    staffing all values from the employee row.
                 if (rdrEmployeePortal.IsNull("lngFKCompany"))
                     rdrEmployee.lngFKCompany = 0;
+                if (rdrEmployeePortal.IsNull("lngWFKPortalCompany"))
+                    rdrEmployee.lngWFKCompany = 0;
                 else
                     //    The foreign key to company is always the foreign
                     //    key relationship of this same company record.
