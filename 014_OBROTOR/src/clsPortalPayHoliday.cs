@@ -56,11 +56,12 @@ namespace OBROTOR
             SqlTransaction trnsPayHoliday = null;
             int intPK = 0;
             int intPKRowJustInserted = 0;
+            SqlConnection cnnPayHoliday = null;
 
             try
             {
                 clsConnection.GetConnectionString(ref strConnect);
-                SqlConnection cnnPayHoliday = new SqlConnection(strConnect);
+                cnnPayHoliday = new SqlConnection(strConnect);
                 SqlCommand cmmPayHoliday = cnnPayHoliday.CreateCommand();
                 cnnPayHoliday.Open();
                 // The transaction has to be started before SaveRow is called, because SaveRow runs
@@ -129,6 +130,10 @@ namespace OBROTOR
             }
             finally
             {
+                if (cnnPayHoliday != null)
+                {
+                    cnnPayHoliday.Dispose();
+                }
             }
 
             return success;
