@@ -114,6 +114,7 @@ namespace OBROTOR
 
             string strConnectionString = "";
             System.Data.SqlClient.SqlTransaction objSQLTransaction = null;
+            System.Data.SqlClient.SqlConnection objSQLConnection = null;
 
             int lngCount = 0;
             int lngPKPensionFund = 0;
@@ -124,7 +125,7 @@ namespace OBROTOR
                 // on whatever value it returns.
                 objConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection objSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                objSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
                 System.Data.SqlClient.SqlCommand objSQLCommand = objSQLConnection.CreateCommand();
                 objSQLConnection.Open();
 
@@ -171,7 +172,7 @@ namespace OBROTOR
                         blnSuccess = false;
                     }
                 }
-                // The connection is closed here only on the normal path.
+                // The connection is closed here on the normal path and disposed in finally on every path.
                 objSQLConnection.Close();
 
             }
@@ -179,7 +180,7 @@ namespace OBROTOR
             {
                 // Any exception rolls back the open transaction and is then rethrown to the
                 // caller. This catch clause handles SQL errors.
-                objSQLTransaction.Rollback();
+                if (objSQLTransaction != null) objSQLTransaction.Rollback();
                 blnSuccess = false;
                 throw oErr;
             }
@@ -187,12 +188,13 @@ namespace OBROTOR
             {
                 // Non-SQL errors are handled the same way: the transaction is rolled back and the
                 // exception is rethrown.
-                objSQLTransaction.Rollback();
+                if (objSQLTransaction != null) objSQLTransaction.Rollback();
                 blnSuccess = false;
                 throw oErr;
             }
             finally
             {
+                if (objSQLConnection != null) objSQLConnection.Dispose();
             }
             return blnSuccess;
         }
