@@ -233,9 +233,14 @@ namespace BRASAVEL
             try
             {
                 // A key above zero is taken to mean an existing row, so zero or a negative key
-                // inserts. Unlike InsertRow and UpdateRow, SaveRow does not run
-                // ValidatePortalSetting, and rlsBLLMessage is left untouched.
-                if (vdrPortalSetting.lngPKPortalSetting > 0)
+                // inserts. Like InsertRow and UpdateRow, SaveRow runs ValidatePortalSetting
+                // first; when it fails, nothing is written and the reasons go to rlsBLLMessage.
+                clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
+                if (!objPortalSettingValidate.ValidatePortalSetting(vdrPortalSetting, ref rlsBLLMessage))
+                {
+                    functionReturnValue = false;
+                }
+                else if (vdrPortalSetting.lngPKPortalSetting > 0)
                 {
                     functionReturnValue = objDALPortalSetting.UpdateRow(vdrPortalSetting);
                 }
@@ -264,9 +269,14 @@ namespace BRASAVEL
             DORVAVO.clsDALPortalSetting objDALPortalSetting = new DORVAVO.clsDALPortalSetting();
             try
             {
-                // Same key test as the non-transactional SaveRow, and again without validation.
+                // Same key test and validation gate as the non-transactional SaveRow.
                 // The caller owns rcnn and rtrn and decides whether to commit or roll back.
-                if (vdrPortalSetting.lngPKPortalSetting > 0)
+                clsPortalSettingValidate objPortalSettingValidate = new clsPortalSettingValidate();
+                if (!objPortalSettingValidate.ValidatePortalSetting(vdrPortalSetting, ref rlsBLLMessage))
+                {
+                    functionReturnValue = false;
+                }
+                else if (vdrPortalSetting.lngPKPortalSetting > 0)
                 {
                     functionReturnValue = objDALPortalSetting.UpdateRow(vdrPortalSetting, ref rcnn, ref rtrn);
                 }
