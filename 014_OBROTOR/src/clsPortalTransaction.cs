@@ -543,9 +543,9 @@ namespace BRASAVEL
             clsBLLMessage objBLLMessages = new clsBLLMessage();
             clsPortalTransactionValidate objValidate = new clsPortalTransactionValidate();
 
-            // Starts as true, so a table that fails validation still returns true without
+            // Starts as false, so a table that fails validation returns false without
             // updating.
-            bool blnRecordSaved = true;
+            bool blnRecordSaved = false;
             try
             {
                 // The return value is not checked, so the validator must handle the case where no
