@@ -262,7 +262,11 @@ namespace OBROTOR
             {
                 // Example: lngPKQPortalTransaction 42 updates row 42, while 0 inserts a new row
                 // and reports its key in rintPKRowJustInserted.
-                if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
+                if (!objValidations.ValidateQPortalTransaction(vdrQPortalTransaction, ref rlsBLLMessage))
+                {
+                    blnReturn = false;
+                }
+                else if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
                 {
                     blnReturn = objDALQPortalTransaction.UpdateRow(vdrQPortalTransaction);
                 }
@@ -298,7 +302,11 @@ namespace OBROTOR
             {
                 // Only when the key is zero or less does this go to the insert branch, which sets
                 // rintPKRowJustInserted.
-                if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
+                if (!objValidations.ValidateQPortalTransaction(vdrQPortalTransaction, ref rlsBLLMessage))
+                {
+                    blnReturn = false;
+                }
+                else if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
                 {
                     blnReturn = objDALQPortalTransaction.UpdateRow(vdrQPortalTransaction, ref rcnn, ref rtrn);
                 }
