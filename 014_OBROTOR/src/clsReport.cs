@@ -311,15 +311,21 @@ namespace OBROTOR
                             ref int rintPKRowJustInserted,
                             ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Saves without running clsReportValidate. rlsBLLMessage is not written to here.
+            // Validation runs first. If the report fails, nothing is saved and the reasons are
+            // added to rlsBLLMessage.
             bool blnReturn = true;
             clsDALReport objDALReport = new QUAVOLIX.clsDALReport();
+            clsReportValidate objReportValidate = new clsReportValidate();
 
             try
             {
                 // A PK above zero means update; zero or below means insert. rintPKRowJustInserted
                 // is only set by the insert branch.
-                if (vdrReport.lngPKReport > 0)
+                if (!objReportValidate.ValidateReport(vdrReport, ref rlsBLLMessage))
+                {
+                    blnReturn = false;
+                }
+                else if (vdrReport.lngPKReport > 0)
                 {
                     blnReturn = objDALReport.UpdateRow(vdrReport);
                 }
@@ -357,14 +363,19 @@ namespace OBROTOR
                             ref SqlConnection rcnn,
                             ref SqlTransaction rtrn)
         {
-            // Transactional save. It uses the same PK rule as the plain SaveRow and also skips
-            // validation.
+            // Transactional save. It uses the same PK rule and validation as the plain
+            // SaveRow.
             bool blnReturn = true;
             clsDALReport objDALReport = new QUAVOLIX.clsDALReport();
+            clsReportValidate objReportValidate = new clsReportValidate();
 
             try
             {
-                if (vdrReport.lngPKReport > 0)
+                if (!objReportValidate.ValidateReport(vdrReport, ref rlsBLLMessage))
+                {
+                    blnReturn = false;
+                }
+                else if (vdrReport.lngPKReport > 0)
                 {
                     blnReturn = objDALReport.UpdateRow(vdrReport, ref rcnn, ref rtrn);
                 }
