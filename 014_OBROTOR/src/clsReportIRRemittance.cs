@@ -279,11 +279,16 @@ namespace OBROTOR
             Boolean blnSucessfullySaved = true;
 
             clsDALReportIRRemittance lobjReportIRRemittance = new clsDALReportIRRemittance();
+            clsReportIRRemittanceValidate lobjReportIRRemittanceValidate = new clsReportIRRemittanceValidate();
             try
             {
+                if (!lobjReportIRRemittanceValidate.ValidateReportIRRemittance(vdrReportIRRemittance, ref rlsBLLMessage))
+                {
+                    blnSucessfullySaved = false;
+                }
                 // A key above zero is taken as an existing record and updated. Zero or a negative
                 // key is treated as new and inserted.
-                if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
+                else if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
                 {
                     blnSucessfullySaved = lobjReportIRRemittance.UpdateRow(vdrReportIRRemittance);
                 }
@@ -318,11 +323,16 @@ namespace OBROTOR
             Boolean blnSucessfullySaved = true;
 
             clsDALReportIRRemittance lobjReportIRRemittance = new clsDALReportIRRemittance();
+            clsReportIRRemittanceValidate lobjReportIRRemittanceValidate = new clsReportIRRemittanceValidate();
             try
             {
+                if (!lobjReportIRRemittanceValidate.ValidateReportIRRemittance(vdrReportIRRemittance, ref rlsBLLMessage))
+                {
+                    blnSucessfullySaved = false;
+                }
                 // The same key test as the non-transactional SaveRow. A key above zero means
                 // update.
-                if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
+                else if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
                 {
                     blnSucessfullySaved = lobjReportIRRemittance.UpdateRow(vdrReportIRRemittance, ref rcnn, ref rtrn);
                 }
