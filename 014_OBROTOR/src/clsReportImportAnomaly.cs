@@ -233,9 +233,9 @@ namespace OBROTOR
             try
             {
                 if (vdrReportImportAnomaly.lngPKReportImportAnomaly > 0)
-                { blnReturn = clsReportImportAnomalyObject.UpdateRow(vdrReportImportAnomaly); }
+                { blnReturn = UpdateRow(vdrReportImportAnomaly, ref rlsBLLMessage); }
                 else
-                { blnReturn = clsReportImportAnomalyObject.InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted); }
+                { blnReturn = InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rlsBLLMessage); }
             }
             catch (System.Data.SqlClient.SqlException SQLexc) { blnReturn = false; throw SQLexc; }
             catch (Exception exc) { blnReturn = false; throw exc; }
@@ -261,9 +261,9 @@ namespace OBROTOR
             try
             {
                 if (vdrReportImportAnomaly.lngPKReportImportAnomaly > 0)
-                { blnReturn = clsReportImportAnomalyObject.UpdateRow(vdrReportImportAnomaly, ref rcnn, ref rtrn); }
+                { blnReturn = UpdateRow(vdrReportImportAnomaly, ref rlsBLLMessage, ref rcnn, ref rtrn); }
                 else
-                { blnReturn = clsReportImportAnomalyObject.InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rcnn, ref rtrn); }
+                { blnReturn = InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn); }
             }
             catch (System.Data.SqlClient.SqlException SQLexc) { blnReturn = false; throw SQLexc; }
             catch (Exception exc) { blnReturn = false; throw exc; }
