@@ -291,10 +291,15 @@ namespace BRASAVEL
         {
             Boolean blnRtn = true;
             clsDALTaxCredit clsDALTaxCredit = new clsDALTaxCredit();
+            clsTaxCreditValidate clsValidate = new clsTaxCreditValidate();
 
             try
             {
-                if (vdrTaxCredit.lngPKTaxCredit > 0)
+                if (!clsValidate.ValidateTaxCredit(vdrTaxCredit, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrTaxCredit.lngPKTaxCredit > 0)
                 {
                     blnRtn = clsDALTaxCredit.UpdateRow(vdrTaxCredit);
                 }
@@ -331,10 +336,15 @@ namespace BRASAVEL
         {
             Boolean blnRtn = true;
             clsDALTaxCredit clsDALTaxCredit = new clsDALTaxCredit();
+            clsTaxCreditValidate clsValidate = new clsTaxCreditValidate();
 
             try
             {
-                if (vdrTaxCredit.lngPKTaxCredit > 0)
+                if (!clsValidate.ValidateTaxCredit(vdrTaxCredit, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrTaxCredit.lngPKTaxCredit > 0)
                 {
                     blnRtn = clsDALTaxCredit.UpdateRow(vdrTaxCredit, ref rcnn, ref rtrn);
                 }
