@@ -277,10 +277,14 @@ namespace OBROTOR
 
             try
             {
-                // Unlike the TempNewRecord SaveRow, both branches call the DAL directly and skip
-                // clsTaxDistrictValidate. So rlsBLLMessage is never filled, and rows that
-                // InsertRow would reject can still be saved through this method.
-                if (vdrTaxDistrict.lngPKTaxDistrict > 0)
+                // The row is validated first with clsTaxDistrictValidate. Failures are added to
+                // rlsBLLMessage and nothing is saved.
+                clsTaxDistrictValidate clsTaxDistrictValidate = new clsTaxDistrictValidate();
+                if (!clsTaxDistrictValidate.ValidateTaxDistrict(vdrTaxDistrict, ref rlsBLLMessage))
+                {
+                    blnSuccess = false;
+                }
+                else if (vdrTaxDistrict.lngPKTaxDistrict > 0)
                 {
                     blnSuccess = clsDALTaxDistrict.UpdateRow(vdrTaxDistrict);
                 }
@@ -316,9 +320,14 @@ namespace OBROTOR
             
             try
             {
-                // Also skips validation. A key above zero updates and any other key inserts, both
+                // Also validates first. A key above zero updates and any other key inserts, both
                 // using the caller's transaction.
-                if (vdrTaxDistrict.lngPKTaxDistrict > 0)
+                clsTaxDistrictValidate clsTaxDistrictValidate = new clsTaxDistrictValidate();
+                if (!clsTaxDistrictValidate.ValidateTaxDistrict(vdrTaxDistrict, ref rlsBLLMessage))
+                {
+                    blnSuccess = false;
+                }
+                else if (vdrTaxDistrict.lngPKTaxDistrict > 0)
                 {
                     blnSuccess = clsDALTaxDistrict.UpdateRow(vdrTaxDistrict,
                                                                 ref rcnn, ref rtrn);
