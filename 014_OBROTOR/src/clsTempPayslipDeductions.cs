@@ -297,12 +297,17 @@ namespace OBROTOR
         {
             Boolean blnRtn = true;
             clsDALTempPayslipDeductions clsDALTempPayslipDeductions = new clsDALTempPayslipDeductions();
+            clsTempPayslipDeductionsValidate clsValidate = new clsTempPayslipDeductionsValidate();
 
             try
             {
                 // Example: a key of 15 updates row 15, while a key of 0 inserts and returns the
                 // new key through rintPKRowJustInserted.
-                if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
+                if (!clsValidate.ValidateTempPayslipDeductions(vdrTempPayslipDeductions, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
                 {
                     blnRtn = clsDALTempPayslipDeductions.UpdateRow(vdrTempPayslipDeductions);
                 }
@@ -340,10 +345,15 @@ namespace OBROTOR
         {
             Boolean blnRtn = true;
             clsDALTempPayslipDeductions clsDALTempPayslipDeductions = new clsDALTempPayslipDeductions();
+            clsTempPayslipDeductionsValidate clsValidate = new clsTempPayslipDeductionsValidate();
 
             try
             {
-                if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
+                if (!clsValidate.ValidateTempPayslipDeductions(vdrTempPayslipDeductions, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
                 {
                     blnRtn = clsDALTempPayslipDeductions.UpdateRow(vdrTempPayslipDeductions, ref rcnn, ref rtrn);
                 }
