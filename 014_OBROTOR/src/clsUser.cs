@@ -72,7 +72,7 @@ namespace BRASAVEL
                 if (blnReturn)
                 {
                     //surely its not case sensitive to username
-                    var drFiltered = dtCompare.Where(u => u.strUserName.ToLower() == vstrUsername.ToLower() && u.strPassword.ToLower() == vstrPassword.ToLower());
+                    var drFiltered = dtCompare.Where(u => u.strUserName.ToLower() == vstrUsername.ToLower() && u.strPassword == vstrPassword);
 
                     if (drFiltered.Any())
                     {
