@@ -622,7 +622,7 @@ namespace BRASAVEL
                                 drUserCompany.blnEmployeeBackProcess = drDefaultUserManagement.blnBackProcessEmployee;
                                 drUserCompany.blnEmployeeDelete = drDefaultUserManagement.blnDeleteEmployee;
                                 drUserCompany.blnEmployeeEdit = drDefaultUserManagement.blnChangeEmployee;
-                                drUserCompany.blnEmployeeView = drDefaultUserManagement.blnViewCompany;
+                                drUserCompany.blnEmployeeView = drDefaultUserManagement.blnViewEmployee;
                             }
                         }
                     }
