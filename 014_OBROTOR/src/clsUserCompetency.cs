@@ -149,7 +149,7 @@ namespace OBROTOR
 
             //Data processing using a data class
             clsDALUserCompetency objDALUserCompetency = new clsDALUserCompetency();
-            // Insert and update check the row first, but SaveRow below does not.
+            // Insert and update check the row first, as SaveRow below does too.
             clsUserCompetencyValidate objclsUserCompetencyValidate = new clsUserCompetencyValidate();
 
             try
@@ -321,13 +321,18 @@ namespace OBROTOR
 
             //Data processing using a data class
             clsDALUserCompetency objDALUserCompetency = new clsDALUserCompetency();
+            clsUserCompetencyValidate objclsUserCompetencyValidate = new clsUserCompetencyValidate();
 
             try
             {
                 // A key greater than zero means update, and zero or a negative key means insert.
-                // Unlike InsertRow and UpdateRow, no validation runs here, and rlsBLLMessage is
-                // never added to.
-                if (vdrUserCompetency.lngPKUserCompetency > 0)
+                // As in InsertRow and UpdateRow, validation runs first and adds its messages to
+                // rlsBLLMessage.
+                if (!objclsUserCompetencyValidate.ValidateUserCompetency(vdrUserCompetency, ref rlsBLLMessage))
+                {
+                    blnSuccessful = false;
+                }
+                else if (vdrUserCompetency.lngPKUserCompetency > 0)
                 {
                     blnSuccessful = objDALUserCompetency.UpdateRow(vdrUserCompetency);
                 }
@@ -362,12 +367,17 @@ namespace OBROTOR
             bool blnSuccessful = true;
             //Data processing using a data class
             clsDALUserCompetency objDALUserCompetency = new clsDALUserCompetency();
+            clsUserCompetencyValidate objclsUserCompetencyValidate = new clsUserCompetencyValidate();
 
             try
             {
-                // The key test decides insert or update, with no validation, and the write joins
+                // After validation, the key test decides insert or update, and the write joins
                 // the caller's transaction. The caller must commit or roll back.
-                if (vdrUserCompetency.lngPKUserCompetency > 0)
+                if (!objclsUserCompetencyValidate.ValidateUserCompetency(vdrUserCompetency, ref rlsBLLMessage))
+                {
+                    blnSuccessful = false;
+                }
+                else if (vdrUserCompetency.lngPKUserCompetency > 0)
                 {
                     blnSuccessful = objDALUserCompetency.UpdateRow(vdrUserCompetency, ref rcnn, ref rtrn);
                 }
