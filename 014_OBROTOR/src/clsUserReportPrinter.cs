@@ -294,11 +294,11 @@ namespace BRASAVEL
                 // key inserts, and only that path passes rintPKRowJustInserted to the DAL.
                 if (vdrUserReportPrinter.lngPKUserReportPrinter > 0)
                 {
-                    blnSuccess = objDataAccessLayer.UpdateRow(vdrUserReportPrinter);
+                    blnSuccess = this.UpdateRow(vdrUserReportPrinter, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnSuccess = objDataAccessLayer.InsertRow(vdrUserReportPrinter, ref rintPKRowJustInserted);
+                    blnSuccess = this.InsertRow(vdrUserReportPrinter, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException e)
@@ -328,11 +328,11 @@ namespace BRASAVEL
 
                 if (vdrUserReportPrinter.lngPKUserReportPrinter > 0)
                 {
-                    blnSuccess = objDataAccessLayer.UpdateRow(vdrUserReportPrinter, ref rcnn, ref rtrn);
+                    blnSuccess = this.UpdateRow(vdrUserReportPrinter, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSuccess = objDataAccessLayer.InsertRow(vdrUserReportPrinter, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = this.InsertRow(vdrUserReportPrinter, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException e)
