@@ -338,7 +338,11 @@ namespace OBROTOR
             {
                 // A positive lngPKVariant means update. Zero or below means insert, and the new
                 // key is returned through rintPKRowJustInserted.
-                if (vdrVariant.lngPKVariant > 0)
+                if (!new clsVariantValidate().ValidateVariant(vdrVariant, ref rlsBLLMessage))
+                {
+                    blnRowSaved = false;
+                }
+                else if (vdrVariant.lngPKVariant > 0)
                 {
                     blnRowSaved = objDALVariant.UpdateRow(vdrVariant);
                 }
@@ -376,7 +380,11 @@ namespace OBROTOR
             clsDALVariant objDALVariant = new clsDALVariant();
             try
             {
-                if (vdrVariant.lngPKVariant > 0)
+                if (!new clsVariantValidate().ValidateVariant(vdrVariant, ref rlsBLLMessage))
+                {
+                    blnRowSaved = false;
+                }
+                else if (vdrVariant.lngPKVariant > 0)
                 {
                     blnRowSaved = objDALVariant.UpdateRow(vdrVariant, ref rcnn, ref rtrn);
                 }
