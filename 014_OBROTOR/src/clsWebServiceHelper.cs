@@ -192,9 +192,8 @@ namespace BRASAVEL
 
             try
             {
-                // The body is decoded as ASCII whatever charset the server declares, so bytes
-                // above 127 do not come through as sent.
-                Encoding enc = System.Text.Encoding.ASCII;
+                // The body is decoded as UTF-8 whatever charset the server declares.
+                Encoding enc = System.Text.Encoding.UTF8;
                 using (StreamReader objReader = new StreamReader(vobjResponse.GetResponseStream(), enc))
                 {
                     strRetVal = objReader.ReadToEnd();
