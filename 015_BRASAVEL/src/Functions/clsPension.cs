@@ -1,5 +1,6 @@
 using System;
 using System.Data;
+using System.Globalization;
 using DORVAVO;
 using GalneRen.Payroll.Enums;
 using DORVAVO.Datasets.Standard;
@@ -9,6 +10,10 @@ namespace BRASAVEL.Functions
 {
     public class clsPension
     {
+        private static DateTime ParseDayMonthYear(String vstrDate)
+        {
+            return DateTime.ParseExact(vstrDate, "d/M/yyyy", CultureInfo.InvariantCulture);
+        }
         /// <summary>
         /// Sets the pay reference period start and end for one tax period. Weekly-based frequencies
         /// count in days, and the others count in months. If the aligned lookup finds no row, both
@@ -61,11 +66,11 @@ namespace BRASAVEL.Functions
                         // For example, with tax period 3 and iWeeks 2, start = base + (21-14) = 7
                         // days and end = base + 20 days.
                         days = vintTaxPeriod * 7 - iWeeks * 7;
-                        // The date string is parsed with the current culture, so the day/month
-                        // order of every literal in this method depends on the machine's settings.
-                        rdtmStartPRP = Convert.ToDateTime("06/04/2017").AddDays(days);
+                        // The date strings in this method are parsed as day/month/year,
+                        // whatever the machine's settings.
+                        rdtmStartPRP = ParseDayMonthYear("06/04/2017").AddDays(days);
                         days = vintTaxPeriod * 7 - 1;
-                        rdtmEndPRP = Convert.ToDateTime("06/04/2017").AddDays(days);
+                        rdtmEndPRP = ParseDayMonthYear("06/04/2017").AddDays(days);
                     }
                 }
                 else
@@ -85,14 +90,14 @@ namespace BRASAVEL.Functions
                         {
                             rdtmEndPRP = dtbl.Rows[0].Field<DateTime>("dtmPayDate");
                             intDays = DateTime.DaysInMonth(dtbl.Rows[0].Field<DateTime>("dtmPayDate").Year, dtbl.Rows[0].Field<DateTime>("dtmPayDate").Month);
-                            // When the pay date is the month's last day, the period becomes that
-                            // calendar month. For example, 31 Jan gives intDays 31, then -30, so
-                            // the start is 1 Jan.
+                            // When the pay date is the month's last day, the period ends with that
+                            // calendar month and spans intMonth whole months. For example, 31 Jan
+                            // with intMonth 1 gives intDays 31, then -30, so the start is 1 Jan.
                             if (intDays == dtbl.Rows[0].Field<DateTime>("dtmPayDate").Day)
                             {
                                 intDays = intDays - 1;
                                 intDays = intDays * -1;
-                                rdtmStartPRP = dtbl.Rows[0].Field<DateTime>("dtmPayDate").AddDays(intDays);
+                                rdtmStartPRP = dtbl.Rows[0].Field<DateTime>("dtmPayDate").AddDays(intDays).AddMonths(1 - intMonth);
                             }
                             else
                             {
@@ -108,8 +113,8 @@ namespace BRASAVEL.Functions
                     {
                         // Without Pay Period
 
-                        strMonthStart = Convert.ToDateTime("06/04/2017").Year.ToString();
-                        strMonthEnd = Convert.ToDateTime("06/04/2017").AddYears(1).Year.ToString();
+                        strMonthStart = ParseDayMonthYear("06/04/2017").Year.ToString();
+                        strMonthEnd = ParseDayMonthYear("06/04/2017").AddYears(1).Year.ToString();
 
                         // Tax periods 1 to 8 fall in the first calendar year. Adding 4 turns the
                         // period into a month number, so period 1 ends on the 5th of month 5 and,
@@ -117,24 +122,24 @@ namespace BRASAVEL.Functions
                         if (vintTaxPeriod < 9)
                         {
                             vintTaxPeriod = vintTaxPeriod + 4;
-                            rdtmEndPRP = Convert.ToDateTime("05/" + vintTaxPeriod + "/" + strMonthStart);
+                            rdtmEndPRP = ParseDayMonthYear("05/" + vintTaxPeriod + "/" + strMonthStart);
                             vintTaxPeriod = vintTaxPeriod - intMonth;
-                            rdtmStartPRP = Convert.ToDateTime("06/" + vintTaxPeriod + "/" + strMonthStart);
+                            rdtmStartPRP = ParseDayMonthYear("06/" + vintTaxPeriod + "/" + strMonthStart);
                         }
                         else if (vintTaxPeriod == 9)
                         {
                             // Period 9 ends on the 5th of month 1 in the following year, while its
                             // start month (13 - intMonth) is still in the first year.
-                            rdtmEndPRP = Convert.ToDateTime("05/01/" + strMonthEnd);
+                            rdtmEndPRP = ParseDayMonthYear("05/01/" + strMonthEnd);
                             vintTaxPeriod = vintTaxPeriod + 4 - intMonth;
-                            rdtmStartPRP = Convert.ToDateTime("06/" + vintTaxPeriod + "/" + strMonthStart);
+                            rdtmStartPRP = ParseDayMonthYear("06/" + vintTaxPeriod + "/" + strMonthStart);
                         }
                         else if (intMonth == 12)
                         {
                             // A twelve-month frequency after period 9 covers the whole tax year
                             // from the base date to the day before it one year later.
-                            rdtmStartPRP = Convert.ToDateTime("06/04/" + strMonthStart);
-                            rdtmEndPRP = Convert.ToDateTime("05/04/" + strMonthEnd);
+                            rdtmStartPRP = ParseDayMonthYear("06/04/" + strMonthStart);
+                            rdtmEndPRP = ParseDayMonthYear("05/04/" + strMonthEnd);
                         }
                         else
                         {
@@ -142,9 +147,17 @@ namespace BRASAVEL.Functions
                             // gives the month, so period 10 ends on the 5th of month 2 and, with
                             // intMonth 1, starts on the 6th of month 1.
                             vintTaxPeriod = vintTaxPeriod - 8;
-                            rdtmEndPRP = Convert.ToDateTime("05/" + vintTaxPeriod + "/" + strMonthEnd);
+                            rdtmEndPRP = ParseDayMonthYear("05/" + vintTaxPeriod + "/" + strMonthEnd);
                             vintTaxPeriod = vintTaxPeriod - intMonth;
-                            rdtmStartPRP = Convert.ToDateTime("06/" + vintTaxPeriod + "/" + strMonthEnd);
+                            if (vintTaxPeriod < 1)
+                            {
+                                // The start month falls back into the first calendar year.
+                                rdtmStartPRP = ParseDayMonthYear("06/" + (vintTaxPeriod + 12) + "/" + strMonthStart);
+                            }
+                            else
+                            {
+                                rdtmStartPRP = ParseDayMonthYear("06/" + vintTaxPeriod + "/" + strMonthEnd);
+                            }
                         }
                     }
                 }
