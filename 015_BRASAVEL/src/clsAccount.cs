@@ -580,13 +580,15 @@ namespace BRASAVEL
             int intPkAccount = 0;
             int intPkAccountCompany = 0;
             string strConString = "";
+            System.Data.SqlClient.SqlConnection cnn = null;
+            System.Data.SqlClient.SqlCommand cmd = null;
 
             try
             {
                 // Begin transaction
                 blConnection.GetConnectionString(ref strConString);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConString);
-                System.Data.SqlClient.SqlCommand cmd = cnn.CreateCommand();
+                cnn = new System.Data.SqlClient.SqlConnection(strConString);
+                cmd = cnn.CreateCommand();
                 // Now open the connection
                 cnn.Open();
                 // Now start the SQL transaction
@@ -646,8 +648,13 @@ namespace BRASAVEL
             }
             catch (Exception ex)
             {
-                trn.Rollback();
+                if (trn != null) { trn.Rollback(); }
                 throw ex;
+            }
+            finally
+            {
+                if (cmd != null) { cmd.Dispose(); }
+                if (cnn != null) { cnn.Dispose(); }
             }
 
             return rvalue;
@@ -671,13 +678,15 @@ namespace BRASAVEL
             int intPkAccount = 0;
             int intPkAccountBureau = 0;
             string strConString = "";
+            System.Data.SqlClient.SqlConnection cnn = null;
+            System.Data.SqlClient.SqlCommand cmd = null;
 
             try
             {
                 // Begin transaction
                 blConnection.GetConnectionString(ref strConString);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConString);
-                System.Data.SqlClient.SqlCommand cmd = cnn.CreateCommand();
+                cnn = new System.Data.SqlClient.SqlConnection(strConString);
+                cmd = cnn.CreateCommand();
                 // Now open the connection
                 cnn.Open();
                 // Now start the SQL transaction
@@ -737,8 +746,13 @@ namespace BRASAVEL
             }
             catch (Exception ex)
             {
-                trn.Rollback();
+                if (trn != null) { trn.Rollback(); }
                 throw ex;
+            }
+            finally
+            {
+                if (cmd != null) { cmd.Dispose(); }
+                if (cnn != null) { cnn.Dispose(); }
             }
 
             return rvalue;
@@ -762,13 +776,15 @@ namespace BRASAVEL
             int intPkAccount = 0;
             int intPkAccountDb = 0;
             string strConString = "";
+            System.Data.SqlClient.SqlConnection cnn = null;
+            System.Data.SqlClient.SqlCommand cmd = null;
 
             try
             {
                 // Begin transaction
                 blConnection.GetConnectionString(ref strConString);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConString);
-                System.Data.SqlClient.SqlCommand cmd = cnn.CreateCommand();
+                cnn = new System.Data.SqlClient.SqlConnection(strConString);
+                cmd = cnn.CreateCommand();
                 // Now open the connection
                 cnn.Open();
                 // Now start the SQL transaction
@@ -827,8 +843,13 @@ namespace BRASAVEL
             }
             catch (Exception ex)
             {
-                trn.Rollback();
+                if (trn != null) { trn.Rollback(); }
                 throw ex;
+            }
+            finally
+            {
+                if (cmd != null) { cmd.Dispose(); }
+                if (cnn != null) { cnn.Dispose(); }
             }
 
             return rvalue;
