@@ -257,13 +257,13 @@ namespace BRASAVEL
                 if (vdrAccountBureau.lngPKAccountBureau > 0)
                 {
                     //update
-                    blnResult = objclsDALAccountBureau.UpdateRow(vdrAccountBureau);
+                    blnResult = UpdateRow(vdrAccountBureau, ref rlsBLLMessage);
                 }
                 else
                 {
 
                     //insert
-                    blnResult = objclsDALAccountBureau.InsertRow(vdrAccountBureau, ref rintPKRowJustInserted);
+                    blnResult = InsertRow(vdrAccountBureau, ref rintPKRowJustInserted, ref rlsBLLMessage);
 
                 }
             }
@@ -294,13 +294,13 @@ namespace BRASAVEL
                 if (vdrAccountBureau.lngPKAccountBureau > 0)
                 {
                     //update
-                    blnResult = objclsDALAccountBureau.UpdateRow(vdrAccountBureau, ref rcnn, ref rtrn);
+                    blnResult = UpdateRow(vdrAccountBureau, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
 
                     //insert
-                    blnResult = objclsDALAccountBureau.InsertRow(vdrAccountBureau, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnResult = InsertRow(vdrAccountBureau, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
 
                 }
             }
