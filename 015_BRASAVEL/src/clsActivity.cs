@@ -866,6 +866,10 @@ namespace BRASAVEL
                 blnSuccess = false;
               }
             }
+            else
+            {
+              trn.Commit();
+            }
           }
           else
           {
@@ -996,6 +1000,10 @@ namespace BRASAVEL
                 trn.Rollback();
                 blnSuccess = false;
               }
+            }
+            else
+            {
+              trn.Commit();
             }
           }
           else
@@ -2224,15 +2232,15 @@ namespace BRASAVEL
           }
           break;
         case PayFrequency.PayFrequencyMonthly:
-          // Monthly numbers below 12 are incremented. Month 12 restarts at the increment, so 12 +
-          // 1 gives 1 and 12 + 3 gives 3.
-          if (intPayWM < 12)
+          // Monthly numbers are incremented and wrap past 12, so 12 + 1 gives 1, 12 + 3 gives 3
+          // and 10 + 3 gives 1.
+          if (intPayWM + vintIncrement <= 12)
           {
             intPayWM = intPayWM + vintIncrement;
           }
           else
           {
-            intPayWM = vintIncrement;
+            intPayWM = intPayWM + vintIncrement - 12;
           }
           break;
         case PayFrequency.PayFrequencyWeekly:
@@ -2396,13 +2404,12 @@ namespace BRASAVEL
         }
         else if (vdtActivity[0].lngenmRecurringType == 3)
         {
-          // This builds a date from the stored day number in the current month. DateTime throws if
-          // that day does not exist in the month, for example 31 in a 30-day month, or if the day
-          // is 0.
-          DateTime dtmTemp = new DateTime(vdtActivity[0].dtmDueDate.Year, vdtActivity[0].dtmDueDate.Month, vdtActivity[0].lngDayInMonth);
-          // The day number is read back from dtmTemp. It is applied again after adding the month
-          // step, so a day that AddMonths clipped is asked for again.
-          vdtActivity[0].dtmDueDate = objBLLDate.GetDateOfSpecifiedDayInMonth(dtmTemp.AddMonths(intIncrement), dtmTemp.Day);
+          // This builds a date from the stored day number in the current month, limited to the
+          // last day of that month. DateTime throws if the day is 0.
+          DateTime dtmTemp = new DateTime(vdtActivity[0].dtmDueDate.Year, vdtActivity[0].dtmDueDate.Month, Math.Min(vdtActivity[0].lngDayInMonth, DateTime.DaysInMonth(vdtActivity[0].dtmDueDate.Year, vdtActivity[0].dtmDueDate.Month)));
+          // The stored day number is applied again after adding the month step, so a day that was
+          // limited or that AddMonths clipped is asked for again.
+          vdtActivity[0].dtmDueDate = objBLLDate.GetDateOfSpecifiedDayInMonth(dtmTemp.AddMonths(intIncrement), vdtActivity[0].lngDayInMonth);
           blnSuccess = SetPayslipDateBasedOnDueDate(ref vdtActivity, intIncrement, vintPKCompany);
           vdtActivity[0].lngPayWM = IncrementPayWM(vdtActivity, strPayFrequency, intIncrement);
         }
@@ -2653,12 +2660,13 @@ namespace BRASAVEL
         {
           if (vobjRecurringPeriodSelection == null)
           {
+            blnSuccess = objBLLLUPayFrequency.GetDescriptionFromPK(ref strPayFrequency, vdrActivity.lngFKLUPayFrequency);
 
             if (vdrSectionActivity != null)
             {
-              if (objBLLSection.GetFirstCompanyInSectionByCompanyName(Convert.ToInt32(vobjRecurringPeriodSelection), ref drCompany))
+              if (objBLLSection.GetFirstCompanyInSectionByCompanyName(vdrSectionActivity.lngFKSection, ref drCompany))
               {
-                blnSuccess = objBLLPay.GetPayslipDateFromPayPeriod(vobjRecurringPeriodSelection.strPayFrequency, vdrActivity.lngPayWM, drCompany.lngPKCompany, ref dtmDueDate);
+                blnSuccess = objBLLPay.GetPayslipDateFromPayPeriod(strPayFrequency, vdrActivity.lngPayWM, drCompany.lngPKCompany, ref dtmDueDate);
 
                 if (!blnSuccess)
                 {
@@ -2673,7 +2681,7 @@ namespace BRASAVEL
             }
             else
             {
-              blnSuccess = objBLLPay.GetPayslipDateFromPayPeriod(vobjRecurringPeriodSelection.strPayFrequency, vdrActivity.lngPayWM, vobjRecurringPeriodSelection.intPKCompany, ref dtmDueDate);
+              blnSuccess = objBLLPay.GetPayslipDateFromPayPeriod(strPayFrequency, vdrActivity.lngPayWM, vdrCompanyActivity.lngFKCompany, ref dtmDueDate);
             }
 
             
@@ -2801,8 +2809,9 @@ namespace BRASAVEL
               }
 
               // The shift is added to the date read from the database, not the view row's date, so
-              // a view that is out of date does not change the result.
-              dtmDueDate = drActivity.dtmDueDate.AddDays(intIncrement);
+              // a view that is out of date does not change the result. For reschedule action 3 the
+              // stored payslip date is shifted instead, as it is the anchor for the offset.
+              dtmDueDate = (drLUActivityType.lngenmRescheduleAction == 3 ? drActivity.dtmPayslipDate : drActivity.dtmDueDate).AddDays(intIncrement);
               drActivity.dtmDueDate = dtmDueDate;
               (from a in rdtActivities.Rows.Cast<DORVAVO.Datasets.Extended.dstxActivities.vwActivitiesRow>()
                where a.lngPKActivity == drActivity1.lngPKActivity
