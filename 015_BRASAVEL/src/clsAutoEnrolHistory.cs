@@ -631,7 +631,7 @@ namespace BRASAVEL
                 // caller holds every history row for the employee, not only the most recent one.
                 blnSelect = ds.SelectByFKEmployee(vintFK, ref dtAutoEnrolHistory);
 
-                if (blnSelect == true)
+                if (blnSelect == true && dtAutoEnrolHistory.Rows.Count > 0)
                 {
                     //If successful select Row.
                     dr = dtAutoEnrolHistory.OrderByDescending(a => a.dtmTypeDate).First();
@@ -787,7 +787,7 @@ namespace BRASAVEL
             {
                 blnSelect = ds.SelectByFKEmployee(vintFK, ref dt);
 
-                if (blnSelect == true)
+                if (blnSelect == true && dt.Rows.Count > 0)
                 {
                     //If successful select Row.
                     dr = dt.OrderBy(pt=>pt.dtmTypeDate).Last();
