@@ -321,8 +321,8 @@ namespace BRASAVEL
         public bool SaveRow(dstBatchNumber.tblBatchNumberRow vdrBatchNumber, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow never calls ValidateBatchNumber, so rlsBLLMessage stays unchanged whatever
-            // the row holds.
+            // SaveRow validates through InsertRow or UpdateRow, which append any messages to
+            // rlsBLLMessage.
             bool blnSuccess = true;
             clsDALBatchNumber oDALBatchNumber = new clsDALBatchNumber();
             try
@@ -331,12 +331,12 @@ namespace BRASAVEL
                 // negative value inserts a new row.
                 if (vdrBatchNumber.lngPKBatchNumber > 0)
                 {
-                    blnSuccess = oDALBatchNumber.UpdateRow(vdrBatchNumber);
+                    blnSuccess = UpdateRow(vdrBatchNumber, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is changed only on this insert branch.
-                    blnSuccess = oDALBatchNumber.InsertRow(vdrBatchNumber, ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException exc)
@@ -369,7 +369,7 @@ namespace BRASAVEL
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // This transactional save has the same key rule and no validation step. Commit stays
+            // This transactional save has the same key rule and validates before writing. Commit stays
             // with the caller.
             bool blnSuccess = true;
             clsDALBatchNumber oDALBatchNumber = new clsDALBatchNumber();
@@ -378,12 +378,12 @@ namespace BRASAVEL
                 // The choice between update and insert rests only on the key already in the row.
                 if (vdrBatchNumber.lngPKBatchNumber > 0)
                 {
-                    blnSuccess = oDALBatchNumber.UpdateRow(vdrBatchNumber, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrBatchNumber, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSuccess = oDALBatchNumber.InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, 
-                        ref rcnn, ref rtrn);
+                    blnSuccess = InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, 
+                        ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException exc)
