@@ -72,7 +72,7 @@ namespace BRASAVEL
 
                    
                     // Save the row
-                    blnSuccessCompanyMonth = clsCompanyMonth.SaveRow(drCompanyMonth, ref intPKRowJustInsertedCompanyMonth, ref rlsBLLMessage, ref rcnn, ref rtrn);
+                    blnSuccessCompanyMonth = clsCompanyMonth.SaveRow(drCompanyMonth, ref intPKRowJustInsertedCompanyMonth, ref rlsBLLMessage, ref rcnn, ref rtrn) && blnSuccessCompanyMonth;
                 }
                 
             }
@@ -109,16 +109,15 @@ namespace BRASAVEL
             clsCompanyMonth clsCompanyMonth = new clsCompanyMonth();
             try
             {
-                // The rows are loaded once per instance and kept in the field for later calls.
-                // Every company month row is loaded, not only the rows for vintPKCompany or
-                // vintPKLUTaxYear, so the lookup below can match a month from any company.
-                if (dtCompanyMonth == null)
+                // The rows are loaded for vintPKCompany and kept in the field for later calls
+                // for the same company; the date match below selects the month of the tax year.
+                if (dtCompanyMonth == null || dtCompanyMonth.Rows.Count == 0 || dtCompanyMonth[0].lngFKCompany != vintPKCompany)
                 {
                     dtCompanyMonth = new dstCompanyMonth.tblCompanyMonthDataTable();
 
                     // The load runs on a separate new instance, which fills the table passed by
                     // reference; this instance only keeps the result in its field.
-                    blnSuccess = clsCompanyMonth.GetCompanyMonthRows(ref dtCompanyMonth);
+                    blnSuccess = clsCompanyMonth.GetRowsByFKCompany(vintPKCompany, ref dtCompanyMonth);
                 }
 
                 // Dates on or after the start of the following tax year are not looked up in the
