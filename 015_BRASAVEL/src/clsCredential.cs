@@ -338,8 +338,8 @@ namespace BRASAVEL
 
         /// <summary>
         /// Chooses the operation from the primary key. A key above zero is treated as an existing
-        /// row to update; zero or a negative key is inserted. It calls the data layer directly, so
-        /// ValidateCredential is not run and rlsBLLMessage is left as passed in.
+        /// row to update; zero or a negative key is inserted. ValidateCredential runs first, and an
+        /// invalid row returns false with the reasons added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstCredential.tblCredentialRow vdrCredential, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -350,6 +350,11 @@ namespace BRASAVEL
 
             try
             {
+
+                if (!new clsCredentialValidate().ValidateCredential(vdrCredential, ref rlsBLLMessage))
+                {
+                    return false;
+                }
 
                 // A new row is expected to have a key of zero or less. A positive placeholder key
                 // would send it to UpdateRow, which then targets that key instead of inserting.
@@ -385,8 +390,8 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Transactional form of SaveRow, with the same key rule and the same direct data-layer
-        /// calls. Both branches share the caller's connection and transaction.
+        /// Transactional form of SaveRow, with the same validation and the same key rule. Both
+        /// branches share the caller's connection and transaction.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstCredential.tblCredentialRow vdrCredential, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
@@ -397,6 +402,11 @@ namespace BRASAVEL
 
             try
             {
+
+                if (!new clsCredentialValidate().ValidateCredential(vdrCredential, ref rlsBLLMessage))
+                {
+                    return false;
+                }
 
                 if (vdrCredential.lngPKCredential > 0)
                 {
