@@ -796,16 +796,21 @@ namespace BRASAVEL
                 {
                     clsDate classDate = new clsDate();
                     // Monthly walk back. The holder starts one day after the end of the period
-                    // before the first end date, which is the start of the first period. Each loop
+                    // before the first end date, which is the start of the first period; when the
+                    // first end date is a month end, that is the 1st of its month. Each loop
                     // moves the holder and the result back one month together until the holder is
                     // on or before the date to match.
                     dtmHolder = vdtmFirstPostponementEndDate.AddMonths(-intIncrement).AddDays(1);
+                    if (classDate.GetDateOfLastDayOfTheMonth(vdtmFirstPostponementEndDate) == vdtmFirstPostponementEndDate)
+                    {
+                        dtmHolder = vdtmFirstPostponementEndDate.AddDays(1 - vdtmFirstPostponementEndDate.Day);
+                    }
                     while (dtmHolder > vdtmDateToMatch)
                     {
                         dtmHolder = dtmHolder.AddMonths(-intIncrement);
-                        // The month-end test is made on the holder, not on the result, so a result
-                        // on a month end stays on the month end only when the holder is on one.
-                        if (classDate.GetDateOfLastDayOfTheMonth(dtmHolder) == dtmHolder)
+                        // The month-end test is made on the first end date, so a result that
+                        // started on a month end stays on month ends.
+                        if (classDate.GetDateOfLastDayOfTheMonth(vdtmFirstPostponementEndDate) == vdtmFirstPostponementEndDate)
                         {
                             dtmRetVal = classDate.GetDateOfLastDayOfTheMonth(dtmRetVal.AddMonths(-intIncrement));
                         }
