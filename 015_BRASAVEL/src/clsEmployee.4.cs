@@ -563,6 +563,10 @@ namespace BRASAVEL
                     {
                         intRetVal = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/07/2016"));
                     }
+                    else if (vdtmDOB >= Convert.ToDateTime("06/05/1953") && vdtmDOB <= Convert.ToDateTime("05/06/1953"))
+                    {
+                        intRetVal = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/11/2016"));
+                    }
                     else if (vdtmDOB >= Convert.ToDateTime("06/06/1953") && vdtmDOB <= Convert.ToDateTime("05/07/1953"))
                     {
                         intRetVal = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/03/2017"));
@@ -666,6 +670,10 @@ namespace BRASAVEL
                         else if (vdtmDOB >= Convert.ToDateTime("06/02/1954") && vdtmDOB <= Convert.ToDateTime("05/03/1954"))
                         {
                             intRetVal = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/07/2019"));
+                        }
+                        else if (vdtmDOB >= Convert.ToDateTime("06/03/1954") && vdtmDOB <= Convert.ToDateTime("05/04/1954"))
+                        {
+                            intRetVal = GetYearsBetweenDates(vdtmDOB, Convert.ToDateTime("06/09/2019"));
                         }
                         else if (vdtmDOB >= Convert.ToDateTime("06/04/1954") && vdtmDOB <= Convert.ToDateTime("05/05/1954"))
                         {
