@@ -186,6 +186,10 @@ namespace BRASAVEL
                         {
                             blnReturn = true;
                         }
+                        else if ((vdtmDOB >= Convert.ToDateTime("06/05/1953")) && (vdtmDOB <= Convert.ToDateTime("05/06/1953")) && (vdtmPayDate >= Convert.ToDateTime("06/11/2016")))
+                        {
+                            blnReturn = true;
+                        }
                         else if ((vdtmDOB >= Convert.ToDateTime("06/06/1953")) && (vdtmDOB <= Convert.ToDateTime("05/07/1953")) && (vdtmPayDate >= Convert.ToDateTime("06/03/2017")))
                         {
                             blnReturn = true;
