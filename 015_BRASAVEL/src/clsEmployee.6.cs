@@ -449,7 +449,8 @@ namespace BRASAVEL
 
                 // If none of the filtering criteria apply at all, then basically
                 // just return the entire set that was initially returned
-                if (!(rdtEmployeesForEmailP60ByCompany.Rows.Count > 0))
+                if (!(rdtEmployeesForEmailP60ByCompany.Rows.Count > 0) &&
+                    vlngFKDivision <= 0 && vlngFKDepartment <= 0 && vlngFKLocation <= 0 && vlngFKEmployee <= 0)
                 {
                     // This replaces the caller's table reference with the unfiltered table rather
                     // than copying rows into it.
