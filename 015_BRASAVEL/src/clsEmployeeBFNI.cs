@@ -587,9 +587,8 @@ namespace BRASAVEL
                     // Append mode is always on. Running the export again adds to an existing file
                     // rather than replacing it.
                     vblnAppend = true;
-                    // The base call's result is not read. This method returns true unless an
-                    // exception is thrown.
-                    base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName, vstrCompanyName, vblnAppend, ref rlsMessage);
+                    // The base call's result is returned to the caller.
+                    success = base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName, vstrCompanyName, vblnAppend, ref rlsMessage);
                 }
                 catch (Exception exc)
                 {
