@@ -516,12 +516,12 @@ namespace BRASAVEL
         if (vdtmExpectedDate > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE)
         {
           DateTime dtmTemp = vdtmExpectedDate;
-          // The do-while moves back at least one day, so it finds the Sunday strictly before the
-          // expected date. A Sunday expected date therefore goes back a full week.
-          do
+          // The loop moves back to the Sunday on or before the expected date. A Sunday expected
+          // date is kept as it is.
+          while (dtmTemp.DayOfWeek != DayOfWeek.Sunday)
           {
             dtmTemp = dtmTemp.AddDays(-1);
-          } while (dtmTemp.DayOfWeek != DayOfWeek.Sunday);
+          }
           // Goes back 105 days (15 weeks) to an earlier Sunday, then adds 6 days to give the
           // Saturday that ends that week. For example, Wednesday 14 Mar 2018 steps back to Sunday
           // 11 Mar, then to Sunday 26 Nov 2017, and the result is Saturday 2 Dec 2017.
@@ -553,8 +553,8 @@ namespace BRASAVEL
       {
         short shrTaxYear;
         DateTime dtmTaxYearStart2YearsAgo;
-        dtmTaxYearStart2YearsAgo = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(-2);
-        // Substring(0, 4) of "2017-2018" gives 2017. Dates before the start two years back use
+        dtmTaxYearStart2YearsAgo = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(-1);
+        // Substring(0, 4) of "2017-2018" gives 2017. Dates before the start one year back use
         // 2015, dates in the year before use 2016, and all later dates use 2017. Any date earlier
         // than that still maps to 2015.
         if (vdtmQualifyingWeekDate < dtmTaxYearStart2YearsAgo)
