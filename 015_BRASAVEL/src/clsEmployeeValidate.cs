@@ -281,8 +281,8 @@ namespace BRASAVEL
 
                 // The age is taken as of today, so the same record can pass now and fail later.
                 intAge = objClsDate.Age(vdtmDOB, System.DateTime.Today, intAge);
-                // Only ages above 25 fail. An employee aged exactly 25 passes.
-                if (intAge > 25)
+                // Ages of 25 and above fail. An employee aged exactly 25 fails.
+                if (intAge >= 25)
                 {
                     if (strMessage.Length > 0)
                     {
