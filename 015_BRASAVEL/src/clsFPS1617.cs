@@ -177,13 +177,14 @@ namespace BRASAVEL
 
         {
             bool blnValidLine = true;
-            // Stays at zero for the whole loop; see the order assignment below.
+            // Numbers the NI letter rows of one employee; see the order assignment below.
             int intNICodeOrder = 0;
             string strLastEmployee = "";
             try
             {
                 foreach (BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployee objEmployee in robjDeserializedFPS.FullPaymentSubmission.Items)
                 {
+                    intNICodeOrder = 0;
                     foreach (BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployeeEmployment objNIValues in objEmployee.Employment)
                     {
 
@@ -201,19 +202,19 @@ namespace BRASAVEL
                             objEmployeeBFNI.decLELtoPriTEarnings = objEmployeeNIRecord.LELtoPTYTD;
                             objEmployeeBFNI.decSecTToUELEarnings = objEmployeeNIRecord.PTtoUELYTD;
                             objEmployeeBFNI.decLELtoPriTEarnings = objEmployeeNIRecord.LELtoPTYTD;
-                            // intNICodeOrder is never changed, so every row added here gets order
-                            // 1.
-                            objEmployeeBFNI.intNICodeOrder = intNICodeOrder + 1;
-                            // Within a run of one staff number only the first NI letter record is
-                            // kept, even across several employments. Later letters for that
-                            // employee are discarded.
+                            // The NI letter rows of one employee get order 1, 2, 3 and so on.
+                            intNICodeOrder = intNICodeOrder + 1;
+                            objEmployeeBFNI.intNICodeOrder = intNICodeOrder;
+                            // Every NI letter record of every employment is kept; only an
+                            // employee record directly repeating the previous staff number is
+                            // skipped.
                             if (strLastEmployee != objEmployeeBFNI.strStaffNo)
                             {
                                 rlstEmployeeBFNI.Add(objEmployeeBFNI);
                             }
-                            strLastEmployee = objEmployeeBFNI.strStaffNo;
                         }
                     }
+                    strLastEmployee = ReturnStaffNumberFromEmployementFPS(objEmployee);
                 }
             }
             catch (Exception Ex)
@@ -361,8 +362,8 @@ namespace BRASAVEL
                 {
                     robjEmployee.strNINumber = vobjFullPaymentSubmissionEmployee.EmployeeDetails.NINO;
                 }
-                // Date of birth, gender, default title and passport number are filled only when an
-                // address is present, since they sit inside this block.
+                // Date of birth, gender, default title and passport number are filled whether or
+                // not an address is present.
                 if (vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address != null)
                 {
                     string[] strAddress = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Line;
@@ -391,6 +392,7 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPostcode = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Item;
                     }
+                }
 
                     // Dates are written as day/month/year throughout, matching the other date
                     // fields in the export.
@@ -417,7 +419,6 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPassportNo = vobjFullPaymentSubmissionEmployee.EmployeeDetails.PassportNumber;
                     }
-                }
             }
             catch (Exception Ex)
             {
