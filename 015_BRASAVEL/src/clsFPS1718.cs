@@ -287,6 +287,8 @@ namespace BRASAVEL
                 // Employment[0].
                 foreach (BRASAVEL.Functions.FPS1718.FullPaymentSubmissionEmployee objFullPaymentSubmissionEmployee in robjDeserializedFPS.FullPaymentSubmission.Items)
                 {
+                    bool blnAddEmployee = strLastStaffNoInserted != ReturnStaffNumberFromEmployementFPS(objFullPaymentSubmissionEmployee);
+                    intNICCounter = 0;
                     foreach (BRASAVEL.Functions.FPS1718.FullPaymentSubmissionEmployeeEmployment objEmployment in objFullPaymentSubmissionEmployee.Employment)
                     {
                         if (objEmployment.NIlettersAndValues != null)
@@ -324,14 +326,14 @@ namespace BRASAVEL
                                 objBFNIClass.decLELtoPriTEarnings = objNIlettersAndValues.LELtoPTYTD;
 
                                 //Set N.I. Order Number
-                                objBFNIClass.intNICodeOrder = intNICCounter + 1;
+                                intNICCounter = intNICCounter + 1;
+                                objBFNIClass.intNICodeOrder = intNICCounter;
 
-                                // The staff number comes from the employee, not the NI letter. So
-                                // once the first NI letter row of an employee is added, later rows
-                                // for the same employee have an equal staff number and are not
-                                // added. A run of employees sharing one staff number also keeps
-                                // only its first row.
-                                if(strLastStaffNoInserted != objBFNIClass.strStaffNo)
+                                // The staff number comes from the employee, not the NI letter. All
+                                // NI letter rows of an employee are added. A run of employees
+                                // sharing one staff number keeps only the rows of its first
+                                // employee.
+                                if(blnAddEmployee)
                                 {
                                     rlstEmployeeBFNI.Add(objBFNIClass);
                                 }
