@@ -304,12 +304,12 @@ namespace BRASAVEL
             {
                 if (vdrLUNICode.lngPKLUNICode > 0)
                 {
-                    blnWorked = oclsLUNICode.UpdateRow(vdrLUNICode);
+                    blnWorked = this.UpdateRow(vdrLUNICode, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnWorked = oclsLUNICode.InsertRow(vdrLUNICode
-                        , ref rintPKRowJustInserted);
+                    blnWorked = this.InsertRow(vdrLUNICode
+                        , ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
 
@@ -338,12 +338,12 @@ namespace BRASAVEL
             {
                 if (vdrLUNICode.lngPKLUNICode > 0)
                 {
-                    blnWorked = oclsLUNICode.UpdateRow(vdrLUNICode, ref rcnn, ref rtrn);
+                    blnWorked = this.UpdateRow(vdrLUNICode, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnWorked = oclsLUNICode.InsertRow(vdrLUNICode
-                        , ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnWorked = this.InsertRow(vdrLUNICode
+                        , ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
 
