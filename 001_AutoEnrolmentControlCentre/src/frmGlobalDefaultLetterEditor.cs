@@ -270,7 +270,11 @@ namespace AutoEnrolmentControlCentre
         {
             InitialiseControls();
             setFormDesign();
-            GetAutoEnrolmentLetterTemplates();
+            if (!GetAutoEnrolmentLetterTemplates())
+            {
+                this.Close();
+                return;
+            }
             PopulateControls();
         }
 
@@ -315,6 +319,7 @@ namespace AutoEnrolmentControlCentre
             }
             catch (Exception ex)
             {
+                blnSuccessfulDataLoad = false;
                 objMessage = new clsMessage();
                 objMessage.DisplayExceptionError(ex);
             }
