@@ -260,6 +260,30 @@ namespace AutoEnrolmentControlCentre.Tests
         }
 
         [Fact]
+        public void LetterEditors_FontSize_KeepsTheLettersTypefaceForTheSelection()
+        {
+            using (frmCompanyLetterEditor frmCompany = new frmCompanyLetterEditor(7))
+            using (frmGlobalDefaultLetterEditor frmDefault = new frmGlobalDefaultLetterEditor())
+            {
+                foreach (Form frmEditor in new Form[] { frmCompany, frmDefault })
+                {
+                    RichTextBox txtLetter = Field<RichTextBox>(frmEditor, "txtLetter");
+                    // An installed face other than the fallback one, as Segoe UI is on Windows.
+                    txtLetter.Font = new Font(FontFamily.GenericSerif, 12F);
+                    txtLetter.Text = "Dear Jo";
+                    frmEditor.GetType().GetField("blnLoading", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(frmEditor, false);
+
+                    txtLetter.Select(0, 4);
+                    Field<ComboBox>(frmEditor, "cboFontSize").SelectedItem = "16pt";
+                    txtLetter.Select(0, 4);
+
+                    Assert.Equal(txtLetter.Font.FontFamily.Name, txtLetter.SelectionFont.FontFamily.Name);
+                    Assert.Equal(16F, txtLetter.SelectionFont.SizeInPoints);
+                }
+            }
+        }
+
+        [Fact]
         public void EntitySelection_Continue_HandsTheSelectionToTheTaskAndOpensIt()
         {
             clsSelectionGlobalAutoEnrolmentReport objSelection = new clsSelectionGlobalAutoEnrolmentReport();

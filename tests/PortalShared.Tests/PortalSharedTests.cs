@@ -65,6 +65,18 @@ namespace PortalShared.Tests
         }
 
         [Fact]
+        public void SignOutFailsWhenThePortalCallCannotBeCompleted()
+        {
+            clsUserSession objSession = new clsUserSession { strEmailAddress = "jo@example.com", strSessionToken = "S1", strRefreshToken = "R1" };
+            List<clsMessage> lsMessage = new List<clsMessage>();
+
+            Task<NameValueCollection> objRequest = Answer(401, "");
+            Assert.False(new clsAuthentication().DeAuthenticateOnPortal(objSession, ref lsMessage));
+            objRequest.Wait();
+            Assert.Equal("Unauthorized", lsMessage[0].MessageTitle);
+        }
+
+        [Fact]
         public void AMissingApiStatusMeansFailedAndANewXTokenReplacesTheRefreshToken()
         {
             clsWebAPIHelper objHelper = new clsWebAPIHelper();
