@@ -163,6 +163,31 @@ namespace BRASAVEL.Tests
         }
 
         [Fact]
+        public void WebServiceHelper_Utf8Answer_ReadBackAsSent()
+        {
+            string strSent = "{\"strEmployerName\":\"Caf\u00e9 \u00a310 Ltd\"}";
+            System.Net.HttpListener objListener = new System.Net.HttpListener();
+            objListener.Prefixes.Add("http://localhost:55071/");
+            objListener.Start();
+            System.Threading.Tasks.Task objServer = System.Threading.Tasks.Task.Run(() =>
+            {
+                System.Net.HttpListenerContext objContext = objListener.GetContext();
+                byte[] bytBody = System.Text.Encoding.UTF8.GetBytes(strSent);
+                objContext.Response.ContentType = "application/json; charset=utf-8";
+                objContext.Response.ContentLength64 = bytBody.Length;
+                objContext.Response.OutputStream.Write(bytBody, 0, bytBody.Length);
+                objContext.Response.Close();
+            });
+            string strReceived = "";
+            List<clsBLLMessage> lsBLLMessage = new List<clsBLLMessage>();
+
+            Assert.True(new clsWebServiceHelper().SubmitWebServiceRequest("http://localhost:55071/", "GET", "", GalneRen.WebService.Enums.RequestContentType.ApplicationXML, GalneRen.WebService.Enums.ResponseAcceptType.TextJSON, null, ref strReceived, ref lsBLLMessage));
+            objServer.Wait();
+            objListener.Close();
+            Assert.Equal(strSent, strReceived);
+        }
+
+        [Fact]
         public void Export_RowsGiven_WritesCSVAndWorkbook()
         {
             DataTable dtRecords = new DataTable();
