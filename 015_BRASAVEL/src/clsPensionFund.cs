@@ -3135,13 +3135,16 @@ namespace BRASAVEL
                         {
                             if (venmPayPeriodPRPType == PayPeriodPRPType.PayPeriod)
                             {
-                                // If this lookup fails, the end keeps the caller's value and the
-                                // start is still worked out from it, with blnReturn set to true
-                                // below.
+                                // If this lookup fails, both dates are left as passed in and
+                                // false is returned.
                                 if (objCompanyMonth.GetCompanyMonthByCompanyMonthNumber(ref dtCompanyMonth, vlngFKCompany, vlngTaxPeriod))
                                 {
                                     rdtmPayReferencePeriodEnd = dtCompanyMonth[0].dtmPayDate;
 
+                                }
+                                else
+                                {
+                                    break;
                                 }
 
                                 switch (strLUPayFrequencyDescription)
