@@ -25,10 +25,10 @@ namespace BRASAVEL
             {
                 if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyWeekly || venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly || venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly )
                 {
-                    // Whole weeks since the base date, counted from 1. With a base of 6 April, a
+                    // Whole weeks since the tax-year start, counted from 1. With a start of 6 April, a
                     // date 14 days later gives 14 / 7 = 2, plus 1, so week 3. A date 6 days later
                     // is still week 1.
-                    rlngTaxPeriod = ( int )Math.Truncate( ( vdtmDateToCheck - Convert.ToDateTime( "06/04/2017" ) ).TotalDays / 7 ) + 1;
+                    rlngTaxPeriod = ( int )Math.Truncate( ( vdtmDateToCheck - clsConstTaxYear.clsDates.dtmTaxYearStart ).TotalDays / 7 ) + 1;
 
                     // A two-weekly period is named after the even week that ends it. So weeks 3
                     // and 4 both give 4.
@@ -101,9 +101,9 @@ namespace BRASAVEL
                     }
                     else if (venmPayFrequency == Enums.PayFrequency.PayFrequencyHalfYearly && rlngTaxPeriod % 6 != 0)
                     {
-                        // Half-yearly dates before 6 October of the base year are period 6, and
+                        // Half-yearly dates before 6 October of the tax year are period 6, and
                         // later dates are period 12.
-                        if(vdtmDateToCheck < Convert.ToDateTime("06/10/" + Convert.ToDateTime("06/04/2017").Year))
+                        if(vdtmDateToCheck < Convert.ToDateTime("06/10/" + clsConstTaxYear.clsDates.dtmTaxYearStart.Year))
                         {
                             rlngTaxPeriod = 6;
                         }
@@ -142,11 +142,11 @@ namespace BRASAVEL
             {
                 if ( venmPayFrequency == Enums.PayFrequency.PayFrequencyWeekly || venmPayFrequency == Enums.PayFrequency.PayFrequency4Weekly || venmPayFrequency == Enums.PayFrequency.PayFrequency2Weekly )
                 {
-                    // A date on or before the next year's start is still counted from the fixed
-                    // base date, so it can reach week 53.
+                    // A date on or before the next year's start is still counted from the start
+                    // of the tax year before it, so it can reach week 53.
                     if ( vdtmDateToCheck <= dtmTaxYearStartNextYear )
                     {
-                        rlngTaxPeriod = ( int )Math.Truncate( ( vdtmDateToCheck - Convert.ToDateTime( "06/04/2017" ) ).TotalDays / 7 ) + 1;
+                        rlngTaxPeriod = ( int )Math.Truncate( ( vdtmDateToCheck - dtmTaxYearStartNextYear.AddYears(-1) ).TotalDays / 7 ) + 1;
                     }
                     else
                     {
@@ -471,9 +471,9 @@ namespace BRASAVEL
                         }
                         else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth)
                         {
-                            // This throws if lngDayOfMonth is past the end of the month, for
-                            // example 31 in a 30-day month.
-                            dtmPayDate = new DateTime(dtmPeriodDate.Year, dtmPeriodDate.Month, (int)drwCompanyRow.lngDayOfMonth);
+                            // A lngDayOfMonth past the end of the month, for example 31 in a
+                            // 30-day month, becomes the last day of the month.
+                            dtmPayDate = new DateTime(dtmPeriodDate.Year, dtmPeriodDate.Month, Math.Min((int)drwCompanyRow.lngDayOfMonth, DateTime.DaysInMonth(dtmPeriodDate.Year, dtmPeriodDate.Month)));
                         }
                         else if (drwCompanyRow.lngenmMonthlyPayslipDateSetting == (long)GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth)
                         {
