@@ -829,9 +829,9 @@ namespace OBROTOR
                     {
                         blnReturn = clsCompanyWeek.GetLastCompanyWeekRowByDate(intPKCompany, vdtmDate, ref dstCompanyWeek);
 
-                        // The result of the last-row lookup is overwritten before it is checked,
-                        // so dstCompanyWeek[0] is read even if that lookup found no row.
-                        blnReturn = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.weekly, ref vlngNWM);
+                        // The date is projected only when the last-row lookup found a row, so
+                        // dstCompanyWeek[0] is never read from an empty table.
+                        blnReturn = blnReturn && dstCompanyWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.weekly, ref vlngNWM);
                         if (blnReturn)
                         {
                             // For example, a date in week 2 of the next tax year gives the last
@@ -858,7 +858,7 @@ namespace OBROTOR
                     {
                         blnReturn = clsCompanyTwoWeek.GetLastCompanyTwoWeekRowByDate(intPKCompany, vdtmDate, ref dstCompanyTwoWeek);
 
-                        blnReturn = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.twoWeekly, ref vlngNWM);
+                        blnReturn = blnReturn && dstCompanyTwoWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.twoWeekly, ref vlngNWM);
                         if (blnReturn)
                         {
                             // vlngNWM has already been rounded to the 2-week grid. So week 3
@@ -886,7 +886,7 @@ namespace OBROTOR
                     {
                         blnReturn = clsCompanyFourWeek.GetLastCompanyFourWeekRowByDate(intPKCompany, vdtmDate, ref dstCompanyFourWeek);
 
-                        blnReturn = GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.fourWeekly, ref vlngNWM);
+                        blnReturn = blnReturn && dstCompanyFourWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.AddYears(1), DraleRix.Payroll.Enums.PayFrequency.fourWeekly, ref vlngNWM);
                         if (blnReturn)
                         {
                             // vlngNWM has already been rounded to the 4-week grid. So week 1
