@@ -571,10 +571,10 @@ namespace BRASAVEL
                             break;
                         } //end-if
                     }
-                    // This result is overwritten by the next line, and dtbCompanyWeek[0] is read
-                    // without checking for rows.
+                    // The date is projected only when this lookup found a row, so
+                    // dtbCompanyWeek[0] is never read from an empty table.
                     blnResult = clsBLLCompanyWeek.GetLastCompanyWeekRowByDate( intPKCompany, vdtmDate, ref dtbCompanyWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequencyWeekly, ref lngTaxPeriod);
+                    blnResult = blnResult && dtbCompanyWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequencyWeekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The last calendar date moves on by one week per tax week of vdtmDate in
@@ -594,7 +594,7 @@ namespace BRASAVEL
                         } //end-if
                     }
                     blnResult = clsBLLCompanyTwo.GetLastCompanyTwoWeekRowByDate( intPKCompany , vdtmDate , ref dtbCompanyTwoWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency2Weekly, ref lngTaxPeriod);
+                    blnResult = blnResult && dtbCompanyTwoWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency2Weekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The shift is 7 days times the rounded two-weekly week number, for
@@ -614,7 +614,7 @@ namespace BRASAVEL
                         } //end-if
                     }
                     blnResult = clsBLLCompanyFour.GetLastCompanyFourWeekRowByDate( intPKCompany , vdtmDate , ref dtbCompanyFourWeek );
-                    blnResult = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency4Weekly, ref lngTaxPeriod);
+                    blnResult = blnResult && dtbCompanyFourWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), Enums.PayFrequency.PayFrequency4Weekly, ref lngTaxPeriod);
                     if(blnResult)
                     {
                         // The shift is 7 days times the rounded four-weekly week number, for
