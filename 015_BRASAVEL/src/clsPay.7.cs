@@ -290,7 +290,7 @@ namespace BRASAVEL
                 {
                     // not overlapping into next year so get normal rate of Payslipdate -impact pension. We are payed in arrears so 
                     // the week/month that we are processsing may end after the week/month start. 
-                    GetStartAndEndOfPayPeriod(vintPKCompany, vintPeriodNumber, strPayFrequency, ref rdtmStartDate, ref rdtmEndDate, ref rdtmPayslipDateStart, ref rdtmPayslipDate);
+                    blnSuccess = GetStartAndEndOfPayPeriod(vintPKCompany, vintPeriodNumber, strPayFrequency, ref rdtmStartDate, ref rdtmEndDate, ref rdtmPayslipDateStart, ref rdtmPayslipDate);
                 }
             }
             catch (System.Data.SqlClient.SqlException sqlEx)
@@ -353,11 +353,11 @@ namespace BRASAVEL
                     if (!blnSuccess)
                     {
                         // This call fills the table with the last known company week, and its row
-                        // 0 is used below. Its own success value is overwritten by the next call.
+                        // 0 is used below only when it found one.
                         blnSuccess = objCompanyWeek.GetLastCompanyWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequencyWeekly, ref intTaxWM);
+                        blnSuccess = blnSuccess && dtCompanyWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequencyWeekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // For example, a date in week 3 of the next year gives the last stored
@@ -384,7 +384,7 @@ namespace BRASAVEL
                         blnSuccess = objComapanyTwoWeek.GetLastCompanyTwoWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyTwoWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency2Weekly, ref intTaxWM);
+                        blnSuccess = blnSuccess && dtCompanyTwoWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency2Weekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // The step is still 7 days per counted period, the same as for weekly
@@ -411,7 +411,7 @@ namespace BRASAVEL
                         blnSuccess = objCompanyFourWeek.GetLastCompanyFourWeekRowByDate(intPKCompany, vdtmDate, ref dtCompanyFourWeek);
                         // Existing company weeks dont extend far enough to take in the date so go
                         // forward by the weeks into the next tax year
-                        blnSuccess = GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency4Weekly, ref intTaxWM);
+                        blnSuccess = blnSuccess && dtCompanyFourWeek.Rows.Count > 0 && GetTaxWMForNextYearFromPayslipDate(vdtmDate, clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), PayFrequency.PayFrequency4Weekly, ref intTaxWM);
                         if (blnSuccess)
                         {
                             // The step is still 7 days per counted period, the same as for weekly
@@ -678,9 +678,9 @@ namespace BRASAVEL
         /// <returns>Success</returns>
         public bool GetLatestMonthlyEndDateByFKCompany(int vintFKCompany,ref DateTime rdtmLatestEndDate)
         {
-            // The method starts as true, so it returns true even when neither lookup finds a
-            // period. In that case rdtmLatestEndDate is left unchanged.
-            bool blnSuccess = true;
+            // The method returns true only when both lookups succeed. Otherwise it returns
+            // false and rdtmLatestEndDate may be left unchanged.
+            bool blnSuccess = false;
             clsDALPay objPay = new clsDALPay();
             int intPayMonthPeriod = 0;
             DateTime dtmStartDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
