@@ -131,11 +131,10 @@ namespace BRASAVEL
                 {
                     if (blnSuccess)
                     {
-                        // A month covers dates after its start date and up to and including its
-                        // end date, so a date that falls exactly on a month start date matches the
-                        // month before it. If no month matches, FirstOrDefault returns null and
-                        // reading dtmPayDate throws, which the catch below rethrows.
-                        dtmPayslipDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate < dtmDateInPeriod 
+                        // A month covers dates from its start date up to and including its end
+                        // date. If no month matches, FirstOrDefault returns null and reading
+                        // dtmPayDate throws, which the catch below rethrows.
+                        dtmPayslipDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate <= dtmDateInPeriod 
                             && d.dtmMonthEndDate >= dtmDateInPeriod).dtmPayDate;
                         // The stored pay date carries no time of day here, so the hour and minute
                         // of the supplied date are copied onto it. Seconds are not copied.
@@ -447,10 +446,10 @@ namespace BRASAVEL
                         }
                         else
                         {
-                            // This lookup uses the same exclusive start and inclusive end as the
-                            // payslip date lookup. A date with no matching month gives a null row,
-                            // and reading its end date throws.
-                            rdtmPayPeriodEndDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).dtmMonthEndDate;
+                            // This lookup uses the same inclusive start and end as the payslip
+                            // date lookup. A date with no matching month gives a null row, and
+                            // reading its end date throws.
+                            rdtmPayPeriodEndDate = dtCompanyMonth.AsEnumerable().FirstOrDefault(d => d.dtmMonthStartDate <= dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).dtmMonthEndDate;
                         }
                     }
                 }
