@@ -188,6 +188,38 @@ namespace BRASAVEL.Tests
         }
 
         [Fact]
+        public void SPP_QualifyingWeek_SundayExpectedDateBeginsTheExpectedWeek()
+        {
+            // The expected week begins on Sunday 18 Mar 2018 itself; the qualifying week is the
+            // 15th week before it, Sunday 3 Dec to Saturday 9 Dec 2017.
+            DateTime dtmQualifyingWeek = DateTime.MinValue;
+            Assert.True(new clsEmployeeSPP().ReturnQualifyingWeek(new DateTime(2018, 3, 18), ref dtmQualifyingWeek));
+            Assert.Equal(new DateTime(2017, 12, 9), dtmQualifyingWeek);
+        }
+
+        [Fact]
+        public void PRP_UnalignedHalfYearlyPeriod12_StartsInTheFirstCalendarYear()
+        {
+            // Six tax months ending on 5 Apr 2018 run from 6 Oct 2017.
+            DateTime dtmStart = DateTime.MinValue, dtmEnd = DateTime.MinValue;
+            Assert.True(new BRASAVEL.Functions.clsPension().ReturnPayReferencePeriod(0, GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly, 12, false, ref dtmStart, ref dtmEnd));
+            Assert.Equal(new DateTime(2017, 10, 6), dtmStart);
+            Assert.Equal(new DateTime(2018, 4, 5), dtmEnd);
+        }
+
+        [Fact]
+        public void Postponement_MonthEndPeriods_WalkBackToTheMonthHoldingTheDate()
+        {
+            // Monthly periods ending on month ends: the period holding the date ends on that
+            // month's last day.
+            clsEmployee objEmployee = new clsEmployee();
+            Assert.Equal(new DateTime(2017, 1, 31), objEmployee.GetPostponementEndDateInPreviousTaxYearByPayFrequency(
+                new DateTime(2017, 1, 15), new DateTime(2017, 5, 31), GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly));
+            Assert.Equal(new DateTime(2016, 9, 30), objEmployee.GetPostponementEndDateInPreviousTaxYearByPayFrequency(
+                new DateTime(2016, 9, 30), new DateTime(2017, 4, 30), GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly));
+        }
+
+        [Fact]
         public void Export_RowsGiven_WritesCSVAndWorkbook()
         {
             DataTable dtRecords = new DataTable();
