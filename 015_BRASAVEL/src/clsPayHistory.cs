@@ -616,9 +616,9 @@ namespace BRASAVEL
                     }
                 case "blnSalaried":
                     {
-                        // Only the exact text "1" sets the employee as salaried. Any other value,
-                        // including "True", sets not salaried.
-                        drPayHistoryReturn.blnSalaried = strNewValue == "1" ? Convert.ToBoolean("True") : Convert.ToBoolean("False");
+                        // "1" or any casing of "True" sets the employee as salaried, as the update
+                        // of an existing row stores it. Any other value sets not salaried.
+                        drPayHistoryReturn.blnSalaried = strNewValue == "1" || string.Equals(strNewValue, "True", StringComparison.OrdinalIgnoreCase);
 
                         break;
                     }
