@@ -598,14 +598,14 @@ namespace OBROTOR
                 {
                     // Step back to the previous Sunday. 
                     DateTime dtmRunner = vdtmExpectedDate;
-                    // do-while always steps back at least one day, so an EDD that falls on a
-                    // Sunday moves to the Sunday before it, not itself.
-                    do
+                    // The loop stops on the Sunday on or before the EDD, so an EDD that falls on
+                    // a Sunday keeps itself.
+                    while (dtmRunner.DayOfWeek != DayOfWeek.Sunday)
                     {
                         // For example, an EDD of Wednesday 15 June 2016 lands on Sunday 12 June
                         // 2016.
                         dtmRunner = dtmRunner.AddDays(-1);
-                    } while (dtmRunner.DayOfWeek != DayOfWeek.Sunday);
+                    }
 
                     // Minus 15 Weeks from EDD gives the start of the Maternity Allowance (MA) Qualifying Week
                     dtmRunner = dtmRunner.AddDays(-105);
@@ -643,16 +643,16 @@ namespace OBROTOR
             // together.
             short intTaxYear = short.Parse("2016-2017".Substring(0, 4));
 
-            // Dates before this boundary are treated as two tax years back, and dates before the
-            // current year's start as one year back.
-            DateTime dtmTwoTaxYearsAgo = clsConstTaxYear.dtmTaxYearStart.AddYears(-2);
+            // Dates before this boundary (the previous tax year's start) are treated as two tax
+            // years back, and dates before the current year's start as one year back.
+            DateTime dtmTwoTaxYearsAgo = clsConstTaxYear.dtmTaxYearStart.AddYears(-1);
 
             try
             {
                 // Calculate the tax year to fuse into PAYE.dll as its date functions do not work
                 if (vdtmQualifyingWeekDate < dtmTwoTaxYearsAgo)
                 {
-                    // Any date earlier than two years before the current start maps to 2014. Dates
+                    // Any date earlier than one year before the current start maps to 2014. Dates
                     // further back are not stepped any further.
                     intTaxYear -= 2;
                 }
