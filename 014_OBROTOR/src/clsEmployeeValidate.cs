@@ -184,7 +184,7 @@ namespace OBROTOR
 
         /// <summary>
         /// Builds one combined message for an H code: the employee must be an apprentice, have an
-        /// apprenticeship end date, and not be over 25. It adds at most one Critical message.
+        /// apprenticeship end date, and be under 25. It adds at most one Critical message.
         /// </summary>
         public bool ValidateNICodeH(bool vblnApprentice, DateTime vdtmApprenticeshipEndDate, DateTime vdtmDOB, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -227,9 +227,8 @@ namespace OBROTOR
                         strReturn = "Employee must have an apprentice end date to have a H NI code.";
                     }
                 }
-                // Only an age above 25 fails, so an employee aged exactly 25 passes despite the
-                // "under 25" wording.
-                if (bllDate.Age(vdtmDOB, DateTime.Today, intAge) > 25)
+                // Ages of 25 and above fail, as the "under 25" wording says.
+                if (bllDate.Age(vdtmDOB, DateTime.Today, intAge) >= 25)
                 {
                     if (strReturn.Length > 0)
                     {
