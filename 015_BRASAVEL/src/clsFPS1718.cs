@@ -506,8 +506,7 @@ namespace BRASAVEL
 
                 #region Address
 
-                // DOB, gender and passport are set only inside this block. An employee without an
-                // address gets none of them.
+                // DOB, gender and passport are set whether or not an address is present.
                 if(vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address != null)
                 {
                     string[] strAddressItems = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Line;
@@ -545,6 +544,7 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPostcode = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Item;
                     }
+                }
 
                     #endregion
 
@@ -583,7 +583,6 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPassportNo = vobjFullPaymentSubmissionEmployee.EmployeeDetails.PassportNumber;
                     }
-                }
 
                 #endregion
             }
