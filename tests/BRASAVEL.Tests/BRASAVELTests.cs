@@ -115,6 +115,100 @@ namespace BRASAVEL.Tests
         }
 
         [Fact]
+        public void FPS_EmployeeWithoutAddressAndTwoNILetters_KeepsDetailsAndEveryNILetter()
+        {
+            // An employee with no Address element (it is optional; BirthDate and Gender are not)
+            // whose employment carries two NI letters.
+            FullPaymentSubmissionEmployee objFPSEmployee = new FullPaymentSubmissionEmployee
+            {
+                EmployeeDetails = new FullPaymentSubmissionEmployeeEmployeeDetails
+                {
+                    NINO = "AB123456C",
+                    Name = new FullPaymentSubmissionEmployeeEmployeeDetailsName { Fore = new[] { "John" }, Sur = "Brown" },
+                    BirthDate = new DateTime(1975, 6, 30),
+                    Gender = FullPaymentSubmissionEmployeeEmployeeDetailsGender.M
+                },
+                Employment = new[]
+                {
+                    new FullPaymentSubmissionEmployeeEmployment
+                    {
+                        PayId = "E002",
+                        FiguresToDate = new FullPaymentSubmissionEmployeeEmploymentFiguresToDate { TaxablePay = 2500m, TotalTax = 288m },
+                        Payment = new FullPaymentSubmissionEmployeeEmploymentPayment
+                        {
+                            PayFreq = FullPaymentSubmissionEmployeeEmploymentPaymentPayFreq.M1,
+                            PmtDate = new DateTime(2017, 4, 28),
+                            Item = "1",
+                            ItemElementName = ItemChoiceType3.MonthNo,
+                            PeriodsCovered = "1",
+                            HoursWorked = FullPaymentSubmissionEmployeeEmploymentPaymentHoursWorked.C,
+                            TaxCode = new FullPaymentSubmissionEmployeeEmploymentPaymentTaxCode { Value = "1150L" },
+                            TaxablePay = 2500m,
+                            TaxDeductedOrRefunded = 288m
+                        },
+                        NIlettersAndValues = new[]
+                        {
+                            new FullPaymentSubmissionEmployeeEmploymentNIlettersAndValues { NIletter = FullPaymentSubmissionEmployeeEmploymentNIlettersAndValuesNIletter.A, EmpeeContribnsYTD = 98.20m, TotalEmpNICYTD = 120.50m },
+                            new FullPaymentSubmissionEmployeeEmploymentNIlettersAndValues { NIletter = FullPaymentSubmissionEmployeeEmploymentNIlettersAndValuesNIletter.M, EmpeeContribnsYTD = 10.00m, TotalEmpNICYTD = 12.00m }
+                        }
+                    }
+                }
+            };
+            IRenvelope objEnvelope = new IRenvelope { FullPaymentSubmission = new FullPaymentSubmission { Items = new object[] { objFPSEmployee } } };
+            clsFPS1718 objFPS = new clsFPS1718();
+
+            List<clsEmployee.clsEmployeeExport.clsEmployeeExportFields> lstEmployee = new List<clsEmployee.clsEmployeeExport.clsEmployeeExportFields>();
+            List<clsMessage> lsMessage = new List<clsMessage>();
+            Assert.True(objFPS.ConvertFPSObjectToEmployeeList(objEnvelope, ref lstEmployee, ref lsMessage));
+            clsEmployee.clsEmployeeExport.clsEmployeeExportFields objEmployee = Assert.Single(lstEmployee);
+            Assert.Equal("", objEmployee.strAddress1);
+            Assert.Equal("30/06/1975", objEmployee.strDOB);
+            Assert.Equal("M", objEmployee.strGender);
+            Assert.Equal("Mr", objEmployee.strTitle);
+
+            // Every NI letter's brought-forward figures, numbered within the employee.
+            List<clsEmployeeBFNI.clsEmployeeBFNIExport.clsEmployeeBFNIExportFields> lstBFNI = new List<clsEmployeeBFNI.clsEmployeeBFNIExport.clsEmployeeBFNIExportFields>();
+            Assert.True(objFPS.ConvertFPSObjectToEmployeeBFNIList(objEnvelope, ref lstBFNI));
+            Assert.Equal(new[] { "A", "M" }, lstBFNI.ConvertAll(o => o.strNICode));
+            Assert.Equal(new[] { 1, 2 }, lstBFNI.ConvertAll(o => o.intNICodeOrder));
+            Assert.Equal(22.00m, lstBFNI[1].decNITotal);
+
+            // The 2016-17 reader, the same employee details without an address.
+            clsEmployee.clsEmployeeExport.clsEmployeeExportFields objEmployee1617 = new clsEmployee.clsEmployeeExport.clsEmployeeExportFields();
+            Assert.True(new clsFPS1617().ConvertEmployeeDetailsToEmployee(ref objEmployee1617, new BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployee
+            {
+                EmployeeDetails = new BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployeeEmployeeDetails
+                {
+                    Name = new BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployeeEmployeeDetailsName { Sur = "Brown" },
+                    BirthDate = new DateTime(1975, 6, 30),
+                    Gender = BRASAVEL.Functions.FPS1617.FullPaymentSubmissionEmployeeEmployeeDetailsGender.F
+                }
+            }));
+            Assert.Equal("30/06/1975", objEmployee1617.strDOB);
+            Assert.Equal("F", objEmployee1617.strGender);
+        }
+
+        [Fact]
+        public void StatePensionAge_WomenBornMayToJune1953AndMenBornMarchToApril1954()
+        {
+            // Pensions Act 2011 bands: born 06/05/1953-05/06/1953 (women) reach pension age on
+            // 06/11/2016; born 06/03/1954-05/04/1954 (men) on 06/09/2019.
+            clsEmployee objEmployee = new clsEmployee();
+            Assert.Equal(63, objEmployee.GetRetirementAge(new DateTime(1953, 5, 20), true));
+            Assert.Equal(65, objEmployee.GetRetirementAge(new DateTime(1954, 3, 20), false));
+            Assert.False(objEmployee.IsEmployeeRetired(new DateTime(1953, 5, 20), new DateTime(2016, 11, 5), true));
+            Assert.True(objEmployee.IsEmployeeRetired(new DateTime(1953, 5, 20), new DateTime(2016, 11, 6), true));
+        }
+
+        [Fact]
+        public void Validate_NICodeH_EmployeeAged25_Refused()
+        {
+            List<clsBLLMessage> lsBLLMessage = new List<clsBLLMessage>();
+            Assert.False(new clsEmployeeValidate().ValidateNICode("H", true, DateTime.Today.AddYears(1), DateTime.Today.AddYears(-25).AddDays(-1), ref lsBLLMessage));
+            Assert.Equal("Employee must be under 25 to have a H NI code.", Assert.Single(lsBLLMessage).MessageDescription);
+        }
+
+        [Fact]
         public void BLLMessage_ConvertsToSharedAndBack()
         {
             clsBLLMessage objBLLMessage = new clsBLLMessage();
