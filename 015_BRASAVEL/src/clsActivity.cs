@@ -2697,9 +2697,9 @@ namespace BRASAVEL
           }
           else
           {
-            // The sequence path ignores the result and leaves blnSuccess at true. Messages
-            // gathered in lsBLLMessages are not passed back to the caller.
-            SaveActivityAndSubsequentActivities(vdtmDueDateSeed, vobjRecurringPeriodSelection.lngFKLUPayFrequency, vobjRecurringPeriodSelection, vdrActivity, vdrCompanyActivity,vdrSectionActivity, ref lsBLLMessages);
+            // Only the sequence path's result is passed back. Messages gathered in lsBLLMessages
+            // are not passed back to the caller.
+            blnSuccess = SaveActivityAndSubsequentActivities(vdtmDueDateSeed, vobjRecurringPeriodSelection.lngFKLUPayFrequency, vobjRecurringPeriodSelection, vdrActivity, vdrCompanyActivity,vdrSectionActivity, ref lsBLLMessages);
           }
         }
         else
