@@ -2946,7 +2946,9 @@ namespace BRASAVEL
                 blnFirst = true;
               }
 
-              dtmDueDate = drActivity.dtmDueDate.AddDays(intIncrement);
+              // For reschedule action 3 the stored payslip date is shifted instead, as it is the
+              // anchor for the offset.
+              dtmDueDate = (drLUActivityType.lngenmRescheduleAction == 3 ? drActivity.dtmPayslipDate : drActivity.dtmDueDate).AddDays(intIncrement);
               drActivity.dtmDueDate = dtmDueDate;
               (from a in rdtActivities.Rows.Cast<DORVAVO.Datasets.Extended.dstxActivities.vwActivitiesRow>()
                where a.lngPKActivity == drActivity1.lngPKActivity
