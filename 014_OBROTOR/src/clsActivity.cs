@@ -2334,8 +2334,9 @@ namespace OBROTOR
 
                             // The shift is applied to the stored due date, not the view's. It is
                             // applied before the reschedule, so each row is moved off non-working
-                            // days on its own.
-                            dtmRevisedDueDate = drActivity.dtmDueDate.AddDays(diffDays);
+                            // days on its own. In payslip-relative mode the stored payslip date
+                            // is shifted instead, as it is the anchor for the offset.
+                            dtmRevisedDueDate = (drLUActivityType.lngenmRescheduleAction == (int)clsEnum.enmRescheduleActivityAction.RescheduleRelativeToPayslipDate ? drActivity.dtmPayslipDate : drActivity.dtmDueDate).AddDays(diffDays);
                             drActivity.dtmDueDate = dtmRevisedDueDate;
 
                             // The caller's view row is updated both before and after the
@@ -2477,7 +2478,9 @@ namespace OBROTOR
                                 blnWorkingDays = true;
                             }
 
-                            dtmRevisedDueDate = drActivity.dtmDueDate.AddDays(diffDays);
+                            // In payslip-relative mode the stored payslip date is shifted instead,
+                            // as it is the anchor for the offset.
+                            dtmRevisedDueDate = (drLUActivityType.lngenmRescheduleAction == (int)clsEnum.enmRescheduleActivityAction.RescheduleRelativeToPayslipDate ? drActivity.dtmPayslipDate : drActivity.dtmDueDate).AddDays(diffDays);
                             drActivity.dtmDueDate = dtmRevisedDueDate;
 
                             rdtActivities.AsEnumerable().FirstOrDefault(r => r.lngPKActivity
