@@ -623,13 +623,12 @@ namespace BRASAVEL
             {
                 clsCompany.GetCompanyRow(vintPKCompany, ref dtblCompany);
 
-                // GetCompanyRow's result is ignored, so an unknown PK throws on Rows[0]. The
-                // method returns false on every path that does not throw, so callers should rely
-                // only on the ref value.
+                // GetCompanyRow's result is ignored, so an unknown PK throws on Rows[0].
                 DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow drwCompany = (DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow)dtblCompany.Rows[0];
                 // The stored integer is cast straight to the enum. An out-of-range value still
                 // casts without error and yields an undefined member.
                 renmEmailDeliveryMethod = (clsEnum.enmEmailDeliveryMethod)drwCompany.lngEmailDeliveryMethodEnum;
+                blnReturn = true;
             }
             catch (Exception ex)
             {
@@ -1329,7 +1328,7 @@ namespace BRASAVEL
         /// <param name="rlsBLLMessage"></param>
         public bool CreateCompanyAndRelatedRecords(ref DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow drCompany, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool blnReturn = true;
+            bool blnReturn = false;
 
             clsPortalCompany objPortalCompany = new clsPortalCompany();
             clsCompany new_objCompany = new clsCompany();
@@ -1383,7 +1382,7 @@ namespace BRASAVEL
                 }
                 // If SetCompanyForeignKeys or SavePortalCompanyRelatedTables returns false, the
                 // connection is closed with trn neither committed nor rolled back, and the method
-                // still returns true.
+                // returns false.
                 con.Close();
 
             }
