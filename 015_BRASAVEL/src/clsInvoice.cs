@@ -1290,7 +1290,7 @@ namespace BRASAVEL
             try
             {
                 // The user, invoice and date are validated before the row is loaded. If the row
-                // cannot be found, no save happens and the method still returns true.
+                // cannot be found, no save happens and the method returns false.
                 if (clsValidate.ValidateInvoiceStatusChange(vlngFKInvoice, vlngFKUser, vdtmApproved, rlsBLLMessage))
                 {
                     if (clsInvoice.GetInvoiceRow(vlngFKInvoice, ref drInvoice))
@@ -1299,9 +1299,11 @@ namespace BRASAVEL
                         drApproveInvoice.lngFKUserApproved = vlngFKUser;
                         drApproveInvoice.dtmApproved = vdtmApproved;
                         drApproveInvoice.lngenmStatus = (int)InvoiceStatus.Approved;
-                        // The return value of SaveRow is not checked. Any validation problems from
-                        // the save show up only in rlsBLLMessage.
-                        clsInvoice.SaveRow(drApproveInvoice, ref intPK, ref rlsBLLMessage);
+                        blnSuccesfullTask = clsInvoice.SaveRow(drApproveInvoice, ref intPK, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccesfullTask = false;
                     }
                 }
                 else
@@ -1343,7 +1345,11 @@ namespace BRASAVEL
                         drSentInvoice.lngFKUserSent = vlngFKUser;
                         drSentInvoice.dtmDateSent = vdtmSent;
                         drSentInvoice.lngenmStatus = (int)InvoiceStatus.Sent;
-                        clsInvoice.SaveRow(drSentInvoice, ref intPK, ref rlsBLLMessage);
+                        blnSuccesfullTask = clsInvoice.SaveRow(drSentInvoice, ref intPK, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccesfullTask = false;
                     }
                 }
                 else
@@ -1508,7 +1514,11 @@ namespace BRASAVEL
                         drPaidInvoice.lngFKUserPaid = vlngFKUser;
                         drPaidInvoice.dtmPaid = vdtmPaid;
                         drPaidInvoice.lngenmStatus = (int)InvoiceStatus.Paid;
-                        clsInvoice.SaveRow(drPaidInvoice, ref intPK, ref rlsBLLMessage);
+                        blnSuccesfullTask = clsInvoice.SaveRow(drPaidInvoice, ref intPK, ref rlsBLLMessage);
+                    }
+                    else
+                    {
+                        blnSuccesfullTask = false;
                     }
                 }
                 else
@@ -1541,9 +1551,8 @@ namespace BRASAVEL
             dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyDataTable drCompanyRegularCharges = new dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyDataTable();
             clsInvoiceItem clsInvoiceItem = new clsInvoiceItem();
             dstInvoiceItem.tblInvoiceItemDataTable drInvoiceItem = new dstInvoiceItem.tblInvoiceItemDataTable();
-            // A single item row object is filled in and saved for every charge in the loop. Any
-            // field that is not assigned in a later iteration keeps the value written by the
-            // previous one.
+            // A fresh item row object is made for each charge in the loop, so no field carries
+            // over from the previous one.
             dstInvoiceItem.tblInvoiceItemRow drInvoiceItemInsert = drInvoiceItem.NewtblInvoiceItemRow();
             clsBLLMessage clsBLLMessage = new clsBLLMessage();
             List<clsBLLMessage> lsBLLMessage = new List<clsBLLMessage>();
@@ -1556,6 +1565,8 @@ namespace BRASAVEL
                 {
                     foreach (dstxCompanyRegularChargesByCompany.spxSelectCompanyRegularChargesByCompanyRow drCompanyRegularCharge in drCompanyRegularCharges)
                     {
+                        drInvoiceItemInsert = drInvoiceItem.NewtblInvoiceItemRow();
+
                         /// Per set charges
                         if (drCompanyRegularCharge.lngenmAmountType == (int)clsEnum.enmAmountType.PerSet)
                         {
