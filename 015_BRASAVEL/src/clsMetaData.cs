@@ -386,7 +386,7 @@ namespace BRASAVEL
                     {
                         rdrTarget[strPrimaryKey] = rdrSource["lngPK" + vstrTableName];
                     }
-                    else if (!(strArrayPaySpecificFields.Substring(0, 5) == "lngPK" || strArrayPaySpecificFields.Substring(0, 5) == "lngFK"))
+                    else if (!(strArrayPaySpecificFields.StartsWith("lngPK", StringComparison.Ordinal) || strArrayPaySpecificFields.StartsWith("lngFK", StringComparison.Ordinal)))
                     {
                         try
                         {
