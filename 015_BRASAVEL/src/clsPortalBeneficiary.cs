@@ -147,10 +147,9 @@ namespace BRASAVEL
             return clsBeneficiary.UpdateRow(drBeneficiary, ref lsBLLMessage);
         }
         /// <summary>
-        /// Copies portal fields into rdrBeneficiary, field by field. Each check looks at the target
-        /// row, not the portal row: if the target column is null, it gets false, an empty string or
-        /// 0 instead of the portal value. A new row with null columns therefore gets defaults, not
-        /// the portal data.
+        /// Copies portal fields into rdrBeneficiary, field by field. Each check looks at the portal
+        /// row: if the portal column is null, the target gets false, an empty string or 0;
+        /// otherwise it gets the portal value.
         /// </summary>
         public bool TransferPortalBeneficiaryToBeneficiary ( ref DORVAVO.Datasets.Extended.dstxPortalBeneficiary.vwPortalBeneficiaryRow rdrBeneficiaryPortal, ref DORVAVO.Datasets.Standard.dstBeneficiary.tblBeneficiaryRow rdrBeneficiary )
         {
@@ -160,7 +159,7 @@ namespace BRASAVEL
             {
               
 
-                    if (rdrBeneficiary.IsNull("blnPensions"))
+                    if (rdrBeneficiaryPortal.IsNull("blnPensions"))
                     {
                         rdrBeneficiary.blnPensions = false;
 
@@ -171,7 +170,7 @@ namespace BRASAVEL
                     }
 
 
-                    if (rdrBeneficiary.IsNull("strBeneficiary"))
+                    if (rdrBeneficiaryPortal.IsNull("strBeneficiary"))
                     {
                         rdrBeneficiary.strBeneficiary = string.Empty;
 
@@ -182,7 +181,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strBeneficiary = rdrBeneficiaryPortal.strBeneficiary;
                     }
 
-                    if (rdrBeneficiary.IsNull("strAddress1"))
+                    if (rdrBeneficiaryPortal.IsNull("strAddress1"))
                     {
                         rdrBeneficiary.strAddress1 = string.Empty;
 
@@ -193,7 +192,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strAddress1 = rdrBeneficiaryPortal.strAddress1;
                     }
 
-                    if (rdrBeneficiary.IsNull("strAddress2"))
+                    if (rdrBeneficiaryPortal.IsNull("strAddress2"))
                     {
                         rdrBeneficiary.strAddress2 = string.Empty;
 
@@ -204,7 +203,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strAddress2 = rdrBeneficiaryPortal.strAddress2;
                     }
 
-                    if (rdrBeneficiary.IsNull("strAddress3"))
+                    if (rdrBeneficiaryPortal.IsNull("strAddress3"))
                     {
                         rdrBeneficiary.strAddress3 = string.Empty;
 
@@ -215,7 +214,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strAddress3 = rdrBeneficiaryPortal.strAddress3;
                     }
 
-                    if (rdrBeneficiary.IsNull("strAddress4"))
+                    if (rdrBeneficiaryPortal.IsNull("strAddress4"))
                     {
                         rdrBeneficiary.strAddress4 = string.Empty;
 
@@ -226,7 +225,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strAddress4 = rdrBeneficiaryPortal.strAddress4;
                     }
 
-                    if (rdrBeneficiary.IsNull("strPostcode"))
+                    if (rdrBeneficiaryPortal.IsNull("strPostcode"))
                     {
                         rdrBeneficiary.strPostcode = string.Empty;
 
@@ -237,7 +236,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strPostcode = rdrBeneficiaryPortal.strPostcode;
                     }
 
-                    if (rdrBeneficiary.IsNull("strPhoneNumber"))
+                    if (rdrBeneficiaryPortal.IsNull("strPhoneNumber"))
                     {
                         rdrBeneficiary.strPhoneNumber = string.Empty;
 
@@ -248,7 +247,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strPhoneNumber = rdrBeneficiaryPortal.strPhoneNumber;
                     }
 
-                    if (rdrBeneficiary.IsNull("strEmail"))
+                    if (rdrBeneficiaryPortal.IsNull("strEmail"))
                     {
                         rdrBeneficiary.strEmail = string.Empty;
                     }
@@ -258,7 +257,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strEmail = rdrBeneficiaryPortal.strEmail;
                     }
 
-                    if (rdrBeneficiary.IsNull("blnDefaultRecord"))
+                    if (rdrBeneficiaryPortal.IsNull("blnDefaultRecord"))
                     {
                         rdrBeneficiary.blnDefaultRecord = false;
 
@@ -268,7 +267,7 @@ namespace BRASAVEL
                         rdrBeneficiary.blnDefaultRecord = rdrBeneficiaryPortal.blnDefaultRecord;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNOWScheme"))
+                    if (rdrBeneficiaryPortal.IsNull("strNOWScheme"))
                     {
                         rdrBeneficiary.strNOWScheme = string.Empty;
 
@@ -279,7 +278,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNOWScheme = rdrBeneficiaryPortal.strNOWScheme;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNOWSchemeCategory"))
+                    if (rdrBeneficiaryPortal.IsNull("strNOWSchemeCategory"))
                     {
                         rdrBeneficiary.strNOWSchemeCategory = string.Empty;
 
@@ -290,7 +289,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNOWSchemeCategory = rdrBeneficiaryPortal.strNOWSchemeCategory;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNOWPayPointCode"))
+                    if (rdrBeneficiaryPortal.IsNull("strNOWPayPointCode"))
                     {
                         rdrBeneficiary.strNOWPayPointCode = string.Empty;
 
@@ -301,7 +300,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNOWPayPointCode = rdrBeneficiaryPortal.strNOWPayPointCode;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNOWEmployerIdentifier"))
+                    if (rdrBeneficiaryPortal.IsNull("strNOWEmployerIdentifier"))
                     {
                         rdrBeneficiary.strNOWEmployerIdentifier = string.Empty;
                     }
@@ -311,7 +310,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNOWEmployerIdentifier = rdrBeneficiaryPortal.strNOWEmployerIdentifier;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNOWSchemeIndicator"))
+                    if (rdrBeneficiaryPortal.IsNull("strNOWSchemeIndicator"))
                     {
                         rdrBeneficiary.strNOWSchemeIndicator = string.Empty;
                     }
@@ -321,7 +320,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNOWSchemeIndicator = rdrBeneficiaryPortal.strNOWSchemeIndicator;
                     }
 
-                    if (rdrBeneficiary.IsNull("strNESTEmployerRef"))
+                    if (rdrBeneficiaryPortal.IsNull("strNESTEmployerRef"))
                     {
                         rdrBeneficiary.strNESTEmployerRef = string.Empty;
 
@@ -332,7 +331,7 @@ namespace BRASAVEL
                         rdrBeneficiary.strNESTEmployerRef = rdrBeneficiaryPortal.strNESTEmployerRef;
                     }
 
-                    if (rdrBeneficiary.IsNull("lngWPKBeneficiary"))
+                    if (rdrBeneficiaryPortal.IsNull("lngWPKBeneficiary"))
                     {
                         rdrBeneficiary.lngWPKBeneficiary = 0;
                     }
