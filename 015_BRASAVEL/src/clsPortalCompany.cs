@@ -409,8 +409,7 @@ namespace BRASAVEL
                 trnCompany = cnn.BeginTransaction();
                 cmd.Transaction = trnCompany;
 
-                // If the positive key finds no local row, nothing is transferred, and the blank
-                // row created earlier is still the one that goes to SaveRow.
+                // If the positive key finds no local row, nothing is transferred or saved.
                 if (vdrPortalCompany.lngPKCompany > 0)
                 {
                     intCompanyPK = vdrPortalCompany.lngPKCompany;
@@ -429,6 +428,10 @@ namespace BRASAVEL
                         {
                             blnRtn = this.TransferPortalCompanyValuesToCompany(ref vdrPortalCompany, ref drCompany);
                         }//end if
+                    }
+                    else
+                    {
+                        blnRtn = false;
                     }//end if
                 }
                 else
@@ -461,8 +464,11 @@ namespace BRASAVEL
                             blnRtn = this.SavePortalCompanyRelatedTables(intCompanyPK, intWPK, ref rlsBLLMessage, ref cnn, ref trnCompany);
                         }//end if
 
-                        trnCompany.Commit();
-                        blnRtn = true;
+                        if (blnRtn)
+                        {
+                            trnCompany.Commit();
+                            blnRtn = true;
+                        }
                     }
                     else
                     {
