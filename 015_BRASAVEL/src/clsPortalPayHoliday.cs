@@ -135,6 +135,7 @@ namespace BRASAVEL
             SqlTransaction trn = null;
             int intPKRowJustInserted = 0;
             int PKRow = 0;
+            SqlConnection cnn = null;
 
             try
             {
@@ -142,7 +143,7 @@ namespace BRASAVEL
                 // it being filled.
                 clsConnection.GetConnectionString(ref connStr);
 
-                SqlConnection cnn = new SqlConnection(connStr);
+                cnn = new SqlConnection(connStr);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 // The transaction begins before any read or write so that a rollback discards the
@@ -193,8 +194,8 @@ namespace BRASAVEL
                     }
                 }
 
-                // The connection is closed only on this path. An exception skips this line, and
-                // the finally block is empty.
+                // The connection is closed here on the normal path and disposed in finally on
+                // every path.
                 cnn.Close();
 
             }
@@ -214,6 +215,10 @@ namespace BRASAVEL
             }
             finally
             {
+                if (cnn != null)
+                {
+                    cnn.Dispose();
+                }
             }
 
             return success;
