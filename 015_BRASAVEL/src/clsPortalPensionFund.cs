@@ -139,6 +139,7 @@ namespace BRASAVEL
             dstPensionFund.tblPensionFundRow thePensionFund;
             string strCnn = "";
             SqlTransaction trnPensionFund = null; 
+            SqlConnection cnn = null;
 
             int intRowJustInserted = 0;
             int intPK = 0;
@@ -146,9 +147,9 @@ namespace BRASAVEL
             try
             {
                 objConnection.GetConnectionString(ref strCnn);
-                // The connection is created inside the try, so the catch blocks cannot close it;
-                // only the success path reaches Close below.
-                SqlConnection cnn = new SqlConnection(strCnn);
+                // The connection is closed below on the success path and disposed in finally on
+                // every path.
+                cnn = new SqlConnection(strCnn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 trnPensionFund = cnn.BeginTransaction();
@@ -207,6 +208,8 @@ namespace BRASAVEL
 
             finally
             {
+                if (cnn != null)
+                    cnn.Dispose();
             }
             return blnSuccess;
         }
