@@ -246,8 +246,8 @@ namespace BRASAVEL
         }
         /// <summary>
         /// Chooses update or insert by the key: a key above zero means an existing row, and zero or
-        /// a negative key means a new one. Unlike UpdateRow and InsertRow, this path never calls
-        /// the validator, so rlsBLLMessage is not added to here.
+        /// a negative key means a new one. Like UpdateRow and InsertRow, this path calls the
+        /// validator first, so rlsBLLMessage is filled when validation fails.
         /// </summary>
         public bool SaveRow(dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -260,7 +260,9 @@ namespace BRASAVEL
                 // A row built with NewtblPensionFundRow-style defaults must carry a key of zero or
                 // less to be inserted; any positive value is sent as an update even if no such row
                 // exists.
-                if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
+                if (!objQPortalTransactionValidate.ValidateQPortalTransaction(vdrQPortalTransaction, ref rlsBLLMessage))
+                    blnSuccess = false;
+                else if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
                     blnSuccess = objQPortalTransaction.UpdateRow(vdrQPortalTransaction);
                 else
                     blnSuccess = objQPortalTransaction.InsertRow(vdrQPortalTransaction, ref rintPKRowJustInserted);
@@ -278,7 +280,7 @@ namespace BRASAVEL
             return blnSuccess;
         }
         /// <summary>
-        /// Transactional form of SaveRow with the same key rule and likewise no validation step.
+        /// Transactional form of SaveRow with the same key rule and the same validation step.
         /// </summary>
         public bool SaveRow(dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
@@ -288,7 +290,9 @@ namespace BRASAVEL
                
             try
             {
-                if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
+                if (!objQPortalTransactionValidate.ValidateQPortalTransaction(vdrQPortalTransaction, ref rlsBLLMessage))
+                    blnSuccess = false;
+                else if (vdrQPortalTransaction.lngPKQPortalTransaction > 0)
                     blnSuccess = objQPortalTransaction.UpdateRow(vdrQPortalTransaction, ref rcnn, ref rtrn);
                 else
                     blnSuccess = objQPortalTransaction.InsertRow(vdrQPortalTransaction, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
