@@ -594,7 +594,7 @@ namespace BRASAVEL
                 objBllPortalTransaction.GetPortalTransactionRow(lngPKPortalTransaction, ref dtbPortalTransaction);
                
                 // An empty table means the key does not exist. In that case a Critical message is
-                // added, but the method still returns true.
+                // added and the method returns false.
                 if (dtbPortalTransaction.Rows.Count > 0)
                 {
                     rdrPortalTransaction = (dstPortalTransaction.tblPortalTransactionRow)dtbPortalTransaction.Rows[0];
@@ -606,6 +606,7 @@ namespace BRASAVEL
                 else
                 {
                     rlsMessage.Add(new clsBLLMessage("No Portal Transaction record found.", clsEnum.enmMessageType.Critical)); 
+                    blnRecordSaved = false;
                 }
           
             }
