@@ -222,13 +222,13 @@ namespace OBROTOR
             catch (System.Data.SqlClient.SqlException oErr)
             {
                 // Exceptions roll back the open transaction and are rethrown to the caller.
-                objSQLTransaction.Rollback();
+                if (objSQLTransaction != null) objSQLTransaction.Rollback();
                 blnSuccess = false;
                 throw oErr;
             }
             catch (Exception oErr)
             {
-                objSQLTransaction.Rollback();
+                if (objSQLTransaction != null) objSQLTransaction.Rollback();
                 blnSuccess = false;
                 throw oErr;
             }
