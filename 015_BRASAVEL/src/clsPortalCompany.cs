@@ -486,13 +486,13 @@ namespace BRASAVEL
             catch (SqlException SQLex)
             {
 
-                trnCompany.Rollback();
+                if (trnCompany != null) trnCompany.Rollback();
                 blnRtn = false;
                 throw SQLex;
             }
             catch (Exception ex)
             {
-                trnCompany.Rollback();
+                if (trnCompany != null) trnCompany.Rollback();
                 blnRtn = false;
                 throw ex; 
             }
