@@ -1027,13 +1027,13 @@ namespace BRASAVEL
             }
             catch (System.Data.SqlClient.SqlException exc)
             {
-                trnEmployee.Rollback();
+                if (trnEmployee != null) trnEmployee.Rollback();
                 Success = false;
                 throw exc;
             }
             catch (Exception exc)
             {
-                trnEmployee.Rollback();
+                if (trnEmployee != null) trnEmployee.Rollback();
                 Success = false;
                 throw exc;
             }
