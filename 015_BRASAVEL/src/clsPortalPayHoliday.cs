@@ -201,15 +201,15 @@ namespace BRASAVEL
             }
             catch (SqlException xec)
             {
-                // trn is still null if the failure happened before BeginTransaction, so this
-                // Rollback would itself throw.
-                trn.Rollback();
+                // trn is still null if the failure happened before BeginTransaction, so there is
+                // nothing to roll back.
+                if (trn != null) trn.Rollback();
                 success = false;
                 throw xec;
             }
             catch (Exception ex)
             {
-                trn.Rollback();
+                if (trn != null) trn.Rollback();
                 success = false;
                 throw ex;
             }
