@@ -342,6 +342,36 @@ namespace BRASAVEL.Tests
         }
 
         [Fact]
+        public void PortalTransfer_NewLocalRow_TakesThePortalValues()
+        {
+            // A new local row has every column null: the portal's values must reach it, and only a
+            // column null on the portal row gets the default.
+            var drPortalAddDed = new DORVAVO.Datasets.Extended.dstxPortalAdditionDeduction.vwPortalAdditionDeductionDataTable().NewvwPortalAdditionDeductionRow();
+            drPortalAddDed.strDescription = "Car allowance";
+            drPortalAddDed.blnAddition = true;
+            drPortalAddDed.decMultiplier = 1.5m;
+            drPortalAddDed.lngWPKAdditionDeduction = 4021;
+            var drAddDed = new DORVAVO.Datasets.Standard.dstAdditionDeduction.tblAdditionDeductionDataTable().NewtblAdditionDeductionRow();
+            Assert.True(new clsPortalAdditionDeduction().TransferPortalAdditionDeductionToAdditionDeduction(ref drPortalAddDed, ref drAddDed));
+            Assert.Equal("Car allowance", drAddDed.strDescription);
+            Assert.True(drAddDed.blnAddition);
+            Assert.Equal(1.5d, drAddDed.dblMultiplier);
+            Assert.Equal(4021L, drAddDed.lngWPKAdditionDeduction);
+            Assert.Equal("", drAddDed.strShortDesc);
+
+            var drPortalBeneficiary = new DORVAVO.Datasets.Extended.dstxPortalBeneficiary.vwPortalBeneficiaryDataTable().NewvwPortalBeneficiaryRow();
+            drPortalBeneficiary.strBeneficiary = "NEST";
+            drPortalBeneficiary.blnPensions = true;
+            drPortalBeneficiary.lngWPKBeneficiary = 77;
+            var drBeneficiary = new DORVAVO.Datasets.Standard.dstBeneficiary.tblBeneficiaryDataTable().NewtblBeneficiaryRow();
+            Assert.True(new clsPortalBeneficiary().TransferPortalBeneficiaryToBeneficiary(ref drPortalBeneficiary, ref drBeneficiary));
+            Assert.Equal("NEST", drBeneficiary.strBeneficiary);
+            Assert.True(drBeneficiary.blnPensions);
+            Assert.Equal(77L, drBeneficiary.lngWPKBeneficiary);
+            Assert.Equal("", drBeneficiary.strEmail);
+        }
+
+        [Fact]
         public void Validate_RegularChargeName_RefusedWithItsMessage()
         {
             DORVAVO.Datasets.Standard.dstLURegularCharge.tblLURegularChargeDataTable dtCharge = new DORVAVO.Datasets.Standard.dstLURegularCharge.tblLURegularChargeDataTable();
