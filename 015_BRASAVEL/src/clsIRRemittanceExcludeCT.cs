@@ -259,25 +259,24 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Chooses update or insert from the row's key. Unlike InsertRow and UpdateRow, this path
-        /// runs no validation, so rlsBLLMessage gets no messages here.
+        /// Chooses update or insert from the row's key and goes through UpdateRow or InsertRow, so
+        /// the row is validated and any messages are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstIRRemittanceExcludeCT.tblIRRemittanceExcludeCTRow vdrIRRemittanceExcludeCT, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnIsSuccessful = true;
-            clsDALIRRemittanceExcludeCT odalIRRemittanceExcludeCT = new clsDALIRRemittanceExcludeCT();
             try
             {
                 // if record already exists then update, else insert
                 if (vdrIRRemittanceExcludeCT.lngPKReportIRRemittance > 0)
                 {
-                  blnIsSuccessful =   odalIRRemittanceExcludeCT.UpdateRow(vdrIRRemittanceExcludeCT);
+                  blnIsSuccessful =   UpdateRow(vdrIRRemittanceExcludeCT, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only this branch sets rintPKRowJustInserted. After an update it keeps
                     // whatever value the caller passed in.
-                    blnIsSuccessful = odalIRRemittanceExcludeCT.InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted);
+                    blnIsSuccessful = InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException Sex)
@@ -293,23 +292,22 @@ namespace BRASAVEL
             return blnIsSuccessful;
         }
         /// <summary>
-        /// Transactional form of SaveRow. It also skips validation and leaves commit, rollback and
+        /// Transactional form of SaveRow. It also validates and leaves commit, rollback and
         /// closing to the caller.
         /// </summary>
         public bool SaveRow(dstIRRemittanceExcludeCT.tblIRRemittanceExcludeCTRow vdrIRRemittanceExcludeCT, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnIsSuccessful = true;
-            clsDALIRRemittanceExcludeCT odalIRRemittanceExcludeCT = new clsDALIRRemittanceExcludeCT();
             try
             {
               // if record already exists then update, else insert
                 if (vdrIRRemittanceExcludeCT.lngPKReportIRRemittance > 0)
                 {
-                    blnIsSuccessful = odalIRRemittanceExcludeCT.UpdateRow(vdrIRRemittanceExcludeCT, ref rcnn, ref rtrn);
+                    blnIsSuccessful = UpdateRow(vdrIRRemittanceExcludeCT, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnIsSuccessful = odalIRRemittanceExcludeCT.InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnIsSuccessful = InsertRow(vdrIRRemittanceExcludeCT, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException Sex)
