@@ -325,6 +325,7 @@ namespace BRASAVEL
         /// SaveRow	Business logic for saving a Pay Absence (either a new row or changes to an existing row) to the system's persistent storage
         /// note: Its up to the client tier to know whether we're saving a new row or updating an existing row,
         /// this method could be called by a "save" button on the user interface designed to do both jobs
+        /// Validate the row
         /// If row not already saved (determined by zero primary key)
         /// then
         /// – add new Pay Absence record via DAL
@@ -338,7 +339,6 @@ namespace BRASAVEL
         public Boolean SaveRow(DORVAVO.Datasets.Standard.dstPayAbsence.tblPayAbsenceRow vdrPayAbsence, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean blnFunctionOutcome = true;
-            DORVAVO.clsDALPayAbsence clsPayAbsence = new DORVAVO.clsDALPayAbsence();
 
             try
             {
@@ -347,12 +347,12 @@ namespace BRASAVEL
                 if (vdrPayAbsence.lngPKPayAbsence > 0)
                 {
                     // existing row - call update row method
-                    blnFunctionOutcome = clsPayAbsence.UpdateRow(vdrPayAbsence);
+                    blnFunctionOutcome = UpdateRow(vdrPayAbsence, ref rlsBLLMessage);
                 }
                 else
                 {
                     // new row - call insert row method
-                    blnFunctionOutcome = clsPayAbsence.InsertRow(vdrPayAbsence, ref rintPKRowJustInserted);
+                    blnFunctionOutcome = InsertRow(vdrPayAbsence, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException sex)
@@ -373,6 +373,7 @@ namespace BRASAVEL
         /// SaveRow	Business logic for saving a Pay Absence (either a new row or changes to an existing row) to the system's persistent storage
         /// note: Its up to the client tier to know whether we're saving a new row or updating an existing row,
         /// this method could be called by a "save" button on the user interface designed to do both jobs
+        /// Validate the row
         /// If row not already saved (determined by zero primary key)
         /// then
         /// – add new Pay Absence record via DAL
@@ -389,21 +390,20 @@ namespace BRASAVEL
                                     ref int rintPKRowJustInserted, ref List <clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean blnFunctionOutcome = true;
-            DORVAVO.clsDALPayAbsence clsPayAbsence = new DORVAVO.clsDALPayAbsence();
 
             try
             {
                 // Same routing as above, with the caller's connection and transaction passed
-                // straight to the DAL.
+                // on to the DAL.
                 if (vdrPayAbsence.lngPKPayAbsence > 0)
                 {
                     // existing row - call update row method
-                    blnFunctionOutcome = clsPayAbsence.UpdateRow(vdrPayAbsence, ref rcnn, ref rtrn);
+                    blnFunctionOutcome = UpdateRow(vdrPayAbsence, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     // new row - call insert row method
-                    blnFunctionOutcome = clsPayAbsence.InsertRow(vdrPayAbsence, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnFunctionOutcome = InsertRow(vdrPayAbsence, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException sex)
