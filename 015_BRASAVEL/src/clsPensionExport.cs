@@ -311,15 +311,14 @@ namespace BRASAVEL
         /// <summary>
         /// Chooses update or insert by key: lngPKPensionExport greater than zero means the row
         /// already exists. Zero or a negative value means insert. For example, 0 inserts and 15
-        /// updates row 15. Unlike InsertRow and UpdateRow, this path does not call the validator,
-        /// so rlsBLLMessage is left as it was.
+        /// updates row 15. Like InsertRow and UpdateRow, which it calls, this path runs the
+        /// validator, and any messages are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionExport.tblPensionExportRow vdrPensionExport,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
 
             bool blnRefreshSuccessful = true;
-            clsDALPensionExport sysclsDALPensionExport = new clsDALPensionExport();
 
             try
             {
@@ -327,13 +326,13 @@ namespace BRASAVEL
                 // Otherwise it is sent as an update to a row that may not exist.
                 if (vdrPensionExport.lngPKPensionExport > 0)
                 {
-                    blnRefreshSuccessful = sysclsDALPensionExport.UpdateRow(vdrPensionExport);
+                    blnRefreshSuccessful = UpdateRow(vdrPensionExport, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only the insert branch sets rintPKRowJustInserted. After an update it keeps
                     // the caller's value.
-                    blnRefreshSuccessful = sysclsDALPensionExport.InsertRow(vdrPensionExport, ref rintPKRowJustInserted);
+                    blnRefreshSuccessful = InsertRow(vdrPensionExport, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException excSQL)
@@ -351,7 +350,7 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Transactional form of SaveRow, with the same key rule and no validation. The connection
+        /// Transactional form of SaveRow, with the same key rule and validation. The connection
         /// and transaction stay under the caller's control.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionExport.tblPensionExportRow vdrPensionExport,
@@ -360,18 +359,17 @@ namespace BRASAVEL
         {
 
             bool blnRefreshSuccessful = true;
-            clsDALPensionExport sysclsDALPensionExport = new clsDALPensionExport();
 
             try
             {
                 if (vdrPensionExport.lngPKPensionExport > 0)
                 {
-                    blnRefreshSuccessful = sysclsDALPensionExport.UpdateRow(vdrPensionExport, ref rcnn, ref rtrn);
+                    blnRefreshSuccessful = UpdateRow(vdrPensionExport, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRefreshSuccessful = sysclsDALPensionExport.InsertRow(vdrPensionExport, 
-                                        ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRefreshSuccessful = InsertRow(vdrPensionExport, 
+                                        ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException excSQL)
