@@ -285,13 +285,12 @@ namespace BRASAVEL
 
         #region SaveRow Method
         /// <summary>
-        /// Chooses update or insert from the row's key. Unlike InsertRow and UpdateRow, this path
-        /// does not call the validator, and rlsBLLMessage is never touched.
+        /// Chooses update or insert from the row's key and goes through UpdateRow or InsertRow, so
+        /// the validator runs and any messages are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionPaymentDue.tblPensionPaymentDueRow vdrPensionPaymentDue, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnResult = true;
-            DORVAVO.clsDALPensionPaymentDue objDALPensionPaymentDue = new DORVAVO.clsDALPensionPaymentDue();
 
             try
             {              
@@ -300,13 +299,13 @@ namespace BRASAVEL
                     {
                         // A key of 0 or below, such as a new row's default, falls through to
                         // insert; only a positive key updates.
-                        blnResult = objDALPensionPaymentDue.UpdateRow(vdrPensionPaymentDue);
+                        blnResult = UpdateRow(vdrPensionPaymentDue, ref rlsBLLMessage);
                     }
                     else
                     {
                         // On insert rintPKRowJustInserted receives the new key; on update it is
                         // left as the caller passed it.
-                        blnResult = objDALPensionPaymentDue.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted);
+                        blnResult = InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rlsBLLMessage);
                     }
              
             }
@@ -326,12 +325,11 @@ namespace BRASAVEL
 
         /// <summary>
         /// Transactional save on the caller's connection and transaction, with the same key rule
-        /// and no validation.
+        /// and validation.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPensionPaymentDue.tblPensionPaymentDueRow vdrPensionPaymentDue, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnResult = true;
-            DORVAVO.clsDALPensionPaymentDue objDALPensionPaymentDue = new DORVAVO.clsDALPensionPaymentDue();
 
             try
             {
@@ -339,11 +337,11 @@ namespace BRASAVEL
                     //if the PK is greater than 0 then we have an existing record otherwise we have a new one.
                     if (vdrPensionPaymentDue.lngPKPensionPaymentDue > 0)
                     {
-                        blnResult = objDALPensionPaymentDue.UpdateRow(vdrPensionPaymentDue, ref rcnn, ref rtrn);
+                        blnResult = UpdateRow(vdrPensionPaymentDue, ref rlsBLLMessage, ref rcnn, ref rtrn);
                     }
                     else
                     {
-                        blnResult = objDALPensionPaymentDue.InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                        blnResult = InsertRow(vdrPensionPaymentDue, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                     }
                 
             }
