@@ -269,13 +269,12 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Chooses between update and insert from the row's own key. No validator is called here,
-        /// so rlsBLLMessage is left as passed in.
+        /// Chooses between update and insert from the row's own key. It goes through UpdateRow or
+        /// InsertRow, so the row is validated and any messages are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPersonalRep.tblPersonalRepRow vdrPersonalRep, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool success = true;
-            DORVAVO.clsDALPersonalRep clsDALPersonalRep = new DORVAVO.clsDALPersonalRep();
 
             try
             {
@@ -284,13 +283,13 @@ namespace BRASAVEL
                 // = 0 inserts and returns the new key.
                 if (vdrPersonalRep.lngPKPersonalRep > 0)
                 {
-                    success = clsDALPersonalRep.UpdateRow(vdrPersonalRep);
+                    success = UpdateRow(vdrPersonalRep, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is set only on this branch. After an update it keeps
                     // the caller's value.
-                    success = clsDALPersonalRep.InsertRow(vdrPersonalRep, ref rintPKRowJustInserted);
+                    success = InsertRow(vdrPersonalRep, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
 
             }
@@ -310,22 +309,21 @@ namespace BRASAVEL
 
         /// <summary>
         /// Insert-or-update on the caller's connection and transaction, using the same key rule as
-        /// the other SaveRow and also without validation.
+        /// the other SaveRow and also with validation.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPersonalRep.tblPersonalRepRow vdrPersonalRep, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool success = true;
-            DORVAVO.clsDALPersonalRep clsDALPersonalRep = new DORVAVO.clsDALPersonalRep();
 
             try
             {
                 if (vdrPersonalRep.lngPKPersonalRep > 0)
                 {
-                    success = clsDALPersonalRep.UpdateRow(vdrPersonalRep, ref rcnn, ref rtrn);
+                    success = UpdateRow(vdrPersonalRep, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    success = clsDALPersonalRep.InsertRow(vdrPersonalRep, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    success = InsertRow(vdrPersonalRep, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException exc)
