@@ -299,14 +299,13 @@ namespace BRASAVEL
 
 
         /// <summary>
-        /// lngPKReport above zero means update, otherwise insert. Unlike InsertRow and UpdateRow,
-        /// this does not call ValidateReport, so rlsBLLMessage is never filled here.
+        /// lngPKReport above zero means update, otherwise insert. Like InsertRow and UpdateRow,
+        /// which it calls, this runs ValidateReport, and any messages go into rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstReport.tblReportRow vdrReport, ref int rintPKRowJustInserted,
           ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            var scoReport = new clsDALReport(); // object supplied by DBIO            
 
             try
             {
@@ -314,12 +313,12 @@ namespace BRASAVEL
                 if (vdrReport.lngPKReport > 0)
                 {
                     // it must be an Update
-                    blnSuccess = scoReport.UpdateRow(vdrReport);
+                    blnSuccess = UpdateRow(vdrReport, ref rlsBLLMessage);
                 }
                 else
                 {
                     // it must be an Insert
-                    blnSuccess = scoReport.InsertRow(vdrReport, ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrReport, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
 
@@ -341,14 +340,13 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Chooses update or insert by lngPKReport just like the other SaveRow and also skips
-        /// validation, using the caller's connection and transaction.
+        /// Chooses update or insert by lngPKReport just like the other SaveRow and also
+        /// validates, using the caller's connection and transaction.
         /// </summary>
         public bool SaveRow(dstReport.tblReportRow vdrReport, ref int rintPKRowJustInserted,
           ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            var scoReport = new clsDALReport(); // object supplied by DBIO            
 
             try
             {
@@ -356,12 +354,12 @@ namespace BRASAVEL
                 if (vdrReport.lngPKReport > 0)
                 {
                     // it must be an Update
-                    blnSuccess = scoReport.UpdateRow(vdrReport, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrReport, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     // it must be an Insert
-                    blnSuccess = scoReport.InsertRow(vdrReport, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = InsertRow(vdrReport, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
 
