@@ -422,15 +422,13 @@ namespace BRASAVEL
         #region Save
 
         /// <summary>
-        /// Unlike InsertRow and UpdateRow, this save does not run clsReportIRRemittanceValidate and
-        /// never adds to rlsBLLMessage, so the row goes to the data layer as it is.
+        /// Like InsertRow and UpdateRow, which it calls, this save runs clsReportIRRemittanceValidate
+        /// and adds any messages to rlsBLLMessage before the row goes to the data layer.
         /// </summary>
         public bool SaveRow(dstReportIRRemittance.tblReportIRRemittanceRow vdrReportIRRemittance, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
 
             bool blnReturn = true;
-
-            clsDALReportIRRemittance objDALReportIRRemittance = new clsDALReportIRRemittance();
 
             try
             {
@@ -442,14 +440,14 @@ namespace BRASAVEL
                 if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
                 {
 
-                    blnReturn = objDALReportIRRemittance.UpdateRow(vdrReportIRRemittance);
+                    blnReturn = UpdateRow(vdrReportIRRemittance, ref rlsBLLMessage);
 
                 }
 
                 else
                 {
 
-                    blnReturn = objDALReportIRRemittance.InsertRow(vdrReportIRRemittance, ref rintPKRowJustInserted);
+                    blnReturn = InsertRow(vdrReportIRRemittance, ref rintPKRowJustInserted, ref rlsBLLMessage);
 
                 }
 
@@ -480,14 +478,12 @@ namespace BRASAVEL
         /// <summary>
         /// This is the same insert-or-update choice as the plain save, run on the caller's
         /// connection and transaction. The caller owns both and decides whether to commit or roll
-        /// back; nothing here commits or closes them. No validation is run.
+        /// back; nothing here commits or closes them. The row is validated first.
         /// </summary>
         public bool SaveRow(dstReportIRRemittance.tblReportIRRemittanceRow vdrReportIRRemittance, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
 
             bool blnReturn = true;
-
-            clsDALReportIRRemittance objDALReportIRRemittance = new clsDALReportIRRemittance();
 
             try
             {
@@ -495,14 +491,14 @@ namespace BRASAVEL
                 if (vdrReportIRRemittance.lngPKReportIRRemittance > 0)
                 {
 
-                    blnReturn = objDALReportIRRemittance.UpdateRow(vdrReportIRRemittance, ref rcnn, ref rtrn);
+                    blnReturn = UpdateRow(vdrReportIRRemittance, ref rlsBLLMessage, ref rcnn, ref rtrn);
 
                 }
 
                 else
                 {
 
-                    blnReturn = objDALReportIRRemittance.InsertRow(vdrReportIRRemittance, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnReturn = InsertRow(vdrReportIRRemittance, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
 
                 }
 
