@@ -290,20 +290,18 @@ namespace BRASAVEL
 	          
 			bool blnResult=true;
 			
-			clsDALCompanyBeneficaryCredential objDALCompanyBeneficaryCredential = new  clsDALCompanyBeneficaryCredential();
-
 			try{ 
 				
 				// A key above zero selects update, and any other value selects insert with a
-				// generated key. Unlike InsertRow and UpdateRow, this path never runs
-				// ValidateCompanyBeneficaryCredential, so rlsBLLMessage stays unchanged.
+				// generated key. Like InsertRow and UpdateRow, which it calls, this path runs
+				// ValidateCompanyBeneficaryCredential and adds any messages to rlsBLLMessage.
 				if(vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0){
 					
-					blnResult=objDALCompanyBeneficaryCredential.UpdateRow(vdrCompanyBeneficaryCredential);
+					blnResult=UpdateRow(vdrCompanyBeneficaryCredential ,ref rlsBLLMessage);
 					
 				}else{
 					
-					blnResult = objDALCompanyBeneficaryCredential.InsertRow(vdrCompanyBeneficaryCredential ,ref rintPKRowJustInserted);
+					blnResult = InsertRow(vdrCompanyBeneficaryCredential ,ref rintPKRowJustInserted ,ref rlsBLLMessage);
 					
 				}
 				
@@ -326,19 +324,17 @@ namespace BRASAVEL
 	          
 			bool blnResult=true;
 			
-			clsDALCompanyBeneficaryCredential objDALCompanyBeneficaryCredential = new  clsDALCompanyBeneficaryCredential();
-
 			try{ 
 				
-				// Same insert-or-update rule, done inside the caller's transaction. The caller
-				// owns the commit, rollback and disposal of rcnn and rtrn.
+				// Same insert-or-update rule and validation, done inside the caller's transaction.
+				// The caller owns the commit, rollback and disposal of rcnn and rtrn.
 				if(vdrCompanyBeneficaryCredential.lngPKCompanyBeneficaryCredential > 0){
 					
-					blnResult=objDALCompanyBeneficaryCredential.UpdateRow(vdrCompanyBeneficaryCredential,ref rcnn,ref rtrn);
+					blnResult=UpdateRow(vdrCompanyBeneficaryCredential ,ref rlsBLLMessage,ref rcnn,ref rtrn);
 					
 				}else{
 					
-					blnResult = objDALCompanyBeneficaryCredential.InsertRow(vdrCompanyBeneficaryCredential ,ref rintPKRowJustInserted,ref rcnn,ref rtrn);
+					blnResult = InsertRow(vdrCompanyBeneficaryCredential ,ref rintPKRowJustInserted ,ref rlsBLLMessage,ref rcnn,ref rtrn);
 					
 				}
 				
