@@ -304,7 +304,7 @@ namespace BRASAVEL
 
         /// <summary>
         /// Chooses update or insert from lngPKEmployeeBFNI. A value above zero updates the existing
-        /// row, and zero or below inserts. The validator is not called on either path.
+        /// row, and zero or below inserts. Both paths validate through InsertRow or UpdateRow.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstEmployeeBFNI.tblEmployeeBFNIRow vdrEmployeeBFNI,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
@@ -318,11 +318,11 @@ namespace BRASAVEL
                 // New rows must carry a key of zero or below to take the insert path.
                 if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
                 {
-                    blnRefreshSuccessful = sysclsDALEmployeeBFNI.UpdateRow(vdrEmployeeBFNI);
+                    blnRefreshSuccessful = UpdateRow(vdrEmployeeBFNI, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRefreshSuccessful = sysclsDALEmployeeBFNI.InsertRow(vdrEmployeeBFNI, ref rintPKRowJustInserted);
+                    blnRefreshSuccessful = InsertRow(vdrEmployeeBFNI, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException excSQL)
@@ -340,7 +340,7 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Transactional SaveRow with the same key rule. It does not validate and does not end the
+        /// Transactional SaveRow with the same key rule. It validates too and does not end the
         /// transaction.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstEmployeeBFNI.tblEmployeeBFNIRow vdrEmployeeBFNI,
@@ -355,12 +355,12 @@ namespace BRASAVEL
             {
                 if (vdrEmployeeBFNI.lngPKEmployeeBFNI > 0)
                 {
-                    blnRefreshSuccessful = sysclsDALEmployeeBFNI.UpdateRow(vdrEmployeeBFNI, ref rcnn, ref rtrn);
+                    blnRefreshSuccessful = UpdateRow(vdrEmployeeBFNI, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRefreshSuccessful = sysclsDALEmployeeBFNI.InsertRow(vdrEmployeeBFNI, 
-                                        ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRefreshSuccessful = InsertRow(vdrEmployeeBFNI, 
+                                        ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException excSQL)
