@@ -286,8 +286,8 @@ namespace BRASAVEL
 
         /// <summary>
         /// Chooses update when the key is above zero and insert otherwise, so a new row must carry
-        /// a key of zero or less. Unlike InsertRow and UpdateRow, this path calls no validator and
-        /// leaves rlsBLLMessage untouched.
+        /// a key of zero or less. It goes through InsertRow or UpdateRow, so the row is validated and
+        /// the reasons for a rejection are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstReportImportAnomaly.tblReportImportAnomalyRow vdrReportImportAnomaly, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -299,12 +299,12 @@ namespace BRASAVEL
                 if (vdrReportImportAnomaly.lngPKReportImportAnomaly > 0)
                 {
                     //Record Does Exist, Run Update
-                    success = clsDALReportImportAnomaly.UpdateRow(vdrReportImportAnomaly);
+                    success = UpdateRow(vdrReportImportAnomaly, ref rlsBLLMessage);
                 }
                 else
                 {
                     //Record Does Not Exist, Run Insert
-                    success = clsDALReportImportAnomaly.InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted);
+                    success = InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException xec)
@@ -335,12 +335,12 @@ namespace BRASAVEL
                 if (vdrReportImportAnomaly.lngPKReportImportAnomaly > 0)
                 {
                     //Record Does Exist, Run Update
-                    success = clsDALReportImportAnomaly.UpdateRow(vdrReportImportAnomaly, ref rcnn, ref rtrn);
+                    success = UpdateRow(vdrReportImportAnomaly, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     //Record Does Not Exist, Run Insert
-                    success = clsDALReportImportAnomaly.InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    success = InsertRow(vdrReportImportAnomaly, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException xec)
