@@ -282,8 +282,8 @@ namespace BRASAVEL
 
         /// <summary>
         /// Chooses by key: lngPKTaxDistrict above zero means update, and zero or negative means
-        /// insert. Unlike InsertRow and UpdateRow, this path calls no validation, and rlsBLLMessage
-        /// is never added to.
+        /// insert. It goes through InsertRow or UpdateRow, so the row is validated and the reasons
+        /// for a rejection are added to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstTaxDistrict.tblTaxDistrictRow vdrTaxDistrict, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -296,11 +296,11 @@ namespace BRASAVEL
                 // is sent as an update of that key instead.
                 if (vdrTaxDistrict.lngPKTaxDistrict > 0)
                 {
-                    blnSuccess = clsDALTaxDistrict.UpdateRow(vdrTaxDistrict);
+                    blnSuccess = UpdateRow(vdrTaxDistrict, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnSuccess = clsDALTaxDistrict.InsertRow(vdrTaxDistrict, ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrTaxDistrict, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException exception)
@@ -317,7 +317,7 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Transactional version of SaveRow with the same key rule and the same lack of validation.
+        /// Transactional version of SaveRow with the same key rule and the same validation.
         /// The caller owns the transaction.
         /// </summary>
         public bool SaveRow(dstTaxDistrict.tblTaxDistrictRow vdrTaxDistrict, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
@@ -329,11 +329,11 @@ namespace BRASAVEL
             {
                 if (vdrTaxDistrict.lngPKTaxDistrict > 0)
                 {
-                    blnSuccess = clsDALTaxDistrict.UpdateRow(vdrTaxDistrict, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrTaxDistrict, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSuccess = clsDALTaxDistrict.InsertRow(vdrTaxDistrict, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = InsertRow(vdrTaxDistrict, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (System.Data.SqlClient.SqlException exception)
