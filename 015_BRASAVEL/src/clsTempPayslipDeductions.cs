@@ -271,8 +271,8 @@ namespace BRASAVEL
             return blnRtn;
         }
         /// <summary>
-        /// Chooses between update and insert from the row's key. No validation runs here, so
-        /// rlsBLLMessage is never filled by this method.
+        /// Chooses between update and insert from the row's key. It goes through UpdateRow or
+        /// InsertRow, so the row is validated and the reasons for a rejection go to rlsBLLMessage.
         /// </summary>
         public Boolean SaveRow(dstTempPayslipDeductions.tblTempPayslipDeductionsRow vdrTempPayslipDeductions,
              ref Int32 rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
@@ -286,15 +286,13 @@ namespace BRASAVEL
                 // key means a new row and an insert, so a new row must keep a key of 0 or less.
                 if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
                 {
-                    // This calls the data layer directly, not this class's UpdateRow, so no
-                    // validation runs.
-                    blnSaveRow = clsDALTempPayslipDeductions.UpdateRow(vdrTempPayslipDeductions);
+                    blnSaveRow = UpdateRow(vdrTempPayslipDeductions, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is only set on this branch. After an update it keeps
                     // whatever value the caller passed in.
-                    blnSaveRow = clsDALTempPayslipDeductions.InsertRow(vdrTempPayslipDeductions, ref rintPKRowJustInserted);
+                    blnSaveRow = InsertRow(vdrTempPayslipDeductions, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException myException)
@@ -324,11 +322,11 @@ namespace BRASAVEL
                 // For example, a key of 15 updates record 15 and a key of 0 inserts a new record.
                 if (vdrTempPayslipDeductions.lngPKTempPayslipDeductions > 0)
                 {
-                    blnSaveRow = clsDALTempPayslipDeductions.UpdateRow(vdrTempPayslipDeductions, ref rcnn, ref rtrn);
+                    blnSaveRow = UpdateRow(vdrTempPayslipDeductions, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSaveRow = clsDALTempPayslipDeductions.InsertRow(vdrTempPayslipDeductions, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSaveRow = InsertRow(vdrTempPayslipDeductions, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (System.Data.SqlClient.SqlException myException)
