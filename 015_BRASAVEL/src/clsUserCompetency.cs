@@ -273,8 +273,8 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Updates when the key is above zero and inserts otherwise. Unlike InsertRow and
-        /// UpdateRow, this calls no validator, and rlsBLLMessage is left unchanged.
+        /// Updates when the key is above zero and inserts otherwise, through UpdateRow or
+        /// InsertRow, so the row is validated and the reasons for a rejection go to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstUserCompetency.tblUserCompetencyRow vdrUserCompetency, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -286,11 +286,11 @@ namespace BRASAVEL
             {
                 if(vdrUserCompetency.lngPKUserCompetency > 0)
                 {
-                    blnResult = objUserCompetency.UpdateRow(vdrUserCompetency);
+                    blnResult = UpdateRow(vdrUserCompetency, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnResult = objUserCompetency.InsertRow(vdrUserCompetency, ref rintPKRowJustInserted);
+                    blnResult = InsertRow(vdrUserCompetency, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException SQLExc)
@@ -309,7 +309,7 @@ namespace BRASAVEL
 
         /// <summary>
         /// Transactional form of SaveRow with the same rule: a key above zero means update,
-        /// otherwise insert. Like the other SaveRow, it calls no validator.
+        /// otherwise insert. Like the other SaveRow, it validates through InsertRow or UpdateRow.
         /// </summary>
         public bool SaveRow(dstUserCompetency.tblUserCompetencyRow vdrUserCompetency, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
@@ -321,11 +321,11 @@ namespace BRASAVEL
             {
                 if(vdrUserCompetency.lngPKUserCompetency > 0)
                 {
-                    blnResult = objUserCompetency.UpdateRow(vdrUserCompetency, ref rcnn, ref rtrn);
+                    blnResult = UpdateRow(vdrUserCompetency, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnResult = objUserCompetency.InsertRow(vdrUserCompetency, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnResult = InsertRow(vdrUserCompetency, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException SQLExc)
