@@ -600,18 +600,17 @@ namespace BRASAVEL
             try
             {
                 // A key above zero means the row already exists and is updated, and zero or a
-                // negative key means it is inserted. Unlike InsertRow and UpdateRow, SaveRow does
-                // not call clsVariantValidate, and rlsBLLMessage is passed in but never written
-                // here.
+                // negative key means it is inserted. Both go through UpdateRow or InsertRow, which run
+                // clsVariantValidate first and add the reasons for a rejection to rlsBLLMessage.
                 if (vdrVariant.lngPKVariant > 0)
                 {
                     // On the update path rintPKRowJustInserted is left as the caller passed it, so
                     // callers should read it only after an insert.
-                    blnRetVal = objDAL.UpdateRow(vdrVariant);
+                    blnRetVal = UpdateRow(vdrVariant, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRetVal = objDAL.InsertRow(vdrVariant, ref rintPKRowJustInserted);
+                    blnRetVal = InsertRow(vdrVariant, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
 
             }
@@ -645,14 +644,14 @@ namespace BRASAVEL
             try
             {
                 // Same rule as the DataRow form: a key above zero updates the row, otherwise it is
-                // inserted, and no validation is run before either.
+                // inserted, and it is validated first.
                 if (vobjVariant.lngPKVariant > 0)
                 {
-                    blnRetVal = objDAL.UpdateRow(vobjVariant);
+                    blnRetVal = UpdateRow(vobjVariant, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRetVal = objDAL.InsertRow(vobjVariant, ref rintPKRowJustInserted);
+                    blnRetVal = InsertRow(vobjVariant, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
 
             }
@@ -693,11 +692,11 @@ namespace BRASAVEL
                 // method does not commit, roll back or close either of them.
                 if (vdrVariant.lngPKVariant > 0)
                 {
-                    blnRetVal = objDAL.UpdateRow(vdrVariant, ref rcnn, ref rtrn);
+                    blnRetVal = UpdateRow(vdrVariant, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRetVal = objDAL.InsertRow(vdrVariant, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRetVal = InsertRow(vdrVariant, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
 
             }
@@ -735,14 +734,14 @@ namespace BRASAVEL
             try
             {
                 // Same insert-or-update rule on the caller's connection and transaction, and as in
-                // the other SaveRow forms no validation is run.
+                // the other SaveRow forms it is validated first.
                 if (vobjVariant.lngPKVariant > 0)
                 {
-                    blnRetVal = objDAL.UpdateRow(vobjVariant, ref rcnn, ref rtrn);
+                    blnRetVal = UpdateRow(vobjVariant, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRetVal = objDAL.InsertRow(vobjVariant, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRetVal = InsertRow(vobjVariant, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
 
             }
