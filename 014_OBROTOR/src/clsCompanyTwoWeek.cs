@@ -877,9 +877,9 @@ namespace BRASAVEL
                     else
                     {
                         // IndexOf gives -1 when there is no match and 0 for the first row, so this
-                        // branch runs only when a row after the first has a pay date equal to the
+                        // branch runs when any row, the first included, has a pay date equal to the
                         // date.
-                        if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) > 0)
+                        if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) >= 0)
                         {
                             if (dtmDateInPeriod >= Convert.ToDateTime(dtCompanyTwoWeek.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault().dtmPayDate))
                             {
