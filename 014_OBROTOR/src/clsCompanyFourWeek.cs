@@ -847,9 +847,9 @@ namespace BRASAVEL
                     else
                     {
                         // IndexOf returns -1 when no row has this exact pay date, and 0 for the
-                        // first row. Both of those cases fall through to the else branch, so only
-                        // a match on the second row or later is taken here.
-                        if (dtCompanyFourWeek.Rows.IndexOf(dtCompanyFourWeek.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) > 0)
+                        // first row. Only the first case falls through to the else branch, so a
+                        // match on any row, the first included, is taken here.
+                        if (dtCompanyFourWeek.Rows.IndexOf(dtCompanyFourWeek.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) >= 0)
                         {
                             // The row was found by an equal pay date, so this test always holds
                             // and the date's own row end date is used.
