@@ -254,12 +254,12 @@ namespace OBROTOR
             {
                 if (vdrBatchNumber.lngPKBatchNumber > 0)
                 {
-                    bln = dal.UpdateRow(vdrBatchNumber);
+                    bln = UpdateRow(vdrBatchNumber, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only this path assigns rintPKRowJustInserted.
-                    bln = dal.InsertRow(vdrBatchNumber, ref rintPKRowJustInserted);
+                    bln = InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException errSQL)
@@ -285,11 +285,11 @@ namespace OBROTOR
             {
                 if (vdrBatchNumber.lngPKBatchNumber > 0)
                 {
-                    bln = dal.UpdateRow(vdrBatchNumber, ref rcnn, ref rtrn);
+                    bln = UpdateRow(vdrBatchNumber, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    bln = dal.InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    bln = InsertRow(vdrBatchNumber, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException errSQL)
