@@ -191,12 +191,12 @@ namespace OBROTOR
             {
                 // A positive lngPKCredential means the row already exists and is updated; zero or
                 // a negative value sends it to insert, and only the insert path writes
-                // rintPKRowJustInserted. No validation runs on either path here, so rlsBLLMessage
-                // is passed through without being filled.
+                // rintPKRowJustInserted. Both paths validate through UpdateRow or InsertRow, which
+                // add any messages to rlsBLLMessage.
                 if (vdrCredential.lngPKCredential > 0)
-                    blnResult = dalCredential.UpdateRow(vdrCredential);
+                    blnResult = UpdateRow(vdrCredential, ref rlsBLLMessage);
                 else
-                    blnResult = dalCredential.InsertRow(vdrCredential, ref rintPKRowJustInserted);
+                    blnResult = InsertRow(vdrCredential, ref rintPKRowJustInserted, ref rlsBLLMessage);
 
             }
             catch (System.Data.SqlClient.SqlException SQLex) { blnResult = false; throw SQLex; }
@@ -218,9 +218,9 @@ namespace OBROTOR
                 // inserts. Both the update and the insert use the caller's connection and
                 // transaction.
                 if (vdrCredential.lngPKCredential > 0)
-                    blnResult = dalCredential.UpdateRow(vdrCredential, ref rcnn, ref rtrn);
+                    blnResult = UpdateRow(vdrCredential, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 else
-                    blnResult = dalCredential.InsertRow(vdrCredential, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnResult = InsertRow(vdrCredential, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
 
             }
             catch (System.Data.SqlClient.SqlException SQLex) { blnResult = false; throw SQLex; }
