@@ -281,9 +281,9 @@ namespace OBROTOR
         }
 
         /// <summary>
-        /// A key greater than zero means update, and zero or a negative key means insert. Unlike
-        /// InsertRow and UpdateRow, this method does not call the validator, so rlsBLLMessage is
-        /// never filled here.
+        /// A key greater than zero means update, and zero or a negative key means insert. Both
+        /// paths go through UpdateRow or InsertRow, which validate first and add any messages to
+        /// rlsBLLMessage.
         /// </summary>
         public bool SaveRow(
             QUAVOLIX.Datasets.Standard.dstLUNICode.tblLUNICodeRow vdrLUNICode,
@@ -299,11 +299,11 @@ namespace OBROTOR
                 // stale positive key, it is sent to update instead.
                 if (vdrLUNICode.lngPKLUNICode > 0)
                 {
-                    blnRtn = DALObj.UpdateRow(vdrLUNICode);
+                    blnRtn = UpdateRow(vdrLUNICode, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRtn = DALObj.InsertRow(vdrLUNICode, ref rintPKRowJustInserted);
+                    blnRtn = InsertRow(vdrLUNICode, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -322,7 +322,7 @@ namespace OBROTOR
 
         /// <summary>
         /// Uses the same routing as the other SaveRow overload, on the caller's connection and
-        /// transaction. It also skips validation.
+        /// transaction. It also validates through UpdateRow or InsertRow.
         /// </summary>
         public bool SaveRow(
             QUAVOLIX.Datasets.Standard.dstLUNICode.tblLUNICodeRow vdrLUNICode,
@@ -338,11 +338,11 @@ namespace OBROTOR
             {
                 if (vdrLUNICode.lngPKLUNICode > 0)
                 {
-                    blnRtn = DALObj.UpdateRow(vdrLUNICode, ref rcnn, ref rtrn);
+                    blnRtn = UpdateRow(vdrLUNICode, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRtn = DALObj.InsertRow(vdrLUNICode, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRtn = InsertRow(vdrLUNICode, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (System.Data.SqlClient.SqlException exc)
