@@ -276,8 +276,8 @@ namespace OBROTOR
         /// <summary>
         /// Chooses between update and insert by the row's key. A key above zero is treated as an
         /// existing row, so zero or a negative key inserts. For example, lngPKAccountBureau = 12
-        /// updates row 12, and 0 inserts and returns the new key. Unlike InsertRow and UpdateRow,
-        /// no validation runs here and rlsBLLMessage is left unchanged.
+        /// updates row 12, and 0 inserts and returns the new key. Both paths go through UpdateRow
+        /// or InsertRow, which validate first and add any messages to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstAccountBureau.tblAccountBureauRow vdrAccountBureau,
                        ref int rintPKRowJustInserted,
@@ -290,10 +290,10 @@ namespace OBROTOR
                 // On the update path rintPKRowJustInserted is not assigned and keeps the caller's
                 // value.
                 if (vdrAccountBureau.lngPKAccountBureau > 0)
-                    blnSuccess = objDALAccountBureau.UpdateRow(vdrAccountBureau);
+                    blnSuccess = UpdateRow(vdrAccountBureau, ref rlsBLLMessage);
                 else
-                    blnSuccess = objDALAccountBureau.InsertRow(vdrAccountBureau,
-                            ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrAccountBureau,
+                            ref rintPKRowJustInserted, ref rlsBLLMessage);
             }
             catch (SqlException exc)
             {
@@ -311,7 +311,7 @@ namespace OBROTOR
 
         #region SaveRow
         /// <summary>
-        /// Transactional form of SaveRow with the same key-above-zero rule and, likewise, no
+        /// Transactional form of SaveRow with the same key-above-zero rule and, likewise, the same
         /// validation. The work runs on the caller's connection and transaction.
         /// </summary>
         public bool SaveRow(dstAccountBureau.tblAccountBureauRow vdrAccountBureau,
@@ -323,9 +323,9 @@ namespace OBROTOR
             try
             {
                 if (vdrAccountBureau.lngPKAccountBureau > 0)
-                    blnSuccess = objDALAccountBureau.UpdateRow(vdrAccountBureau, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrAccountBureau, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 else
-                    blnSuccess = objDALAccountBureau.InsertRow(vdrAccountBureau, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = InsertRow(vdrAccountBureau, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
             }
             catch (SqlException exc)
             {
