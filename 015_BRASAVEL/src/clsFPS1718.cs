@@ -287,6 +287,8 @@ namespace BRASAVEL
                 // Employment[0].
                 foreach (BRASAVEL.Functions.FPS1718.FullPaymentSubmissionEmployee objFullPaymentSubmissionEmployee in robjDeserializedFPS.FullPaymentSubmission.Items)
                 {
+                    bool blnAddEmployee = strLastStaffNoInserted != ReturnStaffNumberFromEmployementFPS(objFullPaymentSubmissionEmployee);
+                    intNICCounter = 0;
                     foreach (BRASAVEL.Functions.FPS1718.FullPaymentSubmissionEmployeeEmployment objEmployment in objFullPaymentSubmissionEmployee.Employment)
                     {
                         if (objEmployment.NIlettersAndValues != null)
@@ -324,14 +326,14 @@ namespace BRASAVEL
                                 objBFNIClass.decLELtoPriTEarnings = objNIlettersAndValues.LELtoPTYTD;
 
                                 //Set N.I. Order Number
-                                objBFNIClass.intNICodeOrder = intNICCounter + 1;
+                                intNICCounter = intNICCounter + 1;
+                                objBFNIClass.intNICodeOrder = intNICCounter;
 
-                                // The staff number comes from the employee, not the NI letter. So
-                                // once the first NI letter row of an employee is added, later rows
-                                // for the same employee have an equal staff number and are not
-                                // added. A run of employees sharing one staff number also keeps
-                                // only its first row.
-                                if(strLastStaffNoInserted != objBFNIClass.strStaffNo)
+                                // The staff number comes from the employee, not the NI letter. All
+                                // NI letter rows of an employee are added. A run of employees
+                                // sharing one staff number keeps only the rows of its first
+                                // employee.
+                                if(blnAddEmployee)
                                 {
                                     rlstEmployeeBFNI.Add(objBFNIClass);
                                 }
@@ -504,8 +506,7 @@ namespace BRASAVEL
 
                 #region Address
 
-                // DOB, gender and passport are set only inside this block. An employee without an
-                // address gets none of them.
+                // DOB, gender and passport are set whether or not an address is present.
                 if(vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address != null)
                 {
                     string[] strAddressItems = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Line;
@@ -543,6 +544,7 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPostcode = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Item;
                     }
+                }
 
                     #endregion
 
@@ -581,7 +583,6 @@ namespace BRASAVEL
                     {
                         robjEmployee.strPassportNo = vobjFullPaymentSubmissionEmployee.EmployeeDetails.PassportNumber;
                     }
-                }
 
                 #endregion
             }

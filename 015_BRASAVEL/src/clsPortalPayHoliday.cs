@@ -135,6 +135,7 @@ namespace BRASAVEL
             SqlTransaction trn = null;
             int intPKRowJustInserted = 0;
             int PKRow = 0;
+            SqlConnection cnn = null;
 
             try
             {
@@ -142,7 +143,7 @@ namespace BRASAVEL
                 // it being filled.
                 clsConnection.GetConnectionString(ref connStr);
 
-                SqlConnection cnn = new SqlConnection(connStr);
+                cnn = new SqlConnection(connStr);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 // The transaction begins before any read or write so that a rollback discards the
@@ -193,27 +194,31 @@ namespace BRASAVEL
                     }
                 }
 
-                // The connection is closed only on this path. An exception skips this line, and
-                // the finally block is empty.
+                // The connection is closed here on the normal path and disposed in finally on
+                // every path.
                 cnn.Close();
 
             }
             catch (SqlException xec)
             {
-                // trn is still null if the failure happened before BeginTransaction, so this
-                // Rollback would itself throw.
-                trn.Rollback();
+                // trn is still null if the failure happened before BeginTransaction, so there is
+                // nothing to roll back.
+                if (trn != null) trn.Rollback();
                 success = false;
                 throw xec;
             }
             catch (Exception ex)
             {
-                trn.Rollback();
+                if (trn != null) trn.Rollback();
                 success = false;
                 throw ex;
             }
             finally
             {
+                if (cnn != null)
+                {
+                    cnn.Dispose();
+                }
             }
 
             return success;
