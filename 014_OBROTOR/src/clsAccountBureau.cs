@@ -284,7 +284,6 @@ namespace OBROTOR
                ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            clsDALAccountBureau objDALAccountBureau = new clsDALAccountBureau();
             try
             {
                 // On the update path rintPKRowJustInserted is not assigned and keeps the caller's
@@ -319,7 +318,6 @@ namespace OBROTOR
                ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            clsDALAccountBureau objDALAccountBureau = new clsDALAccountBureau();
             try
             {
                 if (vdrAccountBureau.lngPKAccountBureau > 0)

@@ -329,7 +329,6 @@ namespace BRASAVEL
             bool blnSuccessful = true;
             // SaveRow goes through InsertRow and UpdateRow, so the row is checked by
             // clsAverageWeeklyEarningsValidate and any errors are collected in rlsBLLMessage.
-            clsDALAverageWeeklyEarnings dalAverageWeeklyEarnings = new clsDALAverageWeeklyEarnings();
 
             try
             {
@@ -372,7 +371,6 @@ namespace BRASAVEL
             bool blnSuccessful = true;
             // The transactional save also validates the row and writes through the caller's
             // connection and transaction.
-            clsDALAverageWeeklyEarnings dalAverageWeeklyEarnings = new clsDALAverageWeeklyEarnings();
 
             try
             {

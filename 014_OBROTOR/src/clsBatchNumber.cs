@@ -249,7 +249,6 @@ namespace OBROTOR
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstBatchNumber.tblBatchNumberRow vdrBatchNumber, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool bln = true;
-            QUAVOLIX.clsDALBatchNumber dal = new QUAVOLIX.clsDALBatchNumber();
             try
             {
                 if (vdrBatchNumber.lngPKBatchNumber > 0)
@@ -280,7 +279,6 @@ namespace OBROTOR
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstBatchNumber.tblBatchNumberRow vdrBatchNumber, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool bln = true;
-            QUAVOLIX.clsDALBatchNumber dal = new QUAVOLIX.clsDALBatchNumber();
             try
             {
                 if (vdrBatchNumber.lngPKBatchNumber > 0)

@@ -324,7 +324,6 @@ namespace BRASAVEL
             // Validation messages are added to rlsBLLMessage, and a false result can come from
             // validation or from the data layer.
             bool blnOk = true;
-            clsDALCompanyAELetters objClsDALCompanyAELetters = new clsDALCompanyAELetters();
             try
             {
                 // Rows with a primary key above zero count as existing and are updated. Zero or a
@@ -362,7 +361,6 @@ namespace BRASAVEL
             // Validation is run here as well. The caller owns rcnn and rtrn, so committing or
             // rolling back after a false result or an exception is up to the caller.
             bool blnOk = true;
-            clsDALCompanyAELetters objClsDALCompanyAELetters = new clsDALCompanyAELetters();
             try
             {
                 // The rule is the same as in the non-transactional SaveRow: a key above zero means

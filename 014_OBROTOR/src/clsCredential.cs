@@ -185,7 +185,6 @@ namespace OBROTOR
                                 ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnResult = true;
-            clsDALCredential dalCredential = new clsDALCredential();
 
             try
             {
@@ -210,7 +209,6 @@ namespace OBROTOR
                                 ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnResult = true;
-            clsDALCredential dalCredential = new clsDALCredential();
 
             try
             {

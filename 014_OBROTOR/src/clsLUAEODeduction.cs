@@ -327,7 +327,6 @@ namespace BRASAVEL
 			// This goes through UpdateRow and InsertRow, so the row is validated first and any
 			// validation messages are collected in rlsBLLMessage.
 			bool success = true;
-			clsDALLUAEODeduction objclsDALLUAEODeduction = new clsDALLUAEODeduction(); 
 			try
 			{
 				// A key greater than 0 means update. A key of 0 or any negative value leads to an
@@ -371,7 +370,6 @@ namespace BRASAVEL
 			// This also validates before writing, and it uses the caller's connection and
 			// transaction for both the update and the insert.
 			bool success = true;
-			clsDALLUAEODeduction objclsDALLUAEODeduction = new clsDALLUAEODeduction(); 
 			try
 			{
 				// This uses the same rule as the overload without a transaction: a key above 0

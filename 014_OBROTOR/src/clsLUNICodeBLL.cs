@@ -291,7 +291,6 @@ namespace OBROTOR
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUNICode DALObj = new QUAVOLIX.clsDALLUNICode();
 
             try
             {
@@ -332,7 +331,6 @@ namespace OBROTOR
             ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRtn = true;
-            QUAVOLIX.clsDALLUNICode DALObj = new QUAVOLIX.clsDALLUNICode();
 
             try
             {

@@ -262,7 +262,6 @@ namespace OBROTOR
             ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALPensionPaymentDue clsPensionPaymentDue = new QUAVOLIX.clsDALPensionPaymentDue();
             try
             {
                 // A new row with key 0 goes to InsertRow and gets its key back through
@@ -297,7 +296,6 @@ namespace OBROTOR
             ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnRetVal = true;
-            QUAVOLIX.clsDALPensionPaymentDue clsPensionPaymentDue = new QUAVOLIX.clsDALPensionPaymentDue();
             try
             {
                 if (vdrPensionPaymentDue.lngPKPensionPaymentDue > 0)

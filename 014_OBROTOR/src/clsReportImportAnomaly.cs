@@ -228,7 +228,6 @@ namespace OBROTOR
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturn = true;
-            clsDALReportImportAnomaly clsReportImportAnomalyObject = new clsDALReportImportAnomaly();
 
             try
             {
@@ -256,7 +255,6 @@ namespace OBROTOR
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             bool blnReturn = true;
-            clsDALReportImportAnomaly clsReportImportAnomalyObject = new clsDALReportImportAnomaly();
 
             try
             {

@@ -285,7 +285,6 @@ namespace BRASAVEL
         public bool SaveRow(dstUserReportPrinter.tblUserReportPrinterRow vdrUserReportPrinter, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnSuccess = true;
-            clsDALUserReportPrinter objDataAccessLayer = new clsDALUserReportPrinter();
 
             try
             {
@@ -321,7 +320,6 @@ namespace BRASAVEL
         public bool SaveRow(dstUserReportPrinter.tblUserReportPrinterRow vdrUserReportPrinter, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            clsDALUserReportPrinter objDataAccessLayer = new clsDALUserReportPrinter();
 
             try
             {

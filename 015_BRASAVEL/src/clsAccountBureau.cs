@@ -250,7 +250,6 @@ namespace BRASAVEL
             , ref List<clsBLLMessage> rlsBLLMessage)      
         {
             bool blnResult = true;
-            clsDALAccountBureau objclsDALAccountBureau = new clsDALAccountBureau();
 
             try
             {
@@ -287,7 +286,6 @@ namespace BRASAVEL
                             , ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnResult = true;
-            clsDALAccountBureau objclsDALAccountBureau = new clsDALAccountBureau();
 
             try
             {

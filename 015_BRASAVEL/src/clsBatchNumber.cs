@@ -324,7 +324,6 @@ namespace BRASAVEL
             // SaveRow validates through InsertRow or UpdateRow, which append any messages to
             // rlsBLLMessage.
             bool blnSuccess = true;
-            clsDALBatchNumber oDALBatchNumber = new clsDALBatchNumber();
             try
             {
                 // A lngPKBatchNumber greater than zero updates the existing row. Zero or a
@@ -372,7 +371,6 @@ namespace BRASAVEL
             // This transactional save has the same key rule and validates before writing. Commit stays
             // with the caller.
             bool blnSuccess = true;
-            clsDALBatchNumber oDALBatchNumber = new clsDALBatchNumber();
             try
             {
                 // The choice between update and insert rests only on the key already in the row.

@@ -311,7 +311,6 @@ namespace BRASAVEL
         {
 
             bool blnRefreshSuccessful = true;
-            clsDALEmployeeBFNI sysclsDALEmployeeBFNI = new clsDALEmployeeBFNI();
 
             try
             {
@@ -349,7 +348,6 @@ namespace BRASAVEL
         {
 
             bool blnRefreshSuccessful = true;
-            clsDALEmployeeBFNI sysclsDALEmployeeBFNI = new clsDALEmployeeBFNI();
 
             try
             {

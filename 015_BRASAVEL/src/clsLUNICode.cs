@@ -298,7 +298,6 @@ namespace BRASAVEL
         public bool SaveRow(DORVAVO.Datasets.Standard.dstLUNICode.tblLUNICodeRow vdrLUNICode, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnWorked = true;
-            clsDALLUNICode oclsLUNICode = new clsDALLUNICode();
 
             try
             {
@@ -331,7 +330,6 @@ namespace BRASAVEL
         public bool SaveRow(DORVAVO.Datasets.Standard.dstLUNICode.tblLUNICodeRow vdrLUNICode, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnWorked = true;
-            clsDALLUNICode oclsLUNICode = new clsDALLUNICode();
             
 
             try

@@ -280,7 +280,6 @@ namespace BRASAVEL
         {
             bool blnResult = true;
 
-            DORVAVO.clsDALUserCompetency objUserCompetency = new DORVAVO.clsDALUserCompetency();
 
             try
             {
@@ -315,7 +314,6 @@ namespace BRASAVEL
         {
             bool blnResult = true;
 
-            DORVAVO.clsDALUserCompetency objUserCompetency = new DORVAVO.clsDALUserCompetency();
 
             try
             {

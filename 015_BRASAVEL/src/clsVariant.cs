@@ -595,7 +595,6 @@ namespace BRASAVEL
         {
             bool blnRetVal = true;
 
-            DORVAVO.clsDALVariant objDAL = new DORVAVO.clsDALVariant();
 
             try
             {
@@ -639,7 +638,6 @@ namespace BRASAVEL
         {
             bool blnRetVal = true;
 
-            DORVAVO.clsDALVariant objDAL = new DORVAVO.clsDALVariant();
 
             try
             {
@@ -684,7 +682,6 @@ namespace BRASAVEL
         {
             bool blnRetVal = true;
 
-            DORVAVO.clsDALVariant objDAL = new DORVAVO.clsDALVariant();
 
             try
             {
@@ -729,7 +726,6 @@ namespace BRASAVEL
         {
             bool blnRetVal = true;
 
-            DORVAVO.clsDALVariant objDAL = new DORVAVO.clsDALVariant();
 
             try
             {
