@@ -645,12 +645,12 @@ namespace OBROTOR
 
             // Dates before this boundary (the previous tax year's start) are treated as two tax
             // years back, and dates before the current year's start as one year back.
-            DateTime dtmTwoTaxYearsAgo = clsConstTaxYear.dtmTaxYearStart.AddYears(-1);
+            DateTime dtmLastTaxYearStart = clsConstTaxYear.dtmTaxYearStart.AddYears(-1);
 
             try
             {
                 // Calculate the tax year to fuse into PAYE.dll as its date functions do not work
-                if (vdtmQualifyingWeekDate < dtmTwoTaxYearsAgo)
+                if (vdtmQualifyingWeekDate < dtmLastTaxYearStart)
                 {
                     // Any date earlier than one year before the current start maps to 2014. Dates
                     // further back are not stepped any further.

@@ -552,12 +552,12 @@ namespace BRASAVEL
       try
       {
         short shrTaxYear;
-        DateTime dtmTaxYearStart2YearsAgo;
-        dtmTaxYearStart2YearsAgo = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(-1);
+        DateTime dtmTaxYearStartLastYear;
+        dtmTaxYearStartLastYear = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(-1);
         // Substring(0, 4) of "2017-2018" gives 2017. Dates before the start one year back use
         // 2015, dates in the year before use 2016, and all later dates use 2017. Any date earlier
         // than that still maps to 2015.
-        if (vdtmQualifyingWeekDate < dtmTaxYearStart2YearsAgo)
+        if (vdtmQualifyingWeekDate < dtmTaxYearStartLastYear)
         {
           shrTaxYear = short.Parse("2017-2018".Substring(0, 4));
           shrTaxYear -= 2;
