@@ -2,7 +2,10 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' The tests run under Xvfb, where a message box the program shows would wait for a click: each is
-''' closed as soon as its message loop is idle.
+''' closed as soon as its message loop is idle. Only the topmost modal window is closed, so a window
+''' whose closing shows a box of its own is not closed again from inside that box; a report's
+''' selection window is left to the report-menu tests, which cancel it as a user would (closing it
+''' runs its checks, which refuse with a box).
 ''' </summary>
 Friend Module TestHost
 
@@ -13,9 +16,11 @@ Friend Module TestHost
         mblnClosing = True
         AddHandler Application.Idle,
             Sub(sender, e)
+                Dim frmTop As Form = Nothing
                 For Each frmOpen As Form In Application.OpenForms
-                    If frmOpen.Modal Then frmOpen.Close() : Exit For
+                    If frmOpen.Modal Then frmTop = frmOpen
                 Next
+                If frmTop IsNot Nothing AndAlso Not TypeOf frmTop Is NORSAVEL.frmSelection Then frmTop.Close()
             End Sub
     End Sub
 
