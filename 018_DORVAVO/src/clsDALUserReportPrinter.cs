@@ -40,16 +40,21 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				// DataTable.Load adds to any rows the table already holds, so the count below
-				// includes rows present before the call. Pass an empty table if the result must
-				// reflect only this query.
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					// DataTable.Load adds to any rows the table already holds, so the count below
+					// includes rows present before the call. Pass an empty table if the result must
+					// reflect only this query.
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -90,13 +95,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -141,16 +151,21 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				// ExecuteNonQuery returns the row count the procedure reports. If the procedure
-				// turns off row counting, this is -1, which is not zero, so the method returns
-				// true.
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					// ExecuteNonQuery returns the row count the procedure reports. If the procedure
+					// turns off row counting, this is -1, which is not zero, so the method returns
+					// true.
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -194,13 +209,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -245,11 +265,17 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				// The cast requires the procedure's first column of the first row to be an int. A
-				// null result, or a DBNull, makes the cast throw, so the key is not assigned and
-				// the exception reaches the caller.
-				rintPKRowJustInserted = (int)mcmd.ExecuteScalar();  //Returns the primary key (just inserted row).
-				mcnn.Close();
+				try
+				{
+					// The cast requires the procedure's first column of the first row to be an int. A
+					// null result, or a DBNull, makes the cast throw, so the key is not assigned and
+					// the exception reaches the caller.
+					rintPKRowJustInserted = (int)mcmd.ExecuteScalar();  //Returns the primary key (just inserted row).
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -336,16 +362,21 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				// Zero affected rows means no row matched what the procedure was given. The row
-				// may have been deleted or changed since it was read, so the method returns false
-				// instead of throwing.
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					// Zero affected rows means no row matched what the procedure was given. The row
+					// may have been deleted or changed since it was read, so the method returns false
+					// instead of throwing.
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -437,13 +468,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -484,13 +520,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -531,13 +572,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
@@ -582,13 +628,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -631,13 +682,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -680,13 +736,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;
 				mcnn.Open();
-				mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
+				try
+				{
+					mintNumberOfRowsAffected = mcmd.ExecuteNonQuery();
 
-				//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
-				if (mintNumberOfRowsAffected == 0)
-					mblnboo = false; 
-
-				mcnn.Close();
+					//If a row was not affected perhaps the database is out of sync from the user's last refresh. Return false.
+					if (mintNumberOfRowsAffected == 0)
+						mblnboo = false; 
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 
 			catch (SqlException exc1)
@@ -733,13 +794,18 @@ namespace DORVAVO
 
 				mcmd.Connection = mcnn;    
 				mcnn.Open();
-				rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
+				try
+				{
+					rdtUserReportPrinter.Load(mcmd.ExecuteReader()); 
 
-				//If a row was not retrieved return false.
-				if (rdtUserReportPrinter.Rows.Count == 0)
-					mblnboo = false;
-
-				mcnn.Close();
+					//If a row was not retrieved return false.
+					if (rdtUserReportPrinter.Rows.Count == 0)
+						mblnboo = false;
+				}
+				finally
+				{
+					mcnn.Close();
+				}
 			}
 			catch (SqlException exc1)
 			{
