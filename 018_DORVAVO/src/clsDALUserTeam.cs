@@ -28,7 +28,8 @@ namespace DORVAVO
                 // This result is overwritten by the later row-count check, so a false from
                 // GetConnectionString alone does not reach the caller.
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1UserTeam";
@@ -43,9 +44,9 @@ namespace DORVAVO
                 {
                     blnRetVal = false;
                 }
-                // Close runs only on success; on an exception the connection is left open until it
-                // is collected.
+                // Close runs on success; on an exception the using block disposes the connection.
                 cnn.Close();
+                }
             }
             catch (SqlException rsql)
             {
@@ -76,7 +77,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllUserTeam";
@@ -89,6 +91,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException rsql)
             {
@@ -118,7 +121,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDelete1UserTeam";
@@ -132,6 +136,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException rsql)
             {
@@ -158,7 +163,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteAllUserTeam";
@@ -171,6 +177,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException rsql)
             {
@@ -198,7 +205,8 @@ namespace DORVAVO
            {
                clsConnection objclsConnection = new clsConnection();
                blnRetVal = objclsConnection.GetConnectionString(ref strConnection);               
-               SqlConnection cnn = new SqlConnection(strConnection);
+               using (SqlConnection cnn = new SqlConnection(strConnection))
+               {
                SqlCommand cmd = new SqlCommand();
                cmd.CommandType = CommandType.StoredProcedure;
                strSQLStatement = "spInsertUserTeam";
@@ -210,7 +218,8 @@ namespace DORVAVO
                // The cast assumes the procedure's first result column is an int. A null or other
                // type throws, and rintPKRowJustInserted keeps its prior value.
                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-               cnn.Close();               
+               cnn.Close();
+               }
            }
            catch (System.Data.SqlClient.SqlException rsql)
            {
@@ -276,7 +285,8 @@ namespace DORVAVO
            {
                clsConnection objclsConnection = new clsConnection();
                blnRetVal = objclsConnection.GetConnectionString(ref strConnection);               
-               SqlConnection cnn = new SqlConnection(strConnection);
+               using (SqlConnection cnn = new SqlConnection(strConnection))
+               {
                SqlCommand cmd = new SqlCommand();
                cmd.CommandType = CommandType.StoredProcedure;
                strSQLStatement = "spUpdateUserTeam";
@@ -289,7 +299,8 @@ namespace DORVAVO
                {
                    blnRetVal = false;
                }
-               cnn.Close();               
+               cnn.Close();
+               }
            }
            catch (System.Data.SqlClient.SqlException rsql)
            {
@@ -357,7 +368,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForUserTeamByUser";
@@ -371,6 +383,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException rsql)
             {
@@ -398,7 +411,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForUserTeamByTeam";
@@ -412,6 +426,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException rsql)
             {
@@ -440,7 +455,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForUserTeamByUser";
@@ -454,6 +470,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException rsql)
             {
@@ -480,7 +497,8 @@ namespace DORVAVO
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForUserTeamByTeam";
@@ -494,6 +512,7 @@ namespace DORVAVO
                     blnRetVal = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException rsql)
             {
