@@ -159,7 +159,7 @@ namespace DORVAVO
 
 		/// <summary>
 		/// Object-based overload. Only the value types and the title are passed straight through.
-		/// The string fields that follow are all filled from strVPFileLocation, and become an empty
+		/// The string fields that follow are each filled from their own field, and become an empty
 		/// string when it is null.
 		/// </summary>
 		public bool SetParameter(ref SqlCommand rcmd, Variant vobjVariant, clsEnum.enmSQLOperation venmSQLOperation)
@@ -193,84 +193,84 @@ namespace DORVAVO
 				rcmd.Parameters.Add("@blnBatchImportLocked", SqlDbType.Bit).Value = vobjVariant.blnBatchImportLocked;
 
 
-				// This and each block after it reads strVPFileLocation for its value, whatever the
-				// parameter's name.
-				if (vobjVariant.strVPFileLocation == null) {
+				// This and each block after it reads the field matching the parameter's name for
+				// its value.
+				if (vobjVariant.strBatchLockedUser == null) {
 					rcmd.Parameters.Add("@strBatchLockedUser", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strBatchLockedUser", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strBatchLockedUser", SqlDbType.NVarChar).Value = vobjVariant.strBatchLockedUser;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strBatchPath == null) {
 					rcmd.Parameters.Add("@strBatchPath", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strBatchPath", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strBatchPath", SqlDbType.NVarChar).Value = vobjVariant.strBatchPath;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strImportFilePath == null) {
 					rcmd.Parameters.Add("@strImportFilePath", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strImportFilePath", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strImportFilePath", SqlDbType.NVarChar).Value = vobjVariant.strImportFilePath;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strPaySSFilePath == null) {
 					rcmd.Parameters.Add("@strPaySSFilePath", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strPaySSFilePath", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strPaySSFilePath", SqlDbType.NVarChar).Value = vobjVariant.strPaySSFilePath;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strCSVEmployeeImportPath == null) {
 					rcmd.Parameters.Add("@strCSVEmployeeImportPath", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strCSVEmployeeImportPath", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strCSVEmployeeImportPath", SqlDbType.NVarChar).Value = vobjVariant.strCSVEmployeeImportPath;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strCSVCompanyExportPath == null) {
 					rcmd.Parameters.Add("@strCSVCompanyExportPath", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strCSVCompanyExportPath", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strCSVCompanyExportPath", SqlDbType.NVarChar).Value = vobjVariant.strCSVCompanyExportPath;
 				}
 
 
 				// This overload sends the company, telephone and website fields as NVarChar,
 				// unlike the row overload.
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strCompanyName == null) {
 					rcmd.Parameters.Add("@strCompanyName", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strCompanyName", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strCompanyName", SqlDbType.NVarChar).Value = vobjVariant.strCompanyName;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strTelephoneNumber == null) {
 					rcmd.Parameters.Add("@strTelephoneNumber", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strTelephoneNumber", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strTelephoneNumber", SqlDbType.NVarChar).Value = vobjVariant.strTelephoneNumber;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strRenewWebsite == null) {
 					rcmd.Parameters.Add("@strRenewWebsite", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strRenewWebsite", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strRenewWebsite", SqlDbType.NVarChar).Value = vobjVariant.strRenewWebsite;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strOrderformWebsite == null) {
 					rcmd.Parameters.Add("@strOrderformWebsite", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strOrderformWebsite", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strOrderformWebsite", SqlDbType.NVarChar).Value = vobjVariant.strOrderformWebsite;
 				}
 
 
-				if (vobjVariant.strVPFileLocation == null) {
+				if (vobjVariant.strBulletinWebsite == null) {
 					rcmd.Parameters.Add("@strBulletinWebsite", SqlDbType.NVarChar).Value = "";
 				} else {
-					rcmd.Parameters.Add("@strBulletinWebsite", SqlDbType.NVarChar).Value = vobjVariant.strVPFileLocation;
+					rcmd.Parameters.Add("@strBulletinWebsite", SqlDbType.NVarChar).Value = vobjVariant.strBulletinWebsite;
 				}
 			} catch (SqlException e) {
 				returnValue = false;
