@@ -89,8 +89,7 @@ namespace SolviDex
                                     MessageBox.Show(strPeriodEmploymentAllowance, "TALMEVIK Payroll",
                                                     MessageBoxButtons.OK, MessageBoxIcon.Information);
                                     bllEOYTotal.ExecuteUpdateClearEmploymentAllowanceForProceedingPeriods(vintEndPayPeriod,
-                                                                                         drEmploymentAllowanceTotals.
-                                                                                             lngFKCompany, ref intRowsUpdated);
+                                                                                         lngLastFKCompany, ref intRowsUpdated);
                                 }
                             }
 
@@ -207,6 +206,16 @@ namespace SolviDex
                                 }
                             }
                         }
+                    }
+
+                    // The last company has no following company change, so its flag is checked here.
+                    if (boolClearEmploymentAllowance)
+                    {
+                        strPeriodEmploymentAllowance = string.Format("The Employment Allowance has changed in period {0} for company {1}, you will need to rerun the P32 report for the following periods.", strEmploymentOriginatedPeriod, strCompanyName);
+                        MessageBox.Show(strPeriodEmploymentAllowance, "TALMEVIK Payroll",
+                                        MessageBoxButtons.OK, MessageBoxIcon.Information);
+                        bllEOYTotal.ExecuteUpdateClearEmploymentAllowanceForProceedingPeriods(vintEndPayPeriod,
+                                                                             lngLastFKCompany, ref intRowsUpdated);
                     }
                 }
                 else
