@@ -417,9 +417,12 @@ namespace SolviDex
                                         blnUpdateSubcontractorsNoToAll = true;
                                     }
                                 }
-                                // Without YesToAll, this flag keeps the previous company's answer
-                                // when the values match or the stored value is zero, so the save
-                                // decision can carry over from an earlier row.
+                                else
+                                {
+                                    blnUpdateSubcontractors = true;
+                                }
+                                // Without a to-all answer, the total is saved without a prompt
+                                // when the values match or the stored value is zero.
                                 if (blnUpdateSubcontractors)
                                 {
                                     // update
@@ -912,6 +915,10 @@ namespace SolviDex
                             blnUpdateIR = false;
                             rblnUpdateIRReturnsNoToAll = true;
                         }
+                    }
+                    else if (drEOYTotal.dblCalculatedIRReturns == 0)
+                    {
+                        blnUpdateIR = true;
                     }
                     // With matching values and no to-all answer, the row is not saved at all.
                     if (blnUpdateIR)
