@@ -390,8 +390,8 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     stream.Write(bytes, 0, bytes.Length);
                 }
 
-                System.Net.HttpWebResponse response =
-                    (System.Net.HttpWebResponse)request.GetResponse();
+                using (System.Net.HttpWebResponse response =
+                    (System.Net.HttpWebResponse)request.GetResponse())
 
                 // Header values are compared exactly and are case-sensitive. Any value other than
                 // SUCCESS, FAILED or acct_locked records nothing, and the method returns the
@@ -970,7 +970,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                                 System.Xml.Serialization.XmlSerializer xsRegistrationResponse = new System.Xml.Serialization.XmlSerializer
                                     (typeof(NorteTor.NEST.NESTApproveForPaymentsResponse.ApproveForPaymentResponse));
 
-                                objNestHelper.GetResponse(
+                                if (objNestHelper.GetResponse(
                                     resultOut,
                                     ref resultOut,
                                     ref objUploadResponse,
@@ -978,16 +978,20 @@ namespace NorteTor.NEST.NESTApproveForPayment
                                     vstrAuthEncString,
                                     xsRegistrationResponse,
                                        intPKNestTransaction,
-                                    ref strXMLResponse, ref rlsBLLError);
-
-                                // The response is processed whatever GetResponse returned. That
-                                // relies on objUploadResponse and strNestStatus having been set by
-                                // it.
-                                blnSuccess = ProcessApproveForPaymentResponse(
-                                    objUploadResponse,
-                                    strNestStatus,
-                                    vintAcknowledgementId, intPKNestTransaction,
-                                    strXMLResponse, ref rlsBLLError);
+                                    ref strXMLResponse, ref rlsBLLError) == true)
+                                {
+                                    // The response is processed only when GetResponse succeeded,
+                                    // so objUploadResponse and strNestStatus have been set by it.
+                                    blnSuccess = ProcessApproveForPaymentResponse(
+                                        objUploadResponse,
+                                        strNestStatus,
+                                        vintAcknowledgementId, intPKNestTransaction,
+                                        strXMLResponse, ref rlsBLLError);
+                                }
+                                else
+                                {
+                                    blnSuccess = false;
+                                }
 
                             }
 
