@@ -142,14 +142,22 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 
                             objEnrolWorkersRequest.Detail = lsMember.ToArray();
 
+                            string lstrNestEmployerReferenceNumber = "";
+                            nestHelper.GetNESTEmployerReferenceNumber(ref lstrNestEmployerReferenceNumber, drCompany.lngPKCompany, ref rlsBLLError);
+                            objEnrolWorkersRequest.Header = new EWHeaderType { Employer = new EmployerType { NESTEmployerReferenceNumber = lstrNestEmployerReferenceNumber } };
+
                             PayFrequency enmPayFrequency = new PayFrequency();
                             clsLookupPayFrequency.GetEnumFromPK(ref enmPayFrequency, vlngFKLUPayFrequency);
 
-                            // blnReturn starts false and is never set true, so this method returns
-                            // false even after a successful submission.
+                            // blnReturn starts false and is set true only when the submission
+                            // succeeds.
                             if (!SubmitEnrolWorkersXmlToNest(objEnrolWorkersRequest, drCompany.lngPKCompany, vstrAuthEncString, vlngPayPeriod, enmPayFrequency, vblnSupressResponseTime, ref rlsBLLError))
                             {
                                 blnReturn = false;
+                            }
+                            else
+                            {
+                                blnReturn = true;
                             }
                         }
                         else
@@ -277,7 +285,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 else
                 {
                     // When no group is found, Group stays unset, and ValidateMember then
-                    // dereferences Group.
+                    // reports it.
                     blnReturn = false;
                 }
 
@@ -485,7 +493,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
                 // Payment Source
-                if (vobjMember.PaymentSource.PaymentSourceName == "(None)")
+                if (vobjMember.PaymentSource == null || vobjMember.PaymentSource.PaymentSourceName == "(None)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
@@ -520,14 +528,14 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
                 // Payment Source
-                if (vobjMember.PaymentSource.ToString().ToLower() == "(none)")
+                if (vobjMember.PaymentSource != null && vobjMember.PaymentSource.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Group
-                if (vobjMember.Group.ToString().ToLower() == "(none)")
+                if (vobjMember.Group == null || vobjMember.Group.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
