@@ -175,7 +175,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                         //Insert Transaction
                         clsNestHelper.InsertNestTransaction(httpWResp, vlngPKCompany, 5, 4, ref lngPKNestTransaction, lngExpectedCompletionTimeInSeconds, default(GalneRen.Payroll.Enums.PayFrequency), strXMLRequest, ref rlsBLLError);
 
-                        blnSuccess = ProcessRetrieveOptOutsResponse(httpWResp, httpWResp.Headers["X-NEST-STATUS"], Convert.ToInt32(httpWResp.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, strStatusCodeError, ref rlsBLLError);
+                        blnSuccess = ProcessRetrieveOptOutsResponse(new System.Xml.Serialization.XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveOptOutsResponse.RetrieveOptOutsResponse)).Deserialize(httpWResp.GetResponseStream()), httpWResp.Headers["X-NEST-STATUS"], Convert.ToInt32(httpWResp.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, strStatusCodeError, ref rlsBLLError);
                     }
                     else if (httpWResp.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
@@ -209,7 +209,10 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
 
                     HttpWebResponse response = ex.Response as HttpWebResponse;
                     //insert failed Transaction
-                    clsNestHelper.InsertErrorWebExceptionNestTransaction((int)response.StatusCode, vlngPKCompany, 3, strStatusCodeError, ref rlsBLLError);
+                    if (response != null)
+                    {
+                        clsNestHelper.InsertErrorWebExceptionNestTransaction((int)response.StatusCode, vlngPKCompany, 3, strStatusCodeError, ref rlsBLLError);
+                    }
 
                     blnSuccess = false;
                 }
