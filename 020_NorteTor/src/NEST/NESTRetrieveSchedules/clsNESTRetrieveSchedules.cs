@@ -231,11 +231,10 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                                                               , xmlRequest, ref rlsBLLError);
 
 
-                        // This passes the raw HttpWebResponse as the response object.
-                        // ProcessRetrieveSchedulesResponse casts it to RetrieveSchedulesResponse,
-                        // so this call throws whenever the acknowledgement ID is found, and the
-                        // exception is rethrown from the general catch.
-                        flag = ProcessRetrieveSchedulesResponse(webResponse, webResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(webResponse.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, xmlRequest, ref rlsBLLError);
+                        // The response body is decoded as a RetrieveSchedulesResponse before it is
+                        // passed on, because ProcessRetrieveSchedulesResponse casts it to that type.
+                        serializer = new XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveSchedulesResponse.RetrieveSchedulesResponse));
+                        flag = ProcessRetrieveSchedulesResponse(serializer.Deserialize(webResponse.GetResponseStream()), webResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(webResponse.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, xmlRequest, ref rlsBLLError);
                     }
                     else if (webResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
@@ -273,13 +272,15 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                 {
                     clsNestHelper.HandleStatusCodeError(exWeb, strCompanyName, ref xmlError, ref rlsBLLError);
                     // errorResponse is null when the WebException carries no HTTP response, such
-                    // as a timeout or a name resolution failure. The StatusCode read below then
-                    // throws NullReferenceException, which the WebException catch does not handle.
+                    // as a timeout or a name resolution failure. No transaction is logged then.
                     HttpWebResponse errorResponse = exWeb.Response as HttpWebResponse;
 
-                    clsNestHelper.InsertErrorWebExceptionNestTransaction((Int32)errorResponse.StatusCode, vlngPKCompany, 3
+                    if (errorResponse != null)
+                    {
+                        clsNestHelper.InsertErrorWebExceptionNestTransaction((Int32)errorResponse.StatusCode, vlngPKCompany, 3
                                                                                       , xmlError
                                                                                       , ref rlsBLLError);
+                    }
 
                     flag = false;
                 }
