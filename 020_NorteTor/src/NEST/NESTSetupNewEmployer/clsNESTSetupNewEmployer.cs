@@ -467,6 +467,11 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     bReturn = false;
                 }
 
+                if (drCompany == null)
+                {
+                    return bReturn;
+                }
+
                 objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref lngenmPRPDefinition, drCompany.blnPRPalignedToTaxperiod);
                 // The starting slip number is taken from today's date under the chosen pay
                 // frequency. The loop below moves it forward from there.
@@ -736,8 +741,11 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     // This branch reads StatusCode from objWebEx.Response. That response is null
                     // when the failure produced no HTTP reply.
                     HttpWebResponse objStatusCodeResponse = objWebEx.Response as HttpWebResponse;
-                    objNestHelper.InsertErrorWebExceptionNestTransaction((int)objStatusCodeResponse.StatusCode, vlngPKCompany, 3,
-                        strNESTStatus, ref rlsBLLError);
+                    if (objStatusCodeResponse != null)
+                    {
+                        objNestHelper.InsertErrorWebExceptionNestTransaction((int)objStatusCodeResponse.StatusCode, vlngPKCompany, 3,
+                            strNESTStatus, ref rlsBLLError);
+                    }
                     bReturn = false;
                 }
             }
