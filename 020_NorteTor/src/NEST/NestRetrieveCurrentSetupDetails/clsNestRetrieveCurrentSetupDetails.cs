@@ -279,7 +279,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                     HttpWebRequest objHttpWebRequest = (HttpWebRequest)WebRequest.Create(strURI);
                     objNestHelper.CreateRequest("GET", strURI, ref strHeaders, ref objHttpWebRequest, ref ByteArray, ref encoding, vstrAuthEncString);
 
-                    HttpWebResponse objHttpWebReponse = (HttpWebResponse)objHttpWebRequest.GetResponse();
+                    using (HttpWebResponse objHttpWebReponse = (HttpWebResponse)objHttpWebRequest.GetResponse())
 
                     if (objHttpWebReponse.Headers["X-NEST-STATUS"] == "SUCCESS")
                     {
@@ -313,14 +313,17 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
 
                                 XmlSerializer objXMlSerializer = new XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveCurrentSetupDetailsResponse.RetrieveCurrentSetUpDetailsResponse));
 
-                                // Unlike the private variant, a GetResponse failure is ignored and
-                                // processing still runs on whatever objResponse holds. strHeaders
+                                // As in the private variant, a GetResponse failure returns false
+                                // without processing the response. strHeaders
                                 // is overwritten by GetResponse and then passed on as the stored
                                 // XML.
-                                objNestHelper.GetResponse(strResponse, ref strResponse, ref objResponse, ref strXML, vstrAuthEncString, objXMlSerializer,
-                                    lngPKNestTransactionID, ref strHeaders, ref rlsBLLError);
+                                if (!objNestHelper.GetResponse(strResponse, ref strResponse, ref objResponse, ref strXML, vstrAuthEncString, objXMlSerializer,
+                                    lngPKNestTransactionID, ref strHeaders, ref rlsBLLError))
+                                {
+                                    returnResult = false;
+                                }
 
-                                if (!ProcessRetrieveCurrentSetupDetailsResponse(objResponse, strXML, intAcknowledgementID, lngPKNestTransactionID, vlngPKCompany, strHeaders, ref rlsBLLError))
+                                else if (!ProcessRetrieveCurrentSetupDetailsResponse(objResponse, strXML, intAcknowledgementID, lngPKNestTransactionID, vlngPKCompany, strHeaders, ref rlsBLLError))
                                 {
                                     returnResult = false;
                                 }
@@ -363,7 +366,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                             strHeaders,
                             ref rlsBLLError);
 
-                        returnResult = ProcessRetrieveCurrentSetupDetailsResponse(objHttpWebReponse,
+                        returnResult = ProcessRetrieveCurrentSetupDetailsResponse(null,
                             objHttpWebReponse.Headers["X-NEST-STATUS"],
                             Convert.ToInt32(objHttpWebReponse.Headers["X-ACKID"]), lngPKNestTransactionID, vlngPKCompany, strHeaders, ref rlsBLLError);
                     }
@@ -388,8 +391,11 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                 {
                     objNestHelper.HandleStatusCodeError(wex, strCompanyName, ref strReturnBLLErrorMessage, ref rlsBLLError);
                     HttpWebResponse objEmployerHttpWebResponse = wex.Response as HttpWebResponse;
-                    objNestHelper.InsertErrorWebExceptionNestTransaction((int)objEmployerHttpWebResponse.StatusCode,
-                        vlngPKCompany, 3, strReturnBLLErrorMessage, ref rlsBLLError);
+                    if (objEmployerHttpWebResponse != null)
+                    {
+                        objNestHelper.InsertErrorWebExceptionNestTransaction((int)objEmployerHttpWebResponse.StatusCode,
+                            vlngPKCompany, 3, strReturnBLLErrorMessage, ref rlsBLLError);
+                    }
                     returnResult = false;
                 }
             }
@@ -405,7 +411,7 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
         /// <summary>
         /// The response object is cast to RetrieveCurrentSetUpDetailsResponse only after the
         /// acknowledgement id is found, and the cast is unconditional. Callers in the FAILED path
-        /// pass the raw HttpWebResponse and the status header here, so vstrNestStatus receives
+        /// pass the raw HttpWebResponse or null and the status header here, so vstrNestStatus receives
         /// "FAILED" and the cast target differs from the SUCCESS path; the parameter order must
         /// match what each caller passes.
         /// </summary>
@@ -655,19 +661,22 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                         lngFKGeneralLedger = -1;
                     }
 
-                    // Payment sources from the response are inserted once per group iteration, so
-                    // two groups insert each source twice. The fund then points at the last saved
+                    // Payment sources from the response are inserted for the first group only.
+                    // Each fund then points at the last saved
                     // source.
                     if (vobjRetrieveCurrentSetupDetailsResponse.PaymentSource != null)
                     {
                         lstPaymentInfo = vobjRetrieveCurrentSetupDetailsResponse.PaymentSource.OfType<PaymentInfoType>().ToList();
 
-                        foreach (PaymentInfoType objPaymentInfo in lstPaymentInfo)
+                        if (objGroup == lstCSDGroup[0])
                         {
-                            drwPaymentSource = (dstPaymentSource.tblPaymentSourceRow)dtbPaymentSource.NewRow();
-                            drwPaymentSource.strPaymentSource = objPaymentInfo.PaymentSourceName;
-                            drwPaymentSource.lngFKCompany = vlngPKCompany;
-                            returnResult = objPaymentSource.SaveRow(drwPaymentSource, ref lngFKPaymentSource, ref rlsBLLError);
+                            foreach (PaymentInfoType objPaymentInfo in lstPaymentInfo)
+                            {
+                                drwPaymentSource = (dstPaymentSource.tblPaymentSourceRow)dtbPaymentSource.NewRow();
+                                drwPaymentSource.strPaymentSource = objPaymentInfo.PaymentSourceName;
+                                drwPaymentSource.lngFKCompany = vlngPKCompany;
+                                returnResult = objPaymentSource.SaveRow(drwPaymentSource, ref lngFKPaymentSource, ref rlsBLLError);
+                            }
                         }
 
                         if (lstPaymentInfo.Count > 1)
@@ -965,8 +974,8 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                     else
                     {
                         // Passing true makes FindCreateOrUpdateAEGroup rerun UpdateExistingScheme
-                        // after it tags a group by name. That rerun reprocesses every group; a
-                        // group that still does not match by reference repeats the cycle.
+                        // after it tags a group by name and the group then matches by reference.
+                        // That rerun reprocesses every group.
                         FindCreateOrUpdateAEGroup(objGroup, vobjRetrieveCurrentSetupDetailsResponse, vintAcknowledgementId, vlngPKCompany, true, ref rlsBLLError);
                     }
 
@@ -1019,9 +1028,11 @@ namespace NorteTor.NEST.NestRetrieveCurrentSetupDetails
                         drwAEGroup = (dstAEGroup.tblAEGroupRow)dtbAEGroup.Rows[0];
                         drwAEGroup.strNestGroupReference = vobjGroup.GroupUniqueReference;
 
-                        objAEGroup.SaveRow(drwAEGroup, ref lngPrimaryKey, ref rlsBLLError);
+                        bool blnGroupSaved = objAEGroup.SaveRow(drwAEGroup, ref lngPrimaryKey, ref rlsBLLError);
+                        dtbPensionFund = new dstPensionFund.tblPensionFundDataTable();
 
-                        if (blnRecallUpdateExistingScheme)
+                        if (blnRecallUpdateExistingScheme && blnGroupSaved
+                            && objPensionFund.GetPensionFundByNESTGroupReference(vobjGroup.GroupUniqueReference, vlngPKCompany, ref dtbPensionFund))
                         {
                             UpdateExistingScheme(vlngPKCompany, vobjRetrieveCurrentSetupDetailsResponse, vintAcknowledgementId, ref rlsBLLError);
                         }
