@@ -681,7 +681,14 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                     clsNestHelper.OutputDebugXML(strXML);
 
-                    blnSucess = ProcessUpdateContributionsResponse(objResponse,
+                    XmlSerializer objFailedResponseSerializer = new XmlSerializer(typeof(UpdateContributionsResponse));
+                    object objFailedResponse;
+                    using (Stream responseStream = objResponse.GetResponseStream())
+                    {
+                        objFailedResponse = objFailedResponseSerializer.Deserialize(responseStream);
+                    }
+
+                    blnSucess = ProcessUpdateContributionsResponse(objFailedResponse,
                         objResponse.Headers["X-NEST-STATUS"],
                         Convert.ToInt32(objResponse.Headers["X-ACKID"]),
                         intPKNestTransaction, strXML, ref rlsBLLError);
@@ -718,7 +725,10 @@ namespace NorteTor.NEST.NestUpdateContributions
                     cNestHelper.HandleStatusCodeError(ex, strCompanyName, ref strErrorMessage, ref rlsBLLError);
                     HttpWebResponse errorResponse = ex.Response as HttpWebResponse;
 
-                    cNestHelper.InsertErrorWebExceptionNestTransaction((int)errorResponse.StatusCode, vlngPKCompany, 3, strErrorMessage, ref rlsBLLError);
+                    if (errorResponse != null)
+                    {
+                        cNestHelper.InsertErrorWebExceptionNestTransaction((int)errorResponse.StatusCode, vlngPKCompany, 3, strErrorMessage, ref rlsBLLError);
+                    }
                     blnSucess = false;
                 }
             }
