@@ -493,6 +493,7 @@ namespace NorteTor.NEST.clsNestHelper
                         UpdateNestTransaction(intPKNestTransactionCA, (int)NESTSubmissionStatus.Failed, GetExpectedCompletionTimeFromResponse(objResponse), true, "", ref rlsBLLError);
 
                     }
+                    objResponse.Close();
 
 
                 }
@@ -910,7 +911,10 @@ namespace NorteTor.NEST.clsNestHelper
                     // not the creation time.
                     drwNestTransaction.dtmDateCreated = System.DateTime.Now;
                     drwNestTransaction.lngenmStatus = vintNESTSubmissionStatus;
-                    drwNestTransaction.strSubmissionFileName = strAudit;
+                    if (strAudit != "")
+                    {
+                        drwNestTransaction.strSubmissionFileName = strAudit;
+                    }
 
                     blnUpdateNestTransaction = clsNestTransaction.SaveRow(drwNestTransaction, ref intRowJustSaved, ref rlsBLLError);
                 }
