@@ -119,7 +119,7 @@ namespace NorteTor.PensionSync
 
                                     // A key above zero means a saved fund row was found, as
                                     // opposed to a new unsaved row.
-                                    if (drwEmpPenFund.lngPKEmployeePensionFund > 0)
+                                    if (drwEmpPenFund != null && drwEmpPenFund.lngPKEmployeePensionFund > 0)
                                     {
                                         if (objEmployee.Exit.ExitDateSpecified == true)
                                         {
@@ -166,7 +166,7 @@ namespace NorteTor.PensionSync
                                     // only if that succeeds. A fund save failure leaves the
                                     // employee changes already stored.
                                     blnFoundData = objBLLEmployee.SaveRow(drwEmployee, ref intFKPensionSyncTransaction, ref rlsBLLError);
-                                    if (blnFoundData == true)
+                                    if (blnFoundData == true && drwEmpPenFund != null)
                                     {
                                         blnFoundData = objBLLEmpPenFund.SaveRow(drwEmpPenFund, ref intFKPensionSyncTransaction, ref rlsBLLError);
                                         if (blnFoundData == false)
@@ -521,7 +521,12 @@ namespace NorteTor.PensionSync
                     "Job ID: " + vstrJobId, ref strResult, ref rlsBLLError);
 
 
-                // The request result is not checked before parsing. If the response does not match
+                if (blnResult == false)
+                {
+                    return false;
+                }
+
+                // A failed request returns false before parsing. If the response does not match
                 // the expected XML, Deserialize throws, and the exception is rethrown below.
                 System.Xml.Serialization.XmlSerializer objXmlSerializer =
                     new XmlSerializer(typeof(clsPensionSyncMemberAndContributionResponse));
@@ -639,8 +644,8 @@ namespace NorteTor.PensionSync
 
                 // Pending and authorisation states are reported with a Success message type but
                 // still return false. This tells the caller the job has not finished.
-                if (objMemberAndContResponse.strStatus == "AuthorisationRequired" ||
-                    objMemberAndContResponse.strStatus == "AuthorisationPending" || 
+                if (objMemberAndContResponse.strStatus == "AuthorizationRequired" ||
+                    objMemberAndContResponse.strStatus == "AuthorizationPending" || 
                     objMemberAndContResponse.strStatus == "DeliveryResponsePending")
                 {
                     objBLLMessage.MessageDescription = objMemberAndContResponse.strStatus;
