@@ -38,7 +38,7 @@ namespace NorteTor.PensionSync {
                         rlsBLLError.Add(lsExceptMessage);
                         blnError = false;
                     }
-                    if (ldrPapdis.strStaffNo.Trim().Length == 0) {
+                    else if (ldrPapdis.strStaffNo.Trim().Length == 0) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -49,7 +49,7 @@ namespace NorteTor.PensionSync {
                     }
                     // The limit is 35 characters, measured on the untrimmed value. Padding spaces
                     // therefore count towards it.
-                    if (ldrPapdis.strStaffNo.Length > 35) {
+                    if (ldrPapdis.strStaffNo != null && ldrPapdis.strStaffNo.Length > 35) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -135,7 +135,7 @@ namespace NorteTor.PensionSync {
             lsConversion.GetPensionSyncEnumFromDestination(vdtPapdis[0].strBeneficiary, ref lsPensionSyncDest);
 
             // Scheme reference required
-            if (vdtPapdis[0].strSchemeRef.Trim().Length == 0 || vdtPapdis[0].strSchemeRef == null) {
+            if (vdtPapdis[0].strSchemeRef == null || vdtPapdis[0].strSchemeRef.Trim().Length == 0) {
                 lsExceptMessage = new clsBLLMessage();
                 lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                 lsExceptMessage.MessageTitle = "Validation Error";
@@ -177,7 +177,7 @@ namespace NorteTor.PensionSync {
             // Forenames".
             foreach (dstxPapdis.vwPapdisRow ldrPapdis in vdtPapdis) {
                 // Forename missing
-                if (ldrPapdis.strForenames.Trim().Length == 0 || ldrPapdis.strForenames == null) {
+                if (ldrPapdis.strForenames == null || ldrPapdis.strForenames.Trim().Length == 0) {
                     lsExceptMessage = new clsBLLMessage();
                     lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                     lsExceptMessage.MessageTitle = "Validation Error";
@@ -190,7 +190,7 @@ namespace NorteTor.PensionSync {
                 // Forename beyond max length
                 lstrForename = "";
                 lstrSecondname = "";
-                if (ldrPapdis.strForenames.Trim().Length > 0) {
+                if (ldrPapdis.strForenames != null && ldrPapdis.strForenames.Trim().Length > 0) {
                     // The forenames are split on single spaces. For "Anne Marie Louise", the
                     // forename is "Anne", the second name is "Marie", and "Louise" is not checked.
                     // Two spaces in a row produce an empty second name.
@@ -203,7 +203,7 @@ namespace NorteTor.PensionSync {
                 // The 18-character limits on the first and second forename apply only to the
                 // earnings-based rule destination.
                 if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                    if (ldrPapdis.strForenames.Trim().Length > 0) {
+                    if (ldrPapdis.strForenames != null && ldrPapdis.strForenames.Trim().Length > 0) {
                         if (lstrForename.Length > 18) {
                             lsExceptMessage = new clsBLLMessage();
                             lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
@@ -252,7 +252,7 @@ namespace NorteTor.PensionSync {
                         blnError = false;
                     }
 
-                    if (ldrPapdis.strStaffNo.Trim().Length == 0) {
+                    else if (ldrPapdis.strStaffNo.Trim().Length == 0) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -266,7 +266,7 @@ namespace NorteTor.PensionSync {
                     // the earnings-based rule and 35 for all other destinations, in both cases on
                     // the untrimmed value.
                     if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                        if (ldrPapdis.strStaffNo.Length > 30) {
+                        if (ldrPapdis.strStaffNo != null && ldrPapdis.strStaffNo.Length > 30) {
                             lsExceptMessage = new clsBLLMessage();
                             lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                             lsExceptMessage.MessageTitle = "Validation Error";
@@ -277,7 +277,7 @@ namespace NorteTor.PensionSync {
                         }
                     }
                     else {
-                        if (ldrPapdis.strStaffNo.Length > 35) {
+                        if (ldrPapdis.strStaffNo != null && ldrPapdis.strStaffNo.Length > 35) {
                             lsExceptMessage = new clsBLLMessage();
                             lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                             lsExceptMessage.MessageTitle = "Validation Error";
@@ -302,7 +302,7 @@ namespace NorteTor.PensionSync {
 
                 // NI Required?
                 if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                    if (ldrPapdis.strNINumber.Trim().Length == 0 || ldrPapdis.strNINumber == null) {
+                    if (ldrPapdis.strNINumber == null || ldrPapdis.strNINumber.Trim().Length == 0) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -314,7 +314,7 @@ namespace NorteTor.PensionSync {
                 }
 
                 // Address Line 1 required
-                if (ldrPapdis.strAddress1.Trim().Length == 0 || ldrPapdis.strAddress1 == null) {
+                if (ldrPapdis.strAddress1 == null || ldrPapdis.strAddress1.Trim().Length == 0) {
                     lsExceptMessage = new clsBLLMessage();
                     lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                     lsExceptMessage.MessageTitle = "Validation Error";
@@ -326,7 +326,7 @@ namespace NorteTor.PensionSync {
 
                 // Address Line 1 beyond max length
                 if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                    if (ldrPapdis.strAddress1.Trim().Length > 30) {
+                    if (ldrPapdis.strAddress1 != null && ldrPapdis.strAddress1.Trim().Length > 30) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -339,7 +339,7 @@ namespace NorteTor.PensionSync {
 
                 // Address Line 2 required
                 if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                    if (ldrPapdis.strAddress2.Trim().Length == 0 || ldrPapdis.strAddress2 == null) {
+                    if (ldrPapdis.strAddress2 == null || ldrPapdis.strAddress2.Trim().Length == 0) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -352,7 +352,7 @@ namespace NorteTor.PensionSync {
 
                 // Address Line 2 beyond max length
                 if (lsPensionSyncDest == PensionSyncDestination.PensionPlayEarningsBasedRule) {
-                    if (ldrPapdis.strAddress2.Trim().Length > 30) {
+                    if (ldrPapdis.strAddress2 != null && ldrPapdis.strAddress2.Trim().Length > 30) {
                         lsExceptMessage = new clsBLLMessage();
                         lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                         lsExceptMessage.MessageTitle = "Validation Error";
@@ -390,7 +390,7 @@ namespace NorteTor.PensionSync {
                 }
 
                 // Postcode
-                if (ldrPapdis.strPostcode.Trim().Length == 0 || ldrPapdis.strPostcode == null) {
+                if (ldrPapdis.strPostcode == null || ldrPapdis.strPostcode.Trim().Length == 0) {
                     lsExceptMessage = new clsBLLMessage();
                     lsExceptMessage.MessageType = BRASAVEL.clsEnum.enmMessageType.Error;
                     lsExceptMessage.MessageTitle = "Validation Error";
