@@ -449,6 +449,7 @@ namespace NorteTor
                                     // Check if scheme ref is supplied.
                                     if ((drPensionFund.strSchemeRef == "" || drPensionFund.strSchemeRef == null) && (dtBeneficiaryType[0].strBeneficiaryType == "NEST" || dtBeneficiaryType[0].blnPensionSync))
                                     {
+                                        blBLLMessage = new clsBLLMessage();
                                         blBLLMessage.MessageTitle = "Not Found";
                                         blBLLMessage.MessageDescription = "Scheme Reference needs to be supplied for this company.";
                                         blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Pension Fund: " + drPensionFund.strPensionFundName;
@@ -475,6 +476,7 @@ namespace NorteTor
                                             }
                                             else
                                             {
+                                                blBLLMessage = new clsBLLMessage();
                                                 blBLLMessage.MessageTitle = "Not Found";
                                                 blBLLMessage.MessageDescription = "Unable to convert Pension Provider to a Destination Code.";
                                                 blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Provider: " + dtBeneficiary[0].strBeneficiary;
@@ -486,6 +488,7 @@ namespace NorteTor
                                 }
                                 else
                                 {
+                                    blBLLMessage = new clsBLLMessage();
                                     blBLLMessage.MessageTitle = "Not Found";
                                     blBLLMessage.MessageDescription = "Unable to find pension provider type.";
                                     blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Provider: " + dtBeneficiary[0].strBeneficiary;
@@ -495,6 +498,7 @@ namespace NorteTor
                             }
                             else
                             {
+                                blBLLMessage = new clsBLLMessage();
                                 blBLLMessage.MessageTitle = "Not Found";
                                 blBLLMessage.MessageDescription = "Unable to find pension provider linked to pension.";
                                 blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName + " | Pension: " + drPensionFund.strPensionFundName;
@@ -511,6 +515,7 @@ namespace NorteTor
                     // Check if any of the pension funds are auto enrol and are flagged to use the provider API
                     if (dtPensionFund.Where(a => a.blnDefaultAEPension == true).Count() == 0)
                     {
+                        blBLLMessage = new clsBLLMessage();
                         blBLLMessage.MessageTitle = "Not Found";
                         blBLLMessage.MessageDescription = "Could not find an auto enrolment scheme in company.";
                         blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName;
@@ -520,6 +525,7 @@ namespace NorteTor
                     }
                     if (dtPensionFund.Where(a => a.blnUsePensionProviderAPI == true).Count() == 0)
                     {
+                        blBLLMessage = new clsBLLMessage();
                         blBLLMessage.MessageTitle = "Not Found";
                         blBLLMessage.MessageDescription = "Could not find an auto enrolment scheme with 'Use Pension Provider API' enabled.";
                         blBLLMessage.MessageLocation = "Company: " + vdrCompany.strCompanyName;
