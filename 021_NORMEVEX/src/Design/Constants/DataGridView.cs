@@ -70,7 +70,7 @@ namespace NORMEVEX.Design.Constants
 
         public const string strColumnHeadersBGColour = "#F5F5F5";
         public const int intColumnHeadersFontSize = 10;
-        public const string strColumHeaderForeColour = "404040";
+        public const string strColumHeaderForeColour = "#404040";
 
         /// <summary>
         /// The height is fixed at 32 because header resizing is disabled on the next setting.
