@@ -1486,11 +1486,12 @@ namespace NORMEVEX.Design
                     //Upper Alpha Numeric
                     if (vctrl.Tag.ToString().ToLower().Contains("_convertupperalphanumeric"))
                     {
-                        txtTemp.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.txtUpperAlphaNumeric_KeyPress);
+                        txtTemp.CharacterCasing = CharacterCasing.Upper;
+                        txtTemp.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.txtAlphaNumeric_KeyPress);
                     }
                     // "_convertupperalphanumeric" does not contain "_upperalphanumeric", because
                     // the underscore sits before "convert". Each of the two spellings therefore
-                    // attaches the same filter once.
+                    // attaches its own filter once.
                     if (vctrl.Tag.ToString().ToLower().Contains("_upperalphanumeric"))
                     {
                         txtTemp.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.txtUpperAlphaNumeric_KeyPress);
@@ -1700,8 +1701,9 @@ namespace NORMEVEX.Design
             vdgv.AlternatingRowsDefaultCellStyle.BackColor = Color.White;
             // Alternating rows are made white like the other rows, and selection colours match the
             // normal ones, so selected rows look unselected. The alternating selection colour is
-            // not changed here.
+            // made white as well.
             vdgv.AlternatingRowsDefaultCellStyle.ForeColor = ColorTranslator.FromHtml("#404040");
+            vdgv.AlternatingRowsDefaultCellStyle.SelectionBackColor = Color.White;
             vdgv.RowsDefaultCellStyle.SelectionBackColor = Color.White;
             vdgv.RowsDefaultCellStyle.SelectionForeColor = ColorTranslator.FromHtml("#404040");
 
@@ -2117,7 +2119,7 @@ namespace NORMEVEX.Design
             }
 
             //Verify
-            ValidateControl((Control)sender);
+            ValidateControl(((Control)sender).Parent);
         }
         /// <summary>
         /// Function to control decimal input on a textbox
