@@ -1803,6 +1803,17 @@ namespace NORMEVEX
                 vobjCombo.cboControl.Items.Add("Bulgaria");
                 vobjCombo.cboControl.Items.Add("Burkina Faso");
                 vobjCombo.cboControl.Items.Add("Burundi");
+                vobjCombo.cboControl.Items.Add("Cambodia");
+                vobjCombo.cboControl.Items.Add("Cameroon");
+                vobjCombo.cboControl.Items.Add("Canada");
+                vobjCombo.cboControl.Items.Add("Cape Verde");
+                vobjCombo.cboControl.Items.Add("Cayman Islands");
+                vobjCombo.cboControl.Items.Add("Central African Republic");
+                vobjCombo.cboControl.Items.Add("Chad");
+                vobjCombo.cboControl.Items.Add("Chile");
+                vobjCombo.cboControl.Items.Add("China");
+                vobjCombo.cboControl.Items.Add("Christmas Island");
+                vobjCombo.cboControl.Items.Add("Cocos (Keeling) Islands");
                 vobjCombo.cboControl.Items.Add("Colombia");
                 vobjCombo.cboControl.Items.Add("Comoros");
                 vobjCombo.cboControl.Items.Add("Congo");
@@ -2172,6 +2183,7 @@ namespace NORMEVEX
                 }
                 else
                 {
+                    vobjCombo.cboControl.DataSource = null;
                     vobjCombo.cboControl.Items.Add("(None)");
                     vobjCombo.cboControl.Text = "(None)";
                 }
