@@ -273,10 +273,9 @@ namespace NORMEVEX
                         if (dgvControl.MultiSelect)
                         {
                             DataGridViewCheckBoxCell checkBoxSelectCell = (DataGridViewCheckBoxCell)dataRow.Cells["colSelect"];
-                            // Cells are compared with == against FalseValue, which compares object
-                            // references, not values. The row is treated as unticked only when
-                            // that comparison or the null test holds.
-                            if (checkBoxSelectCell.Value == checkBoxSelectCell.FalseValue || checkBoxSelectCell.Value == null)
+                            // Cells are compared by value against FalseValue. The row is treated
+                            // as unticked only when that comparison or the null test holds.
+                            if (object.Equals(checkBoxSelectCell.Value, checkBoxSelectCell.FalseValue) || checkBoxSelectCell.Value == null)
                             {
                                 dataRow.DefaultCellStyle.BackColor = ColorTranslator.FromHtml("#FDD1D1");
                                 dataRow.Cells["colView"].Value = Resource1.View_Icon_Soft_Red;
