@@ -724,7 +724,7 @@ namespace NORMEVEX
 
                     vobjDataGridView.dgvControl.DataSource = rdtAEPostStagingFiltered;
 
-                    SetWarningDataGridRowColor(vobjDataGridView.dgvControl);
+                    SetCompanyAutoEnrolmentStatusPostStagingWarningDataGridRowColor(vobjDataGridView.dgvControl);
                 
             }
             catch (Exception ex)
