@@ -171,11 +171,11 @@ namespace NORMEVEX
 
         public void GoToPreviousPage()
         {
-            // These steps move objDALActivityFilters, but DisplayNewPage reads the number from
-            // objDALPagingFilters and the highlighted button.
-            if (objDALActivityFilters.intPageNumber > 1)
+            // These steps move objDALPagingFilters, which DisplayNewPage reads through the
+            // highlighted button.
+            if (objDALPagingFilters.intPageNumber > 1)
             {
-                objDALActivityFilters.intPageNumber--;
+                objDALPagingFilters.intPageNumber--;
                 this.DisplayNewPage();
             }
         }
@@ -258,7 +258,7 @@ namespace NORMEVEX
                 btnPage3.Text = "3";
                 btnPage4.Text = "4";
                 btnPage5.Text = "5";
-                btnSelectedPageNumber.Tag = "pageselected";
+                new[] { btnPage1, btnPage2, btnPage3, btnPage4, btnPage5 }[intSelectedPageNumber - 1].Tag = "pageselected";
             }
             else if (intSelectedPageNumber > intTotalNumberOfPages - 2) //If user is on last pages, make sure last page number is included
             {
