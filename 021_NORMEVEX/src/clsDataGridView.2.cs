@@ -405,6 +405,7 @@ namespace NORMEVEX
                     // A very large page size pulls every health check row in one call so its count
                     // is the total across all pages. This value stays in the shared company
                     // filters until the next fill resets it from the paging filters.
+                    objDALCompanyFilters.intPageNumber = 1;
                     objDALCompanyFilters.intRowsPerPage = 1000000;
 
                     // A false result from the fetch leaves the row count untouched while the
