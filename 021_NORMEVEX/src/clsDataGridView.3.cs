@@ -369,6 +369,9 @@ namespace NORMEVEX
                     vobjDataGridView.dgvControl.Columns["colSelect"].ReadOnly = false; // This column must be editable.
                     // CellValueChanged recolours a row. CellMouseUp commits the tick so that
                     // change fires at once. The header click provides select-all.
+                    vobjDataGridView.dgvControl.CellValueChanged -= dgv_OnCellValueChanged;
+                    vobjDataGridView.dgvControl.CellMouseUp -= new DataGridViewCellMouseEventHandler(dgv_CellMouseUp);
+                    vobjDataGridView.dgvControl.ColumnHeaderMouseClick -= new DataGridViewCellMouseEventHandler(dgv_ColumnHeaderMouseClick);
                     vobjDataGridView.dgvControl.CellValueChanged += dgv_OnCellValueChanged; // Attach the Event Handlers.
                     vobjDataGridView.dgvControl.CellMouseUp += new DataGridViewCellMouseEventHandler(dgv_CellMouseUp);
                     vobjDataGridView.dgvControl.ColumnHeaderMouseClick += new DataGridViewCellMouseEventHandler(dgv_ColumnHeaderMouseClick);
@@ -381,7 +384,7 @@ namespace NORMEVEX
         /// Check the box for the highlighted row.
         /// Alter the formatting of the checked row to add visual cue.
         /// </summary>
-        private void dgv_OnCellValueChanged(object sender, DataGridViewCellEventArgs e)
+        private static void dgv_OnCellValueChanged(object sender, DataGridViewCellEventArgs e)
         {
             // Recolours a row whenever its tick changes, whether from a click or from SelectAll
             // and UnselectAll.
@@ -415,7 +418,7 @@ namespace NORMEVEX
                         // unticking never leaves the ticked colours behind.
                         if (vdgvSender.Columns["strWarning"] == null)
                         {
-                            this.SetDefaultStyles((DataGridView)sender, e.RowIndex);
+                            SetDefaultStyles((DataGridView)sender, e.RowIndex);
                         }
                         else
                         {
@@ -433,7 +436,7 @@ namespace NORMEVEX
                             }
                             else
                             {
-                                this.SetDefaultStyles((DataGridView)sender, e.RowIndex);
+                                SetDefaultStyles((DataGridView)sender, e.RowIndex);
                             }
                         }
                     }
@@ -448,7 +451,7 @@ namespace NORMEVEX
         /// <summary>
         /// Reset the Default Styles to the Selected Row.
         /// </summary>
-        private void SetDefaultStyles(DataGridView vdgvSender, int vintIndex)
+        private static void SetDefaultStyles(DataGridView vdgvSender, int vintIndex)
         {
             // Even indexes (the 1st, 3rd and so on rows on screen) take the grid's row style, and
             // odd indexes take the alternating style. The view icon is reset to plain in both
@@ -480,12 +483,12 @@ namespace NORMEVEX
         /// Manage the click event of the Data Grid View checkboxes.
         /// The cell value cannot be updated until the Edit has been ended.
         /// </summary>
-        private void dgv_CellMouseUp(object sender, DataGridViewCellMouseEventArgs e)
+        private static void dgv_CellMouseUp(object sender, DataGridViewCellMouseEventArgs e)
         {
             // A check box click stays in edit mode until committed. EndEdit pushes the new value
             // so CellValueChanged fires on the click rather than when the cell is left.
             var vdgvSender = (DataGridView)sender; // Obtain the sending component (the datagrid).
-            if (vdgvSender.Columns[e.ColumnIndex].Name == "colSelect")
+            if (e.ColumnIndex > -1 && vdgvSender.Columns[e.ColumnIndex].Name == "colSelect")
             {
                 vdgvSender.EndEdit();
                 // RefreshEdit redraws the cell after the commit; the selection is cleared first so
@@ -500,7 +503,7 @@ namespace NORMEVEX
         /// Detect a Column Header being clicked.
         /// Select / de-select all appropriately.
         /// </summary>
-        private void dgv_ColumnHeaderMouseClick(object sender, DataGridViewCellMouseEventArgs e)
+        private static void dgv_ColumnHeaderMouseClick(object sender, DataGridViewCellMouseEventArgs e)
         {
             // A click on the colSelect header toggles every row. If any row is unticked, all are
             // ticked; if all are already ticked, all are unticked.
@@ -529,7 +532,7 @@ namespace NORMEVEX
         /// <summary>
         /// Reville whether at least one row is deselected.
         /// </summary>
-        private bool IsRowDeselected(DataGridView vdgvSender)
+        private static bool IsRowDeselected(DataGridView vdgvSender)
         {
             // Returns true at the first unticked row. A null tick value counts as unticked through
             // Convert.ToBoolean. An empty grid returns false, so a header click there unticks
@@ -550,7 +553,7 @@ namespace NORMEVEX
         /// <summary>
         /// Select All Rows in the DataGridView.
         /// </summary>
-        private void SelectAll(DataGridView vdgvSender)
+        private static void SelectAll(DataGridView vdgvSender)
         {
             foreach (DataGridViewRow dgvRow in vdgvSender.Rows)
             {
@@ -564,7 +567,7 @@ namespace NORMEVEX
         /// <summary>
         /// Unselect All Rows in the DataGridView.
         /// </summary>
-        private void UnselectAll(DataGridView vdgvSender)
+        private static void UnselectAll(DataGridView vdgvSender)
         {
             foreach (DataGridViewRow dgvRow in vdgvSender.Rows)
             {
