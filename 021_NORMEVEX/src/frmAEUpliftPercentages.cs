@@ -349,7 +349,7 @@ namespace NORMEVEX
                 }
                 else
                 {
-                    pnlEmployeesUplifted.Visible = false;
+                    pnlEmployeesUplifted.Visible = true;
 
                     dgvEmployeesRequiringUplift.Visible = true;
                     dgvEmployeesRequiringUplift.BringToFront();
@@ -702,8 +702,7 @@ namespace NORMEVEX
                 else if (_lngenmUpliftWizardNavigation == GalneRen.AutoEnrolment.Enums.UpliftWizardNavigation.UpliftPensionContribution)
                 {
                     // The write happens before the move, so the labels it sets describe the
-                    // finished update. The grid they read has not yet been reloaded by
-                    // NavigateWizard.
+                    // finished update. The grid they read is reloaded before the labels are set.
                     UpliftPensionContributions(Convert.ToInt32(cboPensionFund.SelectedValue));
                     NavigateWizard(GalneRen.AutoEnrolment.Enums.UpliftWizardNavigation.ViewPensionContribution);
                 }
@@ -900,6 +899,9 @@ namespace NORMEVEX
                     //Uplift pension contributions for employee and employer
                     BRASAVEL.clsEmployeePensionFund.UpdateEmployeePensionContribution(dblEmployeeContributionFrom, dblEmployeeContributionTo, dblEmployerContributionFrom, dblEmployerContributionTo, intPKPensionFund, lngenmAERateUpliftState, ref intRowsAffected);
                 }
+
+                //Reload the grid so the header reflects the pensions still requiring uplift
+                PopulateDGV(intPKPensionFund);
 
                 //Use out parameters from method to set header
                 PopulateLabels(intRowsAffected, lngenmAERateUpliftState);
