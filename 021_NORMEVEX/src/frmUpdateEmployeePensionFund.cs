@@ -257,13 +257,21 @@ namespace NORMEVEX
         {
             // Under "n2", for example "5" becomes "5.00" and "12.5" becomes "12.50". This raises
             // TextChanged, which marks the form dirty.
-            Double Result = System.Convert.ToDouble(txtEEPercentage.Text);
+            Double Result;
+            if (!Double.TryParse(txtEEPercentage.Text, out Result))
+            {
+                Result = 0;
+            }
             txtEEPercentage.Text = string.Format("{0:n2}", Result);
         }
 
         private void ConvertERPercentageToDouble()
         {
-            Double Result = System.Convert.ToDouble(txtERPercentage.Text);
+            Double Result;
+            if (!Double.TryParse(txtERPercentage.Text, out Result))
+            {
+                Result = 0;
+            }
             txtERPercentage.Text = string.Format("{0:n2}", Result);
         }
 
