@@ -212,7 +212,7 @@ namespace CyteFen.Complex
         // PensionFund table
         foreach (BRASAVEL.Classes.WebAPI.Standard.PensionFund objPensionFund in objComplete.PensionFunds)
         {
-          AddToNewRecordsRowSyncStateList("Pension", objPensionFund.lngPKPensionFund, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("PensionFund", objPensionFund.lngPKPensionFund, objPensionFund.lngWPKPensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
         }
 
         // EmployeeComplete
@@ -223,7 +223,7 @@ namespace CyteFen.Complex
           // PensionFund table
           foreach (BRASAVEL.Classes.WebAPI.Standard.EmployeePensionFund objEmpPensionFund in objEmployee.EmployeePensionFunds)
           {
-            AddToNewRecordsRowSyncStateList("Pension", objEmpPensionFund.lngPKEmployeePensionFund, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
+            AddToNewRecordsRowSyncStateList("EmployeePensionFund", objEmpPensionFund.lngPKEmployeePensionFund, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
           }
 
         }
@@ -251,7 +251,7 @@ namespace CyteFen.Complex
         // PensionFund table
         foreach (BRASAVEL.Classes.WebAPI.Standard.EmployeePensionFund objEmpPensionFund in objComplete.EmployeePensionFunds)
         {
-          AddToNewRecordsRowSyncStateList("Pension", objEmpPensionFund.lngPKEmployeePensionFund, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
+          AddToNewRecordsRowSyncStateList("EmployeePensionFund", objEmpPensionFund.lngPKEmployeePensionFund, objEmpPensionFund.lngWPKEmployeePensionFund, 0, CyteFenEnums.RowSyncState.Reject, CyteFenEnums.RowState.Processed, ref lsNewRecordsKeysAndSyncState);
         }
 
       }
@@ -598,6 +598,7 @@ namespace CyteFen.Complex
               blnSuccess = false;
             }
           }
+          else { blnSuccess = false; }
         }
         catch (System.Net.WebException exc)
         {
@@ -1255,6 +1256,7 @@ namespace CyteFen.Complex
           // Update tblTempNewRecord.lngLocalPrimaryKey with the new company key.
           UpdateEntityPrimaryKeyInTempNewRecord("Company", drCompany.lngPKCompany, (int)drCompany.lngWPKCompany, drTempNewRecord, ref lsNewRecordsKeysAndSyncState, ref rlsBLLMessage);
         }
+        else { blnSuccess = false; }
       }
       catch (Exception exc)
       {
@@ -1304,7 +1306,9 @@ namespace CyteFen.Complex
             // whatever happens to pay history or pension funds.
             UpdateEntityPrimaryKeyInTempNewRecord("Employee", drEmployee.lngPKEmployee, (int)drEmployee.lngWPKEmployee, drTempNewRecord, ref lsNewRecordsKeysAndSyncState, ref rlsBLLMessage);
           }
+          else { blnSuccess = false; }
         }
+        else { blnSuccess = false; }
       }
       catch (Exception exc)
       {
@@ -2684,6 +2688,7 @@ namespace CyteFen.Complex
     private void SetEmployeePensionFundDataRowKeyValues(BRASAVEL.Classes.WebAPI.Standard.EmployeePensionFund objEmployeePensionFund, ref DORVAVO.Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow drEmployeePensionFund)
     {
       BRASAVEL.clsEmployeePensionFund objClsBALEmployeePensionFund = new BRASAVEL.clsEmployeePensionFund();
+      drEmployeePensionFund.lngPKEmployeePensionFund = 0;
 
       // The employee, AE group and payment source must already exist locally. These keys are
       // looked up by their web keys.
