@@ -17,7 +17,7 @@ namespace CyteFen.Complex
         /// </summary>
         private bool UpdateWebPrimaryKeys(ChildEntityCompleteResult objChildEntityCompleteResponse, ref List<clsBLLMessage> lsBLLMessage)
         {
-            bool blResult = false;
+            bool blResult = true;
 
             if (objChildEntityCompleteResponse.AdditionDeductions != null)
             {
