@@ -351,9 +351,9 @@ namespace CyteFen.Complex
             List<EmployeePensionFund> lsEmployeePensionFundStandard = new List<EmployeePensionFund>();
             try
             {
-                // Reads pending employees for all companies with the given status. Unlike the
-                // per-company method, it does not call SetEmployeesUKResidentialStatusForPortal,
-                // so blnIsUkResident keeps the value loaded from the row.
+                // Reads pending employees for all companies with the given status. Like the
+                // per-company method, it calls SetEmployeesUKResidentialStatusForPortal for each
+                // employee before adding it.
                 if (objPortalEmployee.GetPortalEmployeeRowsPendingUpload(enmPortalRowStatus, ref dtPortalEmployee))
                 {
                     foreach (dstxPortalEmployee.vwPortalEmployeeRow drPortalEmployee in dtPortalEmployee.Rows)
@@ -375,6 +375,7 @@ namespace CyteFen.Complex
                             dtPortalEmployeePensionFund.Clear();
                         }
 
+                        SetEmployeesUKResidentialStatusForPortal(ref objEmployeeStandard);
                         objEmployeeComplex.Employee = objEmployeeStandard;
 
                         rlsEmployeeComplex.Add(objEmployeeComplex);
