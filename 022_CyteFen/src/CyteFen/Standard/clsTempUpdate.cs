@@ -108,10 +108,20 @@ namespace CyteFen.Standard
                                 CopyValuesFromPortalTempUpdateTodrTempUpdate(clTempUpdate, ref drTempUpdate, lngenmPortalFieldExistsInLocalDB);
 
                                 //Save the temp record into TALMEVIK
+                                lngPKTempUpdateOut = 0;
                                 objBLLTempUpdate.SaveRow(drTempUpdate, ref lngPKTempUpdateOut, ref lsBLLMessage);
+                                rlsMessage.AddRange(lsBLLMessage);
+                                lsBLLMessage.Clear();
 
                                 //Update the portal record to reflect the new values
-                                UpdatePortalTempUpdateValues(clTempUpdate);
+                                if (lngPKTempUpdateOut > 0)
+                                {
+                                    UpdatePortalTempUpdateValues(clTempUpdate);
+                                }
+                                else
+                                {
+                                    rlsMessage.Add(new BRASAVEL.clsBLLMessage("Error", clTempUpdate.strFieldName, "Failed to save downloaded change locally.", BRASAVEL.clsEnum.enmMessageType.Error));
+                                }
 
                             }
 
