@@ -224,9 +224,9 @@ namespace CyteFen
                         }
                     }
 
-                    // A cell that is currently DBNull is never overwritten. A value is copied only
+                    // A cell that is currently DBNull is overwritten too. A value is copied only
                     // when the property type equals the column type exactly.
-                    if (dr[strPropertyName] != System.DBNull.Value && objEntityFields.ContainsKey(strPropertyName))
+                    if (objEntityFields.ContainsKey(strPropertyName))
                     {
                         var objProperty = objEntityFields[strPropertyName];
 
@@ -237,7 +237,7 @@ namespace CyteFen
                             dr[strPropertyName] = Convert.ChangeType(objValue, objProperty.PropertyType);
                         }
                     }
-                    else if (dr[strPropertyName] != System.DBNull.Value && objEntityFields.ContainsKey("dec" + strPropertyName.Substring(3)))
+                    else if (objEntityFields.ContainsKey("dec" + strPropertyName.Substring(3)))
                     {
                         //Double Data types
                         var objProperty = objEntityFields["dec" + strPropertyName.Substring(3)];
