@@ -644,7 +644,7 @@ namespace DraleRix.Generic
             intReturn = vdtmComparisonDate.Year - vdtmDOB.Year;
 
             //If birthday falls after comparison date, age will actually be one less
-            if (vdtmComparisonDate < new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day))
+            if (vdtmComparisonDate.Month < vdtmDOB.Month || (vdtmComparisonDate.Month == vdtmDOB.Month && vdtmComparisonDate.Day < vdtmDOB.Day))
             {
                 blnBirthDayPassed = false;
                 intReturn = intReturn - 1;
@@ -655,7 +655,7 @@ namespace DraleRix.Generic
             }
             
             //Check we have a valid Day/Month (ie. not 29th Feb)
-            if (IsDateTime(new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day).ToString()))
+            if (vdtmDOB.Day <= DateTime.DaysInMonth(vdtmComparisonDate.Year, vdtmDOB.Month))
             {
                 dtmBirthday = new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day);
             }
