@@ -25,7 +25,7 @@ namespace DraleRix.Payroll.Constants
             public const string strEarl = "Earl";
             public const string strDuke = "Duke";
             public const string strDuchess = "Duchess";
-            public const string strPrince = "Price";
+            public const string strPrince = "Prince";
             public const string strPrincess = "Princess";
             public const string strRtHon = "Rt. Hon.";
             public const string strCllr = "Cllr";
