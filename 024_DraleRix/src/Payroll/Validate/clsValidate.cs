@@ -161,10 +161,10 @@ namespace DraleRix.Payroll.Validate
             bool blnReturn = false;
             try
             {
-                // Input is upper-cased first, so lower-case postcodes pass. The pattern is not
-                // anchored, so a match anywhere in the text is enough, and exactly one space must
+                // Input is upper-cased first, so lower-case postcodes pass. The pattern is
+                // anchored, so the whole text must be the postcode, and exactly one space must
                 // separate the two halves. [A-Z-[QVX]] is .NET character class subtraction.
-                blnReturn = Regex.IsMatch(vstrPostcode.ToUpper(), @"(GIR 0AA)|((([A-Z-[QVX]][0-9][0-9]?)|(([A-Z-[QVX]][A-Z-[IJZ]][0-9][0-9]?)|(([A-Z-[QVX]][0-9][A-HJKSTUW])|([A-Z-[QVX]][A-Z-[IJZ]][0-9][ABEHMNPRVWXY])))) [0-9][A-Z-[CIKMOV]]{2})");
+                blnReturn = Regex.IsMatch(vstrPostcode.Trim().ToUpper(), @"^((GIR 0AA)|((([A-Z-[QVX]][0-9][0-9]?)|(([A-Z-[QVX]][A-Z-[IJZ]][0-9][0-9]?)|(([A-Z-[QVX]][0-9][A-HJKSTUW])|([A-Z-[QVX]][A-Z-[IJZ]][0-9][ABEHMNPRVWXY])))) [0-9][A-Z-[CIKMOV]]{2}))$");
             }
             catch (Exception ex)
             {
