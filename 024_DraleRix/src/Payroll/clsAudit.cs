@@ -217,8 +217,12 @@ namespace DraleRix.Payroll
                         strOldFilepath = strFolderPath + strOldSubmissionFilename + ".xml";
                         strNewFilepath = strFolderPath + strNewSubmissionFilename + ".xml";
                         // Move fails if the target exists, so any earlier file with the new status
-                        // is deleted first. File.Delete doesn't throw when the file is absent.
-                        File.Delete(strNewFilepath);
+                        // is deleted first, but only when the source file exists. File.Delete
+                        // doesn't throw when the file is absent.
+                        if (File.Exists(strOldFilepath))
+                        {
+                            File.Delete(strNewFilepath);
+                        }
                         File.Move(strOldFilepath, strNewFilepath);
                     }
                     else
@@ -236,7 +240,7 @@ namespace DraleRix.Payroll
                 // A locked file, a denied path or a missing source file gives false instead of an
                 // exception. These checks match message text, so they only work with English
                 // framework messages.
-                if (exc.Message.Contains("The process cannot access the file"))
+                if (exc.Message.Contains("The process cannot access the file") || exc is FileNotFoundException || exc is DirectoryNotFoundException)
                 {
                     blnRes = false;
                 }
