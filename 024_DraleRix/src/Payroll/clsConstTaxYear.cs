@@ -17,11 +17,11 @@ namespace DraleRix.Payroll
         public const string strTaxYearEnd = "05/04/2017";
 
         /// <summary>
-        /// The date is parsed with the current culture, so these values are only right where the
-        /// format is day/month.
+        /// The dates are built from year, month and day, so these values do not depend on the
+        /// current culture.
         /// </summary>
-        public static readonly DateTime dtmTaxYearStart = Convert.ToDateTime("06/04/2016");
+        public static readonly DateTime dtmTaxYearStart = new DateTime(2016, 4, 6);
 
-        public static readonly DateTime dtmTaxYearEnd = Convert.ToDateTime("05/04/2017");
+        public static readonly DateTime dtmTaxYearEnd = new DateTime(2017, 4, 5);
     }
 }
