@@ -41,13 +41,13 @@ namespace GalneRen.Pensions.Functions
                     {
                         if (blnReliefAtSource)
                         {
-                            rdblEE = 1.6;
-                            rdblER = 3.0;
+                            rdblEE = 2.4;
+                            rdblER = 2.0;
                         }
                         else
                         {
-                            rdblEE = 2.0;
-                            rdblER = 3.0;
+                            rdblEE = 3.0;
+                            rdblER = 2.0;
                         }
                     }
                     else
@@ -56,13 +56,13 @@ namespace GalneRen.Pensions.Functions
                         {
                             if (blnReliefAtSource)
                             {
-                                rdblEE = 2.4;
-                                rdblER = 5.0;
+                                rdblEE = 4.0;
+                                rdblER = 3.0;
                             }
                             else
                             {
-                                rdblEE = 3.0;
-                                rdblER = 5.0;
+                                rdblEE = 5.0;
+                                rdblER = 3.0;
                             }
                         }
                     }
