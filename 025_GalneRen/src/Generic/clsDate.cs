@@ -784,20 +784,20 @@ namespace GalneRen.Generic
             if (dtmCompareDate >= dtmTaxYearEndDate)
             {
                 // On or after 6 April the tax year starts in this calendar year.
-                strFirstPart = (dtmDate.Year - 2000).ToString();
-                strSecondPart = (dtmDate.Year + 1 - 2000).ToString();
+                strFirstPart = (dtmDate.Year - 2000).ToString("00");
+                strSecondPart = (dtmDate.Year + 1 - 2000).ToString("00");
             }
             else
             {
                 // From 1 January to 5 April the tax year began in the previous calendar year.
-                strFirstPart = (dtmDate.Year - 1 - 2000).ToString();
-                strSecondPart = (dtmDate.Year - 2000).ToString();
+                strFirstPart = (dtmDate.Year - 1 - 2000).ToString("00");
+                strSecondPart = (dtmDate.Year - 2000).ToString("00");
             }
 
             // Return result.
             strReturn = strFirstPart + strSecondPart;
-            // Single-digit parts are not zero-padded: 2007 gives "7" and 2008 gives "8", so the
-            // result is "78" and not "0708".
+            // Single-digit parts are zero-padded: 2007 gives "07" and 2008 gives "08", so the
+            // result is "0708".
             return strReturn;
         }
 
