@@ -67,9 +67,8 @@ namespace GalneRen.Generic
 
                 if (CheckAndCreateDirectory(vstrDirectory, ref rlsMessage))
                 {
-                    // The existence check looks at the name without its extension, while the write
-                    // adds one, so the check and the write refer to different paths.
-                    if (FileExists(vstrDirectory + vstrFileName) && (vblnOverwrite == false))
+                    // The existence check looks at the same name and extension that the write uses.
+                    if (objEnumConversion.GetFileExtensionFromEnum(venmFileExtension, ref strFileExtension) && FileExists(vstrDirectory + vstrFileName + @"." + strFileExtension) && (vblnOverwrite == false))
                     {
                         rlsMessage.Add(new clsMessage("File already exists and overwrite mode is off.", MessageType.Critical));
                         blnReturn = false;
@@ -143,9 +142,10 @@ namespace GalneRen.Generic
                 {
                     if (FileExists(vstrDirectory + vstrFileName) && (vblnAppend))
                     {
+                        string strExisting = File.ReadAllText(vstrDirectory + vstrFileName);
                         using (StreamWriter sw = System.IO.File.AppendText(vstrDirectory + vstrFileName))
                         {
-                            sw.WriteLine(vstrData);
+                            sw.WriteLine((strExisting != "" && !strExisting.EndsWith("\n") ? Environment.NewLine : "") + vstrData);
                         }
                     }
                     else
