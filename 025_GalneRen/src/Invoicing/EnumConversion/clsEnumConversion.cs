@@ -133,8 +133,8 @@ namespace GalneRen.Invoicing.EnumConversion
         }
 
         /// <summary>
-        /// DirectDebit converts to text here, but GetInvoiceMethodEnumFromConstant has no "Direct
-        /// Debit" case. That text therefore makes the reverse call return false.
+        /// DirectDebit converts to text here, and GetInvoiceMethodEnumFromConstant has a matching
+        /// "Direct Debit" case. That text therefore converts back to DirectDebit.
         /// </summary>
         public bool GetInvoiceMethodConstantFromEnum(InvoiceMethod venmInvoiceMethod, ref string rstrInvoiceMethod)
         {
@@ -374,7 +374,7 @@ namespace GalneRen.Invoicing.EnumConversion
             return true;
         }
 
-        public bool GetInvoiceMethodEnumFromConstant(GalneRen.Invoicing.Constants.InvoiceMethod vstrInvoiceMethod, ref InvoiceMethod renmInvoiceMethod)
+        public bool GetInvoiceMethodEnumFromConstant(string vstrInvoiceMethod, ref InvoiceMethod renmInvoiceMethod)
         {
             switch (vstrInvoiceMethod.ToString())
             {
@@ -386,6 +386,9 @@ namespace GalneRen.Invoicing.EnumConversion
                     break;
                 case "Payment on Account":
                     renmInvoiceMethod = InvoiceMethod.PaymentOnAccount;
+                    break;
+                case "Direct Debit":
+                    renmInvoiceMethod = InvoiceMethod.DirectDebit;
                     break;
                 default:
                     return false;
