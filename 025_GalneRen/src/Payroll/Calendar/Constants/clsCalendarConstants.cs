@@ -1,4 +1,5 @@
 using System; 
+using System.Globalization;
 
 namespace GalneRen.Payroll.Calendar.Constants
 {
@@ -32,27 +33,26 @@ namespace GalneRen.Payroll.Calendar.Constants
         { }
 
         /// <summary>
-        /// Convert.ToDateTime parses using the current culture. These strings are day/month/year,
-        /// so a month-first culture can throw or give another date, for example "01/05/2017" being
-        /// read as 5 January.
+        /// These strings are day/month/year and are parsed with a fixed format and the invariant
+        /// culture, so the current culture does not change the dates they give.
         /// </summary>
-        public static readonly DateTime dtmGOOD_FRIDAY = Convert.ToDateTime("14/04/2017");
-        public static readonly DateTime dtmEASTER_MONDAY = Convert.ToDateTime("17/04/2017");
-        public static readonly DateTime dtmEARLY_MAY_BANK_HOLIDAY = Convert.ToDateTime("01/05/2017");
-        public static readonly DateTime dtmSPRING_BANK_HOLIDAY = Convert.ToDateTime("29/05/2017");
-        public static readonly DateTime dtmSUMMER_BANK_HOLIDAY = Convert.ToDateTime("28/08/2017");
-        public static readonly DateTime dtmCHRISTMAS_DAY = Convert.ToDateTime("25/12/2017");
-        public static readonly DateTime dtmBOXING_DAY = Convert.ToDateTime("26/12/2017");
-        public static readonly DateTime dtmNEW_YEARS_DAY = Convert.ToDateTime("01/01/2018");
+        public static readonly DateTime dtmGOOD_FRIDAY = DateTime.ParseExact("14/04/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmEASTER_MONDAY = DateTime.ParseExact("17/04/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmEARLY_MAY_BANK_HOLIDAY = DateTime.ParseExact("01/05/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmSPRING_BANK_HOLIDAY = DateTime.ParseExact("29/05/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmSUMMER_BANK_HOLIDAY = DateTime.ParseExact("28/08/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmCHRISTMAS_DAY = DateTime.ParseExact("25/12/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmBOXING_DAY = DateTime.ParseExact("26/12/2017", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmNEW_YEARS_DAY = DateTime.ParseExact("01/01/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
 
-        public static readonly DateTime dtmGOOD_FRIDAY_NEXT_YEAR = Convert.ToDateTime("30/03/2018");
-        public static readonly DateTime dtmEASTER_MONDAY_NEXT_YEAR = Convert.ToDateTime("02/04/2018");
-        public static readonly DateTime dtmEARLY_MAY_BANK_HOLIDAY_NEXT_YEAR = Convert.ToDateTime("07/05/2018");
-        public static readonly DateTime dtmSPRING_BANK_HOLIDAY_NEXT_YEAR = Convert.ToDateTime("28/05/2018");
-        public static readonly DateTime dtmSUMMER_BANK_HOLIDAY_NEXT_YEAR = Convert.ToDateTime("27/08/2018");
-        public static readonly DateTime dtmCHRISTMAS_DAY_NEXT_YEAR = Convert.ToDateTime("25/12/2018");
-        public static readonly DateTime dtmBOXING_DAY_NEXT_YEAR = Convert.ToDateTime("26/12/2018");
-        public static readonly DateTime dtmNEW_YEARS_DAY_NEXT_YEAR = Convert.ToDateTime("01/01/2019");
+        public static readonly DateTime dtmGOOD_FRIDAY_NEXT_YEAR = DateTime.ParseExact("30/03/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmEASTER_MONDAY_NEXT_YEAR = DateTime.ParseExact("02/04/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmEARLY_MAY_BANK_HOLIDAY_NEXT_YEAR = DateTime.ParseExact("07/05/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmSPRING_BANK_HOLIDAY_NEXT_YEAR = DateTime.ParseExact("28/05/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmSUMMER_BANK_HOLIDAY_NEXT_YEAR = DateTime.ParseExact("27/08/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmCHRISTMAS_DAY_NEXT_YEAR = DateTime.ParseExact("25/12/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmBOXING_DAY_NEXT_YEAR = DateTime.ParseExact("26/12/2018", "dd/MM/yyyy", CultureInfo.InvariantCulture);
+        public static readonly DateTime dtmNEW_YEARS_DAY_NEXT_YEAR = DateTime.ParseExact("01/01/2019", "dd/MM/yyyy", CultureInfo.InvariantCulture);
     }
 
 
