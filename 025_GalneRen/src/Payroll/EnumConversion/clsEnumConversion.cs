@@ -725,7 +725,7 @@ namespace GalneRen.Payroll.EnumConversion
         }
         /// <summary>
         /// Increment is counted in the unit named by GetIncrementNameFromPayFrequencyEnum: weeks
-        /// for weekly kinds, months for the rest. Example: Quarterly gives 3 with "Quarter" naming
+        /// for weekly kinds, months for the rest. Example: Quarterly gives 3 with "Month" naming
         /// the interval, HalfYearly gives 6, Annually 12. None and unknown values give 0 and false.
         /// </summary>
         public bool GetIncrementFromPayFrequencyEnum(PayFrequency venmPayFrequency, ref int rintIncrement)
@@ -794,11 +794,11 @@ namespace GalneRen.Payroll.EnumConversion
                     case PayFrequency.PayFrequency4Weekly:
                         return "Week";
                     case PayFrequency.PayFrequencyQuarterly:
-                        return "Quarter";
+                        return "Month";
                     case PayFrequency.PayFrequencyHalfYearly:
-                        return "Half Year";
+                        return "Month";
                     case PayFrequency.PayFrequencyAnnually:
-                        return "Annual";
+                        return "Month";
                     // Any value not listed throws; None is a listed case and returns "None".
                     default:
                         throw new ArgumentNullException("Pay frequency not provided.");
