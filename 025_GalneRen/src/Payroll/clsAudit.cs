@@ -329,6 +329,10 @@ namespace GalneRen.Payroll
 
             try
             {
+                vstrCompanyName = vstrCompanyName.Replace("\\", " ").Replace("/", " ");
+
+                vstrEmployeeName = vstrEmployeeName.Replace("\\", " ").Replace("/", " ");
+
                 if (BuildSubmissionFolderPath(vstrCompanyName,
                                               venmSubCategory,
                                               venmCategory,
@@ -358,8 +362,11 @@ namespace GalneRen.Payroll
                         strNewFilePath = strOldFolderPath + strNewFileName + ".xml";
 
 
-                        //Delete any existing file at the new path.
-                        System.IO.File.Delete(strNewFilePath);
+                        //Delete any existing file at the new path when the old file is present.
+                        if (System.IO.File.Exists(strOldFilePath))
+                        {
+                            System.IO.File.Delete(strNewFilePath);
+                        }
 
                         //Rename the file.
                         System.IO.File.Move(strOldFilePath, strNewFilePath);
@@ -379,9 +386,9 @@ namespace GalneRen.Payroll
                 // The exception cases are recognised by matching message text, which depends on
                 // the framework's English wording. A file that is locked, denied or missing makes
                 // the method return false instead of throwing.
-                if (ex.Message.Contains("The process cannot access the file"))
+                if (ex.Message.Contains("The process cannot access the file") || ex is FileNotFoundException || ex is DirectoryNotFoundException)
                 {
-                    //The file is currently in use, the rename is skipped.
+                    //The file is currently in use or does not exist, the rename is skipped.
                     blnReturn = false;
                 }
                 else
