@@ -251,9 +251,9 @@ namespace GalneRen.Generic
             try
             {
                 // This truncates toward zero rather than rounding. For example, 12.349 becomes
-                // 12.34 and -1.239 becomes -1.23. Binary doubles can make a value like 0.29 × 100
-                // land just under 29, which gives 0.28.
-                dblRoundDown = Math.Truncate(dblNumberToRound * 100) / 100;
+                // 12.34 and -1.239 becomes -1.23. The sum is done in decimal so that a value like
+                // 0.29 stays 0.29.
+                dblRoundDown = (double)(Math.Truncate((decimal)dblNumberToRound * 100) / 100);
             }
             catch (Exception e)
             {
@@ -481,7 +481,7 @@ namespace GalneRen.Payroll.Validate
                 // The input is upper-cased first, so lower-case postcodes can match. The pattern
                 // needs one space between the outward and inward parts. The [A-Z-[QVX]] classes
                 // use .NET character-class subtraction to leave out the listed letters.
-                blnValid = Regex.IsMatch(vstrPostcode.ToUpper(), @"(GIR 0AA)|((([A-Z-[QVX]][0-9][0-9]?)|(([A-Z-[QVX]][A-Z-[IJZ]][0-9][0-9]?)|(([A-Z-[QVX]][0-9][A-HJKSTUW])|([A-Z-[QVX]][A-Z-[IJZ]][0-9][ABEHMNPRVWXY])))) [0-9][A-Z-[CIKMOV]]{2})");
+                blnValid = Regex.IsMatch(vstrPostcode.Trim().ToUpper(), @"^((GIR 0AA)|((([A-Z-[QVX]][0-9][0-9]?)|(([A-Z-[QVX]][A-Z-[IJZ]][0-9][0-9]?)|(([A-Z-[QVX]][0-9][A-HJKSTUW])|([A-Z-[QVX]][A-Z-[IJZ]][0-9][ABEHMNPRVWXY])))) [0-9][A-Z-[CIKMOV]]{2}))$");
             }
             catch (Exception e)
             {
