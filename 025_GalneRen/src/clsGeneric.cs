@@ -33,11 +33,11 @@ namespace GalneRen
                     04 January 2011	    17.5%	20%
                  */
 
-                if (dtmVATApplicableDate >= new DateTime(2008, 12, 1) && dtmVATApplicableDate <= new DateTime(2009, 12, 31))
+                if (dtmVATApplicableDate >= new DateTime(2008, 12, 1) && dtmVATApplicableDate < new DateTime(2010, 1, 1))
                 {
                     dblVATPercent = 15;
                 }
-                else if (dtmVATApplicableDate >= new DateTime(2010, 1, 1) && dtmVATApplicableDate <= new DateTime(2011, 1, 3))
+                else if (dtmVATApplicableDate >= new DateTime(2010, 1, 1) && dtmVATApplicableDate < new DateTime(2011, 1, 4))
                 {
                     dblVATPercent = 17.5;
                 }
