@@ -468,12 +468,12 @@ namespace OBROTOR
             try
             {
                 //If the invoice date falls between 2008-12-01 and 2009-12-31, use 15%...
-                if (vdtmInvoiceDate >= new DateTime(2008, 12, 1) && vdtmInvoiceDate <= new DateTime(2009, 12, 31))
+                if (vdtmInvoiceDate >= new DateTime(2008, 12, 1) && vdtmInvoiceDate < new DateTime(2010, 1, 1))
                 {
                     rdblVATRate = 15;
                 }
                 //Else if the invoice date falls between 2010-01-01 and 2011-01-03, use 17.5%...
-                else if (vdtmInvoiceDate >= new DateTime(2010, 1, 1) && vdtmInvoiceDate <= new DateTime(2011, 1, 3))
+                else if (vdtmInvoiceDate >= new DateTime(2010, 1, 1) && vdtmInvoiceDate < new DateTime(2011, 1, 4))
                 {
                     rdblVATRate = 17.5;
                 }

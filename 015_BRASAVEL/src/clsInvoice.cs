@@ -612,13 +612,13 @@ namespace BRASAVEL
             try
             {
                 //01-12-2008 to 31-12-2009
-                if (vdtmInvoiceDate >= new DateTime(2008, 12, 1) && vdtmInvoiceDate <= new DateTime(2009, 12, 31))
+                if (vdtmInvoiceDate >= new DateTime(2008, 12, 1) && vdtmInvoiceDate < new DateTime(2010, 1, 1))
                 {
                     rdblVATRate = 15;
                 }
 
                 //01-01-2010 to 03-01-2011
-                else if (vdtmInvoiceDate >= new DateTime(2010, 1, 1) && vdtmInvoiceDate <= new DateTime(2011, 1, 3))
+                else if (vdtmInvoiceDate >= new DateTime(2010, 1, 1) && vdtmInvoiceDate < new DateTime(2011, 1, 4))
                 {
                     rdblVATRate = 17.5;
                 }
