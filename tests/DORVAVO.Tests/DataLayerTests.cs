@@ -3,6 +3,7 @@ using System.Data;
 using System.Data.SqlClient;
 using DORVAVO;
 using DORVAVO.Datasets.Standard;
+using DORVAVO.Lists.Table;
 using Xunit;
 
 namespace DORVAVO.Tests
@@ -62,6 +63,34 @@ namespace DORVAVO.Tests
             Assert.Equal("@lngPK", cmd.Parameters[0].ParameterName);
             Assert.Equal(SqlDbType.Int, cmd.Parameters[0].SqlDbType);
             Assert.Equal(42, cmd.Parameters[0].Value);
+        }
+
+        [Fact]
+        public void VariantParameter_ObjectOverloadSendsEachTextFieldFromItsOwnField()
+        {
+            Variant objVariant = new Variant
+            {
+                strVPFileLocation = @"C:\VP", strBatchLockedUser = "jsmith", strBatchPath = @"C:\Batch",
+                strImportFilePath = @"C:\Import", strPaySSFilePath = @"C:\PaySS", strCSVEmployeeImportPath = @"C:\EmpCSV",
+                strCSVCompanyExportPath = @"C:\CoCSV", strCompanyName = "Acme Ltd", strTelephoneNumber = "01632 960000",
+                strRenewWebsite = "renew.example", strOrderformWebsite = "order.example", strBulletinWebsite = "bulletin.example"
+            };
+            SqlCommand cmd = new SqlCommand();
+
+            Assert.True(new clsDALVariantParameter().SetParameter(ref cmd, objVariant, clsEnum.enmSQLOperation.Insert));
+
+            Assert.Equal(@"C:\VP", cmd.Parameters["@strVPFileLocation"].Value);
+            Assert.Equal("jsmith", cmd.Parameters["@strBatchLockedUser"].Value);
+            Assert.Equal(@"C:\Batch", cmd.Parameters["@strBatchPath"].Value);
+            Assert.Equal(@"C:\Import", cmd.Parameters["@strImportFilePath"].Value);
+            Assert.Equal(@"C:\PaySS", cmd.Parameters["@strPaySSFilePath"].Value);
+            Assert.Equal(@"C:\EmpCSV", cmd.Parameters["@strCSVEmployeeImportPath"].Value);
+            Assert.Equal(@"C:\CoCSV", cmd.Parameters["@strCSVCompanyExportPath"].Value);
+            Assert.Equal("Acme Ltd", cmd.Parameters["@strCompanyName"].Value);
+            Assert.Equal("01632 960000", cmd.Parameters["@strTelephoneNumber"].Value);
+            Assert.Equal("renew.example", cmd.Parameters["@strRenewWebsite"].Value);
+            Assert.Equal("order.example", cmd.Parameters["@strOrderformWebsite"].Value);
+            Assert.Equal("bulletin.example", cmd.Parameters["@strBulletinWebsite"].Value);
         }
 
         [Fact]
