@@ -638,7 +638,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
 
-                var lWebResponse = (HttpWebResponse)lWebRequest.GetResponse();
+                using (var lWebResponse = (HttpWebResponse)lWebRequest.GetResponse())
 
                 //means NEST has accepted the file as is; hence returns a acknowledgementID
                 if (lWebResponse.Headers["X-NEST-STATUS"] == "SUCCESS")
