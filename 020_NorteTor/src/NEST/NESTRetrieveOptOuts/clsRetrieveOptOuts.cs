@@ -97,7 +97,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                     clsNestHelper.CreateRequest("GET", strQuery, ref strXMLRequest, ref httpWReq, ref Data, ref encoding, vstrAuthEncString);
 
                     //recieve the response from NEST and assigns the type of response to the objNestResponse. if it is a failed response it will generate an exception
-                    HttpWebResponse httpWResp = (HttpWebResponse)httpWReq.GetResponse();
+                    using (HttpWebResponse httpWResp = (HttpWebResponse)httpWReq.GetResponse())
 
                     // Every status branch checks the X-NEST-STATUS header for exact,
                     // case-sensitive values. A response with any other value falls through with
