@@ -138,7 +138,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                 perrors == SslPolicyErrors.None;
                         };
 
-                    webResponse = (HttpWebResponse)requestPost.GetResponse();
+                    using (webResponse = (HttpWebResponse)requestPost.GetResponse())
 
                     // Only "SUCCESS", "FAILED" and "acct_locked" are handled; any other header
                     // value leaves flag as set by the employer-reference lookup (true), so the
