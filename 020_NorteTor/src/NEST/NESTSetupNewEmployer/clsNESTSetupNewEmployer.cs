@@ -629,8 +629,8 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     stream.Write(zipbytes, 0, zipbytes.Length);
                 }
 
-                HttpWebResponse objResponse =
-                    (HttpWebResponse)objRequest.GetResponse();
+                using (HttpWebResponse objResponse =
+                    (HttpWebResponse)objRequest.GetResponse())
 
                 // Only the X-NEST-STATUS values "SUCCESS", "FAILED" and "acct_locked" are handled.
                 // Any other value leaves bReturn true and records no transaction.
