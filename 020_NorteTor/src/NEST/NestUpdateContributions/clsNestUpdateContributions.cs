@@ -603,6 +603,8 @@ namespace NorteTor.NEST.NestUpdateContributions
                 HttpWebResponse objResponse = (HttpWebResponse)request.GetResponse();
                 clsNestHelper.OutputDebugXML(objResponse.ToString());
 
+                using (objResponse)
+
                 // Header values are compared exactly and are case-sensitive. Any other value
                 // leaves blnSucess as set by GetNESTURI, with no message added.
                 if (objResponse.Headers["X-NEST-STATUS"] == "SUCCESS")
