@@ -89,7 +89,7 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     // certificate only when there are no SSL policy errors, and it affects every
                     // other request the process makes after this point.
                     ServicePointManager.ServerCertificateValidationCallback = (sender, certificate, chain, sslPolicyErrors) => sslPolicyErrors == System.Net.Security.SslPolicyErrors.None;
-                    HttpWebResponse HTTPWResponse = (HttpWebResponse)objHTTPWebRequest.GetResponse();
+                    using (HttpWebResponse HTTPWResponse = (HttpWebResponse)objHTTPWebRequest.GetResponse())
                     // Only the literal header values "SUCCESS", "FAILED" and "acct_locked" are
                     // handled; any other status leaves blnResult true and records no transaction,
                     // so the caller sees success with nothing logged.
