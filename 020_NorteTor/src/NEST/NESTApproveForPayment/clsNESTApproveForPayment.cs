@@ -516,7 +516,7 @@ namespace NorteTor.NEST.NESTApproveForPayment
                     // The status string passed on is the header value FAILED.
                     // ProcessApproveForPaymentResponse selects its Rejected branch from that
                     // value.
-                    blnSuccess = ProcessApproveForPaymentResponse(response,
+                    blnSuccess = ProcessApproveForPaymentResponse(new System.Xml.Serialization.XmlSerializer(typeof(NorteTor.NEST.NESTApproveForPaymentsResponse.ApproveForPaymentResponse)).Deserialize(response.GetResponseStream()),
                        response.Headers["X-NEST-STATUS"],
                        System.Convert.ToInt32(response.Headers["X-ACKID"]),
                        lngPKNestTransaction,
