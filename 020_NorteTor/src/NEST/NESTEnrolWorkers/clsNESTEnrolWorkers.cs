@@ -719,10 +719,10 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 {
                     NorteTor.NEST.clsNestHelper.clsNestHelper.OutputDebugXML(lstrRequestXML);
                     // On FAILED the transaction is recorded with le_pk, which is always 0, in
-                    // place of the tax period. The raw HttpWebResponse is then passed where
-                    // ProcessEnrolWorkerResponse expects an upload response object.
+                    // place of the tax period. The response body is then decoded as the upload
+                    // response object that ProcessEnrolWorkerResponse expects.
                     clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
-                    blnReturnValue = ProcessEnrolWorkerResponse(lWebResponse, lWebResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), lngPKNestTransaction, lstrRequestXML, ref rlsBLLError);
+                    blnReturnValue = ProcessEnrolWorkerResponse(new XmlSerializer(typeof(NorteTor.NEST.NESTEnrolWorkersResponse.EnrolWorkersResponse)).Deserialize(lWebResponse.GetResponseStream()), lWebResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), lngPKNestTransaction, lstrRequestXML, ref rlsBLLError);
 
                 }
                 else if (lWebResponse.Headers["X-NEST-STATUS"] == "acct_locked")
