@@ -704,10 +704,9 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                 {
                     objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer,
                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
-                    // On FAILED the raw HTTP response object is passed where the other caller
-                    // passes a deserialised SetUpNewEmployerResponse, and the request XML is
-                    // passed as the message text.
-                    bReturn = ProcessSetupNewEmployerResponse(objResponse, objResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(objResponse.Headers["X-ACKID"]), intNestTransactionID, xmlSerializedString, ref rlsBLLError);
+                    // On FAILED the response body is decoded as a SetUpNewEmployerResponse, as
+                    // the other caller passes, and the request XML is passed as the message text.
+                    bReturn = ProcessSetupNewEmployerResponse(new XmlSerializer(typeof(SetUpNewEmployerResponse)).Deserialize(objResponse.GetResponseStream()), objResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(objResponse.Headers["X-ACKID"]), intNestTransactionID, xmlSerializedString, ref rlsBLLError);
                 }
                 else if (objResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                 {
