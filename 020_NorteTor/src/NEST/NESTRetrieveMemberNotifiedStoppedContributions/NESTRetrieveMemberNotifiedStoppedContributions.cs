@@ -148,17 +148,15 @@ namespace NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributions
                     }
                     else if (HTTPWResponse.Headers["X-NEST-STATUS"] == "FAILED")
                     {
-                        // This branch and the account-locked branch pass the raw HttpWebResponse,
-                        // not a deserialised response object, so
-                        // ProcessRetrieveStoppedContributionsResponse must not treat it as a
-                        // parsed body on the FAILED path unless that changes too.
+                        // The response body is decoded as the response object that
+                        // ProcessRetrieveStoppedContributionsResponse casts to.
                         objNestHelper.InsertNestTransaction(HTTPWResponse, vlngPKCompany, 8, (Int32)GalneRen.Pensions.Enums.NESTSubmissionStatus.Pending, ref lngnNestTransaction, lngEmployerNumber, 0, strCorrelationEncryptionKey, ref rlsBLLError);
                         // The response object and the status string are passed where the callee
                         // expects the upload object and the status, but the correlation key is
                         // passed in the XML slot. On the success path the XML and key arrive in
                         // the other order, so the callee sees different data depending on which
                         // branch called it.
-                        blnResult = ProcessRetrieveStoppedContributionsResponse(HTTPWResponse, HTTPWResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(HTTPWResponse.Headers["X-ACKID"]), lngnNestTransaction, vlngPKCompany, strCorrelationEncryptionKey, ref rlsBLLError);
+                        blnResult = ProcessRetrieveStoppedContributionsResponse(new XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveMemberNotifiedStoppedContributionsResponse.RetrieveMemberNotifiedStoppedContributionsResponse)).Deserialize(HTTPWResponse.GetResponseStream()), HTTPWResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(HTTPWResponse.Headers["X-ACKID"]), lngnNestTransaction, vlngPKCompany, strCorrelationEncryptionKey, ref rlsBLLError);
                     }
                     else if (HTTPWResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
