@@ -649,11 +649,16 @@ namespace NorteTor.NEST.NestUpdateContributions
                             //Get the full submission success/error response
                             XmlSerializer objUpdateContributionsSerializer = new XmlSerializer(typeof(UpdateContributionsResponse));
 
-                            cNestHelper.GetResponse( rsResult, ref rsResult, ref rsObjReponse, ref expectedResponse, vstrAuthEncString, objUpdateContributionsSerializer, intPKNestTransaction,ref strDebugInfo, ref rlsBLLError);
+                            if (cNestHelper.GetResponse( rsResult, ref rsResult, ref rsObjReponse, ref expectedResponse, vstrAuthEncString, objUpdateContributionsSerializer, intPKNestTransaction,ref strDebugInfo, ref rlsBLLError))
+                            {
+                                clsNestHelper.OutputDebugXML(strDebugInfo);
 
-                            clsNestHelper.OutputDebugXML(strDebugInfo);
-
-                            blnSucess = ProcessUpdateContributionsResponse(rsObjReponse, expectedResponse, intAckID, intPKNestTransaction, strDebugInfo, ref rlsBLLError);
+                                blnSucess = ProcessUpdateContributionsResponse(rsObjReponse, expectedResponse, intAckID, intPKNestTransaction, strDebugInfo, ref rlsBLLError);
+                            }
+                            else
+                            {
+                                blnSucess = false;
+                            }
                         }
                         else
                         {
