@@ -1,10 +1,13 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using System.Net;
 using System.Linq;
 using System.Reflection;
 using System.Xml;
 using System.Xml.Linq;
 using System.Xml.Serialization;
+using BRASAVEL;
 using DORVAVO.Datasets.Extended;
 using GalneRen.Pensions.Enums;
 using NorteTor.PensionSync;
@@ -105,6 +108,26 @@ namespace NorteTor.Tests
             // The same document read back as the worker instruction reply is read.
             PAPDISDocumentType objRead = (PAPDISDocumentType)new XmlSerializer(typeof(PAPDISDocumentType)).Deserialize(new StringReader(strXML));
             Assert.Equal(new DateTime(2018, 6, 20), objRead.PensionProvider.Employers[0].PayrollPeriod.Employees[1].Exit.ExitDate);
+        }
+
+        [Fact]
+        public void JobStatusRequestThatFailsReturnsFalseWithTheRequestError()
+        {
+            // Nothing listens on port 9, so the status request fails as on a network error.
+            IWebProxy objProxy = WebRequest.DefaultWebProxy;
+            WebRequest.DefaultWebProxy = new WebProxy("http://127.0.0.1:9");
+            try
+            {
+                int intPercentageComplete = 0;
+                List<clsBLLMessage> lsMessages = new List<clsBLLMessage>();
+
+                Assert.False(new clsPensionSync().GetPensionSyncJobStatus(1, "job-1", ref intPercentageComplete, ref lsMessages));
+                Assert.Equal("Job ID: job-1", Assert.Single(lsMessages).MessageLocation);
+            }
+            finally
+            {
+                WebRequest.DefaultWebProxy = objProxy;
+            }
         }
     }
 }
