@@ -388,8 +388,13 @@ namespace NorteTor.PensionSync
                             // below all use that key.
                             blnSuccess = SavePensionSyncTransaction(vintPKCompany, ref rintPKPensionSyncTransaction, ref drPensionSyncTransaction, ref rlsBLLError);
 
-                            // Each of these calls overwrites blnSuccess, so an earlier failure is
-                            // lost. The value returned in the end comes only from the final
+                            if (!blnSuccess)
+                            {
+                                return false;
+                            }
+
+                            // A failure in any of the steps below is kept, so the value returned
+                            // in the end is false if any of them failed, including the final
                             // UpdatePensionSyncTransaction.
                             blnSuccess = SetLeaverSubmissionTransactionId(rintPKPensionSyncTransaction, tblPapdis, ref rlsBLLError);
 
@@ -414,12 +419,12 @@ namespace NorteTor.PensionSync
   
                             objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPensionSyncsubmissionType, "", vintPayPeriod, GalneRen.Payroll.Enums.SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strXML, ref strXMLFileName, ref lsSharedMessage);
 
-                            blnSuccess = clsBLLMessage.ConvertSharedMessageToBLLMessage(lsSharedMessage, ref rlsBLLError);
+                            blnSuccess = clsBLLMessage.ConvertSharedMessageToBLLMessage(lsSharedMessage, ref rlsBLLError) && blnSuccess;
 
                             rstrJobId = objResponse.strJobId;
                             drPensionSyncTransaction.strJobId = rstrJobId;
 
-                            blnSuccess = UpdatePensionSyncTransaction(drPensionSyncTransaction, objResponse, ref rlsBLLError);
+                            blnSuccess = UpdatePensionSyncTransaction(drPensionSyncTransaction, objResponse, ref rlsBLLError) && blnSuccess;
                         }
                         else
                         {
