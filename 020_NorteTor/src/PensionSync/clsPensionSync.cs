@@ -115,10 +115,13 @@ namespace NorteTor.PensionSync
 							// The transaction is saved first so that rintPKPensionSyncTransaction
 							// holds its key before the audit entry that refers to it.
 							blnReturn = SavePensionSyncTransaction(vintPKCompany, ref rintPKPensionSyncTransaction, ref drwPensionSyncTransaction, ref rlsBLLError);
+							if (blnReturn == false)
+							{
+								return false;
+							}
 
 							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, PensionSyncSubmissionType.PensionPlaypen, "", 0, SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
-							// This assignment replaces the save result, so a failed save is no
-							// longer visible in blnReturn. Only the later
+							// A failed save has returned above. Only the later
 							// UpdatePensionSyncTransaction result is returned.
 							blnReturn = objBLLMessage.ConvertSharedMessageToBLLMessage(objMessages, ref rlsBLLError);
 
@@ -671,9 +674,12 @@ namespace NorteTor.PensionSync
 							}
 
 							blnReturn = SavePensionSyncTransaction(vintPKCompany, ref rintPKPensionSyncTransaction, ref drwPensionSyncTransaction, ref rlsBLLError);
+							if (blnReturn == false)
+							{
+								return false;
+							}
 
-							// Later assignments to blnReturn replace earlier ones, so a false
-							// result here can be hidden by a later true one.
+							// A false result here is kept by the later assignments to blnReturn.
 							blnReturn = SetLeaverSubmissionTransactionId(rintPKPensionSyncTransaction, vwPapdis, ref rlsBLLError);
 
 							// The from and to periods are both vintPayPeriod, which makes the
@@ -697,14 +703,14 @@ namespace NorteTor.PensionSync
 
 							//Store XML
 							objAudit.StorePensionSyncXML(tblCompany[0].strCompanyName, enmPsSubmissionType, "", vintPayPeriod, SubmissionStatus.Successful, false, rintPKPensionSyncTransaction, strBodyAndUrl, ref strErrorMessage, ref objMessages);
-							blnReturn = objBLLMessage.ConvertSharedMessageToBLLMessage(objMessages, ref rlsBLLError);
+							blnReturn = objBLLMessage.ConvertSharedMessageToBLLMessage(objMessages, ref rlsBLLError) && blnReturn;
 
 
 							rstrJobId = objPsMACResponse.strJobId;
 							drwPensionSyncTransaction.strJobId = rstrJobId;
 							// The job id is written after the save, so it reaches storage only
 							// through this update.
-							blnReturn = UpdatePensionSyncTransaction(drwPensionSyncTransaction, objPsMACResponse, ref rlsBLLError);
+							blnReturn = UpdatePensionSyncTransaction(drwPensionSyncTransaction, objPsMACResponse, ref rlsBLLError) && blnReturn;
 						}
 						else
 						{
