@@ -635,6 +635,7 @@ namespace NorteTor.PensionSync
                 if (objMemberAndContResponse.strStatus == "DeliveryResponseProcessingError" ||
                     objMemberAndContResponse.strStatus == "DeliveryResponseUnavailable")
                 {
+                    objBLLMessage = new clsBLLMessage();
                     objBLLMessage.MessageDescription = objMemberAndContResponse.strStatus;
                     objBLLMessage.MessageLocation = "GetPensionSyncJobStatus";
                     objBLLMessage.MessageType = clsEnum.enmMessageType.Error;
@@ -648,6 +649,7 @@ namespace NorteTor.PensionSync
                     objMemberAndContResponse.strStatus == "AuthorizationPending" || 
                     objMemberAndContResponse.strStatus == "DeliveryResponsePending")
                 {
+                    objBLLMessage = new clsBLLMessage();
                     objBLLMessage.MessageDescription = objMemberAndContResponse.strStatus;
                     objBLLMessage.MessageLocation = "GetPensionSyncJobStatus";
                     objBLLMessage.MessageType = clsEnum.enmMessageType.Success;
