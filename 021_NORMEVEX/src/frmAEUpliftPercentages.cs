@@ -588,7 +588,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtEEPensionContributionFrom.Text);
+                double dblRelief;
+                Double.TryParse(txtEEPensionContributionFrom.Text, out dblRelief);
                 // The n2 format uses the current culture, so values of 1000 or more would gain a
                 // group separator. MaxLength of 5 on the box keeps typed input to values like
                 // "99.99".
@@ -616,7 +617,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtEEPensionContributionTo.Text);
+                double dblRelief;
+                Double.TryParse(txtEEPensionContributionTo.Text, out dblRelief);
                 txtEEPensionContributionTo.Text = String.Format("{0:n2}", dblRelief);
             }
         }
@@ -641,7 +643,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtERPensionContributionFrom.Text);
+                double dblRelief;
+                Double.TryParse(txtERPensionContributionFrom.Text, out dblRelief);
                 txtERPensionContributionFrom.Text = String.Format("{0:n2}", dblRelief);
             }
         }
@@ -666,7 +669,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtERPensionContributionTo.Text);
+                double dblRelief;
+                Double.TryParse(txtERPensionContributionTo.Text, out dblRelief);
                 txtERPensionContributionTo.Text = String.Format("{0:n2}", dblRelief);
             }
         }
