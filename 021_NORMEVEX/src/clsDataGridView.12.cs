@@ -182,9 +182,9 @@ namespace NORMEVEX
 
         public void GoToNextPage()
         {
-            if (objDALActivityFilters.intPageNumber < intTotalNumberOfPages)
+            if (objDALPagingFilters.intPageNumber < intTotalNumberOfPages)
             {
-                objDALActivityFilters.intPageNumber++;
+                objDALPagingFilters.intPageNumber++;
                 this.DisplayNewPage();
             }
         }
