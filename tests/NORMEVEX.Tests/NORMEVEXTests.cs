@@ -1,9 +1,11 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using NORMEVEX;
 using NORMEVEX.Email;
+using DORVAVO.Datasets.Extended;
 using PdfSharp.Pdf;
 using PdfSharp.Pdf.IO;
 using Xunit;
@@ -43,6 +45,64 @@ namespace NORMEVEX.Tests
                 Assert.True(btnSave.Enabled);
                 Assert.False(btnClose.Enabled);
             }
+        }
+
+        private class HeaderClickGrid : DataGridView
+        {
+            public void ClickHeader(int intColumnIndex)
+            {
+                OnColumnHeaderMouseClick(new DataGridViewCellMouseEventArgs(intColumnIndex, -1, 0, 0, new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)));
+            }
+        }
+
+        [Fact]
+        public void SelectColumnHeaderClick_GridFilledTwice_TicksEveryRow()
+        {
+            using (Form frm = new Form())
+            {
+                HeaderClickGrid dgvUplift = new HeaderClickGrid { MultiSelect = true, AllowUserToAddRows = false, Width = 800 };
+                frm.Controls.Add(dgvUplift);
+                var dtUplift = new dstxEmployeePensionFundByPensionFundAndUpliftState.spxSelectEmployeePensionFundByPensionFundAndUpliftStateDataTable();
+                dtUplift.Rows.Add("Ann Smith", 3.0, 3.0, 0.0, 0.0, true, 1);
+                dtUplift.Rows.Add("Bob Jones", 3.0, 3.0, 0.0, 0.0, true, 1);
+
+                // As the uplift form does: a new helper for each fill of the same grid.
+                for (int intFill = 0; intFill < 2; intFill++)
+                {
+                    clsDataGridView objGrid = new clsDataGridView { dgvControl = dgvUplift };
+                    objGrid.PopulateEmployeesRequiringUpliftDataGrid(objGrid, dtUplift);
+                }
+                dgvUplift.ClickHeader(dgvUplift.Columns["colSelect"].Index);
+
+                Assert.All(dgvUplift.Rows.Cast<DataGridViewRow>(), r => Assert.True((bool)r.Cells["colSelect"].Value));
+            }
+        }
+
+        [Fact]
+        public void PensionRateBox_LeftHoldingOnlyADecimalPoint_ShowsZero()
+        {
+            using (frmUpdateEmployeePensionFund frm = new frmUpdateEmployeePensionFund(new List<int>()))
+            {
+                TextBox txtEE = (TextBox)frm.Controls.Find("txtEEPercentage", true).Single();
+                TextBox txtER = (TextBox)frm.Controls.Find("txtERPercentage", true).Single();
+                frm.ActiveControl = txtEE;
+                txtEE.Text = ".";
+
+                frm.ActiveControl = txtER;
+
+                Assert.Equal("0.00", txtEE.Text);
+            }
+        }
+
+        [Fact]
+        public void PopulateCountries_ListsTheCountriesFromCambodiaToCocos()
+        {
+            clsComboBox objCombo = new clsComboBox { cboControl = new ComboBox() };
+
+            objCombo.PopulateCountries(objCombo);
+
+            Assert.Contains("Canada", objCombo.cboControl.Items.Cast<string>());
+            Assert.Contains("China", objCombo.cboControl.Items.Cast<string>());
         }
 
         [Fact]
