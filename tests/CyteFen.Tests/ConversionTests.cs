@@ -25,5 +25,18 @@ namespace CyteFen.Tests
             // A decimal property fills the double column of the same name.
             Assert.Equal(21000.5, drEmployee.dblSalary);
         }
+
+        [Fact]
+        public void APortalEmployeeIsCopiedIntoNullCells()
+        {
+            dstEmployee.tblEmployeeDataTable dtEmployee = new dstEmployee.tblEmployeeDataTable();
+            dstEmployee.tblEmployeeRow drEmployee = (dstEmployee.tblEmployeeRow)dtEmployee.NewRow();
+            Employee objEmployee = new Employee { strSurname = "Smith", decSalary = 21000.50m };
+
+            clsConversion.PopulateDataRowFromObject(drEmployee, objEmployee, true);
+
+            Assert.Equal("Smith", drEmployee["strSurname"]);
+            Assert.Equal(21000.5, drEmployee["dblSalary"]);
+        }
     }
 }
