@@ -557,14 +557,14 @@ namespace DraleRix.Generic
             {
                 // The short year comes from subtracting 2000, e.g. 2016 gives "16" and the result
                 // "1617".
-                strLowerTaxYear = (dtmDate.Year - 2000).ToString();
-                strHigherTaxYear = (dtmDate.Year + 1 - 2000).ToString();
+                strLowerTaxYear = (dtmDate.Year - 2000).ToString("00");
+                strHigherTaxYear = (dtmDate.Year + 1 - 2000).ToString("00");
             }
             //otherwise the date used is earlier in the year than the tax year start hence 01/01/2016 will give us 1516
             else
             {
-                strLowerTaxYear = (dtmDate.Year - 1 - 2000).ToString();
-                strHigherTaxYear = (dtmDate.Year - 2000).ToString();
+                strLowerTaxYear = (dtmDate.Year - 1 - 2000).ToString("00");
+                strHigherTaxYear = (dtmDate.Year - 2000).ToString("00");
             }
             return strLowerTaxYear + strHigherTaxYear;
         }
