@@ -32,9 +32,9 @@ namespace GalneRen.Payroll.Constants
         public const string strDuchess = "Duchess";
 
         /// <summary>
-        /// Stored and compared as the exact text "Price".
+        /// Stored and compared as the exact text "Prince".
         /// </summary>
-        public const string strPrince = "Price";
+        public const string strPrince = "Prince";
 
         public const string strPrincess = "Princess";
 
