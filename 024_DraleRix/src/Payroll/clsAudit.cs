@@ -206,6 +206,8 @@ namespace DraleRix.Payroll
             clsEnumConversion objEnumConversion = new clsEnumConversion();
             try
             {
+                vstrCompanyName = vstrCompanyName.Replace("\\", " ").Replace("/", " ");
+                vstrEmployeeName = vstrEmployeeName.Replace("\\", " ").Replace("/", " ");
                 if (BuildSubmissionFolderPath(vstrCompanyName, venmSubCategory, venmCategory, vstrSubmissionMessageName, ref strFolderPath))
                 {
                     if (BuildSubmissionFilename(vstrCompanyName, vstrEmployeeName, venmSubCategory, venmCategory, SubmissionStatus.Unsubmitted, vstrPayFrequencyInitial, vintPayPeriod, vintSubmissionID, ref strOldSubmissionFilename))
