@@ -43,12 +43,12 @@ namespace GalneRen.Payroll
             /// <summary>
             /// Start date of the tax year (NOT section) as a date
             /// </summary>
-            public static readonly DateTime dtmTaxYearStart = Convert.ToDateTime(strTaxYearStart);
+            public static readonly DateTime dtmTaxYearStart = DateTime.ParseExact(strTaxYearStart, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture);
 
             /// <summary>
             /// End date of the tax year (NOT section)
             /// </summary>
-            public static readonly DateTime dtmTaxYearEnd = Convert.ToDateTime(strTaxYearEnd);
+            public static readonly DateTime dtmTaxYearEnd = DateTime.ParseExact(strTaxYearEnd, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture);
         }
         
         /// <summary>
