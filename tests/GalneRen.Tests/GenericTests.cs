@@ -56,5 +56,72 @@ namespace GalneRen.Tests
                 File.Delete(strPath);
             }
         }
+
+        [Fact]
+        public void TaxYearCodeIsFourDigitsForATaxYearBefore2010()
+        {
+            Assert.Equal("0708", new clsDate().GetTaxYearFromDate(new DateTime(2007, 6, 1)));
+        }
+
+        [Fact]
+        public void TaxYearAndBankHolidayDatesDoNotDependOnTheCulture()
+        {
+            // The dates are static fields, so they are read in a new domain that touches the
+            // classes first under a month-first culture.
+            AppDomain objDomain = AppDomain.CreateDomain("MonthFirstCulture", null, AppDomain.CurrentDomain.SetupInformation);
+            try
+            {
+                objDomain.DoCallBack(ReadDatesUnderMonthFirstCulture);
+
+                Assert.Equal(new DateTime(2017, 4, 6), (DateTime)objDomain.GetData("TaxYearStart"));
+                Assert.Equal(new DateTime(2018, 4, 5), (DateTime)objDomain.GetData("TaxYearEnd"));
+                Assert.Equal(new DateTime(2017, 5, 1), (DateTime)objDomain.GetData("EarlyMayBankHoliday"));
+            }
+            finally
+            {
+                AppDomain.Unload(objDomain);
+            }
+        }
+
+        private static void ReadDatesUnderMonthFirstCulture()
+        {
+            System.Globalization.CultureInfo objCulture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("en-US");
+            try
+            {
+                ReadDates();
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = objCulture;
+            }
+        }
+
+        // Not inlined, so that the classes are first read after the culture is set.
+        [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+        private static void ReadDates()
+        {
+            AppDomain.CurrentDomain.SetData("TaxYearStart", clsConstTaxYear.clsDates.dtmTaxYearStart);
+            AppDomain.CurrentDomain.SetData("TaxYearEnd", clsConstTaxYear.clsDates.dtmTaxYearEnd);
+            AppDomain.CurrentDomain.SetData("EarlyMayBankHoliday", GalneRen.Payroll.Calendar.Constants.BankHoliday.dtmEARLY_MAY_BANK_HOLIDAY);
+        }
+
+        [Fact]
+        public void PostcodeWithExtraCharactersIsNotValid()
+        {
+            GalneRen.Payroll.Validate.clsValidate objValidate = new GalneRen.Payroll.Validate.clsValidate();
+
+            Assert.True(objValidate.ValidPostCode("sw1a 1aa"));
+            Assert.True(objValidate.ValidPostCode("M1 1AE "));
+            Assert.False(objValidate.ValidPostCode("XSW1A 1AA"));
+            Assert.False(objValidate.ValidPostCode("SW1A 1AAX"));
+        }
+
+        [Fact]
+        public void RoundDownToNearestPennyKeepsAWholePennyAmount()
+        {
+            Assert.Equal(0.29, clsMath.RoundDownToNearestPenny(0.29));
+            Assert.Equal(12.34, clsMath.RoundDownToNearestPenny(12.349));
+        }
     }
 }
