@@ -66,5 +66,30 @@ namespace GalneRen.Tests
             Assert.Equal(ReportType.All, enmType);
             Assert.False(objConversion.GetReportTypeEnumFromConstant("All", ref enmType));
         }
+
+        [Fact]
+        public void InvoiceMethodDirectDebitConvertsBothWays()
+        {
+            GalneRen.Invoicing.EnumConversion.clsEnumConversion objConversion = new GalneRen.Invoicing.EnumConversion.clsEnumConversion();
+            string strText = "";
+            GalneRen.Invoicing.Enums.InvoiceMethod enmBack = GalneRen.Invoicing.Enums.InvoiceMethod.None;
+
+            Assert.True(objConversion.GetInvoiceMethodConstantFromEnum(GalneRen.Invoicing.Enums.InvoiceMethod.DirectDebit, ref strText));
+            Assert.True(objConversion.GetInvoiceMethodEnumFromConstant(strText, ref enmBack));
+            Assert.Equal(GalneRen.Invoicing.Enums.InvoiceMethod.DirectDebit, enmBack);
+        }
+
+        [Fact]
+        public void MonthlyAndLongerIncrementsAreCountedInMonths()
+        {
+            PayrollConversion objConversion = new PayrollConversion();
+            int intIncrement = 0;
+
+            Assert.True(objConversion.GetIncrementFromPayFrequencyEnum(PayFrequency.PayFrequencyQuarterly, ref intIncrement));
+            Assert.Equal(3, intIncrement);
+            Assert.Equal("Month", PayrollConversion.GetIncrementNameFromPayFrequencyEnum(PayFrequency.PayFrequencyQuarterly));
+            Assert.Equal("Month", PayrollConversion.GetIncrementNameFromPayFrequencyEnum(PayFrequency.PayFrequencyHalfYearly));
+            Assert.Equal("Month", PayrollConversion.GetIncrementNameFromPayFrequencyEnum(PayFrequency.PayFrequencyAnnually));
+        }
     }
 }

@@ -1,5 +1,7 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using GalneRen.AutoEnrolment.Enums;
 using GalneRen.Generic;
 using GalneRen.Payroll;
 using Xunit;
@@ -122,6 +124,55 @@ namespace GalneRen.Tests
         {
             Assert.Equal(0.29, clsMath.RoundDownToNearestPenny(0.29));
             Assert.Equal(12.34, clsMath.RoundDownToNearestPenny(12.349));
+        }
+
+        [Fact]
+        public void PensionRatesGiveTheEmployeeTheLargerStatutoryShare()
+        {
+            GalneRen.Pensions.Functions.clsPension objPension = new GalneRen.Pensions.Functions.clsPension();
+            double dblEE = 0;
+            double dblER = 0;
+
+            objPension.GetContributionRates(new DateTime(2018, 4, 6), PensionCalculationOperation.Employee, ref dblEE, ref dblER);
+            Assert.Equal(new[] { 3.0, 2.0 }, new[] { dblEE, dblER });
+            objPension.GetContributionRates(new DateTime(2019, 4, 6), PensionCalculationOperation.Employee, ref dblEE, ref dblER);
+            Assert.Equal(new[] { 5.0, 3.0 }, new[] { dblEE, dblER });
+            objPension.GetContributionRates(new DateTime(2019, 4, 6), PensionCalculationOperation.BasicRateTaxRelief, ref dblEE, ref dblER);
+            Assert.Equal(new[] { 4.0, 3.0 }, new[] { dblEE, dblER });
+        }
+
+        [Fact]
+        public void VATBandsIncludeTheWholeOfTheirLastDay()
+        {
+            Assert.Equal(15, clsGeneric.GetVATPercentageByDate(new DateTime(2009, 12, 31, 14, 30, 0)));
+            Assert.Equal(17.5, clsGeneric.GetVATPercentageByDate(new DateTime(2011, 1, 3, 9, 0, 0)));
+        }
+
+        [Fact]
+        public void CompanySettingUpdateIsKeyedOnTheCompany()
+        {
+            Assert.Equal("Update tblCompany Set strName = 'A' Where lngWPKCompany = 7",
+                clsString.GetUpdateString("CompanySetting", "strName", "A", 7, "System.String", "lngWPK"));
+        }
+
+        [Fact]
+        public void AppendedTextGoesOnItsOwnLine()
+        {
+            string strDirectory = Guid.NewGuid().ToString();
+            List<clsMessage> lsMessage = new List<clsMessage>();
+            try
+            {
+                clsIO.SaveTextFile(strDirectory, "a.csv", "Header", false, ref lsMessage);
+                clsIO.SaveTextFile(strDirectory, "a.csv", "Row1", true, ref lsMessage);
+                clsIO.SaveTextFile(strDirectory, "a.csv", "Row2", true, ref lsMessage);
+
+                Assert.Equal("Header" + Environment.NewLine + "Row1" + Environment.NewLine + "Row2" + Environment.NewLine,
+                    File.ReadAllText(Path.Combine(strDirectory, "a.csv")));
+            }
+            finally
+            {
+                Directory.Delete(strDirectory, true);
+            }
         }
     }
 }
