@@ -349,7 +349,7 @@ namespace NORMEVEX
                 }
                 else
                 {
-                    pnlEmployeesUplifted.Visible = false;
+                    pnlEmployeesUplifted.Visible = true;
 
                     dgvEmployeesRequiringUplift.Visible = true;
                     dgvEmployeesRequiringUplift.BringToFront();
@@ -588,7 +588,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtEEPensionContributionFrom.Text);
+                double dblRelief;
+                Double.TryParse(txtEEPensionContributionFrom.Text, out dblRelief);
                 // The n2 format uses the current culture, so values of 1000 or more would gain a
                 // group separator. MaxLength of 5 on the box keeps typed input to values like
                 // "99.99".
@@ -616,7 +617,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtEEPensionContributionTo.Text);
+                double dblRelief;
+                Double.TryParse(txtEEPensionContributionTo.Text, out dblRelief);
                 txtEEPensionContributionTo.Text = String.Format("{0:n2}", dblRelief);
             }
         }
@@ -641,7 +643,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtERPensionContributionFrom.Text);
+                double dblRelief;
+                Double.TryParse(txtERPensionContributionFrom.Text, out dblRelief);
                 txtERPensionContributionFrom.Text = String.Format("{0:n2}", dblRelief);
             }
         }
@@ -666,7 +669,8 @@ namespace NORMEVEX
             }
             else
             {
-                double dblRelief = Convert.ToDouble(txtERPensionContributionTo.Text);
+                double dblRelief;
+                Double.TryParse(txtERPensionContributionTo.Text, out dblRelief);
                 txtERPensionContributionTo.Text = String.Format("{0:n2}", dblRelief);
             }
         }
@@ -702,8 +706,7 @@ namespace NORMEVEX
                 else if (_lngenmUpliftWizardNavigation == GalneRen.AutoEnrolment.Enums.UpliftWizardNavigation.UpliftPensionContribution)
                 {
                     // The write happens before the move, so the labels it sets describe the
-                    // finished update. The grid they read has not yet been reloaded by
-                    // NavigateWizard.
+                    // finished update. The grid they read is reloaded before the labels are set.
                     UpliftPensionContributions(Convert.ToInt32(cboPensionFund.SelectedValue));
                     NavigateWizard(GalneRen.AutoEnrolment.Enums.UpliftWizardNavigation.ViewPensionContribution);
                 }
@@ -900,6 +903,9 @@ namespace NORMEVEX
                     //Uplift pension contributions for employee and employer
                     BRASAVEL.clsEmployeePensionFund.UpdateEmployeePensionContribution(dblEmployeeContributionFrom, dblEmployeeContributionTo, dblEmployerContributionFrom, dblEmployerContributionTo, intPKPensionFund, lngenmAERateUpliftState, ref intRowsAffected);
                 }
+
+                //Reload the grid so the header reflects the pensions still requiring uplift
+                PopulateDGV(intPKPensionFund);
 
                 //Use out parameters from method to set header
                 PopulateLabels(intRowsAffected, lngenmAERateUpliftState);

@@ -557,14 +557,14 @@ namespace DraleRix.Generic
             {
                 // The short year comes from subtracting 2000, e.g. 2016 gives "16" and the result
                 // "1617".
-                strLowerTaxYear = (dtmDate.Year - 2000).ToString();
-                strHigherTaxYear = (dtmDate.Year + 1 - 2000).ToString();
+                strLowerTaxYear = (dtmDate.Year - 2000).ToString("00");
+                strHigherTaxYear = (dtmDate.Year + 1 - 2000).ToString("00");
             }
             //otherwise the date used is earlier in the year than the tax year start hence 01/01/2016 will give us 1516
             else
             {
-                strLowerTaxYear = (dtmDate.Year - 1 - 2000).ToString();
-                strHigherTaxYear = (dtmDate.Year - 2000).ToString();
+                strLowerTaxYear = (dtmDate.Year - 1 - 2000).ToString("00");
+                strHigherTaxYear = (dtmDate.Year - 2000).ToString("00");
             }
             return strLowerTaxYear + strHigherTaxYear;
         }
@@ -644,7 +644,7 @@ namespace DraleRix.Generic
             intReturn = vdtmComparisonDate.Year - vdtmDOB.Year;
 
             //If birthday falls after comparison date, age will actually be one less
-            if (vdtmComparisonDate < new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day))
+            if (vdtmComparisonDate.Month < vdtmDOB.Month || (vdtmComparisonDate.Month == vdtmDOB.Month && vdtmComparisonDate.Day < vdtmDOB.Day))
             {
                 blnBirthDayPassed = false;
                 intReturn = intReturn - 1;
@@ -655,7 +655,7 @@ namespace DraleRix.Generic
             }
             
             //Check we have a valid Day/Month (ie. not 29th Feb)
-            if (IsDateTime(new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day).ToString()))
+            if (vdtmDOB.Day <= DateTime.DaysInMonth(vdtmComparisonDate.Year, vdtmDOB.Month))
             {
                 dtmBirthday = new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day);
             }

@@ -142,14 +142,22 @@ namespace NorteTor.NEST.NESTEnrolWorkers
 
                             objEnrolWorkersRequest.Detail = lsMember.ToArray();
 
+                            string lstrNestEmployerReferenceNumber = "";
+                            nestHelper.GetNESTEmployerReferenceNumber(ref lstrNestEmployerReferenceNumber, drCompany.lngPKCompany, ref rlsBLLError);
+                            objEnrolWorkersRequest.Header = new EWHeaderType { Employer = new EmployerType { NESTEmployerReferenceNumber = lstrNestEmployerReferenceNumber } };
+
                             PayFrequency enmPayFrequency = new PayFrequency();
                             clsLookupPayFrequency.GetEnumFromPK(ref enmPayFrequency, vlngFKLUPayFrequency);
 
-                            // blnReturn starts false and is never set true, so this method returns
-                            // false even after a successful submission.
+                            // blnReturn starts false and is set true only when the submission
+                            // succeeds.
                             if (!SubmitEnrolWorkersXmlToNest(objEnrolWorkersRequest, drCompany.lngPKCompany, vstrAuthEncString, vlngPayPeriod, enmPayFrequency, vblnSupressResponseTime, ref rlsBLLError))
                             {
                                 blnReturn = false;
+                            }
+                            else
+                            {
+                                blnReturn = true;
                             }
                         }
                         else
@@ -277,7 +285,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 else
                 {
                     // When no group is found, Group stays unset, and ValidateMember then
-                    // dereferences Group.
+                    // reports it.
                     blnReturn = false;
                 }
 
@@ -485,7 +493,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
                 // Payment Source
-                if (vobjMember.PaymentSource.PaymentSourceName == "(None)")
+                if (vobjMember.PaymentSource == null || vobjMember.PaymentSource.PaymentSourceName == "(None)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source missing for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
@@ -520,14 +528,14 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
                 // Payment Source
-                if (vobjMember.PaymentSource.ToString().ToLower() == "(none)")
+                if (vobjMember.PaymentSource != null && vobjMember.PaymentSource.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
                 }
 
                 // Group
-                if (vobjMember.Group.ToString().ToLower() == "(none)")
+                if (vobjMember.Group == null || vobjMember.Group.ToString().ToLower() == "(none)")
                 {
                     blnReturn = false;
                     lsBLLMessage.Add(new clsBLLMessage("Employee Validation", "Company: " + drCompany.strCompanyName, "Payment Source not set for employee: " + vobjMember.Forename + " " + vobjMember.Surname, clsEnum.enmMessageType.Error));
@@ -630,7 +638,7 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 }
 
 
-                var lWebResponse = (HttpWebResponse)lWebRequest.GetResponse();
+                using (var lWebResponse = (HttpWebResponse)lWebRequest.GetResponse())
 
                 //means NEST has accepted the file as is; hence returns a acknowledgementID
                 if (lWebResponse.Headers["X-NEST-STATUS"] == "SUCCESS")
@@ -711,10 +719,10 @@ namespace NorteTor.NEST.NESTEnrolWorkers
                 {
                     NorteTor.NEST.clsNestHelper.clsNestHelper.OutputDebugXML(lstrRequestXML);
                     // On FAILED the transaction is recorded with le_pk, which is always 0, in
-                    // place of the tax period. The raw HttpWebResponse is then passed where
-                    // ProcessEnrolWorkerResponse expects an upload response object.
+                    // place of the tax period. The response body is then decoded as the upload
+                    // response object that ProcessEnrolWorkerResponse expects.
                     clsNestHelper.InsertNestTransaction(lWebResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.EnrolWorkers, (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref lngPKNestTransaction, le_pk, venmPayFrequency, lstrRequestXML, ref rlsBLLError);
-                    blnReturnValue = ProcessEnrolWorkerResponse(lWebResponse, lWebResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), lngPKNestTransaction, lstrRequestXML, ref rlsBLLError);
+                    blnReturnValue = ProcessEnrolWorkerResponse(new XmlSerializer(typeof(NorteTor.NEST.NESTEnrolWorkersResponse.EnrolWorkersResponse)).Deserialize(lWebResponse.GetResponseStream()), lWebResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(lWebResponse.Headers["X-ACKID"]), lngPKNestTransaction, lstrRequestXML, ref rlsBLLError);
 
                 }
                 else if (lWebResponse.Headers["X-NEST-STATUS"] == "acct_locked")

@@ -97,7 +97,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                     clsNestHelper.CreateRequest("GET", strQuery, ref strXMLRequest, ref httpWReq, ref Data, ref encoding, vstrAuthEncString);
 
                     //recieve the response from NEST and assigns the type of response to the objNestResponse. if it is a failed response it will generate an exception
-                    HttpWebResponse httpWResp = (HttpWebResponse)httpWReq.GetResponse();
+                    using (HttpWebResponse httpWResp = (HttpWebResponse)httpWReq.GetResponse())
 
                     // Every status branch checks the X-NEST-STATUS header for exact,
                     // case-sensitive values. A response with any other value falls through with
@@ -175,7 +175,7 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
                         //Insert Transaction
                         clsNestHelper.InsertNestTransaction(httpWResp, vlngPKCompany, 5, 4, ref lngPKNestTransaction, lngExpectedCompletionTimeInSeconds, default(GalneRen.Payroll.Enums.PayFrequency), strXMLRequest, ref rlsBLLError);
 
-                        blnSuccess = ProcessRetrieveOptOutsResponse(httpWResp, httpWResp.Headers["X-NEST-STATUS"], Convert.ToInt32(httpWResp.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, strStatusCodeError, ref rlsBLLError);
+                        blnSuccess = ProcessRetrieveOptOutsResponse(new System.Xml.Serialization.XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveOptOutsResponse.RetrieveOptOutsResponse)).Deserialize(httpWResp.GetResponseStream()), httpWResp.Headers["X-NEST-STATUS"], Convert.ToInt32(httpWResp.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, strStatusCodeError, ref rlsBLLError);
                     }
                     else if (httpWResp.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
@@ -209,7 +209,10 @@ namespace NorteTor.NEST.NESTRetrieveOptOuts
 
                     HttpWebResponse response = ex.Response as HttpWebResponse;
                     //insert failed Transaction
-                    clsNestHelper.InsertErrorWebExceptionNestTransaction((int)response.StatusCode, vlngPKCompany, 3, strStatusCodeError, ref rlsBLLError);
+                    if (response != null)
+                    {
+                        clsNestHelper.InsertErrorWebExceptionNestTransaction((int)response.StatusCode, vlngPKCompany, 3, strStatusCodeError, ref rlsBLLError);
+                    }
 
                     blnSuccess = false;
                 }

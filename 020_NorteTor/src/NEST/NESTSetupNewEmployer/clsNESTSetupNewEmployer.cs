@@ -467,6 +467,11 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     bReturn = false;
                 }
 
+                if (drCompany == null)
+                {
+                    return bReturn;
+                }
+
                 objCompany.GetenmPRPDefinitionFromPRPalignedToTaxperiod(ref lngenmPRPDefinition, drCompany.blnPRPalignedToTaxperiod);
                 // The starting slip number is taken from today's date under the chosen pay
                 // frequency. The loop below moves it forward from there.
@@ -624,8 +629,8 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     stream.Write(zipbytes, 0, zipbytes.Length);
                 }
 
-                HttpWebResponse objResponse =
-                    (HttpWebResponse)objRequest.GetResponse();
+                using (HttpWebResponse objResponse =
+                    (HttpWebResponse)objRequest.GetResponse())
 
                 // Only the X-NEST-STATUS values "SUCCESS", "FAILED" and "acct_locked" are handled.
                 // Any other value leaves bReturn true and records no transaction.
@@ -699,10 +704,9 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                 {
                     objNestHelper.InsertNestTransaction(objResponse, vlngPKCompany, (int)GalneRen.Pensions.Enums.NESTSubmissionType.SetUpEmployer,
                        (int)GalneRen.Pensions.Enums.NESTSubmissionStatus.Failed, ref intNestTransactionID, intCompanyPK, 0, xmlSerializedString, ref rlsBLLError);
-                    // On FAILED the raw HTTP response object is passed where the other caller
-                    // passes a deserialised SetUpNewEmployerResponse, and the request XML is
-                    // passed as the message text.
-                    bReturn = ProcessSetupNewEmployerResponse(objResponse, objResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(objResponse.Headers["X-ACKID"]), intNestTransactionID, xmlSerializedString, ref rlsBLLError);
+                    // On FAILED the response body is decoded as a SetUpNewEmployerResponse, as
+                    // the other caller passes, and the request XML is passed as the message text.
+                    bReturn = ProcessSetupNewEmployerResponse(new XmlSerializer(typeof(SetUpNewEmployerResponse)).Deserialize(objResponse.GetResponseStream()), objResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(objResponse.Headers["X-ACKID"]), intNestTransactionID, xmlSerializedString, ref rlsBLLError);
                 }
                 else if (objResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                 {
@@ -736,8 +740,11 @@ namespace NorteTor.NEST.NESTSetupNewEmployer
                     // This branch reads StatusCode from objWebEx.Response. That response is null
                     // when the failure produced no HTTP reply.
                     HttpWebResponse objStatusCodeResponse = objWebEx.Response as HttpWebResponse;
-                    objNestHelper.InsertErrorWebExceptionNestTransaction((int)objStatusCodeResponse.StatusCode, vlngPKCompany, 3,
-                        strNESTStatus, ref rlsBLLError);
+                    if (objStatusCodeResponse != null)
+                    {
+                        objNestHelper.InsertErrorWebExceptionNestTransaction((int)objStatusCodeResponse.StatusCode, vlngPKCompany, 3,
+                            strNESTStatus, ref rlsBLLError);
+                    }
                     bReturn = false;
                 }
             }

@@ -603,6 +603,8 @@ namespace NorteTor.NEST.NestUpdateContributions
                 HttpWebResponse objResponse = (HttpWebResponse)request.GetResponse();
                 clsNestHelper.OutputDebugXML(objResponse.ToString());
 
+                using (objResponse)
+
                 // Header values are compared exactly and are case-sensitive. Any other value
                 // leaves blnSucess as set by GetNESTURI, with no message added.
                 if (objResponse.Headers["X-NEST-STATUS"] == "SUCCESS")
@@ -647,11 +649,16 @@ namespace NorteTor.NEST.NestUpdateContributions
                             //Get the full submission success/error response
                             XmlSerializer objUpdateContributionsSerializer = new XmlSerializer(typeof(UpdateContributionsResponse));
 
-                            cNestHelper.GetResponse( rsResult, ref rsResult, ref rsObjReponse, ref expectedResponse, vstrAuthEncString, objUpdateContributionsSerializer, intPKNestTransaction,ref strDebugInfo, ref rlsBLLError);
+                            if (cNestHelper.GetResponse( rsResult, ref rsResult, ref rsObjReponse, ref expectedResponse, vstrAuthEncString, objUpdateContributionsSerializer, intPKNestTransaction,ref strDebugInfo, ref rlsBLLError))
+                            {
+                                clsNestHelper.OutputDebugXML(strDebugInfo);
 
-                            clsNestHelper.OutputDebugXML(strDebugInfo);
-
-                            blnSucess = ProcessUpdateContributionsResponse(rsObjReponse, expectedResponse, intAckID, intPKNestTransaction, strDebugInfo, ref rlsBLLError);
+                                blnSucess = ProcessUpdateContributionsResponse(rsObjReponse, expectedResponse, intAckID, intPKNestTransaction, strDebugInfo, ref rlsBLLError);
+                            }
+                            else
+                            {
+                                blnSucess = false;
+                            }
                         }
                         else
                         {
@@ -681,7 +688,14 @@ namespace NorteTor.NEST.NestUpdateContributions
 
                     clsNestHelper.OutputDebugXML(strXML);
 
-                    blnSucess = ProcessUpdateContributionsResponse(objResponse,
+                    XmlSerializer objFailedResponseSerializer = new XmlSerializer(typeof(UpdateContributionsResponse));
+                    object objFailedResponse;
+                    using (Stream responseStream = objResponse.GetResponseStream())
+                    {
+                        objFailedResponse = objFailedResponseSerializer.Deserialize(responseStream);
+                    }
+
+                    blnSucess = ProcessUpdateContributionsResponse(objFailedResponse,
                         objResponse.Headers["X-NEST-STATUS"],
                         Convert.ToInt32(objResponse.Headers["X-ACKID"]),
                         intPKNestTransaction, strXML, ref rlsBLLError);
@@ -718,7 +732,10 @@ namespace NorteTor.NEST.NestUpdateContributions
                     cNestHelper.HandleStatusCodeError(ex, strCompanyName, ref strErrorMessage, ref rlsBLLError);
                     HttpWebResponse errorResponse = ex.Response as HttpWebResponse;
 
-                    cNestHelper.InsertErrorWebExceptionNestTransaction((int)errorResponse.StatusCode, vlngPKCompany, 3, strErrorMessage, ref rlsBLLError);
+                    if (errorResponse != null)
+                    {
+                        cNestHelper.InsertErrorWebExceptionNestTransaction((int)errorResponse.StatusCode, vlngPKCompany, 3, strErrorMessage, ref rlsBLLError);
+                    }
                     blnSucess = false;
                 }
             }
