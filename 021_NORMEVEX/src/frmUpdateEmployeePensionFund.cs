@@ -258,20 +258,14 @@ namespace NORMEVEX
             // Under "n2", for example "5" becomes "5.00" and "12.5" becomes "12.50". This raises
             // TextChanged, which marks the form dirty.
             Double Result;
-            if (!Double.TryParse(txtEEPercentage.Text, out Result))
-            {
-                Result = 0;
-            }
+            Double.TryParse(txtEEPercentage.Text, out Result);
             txtEEPercentage.Text = string.Format("{0:n2}", Result);
         }
 
         private void ConvertERPercentageToDouble()
         {
             Double Result;
-            if (!Double.TryParse(txtERPercentage.Text, out Result))
-            {
-                Result = 0;
-            }
+            Double.TryParse(txtERPercentage.Text, out Result);
             txtERPercentage.Text = string.Format("{0:n2}", Result);
         }
 

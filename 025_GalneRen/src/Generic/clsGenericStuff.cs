@@ -377,7 +377,7 @@ namespace GalneRen.Generic
                 if (strTableName == "CompanySetting")
                 {
                     // CompanySetting table is a REC table so use same SQL as a CO table (can only update fields in CompanySetting not in general CompanyRegister so can do safely)
-                    strReturn = "Update tblCompany Set " + strFieldName + " = " + strDataPrefix + strNewValue + strDataSuffix + " Where " + strKeyPrefix + "tblCompany".Substring(3) + " = " + lngPKPrimaryKey;
+                    strReturn = "Update tblCompany Set " + strFieldName + " = " + strDataPrefix + strNewValue + strDataSuffix + " Where " + strKeyPrefix + "Company = " + lngPKPrimaryKey;
                 }
                 else
                 {
