@@ -337,17 +337,23 @@ namespace BRASAVEL
                             , ref int rintPKRowJustInserted
                             , ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow goes straight to the data layer without clsLUTaxYearValidate, so
-            // rlsBLLMessage is left untouched.
+            // SaveRow runs clsLUTaxYearValidate first, which may add entries to
+            // rlsBLLMessage.
             bool blnRtn = true;
             // A key above 0 means an existing row to update. A key of 0 or below means a new row
             // to insert, and its key is returned through rintPKRowJustInserted.
             clsDALLUTaxYear objLUTaxYear = new clsDALLUTaxYear();
+            clsLUTaxYearValidate objLUTaxYearValidate = new clsLUTaxYearValidate();
             try
             {
+                //Validate
+                if (!objLUTaxYearValidate.ValidateLUTaxYear(vdrLUTaxYear, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
                 //Check if row is new or existing
                 //Update or Insert
-                if (vdrLUTaxYear.lngPKLUTaxYear > 0)
+                else if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
                     //Update
                     blnRtn = objLUTaxYear.UpdateRow(vdrLUTaxYear);
@@ -388,14 +394,20 @@ namespace BRASAVEL
                             , ref SqlTransaction rtrn)
         {
             // This is the transactional SaveRow. It shares the key-based insert/update rule and
-            // also skips validation.
+            // also validates the row first.
             bool blnRtn = true;
             clsDALLUTaxYear objLUTaxYear = new clsDALLUTaxYear();
+            clsLUTaxYearValidate objLUTaxYearValidate = new clsLUTaxYearValidate();
             try
             {
+                //Validate
+                if (!objLUTaxYearValidate.ValidateLUTaxYear(vdrLUTaxYear, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
                 //Check if row is new or existing
                 //Update or Insert
-                if (vdrLUTaxYear.lngPKLUTaxYear > 0)
+                else if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
                     //Update
                     blnRtn = objLUTaxYear.UpdateRow(vdrLUTaxYear
