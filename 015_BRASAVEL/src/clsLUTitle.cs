@@ -326,21 +326,20 @@ namespace BRASAVEL
         public bool SaveRow(dstLUTitle.tblLUTitleRow vdrLUTitle, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow bypasses ValidateLUTitle. rlsBLLMessage is accepted but never filled.
+            // SaveRow validates through InsertRow or UpdateRow, which fill rlsBLLMessage.
             bool blnSuccess = true;
-            clsDALLUTitle oDALLUTitle = new clsDALLUTitle();
             try
             {
                 // A lngPKLUTitle greater than zero updates an existing title. Zero or below
                 // inserts a new one.
                 if (vdrLUTitle.lngPKLUTitle > 0)
                 {
-                    blnSuccess = oDALLUTitle.UpdateRow(vdrLUTitle);
+                    blnSuccess = UpdateRow(vdrLUTitle, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is set only on this insert branch.
-                    blnSuccess = oDALLUTitle.InsertRow(vdrLUTitle, ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrLUTitle, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException exc)
@@ -373,20 +372,19 @@ namespace BRASAVEL
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage,
             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // This transactional save has the same update-or-insert rule and no validation step.
+            // This transactional save has the same update-or-insert rule and the same validation step.
             bool blnSuccess = true;
-            clsDALLUTitle oDALLUTitle = new clsDALLUTitle();
             try
             {
                 // The branch depends only on the key stored in the row passed in.
                 if (vdrLUTitle.lngPKLUTitle > 0)
                 {
-                    blnSuccess = oDALLUTitle.UpdateRow(vdrLUTitle, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrLUTitle, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSuccess = oDALLUTitle.InsertRow(vdrLUTitle, ref rintPKRowJustInserted, 
-                        ref rcnn, ref rtrn);
+                    blnSuccess = InsertRow(vdrLUTitle, ref rintPKRowJustInserted, 
+                        ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException exc)
