@@ -367,21 +367,19 @@ namespace BRASAVEL
         {
             bool blnSuccessful = true;
 
-            var objclsDALNotificationUpdate = new clsDALNotificationUpdate();
-
             try
             {
                 // A primary key above zero selects update; zero or below selects insert.
                 if (vdrNotificationUpdate.lngPKNotificationUpdate > 0)
                 {
-                    // This save path bypasses the validator, so the message list stays unchanged
-                    // and unchecked rows can be written.
-                    blnSuccessful = objclsDALNotificationUpdate.UpdateRow(vdrNotificationUpdate);
+                    // This save path runs the validator, so business-rule messages are added to
+                    // the message list and invalid rows are not written.
+                    blnSuccessful = UpdateRow(vdrNotificationUpdate, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is written only on this insert branch.
-                    blnSuccessful = objclsDALNotificationUpdate.InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted);
+                    blnSuccessful = InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException SQLex)
@@ -414,21 +412,19 @@ namespace BRASAVEL
         {
             bool blnSuccessful = true;
 
-            var objclsDALNotificationUpdate = new clsDALNotificationUpdate();
-
             try
             {
                 // The same primary-key rule decides between update and insert inside the caller's
                 // transaction.
                 if (vdrNotificationUpdate.lngPKNotificationUpdate > 0)
                 {
-                    blnSuccessful = objclsDALNotificationUpdate.UpdateRow(vdrNotificationUpdate, ref rcnn, ref rtrn);
+                    blnSuccessful = UpdateRow(vdrNotificationUpdate, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    // No validation runs on this path either; the transaction is passed straight
-                    // to the DAL.
-                    blnSuccessful = objclsDALNotificationUpdate.InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    // Validation runs on this path too; the transaction is passed on to the
+                    // validated insert.
+                    blnSuccessful = InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException SQLex)
