@@ -384,27 +384,27 @@ namespace BRASAVEL
 		{
 			// create the return bool variable
 			bool blnSuccess = true;
-			// create an instance of the DAL so we can use the methods
-			clsDALNotifications clsDALNotificationsInstance = new clsDALNotifications();
 
 			try
 			{
 				// A key above 0 is updated, and 0 or a negative key is inserted.
 				if(vdrNotifications.lngPKNotifications > 0) // > 0
 				{
-					// This save path calls the DAL directly rather than UpdateRow or InsertRow, so
-					// rlsBLLMessage is never written to on this path.
-					blnSuccess = clsDALNotificationsInstance.UpdateRow(
+					// This save path goes through UpdateRow or InsertRow, so validation reasons
+					// are added to rlsBLLMessage.
+					blnSuccess = UpdateRow(
 						vdrNotifications
+						, ref rlsBLLMessage
 						);
 				}
 				else // otherwise just do a save
 				{
 					// rintPKRowJustInserted is set only on this insert path and keeps its old
 					// value after an update.
-					blnSuccess = clsDALNotificationsInstance.InsertRow(
+					blnSuccess = InsertRow(
 						vdrNotifications
 						, ref rintPKRowJustInserted
+						, ref rlsBLLMessage
 						);
 				}
 			}
