@@ -154,8 +154,7 @@ namespace BRASAVEL
             // tell the two apart.
             bool blnRtn = true;
             clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
-            // The validator is created here, but it is used only on the insert and update paths,
-            // never by SaveRow.
+            // The validator is created here and checks the row before it is inserted.
             clsP46ExPatDeclarationValidate objP46ExPatDeclarationValidate = new clsP46ExPatDeclarationValidate();
             try
             {
@@ -348,17 +347,23 @@ namespace BRASAVEL
                             , ref int rintPKRowJustInserted
                             , ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow calls the data layer directly and skips clsP46ExPatDeclarationValidate, so
-            // rlsBLLMessage is never filled here.
+            // SaveRow validates with clsP46ExPatDeclarationValidate first, so rlsBLLMessage is
+            // filled when validation fails and nothing is written.
             bool blnRtn = true;
             // The choice between update and insert rests only on the primary key. Any value above
             // 0 counts as an existing row, and 0 or a negative value means a new row.
             clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
+            clsP46ExPatDeclarationValidate objP46ExPatDeclarationValidate = new clsP46ExPatDeclarationValidate();
             try
             {
+                //Validate
+                if (!objP46ExPatDeclarationValidate.ValidateP46ExPatDeclaration(vdrP46ExPatDeclaration, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
                 //Check if row is new or existing
                 //Update or Insert
-                if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
+                else if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
                 {
                     //Update
                     blnRtn = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration);
@@ -398,15 +403,21 @@ namespace BRASAVEL
                             , ref SqlConnection rcnn
                             , ref SqlTransaction rtrn)
         {
-            // This is the transactional form of SaveRow. It also skips validation and passes
+            // This is the transactional form of SaveRow. It also validates first and passes
             // rcnn/rtrn straight to the data layer.
             bool blnRtn = true;
             clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
+            clsP46ExPatDeclarationValidate objP46ExPatDeclarationValidate = new clsP46ExPatDeclarationValidate();
             try
             {
+                //Validate
+                if (!objP46ExPatDeclarationValidate.ValidateP46ExPatDeclaration(vdrP46ExPatDeclaration, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
                 //Check if row is new or existing
                 //Update or Insert
-                if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
+                else if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
                 {
                     //Update
                     blnRtn = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration
