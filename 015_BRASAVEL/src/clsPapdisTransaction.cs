@@ -368,23 +368,21 @@ namespace BRASAVEL
         {
             bool blnSuccessful = true;
 
-            var objclsDALPapdisTransaction = new clsDALPapdisTransaction();
-
             try
             {
                 // A primary key above zero means the row already exists and is updated; zero or
                 // negative means a new row, which is inserted.
                 if (vdrPapdisTransaction.lngPKPapdisTransaction > 0)
                 {
-                    // This path calls the DAL directly and does not run the validator, unlike
-                    // UpdateRow, so the message list is never filled here.
-                    blnSuccessful = objclsDALPapdisTransaction.UpdateRow(vdrPapdisTransaction);
+                    // This path goes through UpdateRow, so the validator runs and fills the
+                    // message list before any write.
+                    blnSuccessful = UpdateRow(vdrPapdisTransaction, ref rlsBLLMessage);
                 }
                 else
                 {
-                    // The insert also skips validation; rintPKRowJustInserted is set only on this
+                    // The insert also runs validation; rintPKRowJustInserted is set only on this
                     // branch and is left unchanged on an update.
-                    blnSuccessful = objclsDALPapdisTransaction.InsertRow(vdrPapdisTransaction, ref rintPKRowJustInserted);
+                    blnSuccessful = InsertRow(vdrPapdisTransaction, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException SQLex)
@@ -417,21 +415,19 @@ namespace BRASAVEL
         {
             bool blnSuccessful = true;
 
-            var objclsDALPapdisTransaction = new clsDALPapdisTransaction();
-
             try
             {
                 // Same update-or-insert rule by primary key, but both branches run inside the
                 // caller's connection and transaction.
                 if (vdrPapdisTransaction.lngPKPapdisTransaction > 0)
                 {
-                    blnSuccessful = objclsDALPapdisTransaction.UpdateRow(vdrPapdisTransaction, ref rcnn, ref rtrn);
+                    blnSuccessful = UpdateRow(vdrPapdisTransaction, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    // No validation runs here either, so any row with a primary key of zero or
-                    // less is written as passed.
-                    blnSuccessful = objclsDALPapdisTransaction.InsertRow(vdrPapdisTransaction, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    // Validation runs here too, so a row with a primary key of zero or
+                    // less is written only if it passes.
+                    blnSuccessful = InsertRow(vdrPapdisTransaction, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException SQLex)
