@@ -417,7 +417,7 @@ namespace BRASAVEL
             try
             {
                 blnReturnValue = objLUPayFrequency.GetLUPayFrequencyRow(vdrPay.lngFKLUPayFrequency, ref dtLUPayFrequency);
-                switch (dtLUPayFrequency[0].strPayFrequency)
+                switch (blnReturnValue ? dtLUPayFrequency[0].strPayFrequency : "")
                 {
                     case "Weekly":
                         dtmStartDate = GetStartOfTaxWeek(1, vdrPay.lngTaxWM, false);
