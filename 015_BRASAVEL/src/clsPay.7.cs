@@ -553,9 +553,8 @@ namespace BRASAVEL
             try
             {
                 objPAYE.PIN = "PAYE_PIN_PLACEHOLDER";
-                // The first four characters of the year label give the starting year, so
-                // "2017-2018" gives 2017.
-                objPAYE.TaxYear = Int16.Parse("2017-2018".Substring(0,4));
+                // PAYEX takes the year in which the tax year starts.
+                objPAYE.TaxYear = (Int16)clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
                 // The four rates below are read only after this call fills them on the PAYE
                 // object.
                 objPAYE.SMPRATES();
