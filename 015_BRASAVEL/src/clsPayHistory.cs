@@ -808,7 +808,7 @@ namespace BRASAVEL
             try
             {
                 // An employee with no rows falls through the loop and returns false.
-                blnResult = clsDALPayHistory.SelectByFKEmployee(intFKEmployee, ref dt);
+                clsDALPayHistory.SelectByFKEmployee(intFKEmployee, ref dt);
                 // When the employee has exactly one row, it is returned whatever its start date,
                 // even if that date is after the pay date.
                 if (dt.Rows.Count == 1)
