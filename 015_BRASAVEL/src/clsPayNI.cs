@@ -308,18 +308,23 @@ namespace BRASAVEL
         /// <returns>Boolean</returns>
         public Boolean SaveRow(dstPayNI.tblPayNIRow vdrPayNI, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // No validation is run on this path, unlike InsertRow and UpdateRow. rlsBLLMessage is
-            // never written, so callers relying on the NI rules must use those methods.
+            // The row is validated as in InsertRow and UpdateRow, and any messages are added to
+            // rlsBLLMessage.
             bool blnRtn = true;
 
             clsDALPayNI cls = new clsDALPayNI();
+            clsPayNIValidate clsPayNIValidate = new clsPayNIValidate();
 
             try
             {
                 // A positive lngPKPayNI means an existing row, which is updated. Zero or a
                 // negative value means a new row, which is inserted. For example, 0 leads to an
                 // insert, and 17 leads to an update of row 17.
-                if (vdrPayNI.lngPKPayNI > 0)
+                if (!clsPayNIValidate.ValidatePayNI(vdrPayNI, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrPayNI.lngPKPayNI > 0)
                 {
                     // rintPKRowJustInserted is left unchanged when the row is updated.
                     blnRtn = cls.UpdateRow(vdrPayNI);
@@ -356,12 +361,17 @@ namespace BRASAVEL
             bool blnRtn = true;
 
             clsDALPayNI cls = new clsDALPayNI();
+            clsPayNIValidate clsPayNIValidate = new clsPayNIValidate();
 
             try
             {
                 // Same rule as the other SaveRow: positive key means update, otherwise insert.
                 // Both branches share the caller's connection and transaction.
-                if (vdrPayNI.lngPKPayNI > 0)
+                if (!clsPayNIValidate.ValidatePayNI(vdrPayNI, ref rlsBLLMessage))
+                {
+                    blnRtn = false;
+                }
+                else if (vdrPayNI.lngPKPayNI > 0)
                 {
                     blnRtn = cls.UpdateRow(vdrPayNI, ref rcnn, ref rtrn);
                 }
