@@ -273,11 +273,11 @@ namespace BRASAVEL
             {
                 if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly)
                 {
-                    intPensionWeeks /= 2;
+                    intPensionWeeks *= 2;
                 }
                 else if(enmPayFrequency == GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly)
                 {
-                    intPensionWeeks /= 4;
+                    intPensionWeeks *= 4;
                 }
             }
             catch (SqlException ex)
