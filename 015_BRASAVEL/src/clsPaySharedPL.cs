@@ -342,16 +342,22 @@ namespace BRASAVEL
         public bool SaveRow(dstPaySharedPL.tblPaySharedPLRow vdrPaySharedPL, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Unlike InsertRow and UpdateRow, SaveRow never calls the validator. rlsBLLMessage is
-            // left untouched, and the row goes to the DAL as it is.
+            // Like InsertRow and UpdateRow, SaveRow calls the validator first. If validation fails,
+            // rlsBLLMessage holds the reasons and nothing is written.
             bool blnSuccess = true;
             clsDALPaySharedPL oDALPaySharedPL = new clsDALPaySharedPL();
+            clsPaySharedPLValidate oPaySharedPLValidate = new clsPaySharedPLValidate();
             try
             {
                 // A key above zero means the row already exists and is updated. Zero or a negative
                 // key means a new row is inserted. For example, lngPKPaySharedPL = 0 inserts, and
                 // 57 updates row 57.
-                if (vdrPaySharedPL.lngPKPaySharedPL > 0)
+                if (!oPaySharedPLValidate.ValidatePaySharedPL(vdrPaySharedPL, ref rlsBLLMessage))
+                {
+                    //There is validation to sort out before it can be saved
+                    blnSuccess = false;
+                }
+                else if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
                     blnSuccess = oDALPaySharedPL.UpdateRow(vdrPaySharedPL);
                 }
@@ -393,14 +399,20 @@ namespace BRASAVEL
             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This is the transactional SaveRow, with the same rule that a key above zero updates
-            // and anything else inserts. Validation is still skipped here.
+            // and anything else inserts. Validation runs first here too.
             bool blnSuccess = true;
             clsDALPaySharedPL oDALPaySharedPL = new clsDALPaySharedPL();
+            clsPaySharedPLValidate oPaySharedPLValidate = new clsPaySharedPLValidate();
             try
             {
                 // The decision rests only on the key held in the row, so a row copied from an
                 // existing record without clearing its key will overwrite that record.
-                if (vdrPaySharedPL.lngPKPaySharedPL > 0)
+                if (!oPaySharedPLValidate.ValidatePaySharedPL(vdrPaySharedPL, ref rlsBLLMessage))
+                {
+                    //There is validation to sort out before it can be saved
+                    blnSuccess = false;
+                }
+                else if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
                     blnSuccess = oDALPaySharedPL.UpdateRow(vdrPaySharedPL, ref rcnn, ref rtrn);
                 }
