@@ -2580,8 +2580,8 @@ namespace BRASAVEL
             return blnReturn;
         }
         /// <summary>
-        /// Fills the three auto-enrolment earnings limits for one pay frequency from PAYEX for tax
-        /// year 2017, the first four characters of "2017-2018". PayFrequency.None gives zeros. A
+        /// Fills the three auto-enrolment earnings limits for one pay frequency from PAYEX for the
+        /// suite's tax year (the year of clsConstTaxYear's start date). PayFrequency.None gives zeros. A
         /// frequency with no case here leaves all three ref values as the caller passed them.
         /// </summary>
         public bool GetPensionQELimitsByPayFrequency(PayFrequency vlngenmPayFrequency, ref double rdblAutoEnroleUET, ref double rdblAutoEnroleTrigger, ref double rdblPensionQualEarnLET)
@@ -2592,7 +2592,7 @@ namespace BRASAVEL
                 PAYEX objPAYEX;
                 objPAYEX = new PAYEX();
                 objPAYEX.PIN = "YOUR-PAYE-PIN";
-                objPAYEX.TaxYear = System.Convert.ToInt16("2017-2018".Substring(0, 4));
+                objPAYEX.TaxYear = System.Convert.ToInt16(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year);
                 // Pension() has to run before the limit properties are read, because the switch
                 // below reads values that this call prepares.
                 objPAYEX.Pension();
