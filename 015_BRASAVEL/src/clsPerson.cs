@@ -501,13 +501,14 @@ namespace BRASAVEL
 
             clsPersonValidate clsPersonValidate = new clsPersonValidate();
             clsContactTypeValidate clsContactTypeValidate = new clsContactTypeValidate();
+            SqlConnection myConnection = null;
 
             try
             {
                 // The connection string is supplied by clsConnection; the method opens a new
                 // connection with it on every call.
                 clsConnection.GetConnectionString(ref connectionString);
-                SqlConnection myConnection = new SqlConnection(connectionString);
+                myConnection = new SqlConnection(connectionString);
                 SqlCommand comm = myConnection.CreateCommand();
 
                 myConnection.Open();
@@ -552,6 +553,11 @@ namespace BRASAVEL
                             success = false;
                         }
                     }
+                    else
+                    {
+                        tran.Rollback();
+                        success = false;
+                    }
                 }
                 else
                 {
@@ -562,9 +568,14 @@ namespace BRASAVEL
             }
             catch (Exception exc)
             {
-                // Any exception goes back to the caller. The connection and transaction are not
-                // closed on this path.
+                // Any exception goes back to the caller. The connection and transaction are
+                // closed in the finally block.
                 throw exc;                
+            }
+            finally
+            {
+                if (tran != null) tran.Dispose();
+                if (myConnection != null) myConnection.Dispose();
             }
 
 
@@ -586,11 +597,12 @@ namespace BRASAVEL
             clsPerson clsPerson = new clsPerson();
             clsContactType clsContactType = new clsContactType();
             clsBLLMessage clsBLLMessage = new clsBLLMessage();
+            SqlConnection myConnection = null;
 
             try
             {
                 clsConnection.GetConnectionString(ref connectionString);
-                SqlConnection myConnection = new SqlConnection(connectionString);
+                myConnection = new SqlConnection(connectionString);
                 SqlCommand comm = myConnection.CreateCommand();
 
                 myConnection.Open();
@@ -624,6 +636,11 @@ namespace BRASAVEL
             {
                 throw exc;
             }
+            finally
+            {
+                if (tran != null) tran.Dispose();
+                if (myConnection != null) myConnection.Dispose();
+            }
 
             return success;
         }
@@ -641,11 +658,12 @@ namespace BRASAVEL
 
             clsPerson clsPerson = new clsPerson();
             clsContactType clsContactType = new clsContactType();
+            SqlConnection myConnection = null;
 
             try
             {
                 clsConnection.GetConnectionString(ref connectionString);
-                SqlConnection myConnection = new SqlConnection(connectionString);
+                myConnection = new SqlConnection(connectionString);
                 SqlCommand comm = myConnection.CreateCommand();
 
                 myConnection.Open();
@@ -667,10 +685,20 @@ namespace BRASAVEL
                         success = false;
                     }                    
                 }
+                else
+                {
+                    tran.Rollback();
+                    success = false;
+                }
             }
             catch (Exception exc)
             {
                 throw exc;
+            }
+            finally
+            {
+                if (tran != null) tran.Dispose();
+                if (myConnection != null) myConnection.Dispose();
             }
 
             return success;
