@@ -290,10 +290,9 @@ namespace BRASAVEL
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPrinter.tblPrinterRow vdrPrinter, ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Unlike InsertRow and UpdateRow, this method calls the data layer directly. No
-            // clsPrinterValidate check runs, and rlsBLLMessage is left as passed in.
+            // This method goes through InsertRow and UpdateRow, so clsPrinterValidate runs and
+            // any messages are left in rlsBLLMessage.
             Boolean blnFunctionOk = true;
-            DORVAVO.clsDALPrinter clsDALPrinter = new DORVAVO.clsDALPrinter();
 
             try
             {
@@ -301,13 +300,13 @@ namespace BRASAVEL
                 // update of that existing row.
                 if (vdrPrinter.lngPKPrinter > 0)
                 {
-                    blnFunctionOk = clsDALPrinter.UpdateRow(vdrPrinter);
+                    blnFunctionOk = UpdateRow(vdrPrinter, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is only set on this branch. On the update branch it
                     // keeps the caller's value.
-                    blnFunctionOk = clsDALPrinter.InsertRow(vdrPrinter, ref rintPKRowJustInserted);
+                    blnFunctionOk = InsertRow(vdrPrinter, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
@@ -324,28 +323,27 @@ namespace BRASAVEL
             return blnFunctionOk;
         }
         /// <summary>
-        /// Transactional form of SaveRow. It also goes straight to the data layer without
-        /// validation, using the caller's connection and transaction.
+        /// Transactional form of SaveRow. It also validates before writing, using the caller's
+        /// connection and transaction.
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Standard.dstPrinter.tblPrinterRow vdrPrinter, ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage,
             ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
         {
             Boolean blnFunctionOk = true;
-            DORVAVO.clsDALPrinter clsDALPrinter = new DORVAVO.clsDALPrinter();
 
             try
             {
                 // The same rule applies: PK greater than 0 updates, otherwise it inserts.
                 if (vdrPrinter.lngPKPrinter > 0)
                 {
-                    blnFunctionOk = clsDALPrinter.UpdateRow(vdrPrinter, 
+                    blnFunctionOk = UpdateRow(vdrPrinter, ref rlsBLLMessage,
                         ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnFunctionOk = clsDALPrinter.InsertRow(vdrPrinter, 
-                        ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnFunctionOk = InsertRow(vdrPrinter, 
+                        ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
