@@ -607,6 +607,7 @@ namespace BRASAVEL
             bool vblnReturn = true;
             string strSp = "";
             string strConnection = "";
+            SqlConnection vobjCnn = null;
             try
             {
                 //get the connection string for this object....
@@ -615,7 +616,7 @@ namespace BRASAVEL
                 // check, so it does not decide the result.
                 vblnReturn = vcls.GetConnectionString(ref strConnection);
                 //Instantiate a new SQLConnection, passing in the connection string.
-                SqlConnection vobjCnn = new SqlConnection(strConnection);
+                vobjCnn = new SqlConnection(strConnection);
                 //Instantiate a new SqlCommand to perform the select...
                 SqlCommand vobjCommand = new SqlCommand();
                 vobjCommand.CommandType = CommandType.StoredProcedure;
@@ -652,6 +653,13 @@ namespace BRASAVEL
                 System.Data.DataRow[] rowsInError = rdtTempSync.GetErrors();
                 vblnReturn = false;
                 throw e;
+            }
+            finally
+            {
+                if (vobjCnn != null)
+                {
+                    vobjCnn.Dispose();
+                }
             }
             return vblnReturn;
         }
