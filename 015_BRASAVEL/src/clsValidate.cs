@@ -204,7 +204,7 @@ namespace BRASAVEL
 				}
 				else
 				{
-					if (vstrNINumber.EndsWith("A") || vstrNINumber.EndsWith("B") || vstrNINumber.EndsWith("C"))
+					if (vstrNINumber.EndsWith("A") || vstrNINumber.EndsWith("B") || vstrNINumber.EndsWith("C") || vstrNINumber.EndsWith("D"))
 					{
 						blnResult = true;
 					}
