@@ -7,6 +7,6 @@ namespace TelreNia
     /// </summary>
     public class UserDefinedException : Exception
     {
-        public UserDefinedException(string message) { }
+        public UserDefinedException(string message) : base(message) { }
     }
 }
