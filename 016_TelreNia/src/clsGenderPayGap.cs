@@ -769,8 +769,13 @@ namespace TelreNia
             {
                 for (int i = 0; i < lsGenderPayGapEmployee.Count; i++)
                 {
+                    // All rows of one pay period are taken together, once, at the period's first row.
+                    if (lsGenderPayGapEmployee.Take(i).Any(x => x.lngPayWM == lsGenderPayGapEmployee[i].lngPayWM && x.lngenmPayRecordPayFrequency == lsGenderPayGapEmployee[i].lngenmPayRecordPayFrequency))
+                    {
+                        continue;
+                    }
                     lsGenderPayGapEmployeeCurrentPeriod = new List<GenderPayGapEmployee>();
-                    lsGenderPayGapEmployeeCurrentPeriod.Add(lsGenderPayGapEmployee[i]);
+                    lsGenderPayGapEmployeeCurrentPeriod.AddRange(lsGenderPayGapEmployee.Where(x => x.lngPayWM == lsGenderPayGapEmployee[i].lngPayWM && x.lngenmPayRecordPayFrequency == lsGenderPayGapEmployee[i].lngenmPayRecordPayFrequency));
 
                     if (lngCalculationType == CalculationType.PayAverage)
                     {
@@ -817,9 +822,9 @@ namespace TelreNia
                     (lngenmPayRecordPayFrequency == PayFrequency.QUARTERLY) ||
                     (lngenmPayRecordPayFrequency == PayFrequency.BI_ANNUALLY))
                 {
-                    // Quarterly and bi-annual pay get the same 4.35/4 scaling as monthly, even
-                    // though those frequencies contribute 13 and 26 slots.
-                    decPay = decPay * (decimal)(4.35) / 4;
+                    // Each frequency is scaled by its weeks per period over its slot count, so
+                    // the slots sum to the period pay (4.35/4, 13.05/13 and 26.1/26).
+                    decPay = decPay * GetAverageWeeklyPayMultiplier(lngenmPayRecordPayFrequency) / GetNumberOfRecordsToAddByPayFrequency(lngenmPayRecordPayFrequency);
                 }
             }
             catch (Exception)
@@ -1440,12 +1445,11 @@ namespace TelreNia
             try
             {
                 // Keeps one record per distinct pay-record frequency among payments dated on or
-                // after the date parsed from "05/10/" and the tax-year start year. More than one
-                // group means the frequency changed in that window. DateTime.Parse reads the
-                // day/month order from the current culture, so the cut-off date depends on the
-                // machine's regional settings.
+                // after 5 October of the tax-year start year. More than one
+                // group means the frequency changed in that window. The cut-off date does not
+                // depend on the machine's regional settings.
                 lsGenderPayGapCurrentTaxYear = (from x in lsGenderPayGapEmployee
-                                                where x.dtmPayDate >= DateTime.Parse("05/10/" + clsConstTaxYear.clsDates.dtmTaxYearStart.Year)
+                                                where x.dtmPayDate >= new DateTime(clsConstTaxYear.clsDates.dtmTaxYearStart.Year, 10, 5)
                                                 group x by x.lngenmPayRecordPayFrequency into d
                                                 select d.First()).ToList();
 
