@@ -47,26 +47,30 @@ namespace QUAVOLIX
         // ExecuteReader needs an open connection, so the connection is opened only once the
         // command is fully set up.
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        // Load adds the procedure's rows to the caller's table in place and does not empty it
-        // first. If the table has a primary key, an incoming row whose key matches an existing row
-        // updates that row instead of being added again.
-        rdtPay.Load(rdrLocal);
-
-        // Rows.Count counts the whole table, not only the rows this call loaded, so rows the
-        // caller already held count as well. For example, a table that arrives with 3 rows, filled
-        // from a procedure that returns none, still holds 3 rows, and the flag stays as the
-        // connection string lookup left it.
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          // Load adds the procedure's rows to the caller's table in place and does not empty it
+          // first. If the table has a primary key, an incoming row whose key matches an existing row
+          // updates that row instead of being added again.
+          rdtPay.Load(rdrLocal);
 
-        // Load has already copied the rows into the DataTable, which holds them in memory, so
-        // closing here does not affect what the caller gets back.
-        LocalConnection.Close();
+          // Rows.Count counts the whole table, not only the rows this call loaded, so rows the
+          // caller already held count as well. For example, a table that arrives with 3 rows, filled
+          // from a procedure that returns none, still holds 3 rows, and the flag stays as the
+          // connection string lookup left it.
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          // Load has already copied the rows into the DataTable, which holds them in memory, so
+          // closing here does not affect what the caller gets back.
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -120,19 +124,23 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        // As in every method here, this emptiness test looks at the whole table, so rows the
-        // caller already held keep the result true.
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          // As in every method here, this emptiness test looks at the whole table, so rows the
+          // caller already held keep the result true.
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -179,17 +187,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -236,17 +248,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -293,17 +309,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -350,17 +370,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -407,17 +431,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -464,17 +492,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -524,17 +556,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -581,17 +617,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -638,17 +678,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -695,17 +739,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -752,17 +800,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -809,17 +861,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -866,17 +922,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -923,17 +983,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -980,17 +1044,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1037,17 +1105,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1096,17 +1168,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1153,17 +1229,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1210,17 +1290,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1267,17 +1351,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1324,17 +1412,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1381,17 +1473,21 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
@@ -1438,19 +1534,23 @@ namespace QUAVOLIX
         objLocalCommand.Connection = LocalConnection;
 
         LocalConnection.Open();
-
-        IDataReader rdrLocal = default(IDataReader);
-        rdrLocal = objLocalCommand.ExecuteReader();
-        // Rows from this call are added to whatever the caller's table already holds, the same as
-        // in every method above.
-        rdtPay.Load(rdrLocal);
-
-        if (rdtPay.Rows.Count == 0)
+        try
         {
-          blnRet = false;
-        }
+          IDataReader rdrLocal = default(IDataReader);
+          rdrLocal = objLocalCommand.ExecuteReader();
+          // Rows from this call are added to whatever the caller's table already holds, the same as
+          // in every method above.
+          rdtPay.Load(rdrLocal);
 
-        LocalConnection.Close();
+          if (rdtPay.Rows.Count == 0)
+          {
+            blnRet = false;
+          }
+        }
+        finally
+        {
+          LocalConnection.Close();
+        }
       }
       catch (SqlException exSQL)
       {
