@@ -62,26 +62,30 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // DataTable.Load adds to the rows rdtPay already holds instead of clearing it
-                // first. With the default LoadOption.PreserveChanges, an incoming row whose
-                // primary key matches an existing row updates that row rather than adding a new
-                // one. Load reads the whole first result set, so it must finish while the
-                // connection is still open.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                // Rows.Count also counts rows the caller passed in. For example, a table that
-                // arrives with 2 rows, filled by a procedure that returns 0 rows, still has a
-                // count of 2 and keeps the earlier value. An empty table with 0 rows returned
-                // gives false.
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // DataTable.Load adds to the rows rdtPay already holds instead of clearing it
+                    // first. With the default LoadOption.PreserveChanges, an incoming row whose
+                    // primary key matches an existing row updates that row rather than adding a new
+                    // one. Load reads the whole first result set, so it must finish while the
+                    // connection is still open.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                // Close comes after Load because the reader needs the open connection until all
-                // its rows are read.
-                DataConnection.Close();
+                    // Rows.Count also counts rows the caller passed in. For example, a table that
+                    // arrives with 2 rows, filled by a procedure that returns 0 rows, still has a
+                    // count of 2 and keeps the earlier value. An empty table with 0 rows returned
+                    // gives false.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    // Close comes after Load because the reader needs the open connection until all
+                    // its rows are read.
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -149,17 +153,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows from the procedure are merged into whatever rdtPay already holds. Pass an
-                // empty table if the return value is meant as found or not found.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows from the procedure are merged into whatever rdtPay already holds. Pass an
+                    // empty table if the return value is meant as found or not found.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -224,17 +232,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows are added to any rows already in rdtPay, and rows with a matching primary
-                // key are merged. The count below covers both.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows are added to any rows already in rdtPay, and rows with a matching primary
+                    // key are merged. The count below covers both.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -299,17 +311,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load keeps earlier rows in rdtPay, so the count below reflects them as well as
-                // the rows this procedure returns.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Load keeps earlier rows in rdtPay, so the count below reflects them as well as
+                    // the rows this procedure returns.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -375,17 +391,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows merge into the existing contents of rdtPay. An empty table going in gives a
-                // count that comes from this procedure alone.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows merge into the existing contents of rdtPay. An empty table going in gives a
+                    // count that comes from this procedure alone.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -450,16 +470,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Earlier rows in rdtPay survive this load and count toward the check below.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Earlier rows in rdtPay survive this load and count toward the check below.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -524,17 +548,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // rdtPay is appended to, not replaced. The row check below sees old and new rows
-                // together.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // rdtPay is appended to, not replaced. The row check below sees old and new rows
+                    // together.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -600,17 +628,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows from the procedure join any rows rdtPay already holds before the count is
-                // taken.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows from the procedure join any rows rdtPay already holds before the count is
+                    // taken.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -675,17 +707,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load merges into rdtPay. A table reused from an earlier call keeps those rows
-                // and can turn an empty result into true.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Load merges into rdtPay. A table reused from an earlier call keeps those rows
+                    // and can turn an empty result into true.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -750,17 +786,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows already in rdtPay remain after this load and are included in the count
-                // below.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows already in rdtPay remain after this load and are included in the count
+                    // below.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -824,17 +864,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // The procedure's rows are merged into rdtPay. Rows matching an existing primary
-                // key update that row instead of adding one.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // The procedure's rows are merged into rdtPay. Rows matching an existing primary
+                    // key update that row instead of adding one.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -899,16 +943,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // rdtPay is not cleared here, so the row check covers earlier contents as well.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // rdtPay is not cleared here, so the row check covers earlier contents as well.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -973,17 +1021,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load appends to rdtPay. Pass an empty table to read the result as found or not
-                // found.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Load appends to rdtPay. Pass an empty table to read the result as found or not
+                    // found.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1049,16 +1101,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows returned here are added to any rows rdtPay already holds before the count.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows returned here are added to any rows rdtPay already holds before the count.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1126,17 +1182,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Earlier rows in rdtPay count toward the check below together with this
-                // procedure's rows.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Earlier rows in rdtPay count toward the check below together with this
+                    // procedure's rows.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1202,16 +1262,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load merges into rdtPay, so the count that follows is the table's total, not
-                // this call's.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
+                    // Load merges into rdtPay, so the count that follows is the table's total, not
+                    // this call's.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
                 }
-
-                DataConnection.Close();
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1276,16 +1340,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // rdtPay keeps its existing rows, and the row check sees the combined total.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // rdtPay keeps its existing rows, and the row check sees the combined total.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1351,17 +1419,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows are merged into rdtPay rather than replacing it, so the count below
-                // includes earlier rows.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows are merged into rdtPay rather than replacing it, so the count below
+                    // includes earlier rows.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1425,16 +1497,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Existing rows in rdtPay stay and count toward the result of the check below.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Existing rows in rdtPay stay and count toward the result of the check below.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1498,17 +1574,21 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load adds to rdtPay. A reused table can report true even when this procedure
-                // returns nothing.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Load adds to rdtPay. A reused table can report true even when this procedure
+                    // returns nothing.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1572,16 +1652,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // The procedure's rows join those already in rdtPay before the count is taken.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // The procedure's rows join those already in rdtPay before the count is taken.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1645,16 +1729,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // rdtPay is not emptied first, so earlier rows are part of the count below.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // rdtPay is not emptied first, so earlier rows are part of the count below.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1719,16 +1807,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Rows are merged into rdtPay, and the check below sees old and new rows together.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Rows are merged into rdtPay, and the check below sees old and new rows together.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1794,16 +1886,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Load appends to rdtPay. Pass an empty table for a found or not found answer.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Load appends to rdtPay. Pass an empty table for a found or not found answer.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
@@ -1870,16 +1966,20 @@ namespace QUAVOLIX
 
                 //open the connection
                 DataConnection.Open();
-
-                // Existing rows in rdtPay are kept and counted along with this procedure's rows.
-                rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
-
-                if (rdtPay.Rows.Count == 0)
+                try
                 {
-                    blnRetValue = false;
-                }
+                    // Existing rows in rdtPay are kept and counted along with this procedure's rows.
+                    rdtPay.Load(Command1.ExecuteReader()); // Execute the proc and load the data table
 
-                DataConnection.Close();
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRetValue = false;
+                    }
+                }
+                finally
+                {
+                    DataConnection.Close();
+                }
             }
             catch (SqlException exp)
             {
