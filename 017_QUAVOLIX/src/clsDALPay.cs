@@ -32,48 +32,49 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByEmployee";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                // With CommandType.StoredProcedure this text is sent as a procedure name, not
-                // parsed as SQL, so it must match the deployed procedure exactly. The parameter
-                // added next must match the procedure's declared "@lngFK". vintFK is sent as a
-                // 32-bit int, so a key outside the int range cannot be passed. Every method in
-                // this class uses the same parameter name and type.
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // Rows.Count covers every row in rdtPay, not only the ones this call loaded,
-                // because Load adds to what the table already holds. Pass an empty or cleared
-                // table if the result should mean that the procedure returned rows. If tblPay has
-                // a primary key, a returned row whose key is already present is merged into that
-                // row instead of being added, so the count can stay the same after a successful
-                // fetch.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByEmployee";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    // With CommandType.StoredProcedure this text is sent as a procedure name, not
+                    // parsed as SQL, so it must match the deployed procedure exactly. The parameter
+                    // added next must match the procedure's declared "@lngFK". vintFK is sent as a
+                    // 32-bit int, so a key outside the int range cannot be passed. Every method in
+                    // this class uses the same parameter name and type.
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // Rows.Count covers every row in rdtPay, not only the ones this call loaded,
+                    // because Load adds to what the table already holds. Pass an empty or cleared
+                    // table if the result should mean that the procedure returned rows. If tblPay has
+                    // a primary key, a returned row whose key is already present is merged into that
+                    // row instead of being added, so the count can stay the same after a successful
+                    // fetch.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -114,39 +115,40 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByEmployee";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows that were already in rdtPay before this call, as in the
-                // first fetch.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByEmployee";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows that were already in rdtPay before this call, as in the
+                    // first fetch.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -182,39 +184,40 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByEmployee";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay, so a non-empty table passed in gives
-                // true even if the procedure returned nothing.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByEmployee";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay, so a non-empty table passed in gives
+                    // true even if the procedure returned nothing.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -251,38 +254,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusNoneByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusNoneByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -318,38 +322,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -385,38 +390,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenandPaidByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenandPaidByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -452,38 +458,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusClosedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusClosedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -519,38 +526,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSupersededByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSupersededByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -586,38 +594,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -653,38 +662,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -720,38 +730,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -787,38 +798,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -854,38 +866,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByDivision";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByDivision";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -922,38 +935,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusNoneByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusNoneByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -989,38 +1003,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1056,38 +1071,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenandPaidByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenandPaidByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1123,38 +1139,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusClosedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusClosedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1190,38 +1207,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSupersededByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSupersededByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1257,38 +1275,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1324,38 +1343,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1391,38 +1411,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1458,38 +1479,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1526,38 +1548,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByDepartment";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByDepartment";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1593,38 +1616,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusNoneByLocation";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusNoneByLocation";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
@@ -1660,38 +1684,39 @@ namespace QUAVOLIX
                 blnSuccess = aclsConnection.GetConnectionString(ref strConnection);
 
                 // Declare the connection.
-                SqlConnection aconDALConnection = new SqlConnection(strConnection);
-
-                // Declare the command.
-                SqlCommand acomDALCommand = new SqlCommand();
-
-                // Get the procedure's full name.
-                strProcedure = "spSelectPayForPayStatusOpenedByLocation";
-
-                // Set the command's properties.
-                acomDALCommand.CommandType = CommandType.StoredProcedure;
-                acomDALCommand.CommandText = strProcedure;
-
-                // Set the command's parameter.
-                acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                // Set the connection for the command.
-                acomDALCommand.Connection = aconDALConnection;
-
-                // Open the connection.
-                aconDALConnection.Open();
-
-                // Execute the procedure.
-                rdtPay.Load(acomDALCommand.ExecuteReader());
-                // The count includes rows already in rdtPay before this call.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection aconDALConnection = new SqlConnection(strConnection))
                 {
-                    // No data found.
-                    blnSuccess = false;
-                }
+                    // Declare the command.
+                    SqlCommand acomDALCommand = new SqlCommand();
 
-                // Close the connection.
-                aconDALConnection.Close();
+                    // Get the procedure's full name.
+                    strProcedure = "spSelectPayForPayStatusOpenedByLocation";
+
+                    // Set the command's properties.
+                    acomDALCommand.CommandType = CommandType.StoredProcedure;
+                    acomDALCommand.CommandText = strProcedure;
+
+                    // Set the command's parameter.
+                    acomDALCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    // Set the connection for the command.
+                    acomDALCommand.Connection = aconDALConnection;
+
+                    // Open the connection.
+                    aconDALConnection.Open();
+
+                    // Execute the procedure.
+                    rdtPay.Load(acomDALCommand.ExecuteReader());
+                    // The count includes rows already in rdtPay before this call.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        // No data found.
+                        blnSuccess = false;
+                    }
+
+                    // Close the connection.
+                    aconDALConnection.Close();
+                }
             }
 
             // Trap any errors.
