@@ -34,7 +34,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnAAConfigSelectByPK = new SqlConnection(strConnString);
+                using (var cnnAAConfigSelectByPK = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmAAConfigSelectByPK = new SqlCommand();
@@ -65,6 +66,7 @@ namespace DORVAVO
 
                 // Reached only on success; the connection is opened and closed within this call.
                 cnnAAConfigSelectByPK.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -106,7 +108,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnAEGroupSelectByEmployee = new SqlConnection(strConnString);
+                using (var cnnAEGroupSelectByEmployee = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmAEGroupSelectByEmployee = new SqlCommand();
@@ -134,6 +137,7 @@ namespace DORVAVO
                 }
 
                 cnnAEGroupSelectByEmployee.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -171,7 +175,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnAEGroupSelectByNameForCompany = new SqlConnection(strConnString);
+                using (var cnnAEGroupSelectByNameForCompany = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmAEGroupSelectByNameForCompany = new SqlCommand();
@@ -201,6 +206,7 @@ namespace DORVAVO
                 }
 
                 cnnAEGroupSelectByNameForCompany.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -237,7 +243,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                SqlConnection cnnSelectByWPK = new SqlConnection(strConnString);
+                using (SqlConnection cnnSelectByWPK = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 SqlCommand cmmSelectByWPK = new SqlCommand();
@@ -264,6 +271,7 @@ namespace DORVAVO
                 }
 
                 cnnSelectByWPK.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -304,7 +312,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupSelectARow = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupSelectARow = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupSelectARow = new SqlCommand();
@@ -330,6 +339,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupSelectARow.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -371,7 +381,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupSelectAll = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupSelectAll = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupSelectAll = new SqlCommand();
@@ -396,6 +407,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupSelectAll.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -437,7 +449,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupDeleteByPK = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupDeleteByPK = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupDeleteByPK = new SqlCommand();
@@ -464,6 +477,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupDeleteByPK.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -500,7 +514,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupDeleteAll = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupDeleteAll = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupDeleteAll = new SqlCommand();
@@ -525,6 +540,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupDeleteAll.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -568,7 +584,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupInsert = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupInsert = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 cmmMobilityGroupInsert.CommandType = CommandType.StoredProcedure;
@@ -592,6 +609,7 @@ namespace DORVAVO
                 // The ref argument is written only after a successful insert; on an exception it
                 // keeps the caller's value.
                 cnnMobilityGroupInsert.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -687,7 +705,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupUpdate = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupUpdate = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 cmmMobilityGroupUpdate.CommandType = CommandType.StoredProcedure;
@@ -713,6 +732,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupUpdate.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -804,7 +824,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupSelect1Company = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupSelect1Company = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupSelect1Company = new SqlCommand();
@@ -832,6 +853,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupSelect1Company.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -872,7 +894,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupSelect1Company = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupSelect1Company = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupSelect1Company = new SqlCommand();
@@ -900,6 +923,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupSelect1Company.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -939,7 +963,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupDelete1Company = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupDelete1Company = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupDelete1Company = new SqlCommand();
@@ -965,6 +990,7 @@ namespace DORVAVO
                 }
 
                 cnnMobilityGroupDelete1Company.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -1000,7 +1026,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                SqlConnection cnnSelectByWPK = new SqlConnection(strConnString);
+                using (SqlConnection cnnSelectByWPK = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 SqlCommand cmmSelectByWPK = new SqlCommand();
@@ -1026,6 +1053,7 @@ namespace DORVAVO
                 }
 
                 cnnSelectByWPK.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -1065,7 +1093,8 @@ namespace DORVAVO
                 blnError = objConnection.GetConnectionString(ref strConnString);
 
                 // Create the command object and connection
-                var cnnMobilityGroupDelete1Company = new SqlConnection(strConnString);
+                using (var cnnMobilityGroupDelete1Company = new SqlConnection(strConnString))
+                {
 
                 // Setup the stored procedure command
                 var cmmMobilityGroupDelete1Company = new SqlCommand();
@@ -1091,6 +1120,7 @@ namespace DORVAVO
                     blnError = false;
 
                 cnnMobilityGroupDelete1Company.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
