@@ -34,9 +34,9 @@ namespace DORVAVO
                 // The result of this call is overwritten by the row-count check, unless an
                 // exception occurs first.
                 SelectAllRowsRet = objConnection.GetConnectionString(ref strConnectionString);
-                var objConnect = new SqlConnection(strConnectionString);
-
-                var objSQLCmd = new SqlCommand();
+                using (var objConnect = new SqlConnection(strConnectionString))
+                using (var objSQLCmd = new SqlCommand())
+                {
                 objSQLCmd.CommandType = CommandType.StoredProcedure;
 
                 // Check if row to be selected is a specific one
@@ -76,13 +76,17 @@ namespace DORVAVO
                 objConnect.Open();
 
                 // Execute the command object
-                rdtAEHealthCheck.Load(objSQLCmd.ExecuteReader());
+                using (var objReader = objSQLCmd.ExecuteReader())
+                {
+                    rdtAEHealthCheck.Load(objReader);
+                }
 
                 // Zero rows is reported as false rather than as an error. Rows already in the
                 // table before the call also count toward this total, because Load merges into it.
                 if (rdtAEHealthCheck.Rows.Count == 0)
                 {
                     SelectAllRowsRet = false;
+                }
                 }
             }
             // Exception handling done in the parent calling routine
@@ -118,9 +122,9 @@ namespace DORVAVO
             {
                 var objConnection = new clsConnection();
                 SelectAllRowsRet = objConnection.GetConnectionString(ref strConnectionString);
-                var objConnect = new SqlConnection(strConnectionString);
-
-                var objSQLCmd = new SqlCommand();
+                using (var objConnect = new SqlConnection(strConnectionString))
+                using (var objSQLCmd = new SqlCommand())
+                {
                 objSQLCmd.CommandType = CommandType.StoredProcedure;
 
                 // This procedure takes no parameters.
@@ -132,12 +136,16 @@ namespace DORVAVO
                 objConnect.Open();
 
                 // Execute the command object
-                rdtAEHealthCheck.Load(objSQLCmd.ExecuteReader());
+                using (var objReader = objSQLCmd.ExecuteReader())
+                {
+                    rdtAEHealthCheck.Load(objReader);
+                }
 
                 // As above, any rows already in the table are included in this count.
                 if (rdtAEHealthCheck.Rows.Count == 0)
                 {
                     SelectAllRowsRet = false;
+                }
                 }
             }
             // Exception handling done in the parent calling routine
