@@ -127,22 +127,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDelete1AccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDelete1AccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -174,21 +176,23 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDeleteAllAccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteAllAccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -220,20 +224,22 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand(); 
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spInsertAccountCompany";
-                cmd.CommandText = strSQL;                              
-                // Insert mode adds no key parameter. Which parameters are added depends on
-                // clsDALAccountCompanyParameter.
-                dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Insert);
-                cmd.Connection = cnn;
-                cnn.Open();
-                // The first column of the first result row must be a non-null int. Any other type
-                // or a null makes the cast throw.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();                              
-                cnn.Close();
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spInsertAccountCompany";
+                    cmd.CommandText = strSQL;
+                    // Insert mode adds no key parameter. Which parameters are added depends on
+                    // clsDALAccountCompanyParameter.
+                    dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Insert);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    // The first column of the first result row must be a non-null int. Any other type
+                    // or a null makes the cast throw.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -304,22 +310,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spUpdateAccountCompany";
-                cmd.CommandText = strSQL;                         
-                dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Update);
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spUpdateAccountCompany";
+                    cmd.CommandText = strSQL;
+                    dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Update);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -484,22 +492,24 @@ namespace DORVAVO
                  clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;          
-                strSQL = "spDeleteByFKForAccountCompanyByAccount";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;          
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForAccountCompanyByAccount";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -531,22 +541,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;             
-                strSQL = "spDeleteByFKForAccountCompanyByCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;                
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForAccountCompanyByCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
