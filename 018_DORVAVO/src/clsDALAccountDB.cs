@@ -35,7 +35,7 @@ namespace DORVAVO
 				// false even if the row is found.
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -64,6 +64,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -98,7 +99,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -119,6 +120,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -152,7 +154,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -176,6 +178,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -209,7 +212,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -229,6 +232,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -263,7 +267,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -285,6 +289,7 @@ namespace DORVAVO
 				rintPKRowJustInserted = (int)objCommand.ExecuteScalar();
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -369,7 +374,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -393,6 +398,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -474,7 +480,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -496,6 +502,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
@@ -529,7 +536,7 @@ namespace DORVAVO
 			try {
 				blnSuccess = objConn.GetConnectionString(ref strConn);
 
-				SqlConnection objConnection = new SqlConnection(strConn);
+				using (SqlConnection objConnection = new SqlConnection(strConn)) {
 
 				SqlCommand objCommand = new SqlCommand();
 				objCommand.CommandType = CommandType.StoredProcedure;
@@ -550,6 +557,7 @@ namespace DORVAVO
 				}
 
 				objConnection.Close();
+				}
 
 			} catch (SqlException SqlEx) {
 				blnSuccess = false;
