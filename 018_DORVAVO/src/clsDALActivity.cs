@@ -142,7 +142,7 @@ namespace DORVAVO
                conn.Open();
                // DataTable.Load merges into any rows already in the table. The row count checked
                // below therefore includes rows the caller loaded before.
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                // An empty result is reported as false rather than as an exception. Callers must
                // tell "no rows" apart from a thrown error.
@@ -193,7 +193,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -244,7 +244,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -293,7 +293,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -363,7 +363,7 @@ namespace DORVAVO
                cmdSelect.CommandText = strProcName;
                cmdSelect.Connection = conn;
                conn.Open();
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -414,7 +414,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -466,7 +466,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -527,7 +527,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
@@ -585,7 +585,7 @@ namespace DORVAVO
                cmdSelect.Connection = conn;
                conn.Open();
 
-               rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+               using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
                if (rdtActivity.Rows.Count == 0)
                {
