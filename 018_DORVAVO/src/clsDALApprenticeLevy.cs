@@ -13,7 +13,7 @@ namespace DORVAVO
     {
         /// <summary>
         /// Fills the caller's table with the view rows for one company. Returns false when the
-        /// company has none. Unlike the other classes, the connection is never closed here.
+        /// company has none. The connection is disposed before returning.
         /// </summary>
         public bool SelectRowsForApprenticeLevyNIGrsByCompany(
             int vlngPKCompany,
@@ -27,7 +27,8 @@ namespace DORVAVO
             {
                 clsConnection lobjConn = new clsConnection();
                 blnSuccess = lobjConn.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spxSelectApprenticeLevyNIGrsByCompany";
@@ -44,6 +45,7 @@ namespace DORVAVO
                 if (rdtApprenticeLevyNIGrsByCompany.Rows.Count == 0)
                 {
                     blnSuccess = false;
+                }
                 }
 
             }
