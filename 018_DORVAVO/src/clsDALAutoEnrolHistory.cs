@@ -23,6 +23,7 @@ namespace DORVAVO
         /// </summary>
         public bool SelectAutoEnrolHistoryByFKCompanyAndType(int vintFKCompany, Activities vintAutoEnrolType, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -33,7 +34,7 @@ namespace DORVAVO
                 // The result here is overwritten by the row-count checks below only when they find
                 // zero rows.
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxSelectAutoEnrolHistoryByFKCompanyAndType";
@@ -67,6 +68,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectAutoEnrolHistoryByFKCompanyAndType
 
@@ -76,6 +84,7 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateAEHistorySubmissionStatusByCompany(int lngFKCompany, SubmissionStatus venmSubmissionStatus)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -85,7 +94,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxUpdateAEHistorySubmissionStatusByCompany";
@@ -115,6 +124,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //UpdateAEHistorySubmissionStatusByCompany
@@ -172,6 +188,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKEmployeeAndEnrolmentType(Int32 vintFK, Activities vlngAutoEnrolType)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -181,7 +198,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxDeleteByFKForAutoEnrolHistoryByEmployeeAndEnrolmentType";
@@ -210,6 +227,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //DeleteByFKEmployeeAndEnrolmentType
@@ -450,6 +474,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean InsertRow(dstAutoEnrolHistory.tblAutoEnrolHistoryRow vdrAutoEnrolHistory, ref int rintPKRowJustInserted)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -461,7 +486,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spInsertAutoEnrolHistory";
@@ -489,6 +514,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //InsertRow
@@ -547,6 +579,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean UpdateRow(dstAutoEnrolHistory.tblAutoEnrolHistoryRow vdrAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -557,7 +590,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spUpdateAutoEnrolHistory";
@@ -583,6 +616,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //UpdateRow
@@ -640,6 +680,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectByFKEmployee(Int32 vintFK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
 
             Boolean blnSuccess = true;
             string strStoredProcName = "";
@@ -649,7 +690,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectByFKForAutoEnrolHistoryByEmployee";
@@ -675,6 +716,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //SelectByFKEmployee
