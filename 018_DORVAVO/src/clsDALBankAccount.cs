@@ -36,14 +36,16 @@ namespace DORVAVO
                 sqlcmdSelect.CommandText = strSQLStatement;
                 sqlcmdSelect.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 sqlcmdSelect.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                // Load merges into the existing rows. Rows already in rdtBankAccount make the
-                // emptiness check below pass regardless of what the query returned.
-                rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
-                if(rdtBankAccount.Rows.Count == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    // Load merges into the existing rows. Rows already in rdtBankAccount make the
+                    // emptiness check below pass regardless of what the query returned.
+                    rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
+                    if(rdtBankAccount.Rows.Count == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -78,12 +80,14 @@ namespace DORVAVO
                 strSQLStatement = "spSelectAllBankAccount";
                 sqlcmdSelect.CommandText = strSQLStatement;
                 sqlcmdSelect.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
-                if(rdtBankAccount.Rows.Count == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
+                    if(rdtBankAccount.Rows.Count == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -119,14 +123,16 @@ namespace DORVAVO
                 sqlcmdDelete.CommandText = strSQLStatement;
                 sqlcmdDelete.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 sqlcmdDelete.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                // With SET NOCOUNT ON in the procedure this returns -1, and the method then
-                // reports success even if nothing was deleted.
-                intRowCount = sqlcmdDelete.ExecuteNonQuery();
-                if(intRowCount == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    // With SET NOCOUNT ON in the procedure this returns -1, and the method then
+                    // reports success even if nothing was deleted.
+                    intRowCount = sqlcmdDelete.ExecuteNonQuery();
+                    if(intRowCount == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -162,12 +168,14 @@ namespace DORVAVO
                 strSQLStatement = "spDeleteAllBankAccount";
                 sqlcmdDelete.CommandText = strSQLStatement;
                 sqlcmdDelete.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                intRowCount = sqlcmdDelete.ExecuteNonQuery();
-                if(intRowCount == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    intRowCount = sqlcmdDelete.ExecuteNonQuery();
+                    if(intRowCount == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -205,11 +213,13 @@ namespace DORVAVO
                 // as the first column of its result.
                 objDALBankAccountParameter.SetParameter(ref sqlcmdInsert, vdrBankAccount, clsEnum.enmSQLOperation.Insert);
                 sqlcmdInsert.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                // The procedure's scalar must be an int. A null or a non-int numeric result throws
-                // during the cast, leaving rintPKRowJustInserted unchanged.
-                rintPKRowJustInserted = (int)sqlcmdInsert.ExecuteScalar();
-                sqlcnnInsert.Close();
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    // The procedure's scalar must be an int. A null or a non-int numeric result throws
+                    // during the cast, leaving rintPKRowJustInserted unchanged.
+                    rintPKRowJustInserted = (int)sqlcmdInsert.ExecuteScalar();
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -285,12 +295,14 @@ namespace DORVAVO
                 // before calling.
                 objDALBankAccountParameter.SetParameter(ref sqlcmdUpdate, vdrBankAccount, clsEnum.enmSQLOperation.Update);
                 sqlcmdUpdate.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                intRowCount = sqlcmdUpdate.ExecuteNonQuery();
-                if(intRowCount == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    intRowCount = sqlcmdUpdate.ExecuteNonQuery();
+                    if(intRowCount == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -368,12 +380,14 @@ namespace DORVAVO
                 sqlcmdSelect.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
                 sqlcmdSelect.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
-                if(rdtBankAccount.Rows.Count == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    rdtBankAccount.Load(sqlcmdSelect.ExecuteReader());
+                    if(rdtBankAccount.Rows.Count == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -412,14 +426,16 @@ namespace DORVAVO
                 sqlcmdDelete.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
                 sqlcmdDelete.Connection = sqlcnnInsert;
-                sqlcnnInsert.Open();
-                // Relies on the procedure reporting affected rows. A NOCOUNT procedure yields -1,
-                // which the method reads as success.
-                intRowCount = sqlcmdDelete.ExecuteNonQuery();
-                if(intRowCount == 0){
-                    functionReturnValue = false;
+                using (sqlcnnInsert) {
+                    sqlcnnInsert.Open();
+                    // Relies on the procedure reporting affected rows. A NOCOUNT procedure yields -1,
+                    // which the method reads as success.
+                    intRowCount = sqlcmdDelete.ExecuteNonQuery();
+                    if(intRowCount == 0){
+                        functionReturnValue = false;
+                    }
+                    sqlcnnInsert.Close();
                 }
-                sqlcnnInsert.Close();
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
