@@ -34,7 +34,8 @@ namespace DORVAVO
                 // is found.
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                 
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spSelect1BatchNumber";
@@ -51,6 +52,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -86,7 +88,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spSelectAllBatchNumber";
@@ -99,6 +102,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objConn.Close();
+                }
 
             }//end try
             catch (SqlException objSQLErr)
@@ -136,7 +140,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                 
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spDelete1BatchNumber";
@@ -151,6 +156,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -184,7 +190,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spDeleteAllBatchNumber";
@@ -195,6 +202,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -230,7 +238,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spInsertBatchNumber";
@@ -244,6 +253,7 @@ namespace DORVAVO
                 // passed it.
                 rintPKRowJustInserted = (int)objComm.ExecuteScalar();
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -325,7 +335,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spUpdateBatchNumber";
@@ -338,6 +349,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
