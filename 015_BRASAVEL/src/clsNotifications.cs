@@ -440,17 +440,16 @@ namespace BRASAVEL
 		{
 			// create the return bool variable
 			bool blnSuccess = true;
-			// create an instance of the DAL so we can use the methods
-			clsDALNotifications clsDALNotificationsInstance = new clsDALNotifications();
 
 			try
 			{
-				// Same key test as the plain save, with both paths using the caller's connection
-				// and transaction.
+				// Same key test and validation as the plain save, with both paths using the
+				// caller's connection and transaction.
 				if(vdrNotifications.lngPKNotifications > 0) // > 0
 				{
-					blnSuccess = clsDALNotificationsInstance.UpdateRow(
+					blnSuccess = UpdateRow(
 						vdrNotifications
+						, ref rlsBLLMessage
 						, ref rcnn
 						, ref rtrn
 						);
@@ -458,9 +457,10 @@ namespace BRASAVEL
 				else // otherwise just do a save
 				{
 					// Commit or rollback of this insert is left to the caller holding rtrn.
-					blnSuccess = clsDALNotificationsInstance.InsertRow(
+					blnSuccess = InsertRow(
 						vdrNotifications
 						, ref rintPKRowJustInserted
+						, ref rlsBLLMessage
 						, ref rcnn
 						, ref rtrn
 						);
