@@ -275,8 +275,8 @@ namespace OBROTOR
             return lblnResult;
         }
         /// <summary>
-        /// A positive lngPKLUTaxYear means update, and zero or less means insert. No validation
-        /// runs on either path, and rlsBLLMessage is left unchanged.
+        /// A positive lngPKLUTaxYear means update, and zero or less means insert. Both paths go
+        /// through UpdateRow or InsertRow, which validate first and add any messages to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(
             dstLUTaxYear.tblLUTaxYearRow vdrLUTaxYear
@@ -286,17 +286,15 @@ namespace OBROTOR
         {
             bool lblnResult = true;
 
-            clsDALLUTaxYear lobjDALLUTaxYear = new clsDALLUTaxYear();
-
             try
             {
                 if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
-                    lblnResult = lobjDALLUTaxYear.UpdateRow(vdrLUTaxYear);
+                    lblnResult = UpdateRow(vdrLUTaxYear, ref rlsBLLMessage);
                 }
                 else
                 {
-                    lblnResult = lobjDALLUTaxYear.InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted);
+                    lblnResult = InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException lSqlEx)
@@ -313,7 +311,7 @@ namespace OBROTOR
             return lblnResult;
         }
         /// <summary>
-        /// Transactional save with the same key rule and no validation.
+        /// Transactional save with the same key rule and the same validation.
         /// </summary>
         public bool SaveRow(
             dstLUTaxYear.tblLUTaxYearRow vdrLUTaxYear
@@ -325,17 +323,15 @@ namespace OBROTOR
         {
             bool lblnResult = true;
 
-            clsDALLUTaxYear lobjDALLUTaxYear = new clsDALLUTaxYear();
-
             try
             {
                 if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
-                    lblnResult = lobjDALLUTaxYear.UpdateRow(vdrLUTaxYear, ref rcnn, ref rtrn);
+                    lblnResult = UpdateRow(vdrLUTaxYear, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    lblnResult = lobjDALLUTaxYear.InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    lblnResult = InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException lSqlEx)
