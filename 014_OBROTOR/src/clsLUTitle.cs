@@ -328,8 +328,8 @@ namespace OBROTOR
             return blnResult;
         }
         /// <summary>
-        /// Chooses between update and insert by looking at the row's key. This path calls no
-        /// validator, so the row is sent as it is, and rlsBLLMessage is never written to.
+        /// Chooses between update and insert by looking at the row's key. Both paths go through
+        /// UpdateRow or InsertRow, so the row is validated and any messages go to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstLUTitle.tblLUTitleRow vdrLUTitle,
                             ref int rintPKRowJustInserted,
@@ -337,22 +337,21 @@ namespace OBROTOR
         {
             bool blnResult = true;
 
-            clsDALLUTitle thisClsDALLUTitle = new clsDALLUTitle();
-
             try
             {
                 // A key greater than zero counts as an existing row. Zero or a negative key counts
                 // as new, for example 0 leads to an insert and 17 leads to an update.
                 if (vdrLUTitle.lngPKLUTitle > 0)
                 {
-                    blnResult = thisClsDALLUTitle.UpdateRow(vdrLUTitle);
+                    blnResult = UpdateRow(vdrLUTitle, ref rlsBLLMessage);
                 }
                 else
                 {
                     // Only the insert branch sets rintPKRowJustInserted. After an update it keeps
                     // the caller's value.
-                    blnResult = thisClsDALLUTitle.InsertRow(vdrLUTitle,
-                                                     ref rintPKRowJustInserted);
+                    blnResult = InsertRow(vdrLUTitle,
+                                                     ref rintPKRowJustInserted,
+                                                     ref rlsBLLMessage);
                 }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
@@ -369,7 +368,7 @@ namespace OBROTOR
         }
         /// <summary>
         /// Transactional form of SaveRow, with the same key rule: a key above zero updates and any
-        /// other key inserts. No validation is run here either.
+        /// other key inserts. The row is validated here too.
         /// </summary>
         public bool SaveRow(dstLUTitle.tblLUTitleRow vdrLUTitle,
                             ref int rintPKRowJustInserted,
@@ -379,18 +378,17 @@ namespace OBROTOR
         {
             bool blnResult = true;
 
-            clsDALLUTitle thisClsDALLUTitle = new clsDALLUTitle();
-
             try
             {
                 if (vdrLUTitle.lngPKLUTitle > 0)
                 {
-                    blnResult = thisClsDALLUTitle.UpdateRow(vdrLUTitle, ref rcnn, ref rtrn);
+                    blnResult = UpdateRow(vdrLUTitle, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnResult = thisClsDALLUTitle.InsertRow(vdrLUTitle,
+                    blnResult = InsertRow(vdrLUTitle,
                                                      ref rintPKRowJustInserted,
+                                                     ref rlsBLLMessage,
                                                      ref rcnn,
                                                      ref rtrn);
                 }
