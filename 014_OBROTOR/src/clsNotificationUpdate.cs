@@ -394,11 +394,9 @@ namespace OBROTOR
         /// <returns>Returns true/false depending on the success of saving the NotificationUpdate record.</returns>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstNotificationUpdate.tblNotificationUpdateRow vdrNotificationUpdate, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Unlike InsertRow and UpdateRow, this method runs no validation, and rlsBLLMessage is
-            // never read or written here. Callers that need checks must validate before calling
-            // SaveRow.
+            // This method goes through UpdateRow and InsertRow, so the row is validated first and
+            // any messages are added to rlsBLLMessage.
             bool blnAns = true;
-            clsDALNotificationUpdate objDALNotificationUpdate = new clsDALNotificationUpdate();
 
             try
             {
@@ -409,13 +407,13 @@ namespace OBROTOR
                 {
                     // On the update path rintPKRowJustInserted is not passed on, so it keeps
                     // whatever value the caller set.
-                    blnAns = objDALNotificationUpdate.UpdateRow(vdrNotificationUpdate);
+                    blnAns = UpdateRow(vdrNotificationUpdate, ref rlsBLLMessage);
                 }
                 else
                 {
                     // A new row's key must still be zero or negative when it reaches here, or it
                     // would be sent down the update path instead.
-                    blnAns = objDALNotificationUpdate.InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted);
+                    blnAns = InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException sqlEXP)
@@ -445,10 +443,9 @@ namespace OBROTOR
         /// <returns>Returns true/false depending on the success of saving the NotificationUpdate record.</returns>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstNotificationUpdate.tblNotificationUpdateRow vdrNotificationUpdate, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // This is the transactional save. It uses the same key rule as the other SaveRow, runs
-            // no validation, and leaves commit and rollback to the caller who owns rtrn.
+            // This is the transactional save. It uses the same key rule and validation as the other
+            // SaveRow, and leaves commit and rollback to the caller who owns rtrn.
             bool blnAns = true;
-            clsDALNotificationUpdate objDALNotificationUpdate = new clsDALNotificationUpdate();
 
             try
             {
@@ -456,11 +453,11 @@ namespace OBROTOR
                 // written back through rintPKRowJustInserted.
                 if (vdrNotificationUpdate.lngPKNotificationUpdate > 0)
                 {
-                    blnAns = objDALNotificationUpdate.UpdateRow(vdrNotificationUpdate, ref rcnn, ref rtrn);
+                    blnAns = UpdateRow(vdrNotificationUpdate, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnAns = objDALNotificationUpdate.InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnAns = InsertRow(vdrNotificationUpdate, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException sqlEXP)
