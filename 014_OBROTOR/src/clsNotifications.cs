@@ -232,22 +232,21 @@ namespace OBROTOR
         }
         
         /// <summary>
-        /// A key above zero means update, and zero or below means insert. No validation runs on
-        /// either path, and rlsBLLMessage is left untouched.
+        /// A key above zero means update, and zero or below means insert. Both paths go through
+        /// UpdateRow or InsertRow, which validate first and add any messages to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstNotifications.tblNotificationsRow vdrNotifications, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnFunctionReturn = true;
-            clsDALNotifications objNotifications = new clsDALNotifications();
             try
             {
                 if (vdrNotifications.lngPKNotifications > 0)
                 {
-                    blnFunctionReturn = objNotifications.UpdateRow(vdrNotifications);
+                    blnFunctionReturn = UpdateRow(vdrNotifications, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnFunctionReturn = objNotifications.InsertRow(vdrNotifications, ref rintPKRowJustInserted);
+                    blnFunctionReturn = InsertRow(vdrNotifications, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException sex)
@@ -264,21 +263,20 @@ namespace OBROTOR
         }
         
         /// <summary>
-        /// Transactional SaveRow with the same key rule and no validation.
+        /// Transactional SaveRow with the same key rule and the same validation.
         /// </summary>
         public bool SaveRow(dstNotifications.tblNotificationsRow vdrNotifications, ref int rintPKRowJustInserted, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnFunctionReturn = true;
-            clsDALNotifications objNotifications = new clsDALNotifications();
             try
             {
                 if (vdrNotifications.lngPKNotifications > 0)
                 {
-                    blnFunctionReturn = objNotifications.UpdateRow(vdrNotifications, ref rcnn, ref rtrn);
+                    blnFunctionReturn = UpdateRow(vdrNotifications, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnFunctionReturn = objNotifications.InsertRow(vdrNotifications, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnFunctionReturn = InsertRow(vdrNotifications, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException sex)
