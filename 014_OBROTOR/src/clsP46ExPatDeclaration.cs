@@ -310,8 +310,8 @@ namespace OBROTOR
         }
 
         /// <summary>
-        /// Insert-or-update decided only by lngPKP46ExPatDeclaration. It skips
-        /// clsP46ExPatDeclarationValidate and never adds to rlsBLLMessage.
+        /// Insert-or-update decided only by lngPKP46ExPatDeclaration. It goes through UpdateRow or
+        /// InsertRow, so clsP46ExPatDeclarationValidate runs and any messages go to rlsBLLMessage.
         /// </summary>
         public bool SaveRow
         (
@@ -321,7 +321,6 @@ namespace OBROTOR
         )
         {
             bool blnSucceeded = true;
-            clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
 
             try
             {
@@ -331,14 +330,15 @@ namespace OBROTOR
                 {
                     // The update path leaves rintPKRowJustInserted unchanged. Callers should read
                     // it only after an insert.
-                    blnSucceeded = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration);
+                    blnSucceeded = UpdateRow(vdrP46ExPatDeclaration, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnSucceeded = objP46ExPatDeclaration.InsertRow
+                    blnSucceeded = InsertRow
                     (
                         vdrP46ExPatDeclaration
-                        , out rintPKRowJustInserted
+                        , ref rintPKRowJustInserted
+                        , ref rlsBLLMessage
                     );
                 }
             }
@@ -357,8 +357,8 @@ namespace OBROTOR
         }
 
         /// <summary>
-        /// Transactional insert-or-update. It uses the same key test and likewise runs no
-        /// validation.
+        /// Transactional insert-or-update. It uses the same key test and likewise validates
+        /// first.
         /// </summary>
         public bool SaveRow
         (
@@ -370,20 +370,20 @@ namespace OBROTOR
         )
         {
             bool blnSucceeded = true;
-            clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
 
             try
             {
                 if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
                 {
-                    blnSucceeded = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration, ref rcnn, ref rtrn);
+                    blnSucceeded = UpdateRow(vdrP46ExPatDeclaration, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSucceeded = objP46ExPatDeclaration.InsertRow
+                    blnSucceeded = InsertRow
                     (
                         vdrP46ExPatDeclaration
-                        , out rintPKRowJustInserted
+                        , ref rintPKRowJustInserted
+                        , ref rlsBLLMessage
                         , ref rcnn
                         , ref rtrn
                     );
