@@ -308,9 +308,9 @@ namespace OBROTOR
         }
 
         /// <summary>
-        /// Chooses between update and insert from the row's own key, without running
-        /// clsPapdisTransactionValidate. rlsBLLMessage is accepted but never written here, so
-        /// callers must validate beforehand if they need messages.
+        /// Chooses between update and insert from the row's own key. Both go through UpdateRow or
+        /// InsertRow, so clsPapdisTransactionValidate runs first and any messages go to
+        /// rlsBLLMessage.
         /// </summary>
         public bool SaveRow
         (
@@ -320,7 +320,6 @@ namespace OBROTOR
         )
         {
             bool blnSucceeded = true;
-            clsDALPapdisTransaction objPapdisTransaction = new clsDALPapdisTransaction();
 
             try
             {
@@ -330,14 +329,15 @@ namespace OBROTOR
                 {
                     // On the update path rintPKRowJustInserted is not assigned, so it keeps the
                     // caller's value.
-                    blnSucceeded = objPapdisTransaction.UpdateRow(vdrPapdisTransaction);
+                    blnSucceeded = UpdateRow(vdrPapdisTransaction, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnSucceeded = objPapdisTransaction.InsertRow
+                    blnSucceeded = InsertRow
                     (
                         vdrPapdisTransaction
-                        , out rintPKRowJustInserted
+                        , ref rintPKRowJustInserted
+                        , ref rlsBLLMessage
                     );
                 }
             }
@@ -357,7 +357,7 @@ namespace OBROTOR
 
         /// <summary>
         /// Transactional form of SaveRow. It follows the same key-based insert-or-update rule and
-        /// also runs no validation.
+        /// also validates first.
         /// </summary>
         public bool SaveRow
         (
@@ -369,20 +369,20 @@ namespace OBROTOR
         )
         {
             bool blnSucceeded = true;
-            clsDALPapdisTransaction objPapdisTransaction = new clsDALPapdisTransaction();
 
             try
             {
                 if (vdrPapdisTransaction.lngPKPapdisTransaction > 0)
                 {
-                    blnSucceeded = objPapdisTransaction.UpdateRow(vdrPapdisTransaction, ref rcnn, ref rtrn);
+                    blnSucceeded = UpdateRow(vdrPapdisTransaction, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnSucceeded = objPapdisTransaction.InsertRow
+                    blnSucceeded = InsertRow
                     (
                         vdrPapdisTransaction
-                        , out rintPKRowJustInserted
+                        , ref rintPKRowJustInserted
+                        , ref rlsBLLMessage
                         , ref rcnn
                         , ref rtrn
                     );
