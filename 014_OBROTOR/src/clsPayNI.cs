@@ -275,13 +275,12 @@ namespace OBROTOR
 
         /// <summary>
         /// Insert-or-update chosen by primary key. A key above zero updates, and zero or below
-        /// inserts. Unlike InsertRow and UpdateRow, this path does not call ValidatePayNI, so
-        /// nothing is added to rlsBLLMessage here.
+        /// inserts. Both go through UpdateRow or InsertRow, which call ValidatePayNI and add any
+        /// messages to rlsBLLMessage.
         /// </summary>
         public bool SaveRow(dstPayNI.tblPayNIRow vdrPayNI, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturn = true;
-            clsDALPayNI objDALPayNI = new clsDALPayNI();
 
             try
             {
@@ -289,11 +288,11 @@ namespace OBROTOR
                 // what separates an insert from an update here.
                 if (vdrPayNI.lngPKPayNI > 0)
                 {
-                    blnReturn = objDALPayNI.UpdateRow(vdrPayNI);
+                    blnReturn = UpdateRow(vdrPayNI, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnReturn = objDALPayNI.InsertRow(vdrPayNI, ref rintPKRowJustInserted);
+                    blnReturn = InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException objSQLException)
@@ -312,22 +311,21 @@ namespace OBROTOR
 
         /// <summary>
         /// Insert-or-update inside the caller's transaction, using the same key rule as above:
-        /// above zero updates, otherwise inserts. No validation is run on this path.
+        /// above zero updates, otherwise inserts. The row is validated on this path too.
         /// </summary>
         public bool SaveRow(dstPayNI.tblPayNIRow vdrPayNI, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnReturn = true;
-            clsDALPayNI objDALPayNI = new clsDALPayNI();
 
             try
             {
                 if (vdrPayNI.lngPKPayNI > 0)
                 {
-                    blnReturn = objDALPayNI.UpdateRow(vdrPayNI, ref rcnn, ref rtrn);
+                    blnReturn = UpdateRow(vdrPayNI, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnReturn = objDALPayNI.InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnReturn = InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException objSQLException)
