@@ -317,10 +317,9 @@ namespace OBROTOR
         /// </summary>
         public bool SaveRow(dstPaySharedPL.tblPaySharedPLRow vdrPaySharedPL, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Saving skips validation, unlike InsertRow and UpdateRow, and never adds to
-            // rlsBLLMessage.
+            // Saving goes through InsertRow and UpdateRow, so the row is validated and any
+            // messages are added to rlsBLLMessage.
             bool blnReturn = true;
-            clsDALPaySharedPL clsDALPaySharedPL = new clsDALPaySharedPL();
 
             try
             {
@@ -329,12 +328,12 @@ namespace OBROTOR
                 if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
                     //do update
-                    blnReturn = clsDALPaySharedPL.UpdateRow(vdrPaySharedPL);
+                    blnReturn = UpdateRow(vdrPaySharedPL, ref rlsBLLMessage);
                 }
                 else
                 {
                     //do insert
-                    blnReturn = clsDALPaySharedPL.InsertRow(vdrPaySharedPL, ref  rintPKRowJustInserted);
+                    blnReturn = InsertRow(vdrPaySharedPL, ref  rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException ex)
@@ -355,9 +354,8 @@ namespace OBROTOR
         /// </summary>
         public bool SaveRow(dstPaySharedPL.tblPaySharedPLRow vdrPaySharedPL, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            // Transactional form of SaveRow, with the same key test and no validation.
+            // Transactional form of SaveRow, with the same key test and validation.
             bool blnReturn = true;
-            clsDALPaySharedPL clsDALPaySharedPL = new clsDALPaySharedPL();
 
             try
             {
@@ -366,12 +364,12 @@ namespace OBROTOR
                 if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
                     //do update
-                    blnReturn = clsDALPaySharedPL.UpdateRow(vdrPaySharedPL, ref rcnn, ref rtrn);
+                    blnReturn = UpdateRow(vdrPaySharedPL, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     //do insert
-                    blnReturn = clsDALPaySharedPL.InsertRow(vdrPaySharedPL, ref  rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnReturn = InsertRow(vdrPaySharedPL, ref  rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException ex)
