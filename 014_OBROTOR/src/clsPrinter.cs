@@ -258,24 +258,23 @@ namespace OBROTOR
 
         /// <summary>
         /// Update when lngPKPrinter is above zero, else insert. For example, key 0 inserts and key
-        /// 7 updates. ValidatePrinter is not called here.
+        /// 7 updates. Both go through UpdateRow or InsertRow, so ValidatePrinter is called first.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPrinter.tblPrinterRow vdrPrinter,
                             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALPrinter lobjDALPrinter = new QUAVOLIX.clsDALPrinter();
             try
             {
 
                 if (vdrPrinter.lngPKPrinter > 0)
                 {
-                    lblnSuccessful = lobjDALPrinter.UpdateRow(vdrPrinter);
+                    lblnSuccessful = UpdateRow(vdrPrinter, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is written only on the insert branch.
-                    lblnSuccessful = lobjDALPrinter.InsertRow(vdrPrinter, ref rintPKRowJustInserted);
+                    lblnSuccessful = InsertRow(vdrPrinter, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
 
             }
@@ -293,7 +292,7 @@ namespace OBROTOR
         }
 
         /// <summary>
-        /// Transactional SaveRow with the same key rule and no validation. The caller owns the
+        /// Transactional SaveRow with the same key rule and validation. The caller owns the
         /// transaction.
         /// </summary>
         public bool SaveRow(QUAVOLIX.Datasets.Standard.dstPrinter.tblPrinterRow vdrPrinter,
@@ -301,16 +300,15 @@ namespace OBROTOR
                             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool lblnSuccessful = true;
-            QUAVOLIX.clsDALPrinter lobjDALPrinter = new QUAVOLIX.clsDALPrinter();
             try
             {
                 if (vdrPrinter.lngPKPrinter > 0)
                 {
-                    lblnSuccessful = lobjDALPrinter.UpdateRow(vdrPrinter, ref rcnn, ref rtrn);
+                    lblnSuccessful = UpdateRow(vdrPrinter, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    lblnSuccessful = lobjDALPrinter.InsertRow(vdrPrinter, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    lblnSuccessful = InsertRow(vdrPrinter, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException e)
