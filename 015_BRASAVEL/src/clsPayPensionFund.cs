@@ -131,9 +131,8 @@ namespace BRASAVEL
             {
                 //PAYE Constant Values
                 objPAYEX.PIN = "YOUR_PAYEX_PIN";
-                // The tax year is the first four characters of the year range, so "2017-2018"
-                // gives 2017 as a short.
-                objPAYEX.TaxYear = short.Parse("2017-2018".Substring(0, 4));
+                // PAYEX takes the year in which the tax year starts.
+                objPAYEX.TaxYear = (short)GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
                 objPAYEX.PensPay3 = (decimal)dblPay;
                 objPAYEX.PensPay = (decimal)dblPay;
                 objPAYEX.EePensPay3 = dblPay;
