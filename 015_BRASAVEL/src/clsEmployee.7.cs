@@ -18,9 +18,8 @@ namespace BRASAVEL
         {
             BELDAVO.PAYEX pensiondata = new BELDAVO.PAYEX();
             pensiondata.PIN = "YOUR-PAYEX-PIN";
-            // The tax year is the first four characters of the year label, so "2017-2018" becomes
-            // 2017. Convert.ToInt16 throws if those characters are not digits.
-            pensiondata.TaxYear = Convert.ToInt16("2017-2018".Substring(0, 4));
+            // PAYEX takes the year in which the tax year starts.
+            pensiondata.TaxYear = Convert.ToInt16(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year);
             // PAYErr is set before Pension() runs. The threshold properties are only read after
             // Pension() has been called on this same instance.
             pensiondata.PAYErr = 32767;
