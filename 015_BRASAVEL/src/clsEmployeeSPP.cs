@@ -554,22 +554,22 @@ namespace BRASAVEL
         short shrTaxYear;
         DateTime dtmTaxYearStartLastYear;
         dtmTaxYearStartLastYear = GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(-1);
-        // Substring(0, 4) of "2017-2018" gives 2017. Dates before the start one year back use
+        // The year of the tax year start, 2017 for 2017-18. Dates before the start one year back use
         // 2015, dates in the year before use 2016, and all later dates use 2017. Any date earlier
         // than that still maps to 2015.
         if (vdtmQualifyingWeekDate < dtmTaxYearStartLastYear)
         {
-          shrTaxYear = short.Parse("2017-2018".Substring(0, 4));
+          shrTaxYear = (short)GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
           shrTaxYear -= 2;
         }
         else if (vdtmQualifyingWeekDate < GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart)
         {
-          shrTaxYear = short.Parse("2017-2018".Substring(0, 4));
+          shrTaxYear = (short)GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
           shrTaxYear -= 1;
         }
         else
         {
-          shrTaxYear = short.Parse("2017-2018".Substring(0, 4));
+          shrTaxYear = (short)GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
         }
         BELDAVO.PAYEX oPAYEX1719 = new BELDAVO.PAYEX();
         oPAYEX1719.PIN = "YOUR_PAYE_PIN";
