@@ -775,9 +775,8 @@ namespace AutoEnrolmentControlCentre
                 {
                     //Calculate the auto enrolment thresholds for the tax year.
                     objPAYE.PIN = "PAYE-PIN-PLACEHOLDER";
-                    // The tax year is taken from the first four characters of the year label, so
-                    // "2017-2018" gives 2017.
-                    objPAYE.TaxYear = (short)Convert.ToInt32("2017-2018".Substring(0, 4));
+                    // PAYEX takes the year in which the tax year starts.
+                    objPAYE.TaxYear = (short)clsConstTaxYear.clsDates.dtmTaxYearStart.Year;
                     objPAYE.PAYErr = 32767;
                     objPAYE.Pension();
 
