@@ -629,10 +629,9 @@ namespace OBROTOR
 
             try
             {
-                // The engine is called for the 2016 tax year only, taken from the first four
-                // characters of "2016-2017".
+                // The engine takes the year in which the tax year starts.
                 PAYE.PIN = "YOUR-PAYE-PIN";
-                PAYE.TaxYear = Int16.Parse("2016-2017".Substring(0, 4));
+                PAYE.TaxYear = (Int16)DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.Year;
                 // SMPRATES must run before the four rate properties are read, because they are
                 // filled by that call.
                 PAYE.SMPRATES();
