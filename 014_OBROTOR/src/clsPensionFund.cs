@@ -3075,7 +3075,7 @@ namespace OBROTOR
 
         /// <summary>
         /// Returns the three auto-enrolment thresholds for one pay frequency from the PAYE library.
-        /// The tax year is the first four characters of the year string, 2016. NotSet gives zeros.
+        /// The tax year is the year of the tax year start, 2016. NotSet gives zeros.
         /// Any frequency value not listed leaves the ref values as the caller passed them.
         /// </summary>
         public bool GetPensionQELimitsByPayFrequency(DraleRix.Payroll.Enums.PayFrequency vlngenmPayFrequency, ref double rdblAutoEnroleUET, ref double rdblAutoEnroleTrigger, ref double rdblPensionQualEarnLET)
@@ -3086,7 +3086,7 @@ namespace OBROTOR
             {
                 QPAYE1617.PAYEX MyPAYE = new QPAYE1617.PAYEX();
                 MyPAYE.PIN = "YOUR_PAYE_LICENCE_PIN";
-                MyPAYE.TaxYear = short.Parse("2016-2017".Substring(0, 4));
+                MyPAYE.TaxYear = (short)DraleRix.Payroll.clsConstTaxYear.dtmTaxYearStart.Year;
                 // Pension() has to run before the Workplace properties below are read.
                 MyPAYE.Pension();
 
