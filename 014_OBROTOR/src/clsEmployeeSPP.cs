@@ -638,10 +638,8 @@ namespace OBROTOR
         {
             bool blnsuccessful = false;
 
-            // The tax year is the first four characters of the literal, so 2016. If this class is
-            // moved to another tax year, the literal here and the one further down must change
-            // together.
-            short intTaxYear = short.Parse("2016-2017".Substring(0, 4));
+            // The tax year is the year of the tax year start, so 2016.
+            short intTaxYear = (short)clsConstTaxYear.dtmTaxYearStart.Year;
 
             // Dates before this boundary (the previous tax year's start) are treated as two tax
             // years back, and dates before the current year's start as one year back.
@@ -663,7 +661,7 @@ namespace OBROTOR
                 else
                 {
                     // Grab the current tax year as the week date can be ignored.
-                    intTaxYear = short.Parse("2016-2017".Substring(0, 4));
+                    intTaxYear = (short)clsConstTaxYear.dtmTaxYearStart.Year;
                 }
 
                 QPAYE1617.PAYEX objPayEx = new PAYEX();
