@@ -793,10 +793,8 @@ namespace OBROTOR
                 //Get the payfrequency string.
                 blnCheck = clsLUPayFrequency.GetLUPayFrequencyRow(vdrPay.lngFKLUPayFrequency, ref rdtLUPayFrequency);
 
-                // The frequency text is taken from row 0 whatever the lookup returned, so a pay
-                // row with an unknown frequency key throws here, and the exception is thrown back
-                // to the caller.
-                switch (rdtLUPayFrequency[0].strPayFrequency)
+                // A pay row with an unknown frequency key matches no case, and false is returned.
+                switch (blnCheck ? rdtLUPayFrequency[0].strPayFrequency : "")
                 {
                     case "Weekly":
                         dtmStartDate = GetStartOfTaxWeek(1, vdrPay.lngTaxWM, false);
