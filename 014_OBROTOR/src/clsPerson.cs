@@ -88,11 +88,12 @@ namespace OBROTOR
             clsPersonValidate objclsPersonValidate = new clsPersonValidate();
             clsContactTypeValidate objclsContactTypeValidate = new clsContactTypeValidate();
 
+            SqlConnection cnn = null;
             try
             {
                 objConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                cnn = new SqlConnection(strConnectionString);
                 SqlCommand cmd = cnn.CreateCommand();
 
                 cnn.Open();
@@ -151,6 +152,11 @@ namespace OBROTOR
                 // type.
                 throw exc;
             }
+            finally
+            {
+                if (objSqlTransaction != null) objSqlTransaction.Dispose();
+                if (cnn != null) cnn.Dispose();
+            }
             return blnSuccess;
         }
 
@@ -177,11 +183,12 @@ namespace OBROTOR
             // Not used by any step below, so messages come only from the two UpdateRow calls.
             clsBLLMessage objclsBLLMessage = new clsBLLMessage();
 
+            SqlConnection cnn = null;
             try
             {
                 objConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                cnn = new SqlConnection(strConnectionString);
                 SqlCommand cmd = cnn.CreateCommand();
 
                 cnn.Open();
@@ -212,6 +219,11 @@ namespace OBROTOR
             {
                 throw exc;
             }
+            finally
+            {
+                if (objSqlTransaction != null) objSqlTransaction.Dispose();
+                if (cnn != null) cnn.Dispose();
+            }
             return blnSuccess;
         }
 
@@ -233,11 +245,12 @@ namespace OBROTOR
             clsPerson objclsPerson = new clsPerson();
             clsContactType objclsContactType = new clsContactType();
 
+            SqlConnection cnn = null;
             try
             {
                 objConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                cnn = new SqlConnection(strConnectionString);
                 SqlCommand cmd = cnn.CreateCommand();
 
                 cnn.Open();
@@ -269,6 +282,11 @@ namespace OBROTOR
             } catch (Exception exc)
             {
                 throw exc;
+            }
+            finally
+            {
+                if (objSqlTransaction != null) objSqlTransaction.Dispose();
+                if (cnn != null) cnn.Dispose();
             }
             return blnSuccess;
         }
