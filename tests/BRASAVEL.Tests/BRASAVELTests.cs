@@ -209,6 +209,19 @@ namespace BRASAVEL.Tests
         }
 
         [Fact]
+        public void Validate_NINumberWithSuffixD_Accepted()
+        {
+            Assert.True(new BRASAVEL.clsValidate().IsValidNINumberEnd("AB123456D"));
+        }
+
+        [Fact]
+        public void Pension_FortnightlyAndFourWeeklyPay_GiveTwoAndFourPensionWeeks()
+        {
+            Assert.Equal(2, clsPayPensionFund.GetPensionWeeksFromPayFrequency(GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly));
+            Assert.Equal(4, clsPayPensionFund.GetPensionWeeksFromPayFrequency(GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly));
+        }
+
+        [Fact]
         public void BLLMessage_ConvertsToSharedAndBack()
         {
             clsBLLMessage objBLLMessage = new clsBLLMessage();
