@@ -211,6 +211,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUTitle = (int)rdrEmployeePortal["lngFKLUTitle"];
                 }
                 if (rdrEmployeePortal.IsNull("lngFKLUNICode"))
                 {
@@ -218,6 +219,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUNICode = (int)rdrEmployeePortal["lngFKLUNICode"];
                 }
                 if (rdrEmployeePortal.IsNull("lngFKLUPayrollStatus"))
                 {
@@ -225,6 +227,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUPayrollStatus = (int)rdrEmployeePortal["lngFKLUPayrollStatus"];
                 }
                 if (rdrEmployeePortal.IsNull("lngFKLUPaymentMethod"))
                 {
@@ -232,6 +235,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUPaymentMethod = (int)rdrEmployeePortal["lngFKLUPaymentMethod"];
                 }
                 if (rdrEmployeePortal.IsNull("strStaffNo"))
                 {
@@ -508,6 +512,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUPayFrequency = (int)rdrEmployeePortal["lngFKLUPayFrequency"];
                 }
                 if (rdrEmployeePortal.IsNull("dblSubContractorUTR"))
                 {
@@ -692,6 +697,7 @@ namespace BRASAVEL
                 }
                 else
                 {
+                    rdrEmployee.lngFKLUPensionSchemeType = (int)rdrEmployeePortal["lngFKLUPensionSchemeType"];
                 }
                 if (rdrEmployeePortal.IsNull("blnExludedFromAE"))
                 {
