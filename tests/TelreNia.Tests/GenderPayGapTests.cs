@@ -1,8 +1,11 @@
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using DORVAVO.Lists.StoredProcedure;
+using GalneRen.GenderPayGap.Enums;
 using TelreNia;
 using TelreNia.GenderPayGapData;
 using Xunit;
@@ -96,6 +99,40 @@ namespace TelreNia.Tests
             // A monthly payroll's final period is 12; an employee last paid in month 11 is rejected.
             Assert.Throws<ArgumentOutOfRangeException>(() =>
                 clsGenderPayGap.GetGenderPayGapDataOutputListFromGenderPayGapEmployeeList(new List<GenderPayGapEmployee> { Row(1, 0, 11, 4350, 174) }));
+        }
+
+        // After a change of pay frequency each period counts once and fills its weekly slots, which sum to its pay:
+        //   monthly 870 with two additions of 87 -> 1044 / 4.35 = 240 a week, 4 slots of 240 * 4.35 / 4 = 261;
+        //   quarterly 1305 -> 1305 / 13.05 = 100 a week, 13 slots of 100 * 13.05 / 13 = 100.38.
+        [Theory]
+        [InlineData(1, 870, new[] { 87.0, 87.0 }, 261.00)]
+        [InlineData(5, 1305, new[] { 0.0 }, 100.38)]
+        public void FrequencyChanged_WeeklyPay_TakesEachPeriodOnceOverItsSlots(int lngFrequency, double dblBasicPay, double[] adblAdditions, double dblExpected)
+        {
+            List<GenderPayGapEmployee> ls = adblAdditions.Select(d => new GenderPayGapEmployee
+                { lngPayWM = 4, lngenmPayRecordPayFrequency = lngFrequency, dblBasicPay = dblBasicPay, dblAmount = d }).ToList();
+
+            Assert.Equal((decimal)dblExpected, clsGenderPayGap.GetWeeklyAmountWhenPayFrequencyChanged(ls, CalculationType.PayAverage));
+        }
+
+        [Fact]
+        public void FrequencyChange_IsLookedForFromFiveOctober_UnderAnyCulture()
+        {
+            CultureInfo objCulture = Thread.CurrentThread.CurrentCulture;
+            Thread.CurrentThread.CurrentCulture = new CultureInfo("en-US");
+            Func<DateTime, bool> Changed = dtmWeekly => clsGenderPayGap.IsEmployeePayFrequencyChangedOverSixMonths(new List<GenderPayGapEmployee> {
+                new GenderPayGapEmployee { dtmPayDate = dtmWeekly, lngenmPayRecordPayFrequency = 2 },
+                new GenderPayGapEmployee { dtmPayDate = new DateTime(2017, 10, 5), lngenmPayRecordPayFrequency = 1 } });
+            try
+            {
+                // Weekly pay on 4 October 2017 is before the window; on 5 October it is in it.
+                Assert.False(Changed(new DateTime(2017, 10, 4)));
+                Assert.True(Changed(new DateTime(2017, 10, 5)));
+            }
+            finally
+            {
+                Thread.CurrentThread.CurrentCulture = objCulture;
+            }
         }
 
         [Fact]
