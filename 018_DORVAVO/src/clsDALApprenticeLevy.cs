@@ -78,7 +78,8 @@ namespace DORVAVO
             {
                 clsConnection lobjConn = new clsConnection();
                 blnSuccess = lobjConn.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spxSelectApprenticeLevyNIGrsByCompanyAndPeriodSUM";
@@ -101,6 +102,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
 
             }
             catch (SqlException)
