@@ -32,24 +32,26 @@ namespace DORVAVO
                 // an exception from Open.
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelect1AccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                // The reader is not closed here. The connection is closed below only when no
-                // exception occurs.
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelect1AccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    // The reader is not closed here. The connection is closed when the using block
+                    // ends, also when an exception occurs.
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -80,21 +82,23 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectAllAccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtAccountCompany.Load(cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectAllAccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtAccountCompany.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -399,22 +403,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForAccountCompanyByAccount";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;             
-                cnn.Open();
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForAccountCompanyByAccount";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;             
+                    cnn.Open();
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -445,22 +451,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForAccountCompanyByCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForAccountCompanyByCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
