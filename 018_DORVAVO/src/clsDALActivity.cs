@@ -632,7 +632,7 @@ namespace DORVAVO
                 cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -679,7 +679,7 @@ namespace DORVAVO
                 cmdSelect.CommandText = strProcName;
                 cmdSelect.Connection = conn;
 				conn.Open();
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -729,7 +729,7 @@ namespace DORVAVO
 
 				// The affected count is whatever the procedure reports. Its NOCOUNT setting or any
 				// triggers can change it.
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -777,7 +777,7 @@ namespace DORVAVO
                 cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -830,7 +830,7 @@ namespace DORVAVO
 				// The procedure must return the new key as an int in the first column of its first
 				// row. A null result fails the unboxing cast, and a decimal (such as a raw
 				// SCOPE_IDENTITY) fails with an invalid cast.
-				rintPKRowJustInserted = (int) cmdInsert.ExecuteScalar();
+				using (conn) rintPKRowJustInserted = (int) cmdInsert.ExecuteScalar();
 
 				conn.Close(); //close the connection
 
@@ -916,7 +916,7 @@ namespace DORVAVO
                 objParam.SetParameter(ref cmdUpdate, vdrActivity, clsEnum.enmSQLOperation.Update);
                 cmdUpdate.Connection = conn;
 				conn.Open();
-				intNumRowsAffected = cmdUpdate.ExecuteNonQuery();
+				using (conn) intNumRowsAffected = cmdUpdate.ExecuteNonQuery();
 
 				if (intNumRowsAffected == 0)
 				{
@@ -1009,7 +1009,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1056,7 +1056,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1103,7 +1103,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1150,7 +1150,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1197,7 +1197,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1244,7 +1244,7 @@ namespace DORVAVO
 				cmdSelect.Connection = conn;
 				conn.Open();
 
-				rdtActivity.Load(cmdSelect.ExecuteReader()); //get the rows into the data table 
+				using (conn) using (SqlDataReader rdr = cmdSelect.ExecuteReader()) rdtActivity.Load(rdr); //get the rows into the data table 
 
 				if (rdtActivity.Rows.Count == 0)
 				{
@@ -1292,7 +1292,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -1340,7 +1340,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -1388,7 +1388,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -1436,7 +1436,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -1484,7 +1484,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
@@ -1532,7 +1532,7 @@ namespace DORVAVO
 				cmdDelete.Connection = conn;
 				conn.Open();
 
-				intRowsAffected = cmdDelete.ExecuteNonQuery();
+				using (conn) intRowsAffected = cmdDelete.ExecuteNonQuery();
 
 				if (intRowsAffected == 0)
 				{
