@@ -141,6 +141,7 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateAEHistoryLetterStatusByCompany(int lngFKCompany, LetterStatus venmLetterStatus)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -150,7 +151,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxUpdateAEHistoryLetterStatusByCompany";
@@ -178,6 +179,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //UpdateAEHistoryLetterStatusByCompany
@@ -244,6 +252,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteAutoEnrolHistoryDuplicatesByFKEmployee(Int32 vintFKEmployee, Int32 vlngAutoEnrolType)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -253,7 +262,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 // The procedure decides which rows count as duplicates. This method only reports
@@ -283,6 +292,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteAutoEnrolHistoryDuplicatesByFKEmployee
 
@@ -294,6 +310,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectRow(Int32 vintPK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -302,7 +319,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelect1AutoEnrolHistory";
@@ -329,6 +346,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectRow
 
@@ -340,6 +364,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectRows(ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -348,7 +373,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectAllAutoEnrolHistory";
@@ -373,6 +398,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectRows
 
@@ -383,6 +415,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteRow(Int32 vintPK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -392,7 +425,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDelete1AutoEnrolHistory";
@@ -419,6 +452,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteRow
 
@@ -430,6 +470,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteRows()
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -439,7 +480,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteAllAutoEnrolHistory";
@@ -463,6 +504,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //DeleteRows
@@ -735,6 +783,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectByFKpay(Int32 vintFK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
 
             Boolean blnSuccess = true;
             string strStoredProcName = "";
@@ -744,7 +793,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectByFKForAutoEnrolHistoryBypay";
@@ -771,6 +820,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectByFKpay
 
@@ -781,6 +837,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKEmployee(Int32 vintFK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -790,7 +847,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteByFKForAutoEnrolHistoryByEmployee";
@@ -817,6 +874,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteByFKEmployee
 
@@ -827,6 +891,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKpay(Int32 vintFK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -836,7 +901,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteByFKForAutoEnrolHistoryBypay";
@@ -862,6 +927,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //DeleteByFKpay
