@@ -29,43 +29,44 @@ namespace QUAVOLIX
                 // lowered to false later on. A true result therefore needs both this lookup and a
                 // non-empty table.
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                // With StoredProcedure, CommandText is sent as a procedure name, and the
-                // parameters below bind to it by name.
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUPayFrequency";
-                command.CommandText = strSPName;
-
-                // This name must match the parameter the procedure declares. SqlDbType.Int is
-                // 32-bit like Int32, so any vintFK value fits. Zero and negative keys are sent
-                // unchanged, because no range check happens here.
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                // ExecuteReader throws InvalidOperationException unless the connection is already
-                // open, so this call must come first.
-                connection.Open();
-
-                // DataTable.Load merges the result into rows already in rdtPay instead of
-                // replacing them, matching on the primary key if the table has one. Pass an empty
-                // table when the result should reflect this call alone.
-                rdtPay.Load(command.ExecuteReader());
-
-                // This counts every row in the table, including rows present before the call. A
-                // pre-filled table therefore gives true even when the procedure returned nothing.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    // With StoredProcedure, CommandText is sent as a procedure name, and the
+                    // parameters below bind to it by name.
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUPayFrequency";
+                    command.CommandText = strSPName;
+
+                    // This name must match the parameter the procedure declares. SqlDbType.Int is
+                    // 32-bit like Int32, so any vintFK value fits. Zero and negative keys are sent
+                    // unchanged, because no range check happens here.
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    // ExecuteReader throws InvalidOperationException unless the connection is already
+                    // open, so this call must come first.
+                    connection.Open();
+
+                    // DataTable.Load merges the result into rows already in rdtPay instead of
+                    // replacing them, matching on the primary key if the table has one. Pass an empty
+                    // table when the result should reflect this call alone.
+                    rdtPay.Load(command.ExecuteReader());
+
+                    // This counts every row in the table, including rows present before the call. A
+                    // pre-filled table therefore gives true even when the procedure returned nothing.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    // This is reached only after Load has consumed the result set, so closing here
+                    // does not cut the reader short.
+                    connection.Close();
                 }
-                // This is reached only after Load has consumed the result set, so closing here
-                // does not cut the reader short.
-                connection.Close();
             }
 
             //Error handling
@@ -101,29 +102,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUPayFrequency";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUPayFrequency";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -158,29 +160,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUPayFrequency";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUPayFrequency";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -214,29 +217,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusNoneByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusNoneByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -270,29 +274,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -326,29 +331,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenandPaidByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenandPaidByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -382,29 +388,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusClosedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusClosedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -438,29 +445,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSupersededByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSupersededByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -493,29 +501,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndEmpChangedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndEmpChangedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -549,29 +558,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -605,29 +615,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -660,29 +671,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -716,29 +728,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUNICode";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUNICode";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -772,29 +785,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusNoneByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusNoneByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -828,29 +842,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -883,29 +898,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenandPaidByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenandPaidByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -939,29 +955,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusClosedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusClosedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -995,29 +1012,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSupersededByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSupersededByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1050,29 +1068,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndEmpChangedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndEmpChangedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1105,29 +1124,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1161,29 +1181,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusSavedAndPayParamChangedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1217,29 +1238,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedandBackProcessedByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1274,29 +1296,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUPaymentMethod";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByLUPaymentMethod";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1330,29 +1353,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusNoneByPayBackProcessFirst";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusNoneByPayBackProcessFirst";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
@@ -1386,29 +1410,30 @@ namespace QUAVOLIX
                 //Connection creation
                 clsConnection cls = new clsConnection();
                 blnFunctionEnd = cls.GetConnectionString(ref strConn);
-                SqlConnection connection = new SqlConnection(strConn);
-
-                //Command creation
-                SqlCommand command = new SqlCommand();
-                command.CommandType = CommandType.StoredProcedure;
-
-                //Prepare Parameters
-                strSPName = "spSelectPayForPayStatusOpenedByPayBackProcessFirst";
-                command.CommandText = strSPName;
-
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-                //Execute stored procedure
-                command.Connection = connection;
-                connection.Open();
-
-                rdtPay.Load(command.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection connection = new SqlConnection(strConn))
                 {
-                    blnFunctionEnd = false;
+                    //Command creation
+                    SqlCommand command = new SqlCommand();
+                    command.CommandType = CommandType.StoredProcedure;
+
+                    //Prepare Parameters
+                    strSPName = "spSelectPayForPayStatusOpenedByPayBackProcessFirst";
+                    command.CommandText = strSPName;
+
+                    command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+                    //Execute stored procedure
+                    command.Connection = connection;
+                    connection.Open();
+
+                    rdtPay.Load(command.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnFunctionEnd = false;
+                    }
+                    connection.Close();
                 }
-                connection.Close();
             }
 
             //Error handling
