@@ -33,54 +33,56 @@ namespace DORVAVO
                 // ever set it to false, never back to true, so a false here is still the return
                 // value even when the query itself succeeds.
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                // strError carries the procedure name as well as serving as the command text. It
-                // is kept alongside the command so the name is on hand while debugging a failure.
-                strError = "spxSelectPayMostPopularPayPeriod";
-                cmd.CommandText = strError;
-                // Set the (select) paramater for the frequenze id if provided
-                if (vintFKLUPayFrequency > 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    // Stored procedure parameters are bound by name, so the order of the Add calls
-                    // does not matter. The names must match the procedure's declarations exactly.
-                    cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayFrequency;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    // strError carries the procedure name as well as serving as the command text. It
+                    // is kept alongside the command so the name is on hand while debugging a failure.
+                    strError = "spxSelectPayMostPopularPayPeriod";
+                    cmd.CommandText = strError;
+                    // Set the (select) paramater for the frequenze id if provided
+                    if (vintFKLUPayFrequency > 0)
+                    {
+                        // Stored procedure parameters are bound by name, so the order of the Add calls
+                        // does not matter. The names must match the procedure's declarations exactly.
+                        cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayFrequency;
+                    }
+                    if (vintFKCompany > 0)
+                    {
+                        cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
+                    }
+                    if (vintFKDivision > 0)
+                    {
+                        cmd.Parameters.Add("@lngFKDivision", System.Data.SqlDbType.Int).Value = vintFKDivision;
+                    }
+                    if (vintFKDepartment > 0)
+                    {
+                        cmd.Parameters.Add("@lngFKDepartment", System.Data.SqlDbType.Int).Value = vintFKDepartment;
+                    }
+                    if (vintFKLocation > 0)
+                    {
+                        cmd.Parameters.Add("@lngFKLocation", System.Data.SqlDbType.Int).Value = vintFKLocation;
+                    }
+                    if (vintPKEmployee > 0)
+                    {
+                        cmd.Parameters.Add("@lngPKEmployee", System.Data.SqlDbType.Int).Value = vintPKEmployee;
+                    }
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    // DataTable.Load merges into whatever the table already holds. If the caller
+                    // passes a table that already has rows, the count check below also sees those rows
+                    // and can report success when this query returned nothing.
+                    rdtPayMostPopularPayPeriod.Load(cmd.ExecuteReader());
+                    // An empty result is reported as false rather than thrown. A false return can
+                    // therefore mean "no data", and not only "error".
+                    if (rdtPayMostPopularPayPeriod.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                if (vintFKCompany > 0)
-                {
-                    cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
-                }
-                if (vintFKDivision > 0)
-                {
-                    cmd.Parameters.Add("@lngFKDivision", System.Data.SqlDbType.Int).Value = vintFKDivision;
-                }
-                if (vintFKDepartment > 0)
-                {
-                    cmd.Parameters.Add("@lngFKDepartment", System.Data.SqlDbType.Int).Value = vintFKDepartment;
-                }
-                if (vintFKLocation > 0)
-                {
-                    cmd.Parameters.Add("@lngFKLocation", System.Data.SqlDbType.Int).Value = vintFKLocation;
-                }
-                if (vintPKEmployee > 0)
-                {
-                    cmd.Parameters.Add("@lngPKEmployee", System.Data.SqlDbType.Int).Value = vintPKEmployee;
-                }
-                cmd.Connection = cnn;
-                cnn.Open();
-                // DataTable.Load merges into whatever the table already holds. If the caller
-                // passes a table that already has rows, the count check below also sees those rows
-                // and can report success when this query returned nothing.
-                rdtPayMostPopularPayPeriod.Load(cmd.ExecuteReader());
-                // An empty result is reported as false rather than thrown. A false return can
-                // therefore mean "no data", and not only "error".
-                if (rdtPayMostPopularPayPeriod.Rows.Count == 0)
-                {
-                    blnSuccessful = false;
-                }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -112,22 +114,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectByFKForPayByLUPayFrequencyAndTaxWM";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectByFKForPayByLUPayFrequencyAndTaxWM";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -160,22 +164,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectStatusClosedByFKLUPayFrequencyAndTaxWM";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectStatusClosedByFKLUPayFrequencyAndTaxWM";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -207,25 +213,27 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxUpdatePayPeriodPensionContributionSubmissionStatus";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKPensionFund", System.Data.SqlDbType.Int).Value = vintFKPensionFund;
-                cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayfrequency;
-                cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
-                // The enum goes over the wire as its underlying int, so renumbering
-                // SubmissionStatus changes what is stored without any compile error here.
-                cmd.Parameters.Add("@lngenmContributionSubmissionStatus", System.Data.SqlDbType.Int).Value = (int)venmSubmissionStatus;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intRowsUpdated = cmd.ExecuteNonQuery();
-                if (intRowsUpdated == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxUpdatePayPeriodPensionContributionSubmissionStatus";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKPensionFund", System.Data.SqlDbType.Int).Value = vintFKPensionFund;
+                    cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayfrequency;
+                    cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
+                    // The enum goes over the wire as its underlying int, so renumbering
+                    // SubmissionStatus changes what is stored without any compile error here.
+                    cmd.Parameters.Add("@lngenmContributionSubmissionStatus", System.Data.SqlDbType.Int).Value = (int)venmSubmissionStatus;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intRowsUpdated = cmd.ExecuteNonQuery();
+                    if (intRowsUpdated == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -256,21 +264,23 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxUpdatePayPeriodPensionContributionSubmissionStatusByCompany";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = lngFKCompany;
-                cmd.Parameters.Add("@lngenmContributionSubmissionStatus", System.Data.SqlDbType.Int).Value = (int)venmSubmissionStatus;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intRowsUpdated = cmd.ExecuteNonQuery();
-                if (intRowsUpdated == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxUpdatePayPeriodPensionContributionSubmissionStatusByCompany";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = lngFKCompany;
+                    cmd.Parameters.Add("@lngenmContributionSubmissionStatus", System.Data.SqlDbType.Int).Value = (int)venmSubmissionStatus;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intRowsUpdated = cmd.ExecuteNonQuery();
+                    if (intRowsUpdated == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -301,26 +311,28 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectCountPayRecordsClosedByCompany";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@intPKCompany", System.Data.SqlDbType.Int).Value = vintPKCompany;
-                cmd.Parameters.Add("@intStartPayPeriod", System.Data.SqlDbType.Int).Value = vintStartPayPeriod;
-                cmd.Parameters.Add("@intEndPayPeriod", System.Data.SqlDbType.Int).Value = vintEndPayPeriod;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rintCountPayRecords = (int)cmd.ExecuteScalar();
-                // A count of zero is reported as false even though the query itself succeeded.
-                // Callers use the return value to mean "there are closed records", not "the call
-                // worked".
-                if (rintCountPayRecords <= 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectCountPayRecordsClosedByCompany";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@intPKCompany", System.Data.SqlDbType.Int).Value = vintPKCompany;
+                    cmd.Parameters.Add("@intStartPayPeriod", System.Data.SqlDbType.Int).Value = vintStartPayPeriod;
+                    cmd.Parameters.Add("@intEndPayPeriod", System.Data.SqlDbType.Int).Value = vintEndPayPeriod;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rintCountPayRecords = (int)cmd.ExecuteScalar();
+                    // A count of zero is reported as false even though the query itself succeeded.
+                    // Callers use the return value to mean "there are closed records", not "the call
+                    // worked".
+                    if (rintCountPayRecords <= 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -353,25 +365,27 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectPayByFKEmployeeAfterTaxPeriod";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKEmployee", System.Data.SqlDbType.Int).Value = vintFKEmployee;
-                // The parameter is named @lngFKPayFrequency here, unlike @lngFKLUPayFrequency in
-                // the other calls. It must match this procedure's declaration.
-                cmd.Parameters.Add("@lngFKPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayFrequency;
-                cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectPayByFKEmployeeAfterTaxPeriod";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKEmployee", System.Data.SqlDbType.Int).Value = vintFKEmployee;
+                    // The parameter is named @lngFKPayFrequency here, unlike @lngFKLUPayFrequency in
+                    // the other calls. It must match this procedure's declaration.
+                    cmd.Parameters.Add("@lngFKPayFrequency", System.Data.SqlDbType.Int).Value = vintFKLUPayFrequency;
+                    cmd.Parameters.Add("@lngTaxWM", System.Data.SqlDbType.Int).Value = vintTaxWM;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -405,23 +419,25 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectPaySuperseededForEmployeeAndPayWM";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKEmployee", System.Data.SqlDbType.Int).Value = vintFKEmployee;
-                cmd.Parameters.Add("@lngPayWM", System.Data.SqlDbType.Int).Value = vintPayWM;
-                cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKPayFrequency;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectPaySuperseededForEmployeeAndPayWM";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKEmployee", System.Data.SqlDbType.Int).Value = vintFKEmployee;
+                    cmd.Parameters.Add("@lngPayWM", System.Data.SqlDbType.Int).Value = vintPayWM;
+                    cmd.Parameters.Add("@lngFKLUPayFrequency", System.Data.SqlDbType.Int).Value = vintFKPayFrequency;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -453,29 +469,31 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectLatestPayMonthPeriodByFKCompany";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
-                cmd.Connection = cnn;
-                cnn.Open();
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectLatestPayMonthPeriodByFKCompany";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                // ExecuteScalar reads only the first column of the first row. Any other rows or
-                // columns the procedure returns are ignored.
-                Object result = cmd.ExecuteScalar();
-                if (result == null)
-                {
-                    rintPayMonthPeriod = 0;
-                    blnSuccessful = false;
+                    // ExecuteScalar reads only the first column of the first row. Any other rows or
+                    // columns the procedure returns are ignored.
+                    Object result = cmd.ExecuteScalar();
+                    if (result == null)
+                    {
+                        rintPayMonthPeriod = 0;
+                        blnSuccessful = false;
+                    }
+                    else
+                    {
+                        rintPayMonthPeriod = (int)cmd.ExecuteScalar();
+                    }
+                    cnn.Close();
                 }
-                else
-                {
-                    rintPayMonthPeriod = (int)cmd.ExecuteScalar();
-                }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -507,31 +525,33 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectLatestPayslipDateByFKCompanyByenmPayFrequency";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
-                // The enum is assigned directly as the parameter value. With SqlDbType.Int set, it
-                // is sent as its underlying integer.
-                cmd.Parameters.Add("@lngenm", System.Data.SqlDbType.Int).Value = venmPayFrequency;
-                cmd.Connection = cnn;
-                cnn.Open();
-                Object result = cmd.ExecuteScalar();
-                if (result == null)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    rdtmLatestPayDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectLatestPayslipDateByFKCompanyByenmPayFrequency";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFKCompany", System.Data.SqlDbType.Int).Value = vintFKCompany;
+                    // The enum is assigned directly as the parameter value. With SqlDbType.Int set, it
+                    // is sent as its underlying integer.
+                    cmd.Parameters.Add("@lngenm", System.Data.SqlDbType.Int).Value = venmPayFrequency;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    Object result = cmd.ExecuteScalar();
+                    if (result == null)
+                    {
+                        rdtmLatestPayDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                        blnSuccessful = false;
+                    }
+                    else
+                    {
+                        // The procedure must return a SQL date or datetime value. A DBNull result
+                        // fails this unboxing cast.
+                        rdtmLatestPayDate = (DateTime)result;
+                    }
+                    cnn.Close();
                 }
-                else
-                {
-                    // The procedure must return a SQL date or datetime value. A DBNull result
-                    // fails this unboxing cast.
-                    rdtmLatestPayDate = (DateTime)result;
-                }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -562,21 +582,23 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spxSelectCheckTaxForAllEmployees";
-                cmd.CommandText = strError;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPayCheckTax.Load(cmd.ExecuteReader());
-                if (rdtPayCheckTax.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spxSelectCheckTaxForAllEmployees";
+                    cmd.CommandText = strError;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPayCheckTax.Load(cmd.ExecuteReader());
+                    if (rdtPayCheckTax.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -607,22 +629,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelect1Pay";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelect1Pay";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -656,21 +680,23 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelectAllPay";
-                cmd.CommandText = strError;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelectAllPay";
+                    cmd.CommandText = strError;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -700,20 +726,22 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spDelete1Pay";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intRowsDeleted = cmd.ExecuteNonQuery();
-                if (intRowsDeleted == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spDelete1Pay";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intRowsDeleted = cmd.ExecuteNonQuery();
+                    if (intRowsDeleted == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -743,19 +771,21 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spDeleteAllPay";
-                cmd.CommandText = strError;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intRowsDeleted = cmd.ExecuteNonQuery();
-                if (intRowsDeleted == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spDeleteAllPay";
+                    cmd.CommandText = strError;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intRowsDeleted = cmd.ExecuteNonQuery();
+                    if (intRowsDeleted == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -786,21 +816,23 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                //** The first statement runs the INSERT statement. 
-                //** The second statement runs a SELECT SCOPE_IDENTITY statement that returns the generated identity. 
-                strError = "spInsertPay";
-                cmd.CommandText = strError;
-                // SetParameter with Insert builds the parameter list from the row. The row must
-                // have every column that the insert procedure requires.
-                clsDALPayParameter.SetParameter(ref cmd, vdrPay, clsEnum.enmSQLOperation.Insert);
-                cmd.Connection = cnn;
-                cnn.Open();
-                //** Returns the generated identity i.e. the (lngPK) to the calling module.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                cnn.Close();
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    //** The first statement runs the INSERT statement. 
+                    //** The second statement runs a SELECT SCOPE_IDENTITY statement that returns the generated identity. 
+                    strError = "spInsertPay";
+                    cmd.CommandText = strError;
+                    // SetParameter with Insert builds the parameter list from the row. The row must
+                    // have every column that the insert procedure requires.
+                    clsDALPayParameter.SetParameter(ref cmd, vdrPay, clsEnum.enmSQLOperation.Insert);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    //** Returns the generated identity i.e. the (lngPK) to the calling module.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -874,23 +906,25 @@ namespace DORVAVO
             {
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spUpdatePay";
-                cmd.CommandText = strError;
-                // SetParameter with Update builds the parameter list, including the row's key,
-                // which the procedure uses to find the row.
-                clsDALPayParameter.SetParameter(ref cmd, vdrPay, clsEnum.enmSQLOperation.Update);
-                cmd.Connection = cnn;
-                cnn.Open();
-                //** Reeturns the number of rows affected to the calling module.
-                intRowsUpdated = cmd.ExecuteNonQuery();
-                if (intRowsUpdated == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spUpdatePay";
+                    cmd.CommandText = strError;
+                    // SetParameter with Update builds the parameter list, including the row's key,
+                    // which the procedure uses to find the row.
+                    clsDALPayParameter.SetParameter(ref cmd, vdrPay, clsEnum.enmSQLOperation.Update);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    //** Reeturns the number of rows affected to the calling module.
+                    intRowsUpdated = cmd.ExecuteNonQuery();
+                    if (intRowsUpdated == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -964,22 +998,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelectByFKForPayByEmployee";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelectByFKForPayByEmployee";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -1011,22 +1047,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelectByFKForPayByDivision";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelectByFKForPayByDivision";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -1058,22 +1096,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelectByFKForPayByDepartment";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelectByFKForPayByDepartment";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
@@ -1105,22 +1145,24 @@ namespace DORVAVO
                 // Just get connection string - not needed on site.
                 clsConnection clsCon = new clsConnection();
                 blnSuccessful = clsCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
-                //** Prepare the query.
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strError = "spSelectByFKForPayByLocation";
-                cmd.CommandText = strError;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccessful = false;
+                    //** Prepare the query.
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strError = "spSelectByFKForPayByLocation";
+                    cmd.CommandText = strError;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sqlException)
             {
