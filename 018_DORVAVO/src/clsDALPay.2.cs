@@ -33,35 +33,36 @@ namespace DORVAVO
                 // below. The bool result seeds the return value, so a false here is still returned
                 // when rows load, because the row check below only ever sets false.
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                // With StoredProcedure, CommandText must hold only the procedure name. strSQL
-                // therefore carries no SQL text and no parameter list.
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByLUTaxYear";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    // With StoredProcedure, CommandText must hold only the procedure name. strSQL
+                    // therefore carries no SQL text and no parameter list.
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByLUTaxYear";
                 
-                cm.CommandText = strSQL;
-                // Parameters bind by name, so "@lngFK" must match the procedure's own parameter
-                // name. The value is sent as a 32-bit int.
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    // Parameters bind by name, so "@lngFK" must match the procedure's own parameter
+                    // name. The value is sent as a 32-bit int.
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                // DataTable.Load consumes only the first result set. It merges into rows already
-                // in the table, matching on the typed table's primary key when there is one.
-                rdtPay.Load(cm.ExecuteReader());
+                    // DataTable.Load consumes only the first result set. It merges into rows already
+                    // in the table, matching on the typed table's primary key when there is one.
+                    rdtPay.Load(cm.ExecuteReader());
                
-                // Rows.Count includes rows that were in the table before the call. A table passed
-                // in with 5 rows returns true even if the procedure returned none, so pass an
-                // empty table when the result must reflect this query alone.
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    // Rows.Count includes rows that were in the table before the call. A table passed
+                    // in with 5 rows returns true even if the procedure returned none, so pass an
+                    // empty table when the result must reflect this query alone.
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -100,28 +101,29 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByLUPayFrequency";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByLUPayFrequency";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                // Load merges into existing rows by primary key and reads only the first result
-                // set.
-                rdtPay.Load(cm.ExecuteReader());
+                    // Load merges into existing rows by primary key and reads only the first result
+                    // set.
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -156,27 +158,28 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByLUNICode";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByLUNICode";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                // Rows already in rdtPay count towards the true result checked next.
-                rdtPay.Load(cm.ExecuteReader());
+                    // Rows already in rdtPay count towards the true result checked next.
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -211,26 +214,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByLUPaymentMethod";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByLUPaymentMethod";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -266,26 +270,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByPayBackProcessFirst";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByPayBackProcessFirst";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -320,26 +325,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByPayBackProcessPrevious";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByPayBackProcessPrevious";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -373,26 +379,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByPayBackProcessNext";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByPayBackProcessNext";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -427,26 +434,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForPayByRTILog";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForPayByRTILog";
                 
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -482,28 +490,29 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByWFKForPayByEmployee";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByWFKForPayByEmployee";
                 
-                cm.CommandText = strSQL;
-                // BigInt carries the full Int64. A value such as 3,000,000,000 fits here but would
-                // not fit the Int parameters used by the FK methods.
-                cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
+                    cm.CommandText = strSQL;
+                    // BigInt carries the full Int64. A value such as 3,000,000,000 fits here but would
+                    // not fit the Int parameters used by the FK methods.
+                    cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -538,28 +547,29 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectByWFKForPayByPortalRegistration";
+                using (SqlConnection cn = new SqlConnection(strERROR))
+                {
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectByWFKForPayByPortalRegistration";
                 
-                cm.CommandText = strSQL;
-                // The parameter name and the BigInt type must both match the procedure, since
-                // binding is by name.
-                cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
+                    cm.CommandText = strSQL;
+                    // The parameter name and the BigInt type must both match the procedure, since
+                    // binding is by name.
+                    cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
                 
 
-                cm.Connection = cn;
-                cn.Open();
+                    cm.Connection = cn;
+                    cn.Open();
 
-                rdtPay.Load(cm.ExecuteReader());
+                    rdtPay.Load(cm.ExecuteReader());
                
-                if (rdtPay.Rows.Count == 0)
-                    {
-                        blnRtn = false;
-                    }
-                    cn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        {
+                            blnRtn = false;
+                        }
+                        cn.Close();
+                }
                 }
                 catch (SqlException ex)
                 {
@@ -598,32 +608,33 @@ namespace DORVAVO
                 // the zero-count check below can change it afterwards.
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByEmployee";
-
-                cm.CommandText = strSQL;
-                
-                // This is the 32-bit employee FK under "@lngFK". DeleteByWFKEmployee sends an
-                // Int64 under "@lngWFK" to a different procedure.
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                // ExecuteNonQuery returns the row count SQL Server reports for the procedure. When
-                // no count is reported, as under SET NOCOUNT ON, it returns -1. That is not zero,
-                // so the method returns true.
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                // A zero count means nothing matched the key. That is reported as false, not
-                // raised as an error, so repeating a delete with the same key returns false.
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByEmployee";
+
+                    cm.CommandText = strSQL;
+                
+                    // This is the 32-bit employee FK under "@lngFK". DeleteByWFKEmployee sends an
+                    // Int64 under "@lngWFK" to a different procedure.
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    // ExecuteNonQuery returns the row count SQL Server reports for the procedure. When
+                    // no count is reported, as under SET NOCOUNT ON, it returns -1. That is not zero,
+                    // so the method returns true.
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    // A zero count means nothing matched the key. That is reported as false, not
+                    // raised as an error, so repeating a delete with the same key returns false.
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -660,26 +671,27 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByDivision";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                // Only exactly 0 maps to false. A count of 3 or of -1 both return true.
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByDivision";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    // Only exactly 0 maps to false. A count of 3 or of -1 both return true.
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -715,25 +727,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByDepartment";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByDepartment";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -769,25 +782,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByLocation";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByLocation";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -825,25 +839,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByLUTaxYear";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByLUTaxYear";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -879,25 +894,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByLUPayFrequency";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByLUPayFrequency";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -933,25 +949,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByLUNICode";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByLUNICode";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -987,25 +1004,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByLUPaymentMethod";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByLUPaymentMethod";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1041,25 +1059,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByPayBackProcessFirst";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByPayBackProcessFirst";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1095,25 +1114,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByPayBackProcessPrevious";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByPayBackProcessPrevious";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1149,25 +1169,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByPayBackProcessNext";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByPayBackProcessNext";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1203,25 +1224,26 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForPayByRTILog";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForPayByRTILog";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1258,27 +1280,28 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByWFKForPayByEmployee";
-
-                cm.CommandText = strSQL;
-                
-                // BigInt keeps the whole Int64. Narrowing to Int would fail for keys above
-                // 2,147,483,647.
-                cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByWFKForPayByEmployee";
+
+                    cm.CommandText = strSQL;
+                
+                    // BigInt keeps the whole Int64. Narrowing to Int would fail for keys above
+                    // 2,147,483,647.
+                    cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1314,27 +1337,28 @@ namespace DORVAVO
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
 
-                SqlConnection cn = new SqlConnection(strERROR);
-
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spDeleteByWFKForPayByPortalRegistration";
-
-                cm.CommandText = strSQL;
-                
-                cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
-                
-                cm.Connection = cn;
-                cn.Open();
-
-                // A count of -1, reported when the procedure returns no row count, leaves the
-                // result true.
-                intCount = Convert.ToInt32(cm.ExecuteNonQuery());
-                if (intCount == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spDeleteByWFKForPayByPortalRegistration";
+
+                    cm.CommandText = strSQL;
+                
+                    cm.Parameters.Add("@lngWFK", System.Data.SqlDbType.BigInt).Value = vlngWFK;
+                
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    // A count of -1, reported when the procedure returns no row count, leaves the
+                    // result true.
+                    intCount = Convert.ToInt32(cm.ExecuteNonQuery());
+                    if (intCount == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
 
             }
             catch (SqlException ex)
@@ -1369,28 +1393,29 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusNoneByFKEmployee";
-                
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-
-                cm.Connection = cn;
-                cn.Open();
-
-                // Rows left in rdtPay from an earlier status lookup are merged with these and
-                // counted in the check below.
-                rdtPay.Load(cm.ExecuteReader());
-               
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusNoneByFKEmployee";
+                
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    // Rows left in rdtPay from an earlier status lookup are merged with these and
+                    // counted in the check below.
+                    rdtPay.Load(cm.ExecuteReader());
+               
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
             }
             catch (SqlException ex)
             {
@@ -1425,26 +1450,27 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedByFKEmployee";
-                
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-
-                cm.Connection = cn;
-                cn.Open();
-
-                rdtPay.Load(cm.ExecuteReader());
-               
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedByFKEmployee";
+                
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    rdtPay.Load(cm.ExecuteReader());
+               
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
             }
             catch (SqlException ex)
             {
@@ -1479,28 +1505,29 @@ namespace DORVAVO
             {
                 clsConnection cX = new clsConnection();
                 blnRtn = cX.GetConnectionString(ref strERROR);
-                SqlConnection cn = new SqlConnection(strERROR);
-    
-                SqlCommand cm = new SqlCommand();
-                cm.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKEmployee";
-                
-                cm.CommandText = strSQL;
-                cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                
-
-                cm.Connection = cn;
-                cn.Open();
-
-                // Only the first result set is loaded, so a procedure returning opened and paid
-                // rows as separate sets would fill only the first.
-                rdtPay.Load(cm.ExecuteReader());
-               
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cn = new SqlConnection(strERROR))
                 {
-                    blnRtn = false;
+                    SqlCommand cm = new SqlCommand();
+                    cm.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKEmployee";
+                
+                    cm.CommandText = strSQL;
+                    cm.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                
+
+                    cm.Connection = cn;
+                    cn.Open();
+
+                    // Only the first result set is loaded, so a procedure returning opened and paid
+                    // rows as separate sets would fill only the first.
+                    rdtPay.Load(cm.ExecuteReader());
+               
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
+                    cn.Close();
                 }
-                cn.Close();
             }
             catch (SqlException ex)
             {
