@@ -27,40 +27,42 @@ namespace DORVAVO
                 // becomes the provisional result. A true return therefore needs two things: a true
                 // from this call and at least one row in the table afterwards.
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                // With StoredProcedure, CommandText carries only the procedure name, not SQL text.
-                // The string set next must name a procedure in the database exactly.
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                // Only this name decides which pay status and which scope are read. A new variant
-                // needs this string and the method name changed together.
-                strSQL = "spSelectPayForPayStatusClosedByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                // @lngFK is the single parameter every procedure in this class receives, whether
-                // it filters on employee, division or department. The name must match the
-                // procedure's declared parameter, because stored procedure parameters bind by
-                // name. SqlDbType.Int takes the whole int range with no conversion, and nothing
-                // here checks the value. Zero or a negative key goes through unchanged, and a key
-                // that matches nothing yields false.
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                // The connection must be open before ExecuteReader. The reader uses it until Load
-                // has read all rows, so Close has to come after Load.
-                cnn.Open();
-                // Load adds to whatever the table already holds. Where the typed table has a
-                // primary key, an incoming row with a matching key updates the existing row
-                // instead of adding a second copy. Calling several of these methods on one table
-                // therefore builds up a combined set.
-                rdtPay.Load(cmd.ExecuteReader());
-                // Rows.Count counts every row in the table, including rows that were there before
-                // this call. So false means the procedure returned nothing only when the caller
-                // passes in an empty table. If the table already holds rows, the result is true
-                // even when the procedure returns none.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    // With StoredProcedure, CommandText carries only the procedure name, not SQL text.
+                    // The string set next must name a procedure in the database exactly.
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    // Only this name decides which pay status and which scope are read. A new variant
+                    // needs this string and the method name changed together.
+                    strSQL = "spSelectPayForPayStatusClosedByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    // @lngFK is the single parameter every procedure in this class receives, whether
+                    // it filters on employee, division or department. The name must match the
+                    // procedure's declared parameter, because stored procedure parameters bind by
+                    // name. SqlDbType.Int takes the whole int range with no conversion, and nothing
+                    // here checks the value. Zero or a negative key goes through unchanged, and a key
+                    // that matches nothing yields false.
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    // The connection must be open before ExecuteReader. The reader uses it until Load
+                    // has read all rows, so Close has to come after Load.
+                    cnn.Open();
+                    // Load adds to whatever the table already holds. Where the typed table has a
+                    // primary key, an incoming row with a matching key updates the existing row
+                    // instead of adding a second copy. Calling several of these methods on one table
+                    // therefore builds up a combined set.
+                    rdtPay.Load(cmd.ExecuteReader());
+                    // Rows.Count counts every row in the table, including rows that were there before
+                    // this call. So false means the procedure returned nothing only when the caller
+                    // passes in an empty table. If the table already holds rows, the result is true
+                    // even when the procedure returns none.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -100,20 +102,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSupersededByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSupersededByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -143,20 +147,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -186,20 +192,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -228,20 +236,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -271,20 +281,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -314,20 +326,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKEmployee" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKEmployee" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -360,22 +374,24 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusNoneByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                // Here @lngFK carries a division key rather than an employee key. The procedure
-                // decides which rows that key matches.
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusNoneByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    // Here @lngFK carries a division key rather than an employee key. The procedure
+                    // decides which rows that key matches.
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -405,20 +421,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusOpenedByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusOpenedByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -447,20 +465,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -490,20 +510,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusClosedByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusClosedByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -532,20 +554,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSupersededByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSupersededByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -574,20 +598,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -617,20 +643,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -659,20 +687,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKDivision" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKDivision" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -702,20 +732,22 @@ namespace DORVAVO
             {
                 clsConnection conn = new clsConnection();
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKDivision";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKDivision";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLexc)
             {
@@ -745,20 +777,22 @@ namespace DORVAVO
             {
                 clsConnection conn = new clsConnection();
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKDivision";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKDivision";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLexc)
             {
@@ -790,22 +824,24 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusNoneByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                // Here @lngFK carries a department key rather than an employee key. The procedure
-                // decides which rows that key matches.
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusNoneByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    // Here @lngFK carries a department key rather than an employee key. The procedure
+                    // decides which rows that key matches.
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -835,20 +871,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusOpenedByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusOpenedByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -877,20 +915,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -920,20 +960,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusClosedByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusClosedByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -962,20 +1004,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSupersededByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSupersededByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -1004,20 +1048,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
@@ -1047,20 +1093,22 @@ namespace DORVAVO
             {              
                 clsConnection conn = new clsConnection();               
                 blnReturnValue = conn.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;               
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKDepartment" ;                
-                cmd.CommandText = strSQL; 
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnReturnValue = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;               
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKDepartment" ;                
+                    cmd.CommandText = strSQL; 
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }           
             catch (SqlException SQLexc)
             {
