@@ -34,35 +34,37 @@ namespace DORVAVO
                 // The lookup result stays in blnSuccess and is what the method returns when rows
                 // are found. So a false lookup with rows loaded still yields false.
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                // With StoredProcedure, CommandText is taken as a procedure name and parameters
-                // are bound by name. So "@lngFK" must match the parameter the procedure declares.
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKDepartment";
-                objCommand.CommandText = strProcedure;
-                // vintFK is sent as a 32-bit int exactly as given, including zero or negative
-                // values. A key with no matching records gives zero rows and so a false result.
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                // The connection has to be open before ExecuteReader, which throws
-                // InvalidOperationException on a closed connection.
-                objConn.Open();
-                // Load reads the whole result and closes the reader before the connection is
-                // closed below. It adds to rows already in rdtPay rather than replacing them, and
-                // merges rows whose primary key matches using LoadOption.PreserveChanges. rdtPay
-                // must be non-null.
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                // Rows.Count includes rows that were in the table before this call. A table passed
-                // in non-empty therefore yields true even when the procedure returns nothing. A
-                // caller that needs this call's rows alone passes an empty table.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    // With StoredProcedure, CommandText is taken as a procedure name and parameters
+                    // are bound by name. So "@lngFK" must match the parameter the procedure declares.
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKDepartment";
+                    objCommand.CommandText = strProcedure;
+                    // vintFK is sent as a 32-bit int exactly as given, including zero or negative
+                    // values. A key with no matching records gives zero rows and so a false result.
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    // The connection has to be open before ExecuteReader, which throws
+                    // InvalidOperationException on a closed connection.
+                    objConn.Open();
+                    // Load reads the whole result and closes the reader before the connection is
+                    // closed below. It adds to rows already in rdtPay rather than replacing them, and
+                    // merges rows whose primary key matches using LoadOption.PreserveChanges. rdtPay
+                    // must be non-null.
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    // Rows.Count includes rows that were in the table before this call. A table passed
+                    // in non-empty therefore yields true even when the procedure returns nothing. A
+                    // caller that needs this call's rows alone passes an empty table.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -108,24 +110,26 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                // The name must match the database procedure exactly. A wrong name surfaces as a
-                // SqlException, not as a false result.
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKDepartment";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    // The name must match the database procedure exactly. A wrong name surfaces as a
+                    // SqlException, not as a false result.
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKDepartment";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -166,24 +170,26 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKDepartment";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                // The reader is consumed here while the connection is still open. Moving Close
-                // above this line would make the load fail.
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKDepartment";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    // The reader is consumed here while the connection is still open. Moving Close
+                    // above this line would make the load fail.
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -224,24 +230,26 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusNoneByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                // Load leaves rdtPay holding everything it held before plus the rows returned
-                // here.
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusNoneByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    // Load leaves rdtPay holding everything it held before plus the rows returned
+                    // here.
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -281,22 +289,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -336,22 +346,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenandPaidByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenandPaidByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -391,22 +403,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusClosedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusClosedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -446,22 +460,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSupersededByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSupersededByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -501,22 +517,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -556,22 +574,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -611,22 +631,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -666,22 +688,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -722,22 +746,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLocation";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLocation";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -777,24 +803,26 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusNoneByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                // Rows from this procedure must fit the tblPay schema. Columns the table lacks are
-                // added to it by Load rather than rejected.
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusNoneByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    // Rows from this procedure must fit the tblPay schema. Columns the table lacks are
+                    // added to it by Load rather than rejected.
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -834,22 +862,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -889,22 +919,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenandPaidByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenandPaidByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -944,22 +976,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusClosedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusClosedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -999,22 +1033,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSupersededByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSupersededByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1054,22 +1090,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1109,22 +1147,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1164,22 +1204,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1219,22 +1261,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1275,22 +1319,24 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUTaxYear";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUTaxYear";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
@@ -1331,24 +1377,26 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
-                SqlCommand objCommand = new SqlCommand();
-                objCommand.CommandType = CommandType.StoredProcedure;
-
-                strProcedure = "spSelectPayForPayStatusNoneByFKLUPayFrequency";
-                objCommand.CommandText = strProcedure;
-                objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objCommand.Connection = objConn;
-                objConn.Open();
-                // As in every method here, a table that already held rows returns true even if
-                // this procedure finds none.
-                rdtPay.Load(objCommand.ExecuteReader());
-
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objCommand = new SqlCommand();
+                    objCommand.CommandType = CommandType.StoredProcedure;
+
+                    strProcedure = "spSelectPayForPayStatusNoneByFKLUPayFrequency";
+                    objCommand.CommandText = strProcedure;
+                    objCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objCommand.Connection = objConn;
+                    objConn.Open();
+                    // As in every method here, a table that already held rows returns true even if
+                    // this procedure finds none.
+                    rdtPay.Load(objCommand.ExecuteReader());
+
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch(SqlException sqlException)
             {
