@@ -47,34 +47,36 @@ namespace DORVAVO
                // A false lookup therefore yields false even when the procedure returns rows. The
                // call still goes on with whatever string came back.
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               // With StoredProcedure the CommandText is taken as a procedure name, not as SQL
-               // text, and parameters are bound by name rather than position.
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // This name must match the database procedure exactly. The procedure applies the
-               // pay status filter, and this string is the only thing that differs between the
-               // sibling methods.
-               strSQL = "spSelectPayForPayStatusOpenedByFKLUPayFrequency";
-               talmevikCommand.CommandText = strSQL;
-               // "@lngFK" must match the procedure's parameter name. The same name is used for
-               // every key kind in this class. vintFK is passed unchecked across the full Int32
-               // range, so zero or negative keys reach the procedure as they are.
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   // With StoredProcedure the CommandText is taken as a procedure name, not as SQL
+                   // text, and parameters are bound by name rather than position.
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // This name must match the database procedure exactly. The procedure applies the
+                   // pay status filter, and this string is the only thing that differs between the
+                   // sibling methods.
+                   strSQL = "spSelectPayForPayStatusOpenedByFKLUPayFrequency";
+                   talmevikCommand.CommandText = strSQL;
+                   // "@lngFK" must match the procedure's parameter name. The same name is used for
+                   // every key kind in this class. vintFK is passed unchecked across the full Int32
+                   // range, so zero or negative keys reach the procedure as they are.
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               // Load merges into whatever rdtPay already holds rather than replacing it. Where
-               // the typed table has a primary key, incoming rows with a matching key update the
-               // existing rows under the default LoadOption.PreserveChanges.
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   // Load merges into whatever rdtPay already holds rather than replacing it. Where
+                   // the typed table has a primary key, incoming rows with a matching key update the
+                   // existing rows under the default LoadOption.PreserveChanges.
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               // The count includes rows the caller placed in the table before the call. Pass an
-               // empty table if the result is to mean the procedure itself found rows.
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   // The count includes rows the caller placed in the table before the call. Pass an
+                   // empty table if the result is to mean the procedure itself found rows.
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
 
            }
            catch (SqlException Sqlex)
@@ -127,25 +129,27 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Open-and-Paid status filter lives in this procedure. The name must match the
-				// database exactly.
-				strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUPayFrequency";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Open-and-Paid status filter lives in this procedure. The name must match the
+					// database exactly.
+					strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUPayFrequency";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				// Rows already in rdtPay count here too, so an empty table is needed for this to
-				// report what the procedure found.
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					// Rows already in rdtPay count here too, so an empty table is needed for this to
+					// report what the procedure found.
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 
 			}
 			catch (SqlException Sqlex)
@@ -191,22 +195,24 @@ namespace DORVAVO
            {
                clsConnection DALConn = new clsConnection();
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // The procedure selects Closed pays for the given LUPayFrequency key.
-               strSQL = "spSelectPayForPayStatusClosedByFKLUPayFrequency";
-               talmevikCommand.CommandText = strSQL;
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // The procedure selects Closed pays for the given LUPayFrequency key.
+                   strSQL = "spSelectPayForPayStatusClosedByFKLUPayFrequency";
+                   talmevikCommand.CommandText = strSQL;
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
            }
            catch (SqlException Sqlex)
            {
@@ -250,22 +256,24 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Superseded filter is applied by this procedure, not in this code.
-                strSQL = "spSelectPayForPayStatusSupersededByFKLUPayFrequency";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Superseded filter is applied by this procedure, not in this code.
+                    strSQL = "spSelectPayForPayStatusSupersededByFKLUPayFrequency";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -310,23 +318,25 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Saved-and-EmpChanged filter is applied by this procedure. The name must
-                // match the database.
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUPayFrequency";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Saved-and-EmpChanged filter is applied by this procedure. The name must
+                    // match the database.
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUPayFrequency";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -371,23 +381,25 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The procedure name carries the Saved-and-EmpPayFreqChanged filter. This string
-				// is the only difference from the neighbouring methods.
-				strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUPayFrequency";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The procedure name carries the Saved-and-EmpPayFreqChanged filter. This string
+					// is the only difference from the neighbouring methods.
+					strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUPayFrequency";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -432,22 +444,24 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Saved-and-PayParamChanged filter lives in this procedure.
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUPayFrequency";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Saved-and-PayParamChanged filter lives in this procedure.
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUPayFrequency";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -492,23 +506,25 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Opened-and-BackProcessed filter lives in this procedure. The name must match
-				// the database exactly.
-				strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUPayFrequency";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Opened-and-BackProcessed filter lives in this procedure. The name must match
+					// the database exactly.
+					strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUPayFrequency";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -553,23 +569,25 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The procedure name carries the PayPeriodNextNotAdvancePeriod filter. The
-				// frequency key is the only input.
-				strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUPayFrequency";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The procedure name carries the PayPeriodNextNotAdvancePeriod filter. The
+					// frequency key is the only input.
+					strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUPayFrequency";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -613,24 +631,26 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The procedure selects pays with no status for the given LUNICode key.
-                strSQL = "spSelectPayForPayStatusNoneByFKLUNICode";
-                talmevikCommand.CommandText = strSQL;
-                // The parameter name is the same as in the LUPayFrequency methods. Only the
-                // procedure decides that the value is read as a LUNICode key.
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The procedure selects pays with no status for the given LUNICode key.
+                    strSQL = "spSelectPayForPayStatusNoneByFKLUNICode";
+                    talmevikCommand.CommandText = strSQL;
+                    // The parameter name is the same as in the LUPayFrequency methods. Only the
+                    // procedure decides that the value is read as a LUNICode key.
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
 
             }
             catch (SqlException Sqlex)
@@ -674,23 +694,25 @@ namespace DORVAVO
            {
                clsConnection DALConn = new clsConnection();
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // The Opened filter lives in this procedure. The name must match the database
-               // exactly.
-               strSQL = "spSelectPayForPayStatusOpenedByFKLUNICode";
-               talmevikCommand.CommandText = strSQL;
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // The Opened filter lives in this procedure. The name must match the database
+                   // exactly.
+                   strSQL = "spSelectPayForPayStatusOpenedByFKLUNICode";
+                   talmevikCommand.CommandText = strSQL;
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
 
            }
            catch (SqlException Sqlex)
@@ -737,22 +759,24 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Open-and-Paid filter is applied by this procedure for a LUNICode key.
-				strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUNICode";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Open-and-Paid filter is applied by this procedure for a LUNICode key.
+					strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUNICode";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 
 			}
 			catch (SqlException Sqlex)
@@ -797,22 +821,24 @@ namespace DORVAVO
            {
                clsConnection DALConn = new clsConnection();
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // The procedure selects Closed pays for the LUNICode key.
-               strSQL = "spSelectPayForPayStatusClosedByFKLUNICode";
-               talmevikCommand.CommandText = strSQL;
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // The procedure selects Closed pays for the LUNICode key.
+                   strSQL = "spSelectPayForPayStatusClosedByFKLUNICode";
+                   talmevikCommand.CommandText = strSQL;
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
            }
            catch (SqlException Sqlex)
            {
@@ -856,22 +882,24 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Superseded filter lives in this procedure.
-                strSQL = "spSelectPayForPayStatusSupersededByFKLUNICode";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Superseded filter lives in this procedure.
+                    strSQL = "spSelectPayForPayStatusSupersededByFKLUNICode";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -915,23 +943,25 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Saved-and-EmpChanged filter is applied by this procedure. The name must
-                // match the database.
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUNICode";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Saved-and-EmpChanged filter is applied by this procedure. The name must
+                    // match the database.
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUNICode";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -976,22 +1006,24 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Saved-and-EmpPayFreqChanged filter lives in this procedure.
-				strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUNICode";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Saved-and-EmpPayFreqChanged filter lives in this procedure.
+					strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUNICode";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -1036,23 +1068,25 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Saved-and-PayParamChanged filter is applied by this procedure for a LUNICode
-                // key.
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUNICode";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Saved-and-PayParamChanged filter is applied by this procedure for a LUNICode
+                    // key.
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUNICode";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
@@ -1096,22 +1130,24 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Opened-and-BackProcessed filter lives in this procedure.
-				strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUNICode";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Opened-and-BackProcessed filter lives in this procedure.
+					strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUNICode";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -1156,23 +1192,25 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The procedure name carries the PayPeriodNextNotAdvancePeriod filter for a
-				// LUNICode key.
-				strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUNICode";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The procedure name carries the PayPeriodNextNotAdvancePeriod filter for a
+					// LUNICode key.
+					strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUNICode";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 			}
 			catch (SqlException Sqlex)
 			{
@@ -1216,24 +1254,26 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The procedure selects pays with no status for the given LUPaymentMethod key.
-                strSQL = "spSelectPayForPayStatusNoneByFKLUPaymentMethod";
-                talmevikCommand.CommandText = strSQL;
-                // The same "@lngFK" name is used again. The procedure alone gives the value its
-                // meaning as a payment method key.
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The procedure selects pays with no status for the given LUPaymentMethod key.
+                    strSQL = "spSelectPayForPayStatusNoneByFKLUPaymentMethod";
+                    talmevikCommand.CommandText = strSQL;
+                    // The same "@lngFK" name is used again. The procedure alone gives the value its
+                    // meaning as a payment method key.
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
 
             }
             catch (SqlException Sqlex)
@@ -1278,23 +1318,25 @@ namespace DORVAVO
            {
                clsConnection DALConn = new clsConnection();
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // The Opened filter lives in this procedure. The name must match the database
-               // exactly.
-               strSQL = "spSelectPayForPayStatusOpenedByFKLUPaymentMethod";
-               talmevikCommand.CommandText = strSQL;
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // The Opened filter lives in this procedure. The name must match the database
+                   // exactly.
+                   strSQL = "spSelectPayForPayStatusOpenedByFKLUPaymentMethod";
+                   talmevikCommand.CommandText = strSQL;
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
 
            }
            catch (SqlException Sqlex)
@@ -1340,22 +1382,24 @@ namespace DORVAVO
 			{
 				clsConnection DALConn = new clsConnection();
 				blnOK = DALConn.GetConnectionString(ref strConnString);
-				SqlConnection talmevikConn = new SqlConnection(strConnString);
-				SqlCommand talmevikCommand = new SqlCommand();
-				talmevikCommand.CommandType = CommandType.StoredProcedure;
-				// The Open-and-Paid filter is applied by this procedure for a payment method key.
-				strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUPaymentMethod";
-				talmevikCommand.CommandText = strSQL;
-				talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+				using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+				{
+					SqlCommand talmevikCommand = new SqlCommand();
+					talmevikCommand.CommandType = CommandType.StoredProcedure;
+					// The Open-and-Paid filter is applied by this procedure for a payment method key.
+					strSQL = "spSelectPayForPayStatusOpenandPaidByFKLUPaymentMethod";
+					talmevikCommand.CommandText = strSQL;
+					talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-				talmevikCommand.Connection = talmevikConn;
+					talmevikCommand.Connection = talmevikConn;
 
-				talmevikConn.Open();
-				rdtPay.Load(talmevikCommand.ExecuteReader());
+					talmevikConn.Open();
+					rdtPay.Load(talmevikCommand.ExecuteReader());
 
-				if (rdtPay.Rows.Count == 0)
-					blnOK = false;
-				talmevikConn.Close();
+					if (rdtPay.Rows.Count == 0)
+						blnOK = false;
+					talmevikConn.Close();
+				}
 
 			}
 			catch (SqlException Sqlex)
@@ -1401,22 +1445,24 @@ namespace DORVAVO
            {
                clsConnection DALConn = new clsConnection();
                blnOK = DALConn.GetConnectionString(ref strConnString);
-               SqlConnection talmevikConn = new SqlConnection(strConnString);
-               SqlCommand talmevikCommand = new SqlCommand();
-               talmevikCommand.CommandType = CommandType.StoredProcedure;
-               // The procedure selects Closed pays for the payment method key.
-               strSQL = "spSelectPayForPayStatusClosedByFKLUPaymentMethod";
-               talmevikCommand.CommandText = strSQL;
-               talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+               using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+               {
+                   SqlCommand talmevikCommand = new SqlCommand();
+                   talmevikCommand.CommandType = CommandType.StoredProcedure;
+                   // The procedure selects Closed pays for the payment method key.
+                   strSQL = "spSelectPayForPayStatusClosedByFKLUPaymentMethod";
+                   talmevikCommand.CommandText = strSQL;
+                   talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-               talmevikCommand.Connection = talmevikConn;
+                   talmevikCommand.Connection = talmevikConn;
 
-               talmevikConn.Open();
-               rdtPay.Load(talmevikCommand.ExecuteReader());
+                   talmevikConn.Open();
+                   rdtPay.Load(talmevikCommand.ExecuteReader());
 
-               if (rdtPay.Rows.Count == 0)
-                   blnOK = false;
-               talmevikConn.Close();
+                   if (rdtPay.Rows.Count == 0)
+                       blnOK = false;
+                   talmevikConn.Close();
+               }
            }
            catch (SqlException Sqlex)
            {
@@ -1460,23 +1506,25 @@ namespace DORVAVO
             {
                 clsConnection DALConn = new clsConnection();
                 blnOK = DALConn.GetConnectionString(ref strConnString);
-                SqlConnection talmevikConn = new SqlConnection(strConnString);
-                SqlCommand talmevikCommand = new SqlCommand();
-                talmevikCommand.CommandType = CommandType.StoredProcedure;
-                // The Superseded filter lives in this procedure. The name must match the database
-                // exactly.
-                strSQL = "spSelectPayForPayStatusSupersededByFKLUPaymentMethod";
-                talmevikCommand.CommandText = strSQL;
-                talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                using (SqlConnection talmevikConn = new SqlConnection(strConnString))
+                {
+                    SqlCommand talmevikCommand = new SqlCommand();
+                    talmevikCommand.CommandType = CommandType.StoredProcedure;
+                    // The Superseded filter lives in this procedure. The name must match the database
+                    // exactly.
+                    strSQL = "spSelectPayForPayStatusSupersededByFKLUPaymentMethod";
+                    talmevikCommand.CommandText = strSQL;
+                    talmevikCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                talmevikCommand.Connection = talmevikConn;
+                    talmevikCommand.Connection = talmevikConn;
 
-                talmevikConn.Open();
-                rdtPay.Load(talmevikCommand.ExecuteReader());
+                    talmevikConn.Open();
+                    rdtPay.Load(talmevikCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnOK = false;
-                talmevikConn.Close();
+                    if (rdtPay.Rows.Count == 0)
+                        blnOK = false;
+                    talmevikConn.Close();
+                }
             }
             catch (SqlException Sqlex)
             {
