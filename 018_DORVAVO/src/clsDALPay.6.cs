@@ -20,33 +20,35 @@ namespace DORVAVO
                 // the method still returns false after rows are loaded, because nothing below sets
                 // the flag back to true.
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                // With StoredProcedure, CommandText is read as a procedure name and not as SQL
-                // text. The name must match the database object exactly, and "@lngFK" must match
-                // the procedure's parameter name.
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUPaymentMethod";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                // ExecuteReader throws InvalidOperationException on a closed connection, so Open
-                // must come before the read.
-                conn.Open();
-                // Load adds to the rows already in rdtPay, or merges with them where the typed
-                // table has a primary key; it does not clear them. If the result breaks the
-                // table's constraints, Load throws ConstraintException, which lands in the general
-                // catch below.
-                rdtPay.Load(cmd.ExecuteReader());
-                // The count includes rows that were already in rdtPay before the call. A non-empty
-                // table passed in therefore yields true even when the procedure returns nothing,
-                // so pass an empty table when the result must reflect this query alone.
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    // With StoredProcedure, CommandText is read as a procedure name and not as SQL
+                    // text. The name must match the database object exactly, and "@lngFK" must match
+                    // the procedure's parameter name.
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKLUPaymentMethod";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    // ExecuteReader throws InvalidOperationException on a closed connection, so Open
+                    // must come before the read.
+                    conn.Open();
+                    // Load adds to the rows already in rdtPay, or merges with them where the typed
+                    // table has a primary key; it does not clear them. If the result breaks the
+                    // table's constraints, Load throws ConstraintException, which lands in the general
+                    // catch below.
+                    rdtPay.Load(cmd.ExecuteReader());
+                    // The count includes rows that were already in rdtPay before the call. A non-empty
+                    // table passed in therefore yields true even when the procedure returns nothing,
+                    // so pass an empty table when the result must reflect this query alone.
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -85,22 +87,24 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUPaymentMethod";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                // As above, loaded rows join whatever rdtPay already holds.
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKLUPaymentMethod";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    // As above, loaded rows join whatever rdtPay already holds.
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -133,21 +137,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUPaymentMethod";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKLUPaymentMethod";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -180,21 +186,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUPaymentMethod";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKLUPaymentMethod";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -222,21 +230,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUPaymentMethod";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKLUPaymentMethod";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -264,22 +274,24 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                // Rows already in rdtPay count toward the check below.
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    // Rows already in rdtPay count toward the check below.
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -311,21 +323,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -357,21 +371,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -403,21 +419,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -449,21 +467,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -496,21 +516,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -542,21 +564,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -588,21 +612,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -634,21 +660,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -681,21 +709,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessFirst";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessFirst";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -728,21 +758,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -774,21 +806,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -820,21 +854,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -866,21 +902,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -912,21 +950,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -958,21 +998,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -1005,21 +1047,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
@@ -1052,21 +1096,23 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnReturn = objConn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessPrevious";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = conn;
-                conn.Open();
-                rdtPay.Load(cmd.ExecuteReader());
-                if (rdtPay.Rows.Count == 0)
+                using (SqlConnection conn = new SqlConnection(strConnection))
                 {
-                    blnReturn = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessPrevious";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = conn;
+                    conn.Open();
+                    rdtPay.Load(cmd.ExecuteReader());
+                    if (rdtPay.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
 
-                conn.Close();
+                    conn.Close();
+                }
             }
 
             catch (SqlException ex)
