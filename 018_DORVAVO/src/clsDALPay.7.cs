@@ -31,40 +31,42 @@ namespace DORVAVO
                 // and never true.
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                // With StoredProcedure the command text is read as a procedure name, not as SQL.
-                // The string below must match a procedure in the database exactly.
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    // With StoredProcedure the command text is read as a procedure name, not as SQL.
+                    // The string below must match a procedure in the database exactly.
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessPrevious";
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessPrevious";
 
-                clsCommand.CommandText = strSQL;
-                // The procedure must declare a parameter named @lngFK. The key is sent as Int, the
-                // same 32-bit range as vintFK, so any int value passes through unchanged. A key
-                // that matches nothing gives an empty result, not an error.
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    // The procedure must declare a parameter named @lngFK. The key is sent as Int, the
+                    // same 32-bit range as vintFK, so any int value passes through unchanged. A key
+                    // that matches nothing gives an empty result, not an error.
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                // ExecuteReader needs an open connection, so Open must come after the connection
-                // is attached and before the read.
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    // ExecuteReader needs an open connection, so Open must come after the connection
+                    // is attached and before the read.
+                    clsConnection.Open();
 
-                // DataTable.Load adds to the rows already in the table and reads only the first
-                // result set from the reader. Rows whose primary key matches an existing row are
-                // merged into it rather than added a second time.
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    // DataTable.Load adds to the rows already in the table and reads only the first
+                    // result set from the reader. Rows whose primary key matches an existing row are
+                    // merged into it rather than added a second time.
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                // The count covers every row in the table, including rows that were there before
-                // the call. Pass an empty table if the return value should reflect this lookup
-                // alone. For example, a table already holding 3 rows still gives true when the
-                // procedure returns 0 rows.
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    // The count covers every row in the table, including rows that were there before
+                    // the call. Pass an empty table if the return value should reflect this lookup
+                    // alone. For example, a table already holding 3 rows still gives true when the
+                    // procedure returns 0 rows.
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                // Close releases the connection, which returns it to the ADO.NET pool when pooling
-                // is on, as it is by default.
-                clsConnection.Close();
+                    // Close releases the connection, which returns it to the ADO.NET pool when pooling
+                    // is on, as it is by default.
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -103,24 +105,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessPrevious";
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessPrevious";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -156,24 +160,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusNoneByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -206,24 +212,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusOpenedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -255,24 +263,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -304,24 +314,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusClosedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -353,24 +365,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusSupersededByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -398,24 +412,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -447,24 +463,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -496,24 +514,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -546,24 +566,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -595,24 +617,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessNext";
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKPayBackProcessNext";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -643,24 +667,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusNoneByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusNoneByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -692,24 +718,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusOpenedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -741,24 +769,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenandPaidByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusOpenandPaidByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -790,24 +820,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusClosedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusClosedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -839,24 +871,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSupersededByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusSupersededByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -888,24 +922,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpChangedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -937,24 +973,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusSavedAndEmpPayFreqChangedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -986,24 +1024,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusSavedAndPayParamChangedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1035,24 +1075,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusOpenedandBackProcessedByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1084,24 +1126,26 @@ namespace DORVAVO
                 clsConnection clsThisConnection = new clsConnection();
                 blnSuccess = clsThisConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection clsConnection = new SqlConnection(strConnection);
-                SqlCommand clsCommand = new SqlCommand();
-                clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
+                using (SqlConnection clsConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand clsCommand = new SqlCommand();
+                    clsCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
-                strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKRTILog";
+                    strSQL = "spSelectPayForPayStatusPayPeriodNextNotAdvancePeriodByFKRTILog";
 
-                clsCommand.CommandText = strSQL;
-                clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    clsCommand.CommandText = strSQL;
+                    clsCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
-                clsCommand.Connection = clsConnection;
-                clsConnection.Open();
+                    clsCommand.Connection = clsConnection;
+                    clsConnection.Open();
 
-                rdtPay.Load(clsCommand.ExecuteReader());
+                    rdtPay.Load(clsCommand.ExecuteReader());
 
-                if (rdtPay.Rows.Count == 0)
-                    blnSuccess = false;
+                    if (rdtPay.Rows.Count == 0)
+                        blnSuccess = false;
 
-                clsConnection.Close();
+                    clsConnection.Close();
+                }
             }
             catch (SqlException err)
             {
