@@ -32,24 +32,26 @@ namespace DORVAVO
                 // an exception from Open.
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelect1AccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                // The reader is not closed here. The connection is closed below only when no
-                // exception occurs.
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelect1AccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    // The reader is not closed here. The connection is closed when the using block
+                    // ends, also when an exception occurs.
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -80,21 +82,23 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectAllAccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtAccountCompany.Load(cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectAllAccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtAccountCompany.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -127,22 +131,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDelete1AccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDelete1AccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -174,21 +180,23 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDeleteAllAccountCompany";
-                cmd.CommandText = strSQL;
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteAllAccountCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -220,20 +228,22 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand(); 
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spInsertAccountCompany";
-                cmd.CommandText = strSQL;                              
-                // Insert mode adds no key parameter. Which parameters are added depends on
-                // clsDALAccountCompanyParameter.
-                dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Insert);
-                cmd.Connection = cnn;
-                cnn.Open();
-                // The first column of the first result row must be a non-null int. Any other type
-                // or a null makes the cast throw.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();                              
-                cnn.Close();
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spInsertAccountCompany";
+                    cmd.CommandText = strSQL;
+                    // Insert mode adds no key parameter. Which parameters are added depends on
+                    // clsDALAccountCompanyParameter.
+                    dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Insert);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    // The first column of the first result row must be a non-null int. Any other type
+                    // or a null makes the cast throw.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -304,22 +314,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spUpdateAccountCompany";
-                cmd.CommandText = strSQL;                         
-                dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Update);
-                cmd.Connection = cnn;
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spUpdateAccountCompany";
+                    cmd.CommandText = strSQL;
+                    dboDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Update);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -391,22 +403,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForAccountCompanyByAccount";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;             
-                cnn.Open();
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForAccountCompanyByAccount";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;             
+                    cnn.Open();
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -437,22 +451,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForAccountCompanyByCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                rdtAccountCompany.Load( cmd.ExecuteReader());
-
-                if (rdtAccountCompany.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForAccountCompanyByCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    rdtAccountCompany.Load( cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtAccountCompany.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -484,22 +500,24 @@ namespace DORVAVO
                  clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;          
-                strSQL = "spDeleteByFKForAccountCompanyByAccount";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;          
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForAccountCompanyByAccount";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -531,22 +549,24 @@ namespace DORVAVO
                 clsConnection dboConnection = new clsConnection();
                 blnSuccess = dboConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;             
-                strSQL = "spDeleteByFKForAccountCompanyByCompany";
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;                
-                cnn.Open();
-                intNumRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intNumRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                    blnSuccess = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForAccountCompanyByCompany";
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    intNumRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intNumRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {

@@ -23,6 +23,7 @@ namespace DORVAVO
         /// </summary>
         public bool SelectAutoEnrolHistoryByFKCompanyAndType(int vintFKCompany, Activities vintAutoEnrolType, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -33,7 +34,7 @@ namespace DORVAVO
                 // The result here is overwritten by the row-count checks below only when they find
                 // zero rows.
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxSelectAutoEnrolHistoryByFKCompanyAndType";
@@ -67,6 +68,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectAutoEnrolHistoryByFKCompanyAndType
 
@@ -76,6 +84,7 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateAEHistorySubmissionStatusByCompany(int lngFKCompany, SubmissionStatus venmSubmissionStatus)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -85,7 +94,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxUpdateAEHistorySubmissionStatusByCompany";
@@ -116,6 +125,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //UpdateAEHistorySubmissionStatusByCompany
 
@@ -125,6 +141,7 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateAEHistoryLetterStatusByCompany(int lngFKCompany, LetterStatus venmLetterStatus)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -134,7 +151,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxUpdateAEHistoryLetterStatusByCompany";
@@ -163,6 +180,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //UpdateAEHistoryLetterStatusByCompany
 
@@ -172,6 +196,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKEmployeeAndEnrolmentType(Int32 vintFK, Activities vlngAutoEnrolType)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -181,7 +206,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spxDeleteByFKForAutoEnrolHistoryByEmployeeAndEnrolmentType";
@@ -211,6 +236,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteByFKEmployeeAndEnrolmentType
 
@@ -220,6 +252,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteAutoEnrolHistoryDuplicatesByFKEmployee(Int32 vintFKEmployee, Int32 vlngAutoEnrolType)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -229,7 +262,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 // The procedure decides which rows count as duplicates. This method only reports
@@ -259,6 +292,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteAutoEnrolHistoryDuplicatesByFKEmployee
 
@@ -270,6 +310,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectRow(Int32 vintPK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -278,7 +319,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelect1AutoEnrolHistory";
@@ -305,6 +346,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectRow
 
@@ -316,6 +364,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectRows(ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -324,7 +373,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectAllAutoEnrolHistory";
@@ -349,6 +398,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectRows
 
@@ -359,6 +415,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteRow(Int32 vintPK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -368,7 +425,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDelete1AutoEnrolHistory";
@@ -395,6 +452,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteRow
 
@@ -406,6 +470,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteRows()
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -415,7 +480,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteAllAutoEnrolHistory";
@@ -440,6 +505,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteRows
 
@@ -450,6 +522,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean InsertRow(dstAutoEnrolHistory.tblAutoEnrolHistoryRow vdrAutoEnrolHistory, ref int rintPKRowJustInserted)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -461,7 +534,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spInsertAutoEnrolHistory";
@@ -489,6 +562,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //InsertRow
@@ -547,6 +627,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean UpdateRow(dstAutoEnrolHistory.tblAutoEnrolHistoryRow vdrAutoEnrolHistory)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -557,7 +638,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spUpdateAutoEnrolHistory";
@@ -583,6 +664,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //UpdateRow
@@ -640,6 +728,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectByFKEmployee(Int32 vintFK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
 
             Boolean blnSuccess = true;
             string strStoredProcName = "";
@@ -649,7 +738,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectByFKForAutoEnrolHistoryByEmployee";
@@ -676,6 +765,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectByFKEmployee
 
@@ -687,6 +783,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean SelectByFKpay(Int32 vintFK, ref dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable rdtAutoEnrolHistory)
         {
+            SqlConnection conn = null;
 
             Boolean blnSuccess = true;
             string strStoredProcName = "";
@@ -696,7 +793,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spSelectByFKForAutoEnrolHistoryBypay";
@@ -723,6 +820,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //SelectByFKpay
 
@@ -733,6 +837,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKEmployee(Int32 vintFK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -742,7 +847,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteByFKForAutoEnrolHistoryByEmployee";
@@ -769,6 +874,13 @@ namespace DORVAVO
                 blnSuccess = false;
                 throw generalExcep;
             }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
+            }
             return blnSuccess;
         } //DeleteByFKEmployee
 
@@ -779,6 +891,7 @@ namespace DORVAVO
         /// </summary>
         public Boolean DeleteByFKpay(Int32 vintFK)
         {
+            SqlConnection conn = null;
             Boolean blnSuccess = true;
             string strStoredProcName = "";
             string strConnection = "";
@@ -788,7 +901,7 @@ namespace DORVAVO
             {
                 clsConnection cn = new clsConnection();
                 blnSuccess = cn.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                conn = new SqlConnection(strConnection);
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
                 strStoredProcName = "spDeleteByFKForAutoEnrolHistoryBypay";
@@ -814,6 +927,13 @@ namespace DORVAVO
             {
                 blnSuccess = false;
                 throw generalExcep;
+            }
+            finally
+            {
+                if (conn != null)
+                {
+                    conn.Dispose();
+                }
             }
             return blnSuccess;
         } //DeleteByFKpay
