@@ -337,31 +337,24 @@ namespace BRASAVEL
                             , ref int rintPKRowJustInserted
                             , ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow runs clsLUTaxYearValidate first, which may add entries to
-            // rlsBLLMessage.
+            // SaveRow goes through UpdateRow or InsertRow, which run clsLUTaxYearValidate first
+            // and may add entries to rlsBLLMessage.
             bool blnRtn = true;
             // A key above 0 means an existing row to update. A key of 0 or below means a new row
             // to insert, and its key is returned through rintPKRowJustInserted.
-            clsDALLUTaxYear objLUTaxYear = new clsDALLUTaxYear();
-            clsLUTaxYearValidate objLUTaxYearValidate = new clsLUTaxYearValidate();
             try
             {
-                //Validate
-                if (!objLUTaxYearValidate.ValidateLUTaxYear(vdrLUTaxYear, ref rlsBLLMessage))
-                {
-                    blnRtn = false;
-                }
                 //Check if row is new or existing
                 //Update or Insert
-                else if (vdrLUTaxYear.lngPKLUTaxYear > 0)
+                if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
                     //Update
-                    blnRtn = objLUTaxYear.UpdateRow(vdrLUTaxYear);
+                    blnRtn = UpdateRow(vdrLUTaxYear, ref rlsBLLMessage);
                 }
                 else
                 {
                     //Insert
-                    blnRtn = objLUTaxYear.InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted);
+                    blnRtn = InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException SQLexc)
@@ -394,30 +387,23 @@ namespace BRASAVEL
                             , ref SqlTransaction rtrn)
         {
             // This is the transactional SaveRow. It shares the key-based insert/update rule and
-            // also validates the row first.
+            // also validates the row first, through the transactional UpdateRow or InsertRow.
             bool blnRtn = true;
-            clsDALLUTaxYear objLUTaxYear = new clsDALLUTaxYear();
-            clsLUTaxYearValidate objLUTaxYearValidate = new clsLUTaxYearValidate();
             try
             {
-                //Validate
-                if (!objLUTaxYearValidate.ValidateLUTaxYear(vdrLUTaxYear, ref rlsBLLMessage))
-                {
-                    blnRtn = false;
-                }
                 //Check if row is new or existing
                 //Update or Insert
-                else if (vdrLUTaxYear.lngPKLUTaxYear > 0)
+                if (vdrLUTaxYear.lngPKLUTaxYear > 0)
                 {
                     //Update
-                    blnRtn = objLUTaxYear.UpdateRow(vdrLUTaxYear
+                    blnRtn = UpdateRow(vdrLUTaxYear, ref rlsBLLMessage
                                                         , ref rcnn
                                                         , ref rtrn);
                 }
                 else
                 {
                     //Insert
-                    blnRtn = objLUTaxYear.InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted
+                    blnRtn = InsertRow(vdrLUTaxYear, ref rintPKRowJustInserted, ref rlsBLLMessage
                                                     , ref rcnn
                                                     , ref rtrn);
                 }

@@ -347,31 +347,25 @@ namespace BRASAVEL
                             , ref int rintPKRowJustInserted
                             , ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // SaveRow validates with clsP46ExPatDeclarationValidate first, so rlsBLLMessage is
-            // filled when validation fails and nothing is written.
+            // SaveRow goes through UpdateRow or InsertRow, which validate with
+            // clsP46ExPatDeclarationValidate first, so rlsBLLMessage is filled when validation
+            // fails and nothing is written.
             bool blnRtn = true;
             // The choice between update and insert rests only on the primary key. Any value above
             // 0 counts as an existing row, and 0 or a negative value means a new row.
-            clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
-            clsP46ExPatDeclarationValidate objP46ExPatDeclarationValidate = new clsP46ExPatDeclarationValidate();
             try
             {
-                //Validate
-                if (!objP46ExPatDeclarationValidate.ValidateP46ExPatDeclaration(vdrP46ExPatDeclaration, ref rlsBLLMessage))
-                {
-                    blnRtn = false;
-                }
                 //Check if row is new or existing
                 //Update or Insert
-                else if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
+                if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
                 {
                     //Update
-                    blnRtn = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration);
+                    blnRtn = UpdateRow(vdrP46ExPatDeclaration, ref rlsBLLMessage);
                 }
                 else
                 {
                     //Insert
-                    blnRtn = objP46ExPatDeclaration.InsertRow(vdrP46ExPatDeclaration, ref rintPKRowJustInserted);
+                    blnRtn = InsertRow(vdrP46ExPatDeclaration, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException SQLexc)
@@ -403,31 +397,24 @@ namespace BRASAVEL
                             , ref SqlConnection rcnn
                             , ref SqlTransaction rtrn)
         {
-            // This is the transactional form of SaveRow. It also validates first and passes
-            // rcnn/rtrn straight to the data layer.
+            // This is the transactional form of SaveRow. It also validates first, through the
+            // transactional UpdateRow or InsertRow, which pass rcnn/rtrn to the data layer.
             bool blnRtn = true;
-            clsDALP46ExPatDeclaration objP46ExPatDeclaration = new clsDALP46ExPatDeclaration();
-            clsP46ExPatDeclarationValidate objP46ExPatDeclarationValidate = new clsP46ExPatDeclarationValidate();
             try
             {
-                //Validate
-                if (!objP46ExPatDeclarationValidate.ValidateP46ExPatDeclaration(vdrP46ExPatDeclaration, ref rlsBLLMessage))
-                {
-                    blnRtn = false;
-                }
                 //Check if row is new or existing
                 //Update or Insert
-                else if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
+                if (vdrP46ExPatDeclaration.lngPKP46ExPatDeclaration > 0)
                 {
                     //Update
-                    blnRtn = objP46ExPatDeclaration.UpdateRow(vdrP46ExPatDeclaration
+                    blnRtn = UpdateRow(vdrP46ExPatDeclaration, ref rlsBLLMessage
                                                                 , ref rcnn
                                                                 , ref rtrn);
                 }
                 else
                 {
                     //Insert
-                    blnRtn = objP46ExPatDeclaration.InsertRow(vdrP46ExPatDeclaration, ref rintPKRowJustInserted
+                    blnRtn = InsertRow(vdrP46ExPatDeclaration, ref rintPKRowJustInserted, ref rlsBLLMessage
                                                     , ref rcnn
                                                     , ref rtrn);
                 }

@@ -308,30 +308,23 @@ namespace BRASAVEL
         /// <returns>Boolean</returns>
         public Boolean SaveRow(dstPayNI.tblPayNIRow vdrPayNI, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // The row is validated as in InsertRow and UpdateRow, and any messages are added to
-            // rlsBLLMessage.
+            // The row goes through UpdateRow or InsertRow, which validate it and add any messages
+            // to rlsBLLMessage.
             bool blnRtn = true;
-
-            clsDALPayNI cls = new clsDALPayNI();
-            clsPayNIValidate clsPayNIValidate = new clsPayNIValidate();
 
             try
             {
                 // A positive lngPKPayNI means an existing row, which is updated. Zero or a
                 // negative value means a new row, which is inserted. For example, 0 leads to an
                 // insert, and 17 leads to an update of row 17.
-                if (!clsPayNIValidate.ValidatePayNI(vdrPayNI, ref rlsBLLMessage))
-                {
-                    blnRtn = false;
-                }
-                else if (vdrPayNI.lngPKPayNI > 0)
+                if (vdrPayNI.lngPKPayNI > 0)
                 {
                     // rintPKRowJustInserted is left unchanged when the row is updated.
-                    blnRtn = cls.UpdateRow(vdrPayNI);
+                    blnRtn = UpdateRow(vdrPayNI, ref rlsBLLMessage);
                 }
                 else
                 {
-                    blnRtn = cls.InsertRow(vdrPayNI, ref rintPKRowJustInserted);
+                    blnRtn = InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException e)
@@ -360,24 +353,17 @@ namespace BRASAVEL
         {
             bool blnRtn = true;
 
-            clsDALPayNI cls = new clsDALPayNI();
-            clsPayNIValidate clsPayNIValidate = new clsPayNIValidate();
-
             try
             {
                 // Same rule as the other SaveRow: positive key means update, otherwise insert.
-                // Both branches share the caller's connection and transaction.
-                if (!clsPayNIValidate.ValidatePayNI(vdrPayNI, ref rlsBLLMessage))
+                // Both branches validate and share the caller's connection and transaction.
+                if (vdrPayNI.lngPKPayNI > 0)
                 {
-                    blnRtn = false;
-                }
-                else if (vdrPayNI.lngPKPayNI > 0)
-                {
-                    blnRtn = cls.UpdateRow(vdrPayNI, ref rcnn, ref rtrn);
+                    blnRtn = UpdateRow(vdrPayNI, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    blnRtn = cls.InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnRtn = InsertRow(vdrPayNI, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException e)

@@ -342,30 +342,23 @@ namespace BRASAVEL
         public bool SaveRow(dstPaySharedPL.tblPaySharedPLRow vdrPaySharedPL, 
             ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // Like InsertRow and UpdateRow, SaveRow calls the validator first. If validation fails,
-            // rlsBLLMessage holds the reasons and nothing is written.
+            // SaveRow goes through UpdateRow or InsertRow, which call the validator first. If
+            // validation fails, rlsBLLMessage holds the reasons and nothing is written.
             bool blnSuccess = true;
-            clsDALPaySharedPL oDALPaySharedPL = new clsDALPaySharedPL();
-            clsPaySharedPLValidate oPaySharedPLValidate = new clsPaySharedPLValidate();
             try
             {
                 // A key above zero means the row already exists and is updated. Zero or a negative
                 // key means a new row is inserted. For example, lngPKPaySharedPL = 0 inserts, and
                 // 57 updates row 57.
-                if (!oPaySharedPLValidate.ValidatePaySharedPL(vdrPaySharedPL, ref rlsBLLMessage))
+                if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
-                    //There is validation to sort out before it can be saved
-                    blnSuccess = false;
-                }
-                else if (vdrPaySharedPL.lngPKPaySharedPL > 0)
-                {
-                    blnSuccess = oDALPaySharedPL.UpdateRow(vdrPaySharedPL);
+                    blnSuccess = UpdateRow(vdrPaySharedPL, ref rlsBLLMessage);
                 }
                 else
                 {
                     // rintPKRowJustInserted is only set on the insert branch. After an update it
                     // keeps the value the caller passed in.
-                    blnSuccess = oDALPaySharedPL.InsertRow(vdrPaySharedPL, ref rintPKRowJustInserted);
+                    blnSuccess = InsertRow(vdrPaySharedPL, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException exc)
@@ -399,28 +392,21 @@ namespace BRASAVEL
             ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             // This is the transactional SaveRow, with the same rule that a key above zero updates
-            // and anything else inserts. Validation runs first here too.
+            // and anything else inserts. Validation runs first here too, in UpdateRow or InsertRow.
             bool blnSuccess = true;
-            clsDALPaySharedPL oDALPaySharedPL = new clsDALPaySharedPL();
-            clsPaySharedPLValidate oPaySharedPLValidate = new clsPaySharedPLValidate();
             try
             {
                 // The decision rests only on the key held in the row, so a row copied from an
                 // existing record without clearing its key will overwrite that record.
-                if (!oPaySharedPLValidate.ValidatePaySharedPL(vdrPaySharedPL, ref rlsBLLMessage))
+                if (vdrPaySharedPL.lngPKPaySharedPL > 0)
                 {
-                    //There is validation to sort out before it can be saved
-                    blnSuccess = false;
-                }
-                else if (vdrPaySharedPL.lngPKPaySharedPL > 0)
-                {
-                    blnSuccess = oDALPaySharedPL.UpdateRow(vdrPaySharedPL, ref rcnn, ref rtrn);
+                    blnSuccess = UpdateRow(vdrPaySharedPL, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     // Both branches use the caller's connection and transaction. Nothing is
                     // committed here.
-                    blnSuccess = oDALPaySharedPL.InsertRow(vdrPaySharedPL, ref rintPKRowJustInserted, 
+                    blnSuccess = InsertRow(vdrPaySharedPL, ref rintPKRowJustInserted, ref rlsBLLMessage,
                         ref rcnn, ref rtrn);
                 }
             }
