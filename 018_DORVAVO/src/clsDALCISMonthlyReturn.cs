@@ -40,6 +40,7 @@ namespace DORVAVO
                 sqlcmdSelect.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 sqlcmdSelect.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // DataTable.Load merges into whatever the table already holds. If the caller
                 // passes a table that already has rows, the count check below passes even when the
                 // procedure returned nothing.
@@ -48,7 +49,9 @@ namespace DORVAVO
                 if(rdtCISMonthlyReturn.Rows.Count == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 // The return value is never observed on this path because the exception is
@@ -86,13 +89,16 @@ namespace DORVAVO
                 sqlcmdSelect.CommandText = strSQLStatement;
                 sqlcmdSelect.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // Rows are merged into the table as it stands, so clear it first if only this
                 // query's rows are wanted.
                 rdtCISMonthlyReturn.Load(sqlcmdSelect.ExecuteReader());
                 if(rdtCISMonthlyReturn.Rows.Count == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -130,6 +136,7 @@ namespace DORVAVO
                 sqlcmdDelete.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 sqlcmdDelete.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // If the procedure uses SET NOCOUNT ON, ExecuteNonQuery returns -1. That is not 0,
                 // so the method returns true whether or not a row was deleted.
                 intRowCount = sqlcmdDelete.ExecuteNonQuery();
@@ -137,7 +144,9 @@ namespace DORVAVO
                 if(intRowCount == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -174,13 +183,16 @@ namespace DORVAVO
                 sqlcmdDelete.CommandText = strSQLStatement;
                 sqlcmdDelete.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // The row count depends on the procedure leaving NOCOUNT off. Otherwise this value
                 // is -1 and the method reports true.
                 intRowCount = sqlcmdDelete.ExecuteNonQuery();
                 if(intRowCount == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -219,12 +231,15 @@ namespace DORVAVO
                 objDALCISMonthlyReturnParameter.SetParameter(ref sqlcmdInsert, vdrCISMonthlyReturn, clsEnum.enmSQLOperation.Insert);
                 sqlcmdInsert.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // The cast only succeeds if the first column of the first row is a boxed int. A
                 // null result, or a numeric type such as the decimal that SCOPE_IDENTITY yields,
                 // throws InvalidCastException here, and rintPKRowJustInserted keeps its previous
                 // value.
                 rintPKRowJustInserted = (int)sqlcmdInsert.ExecuteScalar();
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -305,13 +320,16 @@ namespace DORVAVO
                 objDALCISMonthlyReturnParameter.SetParameter(ref sqlcmdUpdate, vdrCISMonthlyReturn, clsEnum.enmSQLOperation.Update);
                 sqlcmdUpdate.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // A match with unchanged values still counts as affected, so false here means the
                 // key was not found, not that nothing changed.
                 intRowCount = sqlcmdUpdate.ExecuteNonQuery();
                 if(intRowCount == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -394,11 +412,14 @@ namespace DORVAVO
 
                 sqlcmdSelect.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 rdtCISMonthlyReturn.Load(sqlcmdSelect.ExecuteReader());
                 if(rdtCISMonthlyReturn.Rows.Count == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
@@ -439,13 +460,16 @@ namespace DORVAVO
 
                 sqlcmdDelete.Connection = sqlcnnInsert;
                 sqlcnnInsert.Open();
+                try {
                 // Any positive count means at least one row was deleted. The exact number is not
                 // passed back to the caller.
                 intRowCount = sqlcmdDelete.ExecuteNonQuery();
                 if(intRowCount == 0){
                     functionReturnValue = false;
                 }
-                sqlcnnInsert.Close();
+                } finally {
+                    sqlcnnInsert.Close();
+                }
                 //======================================================================
             } catch (SqlException sqlex) {
                 functionReturnValue = false;
