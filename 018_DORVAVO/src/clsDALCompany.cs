@@ -2808,6 +2808,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -2849,6 +2850,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -2889,6 +2891,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -2931,6 +2934,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -2983,6 +2987,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -3320,6 +3325,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
@@ -3362,6 +3368,7 @@ namespace DORVAVO
                 {
                     blnRowFound = false;
                 }
+                cnn.Close();
             }
             catch (SqlException err)
             {
