@@ -36,7 +36,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spSelect1CompanyBeneficaryCredential";
@@ -56,6 +57,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -141,7 +143,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spDelete1CompanyBeneficaryCredential";
@@ -160,6 +163,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -248,7 +252,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spInsertCompanyBeneficaryCredential";
@@ -263,6 +268,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 // Runs only when every step before it succeeded.
                 cnn.Close();	//always close the connection!
+                }
             }
             catch (SqlException ex)
             {
@@ -351,7 +357,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spUpdateCompanyBeneficaryCredential";
@@ -367,6 +374,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -454,7 +462,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // @lngFK is matched against the company foreign key by this procedure. The
@@ -474,6 +483,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -615,7 +625,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given company in one call.
@@ -632,6 +643,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
