@@ -40,13 +40,19 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // Load merges into rows already in the table. Pre-existing rows make the check
-                // below true even when the key is not found.
-                rdtCompanyExtension.Load(objCmd.ExecuteReader());
-                // A missing key gives false, not an exception. Callers must check the result
-                // before reading a row.
-                if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // Load merges into rows already in the table. Pre-existing rows make the check
+                    // below true even when the key is not found.
+                    rdtCompanyExtension.Load(objCmd.ExecuteReader());
+                    // A missing key gives false, not an exception. Callers must check the result
+                    // before reading a row.
+                    if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -82,11 +88,17 @@ namespace DORVAVO
                 objCmd.CommandText = strProcName;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // The rows are appended to the caller's table. Clear it first to avoid mixing in
-                // earlier results.
-                rdtCompanyExtension.Load(objCmd.ExecuteReader());
-                if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // The rows are appended to the caller's table. Clear it first to avoid mixing in
+                    // earlier results.
+                    rdtCompanyExtension.Load(objCmd.ExecuteReader());
+                    if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -125,11 +137,17 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // If the procedure suppresses row counts, ExecuteNonQuery returns -1, and that
-                // passes the zero test below as success.
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // If the procedure suppresses row counts, ExecuteNonQuery returns -1, and that
+                    // passes the zero test below as success.
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -166,9 +184,15 @@ namespace DORVAVO
                 objCmd.CommandText = strProcName;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -208,10 +232,16 @@ namespace DORVAVO
                 objParams.SetParameter(ref objCmd, vdrCompanyExtension, clsEnum.enmSQLOperation.Insert);
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // The procedure must return the new key as an int scalar. Anything else, including
-                // no result, makes the cast throw.
-                rintPKRowJustInserted = (int)objCmd.ExecuteScalar();
-                objConn.Close();
+                try
+                {
+                    // The procedure must return the new key as an int scalar. Anything else, including
+                    // no result, makes the cast throw.
+                    rintPKRowJustInserted = (int)objCmd.ExecuteScalar();
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -290,9 +320,15 @@ namespace DORVAVO
                 objParams.SetParameter(ref objCmd, vdrCompanyExtension, clsEnum.enmSQLOperation.Update);
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -367,9 +403,15 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                rdtCompanyExtension.Load(objCmd.ExecuteReader());
-                if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    rdtCompanyExtension.Load(objCmd.ExecuteReader());
+                    if (rdtCompanyExtension.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -407,9 +449,15 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
