@@ -36,9 +36,10 @@ namespace DORVAVO
                 // because nothing later sets it back to true.
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                 
-                // Each call opens its own connection and closes it on the normal path, so this
+                // Each call opens and releases its own connection, so this
                 // overload cannot join a caller's transaction.
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spSelect1CompanyIndex";
@@ -56,6 +57,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -93,7 +95,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spSelectAllCompanyIndex";
@@ -108,6 +111,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objConn.Close();
+                }
 
             }//end try
             catch (SqlException objSQLErr)
@@ -145,7 +149,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                 
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spDelete1CompanyIndex";
@@ -162,6 +167,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -195,7 +201,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spDeleteAllCompanyIndex";
@@ -206,6 +213,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -241,7 +249,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spInsertCompanyIndex";
@@ -256,6 +265,7 @@ namespace DORVAVO
                 // left unchanged.
                 rintPKRowJustInserted = (int)objComm.ExecuteScalar();
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -341,7 +351,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spUpdateCompanyIndex";
@@ -354,6 +365,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -436,7 +448,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spSelectByFKForCompanyIndexByCompany";
@@ -451,6 +464,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
@@ -487,7 +501,8 @@ namespace DORVAVO
                 clsConnection objClassName = new clsConnection();
                 blnSuccess = objClassName.GetConnectionString(ref strConnectionString);
                
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objComm = new SqlCommand();
                 objComm.CommandType = CommandType.StoredProcedure;
                 strMethodName = "spDeleteByFKForCompanyIndexByCompany";
@@ -500,6 +515,7 @@ namespace DORVAVO
                 if (intAffectedRows == 0) { blnSuccess = false;
                 }//end if
                 objConn.Close();
+                }
             }//end try
             catch (SqlException objSQLErr)
             {
