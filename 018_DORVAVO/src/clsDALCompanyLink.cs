@@ -29,7 +29,8 @@ namespace DORVAVO
                 // This value is overwritten by the row count check, so a connection lookup that
                 // fails does not show in the result.
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -49,6 +50,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -78,7 +80,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -94,6 +97,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -122,7 +126,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -142,6 +147,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -171,7 +177,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -187,6 +194,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -219,7 +227,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -236,6 +245,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -312,7 +322,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -329,6 +340,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -401,7 +413,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -418,6 +431,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -447,7 +461,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -464,6 +479,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -494,7 +510,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -511,6 +528,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -540,7 +558,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -557,6 +576,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
