@@ -50,17 +50,22 @@ namespace DORVAVO
                 //Connect
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // DataTable.Load merges into existing rows, so a table passed in with rows makes
-                // the empty check report true.
-                rdtCompanyPriceList.Load(cmm.ExecuteReader());
-
-                // Empty results return false rather than throwing.
-                if (rdtCompanyPriceList.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // DataTable.Load merges into existing rows, so a table passed in with rows makes
+                    // the empty check report true.
+                    rdtCompanyPriceList.Load(cmm.ExecuteReader());
+
+                    // Empty results return false rather than throwing.
+                    if (rdtCompanyPriceList.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -102,16 +107,21 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngPK" , SqlDbType.Int).Value = vintPK;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // This merges into the caller's table, so clear the table first if it should hold
-                // only this result.
-                rdtCompanyPriceList.Load(cmm.ExecuteReader());
-
-                if (rdtCompanyPriceList.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // This merges into the caller's table, so clear the table first if it should hold
+                    // only this result.
+                    rdtCompanyPriceList.Load(cmm.ExecuteReader());
+
+                    if (rdtCompanyPriceList.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -198,15 +208,20 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngPK" , SqlDbType.Int).Value = vintPK;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // A count of -1, returned when row counts are turned off, is reported as success.
-                intRecordsAffected = cmm.ExecuteNonQuery();
-
-                if (intRecordsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // A count of -1, returned when row counts are turned off, is reported as success.
+                    intRecordsAffected = cmm.ExecuteNonQuery();
+
+                    if (intRecordsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -296,11 +311,16 @@ namespace DORVAVO
                 objDALCompanyPriceListParameter.SetParameter(ref cmm , vdrCompanyPriceList , clsEnum.enmSQLOperation.Insert);
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // The procedure must return the new key as a SQL int in the first column of its
-                // first row. A null or decimal result makes this cast throw.
-                rintPKRowJustInserted = (int)cmm.ExecuteScalar();
-                cnn.Close();
+                try
+                {
+                    // The procedure must return the new key as a SQL int in the first column of its
+                    // first row. A null or decimal result makes this cast throw.
+                    rintPKRowJustInserted = (int)cmm.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlEx)
@@ -383,13 +403,18 @@ namespace DORVAVO
                 objDALCompanyPriceListParameter.SetParameter(ref cmm , vdrCompanyPriceList , clsEnum.enmSQLOperation.Update);
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                intRecordsAffected = cmm.ExecuteNonQuery();
-                if (intRecordsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRecordsAffected = cmm.ExecuteNonQuery();
+                    if (intRecordsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlEx)
@@ -520,15 +545,20 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngFK" , SqlDbType.Int).Value = vintFK;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // A count of -1, returned when row counts are turned off, is reported as success.
-                intRecordsAffected = cmm.ExecuteNonQuery();
-
-                if (intRecordsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // A count of -1, returned when row counts are turned off, is reported as success.
+                    intRecordsAffected = cmm.ExecuteNonQuery();
+
+                    if (intRecordsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
