@@ -22,7 +22,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spxSelectCompanyTwoWeekByCompanyWeekNumber";
@@ -47,9 +48,10 @@ namespace DORVAVO
                 {
                     blnRtn = false;
                 }
-                // This runs only on success. After an exception, the open connection is not closed
-                // here.
+                // This runs only on success. After an exception, the using block disposes the
+                // connection.
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -80,7 +82,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spxSelectNextCompany2WeekByDate";
@@ -104,6 +107,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -133,7 +137,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spxSelectLastCompany2WeekByDate";
@@ -157,6 +162,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -186,7 +192,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelect1CompanyTwoWeek";
@@ -209,6 +216,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -237,7 +245,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectAllCompanyTwoWeek";
@@ -255,6 +264,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -284,7 +294,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDelete1CompanyTwoWeek";
@@ -306,6 +317,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -335,7 +347,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteAllCompanyTwoWeek";
@@ -354,6 +367,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -385,7 +399,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spInsertCompanyTwoWeek";
@@ -402,6 +417,7 @@ namespace DORVAVO
                 // SqlCommand.ExecuteScalar Method - Executes the query, and returns the first column of the first row in the result set returned by the query. Extra columns or rows are ignored
                 rintPKRowJustInserted = (Int32)cmdTemp.ExecuteScalar();
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -478,7 +494,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spUpdateCompanyTwoWeek";
@@ -501,6 +518,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -582,7 +600,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForCompanyTwoWeekByCompany";
@@ -604,6 +623,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -633,7 +653,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdTemp = new SqlCommand();
                 cmdTemp.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForCompanyTwoWeekByCompany";
@@ -656,6 +677,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
