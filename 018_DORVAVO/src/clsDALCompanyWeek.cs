@@ -52,6 +52,8 @@ namespace DORVAVO
                 //Connect
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // DataTable.Load merges into whatever rows the table already holds. Passing a
                 // table that already has rows makes the empty check below report true even when
@@ -64,9 +66,13 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                // Close is only reached on success. On an exception the connection is left to the
-                // rethrow path.
-                cnn.Close();
+                }
+                finally
+                {
+                    // Close runs in the finally block, so the connection is closed on success and
+                    // on an exception.
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlEx)
@@ -114,6 +120,8 @@ namespace DORVAVO
                 //Connect
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // This merges into the caller's table, so clear the table first if it should hold
                 // only this result.
@@ -123,7 +131,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
 
             }
@@ -170,6 +182,8 @@ namespace DORVAVO
                 //Connect
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // This merges into the caller's table, so clear the table first if it should hold
                 // only this result.
@@ -179,7 +193,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
 
             }
@@ -224,6 +242,8 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngPK" , SqlDbType.Int).Value = vintPK;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 rdtCompanyWeek.Load(cmm.ExecuteReader());
 
@@ -231,7 +251,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -270,6 +294,8 @@ namespace DORVAVO
                 cmm.CommandText = strSQL;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // Every row the procedure returns lands in memory in one call.
                 rdtCompanyWeek.Load(cmm.ExecuteReader());
@@ -278,7 +304,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -320,6 +350,8 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngPK" , SqlDbType.Int).Value = vintPK;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // ExecuteNonQuery returns -1 when the procedure turns off row counts. Since -1 is
                 // not 0, that case is reported as success.
@@ -329,7 +361,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -369,6 +405,8 @@ namespace DORVAVO
                 cmm.CommandText = strSQL;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // The count covers all statements the procedure runs, unless row counts are turned
                 // off, in which case it is -1.
@@ -378,7 +416,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -423,11 +465,17 @@ namespace DORVAVO
                 objDALCompanyWeekParameter.SetParameter(ref cmm , vdrCompanyWeek , clsEnum.enmSQLOperation.Insert);
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // The procedure must return the new key as the first column of its first row, as a
                 // SQL int. A null or missing result, or a decimal value, makes this cast throw.
                 rintPKRowJustInserted = (int)cmm.ExecuteScalar();
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlEx)
@@ -513,6 +561,8 @@ namespace DORVAVO
                 objDALCompanyWeekParameter.SetParameter(ref cmm , vdrCompanyWeek , clsEnum.enmSQLOperation.Update);
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // A count of -1, returned when row counts are turned off, is treated as success.
                 intRecordsAffected = cmm.ExecuteNonQuery();
@@ -520,7 +570,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlEx)
@@ -603,6 +657,8 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngFK" , SqlDbType.Int).Value = vintFK;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // This merges into the caller's table, so clear the table first if it should hold
                 // only this result.
@@ -612,7 +668,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -654,6 +714,8 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngFK" , SqlDbType.Int).Value = vintFK;
                 cmm.Connection = cnn;
                 cnn.Open();
+                try
+                {
 
                 // The count reflects all rows the procedure removed for that key.
                 intRecordsAffected = cmm.ExecuteNonQuery();
@@ -662,7 +724,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
