@@ -37,7 +37,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -64,9 +64,8 @@ namespace DORVAVO {
 					blnResult = false;
 				}
 
-				// This Close is only reached on success. Any SqlClient call above that throws
-				// skips it.
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -114,7 +113,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -134,6 +133,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -175,7 +175,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -200,6 +200,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -241,7 +242,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -263,6 +264,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -309,7 +311,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create new Data Layer connections and commands
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 
 				//  Define the SQLConnection object to call the spInsertContact Stored Procedure
@@ -334,6 +336,7 @@ namespace DORVAVO {
 
 				//  Close the database connection
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -443,7 +446,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create new Data Layer connections and commands
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 
 				//  Define the SQLConnection object to call the spUpdateContact Stored Procedure
@@ -468,6 +471,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -570,7 +574,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -593,6 +597,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -634,7 +639,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -657,6 +662,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -699,7 +705,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -722,6 +728,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -763,7 +770,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -785,6 +792,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -826,7 +834,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -855,6 +863,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
@@ -896,7 +905,7 @@ namespace DORVAVO {
 				blnResult = lclsConnection.GetConnectionString(ref strConnectionString);
 
 				//  Create a new connection and command object and open it for use
-			    SqlConnection lcnn = new SqlConnection(strConnectionString);
+			    using (SqlConnection lcnn = new SqlConnection(strConnectionString)) {
 				SqlCommand lcmmd = new SqlCommand();
 				lcmmd.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -916,6 +925,7 @@ namespace DORVAVO {
 				}
 
 				lcnn.Close();
+				}
 			}
 
 			//  Any database and program errors revert to an unsuccessful condition
