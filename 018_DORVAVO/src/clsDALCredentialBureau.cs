@@ -60,19 +60,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the query
-                rdtCredentialBureau.Load(cmd.ExecuteReader());
-
-                //Check the row count
-                if (rdtCredentialBureau.Rows.Count == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the query
+                    rdtCredentialBureau.Load(cmd.ExecuteReader());
+
+                    //Check the row count
+                    if (rdtCredentialBureau.Rows.Count == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -116,8 +122,7 @@ namespace DORVAVO
             // Returns false when the table is empty after the load, so callers cannot tell an
             // empty tblCredentialBureau from a failure by the return value alone. Rows already in
             // the passed table are kept and counted, so a reused table that still has rows always
-            // yields true. The connection is closed only on the normal path; when the reader or
-            // Load throws, the connection is left for the garbage collector.
+            // yields true. The connection is closed whether the load succeeds or throws.
             try
             {
                 //Instantiate a connection
@@ -147,19 +152,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the query
-                rdtCredentialBureau.Load(cmd.ExecuteReader());
-
-                //Check the row count
-                if (rdtCredentialBureau.Rows.Count == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the query
+                    rdtCredentialBureau.Load(cmd.ExecuteReader());
+
+                    //Check the row count
+                    if (rdtCredentialBureau.Rows.Count == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -239,19 +250,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                //Check the row count
-                if (intRowsAffected == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the command
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    //Check the row count
+                    if (intRowsAffected == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -420,11 +437,17 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                try
+                {
+                    //Execute the command
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                //Close the connection
-                cnn.Close();
+                }
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -579,19 +602,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                //Check the row count
-                if (intRowsAffected == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the command
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    //Check the row count
+                    if (intRowsAffected == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -749,19 +778,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the query
-                rdtCredentialBureau.Load(cmd.ExecuteReader());
-
-                //Check the row count
-                if (rdtCredentialBureau.Rows.Count == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the query
+                    rdtCredentialBureau.Load(cmd.ExecuteReader());
+
+                    //Check the row count
+                    if (rdtCredentialBureau.Rows.Count == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
