@@ -154,6 +154,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -162,7 +164,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
               
 			}
@@ -211,6 +217,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -219,7 +227,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
              
 			}
@@ -272,13 +284,19 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    // The procedure must return the new key as an int in the first column of its first
 			    // row. A null result throws on the cast, and a decimal such as SCOPE_IDENTITY()
 			    // also fails this unboxing.
 			    rintPKRowJustInserted = (Int32) cmd.ExecuteScalar();
 			
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
              
 			}
 			catch (System.Data.SqlClient.SqlException err)
@@ -370,6 +388,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -380,7 +400,11 @@ namespace DORVAVO{
                      blnTransaction = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
 			}
 			catch (System.Data.SqlClient.SqlException err)
@@ -534,6 +558,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -542,7 +568,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
               
 			}
