@@ -31,7 +31,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -57,6 +58,7 @@ namespace DORVAVO
                     xblnProcessed = false;
                 }
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -89,7 +91,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -106,6 +109,7 @@ namespace DORVAVO
                     xblnProcessed = false;
                 }
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -138,7 +142,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -158,6 +163,7 @@ namespace DORVAVO
                     xblnProcessed = false;
                 }
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -189,7 +195,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -206,6 +213,7 @@ namespace DORVAVO
                     xblnProcessed = false;
                 }
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -238,7 +246,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -254,6 +263,7 @@ namespace DORVAVO
                 xconn.Open();
                 rintPKRowJustInserted = (Int32)xcmd.ExecuteScalar();
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -329,7 +339,8 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
                 System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
                 // details
@@ -349,6 +360,7 @@ namespace DORVAVO
                     xblnProcessed = false;
                 }
                 xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
