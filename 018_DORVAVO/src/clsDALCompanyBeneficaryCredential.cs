@@ -92,7 +92,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // This procedure takes no parameters and returns every row of the table.
@@ -110,6 +111,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -197,7 +199,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every row of the table in one call, with no filter and no parameters.
@@ -213,6 +216,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -520,7 +524,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Same pattern as SelectByFKCompany, but @lngFK is matched against the beneficiary
@@ -538,6 +543,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -574,7 +580,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Same pattern as the other FK selects, but @lngFK is matched against the
@@ -592,6 +599,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -677,7 +685,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given beneficiary.
@@ -694,6 +703,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -727,7 +737,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given credential.
@@ -744,6 +755,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
