@@ -160,14 +160,19 @@ namespace DORVAVO
                 cmm.CommandText = strSQL;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                rdtCompanyPriceList.Load(cmm.ExecuteReader());
-
-                if (rdtCompanyPriceList.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtCompanyPriceList.Load(cmm.ExecuteReader());
+
+                    if (rdtCompanyPriceList.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -260,14 +265,19 @@ namespace DORVAVO
                 cmm.CommandText = strSQL;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                intRecordsAffected = cmm.ExecuteNonQuery();
-
-                if (intRecordsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRecordsAffected = cmm.ExecuteNonQuery();
+
+                    if (intRecordsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -495,16 +505,21 @@ namespace DORVAVO
                 cmm.Parameters.Add("@lngFK" , SqlDbType.Int).Value = vintFK;
                 cmm.Connection = cnn;
                 cnn.Open();
-
-                // This merges into the caller's table, so clear the table first if it should hold
-                // only this result.
-                rdtCompanyPriceList.Load(cmm.ExecuteReader());
-
-                if (rdtCompanyPriceList.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // This merges into the caller's table, so clear the table first if it should hold
+                    // only this result.
+                    rdtCompanyPriceList.Load(cmm.ExecuteReader());
+
+                    if (rdtCompanyPriceList.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
