@@ -343,19 +343,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                //Check the row count
-                if (intRowsAffected == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the command
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    //Check the row count
+                    if (intRowsAffected == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -873,19 +879,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the query
-                rdtCredentialBureau.Load(cmd.ExecuteReader());
-
-                //Check the row count
-                if (rdtCredentialBureau.Rows.Count == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the query
+                    rdtCredentialBureau.Load(cmd.ExecuteReader());
+
+                    //Check the row count
+                    if (rdtCredentialBureau.Rows.Count == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -963,19 +975,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                //Check the row count
-                if (intRowsAffected == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the command
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    //Check the row count
+                    if (intRowsAffected == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
@@ -1053,19 +1071,25 @@ namespace DORVAVO
                 //Open connection
                 cnn.Open();
 
-                //Execute the command
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                //Check the row count
-                if (intRowsAffected == 0)
+                try
                 {
-                    //Set boolean value
-                    blnSuccess = false;
+                    //Execute the command
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    //Check the row count
+                    if (intRowsAffected == 0)
+                    {
+                        //Set boolean value
+                        blnSuccess = false;
+
+                    }
 
                 }
-
-                //Close the connection
-                cnn.Close();
+                finally
+                {
+                    //Close the connection
+                    cnn.Close();
+                }
 
             }
             catch (SqlException sqlExc)
