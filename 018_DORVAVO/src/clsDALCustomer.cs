@@ -40,6 +40,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
                
@@ -50,7 +52,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -97,6 +103,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
              
@@ -105,7 +113,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -500,6 +512,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
                
@@ -508,7 +522,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
