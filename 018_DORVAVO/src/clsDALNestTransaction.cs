@@ -636,13 +636,13 @@ namespace DORVAVO
                 ocmd.Connection = oconn;
                 oconn.Open();
 
-                // This method does not close the connection after loading.
                 rdtNestTransaction.Load(ocmd.ExecuteReader());
 
                 if (rdtNestTransaction.Rows.Count == 0)
                 {
                     blnRet = false;
                 }
+                oconn.Close();
 
             }
 
@@ -700,6 +700,7 @@ namespace DORVAVO
                 {
                     blnRet = false;
                 }
+                oconn.Close();
 
             }
 
@@ -900,6 +901,7 @@ namespace DORVAVO
                 {
                     blnRet = false;
                 }
+                oconn.Close();
 
             }
 
@@ -965,6 +967,7 @@ namespace DORVAVO
                 {
                     blnRet = false;
                 }
+                oconn.Close();
 
             }
 
@@ -1025,6 +1028,7 @@ namespace DORVAVO
                 {
                     blnRet = false;
                 }
+                oconn.Close();
 
             }
 
