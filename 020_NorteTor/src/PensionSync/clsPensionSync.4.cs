@@ -269,6 +269,7 @@ namespace NorteTor.PensionSync
                 {
                     objTran.Rollback();
                 }
+                conn.Close();
             }
             catch (SqlException objSqlExcep)
             {
