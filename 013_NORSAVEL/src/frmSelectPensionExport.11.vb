@@ -180,6 +180,7 @@ ErrLabel:
                     End While 'to go through all returned rows
                 End If
                 readerHeader.Close()
+                ConnHeader.Close()
             End If
 
             'Read detail info file
@@ -311,6 +312,7 @@ ErrLabel:
                     ProgressBar1.Visible = False
                 End If
                 readerDetail.Close()
+                ConnDetail.Close()
 
                 ' Check if we need to add any workers that have been paid by cheque or
                 ' have an earnings line, and so have not had any pension, but could still be an
@@ -390,6 +392,7 @@ ErrLabel:
                         ProgressBar1.Visible = False
                     End If
                     readerDetail.Close()
+                    ConnDetail.Close()
                 End If
 
             End If
@@ -419,6 +422,7 @@ ErrLabel:
                     End While 'to go through all returned rows
                 End If
                 readerTrailer.Close()
+                ConnTrailer.Close()
             End If
 
             sw.Close()
