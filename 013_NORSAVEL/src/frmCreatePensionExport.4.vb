@@ -495,6 +495,7 @@ Partial Public Class frmCreatePensionExport
                 End If
 
                 datareader.close()
+                connection.Close()
             End If
 
             'Detail
@@ -529,6 +530,7 @@ Partial Public Class frmCreatePensionExport
                 End If
 
                 datareader2.Close()
+                connection2.Close()
             End If
 
             'Trailer
@@ -562,6 +564,7 @@ Partial Public Class frmCreatePensionExport
                 End If
 
                 datareader3.Close()
+                connection3.Close()
 
             End If
 
