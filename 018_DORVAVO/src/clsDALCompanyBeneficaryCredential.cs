@@ -36,7 +36,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spSelect1CompanyBeneficaryCredential";
@@ -56,6 +57,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -90,7 +92,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // This procedure takes no parameters and returns every row of the table.
@@ -108,6 +111,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -141,7 +145,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spDelete1CompanyBeneficaryCredential";
@@ -160,6 +165,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -193,7 +199,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every row of the table in one call, with no filter and no parameters.
@@ -209,6 +216,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -248,7 +256,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spInsertCompanyBeneficaryCredential";
@@ -263,6 +272,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 // Runs only when every step before it succeeded.
                 cnn.Close();	//always close the connection!
+                }
             }
             catch (SqlException ex)
             {
@@ -351,7 +361,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strCommandText = "spUpdateCompanyBeneficaryCredential";
@@ -367,6 +378,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -454,7 +466,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // @lngFK is matched against the company foreign key by this procedure. The
@@ -474,6 +487,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -510,7 +524,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Same pattern as SelectByFKCompany, but @lngFK is matched against the beneficiary
@@ -528,6 +543,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -564,7 +580,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Same pattern as the other FK selects, but @lngFK is matched against the
@@ -582,6 +599,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -615,7 +633,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given company in one call.
@@ -632,6 +651,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -665,7 +685,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given beneficiary.
@@ -682,6 +703,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -715,7 +737,8 @@ namespace DORVAVO
                 // get the connectionstring from the clsConnection object                 
                 isSuccessful = objClsConnection.GetConnectionString(ref strConnectionString);
                 // create connection object
-                SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Removes every link row for the given credential.
@@ -732,6 +755,7 @@ namespace DORVAVO
                     isSuccessful = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {

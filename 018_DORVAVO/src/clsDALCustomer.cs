@@ -40,6 +40,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
                
@@ -50,7 +52,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -97,6 +103,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
              
@@ -105,7 +113,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -154,6 +166,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -162,7 +176,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
               
 			}
@@ -211,6 +229,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -219,7 +239,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
              
 			}
@@ -272,13 +296,19 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    // The procedure must return the new key as an int in the first column of its first
 			    // row. A null result throws on the cast, and a decimal such as SCOPE_IDENTITY()
 			    // also fails this unboxing.
 			    rintPKRowJustInserted = (Int32) cmd.ExecuteScalar();
 			
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
              
 			}
 			catch (System.Data.SqlClient.SqlException err)
@@ -370,6 +400,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -380,7 +412,11 @@ namespace DORVAVO{
                      blnTransaction = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
 			}
 			catch (System.Data.SqlClient.SqlException err)
@@ -476,6 +512,8 @@ namespace DORVAVO{
                 cmd.Connection = cnn;
 
                 cnn.Open();
+                try
+                {
 
                 rdtCustomer.Load(cmd.ExecuteReader());
                
@@ -484,7 +522,11 @@ namespace DORVAVO{
                     blnOK = false;
                 }
 
+                }
+                finally
+                {
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -534,6 +576,8 @@ namespace DORVAVO{
 				cmd.Connection = cnn;
 			
 			    cnn.Open();
+			    try
+			    {
 			
 			    intRowsAffected = cmd.ExecuteNonQuery();
 			
@@ -542,7 +586,11 @@ namespace DORVAVO{
                      blnOK = false;
                 }
 
+			    }
+			    finally
+			    {
                 cnn.Close();
+			    }
 			
               
 			}
