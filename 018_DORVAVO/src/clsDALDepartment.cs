@@ -34,7 +34,8 @@ namespace DORVAVO
 				// succeeds.
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -59,6 +60,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -91,7 +93,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -112,6 +115,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -144,7 +148,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -158,6 +163,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -192,7 +198,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects            
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -213,6 +220,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -245,7 +253,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects            
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -260,6 +269,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -293,7 +303,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects            
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -310,6 +321,7 @@ namespace DORVAVO
 				// unbox and throws instead of returning false.
 				rintPKRowJustInserted = (int) cmm.ExecuteScalar();
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -387,7 +399,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects            
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// This name must match the procedure in the database in the same way as the
@@ -407,6 +420,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -485,7 +499,8 @@ namespace DORVAVO
 				clsConnection objConnection = new clsConnection();
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -503,6 +518,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -532,7 +548,8 @@ namespace DORVAVO
 				clsConnection objConnection = new clsConnection();
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// Assign Stored Procedure
@@ -551,6 +568,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -585,7 +603,8 @@ namespace DORVAVO
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
 				// Configure ADO.NET Objects            
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// NOTE: this has to match to the SPX in the database
@@ -605,6 +624,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -632,7 +652,8 @@ namespace DORVAVO
 				clsConnection objConnection = new clsConnection();
 				blnValid = objConnection.GetConnectionString(ref strConnection);
 
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmm = new SqlCommand();
 				cmm.CommandType = System.Data.CommandType.StoredProcedure;
 				// Assign Stored Procedure
@@ -651,6 +672,7 @@ namespace DORVAVO
 					blnValid = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
