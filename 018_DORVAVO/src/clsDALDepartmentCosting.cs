@@ -30,30 +30,32 @@ namespace DORVAVO
                 // This result is kept as the return value unless the row check below turns it
                 // false. A failed lookup therefore still runs the query and returns false.
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spSelect1DepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                // DataTable.Load merges into whatever the table already holds, matching on the
-                // table's primary key. A caller passing a table that already has rows keeps them.
-                rdtDepartmentCosting.Load(xcmd.ExecuteReader());
-                // This counts every row in the table, not only the rows just read. A table that
-                // was already filled returns true even when the procedure found nothing.
-                if (rdtDepartmentCosting.Rows.Count == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spSelect1DepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    // DataTable.Load merges into whatever the table already holds, matching on the
+                    // table's primary key. A caller passing a table that already has rows keeps them.
+                    rdtDepartmentCosting.Load(xcmd.ExecuteReader());
+                    // This counts every row in the table, not only the rows just read. A table that
+                    // was already filled returns true even when the procedure found nothing.
+                    if (rdtDepartmentCosting.Rows.Count == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -85,23 +87,25 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spSelectAllDepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                rdtDepartmentCosting.Load(xcmd.ExecuteReader());
-                if (rdtDepartmentCosting.Rows.Count == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spSelectAllDepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    rdtDepartmentCosting.Load(xcmd.ExecuteReader());
+                    if (rdtDepartmentCosting.Rows.Count == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -134,29 +138,31 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spDelete1DepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                xintCount = xcmd.ExecuteNonQuery();
-                // ExecuteNonQuery returns the procedure's affected-row count. If the procedure
-                // turns off row counting, this is -1, and a delete that does nothing would still
-                // return true.
-                if (xintCount == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spDelete1DepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    xintCount = xcmd.ExecuteNonQuery();
+                    // ExecuteNonQuery returns the procedure's affected-row count. If the procedure
+                    // turns off row counting, this is -1, and a delete that does nothing would still
+                    // return true.
+                    if (xintCount == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -189,23 +195,25 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spDeleteAllDepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                xintCount = xcmd.ExecuteNonQuery();
-                if (xintCount == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spDeleteAllDepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    xintCount = xcmd.ExecuteNonQuery();
+                    if (xintCount == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -238,25 +246,27 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
+                {
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
 
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spInsertDepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spInsertDepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
 
-                // set parameters
-                xobjMyParams.SetParameter(ref xcmd, vdrDepartmentCosting, clsEnum.enmSQLOperation.Insert);
+                    // set parameters
+                    xobjMyParams.SetParameter(ref xcmd, vdrDepartmentCosting, clsEnum.enmSQLOperation.Insert);
 
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                // The procedure must return the new key as an int in the first column of the first
-                // row. An empty result or another type makes the cast throw, and the exception is
-                // rethrown to the caller.
-                rintPKRowJustInserted = (Int32)xcmd.ExecuteScalar();
-                xconn.Close();
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    // The procedure must return the new key as an int in the first column of the first
+                    // row. An empty result or another type makes the cast throw, and the exception is
+                    // rethrown to the caller.
+                    rintPKRowJustInserted = (Int32)xcmd.ExecuteScalar();
+                    xconn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -336,26 +346,28 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spUpdateDepartmentCosting";
-                xcmd.CommandText = xpstrSQL;
-
-                // set parameters
-                xobjMyParams.SetParameter(ref xcmd, vdrDepartmentCosting, clsEnum.enmSQLOperation.Update);
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                xintCount = xcmd.ExecuteNonQuery();
-                if (xintCount == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spUpdateDepartmentCosting";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // set parameters
+                    xobjMyParams.SetParameter(ref xcmd, vdrDepartmentCosting, clsEnum.enmSQLOperation.Update);
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    xintCount = xcmd.ExecuteNonQuery();
+                    if (xintCount == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -435,26 +447,28 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spSelectByFKForDepartmentCostingByEmployee";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                rdtDepartmentCosting.Load(xcmd.ExecuteReader());
-                if (rdtDepartmentCosting.Rows.Count == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spSelectByFKForDepartmentCostingByEmployee";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    rdtDepartmentCosting.Load(xcmd.ExecuteReader());
+                    if (rdtDepartmentCosting.Rows.Count == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -486,26 +500,28 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spSelectByFKForDepartmentCostingByDepartment";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                rdtDepartmentCosting.Load(xcmd.ExecuteReader());
-                if (rdtDepartmentCosting.Rows.Count == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spSelectByFKForDepartmentCostingByDepartment";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    rdtDepartmentCosting.Load(xcmd.ExecuteReader());
+                    if (rdtDepartmentCosting.Rows.Count == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -538,26 +554,28 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spDeleteByFKForDepartmentCostingByEmployee";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                xintCount = xcmd.ExecuteNonQuery();
-                if (xintCount == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spDeleteByFKForDepartmentCostingByEmployee";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    xintCount = xcmd.ExecuteNonQuery();
+                    if (xintCount == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -589,26 +607,28 @@ namespace DORVAVO
                 // connection
                 clsConnection xobjConn = new clsConnection();
                 xblnProcessed = xobjConn.GetConnectionString(ref xcnstr);
-                System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr);
-                System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
-
-                // details
-                xcmd.CommandType = System.Data.CommandType.StoredProcedure;
-                xpstrSQL = "spDeleteByFKForDepartmentCostingByDepartment";
-                xcmd.CommandText = xpstrSQL;
-
-                // parameter
-                xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
-
-                // complete
-                xcmd.Connection = xconn;
-                xconn.Open();
-                xintCount = xcmd.ExecuteNonQuery();
-                if (xintCount == 0)
+                using (System.Data.SqlClient.SqlConnection xconn = new System.Data.SqlClient.SqlConnection(xcnstr))
                 {
-                    xblnProcessed = false;
+                    System.Data.SqlClient.SqlCommand xcmd = new System.Data.SqlClient.SqlCommand();
+
+                    // details
+                    xcmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    xpstrSQL = "spDeleteByFKForDepartmentCostingByDepartment";
+                    xcmd.CommandText = xpstrSQL;
+
+                    // parameter
+                    xcmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
+
+                    // complete
+                    xcmd.Connection = xconn;
+                    xconn.Open();
+                    xintCount = xcmd.ExecuteNonQuery();
+                    if (xintCount == 0)
+                    {
+                        xblnProcessed = false;
+                    }
+                    xconn.Close();
                 }
-                xconn.Close();
             }
             catch (System.Data.SqlClient.SqlException err)
             {
