@@ -21,7 +21,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -43,6 +44,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -161,7 +163,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -181,6 +184,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -255,7 +259,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -272,6 +277,7 @@ namespace DORVAVO
                 // value is left unchanged.
                 rintPKRowJustInserted = (int)lcmmdCommand.ExecuteScalar();
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -344,7 +350,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -363,6 +370,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -580,7 +588,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -607,6 +616,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
