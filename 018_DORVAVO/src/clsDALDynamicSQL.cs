@@ -36,6 +36,8 @@ namespace DORVAVO
                 cmd.CommandText = vstrSQL;
                 cmd.Connection = cnn;
 
+                try
+                {
                 cnn.Open();
                 rdtDynamicSQL.Load(cmd.ExecuteReader());
                
@@ -46,9 +48,12 @@ namespace DORVAVO
                     blnTransaction = false;
                 }
 
-                // Only reached on success; when an exception is thrown the connection is not
-                // closed here.
                 cnn.Close();
+                }
+                finally
+                {
+                    cnn.Dispose();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
@@ -91,6 +96,8 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Connection = cnn;
 
+                try
+                {
                 cnn.Open();
 
                 intRowsAffected = cmd.ExecuteNonQuery();
@@ -105,6 +112,11 @@ namespace DORVAVO
                 cnn.Close();
 
                 return blnTransaction;
+                }
+                finally
+                {
+                    cnn.Dispose();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException err)
