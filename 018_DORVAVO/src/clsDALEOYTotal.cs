@@ -199,7 +199,8 @@ namespace DORVAVO
                 objConn.Open();
 
                 // Execute and return the 1x1 result.
-                rdblSumOfApprenticeLevyPaid = (double)objCommand.ExecuteScalar();
+                object objSumPaid = objCommand.ExecuteScalar();
+                rdblSumOfApprenticeLevyPaid = (objSumPaid == null || objSumPaid == DBNull.Value) ? 0 : Convert.ToDouble(objSumPaid);
 
                 objConn.Close();
 
@@ -258,7 +259,8 @@ namespace DORVAVO
                 objConn.Open();
 
                 // Execute and return the 1x1 result.
-                rdblSumOfApprenticeLevyCredit = (double)objCommand.ExecuteScalar();
+                object objSumCredit = objCommand.ExecuteScalar();
+                rdblSumOfApprenticeLevyCredit = (objSumCredit == null || objSumCredit == DBNull.Value) ? 0 : Convert.ToDouble(objSumCredit);
 
                 objConn.Close();
 
