@@ -40,14 +40,20 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // Load merges into whatever rows the table already holds. Those existing rows
-                // count in the check below, so a table passed in non-empty gives true even if the
-                // procedure returns nothing.
-                rdtEOYValidation.Load(objCmd.ExecuteReader());
-                // An unmatched key is reported as false rather than as an exception. Callers must
-                // test the return value.
-                if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // Load merges into whatever rows the table already holds. Those existing rows
+                    // count in the check below, so a table passed in non-empty gives true even if the
+                    // procedure returns nothing.
+                    rdtEOYValidation.Load(objCmd.ExecuteReader());
+                    // An unmatched key is reported as false rather than as an exception. Callers must
+                    // test the return value.
+                    if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -84,11 +90,17 @@ namespace DORVAVO
                 objCmd.CommandText = strProcName;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // The rows are appended to the table the caller passed in. Clear it first if a
-                // fresh list is wanted.
-                rdtEOYValidation.Load(objCmd.ExecuteReader());
-                if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // The rows are appended to the table the caller passed in. Clear it first if a
+                    // fresh list is wanted.
+                    rdtEOYValidation.Load(objCmd.ExecuteReader());
+                    if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -127,11 +139,17 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // The affected count depends on the procedure. If it sets NOCOUNT ON,
-                // ExecuteNonQuery returns -1, and -1 is not treated as zero here.
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    // The affected count depends on the procedure. If it sets NOCOUNT ON,
+                    // ExecuteNonQuery returns -1, and -1 is not treated as zero here.
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -169,9 +187,15 @@ namespace DORVAVO
                 objCmd.CommandText = strProcName;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -212,11 +236,17 @@ namespace DORVAVO
                 objParams.SetParameter(ref objCmd, vdrEOYValidation, clsEnum.enmSQLOperation.Insert);
                 objCmd.Connection = objConn;
                 objConn.Open();
-                // The procedure must return the new key as an int in the first column of the first
-                // row. A null or a non-int value makes this cast throw, and the ref argument is
-                // left unchanged.
-                rintPKRowJustInserted = (int)objCmd.ExecuteScalar();
-                objConn.Close();
+                try
+                {
+                    // The procedure must return the new key as an int in the first column of the first
+                    // row. A null or a non-int value makes this cast throw, and the ref argument is
+                    // left unchanged.
+                    rintPKRowJustInserted = (int)objCmd.ExecuteScalar();
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -291,9 +321,15 @@ namespace DORVAVO
                 objParams.SetParameter(ref objCmd, vdrEOYValidation, clsEnum.enmSQLOperation.Update);
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -368,9 +404,15 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                rdtEOYValidation.Load(objCmd.ExecuteReader());
-                if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    rdtEOYValidation.Load(objCmd.ExecuteReader());
+                    if (rdtEOYValidation.Rows.Count == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
@@ -408,9 +450,15 @@ namespace DORVAVO
                 objCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 objCmd.Connection = objConn;
                 objConn.Open();
-                intRecordsAffected = objCmd.ExecuteNonQuery();
-                if (intRecordsAffected == 0) blnRtn = false;
-                objConn.Close();
+                try
+                {
+                    intRecordsAffected = objCmd.ExecuteNonQuery();
+                    if (intRecordsAffected == 0) blnRtn = false;
+                }
+                finally
+                {
+                    objConn.Close();
+                }
             }
             catch (SqlException sqlExcep)
             {
