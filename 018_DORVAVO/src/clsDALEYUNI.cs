@@ -51,19 +51,23 @@ namespace DORVAVO
                 // it here without changing the procedure makes the call fail at run time.
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;                
                 cmd.Connection = cnn;
-                cnn.Open();
-                // Load merges into whatever rows the caller's table already holds, so a reused
-                // table can still report a row count above zero when this key matched nothing.
-                rdtEYUNI.Load(cmd.ExecuteReader());                
-
-                if (rdtEYUNI.Rows.Count == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    // Load merges into whatever rows the caller's table already holds, so a reused
+                    // table can still report a row count above zero when this key matched nothing.
+                    rdtEYUNI.Load(cmd.ExecuteReader());
 
-                // Close is reached only on success; if Open, ExecuteReader or Load throws, the
-                // connection is left for the garbage collector.
-                cnn.Close();
+                    if (rdtEYUNI.Rows.Count == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    // Close runs whether Open, ExecuteReader and Load succeed or throw.
+                    cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -111,17 +115,22 @@ namespace DORVAVO
                 strFunctionName = "spSelectAllEYUNI";
                 cmd.CommandText = strFunctionName;   
                 cmd.Connection = cnn;
-                cnn.Open();
-                // Appends to rows already in the caller's table, so clear it first if only the
-                // fresh result set is wanted.
-                rdtEYUNI.Load(cmd.ExecuteReader());                
-
-                if (rdtEYUNI.Rows.Count == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    // Appends to rows already in the caller's table, so clear it first if only the
+                    // fresh result set is wanted.
+                    rdtEYUNI.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtEYUNI.Rows.Count == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -169,16 +178,21 @@ namespace DORVAVO
                 cmd.CommandText = strFunctionName;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;                
                 cmd.Connection = cnn;
-                cnn.Open();
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on, which counts as
-                // success here because only zero is treated as not found.
-                intRowsAffected = cmd.ExecuteNonQuery();
+                try
+                {
+                    cnn.Open();
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on, which counts as
+                    // success here because only zero is treated as not found.
+                    intRowsAffected = cmd.ExecuteNonQuery();
 
-                if (intRowsAffected == 0) {
-                    blnFunctionReturn = false;
+                    if (intRowsAffected == 0) {
+                        blnFunctionReturn = false;
+                    }
                 }
-
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -220,14 +234,19 @@ namespace DORVAVO
                 cmd.CommandText = strFunctionName;
                      
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
+                try
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
 
-                if (intRowsAffected == 0) {
-                    blnFunctionReturn = false;
+                    if (intRowsAffected == 0) {
+                        blnFunctionReturn = false;
+                    }
                 }
-
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -291,12 +310,18 @@ namespace DORVAVO
                     );
 
                 cmd.Connection = cnn;
-                cnn.Open();
-                // The stored procedure must return the new key as the first column of the first
-                // row; a null or a non-int value makes this cast throw, and the key out parameter
-                // is left unchanged.
-                rintPKRowJustInserted =(int) cmd.ExecuteScalar();
-                cnn.Close();
+                try
+                {
+                    cnn.Open();
+                    // The stored procedure must return the new key as the first column of the first
+                    // row; a null or a non-int value makes this cast throw, and the key out parameter
+                    // is left unchanged.
+                    rintPKRowJustInserted =(int) cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -421,13 +446,18 @@ namespace DORVAVO
                     );
 
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0) {
-                    blnFunctionReturn=false;
+                try
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0) {
+                        blnFunctionReturn=false;
+                    }
                 }
-
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 			}
 			catch (SqlException e)
 			{
@@ -551,15 +581,20 @@ namespace DORVAVO
                 // must declare.
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtEYUNI.Load(cmd.ExecuteReader());
-
-                if (rdtEYUNI.Rows.Count == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    rdtEYUNI.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtEYUNI.Rows.Count == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -606,15 +641,20 @@ namespace DORVAVO
                 cmd.CommandText = strFunctionName;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtEYUNI.Load(cmd.ExecuteReader());
-
-                if (rdtEYUNI.Rows.Count == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    rdtEYUNI.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtEYUNI.Rows.Count == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -665,15 +705,20 @@ namespace DORVAVO
                 cmd.CommandText = strFunctionName;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intRowsAffected == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -718,15 +763,20 @@ namespace DORVAVO
                 cmd.CommandText = strFunctionName;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnFunctionReturn = false;
-                }
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intRowsAffected == 0)
+                    {
+                        blnFunctionReturn = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
