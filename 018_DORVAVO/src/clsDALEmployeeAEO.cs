@@ -27,7 +27,8 @@ namespace DORVAVO
 				// when rows are found afterwards.
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -47,6 +48,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -77,7 +79,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref cnstrng);
 				// open connection
-				SqlConnection cnn = new SqlConnection(cnstrng);
+				using (SqlConnection cnn = new SqlConnection(cnstrng))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -91,6 +94,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -122,7 +126,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -138,6 +143,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 
 			}
 			catch (SqlException ex)
@@ -171,7 +177,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -184,6 +191,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 
 			}
 			catch (SqlException ex)
@@ -221,7 +229,8 @@ namespace DORVAVO
 				blnReturn = objclsConnection.GetConnectionString(ref cnstrng);
 
 				// open connection
-				SqlConnection cnn = new SqlConnection(cnstrng);
+				using (SqlConnection cnn = new SqlConnection(cnstrng))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -233,6 +242,7 @@ namespace DORVAVO
 				// InvalidCastException.
 				rintPKRowJustInserted = (Int32)cmd.ExecuteScalar();
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -310,7 +320,8 @@ namespace DORVAVO
 				blnReturn = objclsConnection.GetConnectionString(ref cnstrng);
 
 				// open connection
-				SqlConnection cnn = new SqlConnection(cnstrng);
+				using (SqlConnection cnn = new SqlConnection(cnstrng))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -323,6 +334,7 @@ namespace DORVAVO
 					blnReturn = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -394,7 +406,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -409,6 +422,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -438,7 +452,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -453,6 +468,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -484,7 +500,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -497,6 +514,7 @@ namespace DORVAVO
 					blnReturn = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -522,7 +540,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -537,6 +556,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
@@ -568,7 +588,8 @@ namespace DORVAVO
 				clsConnection objclsConnection = new clsConnection();
 				blnReturn = objclsConnection.GetConnectionString(ref strConnString);
 				// open connection
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				cmd.CommandText = cSTRPROCEDURENAME;
@@ -581,6 +602,7 @@ namespace DORVAVO
 					blnReturn = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException ex)
 			{
