@@ -32,31 +32,33 @@ namespace DORVAVO
                 // can only change it to false, so a false result here stays false even if rows
                 // come back.
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESSelect = new SqlCommand();
-                objESSelect.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spSelect1EmployeeASPP";
-                objESSelect.CommandText = strESCommandText;
-                objESSelect.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                objESSelect.Connection = objESConnect;
-                objESConnect.Open();
-
-                // DataTable.Load adds to the rows already in the table and merges rows with
-                // matching keys. A table passed in with rows will therefore count as found even
-                // when the procedure returns nothing.
-                rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
-
-                Int32 ESRowCount;
-                ESRowCount = rdtEmployeeASPP.Rows.Count;
-                // An empty result is reported as false rather than as an exception, so callers
-                // must check the return value.
-                if (ESRowCount == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESSelect = new SqlCommand();
+                    objESSelect.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spSelect1EmployeeASPP";
+                    objESSelect.CommandText = strESCommandText;
+                    objESSelect.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    objESSelect.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    // DataTable.Load adds to the rows already in the table and merges rows with
+                    // matching keys. A table passed in with rows will therefore count as found even
+                    // when the procedure returns nothing.
+                    rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
+
+                    Int32 ESRowCount;
+                    ESRowCount = rdtEmployeeASPP.Rows.Count;
+                    // An empty result is reported as false rather than as an exception, so callers
+                    // must check the return value.
+                    if (ESRowCount == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    // The using block disposes the connection on every path, including when
+                    // the catch blocks rethrow.
+                    objESConnect.Close();
                 }
-                // The connection is closed only on this path. The catch blocks rethrow without
-                // closing it.
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -85,22 +87,24 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESSelect = new SqlCommand();
-                objESSelect.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spSelectAllEmployeeASPP";
-                objESSelect.CommandText = strESCommandText;
-                objESSelect.Connection = objESConnect;
-                objESConnect.Open();
-
-                rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
-                Int32 ESRowCount;
-                ESRowCount = rdtEmployeeASPP.Rows.Count;
-                if (ESRowCount == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESSelect = new SqlCommand();
+                    objESSelect.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spSelectAllEmployeeASPP";
+                    objESSelect.CommandText = strESCommandText;
+                    objESSelect.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
+                    Int32 ESRowCount;
+                    ESRowCount = rdtEmployeeASPP.Rows.Count;
+                    if (ESRowCount == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -130,23 +134,25 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESDelete = new SqlCommand();
-                objESDelete.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spDelete1EmployeeASPP";
-                objESDelete.CommandText = strESCommandText;
-                objESDelete.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                objESDelete.Connection = objESConnect;
-                objESConnect.Open();
-
-                // ExecuteNonQuery returns the number of rows affected. If the procedure sets
-                // NOCOUNT ON, it returns -1 instead, which is not 0 and so counts as success.
-                intProcessNumber = objESDelete.ExecuteNonQuery();
-                if (intProcessNumber == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESDelete = new SqlCommand();
+                    objESDelete.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spDelete1EmployeeASPP";
+                    objESDelete.CommandText = strESCommandText;
+                    objESDelete.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    objESDelete.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    // ExecuteNonQuery returns the number of rows affected. If the procedure sets
+                    // NOCOUNT ON, it returns -1 instead, which is not 0 and so counts as success.
+                    intProcessNumber = objESDelete.ExecuteNonQuery();
+                    if (intProcessNumber == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -176,20 +182,22 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESDelete = new SqlCommand();
-                objESDelete.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spDeleteAllEmployeeASPP";
-                objESDelete.CommandText = strESCommandText;
-                objESDelete.Connection = objESConnect;
-                objESConnect.Open();
-
-                intProcessNumber = objESDelete.ExecuteNonQuery();
-                if (intProcessNumber == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESDelete = new SqlCommand();
+                    objESDelete.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spDeleteAllEmployeeASPP";
+                    objESDelete.CommandText = strESCommandText;
+                    objESDelete.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    intProcessNumber = objESDelete.ExecuteNonQuery();
+                    if (intProcessNumber == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -221,20 +229,22 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESInsert = new SqlCommand();
-                objESInsert.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spInsertEmployeeASPP";
-                objESInsert.CommandText = strESCommandText;
-                objESdrParam.SetParameter(ref objESInsert, vdrEmployeeASPP, clsEnum.enmSQLOperation.Insert);
-                objESInsert.Connection = objESConnect;
-                objESConnect.Open();
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
+                {
+                    SqlCommand objESInsert = new SqlCommand();
+                    objESInsert.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spInsertEmployeeASPP";
+                    objESInsert.CommandText = strESCommandText;
+                    objESdrParam.SetParameter(ref objESInsert, vdrEmployeeASPP, clsEnum.enmSQLOperation.Insert);
+                    objESInsert.Connection = objESConnect;
+                    objESConnect.Open();
 
-                // The procedure must return the new key as the first column of its first row,
-                // typed as int. A null, a DBNull or another type makes the cast throw before the
-                // key is assigned.
-                rintPKRowJustInserted = (int)objESInsert.ExecuteScalar();
-                objESConnect.Close();
+                    // The procedure must return the new key as the first column of its first row,
+                    // typed as int. A null, a DBNull or another type makes the cast throw before the
+                    // key is assigned.
+                    rintPKRowJustInserted = (int)objESInsert.ExecuteScalar();
+                    objESConnect.Close();
+                }
             }
             catch (SqlException SQLex)
             {
@@ -310,21 +320,23 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESUpdate = new SqlCommand();
-                objESUpdate.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spUpdateEmployeeASPP";
-                objESUpdate.CommandText = strESCommandText;
-                objESdrParam.SetParameter(ref objESUpdate, vdrEmployeeASPP, clsEnum.enmSQLOperation.Update);
-                objESUpdate.Connection = objESConnect;
-                objESConnect.Open();
-
-                intProcessNumber = objESUpdate.ExecuteNonQuery();
-                if (intProcessNumber == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESUpdate = new SqlCommand();
+                    objESUpdate.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spUpdateEmployeeASPP";
+                    objESUpdate.CommandText = strESCommandText;
+                    objESdrParam.SetParameter(ref objESUpdate, vdrEmployeeASPP, clsEnum.enmSQLOperation.Update);
+                    objESUpdate.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    intProcessNumber = objESUpdate.ExecuteNonQuery();
+                    if (intProcessNumber == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -399,25 +411,27 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESSelect = new SqlCommand();
-                objESSelect.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spSelectByFKForEmployeeASPPByEmployee";
-                objESSelect.CommandText = strESCommandText;
-                // Both foreign-key lookups use the parameter name @lngFK. The procedure is chosen
-                // by name, not by the parameter.
-                objESSelect.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objESSelect.Connection = objESConnect;
-                objESConnect.Open();
-
-                rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
-                Int32 ESRowCount;
-                ESRowCount = rdtEmployeeASPP.Rows.Count;
-                if (ESRowCount == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESSelect = new SqlCommand();
+                    objESSelect.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spSelectByFKForEmployeeASPPByEmployee";
+                    objESSelect.CommandText = strESCommandText;
+                    // Both foreign-key lookups use the parameter name @lngFK. The procedure is chosen
+                    // by name, not by the parameter.
+                    objESSelect.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objESSelect.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
+                    Int32 ESRowCount;
+                    ESRowCount = rdtEmployeeASPP.Rows.Count;
+                    if (ESRowCount == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -447,23 +461,25 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESSelect = new SqlCommand();
-                objESSelect.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spSelectByFKForEmployeeASPPByRTILog";
-                objESSelect.CommandText = strESCommandText;
-                objESSelect.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objESSelect.Connection = objESConnect;
-                objESConnect.Open();
-
-                rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
-                Int32 ESRowCount;
-                ESRowCount = rdtEmployeeASPP.Rows.Count;
-                if (ESRowCount == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESSelect = new SqlCommand();
+                    objESSelect.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spSelectByFKForEmployeeASPPByRTILog";
+                    objESSelect.CommandText = strESCommandText;
+                    objESSelect.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objESSelect.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    rdtEmployeeASPP.Load(objESSelect.ExecuteReader());
+                    Int32 ESRowCount;
+                    ESRowCount = rdtEmployeeASPP.Rows.Count;
+                    if (ESRowCount == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -493,21 +509,23 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESDelete = new SqlCommand();
-                objESDelete.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spDeleteByFKForEmployeeASPPByEmployee";
-                objESDelete.CommandText = strESCommandText;
-                objESDelete.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objESDelete.Connection = objESConnect;
-                objESConnect.Open();
-
-                intProcessNumber = objESDelete.ExecuteNonQuery();
-                if (intProcessNumber == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESDelete = new SqlCommand();
+                    objESDelete.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spDeleteByFKForEmployeeASPPByEmployee";
+                    objESDelete.CommandText = strESCommandText;
+                    objESDelete.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objESDelete.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    intProcessNumber = objESDelete.ExecuteNonQuery();
+                    if (intProcessNumber == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
@@ -537,21 +555,23 @@ namespace DORVAVO
             {
                 clsConnection objDALConnect = new clsConnection();
                 blnFatalError = objDALConnect.GetConnectionString(ref strConn);
-                SqlConnection objESConnect = new SqlConnection(strConn);
-                SqlCommand objESDelete = new SqlCommand();
-                objESDelete.CommandType = CommandType.StoredProcedure;
-                strESCommandText = "spDeleteByFKForEmployeeASPPByRTILog";
-                objESDelete.CommandText = strESCommandText;
-                objESDelete.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objESDelete.Connection = objESConnect;
-                objESConnect.Open();
-
-                intProcessNumber = objESDelete.ExecuteNonQuery();
-                if (intProcessNumber == 0)
+                using (SqlConnection objESConnect = new SqlConnection(strConn))
                 {
-                    blnFatalError = false;
+                    SqlCommand objESDelete = new SqlCommand();
+                    objESDelete.CommandType = CommandType.StoredProcedure;
+                    strESCommandText = "spDeleteByFKForEmployeeASPPByRTILog";
+                    objESDelete.CommandText = strESCommandText;
+                    objESDelete.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objESDelete.Connection = objESConnect;
+                    objESConnect.Open();
+
+                    intProcessNumber = objESDelete.ExecuteNonQuery();
+                    if (intProcessNumber == 0)
+                    {
+                        blnFatalError = false;
+                    }
+                    objESConnect.Close();
                 }
-                objESConnect.Close();
             }
             catch (SqlException SQLex)
             {
