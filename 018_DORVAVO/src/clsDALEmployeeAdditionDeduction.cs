@@ -30,28 +30,30 @@ public class clsDALEmployeeAdditionDeduction
             // The result starts as GetConnectionString's answer. Later steps can only turn it to
             // false, so a false here is returned even when rows come back.
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelect1EmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // The key is sent as SqlDbType.Int, which covers the full Int32 range of vintPK.
-            cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // Load adds to whatever rows the table already holds rather than replacing them. Where
-            // the table has a primary key, an incoming row with a matching key overwrites the
-            // existing one.
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            // The count includes rows that were in the table before the call. A table passed in
-            // non-empty therefore gives true even when the procedure returns nothing.
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelect1EmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // The key is sent as SqlDbType.Int, which covers the full Int32 range of vintPK.
+                cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // Load adds to whatever rows the table already holds rather than replacing them. Where
+                // the table has a primary key, an incoming row with a matching key overwrites the
+                // existing one.
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                // The count includes rows that were in the table before the call. A table passed in
+                // non-empty therefore gives true even when the procedure returns nothing.
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                // On an exception, control leaves the using block, which disposes the connection,
+                // without reaching this Close.
+                cnnCNN.Close();
             }
-            // On an exception, control passes to the catch blocks below without reaching this
-            // Close.
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -82,19 +84,21 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectAllEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectAllEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -126,22 +130,24 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDelete1EmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // Only a count of exactly zero counts as failure. ExecuteNonQuery gives -1 when the
-            // procedure reports no row count, and -1 passes as success.
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDelete1EmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // Only a count of exactly zero counts as failure. ExecuteNonQuery gives -1 when the
+                // procedure reports no row count, and -1 passes as success.
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -218,22 +224,24 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spInsertEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // Insert tells SetParameter which parameter set to build from the row for
-            // spInsertEmployeeAdditionDeduction.
-            clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Insert);
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // ExecuteScalar returns the first column of the first row. The unboxing cast accepts
-            // only a boxed Int32: a DBNull or another numeric type such as decimal throws
-            // InvalidCastException, and a null result throws NullReferenceException. Either way
-            // rintPKRowJustInserted keeps the value the caller passed in.
-            rintPKRowJustInserted = (Int32)cmmCMM.ExecuteScalar();
-            cnnCNN.Close();
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
+            {
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spInsertEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // Insert tells SetParameter which parameter set to build from the row for
+                // spInsertEmployeeAdditionDeduction.
+                clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Insert);
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // ExecuteScalar returns the first column of the first row. The unboxing cast accepts
+                // only a boxed Int32: a DBNull or another numeric type such as decimal throws
+                // InvalidCastException, and a null result throws NullReferenceException. Either way
+                // rintPKRowJustInserted keeps the value the caller passed in.
+                rintPKRowJustInserted = (Int32)cmmCMM.ExecuteScalar();
+                cnnCNN.Close();
+            }
         }
         catch (SqlException Ex)
         {
@@ -309,24 +317,26 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spUpdateEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // Update, not Insert, selects the parameter set SetParameter builds for
-            // spUpdateEmployeeAdditionDeduction.
-            clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Update);
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // As with the deletes, -1 from a procedure that reports no count is treated as
-            // success.
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spUpdateEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // Update, not Insert, selects the parameter set SetParameter builds for
+                // spUpdateEmployeeAdditionDeduction.
+                clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Update);
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // As with the deletes, -1 from a procedure that reports no count is treated as
+                // success.
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
