@@ -89,7 +89,8 @@ namespace DORVAVO
                 // check below sets it false. A false here is still returned even when rows are
                 // found.
                 functionReturnValue = clsConnection.GetConnectionString(ref strConnection);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedure = "spSelect1EmployeeBenefitInKind";
@@ -107,9 +108,10 @@ namespace DORVAVO
                     // No rows returned
                     functionReturnValue = false;
                 }
-                // Close is only reached on success. An exception skips it and leaves the
-                // connection to be collected.
+                // Close is only reached on success. An exception skips it, and the using block
+                // then closes the connection.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException Excep)
             {
@@ -143,7 +145,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strConnection);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedure = "spSelect1EmployeeBenefitInKind";
@@ -160,6 +163,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException Excep)
             {
@@ -242,7 +246,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strConnection);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedure = "spSelectAllEmployeeBenefitInKind";
@@ -257,6 +262,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException Excep)
             {
@@ -404,7 +410,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strConnection);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedure = "spInsertEmployeeBenefitInKind";
@@ -422,6 +429,7 @@ namespace DORVAVO
                 // throw after the insert has already run, and that row is then left committed.
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException Excep)
             {
@@ -600,7 +608,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strConnection);
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnection))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedure = "spUpdateEmployeeBenefitInKind";
@@ -619,6 +628,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException Excep)
             {
