@@ -161,9 +161,9 @@ namespace DORVAVO
                 // another type such as decimal. That exception is rethrown by the general catch
                 // below.
                 rdblSumOfCarCashEquivalentAndFuelCashEquivalent = (double)objSqlCommand.ExecuteScalar();
-                // The datatable is never loaded in this method, so the row count reflects only
-                // what the caller already put in it. With an empty table passed in, the method
-                // returns false even when a sum was read.
+                // The datatable is loaded with the employee's rows, appended to any rows the
+                // caller already put in it, so the row count reflects the records behind the sum.
+                SelectByFKEmployee(vintFKEmployee, ref rdtEmployeeCarBenefitInKind);
                 if (rdtEmployeeCarBenefitInKind.Rows.Count == 0)
                 {
                     blnFound = false;
