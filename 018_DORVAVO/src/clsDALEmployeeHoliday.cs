@@ -30,7 +30,8 @@ namespace DORVAVO
                 // The result of GetConnectionString is stored in blnHasData but is overwritten by
                 // the row check below, so a false result here never reaches the caller.
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -52,8 +53,9 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 // Close runs only on the success path. When the reader or Load throws, the
-                // connection is left to the catch blocks, which rethrow.
+                // using block disposes the connection before the catch blocks rethrow.
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -87,7 +89,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -103,6 +106,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -132,7 +136,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -152,6 +157,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -181,7 +187,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -197,6 +204,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -230,7 +238,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -246,6 +255,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -325,7 +335,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -342,6 +353,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -415,7 +427,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -432,6 +445,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -461,7 +475,8 @@ namespace DORVAVO
             {
                 clsConnection objConn = new clsConnection();
                 blnHasData = objConn.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -478,6 +493,7 @@ namespace DORVAVO
                     blnHasData = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
