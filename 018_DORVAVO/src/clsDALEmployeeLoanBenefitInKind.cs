@@ -42,22 +42,27 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 // The unbox to Double below works only if the procedure returns a SQL float. A
-                // decimal or money column throws InvalidCastException. So does a NULL total, which
-                // is what SUM gives when the employee has no loans.
+                // decimal or money column throws InvalidCastException. A NULL total, which
+                // is what SUM gives when the employee has no loans, is read as zero.
                 cnn.Open();
-
-                // SqlCommand.ExecuteScalar Method - Executes the query, and returns the first column of the first row in the result set returned by the query. Extra columns or rows are ignored
-                rdblSumOfLoan = (Double)cmdTemp.ExecuteScalar();
-
-                // The table is never loaded in this method, so this checks the caller's table as
-                // it was before the call.
-                if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    blnRtn = false;
+                    // SqlCommand.ExecuteScalar Method - Executes the query, and returns the first column of the first row in the result set returned by the query. Extra columns or rows are ignored
+                    object objSum = cmdTemp.ExecuteScalar();
+                    rdblSumOfLoan = (objSum == null || objSum == DBNull.Value) ? 0 : (Double)objSum;
+
+                    // The table is never loaded in this method, so this checks the caller's table as
+                    // it was before the call.
+                    if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                // This is reached only on success. When an exception is thrown, the connection is
-                // left for the garbage collector or the pool to reclaim.
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    // The connection is closed whether the call succeeds or throws.
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
