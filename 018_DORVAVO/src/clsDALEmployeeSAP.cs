@@ -38,6 +38,8 @@ namespace DORVAVO
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                using (conn)
+                {
                 strProc = "spSelect1EmployeeSAP";
 
                 cmd.CommandText = strProc;
@@ -58,6 +60,7 @@ namespace DORVAVO
                 }
 
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -103,6 +106,8 @@ namespace DORVAVO
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                using (conn)
+                {
                 strProc = "spSelectAllEmployeeSAP";
 
                 cmd.CommandText = strProc;
@@ -118,6 +123,7 @@ namespace DORVAVO
                 }
 
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -162,6 +168,8 @@ namespace DORVAVO
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                using (conn)
+                {
                 strProc = "spDelete1EmployeeSAP";
 
                 cmd.CommandText = strProc;
@@ -181,6 +189,7 @@ namespace DORVAVO
 
 
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -226,6 +235,8 @@ namespace DORVAVO
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                using (conn)
+                {
                 strProc = "spDeleteAllEmployeeSAP";
 
                 cmd.CommandText = strProc;
@@ -242,6 +253,7 @@ namespace DORVAVO
 
 
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -296,6 +308,8 @@ namespace DORVAVO
                 //----------------------------------------
                 clsParms.SetParameter(ref cmd, vdrEmployeeSAP, clsEnum.enmSQLOperation.Insert);
 
+                using (conn)
+                {
                 cmd.Connection = conn;
 
                 conn.Open();
@@ -306,6 +320,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
                 conn.Close();
+                }
             
             }
             //-----------------------------
@@ -418,6 +433,8 @@ namespace DORVAVO
                 //--------------------------------------
                 clsParms.SetParameter(ref cmd, vdrEmployeeSAP, clsEnum.enmSQLOperation.Update);
 
+                using (conn)
+                {
                 cmd.Connection = conn;
 
                 conn.Open();
@@ -430,6 +447,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -532,6 +550,8 @@ namespace DORVAVO
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                using (conn)
+                {
                 strProc = "spSelectByFKForEmployeeSAPByEmployee";
 
                 cmd.CommandText = strProc;
@@ -550,6 +570,7 @@ namespace DORVAVO
                 }
 
                 conn.Close();
+                }
             }
             //-----------------------------
             // Specific Exception
@@ -595,6 +616,8 @@ namespace DORVAVO
                SqlCommand cmd = new SqlCommand();
                cmd.CommandType = CommandType.StoredProcedure;
 
+               using (conn)
+               {
                strProc = "spDeleteByFKForEmployeeSAPByEmployee";
                cmd.CommandText = strProc;
 
@@ -612,6 +635,7 @@ namespace DORVAVO
                }
 
                conn.Close();
+               }
            }
            //-----------------------------
            // Specific Exception
