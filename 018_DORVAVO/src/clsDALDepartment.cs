@@ -703,7 +703,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnRowFound = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.CommandText = "spSelectByEnumForDepartmentByPortalStatus";
@@ -716,6 +717,7 @@ namespace DORVAVO
                     blnRowFound = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException err)
             {
