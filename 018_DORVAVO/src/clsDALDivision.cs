@@ -75,7 +75,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -91,6 +92,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -116,7 +118,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -133,6 +136,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -214,7 +218,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -230,6 +235,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -447,7 +453,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -464,6 +471,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -495,7 +503,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -512,6 +521,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -540,7 +550,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -557,6 +568,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -641,7 +653,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -658,6 +671,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -685,7 +699,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnRowFound = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.CommandText = "spSelectByEnumForDivisionByPortalStatus";
@@ -698,6 +713,7 @@ namespace DORVAVO
                     blnRowFound = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException err)
             {
