@@ -178,19 +178,21 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteAllEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteAllEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -408,20 +410,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -450,20 +454,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByEmployee";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByEmployee";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -492,20 +498,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByLUPaymentMethod";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByLUPaymentMethod";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -534,20 +542,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBankAccount";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBankAccount";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -576,20 +586,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByCustomer";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByCustomer";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -618,20 +630,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBillingRate";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBillingRate";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -660,20 +674,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByGeneralLedger";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByGeneralLedger";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -702,20 +718,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByDepartment";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByDepartment";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -746,20 +764,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -789,20 +809,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByEmployee";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByEmployee";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -831,20 +853,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByLUPaymentMethod";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByLUPaymentMethod";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -873,20 +897,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBankAccount";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBankAccount";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -915,20 +941,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByCustomer";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByCustomer";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -957,20 +985,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBillingRate";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBillingRate";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -999,20 +1029,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByGeneralLedger";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByGeneralLedger";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -1041,20 +1073,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByDepartment";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByDepartment";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
