@@ -106,19 +106,24 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // Fill the select query result to datatable
-                rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
-
-                // DataTable.Load adds to or merges with rows already in the table. A table that
-                // already held rows therefore returns true even when this key matched nothing.
-                if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    blnRtn = false;
+                    // Fill the select query result to datatable
+                    rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
+
+                    // DataTable.Load adds to or merges with rows already in the table. A table that
+                    // already held rows therefore returns true even when this key matched nothing.
+                    if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                // Closing returns the connection to the pool. The reader is left for the
-                // connection close to end.
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    // Closing returns the connection to the pool. The reader is left for the
+                    // connection close to end.
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -156,16 +161,21 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // Fill the select query result to datatable
-                rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
-
-                // The count includes any rows the caller put in the table before this call.
-                if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    blnRtn = false;
+                    // Fill the select query result to datatable
+                    rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
+
+                    // The count includes any rows the caller put in the table before this call.
+                    if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -207,17 +217,22 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
-                // record with pk of %1 doesn't exist (no rows affected)
-                intRowsAffected = cmdTemp.ExecuteNonQuery();
-                // ExecuteNonQuery returns -1 when the procedure runs SET NOCOUNT ON. That value is
-                // not 0, so it counts as success even if nothing was deleted.
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnRtn = false;
+                    // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
+                    // record with pk of %1 doesn't exist (no rows affected)
+                    intRowsAffected = cmdTemp.ExecuteNonQuery();
+                    // ExecuteNonQuery returns -1 when the procedure runs SET NOCOUNT ON. That value is
+                    // not 0, so it counts as success even if nothing was deleted.
+                    if (intRowsAffected == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -256,16 +271,21 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
-                // no rows exist (no rows affected)
-                intRowsAffected = cmdTemp.ExecuteNonQuery();
-                // A count of 0 means there were no rows to delete, not that the delete failed.
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnRtn = false;
+                    // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
+                    // no rows exist (no rows affected)
+                    intRowsAffected = cmdTemp.ExecuteNonQuery();
+                    // A count of 0 means there were no rows to delete, not that the delete failed.
+                    if (intRowsAffected == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -311,12 +331,17 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // SqlCommand.ExecuteScalar Method - Executes the query, and returns the first column of the first row in the result set returned by the query. Extra columns or rows are ignored
-                rintPKRowJustInserted = (Int32)cmdTemp.ExecuteScalar();
-                // The connection is closed only after the new key has been read. If the cast
-                // throws, the row may already be written while the caller still gets an exception.
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                try
+                {
+                    // SqlCommand.ExecuteScalar Method - Executes the query, and returns the first column of the first row in the result set returned by the query. Extra columns or rows are ignored
+                    // If the cast throws, the row may already be written while the caller still
+                    // gets an exception.
+                    rintPKRowJustInserted = (Int32)cmdTemp.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -407,17 +432,22 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
-                // record has been updated by another user (no rows affected)
-                intRowsAffected = cmdTemp.ExecuteNonQuery();
-                // Zero rows affected is returned as false, not thrown. A caller that ignores the
-                // result will not notice a missed update.
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnRtn = false;
+                    // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
+                    // record has been updated by another user (no rows affected)
+                    intRowsAffected = cmdTemp.ExecuteNonQuery();
+                    // Zero rows affected is returned as false, not thrown. A caller that ignores the
+                    // result will not notice a missed update.
+                    if (intRowsAffected == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -511,17 +541,22 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // Fill the select query result to datatable
-                rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
-
-                // Rows already in the caller's table are counted too, so reuse a table only after
-                // clearing it if the result matters.
-                if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    blnRtn = false;
+                    // Fill the select query result to datatable
+                    rdtEmployeeLoanBenefitInKind.Load(cmdTemp.ExecuteReader());
+
+                    // Rows already in the caller's table are counted too, so reuse a table only after
+                    // clearing it if the result matters.
+                    if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -563,17 +598,22 @@ namespace DORVAVO
                 // Open Connection
                 cmdTemp.Connection = cnn;
                 cnn.Open();
-
-                // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
-                // no record with this foreign key exists (no rows affected)
-                intRowsAffected = cmdTemp.ExecuteNonQuery();
-                // A count of -1, seen when the procedure suppresses row counts, passes this check
-                // as success.
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnRtn = false;
+                    // SqlCommand.ExecuteNonQuery Method - Executes a Transact-SQL statement against the connection and returns the number of rows affected.
+                    // no record with this foreign key exists (no rows affected)
+                    intRowsAffected = cmdTemp.ExecuteNonQuery();
+                    // A count of -1, seen when the procedure suppresses row counts, passes this check
+                    // as success.
+                    if (intRowsAffected == 0)
+                    {
+                        blnRtn = false;
+                    }
                 }
-                cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                finally
+                {
+                    cnn.Close(); // with a dataadapter, you could just leave this up to the garbage collector since dataadapter.fill opens and closes the connection each time it is invoked                
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
