@@ -51,8 +51,9 @@ namespace DORVAVO
                     object objSum = cmdTemp.ExecuteScalar();
                     rdblSumOfLoan = (objSum == null || objSum == DBNull.Value) ? 0 : (Double)objSum;
 
-                    // The table is never loaded in this method, so this checks the caller's table as
-                    // it was before the call.
+                    // The datatable is loaded with the employee's rows, appended to any rows the
+                    // caller already put in it, so the row count reflects the records behind the sum.
+                    SelectByFKEmployee(vintFKEmployee, ref rdtEmployeeLoanBenefitInKind);
                     if (rdtEmployeeLoanBenefitInKind.Rows.Count == 0)
                     {
                         blnRtn = false;
