@@ -155,12 +155,12 @@ namespace DORVAVO
 				
                 objSqlCommand.Connection=objSqlConnection;
                 objSqlConnection.Open();
-                // ExecuteScalar returns the first column of the first row; the cast to double
-                // throws InvalidCastException if the procedure returns DBNull (for example when
-                // the employee has no rows to sum), null when no row comes back, or a value of
-                // another type such as decimal. That exception is rethrown by the general catch
-                // below.
-                rdblSumOfCarCashEquivalentAndFuelCashEquivalent = (double)objSqlCommand.ExecuteScalar();
+                // ExecuteScalar returns the first column of the first row; DBNull (when the
+                // employee has no rows to sum) or null (when no row comes back) is read as zero.
+                // The cast to double throws InvalidCastException for a value of another type such
+                // as decimal. That exception is rethrown by the general catch below.
+                object objSum = objSqlCommand.ExecuteScalar();
+                rdblSumOfCarCashEquivalentAndFuelCashEquivalent = (objSum == null || objSum == DBNull.Value) ? 0 : (double)objSum;
                 // The datatable is loaded with the employee's rows, appended to any rows the
                 // caller already put in it, so the row count reflects the records behind the sum.
                 SelectByFKEmployee(vintFKEmployee, ref rdtEmployeeCarBenefitInKind);
