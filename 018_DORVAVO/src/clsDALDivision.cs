@@ -21,7 +21,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -43,6 +44,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -73,7 +75,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -89,6 +92,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -114,7 +118,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -131,6 +136,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -161,7 +167,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -181,6 +188,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -210,7 +218,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -226,6 +235,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -255,7 +265,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -272,6 +283,7 @@ namespace DORVAVO
                 // value is left unchanged.
                 rintPKRowJustInserted = (int)lcmmdCommand.ExecuteScalar();
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -344,7 +356,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -363,6 +376,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -439,7 +453,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -456,6 +471,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -487,7 +503,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = CommandType.StoredProcedure;
@@ -504,6 +521,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -532,7 +550,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -549,6 +568,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -580,7 +600,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -607,6 +628,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -631,7 +653,8 @@ namespace DORVAVO
             {
                 clsConnection lclsConnection = new clsConnection();
                 lblnSuccess = lclsConnection.GetConnectionString(ref lstrConnectionString);
-                SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lcnnConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lcmmdCommand = new SqlCommand();
 
                 lcmmdCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -648,6 +671,7 @@ namespace DORVAVO
                     lblnSuccess = false;
                 }
                 lcnnConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException lstrSQLException)
             {
@@ -675,7 +699,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnRowFound = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.CommandText = "spSelectByEnumForDivisionByPortalStatus";
@@ -688,6 +713,7 @@ namespace DORVAVO
                     blnRowFound = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException err)
             {

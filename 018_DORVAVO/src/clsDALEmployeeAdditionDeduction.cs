@@ -30,28 +30,30 @@ public class clsDALEmployeeAdditionDeduction
             // The result starts as GetConnectionString's answer. Later steps can only turn it to
             // false, so a false here is returned even when rows come back.
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelect1EmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // The key is sent as SqlDbType.Int, which covers the full Int32 range of vintPK.
-            cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // Load adds to whatever rows the table already holds rather than replacing them. Where
-            // the table has a primary key, an incoming row with a matching key overwrites the
-            // existing one.
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            // The count includes rows that were in the table before the call. A table passed in
-            // non-empty therefore gives true even when the procedure returns nothing.
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelect1EmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // The key is sent as SqlDbType.Int, which covers the full Int32 range of vintPK.
+                cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // Load adds to whatever rows the table already holds rather than replacing them. Where
+                // the table has a primary key, an incoming row with a matching key overwrites the
+                // existing one.
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                // The count includes rows that were in the table before the call. A table passed in
+                // non-empty therefore gives true even when the procedure returns nothing.
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                // On an exception, control leaves the using block, which disposes the connection,
+                // without reaching this Close.
+                cnnCNN.Close();
             }
-            // On an exception, control passes to the catch blocks below without reaching this
-            // Close.
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -82,19 +84,21 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectAllEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectAllEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -126,22 +130,24 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDelete1EmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // Only a count of exactly zero counts as failure. ExecuteNonQuery gives -1 when the
-            // procedure reports no row count, and -1 passes as success.
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDelete1EmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // Only a count of exactly zero counts as failure. ExecuteNonQuery gives -1 when the
+                // procedure reports no row count, and -1 passes as success.
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -172,19 +178,21 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteAllEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteAllEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -218,22 +226,24 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spInsertEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // Insert tells SetParameter which parameter set to build from the row for
-            // spInsertEmployeeAdditionDeduction.
-            clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Insert);
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // ExecuteScalar returns the first column of the first row. The unboxing cast accepts
-            // only a boxed Int32: a DBNull or another numeric type such as decimal throws
-            // InvalidCastException, and a null result throws NullReferenceException. Either way
-            // rintPKRowJustInserted keeps the value the caller passed in.
-            rintPKRowJustInserted = (Int32)cmmCMM.ExecuteScalar();
-            cnnCNN.Close();
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
+            {
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spInsertEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // Insert tells SetParameter which parameter set to build from the row for
+                // spInsertEmployeeAdditionDeduction.
+                clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Insert);
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // ExecuteScalar returns the first column of the first row. The unboxing cast accepts
+                // only a boxed Int32: a DBNull or another numeric type such as decimal throws
+                // InvalidCastException, and a null result throws NullReferenceException. Either way
+                // rintPKRowJustInserted keeps the value the caller passed in.
+                rintPKRowJustInserted = (Int32)cmmCMM.ExecuteScalar();
+                cnnCNN.Close();
+            }
         }
         catch (SqlException Ex)
         {
@@ -309,24 +319,26 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spUpdateEmployeeAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            // Update, not Insert, selects the parameter set SetParameter builds for
-            // spUpdateEmployeeAdditionDeduction.
-            clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Update);
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            // As with the deletes, -1 from a procedure that reports no count is treated as
-            // success.
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spUpdateEmployeeAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                // Update, not Insert, selects the parameter set SetParameter builds for
+                // spUpdateEmployeeAdditionDeduction.
+                clsDALEmployeeAdditionDeductionParameter.SetParameter(ref cmmCMM, vdrEmployeeAdditionDeduction, clsEnum.enmSQLOperation.Update);
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                // As with the deletes, -1 from a procedure that reports no count is treated as
+                // success.
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -398,20 +410,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -440,20 +454,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByEmployee";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByEmployee";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -482,20 +498,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByLUPaymentMethod";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByLUPaymentMethod";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -524,20 +542,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBankAccount";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBankAccount";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -566,20 +586,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByCustomer";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByCustomer";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -608,20 +630,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBillingRate";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByBillingRate";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -650,20 +674,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByGeneralLedger";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByGeneralLedger";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -692,20 +718,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnFound = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByDepartment";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
-            if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnFound = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spSelectByFKForEmployeeAdditionDeductionByDepartment";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                rdtEmployeeAdditionDeduction.Load(cmmCMM.ExecuteReader());
+                if (rdtEmployeeAdditionDeduction.Rows.Count == 0)
+                {
+                    blnFound = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -736,20 +764,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByAdditionDeduction";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByAdditionDeduction";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -779,20 +809,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByEmployee";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByEmployee";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -821,20 +853,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByLUPaymentMethod";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByLUPaymentMethod";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -863,20 +897,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBankAccount";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBankAccount";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -905,20 +941,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByCustomer";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByCustomer";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -947,20 +985,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBillingRate";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByBillingRate";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -989,20 +1029,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByGeneralLedger";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByGeneralLedger";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
@@ -1031,20 +1073,22 @@ public class clsDALEmployeeAdditionDeduction
         {
             clsConnection clsConnection = new clsConnection();
             blnSuccessful = clsConnection.GetConnectionString(ref strConnection);
-            SqlConnection cnnCNN = new SqlConnection(strConnection);
-            SqlCommand cmmCMM = new SqlCommand();
-            cmmCMM.CommandType = CommandType.StoredProcedure;
-            strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByDepartment";
-            cmmCMM.CommandText = strStoredProcedureName;
-            cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-            cmmCMM.Connection = cnnCNN;
-            cnnCNN.Open();
-            intNumRowsAffected = cmmCMM.ExecuteNonQuery();
-            if (intNumRowsAffected == 0)
+            using (SqlConnection cnnCNN = new SqlConnection(strConnection))
             {
-                blnSuccessful = false;
+                SqlCommand cmmCMM = new SqlCommand();
+                cmmCMM.CommandType = CommandType.StoredProcedure;
+                strStoredProcedureName = "spDeleteByFKForEmployeeAdditionDeductionByDepartment";
+                cmmCMM.CommandText = strStoredProcedureName;
+                cmmCMM.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmmCMM.Connection = cnnCNN;
+                cnnCNN.Open();
+                intNumRowsAffected = cmmCMM.ExecuteNonQuery();
+                if (intNumRowsAffected == 0)
+                {
+                    blnSuccessful = false;
+                }
+                cnnCNN.Close();
             }
-            cnnCNN.Close();
         }
         catch (SqlException Ex)
         {
