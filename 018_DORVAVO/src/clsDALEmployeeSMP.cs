@@ -41,6 +41,8 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 // Load merges into the caller's table, so rows already in it are kept or updated
                 // by key rather than cleared.
@@ -52,9 +54,10 @@ namespace DORVAVO
                     blnSuccessfulInd = false;
                 }
 
-                // Close runs only on success; if the command throws, the connection is left for
-                // the garbage collector and pool.
+                // Close runs on success; if the command throws, the using block disposes the
+                // connection and returns it to the pool.
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -95,6 +98,8 @@ namespace DORVAVO
                 cmd.CommandText = strSQLToExecute;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 rdtEmployeeSMP.Load(cmd.ExecuteReader());
 
@@ -106,6 +111,7 @@ namespace DORVAVO
                 }
 
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -148,6 +154,8 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 intRowsAffected = cmd.ExecuteNonQuery();
 
@@ -160,6 +168,7 @@ namespace DORVAVO
                 }
 
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -200,6 +209,8 @@ namespace DORVAVO
                 cmd.CommandText = strSQLToExecute;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 intRowsAffected = cmd.ExecuteNonQuery();
 
@@ -210,6 +221,7 @@ namespace DORVAVO
                     blnSuccessfulInd = false;
                 }
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -256,12 +268,15 @@ namespace DORVAVO
                 clsSetParams.SetParameter(ref cmd, vdrEmployeeSMP, clsEnum.enmSQLOperation.Insert);
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
 
                 // The procedure must return the new key as its first column of type int; a null or
                 // a decimal result such as one from SCOPE_IDENTITY makes this cast throw.
                 rintPKRowJustInserted = ((int)cmd.ExecuteScalar());
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -359,6 +374,8 @@ namespace DORVAVO
                 clsSetParams.SetParameter(ref cmd, vdrEmployeeSMP, clsEnum.enmSQLOperation.Update);
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 intRowsAffected = cmd.ExecuteNonQuery();
 
@@ -370,6 +387,7 @@ namespace DORVAVO
                 }
 
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -464,6 +482,8 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 rdtEmployeeSMP.Load(cmd.ExecuteReader());
                 // No rows gives false, so an employee without records looks the same as an unknown
@@ -474,6 +494,7 @@ namespace DORVAVO
                 }
 
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -516,6 +537,8 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
 
                 cmd.Connection = sqlConnection1;
+                using (sqlConnection1)
+                {
                 sqlConnection1.Open();
                 intRowsAffected = cmd.ExecuteNonQuery();
 
@@ -527,6 +550,7 @@ namespace DORVAVO
                 }
 
                 sqlConnection1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
