@@ -39,6 +39,8 @@ namespace DORVAVO
 				clsConnection objconnection = new clsConnection();                
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spSelect1ExecutionLog";
@@ -55,9 +57,10 @@ namespace DORVAVO
                     blnFunctionReturn = false;
                 }
 
-                // Close runs only on success; a thrown exception leaves the connection open until
-                // it is collected.
+                // Close runs on success; the using block disposes the connection if an exception
+                // is thrown.
                 cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -94,6 +97,8 @@ namespace DORVAVO
 				clsConnection objconnection = new clsConnection();                
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spSelectAllExecutionLog";
@@ -108,6 +113,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -148,6 +154,8 @@ namespace DORVAVO
 				clsConnection objconnection = new clsConnection();                
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spDelete1ExecutionLog";
@@ -162,6 +170,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -196,6 +205,8 @@ namespace DORVAVO
 				clsConnection objconnection = new clsConnection();                
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spDeleteAllExecutionLog";
@@ -210,6 +221,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -270,11 +282,14 @@ namespace DORVAVO
                     clsEnum.enmSQLOperation.Insert
                     );
 
+                using (cnn)
+                {
                 cmd.Connection = cnn;
                 cnn.Open();
                 // The procedure must return the new int key as a scalar, or this cast throws.
                 rintPKRowJustInserted =(int) cmd.ExecuteScalar();
                 cnn.Close();
+                }
 
 			}
 			catch (SqlException e)
@@ -394,6 +409,8 @@ namespace DORVAVO
                     clsEnum.enmSQLOperation.Update
                     );
 
+                using (cnn)
+                {
                 cmd.Connection = cnn;
                 cnn.Open();
                 intRowsAffected = cmd.ExecuteNonQuery();
@@ -402,6 +419,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 			}
 			catch (SqlException e)
 			{
@@ -516,6 +534,8 @@ namespace DORVAVO
                 clsConnection objconnection = new clsConnection();
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spSelectByFKForExecutionLogByUser";
@@ -531,6 +551,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -574,6 +595,8 @@ namespace DORVAVO
                 clsConnection objconnection = new clsConnection();
                 blnFunctionReturn = objconnection.GetConnectionString(ref strConnectionString);
                 SqlConnection cnn = new SqlConnection(strConnectionString);
+                using (cnn)
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strFunctionName = "spDeleteByFKForExecutionLogByUser";
@@ -589,6 +612,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (SqlException e)
