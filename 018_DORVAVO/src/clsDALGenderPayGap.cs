@@ -26,7 +26,8 @@ namespace DORVAVO
                 // a failed lookup only shows up when the connection is built or opened.
                 success = objConn.GetConnectionString(ref strConnString);
 
-                SqlConnection conDB = new SqlConnection(strConnString);
+                using (SqlConnection conDB = new SqlConnection(strConnString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 str = "spxSelectGenderPayGapEmployees";
@@ -44,6 +45,7 @@ namespace DORVAVO
                     success = false;
                 }
                 conDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException se)
             {
@@ -65,7 +67,7 @@ namespace DORVAVO
             bool success = true;
             try
             {
-                SqlDataReader rdr = rcmd.ExecuteReader();
+                using (SqlDataReader rdr = rcmd.ExecuteReader())
                
                 while (rdr.Read())
                 {
