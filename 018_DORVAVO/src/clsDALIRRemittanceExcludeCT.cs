@@ -30,7 +30,8 @@ namespace DORVAVO
 				// This result is overwritten by the row-count check below, so a false from
 				// GetConnectionString does not by itself make the method return false.
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelect1IRRemittanceExcludeCT";
@@ -47,8 +48,9 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				// Close is reached only on success; if ExecuteReader or Load throws, the
-				// connection is left open.
+				// using block disposes the connection.
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -79,7 +81,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelectAllIRRemittanceExcludeCT";
@@ -94,6 +97,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -124,7 +128,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDelete1IRRemittanceExcludeCT";
@@ -142,6 +147,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -172,7 +178,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDeleteAllIRRemittanceExcludeCT";
@@ -187,6 +194,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -216,7 +224,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spInsertIRRemittanceExcludeCT";
@@ -229,6 +238,7 @@ namespace DORVAVO
 				// result or a different numeric type makes the cast throw.
 				rintPKRowJustInserted = (int) cmd.ExecuteScalar();
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -297,7 +307,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spUpdateIRRemittanceExcludeCT";
@@ -313,6 +324,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -385,7 +397,8 @@ namespace DORVAVO
 			{									
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);			
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForIRRemittanceExcludeCTByLUPayFrequency";
@@ -401,6 +414,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -430,7 +444,8 @@ namespace DORVAVO
 			{									
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);			
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForIRRemittanceExcludeCTByCompany";
@@ -446,6 +461,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -475,7 +491,8 @@ namespace DORVAVO
 			{									
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);			
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForIRRemittanceExcludeCTByLUTaxYear";
@@ -491,6 +508,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -520,7 +538,8 @@ namespace DORVAVO
 			{									
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);			
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForIRRemittanceExcludeCTByUser";
@@ -536,6 +555,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -567,7 +587,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForIRRemittanceExcludeCTByLUPayFrequency";
@@ -583,6 +604,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -612,7 +634,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForIRRemittanceExcludeCTByCompany";
@@ -628,6 +651,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -657,7 +681,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForIRRemittanceExcludeCTByLUTaxYear";
@@ -673,6 +698,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
@@ -702,7 +728,8 @@ namespace DORVAVO
 			{
 				clsConnection objCN = new clsConnection();
 				blnRetValue = objCN.GetConnectionString(ref strConn);
-				SqlConnection cnn = new SqlConnection(strConn);
+				using (SqlConnection cnn = new SqlConnection(strConn))
+				{
 				SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForIRRemittanceExcludeCTByUser";
@@ -718,6 +745,7 @@ namespace DORVAVO
 					blnRetValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException err)
 			{
