@@ -18,13 +18,14 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             // The result of GetConnectionString becomes the return value unless a later check sets
             // it to false.
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -61,6 +62,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -75,11 +83,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -108,6 +117,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -123,11 +139,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -161,6 +178,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -227,11 +251,12 @@ namespace DORVAVO
         string sqlcnct = "";
     
         clsDALInvoiceDetailParameter clsParam = new clsDALInvoiceDetailParameter();
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -263,6 +288,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -320,11 +352,12 @@ namespace DORVAVO
         string sqlcnct = "";
         int intNbrRows = 0;
         clsDALInvoiceDetailParameter clsParam = new clsDALInvoiceDetailParameter();
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -357,6 +390,13 @@ namespace DORVAVO
             blnSuccess = false;
             throw exc;  
          }
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -651,11 +691,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -689,6 +730,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
