@@ -35,7 +35,8 @@ namespace DORVAVO
                 // can turn it to false, never back to true.
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spSelect1LUAEO";
@@ -60,6 +61,7 @@ namespace DORVAVO
                
             
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -94,7 +96,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spSelectAllLUAEO";
@@ -112,6 +115,7 @@ namespace DORVAVO
                
             
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -145,7 +149,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spDelete1LUAEO";
@@ -167,6 +172,7 @@ namespace DORVAVO
 
  
                  lcnn.Close();
+                }
             }
             catch (SqlException lsqlex)
             {
@@ -203,7 +209,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spDeleteAllLUAEO";
@@ -219,6 +226,7 @@ namespace DORVAVO
                  }
             
                  lcnn.Close();
+                }
             }
             catch (SqlException lsqlex)
             {   
@@ -254,7 +262,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spSelectByEnumForLUAEOByAEO";
@@ -275,6 +284,7 @@ namespace DORVAVO
                
             
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -314,7 +324,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spInsertLUAEO";
@@ -334,6 +345,7 @@ namespace DORVAVO
 
 
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -419,7 +431,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spUpdateLUAEO";
@@ -441,6 +454,7 @@ namespace DORVAVO
 
             
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -524,7 +538,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spSelectByFKForLUAEOByLUAEOIssuingBody";
@@ -542,6 +557,7 @@ namespace DORVAVO
                     lblnSucceeded = false;
                 }
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -576,7 +592,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spDeleteByFKForLUAEOByLUAEOIssuingBody";
@@ -595,6 +612,7 @@ namespace DORVAVO
                  }
 
                 lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
@@ -630,7 +648,8 @@ namespace DORVAVO
                 clsConnection lobjConnection = new clsConnection();
                 lblnSucceeded = lobjConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection lcnn = new SqlConnection(strConnectionString);
+                using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                {
                 SqlCommand lcmd = new SqlCommand();
                 lcmd.CommandType = CommandType.StoredProcedure;
                 strStoredProcedureName = "spxSelectLUAEOWherestrDescriptionStartswith";
@@ -652,6 +671,7 @@ namespace DORVAVO
                
             
                  lcnn.Close();
+                }
             }
             catch (SqlException sx)
             {
