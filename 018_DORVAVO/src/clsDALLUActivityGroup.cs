@@ -158,15 +158,20 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. In that case the
-                // zero test never fires, and a missing row still returns true.
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;//should delete 1 row
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. In that case the
+                    // zero test never fires, and a missing row still returns true.
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;//should delete 1 row
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -210,13 +215,18 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -265,12 +275,16 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // The procedure must return the new key as the first column of its first row,
-                // typed int. A null or a value of another type makes this cast throw.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-
-                cnn.Close();
+                try
+                {
+                    // The procedure must return the new key as the first column of its first row,
+                    // typed int. A null or a value of another type makes this cast throw.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -361,16 +375,20 @@ namespace DORVAVO
                 clsParam.SetParameter(ref cmd, vdrLUActivityGroup, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // Zero rows affected means no row had that key, so this returns false. It is not
-                // treated as an error.
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;//should update 1 row
+                    // Zero rows affected means no row had that key, so this returns false. It is not
+                    // treated as an error.
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;//should update 1 row
+                    }
                 }
-
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
