@@ -30,7 +30,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -47,6 +48,7 @@ namespace DORVAVO
 
 				if (rdtLUBank.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -75,7 +77,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -88,6 +91,7 @@ namespace DORVAVO
 
 				if (rdtLUBank.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -117,7 +121,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -130,6 +135,7 @@ namespace DORVAVO
 
 				if (rdtLUBank.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -157,7 +163,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -169,6 +176,7 @@ namespace DORVAVO
 
 				if (rdtLUBank.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -198,7 +206,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -213,6 +222,7 @@ namespace DORVAVO
                 // passes this check as success.
                 if (intRowsAffected == 0) { bolReturnValue = false; };
                 cnn.Close();
+                }
             }
             catch (SqlException tmpSQLexception)
             {
@@ -241,7 +251,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -253,6 +264,7 @@ namespace DORVAVO
 
                 if (intRowsAffected == 0) { bolReturnValue = false; };
                 cnn.Close();
+                }
             }
             catch (SqlException tmpSQLexception)
             {
@@ -281,7 +293,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -294,6 +307,7 @@ namespace DORVAVO
 				// throws.
 				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -358,7 +372,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -371,6 +386,7 @@ namespace DORVAVO
 
 				if (intRowsAffected == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
