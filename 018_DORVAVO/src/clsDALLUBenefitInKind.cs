@@ -47,16 +47,21 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                // Load merges into whatever rows the table already holds, so the empty check below
-                // only reports false when the table was also empty before the call.
-                rdtLUBenefitInKind.Load(cmd.ExecuteReader());
-
-                if (rdtLUBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    flgSuccessful = false;
-                }
+                    // Load merges into whatever rows the table already holds, so the empty check below
+                    // only reports false when the table was also empty before the call.
+                    rdtLUBenefitInKind.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtLUBenefitInKind.Rows.Count == 0)
+                    {
+                        flgSuccessful = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -104,14 +109,19 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                rdtLUBenefitInKind.Load(cmd.ExecuteReader());
-
-                if (rdtLUBenefitInKind.Rows.Count == 0)
+                try
                 {
-                    flgSuccessful = false;
-                }
+                    rdtLUBenefitInKind.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtLUBenefitInKind.Rows.Count == 0)
+                    {
+                        flgSuccessful = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -159,16 +169,21 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                // The affected count depends on the stored procedure; if it sets NOCOUNT ON this
-                // is -1, which is not zero, so the method would report success.
-                intRecordAffected = cmd.ExecuteNonQuery();
-
-                if (intRecordAffected == 0)
+                try
                 {
-                    flgSuccessful = false;
-                }
+                    // The affected count depends on the stored procedure; if it sets NOCOUNT ON this
+                    // is -1, which is not zero, so the method would report success.
+                    intRecordAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intRecordAffected == 0)
+                    {
+                        flgSuccessful = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -214,14 +229,19 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                intRecordAffected = cmd.ExecuteNonQuery();
-
-                if (intRecordAffected == 0)
+                try
                 {
-                    flgSuccessful = false;
-                }
+                    intRecordAffected = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intRecordAffected == 0)
+                    {
+                        flgSuccessful = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -271,11 +291,16 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                // The cast requires the first value returned to be a boxed int; a null result or a
-                // decimal identity value would throw here.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-
-                cnn.Close();
+                try
+                {
+                    // The cast requires the first value returned to be a boxed int; a null result or a
+                    // decimal identity value would throw here.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -369,14 +394,19 @@ namespace DORVAVO
 
                 cnn.Open();
 
-                intCount = cmd.ExecuteNonQuery();
-
-                if (intCount == 0)
+                try
                 {
-                    flgSuccessful = false;
-                }
+                    intCount = cmd.ExecuteNonQuery();
 
-                cnn.Close();
+                    if (intCount == 0)
+                    {
+                        flgSuccessful = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
