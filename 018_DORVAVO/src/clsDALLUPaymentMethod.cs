@@ -38,6 +38,8 @@ namespace DORVAVO
 				cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				// Load merges into rows the table already has; it doesn't clear them first, so the
 				// row count check covers those rows too.
 				rdtLUPaymentMethod.Load(cmd.ExecuteReader());
@@ -45,9 +47,12 @@ namespace DORVAVO
 				{
 					blnRtn = false;
 				}
-				// The connection is closed only on success; when an exception is thrown, this
-				// method leaves it open.
+				}
+				finally
+				{
+				// The connection is closed on success and when an exception is thrown.
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -213,11 +218,17 @@ namespace DORVAVO
 				clsParam.SetParameter(ref cmd, vdrLUPaymentMethod, clsEnum.enmSQLOperation.Insert);
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				// The cast requires the procedure to return an int as the first column of the
 				// first row. A null, or a decimal such as the one SCOPE_IDENTITY gives, throws
 				// InvalidCastException here.
 				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -288,13 +299,19 @@ namespace DORVAVO
 				clsParam.SetParameter(ref cmd, vdrLUPaymentMethod, clsEnum.enmSQLOperation.Update);
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				intNumRowsAffected = cmd.ExecuteNonQuery();
 				if (intNumRowsAffected == 0)
 				{
 					//---nothing updated
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
