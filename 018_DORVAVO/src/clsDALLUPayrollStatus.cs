@@ -33,7 +33,8 @@ namespace DORVAVO
 				// A false result here is kept as the method's return value even when rows later
 				// load, because the value is only ever set to false afterwards.
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -54,6 +55,7 @@ namespace DORVAVO
 				// count, a table passed in non-empty always yields true.
 				if (rdtLUPayrollStatus.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -82,7 +84,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -95,6 +98,7 @@ namespace DORVAVO
 
 				if (rdtLUPayrollStatus.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -126,7 +130,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -138,6 +143,7 @@ namespace DORVAVO
 
 				if (rdtLUPayrollStatus.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -168,7 +174,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -183,6 +190,7 @@ namespace DORVAVO
 				// not 0. The check only detects "no rows" if the procedure lets counts through.
 				if (intRowsAffected == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -211,7 +219,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -223,6 +232,7 @@ namespace DORVAVO
 
 				if (intRowsAffected == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -252,7 +262,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -268,6 +279,7 @@ namespace DORVAVO
 				// throw.
 				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -334,7 +346,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -347,6 +360,7 @@ namespace DORVAVO
 
 				if (intRowsAffected == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
@@ -417,7 +431,8 @@ namespace DORVAVO
 			{
 				clsConnection objConnection = new clsConnection();
 				bolReturnValue = objConnection.GetConnectionString(ref strConnection);
-				SqlConnection cnn = new SqlConnection(strConnection);
+				using (SqlConnection cnn = new SqlConnection(strConnection))
+				{
 				SqlCommand cmd = new SqlCommand();
 
 				cmd.CommandType = CommandType.StoredProcedure;
@@ -430,6 +445,7 @@ namespace DORVAVO
 
 				if (rdtLUPayrollStatus.Rows.Count == 0) { bolReturnValue = false; };
 				cnn.Close();
+				}
 			}
             catch (SqlException tmpSQLexception)
             {
