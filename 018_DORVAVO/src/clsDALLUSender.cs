@@ -27,7 +27,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 // The square brackets quote the procedure name for SQL Server.
@@ -44,6 +45,7 @@ namespace DORVAVO
                 if (rdtLUSender.Rows.Count == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -148,7 +150,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQLQuery = "spDelete1LUSender";
@@ -160,6 +163,7 @@ namespace DORVAVO
                 if (intRowsAffected == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -227,7 +231,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQLQuery = "spInsertLUSender";
@@ -239,6 +244,7 @@ namespace DORVAVO
                 // throws, and rintPKRowJustInserted keeps its old value.
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -304,7 +310,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLQuery = "spUpdateLUSender";
@@ -317,6 +324,7 @@ namespace DORVAVO
                 if (intRowsAffected == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
