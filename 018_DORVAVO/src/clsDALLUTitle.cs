@@ -45,8 +45,8 @@ namespace DORVAVO
 				// lookup is not reported unless the connection itself then fails.
 				pblnResult = clsConnection.GetConnectionString(ref strKeyName);
                 
-				// The connection is opened and closed here; if Open, ExecuteReader or Load throws,
-				// Close is skipped because there is no finally block.
+				// The connection is opened and closed here; once Open succeeds, Close runs in a
+				// finally block even if ExecuteReader or Load throws.
 				SqlConnection cnn = new SqlConnection(strKeyName);
 				SqlCommand cmd = new SqlCommand();
             
@@ -59,17 +59,23 @@ namespace DORVAVO
 				cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 				cmd.Connection = cnn;
 				cnn.Open();
-				// Load merges into whatever the caller's table already holds, so passing a
-				// non-empty table can make the count check below see old rows.
-				rdtLUTitle.Load(cmd.ExecuteReader());
-
-				// Zero rows means the key was not found and the method returns false rather than
-				// throwing.
-				if ((rdtLUTitle.Rows.Count == 0))
+				try
 				{
-					pblnResult = false;
+					// Load merges into whatever the caller's table already holds, so passing a
+					// non-empty table can make the count check below see old rows.
+					rdtLUTitle.Load(cmd.ExecuteReader());
+
+					// Zero rows means the key was not found and the method returns false rather than
+					// throwing.
+					if ((rdtLUTitle.Rows.Count == 0))
+					{
+						pblnResult = false;
+					}
 				}
-				cnn.Close();
+				finally
+				{
+					cnn.Close();
+				}
 			}
             
             
@@ -124,16 +130,22 @@ namespace DORVAVO
 				cmd.CommandText = strSproc;
 				cmd.Connection = cnn;
 				cnn.Open();
-				// Rows are appended to the caller's table; clear it first if a fresh list is
-				// wanted.
-				rdtLUTitle.Load(cmd.ExecuteReader());
-
-				// An empty lookup table returns false, which callers must not treat as an error.
-				if ((rdtLUTitle.Rows.Count == 0))
+				try
 				{
-					pblnResult = false;
+					// Rows are appended to the caller's table; clear it first if a fresh list is
+					// wanted.
+					rdtLUTitle.Load(cmd.ExecuteReader());
+
+					// An empty lookup table returns false, which callers must not treat as an error.
+					if ((rdtLUTitle.Rows.Count == 0))
+					{
+						pblnResult = false;
+					}
 				}
-				cnn.Close();
+				finally
+				{
+					cnn.Close();
+				}
 			}
             
             
@@ -183,15 +195,21 @@ namespace DORVAVO
 				cmd.Connection = cnn;
 				
 				cnn.Open();
-				// ExecuteNonQuery reports rows affected; if the procedure sets NOCOUNT on it
-				// returns -1, which passes the zero check as success.
-				rowsAffected = cmd.ExecuteNonQuery();
-				// Zero rows affected means no row had that key, reported as false.
-				if ( rowsAffected == 0)
+				try
 				{
-					pblnResult = false;
+					// ExecuteNonQuery reports rows affected; if the procedure sets NOCOUNT on it
+					// returns -1, which passes the zero check as success.
+					rowsAffected = cmd.ExecuteNonQuery();
+					// Zero rows affected means no row had that key, reported as false.
+					if ( rowsAffected == 0)
+					{
+						pblnResult = false;
+					}
 				}
-				cnn.Close();
+				finally
+				{
+					cnn.Close();
+				}
 			}
 			
 			catch(SqlException exc)
@@ -240,14 +258,20 @@ namespace DORVAVO
 				cmd.Connection = cnn;
 				
 				cnn.Open();
-				rowsAffected = cmd.ExecuteNonQuery();
-				// Deleting from an already empty table affects zero rows and so returns false, not
-				// an error.
-				if ( rowsAffected == 0)
+				try
 				{
-					pblnResult = false;
+					rowsAffected = cmd.ExecuteNonQuery();
+					// Deleting from an already empty table affects zero rows and so returns false, not
+					// an error.
+					if ( rowsAffected == 0)
+					{
+						pblnResult = false;
+					}
 				}
-				cnn.Close();
+				finally
+				{
+					cnn.Close();
+				}
 			}
 			
 			catch(SqlException exc)
@@ -302,10 +326,16 @@ namespace DORVAVO
 				clsDAL.SetParameter(ref cmd, vdrLUTitle, clsEnum.enmSQLOperation.Insert);
 				cmd.Connection = cnn;
 				cnn.Open();
-				// The cast assumes the procedure returns the new key as an int in the first
-				// column; a null or decimal result throws InvalidCastException.
-				rintPKRowJustInserted =(int) cmd.ExecuteScalar(); 
-				cnn.Close();
+				try
+				{
+					// The cast assumes the procedure returns the new key as an int in the first
+					// column; a null or decimal result throws InvalidCastException.
+					rintPKRowJustInserted =(int) cmd.ExecuteScalar(); 
+				}
+				finally
+				{
+					cnn.Close();
+				}
 			}
                 
 			catch(SqlException exc)
@@ -420,13 +450,19 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
 				cnn.Open();
-				// Zero rows affected means the key in the row matched nothing, reported as false.
-				rowsAffected =(int) cmd.ExecuteNonQuery();
-				if ( rowsAffected == 0)
+				try
 				{
-					pblnResult = false;
+					// Zero rows affected means the key in the row matched nothing, reported as false.
+					rowsAffected =(int) cmd.ExecuteNonQuery();
+					if ( rowsAffected == 0)
+					{
+						pblnResult = false;
+					}
 				}
-				cnn.Close();
+				finally
+				{
+					cnn.Close();
+				}
 			}
                 
 			catch(SqlException exc)
@@ -547,15 +583,21 @@ namespace DORVAVO
                   
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Rows are appended to the caller's table, so a reused table can make the count
-                // check pass from earlier rows.
-                rdtLUTitle.Load(cmd.ExecuteReader());
-
-                if ((rdtLUTitle.Rows.Count == 0))
+                try
                 {
-                    pblnResult = false;
+                    // Rows are appended to the caller's table, so a reused table can make the count
+                    // check pass from earlier rows.
+                    rdtLUTitle.Load(cmd.ExecuteReader());
+
+                    if ((rdtLUTitle.Rows.Count == 0))
+                    {
+                        pblnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
 
 
