@@ -45,12 +45,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                rdtLUVPDBName.Load(cmd.ExecuteReader());
-                if (rdtLUVPDBName.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtLUVPDBName.Load(cmd.ExecuteReader());
+                    if (rdtLUVPDBName.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -94,16 +100,21 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                // Rows load into the caller's table without clearing it first, so reuse of one
-                // table accumulates results.
-                rdtLUVPDBName.Load(cmd.ExecuteReader());
-
-                if (rdtLUVPDBName.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    // Rows load into the caller's table without clearing it first, so reuse of one
+                    // table accumulates results.
+                    rdtLUVPDBName.Load(cmd.ExecuteReader());
 
-                cnn.Close();
+                    if (rdtLUVPDBName.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -142,12 +153,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                rdtLUVPDBName.Load(cmd.ExecuteReader());
-                if (rdtLUVPDBName.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtLUVPDBName.Load(cmd.ExecuteReader());
+                    if (rdtLUVPDBName.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -195,12 +212,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -239,12 +262,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -297,8 +326,14 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                cnn.Close();
+                try
+                {
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
@@ -395,13 +430,19 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowsAffected = cmd.ExecuteNonQuery();
+
+                    if (intRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException e)
