@@ -42,7 +42,8 @@ namespace DORVAVO
                 // the final value.
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelect1LastYearPay";
@@ -62,8 +63,10 @@ namespace DORVAVO
                 {
                     blnRetValue = false;
                 }
-                // Close is only reached when everything before it succeeds.
+                // Close is only reached when everything before it succeeds; otherwise the using
+                // block disposes the connection.
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -105,7 +108,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // No parameters are added, so the procedure must accept none. Every row it returns
@@ -122,6 +126,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -164,7 +169,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDelete1LastYearPay";
@@ -184,6 +190,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -221,7 +228,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // Every row in the table is removed, with no key or filter.
@@ -236,6 +244,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -280,7 +289,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 //
@@ -298,6 +308,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 //
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -396,7 +407,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 //
@@ -416,6 +428,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -512,7 +525,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByFKForLastYearPayByEmployee";
@@ -529,6 +543,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -567,7 +582,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByFKForLastYearPayByLUPayFrequency";
@@ -583,6 +599,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -625,7 +642,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByEnumForLastYearPayByStatutoryAbsenceInFinalPeriod";
@@ -641,6 +659,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -681,7 +700,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 //
@@ -699,6 +719,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
@@ -737,7 +758,8 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 blnRetValue = objConnection.GetConnectionString(ref strConnection);
                 //
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 //
@@ -753,6 +775,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 cnn.Close();
+                }
                 //
             }
             catch (SqlException ex)
