@@ -71,22 +71,25 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
                 // The connection must be open before ExecuteReader, or ADO.NET throws
                 // InvalidOperationException.
-                cnn.Open();
-                // DataTable.Load adds the reader's rows to whatever the table already holds. Where
-                // the table has a primary key, rows with a matching key are merged instead of
-                // added twice. The reader is closed once Load has consumed it.
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                // The count covers every row in the table, including rows that were there before
-                // the call. A table passed in with 3 rows still returns true even if the procedure
-                // found none.
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    // No matching location for this company is reported as false, not as an
-                    // exception.
-                    returnValue = false;
+                    cnn.Open();
+                    // DataTable.Load adds the reader's rows to whatever the table already holds. Where
+                    // the table has a primary key, rows with a matching key are merged instead of
+                    // added twice. The reader is closed once Load has consumed it.
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    // The count covers every row in the table, including rows that were there before
+                    // the call. A table passed in with 3 rows still returns true even if the procedure
+                    // found none.
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        // No matching location for this company is reported as false, not as an
+                        // exception.
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -151,16 +154,19 @@ namespace DORVAVO
                     "@lngPK", SqlDbType.Int).Value = vintPK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                // Zero rows means no location has this primary key; the caller gets false and an
-                // empty table.
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    // Zero rows means no location has this primary key; the caller gets false and an
+                    // empty table.
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -226,16 +232,19 @@ namespace DORVAVO
                     "@lngWPK", SqlDbType.Int).Value = vlngWPK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                // An empty result for this web key gives false. A row count that includes rows
-                // added by an earlier call still gives true.
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    // An empty result for this web key gives false. A row count that includes rows
+                    // added by an earlier call still gives true.
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -294,18 +303,21 @@ namespace DORVAVO
                 strName = "spSelectAllLocation";
                 cmmd.CommandText = strName;
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // Every location is loaded into memory in one call, so the table's size grows with
-                // the whole table in the database.
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                // An empty location table, or an empty table passed in, gives false without an
-                // exception.
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // Every location is loaded into memory in one call, so the table's size grows with
+                    // the whole table in the database.
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    // An empty location table, or an empty table passed in, gives false without an
+                    // exception.
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -367,17 +379,20 @@ namespace DORVAVO
                     "@lngPK", SqlDbType.Int).Value = vintPK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // ExecuteNonQuery returns the number of rows the procedure reports as affected. If
-                // the procedure sets NOCOUNT ON it returns -1, which is not 0, so the method then
-                // returns true even when nothing was deleted.
-                intRowAffected = cmmd.ExecuteNonQuery();
-                // Zero affected rows means no row had this key, and this is reported as false.
-                if (intRowAffected == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // ExecuteNonQuery returns the number of rows the procedure reports as affected. If
+                    // the procedure sets NOCOUNT ON it returns -1, which is not 0, so the method then
+                    // returns true even when nothing was deleted.
+                    intRowAffected = cmmd.ExecuteNonQuery();
+                    // Zero affected rows means no row had this key, and this is reported as false.
+                    if (intRowAffected == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -425,14 +440,17 @@ namespace DORVAVO
                 strName = "spDeleteAllLocation";
                 cmmd.CommandText = strName;
                 cmmd.Connection = cnn;
-                cnn.Open();
-                intRowAffected = cmmd.ExecuteNonQuery();
-                // Zero means the table was already empty, not that an error happened.
-                if (intRowAffected == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    intRowAffected = cmmd.ExecuteNonQuery();
+                    // Zero means the table was already empty, not that an error happened.
+                    if (intRowAffected == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -493,14 +511,17 @@ namespace DORVAVO
                 //call the parameter class to prepare the parameter for insert
                 dalPm.SetParameter(ref cmmd, vdrLocation, clsEnum.enmSQLOperation.Insert);
                 cmmd.Connection = cnn;
-                cnn.Open();
+                using (cnn)
+                {
+                    cnn.Open();
 
-                // ExecuteScalar returns the first column of the first row the procedure selects.
-                // The value must be a boxed int. A decimal or bigint value throws
-                // InvalidCastException. No row at all gives null, and unboxing that throws. Either
-                // way the exception reaches the caller.
-                rintPKRowJustInserted = (int)cmmd.ExecuteScalar();
-                cnn.Close();
+                    // ExecuteScalar returns the first column of the first row the procedure selects.
+                    // The value must be a boxed int. A decimal or bigint value throws
+                    // InvalidCastException. No row at all gives null, and unboxing that throws. Either
+                    // way the exception reaches the caller.
+                    rintPKRowJustInserted = (int)cmmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -629,16 +650,19 @@ namespace DORVAVO
                 //call the parameter class to prepare the parameter for update
                 dalPm.SetParameter(ref cmmd, vdrLocation, clsEnum.enmSQLOperation.Update);
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // Zero affected rows means no row matched the row's key, and this is reported as
-                // false. A procedure that sets NOCOUNT ON returns -1 instead, so the method then
-                // returns true.
-                intRowAffected = cmmd.ExecuteNonQuery();
-                if (intRowAffected == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // Zero affected rows means no row matched the row's key, and this is reported as
+                    // false. A procedure that sets NOCOUNT ON returns -1 instead, so the method then
+                    // returns true.
+                    intRowAffected = cmmd.ExecuteNonQuery();
+                    if (intRowAffected == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -773,18 +797,21 @@ namespace DORVAVO
                     "@lngFK", SqlDbType.Int).Value = vintFK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // The rows are added to the caller's table, so calling this again for another
-                // company collects the locations of both companies in one table.
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                // Zero rows here means the company has no locations or the company key does not
-                // exist. The two cases are not told apart.
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // The rows are added to the caller's table, so calling this again for another
+                    // company collects the locations of both companies in one table.
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    // Zero rows here means the company has no locations or the company key does not
+                    // exist. The two cases are not told apart.
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -839,16 +866,19 @@ namespace DORVAVO
                     "@lngFK", SqlDbType.Int).Value = vintFK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // The count is the total number of location rows deleted for the company, so any
-                // value above zero counts as success.
-                intRowAffected = cmmd.ExecuteNonQuery();
-                // A company with no locations gives false, the same as an unknown company key.
-                if (intRowAffected == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // The count is the total number of location rows deleted for the company, so any
+                    // value above zero counts as success.
+                    intRowAffected = cmmd.ExecuteNonQuery();
+                    // A company with no locations gives false, the same as an unknown company key.
+                    if (intRowAffected == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
@@ -896,16 +926,19 @@ namespace DORVAVO
                     "@lngWPK", SqlDbType.Int).Value = vlngWPK;
 
                 cmmd.Connection = cnn;
-                cnn.Open();
-                // The rows are appended to the caller's table in the same way as the other select
-                // methods.
-                rdtLocation.Load(cmmd.ExecuteReader());
-
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    returnValue = false;
+                    cnn.Open();
+                    // The rows are appended to the caller's table in the same way as the other select
+                    // methods.
+                    rdtLocation.Load(cmmd.ExecuteReader());
+
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        returnValue = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (System.Data.SqlClient.SqlException sysSQL)
             {
