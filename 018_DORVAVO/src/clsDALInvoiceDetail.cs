@@ -200,11 +200,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -234,6 +235,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -460,11 +468,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -492,6 +501,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -507,11 +523,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -539,6 +556,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -550,11 +574,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -582,6 +607,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -597,11 +629,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -629,6 +662,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -644,11 +684,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -676,6 +717,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -751,11 +799,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -787,6 +836,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -802,11 +858,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -838,6 +895,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -852,11 +916,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -888,6 +953,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -903,11 +975,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -939,6 +1012,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
