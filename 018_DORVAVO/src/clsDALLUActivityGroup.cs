@@ -49,19 +49,24 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // DataTable.Load merges into the rows already in the table. Rows the caller loaded
-                // earlier therefore count in the empty check below.
-                rdtLUActivityGroup.Load(cmd.ExecuteReader());
-
-                //if no rows selected return false to caller
-                if (rdtLUActivityGroup.Rows.Count == 0)
+                try
                 {
-                    // An empty result is reported as false, not as an exception, so callers must
-                    // check the return value.
-                    blnOk = false;
+                    // DataTable.Load merges into the rows already in the table. Rows the caller loaded
+                    // earlier therefore count in the empty check below.
+                    rdtLUActivityGroup.Load(cmd.ExecuteReader());
+
+                    //if no rows selected return false to caller
+                    if (rdtLUActivityGroup.Rows.Count == 0)
+                    {
+                        // An empty result is reported as false, not as an exception, so callers must
+                        // check the return value.
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -103,17 +108,22 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // As in SelectRow, rows already in the table are merged with the result and count
-                // toward the check below.
-                rdtLUActivityGroup.Load(cmd.ExecuteReader());
-
-                //if no rows selected return false to caller
-                if (rdtLUActivityGroup.Rows.Count == 0)
+                try
                 {
-                    blnOk = false;
+                    // As in SelectRow, rows already in the table are merged with the result and count
+                    // toward the check below.
+                    rdtLUActivityGroup.Load(cmd.ExecuteReader());
+
+                    //if no rows selected return false to caller
+                    if (rdtLUActivityGroup.Rows.Count == 0)
+                    {
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
