@@ -88,12 +88,18 @@ namespace DORVAVO
 				cmd.CommandText = strSQL;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				rdtLUPaymentMethod.Load(cmd.ExecuteReader());
 				if (rdtLUPaymentMethod.Rows.Count == 0)
 				{
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -133,13 +139,19 @@ namespace DORVAVO
 				cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				intNumRowsAffected = cmd.ExecuteNonQuery();
 				if (intNumRowsAffected == 0)
 				{
 					//---nothing deleted
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -174,13 +186,19 @@ namespace DORVAVO
 				cmd.CommandText = strSQL;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				intNumRowsAffected = cmd.ExecuteNonQuery();
 				if (intNumRowsAffected == 0)
 				{
 					//---nothing deleted
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -383,12 +401,18 @@ namespace DORVAVO
 				cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				rdtLUPaymentMethod.Load(cmd.ExecuteReader());
 				if (rdtLUPaymentMethod.Rows.Count == 0)
 				{
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -426,12 +450,18 @@ namespace DORVAVO
 				cmd.Parameters.Add("@strPaymentMethod", SqlDbType.NVarChar).Value = vstrPaymentMethod;
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				rdtLUPaymentMethod.Load(cmd.ExecuteReader());
 				if (rdtLUPaymentMethod.Rows.Count == 0)
 				{
 					blnRtn = false;
 				}
+				}
+				finally
+				{
 				cnn.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
