@@ -74,7 +74,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQLQuery = "spSelect1LUSender";
@@ -86,6 +87,7 @@ namespace DORVAVO
                 if (rdtLUSender.Rows.Count == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -112,7 +114,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQLQuery = "spSelectAllLUSender";
@@ -123,6 +126,7 @@ namespace DORVAVO
                 if (rdtLUSender.Rows.Count == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -191,7 +195,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 flgSuccessful = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQLQuery = "spDeleteAllLUSender";
@@ -202,6 +207,7 @@ namespace DORVAVO
                 if (intRowsAffected == 0)
                 { flgSuccessful = false; }
                 cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
