@@ -976,13 +976,16 @@ namespace DORVAVO
                 cmd.CommandText = "spSelectByEnumForLocationByPortalStatus";
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtLocation.Load(cmd.ExecuteReader());
-                if (rdtLocation.Rows.Count == 0)
+                using (cnn)
                 {
-                    blnRowFound = false;
+                    cnn.Open();
+                    rdtLocation.Load(cmd.ExecuteReader());
+                    if (rdtLocation.Rows.Count == 0)
+                    {
+                        blnRowFound = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException err)
             {
