@@ -18,13 +18,14 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             // The result of GetConnectionString becomes the return value unless a later check sets
             // it to false.
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -61,6 +62,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -75,11 +83,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -108,6 +117,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -123,11 +139,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -161,6 +178,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -176,11 +200,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -210,6 +235,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -227,11 +259,12 @@ namespace DORVAVO
         string sqlcnct = "";
     
         clsDALInvoiceDetailParameter clsParam = new clsDALInvoiceDetailParameter();
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -263,6 +296,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -320,11 +360,12 @@ namespace DORVAVO
         string sqlcnct = "";
         int intNbrRows = 0;
         clsDALInvoiceDetailParameter clsParam = new clsDALInvoiceDetailParameter();
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -357,6 +398,13 @@ namespace DORVAVO
             blnSuccess = false;
             throw exc;  
          }
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -420,11 +468,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -452,6 +501,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -467,11 +523,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -499,6 +556,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -510,11 +574,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -542,6 +607,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -557,11 +629,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -589,6 +662,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -604,11 +684,12 @@ namespace DORVAVO
     
         string _sqlcnct = "";
     
+        SqlConnection _sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString(ref _sqlcnct);
-            SqlConnection _sqlcn = new SqlConnection(_sqlcnct);
+            _sqlcn = new SqlConnection(_sqlcnct);
             
             SqlCommand _sqlcmd = new SqlCommand();
             _sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -636,6 +717,13 @@ namespace DORVAVO
             throw exc;
         }
         
+        finally
+        {
+            if (_sqlcn != null)
+            {
+            _sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -651,11 +739,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -689,6 +778,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -703,11 +799,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -739,6 +836,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -754,11 +858,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -790,6 +895,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -804,11 +916,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -840,6 +953,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 
@@ -855,11 +975,12 @@ namespace DORVAVO
     
         string sqlcnct = "";
         int intNbrRows = 0;
+        SqlConnection sqlcn = null;
         try
         {
             clsConnection conn = new clsConnection();
             blnSuccess = conn.GetConnectionString( ref sqlcnct);
-            SqlConnection sqlcn = new SqlConnection(sqlcnct);
+            sqlcn = new SqlConnection(sqlcnct);
             
             SqlCommand sqlcmd = new SqlCommand();
             sqlcmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -891,6 +1012,13 @@ namespace DORVAVO
             throw exc;  
          }
         
+        finally
+        {
+            if (sqlcn != null)
+            {
+            sqlcn.Close();
+            }
+        }
         return blnSuccess;
         }
 

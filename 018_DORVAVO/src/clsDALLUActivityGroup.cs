@@ -49,19 +49,24 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // DataTable.Load merges into the rows already in the table. Rows the caller loaded
-                // earlier therefore count in the empty check below.
-                rdtLUActivityGroup.Load(cmd.ExecuteReader());
-
-                //if no rows selected return false to caller
-                if (rdtLUActivityGroup.Rows.Count == 0)
+                try
                 {
-                    // An empty result is reported as false, not as an exception, so callers must
-                    // check the return value.
-                    blnOk = false;
+                    // DataTable.Load merges into the rows already in the table. Rows the caller loaded
+                    // earlier therefore count in the empty check below.
+                    rdtLUActivityGroup.Load(cmd.ExecuteReader());
+
+                    //if no rows selected return false to caller
+                    if (rdtLUActivityGroup.Rows.Count == 0)
+                    {
+                        // An empty result is reported as false, not as an exception, so callers must
+                        // check the return value.
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -103,17 +108,22 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // As in SelectRow, rows already in the table are merged with the result and count
-                // toward the check below.
-                rdtLUActivityGroup.Load(cmd.ExecuteReader());
-
-                //if no rows selected return false to caller
-                if (rdtLUActivityGroup.Rows.Count == 0)
+                try
                 {
-                    blnOk = false;
+                    // As in SelectRow, rows already in the table are merged with the result and count
+                    // toward the check below.
+                    rdtLUActivityGroup.Load(cmd.ExecuteReader());
+
+                    //if no rows selected return false to caller
+                    if (rdtLUActivityGroup.Rows.Count == 0)
+                    {
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -158,15 +168,20 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. In that case the
-                // zero test never fires, and a missing row still returns true.
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;//should delete 1 row
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. In that case the
+                    // zero test never fires, and a missing row still returns true.
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;//should delete 1 row
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -210,13 +225,18 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -265,12 +285,16 @@ namespace DORVAVO
 
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // The procedure must return the new key as the first column of its first row,
-                // typed int. A null or a value of another type makes this cast throw.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-
-                cnn.Close();
+                try
+                {
+                    // The procedure must return the new key as the first column of its first row,
+                    // typed int. A null or a value of another type makes this cast throw.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -361,16 +385,20 @@ namespace DORVAVO
                 clsParam.SetParameter(ref cmd, vdrLUActivityGroup, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = cnn;
                 cnn.Open();
-
-                // Zero rows affected means no row had that key, so this returns false. It is not
-                // treated as an error.
-                intNumOfRowsAffected = cmd.ExecuteNonQuery();
-                if (intNumOfRowsAffected == 0)
+                try
                 {
-                    blnOk = false;//should update 1 row
+                    // Zero rows affected means no row had that key, so this returns false. It is not
+                    // treated as an error.
+                    intNumOfRowsAffected = cmd.ExecuteNonQuery();
+                    if (intNumOfRowsAffected == 0)
+                    {
+                        blnOk = false;//should update 1 row
+                    }
                 }
-
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
