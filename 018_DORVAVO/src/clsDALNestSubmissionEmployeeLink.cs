@@ -31,37 +31,38 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                // Without CommandType.StoredProcedure the name would be sent as plain SQL text and
-                // the parameter would not be bound.
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelect1NestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure and populate the datatable
-                rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
-
-                //Check that we found a record
-                if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    // Without CommandType.StoredProcedure the name would be sent as plain SQL text and
+                    // the parameter would not be bound.
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelect1NestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure and populate the datatable
+                    rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
+
+                    //Check that we found a record
+                    if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -99,33 +100,34 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectAllNestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure and populate the datatable
-                rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
-
-                //Check that we found a record
-                if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectAllNestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure and populate the datatable
+                    rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
+
+                    //Check that we found a record
+                    if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -162,35 +164,36 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDelete1NestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure to delete the record
-                intNoOfRows = cmd.ExecuteNonQuery();
-
-                //Check that we deleted a record
-                if (intNoOfRows == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDelete1NestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure to delete the record
+                    intNoOfRows = cmd.ExecuteNonQuery();
+
+                    //Check that we deleted a record
+                    if (intNoOfRows == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -225,33 +228,34 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDeleteAllNestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure to delete the record
-                intNoOfRows = cmd.ExecuteNonQuery();
-
-                //Check that we deleted a record
-                if (intNoOfRows == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteAllNestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure to delete the record
+                    intNoOfRows = cmd.ExecuteNonQuery();
+
+                    //Check that we deleted a record
+                    if (intNoOfRows == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -289,32 +293,33 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
+                {
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    // The procedure must select the new key as the first column of the first row; a
+                    // null or non-int value makes the cast below throw.
+                    strSQL = "spInsertNestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                // The procedure must select the new key as the first column of the first row; a
-                // null or non-int value makes the cast below throw.
-                strSQL = "spInsertNestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-                //Populate the procedure parameters
-                clsDDNestSubmissionEmployeeLinkParameter.SetParameter(ref cmd, vdrNestSubmissionEmployeeLink, clsEnum.enmSQLOperation.Insert);
+                    //Populate the procedure parameters
+                    clsDDNestSubmissionEmployeeLinkParameter.SetParameter(ref cmd, vdrNestSubmissionEmployeeLink, clsEnum.enmSQLOperation.Insert);
 
 
-                //Add command to connection object
-                cmd.Connection = cnn;
+                    //Add command to connection object
+                    cmd.Connection = cnn;
 
-                //Open connection
-                cnn.Open();
+                    //Open connection
+                    cnn.Open();
 
                 
-                //Call stored procedure that inserts the row
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    //Call stored procedure that inserts the row
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                //Close connection
-                cnn.Close();
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLE)
             {
@@ -401,35 +406,36 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spUpdateNestSubmissionEmployeeLink";
-                cmd.CommandText = strSQL;
-
-                //Populate the procedure parameters
-                clsDDNestSubmissionEmployeeLinkParameter.SetParameter(ref cmd, vdrNestSubmissionEmployeeLink, clsEnum.enmSQLOperation.Update);
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call stored procedure that updates the row
-                intNoOfRows = cmd.ExecuteNonQuery();
-
-                //Check that we updated a record
-                if (intNoOfRows == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't update a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spUpdateNestSubmissionEmployeeLink";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the procedure parameters
+                    clsDDNestSubmissionEmployeeLinkParameter.SetParameter(ref cmd, vdrNestSubmissionEmployeeLink, clsEnum.enmSQLOperation.Update);
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call stored procedure that updates the row
+                    intNoOfRows = cmd.ExecuteNonQuery();
+
+                    //Check that we updated a record
+                    if (intNoOfRows == 0)
+                    {
+                        //We didn't update a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLE)
             {
@@ -514,36 +520,37 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForNestSubmissionEmployeeLinkByNestTransaction";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure and populate the datatable
-                rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
-
-                //Check that we found a record
-                if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForNestSubmissionEmployeeLinkByNestTransaction";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure and populate the datatable
+                    rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
+
+                    //Check that we found a record
+                    if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -576,36 +583,37 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spSelectByFKForNestSubmissionEmployeeLinkByEmployee";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure and populate the datatable
-                rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
-
-                //Check that we found a record
-                if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spSelectByFKForNestSubmissionEmployeeLinkByEmployee";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure and populate the datatable
+                    rdtNestSubmissionEmployeeLink.Load(cmd.ExecuteReader());
+
+                    //Check that we found a record
+                    if (rdtNestSubmissionEmployeeLink.Rows.Count == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -640,36 +648,37 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForNestSubmissionEmployeeLinkByNestTransaction";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure to delete the record
-                intNoOfRows = cmd.ExecuteNonQuery();
-
-                //Check that we deleted a record
-                if (intNoOfRows == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForNestSubmissionEmployeeLinkByNestTransaction";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure to delete the record
+                    intNoOfRows = cmd.ExecuteNonQuery();
+
+                    //Check that we deleted a record
+                    if (intNoOfRows == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
@@ -703,36 +712,37 @@ namespace DORVAVO
                 blnSuccess = vcls.GetConnectionString(ref strDBConnection);
 
                 //Create new database connection object
-                SqlConnection cnn = new SqlConnection(strDBConnection);
-
-                //Create new command for stored procedure
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strSQL = "spDeleteByFKForNestSubmissionEmployeeLinkByEmployee";
-                cmd.CommandText = strSQL;
-
-                //Populate the Stored Procedure parameter
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-
-
-                //Add command to connection object
-                cmd.Connection = cnn;
-
-                //Open connection
-                cnn.Open();
-
-                //Call the stored procedure to delete the record
-                intNoOfRows = cmd.ExecuteNonQuery();
-
-                //Check that we deleted a record
-                if (intNoOfRows == 0)
+                using (SqlConnection cnn = new SqlConnection(strDBConnection))
                 {
-                    //We didn't find a record - set failure flag
-                    blnSuccess = false;
-                }
+                    //Create new command for stored procedure
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strSQL = "spDeleteByFKForNestSubmissionEmployeeLinkByEmployee";
+                    cmd.CommandText = strSQL;
 
-                //Close connection
-                cnn.Close();
+                    //Populate the Stored Procedure parameter
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+
+
+                    //Add command to connection object
+                    cmd.Connection = cnn;
+
+                    //Open connection
+                    cnn.Open();
+
+                    //Call the stored procedure to delete the record
+                    intNoOfRows = cmd.ExecuteNonQuery();
+
+                    //Check that we deleted a record
+                    if (intNoOfRows == 0)
+                    {
+                        //We didn't find a record - set failure flag
+                        blnSuccess = false;
+                    }
+
+                    //Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException sqlSQLException)
             {
