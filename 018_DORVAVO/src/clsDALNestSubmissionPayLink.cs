@@ -35,14 +35,20 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 				
                 sqlConn.Open();
-                // The reader is consumed by Load before the connection is closed below.
-                rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
-                // Finding no row is reported as false, not as an exception.
-                if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // The reader is consumed by Load before the connection is closed below.
+                    rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
+                    // Finding no row is reported as false, not as an exception.
+                    if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -123,14 +129,20 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                intCntRowsAffected = sqlCmd.ExecuteNonQuery();
-                // ExecuteNonQuery returns -1 when the procedure runs with NOCOUNT on. In that case
-                // this check does not trip and true is returned even if nothing was removed.
-                if (intCntRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intCntRowsAffected = sqlCmd.ExecuteNonQuery();
+                    // ExecuteNonQuery returns -1 when the procedure runs with NOCOUNT on. In that case
+                    // this check does not trip and true is returned even if nothing was removed.
+                    if (intCntRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -214,12 +226,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                // The procedure must return the new key as an int in the first column of its first
-                // row. If it returns no row, the cast throws NullReferenceException. If it returns
-                // NULL or another type, the cast throws InvalidCastException. Either exception is
-                // rethrown below.
-                rintPKRowJustInserted = (int)sqlCmd.ExecuteScalar();
-                sqlConn.Close();
+                try
+                {
+                    // The procedure must return the new key as an int in the first column of its first
+                    // row. If it returns no row, the cast throws NullReferenceException. If it returns
+                    // NULL or another type, the cast throws InvalidCastException. Either exception is
+                    // rethrown below.
+                    rintPKRowJustInserted = (int)sqlCmd.ExecuteScalar();
+                }
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -291,12 +309,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                intCntRowsAffected = (int)sqlCmd.ExecuteNonQuery();
-                if (intCntRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intCntRowsAffected = (int)sqlCmd.ExecuteNonQuery();
+                    if (intCntRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -501,12 +525,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                intCntRowsAffected = sqlCmd.ExecuteNonQuery();
-                if (intCntRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intCntRowsAffected = sqlCmd.ExecuteNonQuery();
+                    if (intCntRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
