@@ -34,7 +34,8 @@ namespace DORVAVO
                 blnFoundFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -70,6 +71,7 @@ namespace DORVAVO
 
                 // Reached only when the load did not throw.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -109,7 +111,8 @@ namespace DORVAVO
                 blnFoundFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -141,6 +144,7 @@ namespace DORVAVO
 
                 // Skipped when an exception is thrown.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -181,7 +185,8 @@ namespace DORVAVO
                 blnSuccessFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -215,6 +220,7 @@ namespace DORVAVO
 
                 // Reached only on success.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -258,7 +264,8 @@ namespace DORVAVO
                 blnSuccessFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -289,6 +296,7 @@ namespace DORVAVO
                 
                 // Reached only on success.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -332,7 +340,8 @@ namespace DORVAVO
                 blnSuccessFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
 
@@ -360,6 +369,7 @@ namespace DORVAVO
 
                 // Closed only after the key has been read.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -459,7 +469,8 @@ namespace DORVAVO
                 blnSuccessFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -493,6 +504,7 @@ namespace DORVAVO
 
                 // Reached only on success.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -594,7 +606,8 @@ namespace DORVAVO
                 blnFoundFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -629,6 +642,7 @@ namespace DORVAVO
 
                 // Reached only on success.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -669,7 +683,8 @@ namespace DORVAVO
                 blnSuccessFlag = objConnection.GetConnectionString(ref strConn);
 
                 // Dimension and instantiate a connection object
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
 
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
@@ -703,6 +718,7 @@ namespace DORVAVO
 
                 // Reached only on success.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
