@@ -39,9 +39,9 @@ namespace DORVAVO
 				}
 				if (vdrNotifications.IsNull("datIssueDate"))
 				{
-					// A DateTime parameter is given an empty string here, so the value only gets
-					// converted when the command runs, not when it is added.
-					rcmd.Parameters.Add("@datIssueDate", SqlDbType.DateTime).Value = "";
+					// A DateTime parameter cannot take an empty string, so the default date
+					// is sent, as for every other null date column.
+					rcmd.Parameters.Add("@datIssueDate", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 				}
 				else
 				{
@@ -49,7 +49,7 @@ namespace DORVAVO
 				}
 				if (vdrNotifications.IsNull("datReceivedDate"))
 				{
-					rcmd.Parameters.Add("@datReceivedDate", SqlDbType.DateTime).Value = "";
+					rcmd.Parameters.Add("@datReceivedDate", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 				}
 				else
 				{
@@ -162,7 +162,7 @@ namespace DORVAVO
 				}
 				if (vdrNotifications.IsNull("datDateDue"))
 				{
-					rcmd.Parameters.Add("@datDateDue", SqlDbType.DateTime).Value = "";
+					rcmd.Parameters.Add("@datDateDue", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 				}
 				else
 				{
