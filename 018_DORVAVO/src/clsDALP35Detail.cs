@@ -32,7 +32,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
@@ -58,6 +59,7 @@ namespace DORVAVO
 
                 //Close connection
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -90,7 +92,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdSelect = new SqlCommand();
                 //Stored procedure
@@ -113,6 +116,7 @@ namespace DORVAVO
 
                 //Close
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -147,7 +151,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdDelete = new SqlCommand();
                 //Stored procedure
@@ -172,6 +177,7 @@ namespace DORVAVO
 
                 //Close
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -205,7 +211,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdDelete = new SqlCommand();
                 //Stored procedure
@@ -225,6 +232,7 @@ namespace DORVAVO
 
                 //Close
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -258,7 +266,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
 
                 //Define the command object
                 SqlCommand cmdInsert = new SqlCommand();
@@ -279,6 +288,7 @@ namespace DORVAVO
                 // row. A null or a different type makes this cast throw.
                 rintPKRowJustInserted = (int)cmdInsert.ExecuteScalar();//Get back the pk value of the row with the insert
                 conn.Close();
+                }
 
             }
             catch (SqlException exc)
@@ -367,7 +377,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
 
                 //Define the command object
                 SqlCommand cmdUpdate = new SqlCommand();
@@ -391,6 +402,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -472,7 +484,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdSelect = new SqlCommand();
                 //Stored procedure
@@ -498,6 +511,7 @@ namespace DORVAVO
 
                 //Close
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -532,7 +546,8 @@ namespace DORVAVO
                 blnSuccess = clsConnnectionObject.GetConnectionString(ref strConnection);
 
                 //Open the connection
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 //Define the command object
                 SqlCommand cmdDelete = new SqlCommand();
                 cmdDelete.CommandType = CommandType.StoredProcedure;
@@ -554,6 +569,7 @@ namespace DORVAVO
 
                 //Close
                 conn.Close();
+                }
             }
             catch (SqlException exc)
             {
