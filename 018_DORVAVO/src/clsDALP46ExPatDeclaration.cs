@@ -39,15 +39,21 @@ namespace DORVAVO
 
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                // Load adds the rows to whatever the table already holds.
-                rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
-                // The count covers the whole table, not just the rows read now. A table that
-                // already had rows reports true even if no row matched.
-                if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // Load adds the rows to whatever the table already holds.
+                    rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
+                    // The count covers the whole table, not just the rows read now. A table that
+                    // already had rows reports true even if no row matched.
+                    if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -83,12 +89,18 @@ namespace DORVAVO
                 objSQLCmd.CommandText = strSQLCmd;
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
-                if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
+                    if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -127,14 +139,20 @@ namespace DORVAVO
                 objSQLCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                // ExecuteNonQuery returns -1 when the procedure runs with NOCOUNT on. That value
-                // is not 0, so it counts as success.
-                intRowAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    // ExecuteNonQuery returns -1 when the procedure runs with NOCOUNT on. That value
+                    // is not 0, so it counts as success.
+                    intRowAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -170,12 +188,18 @@ namespace DORVAVO
                 objSQLCmd.CommandText = strSQLCmd;
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                intRowAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -215,10 +239,16 @@ namespace DORVAVO
                 objSQLParameter.SetParameter(ref objSQLCmd, vdrP46ExPatDeclaration, clsEnum.enmSQLOperation.Insert);
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                // The cast unboxes to int. It throws if the procedure returns null, no row, or a
-                // different numeric type such as decimal.
-                rintPKRowJustInserted = (int)objSQLCmd.ExecuteScalar();
-                objSQLCnn.Close();
+                try
+                {
+                    // The cast unboxes to int. It throws if the procedure returns null, no row, or a
+                    // different numeric type such as decimal.
+                    rintPKRowJustInserted = (int)objSQLCmd.ExecuteScalar();
+                }
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -293,12 +323,18 @@ namespace DORVAVO
                 objSQLParameter.SetParameter(ref objSQLCmd, vdrP46ExPatDeclaration, clsEnum.enmSQLOperation.Update);
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                intRowAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -379,12 +415,18 @@ namespace DORVAVO
 
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
-                if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtP46ExPatDeclaration.Load(objSQLCmd.ExecuteReader());
+                    if (rdtP46ExPatDeclaration.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
@@ -422,12 +464,18 @@ namespace DORVAVO
                 objSQLCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 objSQLCmd.Connection = objSQLCnn;
                 objSQLCnn.Open();
-                intRowAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intRowAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                objSQLCnn.Close();
+                finally
+                {
+                    objSQLCnn.Close();
+                }
             }
             catch (SqlException objSQLE)
             {
