@@ -42,6 +42,8 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 				// Load appends to rows already in the table, so a table passed in with rows
 				// returns true here even if the key matched nothing.
 				rdtPapdisTransaction.Load( cmd.ExecuteReader() );
@@ -51,9 +53,13 @@ namespace DORVAVO
 					blnSelectRowSuccessful = false;
 				}
 				
-				// Close is skipped when an exception is thrown above, and the connection is left
-				// for the garbage collector.
-				cnnn.Close();
+				}
+				finally
+				{
+					// Close also runs when an exception is thrown above, so the connection goes
+					// back to the pool.
+					cnnn.Close();
+				}
 			}
 			catch ( SqlException sqlexp ) 
 			{
@@ -98,6 +104,8 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 				rdtPapdisTransaction.Load( cmd.ExecuteReader() );
 
 				if ( rdtPapdisTransaction.Rows.Count == 0 )
@@ -105,7 +113,11 @@ namespace DORVAVO
 					blnSelectRowsSuccessful = false;
 				}				
 				
-				cnnn.Close();
+				}
+				finally
+				{
+					cnnn.Close();
+				}
 
 			}
 			catch ( SqlException sqlexp ) 
@@ -150,6 +162,8 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 				// If the procedure runs with SET NOCOUNT ON, ExecuteNonQuery returns -1, and -1
 				// counts as success here.
 				intRowsAffected = cmd.ExecuteNonQuery();
@@ -159,7 +173,11 @@ namespace DORVAVO
 					blnDeleteRowSuccessful = false;
 				}				
 				
-				cnnn.Close();
+				}
+				finally
+				{
+					cnnn.Close();
+				}
 			}
 			catch ( SqlException sqlexp ) 
 			{
@@ -203,6 +221,8 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 				intRowsAffected = cmd.ExecuteNonQuery();
 
 				if ( intRowsAffected == 0 )
@@ -210,7 +230,11 @@ namespace DORVAVO
 					blnDeleteRowsSuccessful = false;
 				}				
 				
-				cnnn.Close();
+				}
+				finally
+				{
+					cnnn.Close();
+				}
 
 			}
 			catch ( SqlException sqlexp ) 
@@ -260,13 +284,19 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 
 				// The cast needs the procedure's first column of the first row to be an int. A
 				// null result or another numeric type such as decimal throws InvalidCastException
 				// or NullReferenceException.
 				rintPKRowJustInserted = ( int ) cmd.ExecuteScalar();
 				
-				cnnn.Close();
+				}
+				finally
+				{
+					cnnn.Close();
+				}
 			}
 			catch ( SqlException sqlexp ) 
 			{
@@ -356,6 +386,8 @@ namespace DORVAVO
 				cmd.Connection  = cnnn;
 
 				cnnn.Open();
+				try
+				{
 				intRowsAffected = cmd.ExecuteNonQuery();
 
 				if ( intRowsAffected == 0 )
@@ -363,7 +395,11 @@ namespace DORVAVO
 					blnUpdateRowSuccessful = false;
 				}				
 
-				cnnn.Close();
+				}
+				finally
+				{
+					cnnn.Close();
+				}
 			}
 			catch ( SqlException sqlexp ) 
 			{
