@@ -58,7 +58,14 @@ namespace DORVAVO
 				cnn.Open();
 
 				//load the returned rows into the table
-                rdtPartnerDetails.Load(cmd.ExecuteReader());
+				try
+				{
+					rdtPartnerDetails.Load(cmd.ExecuteReader());
+				}
+				finally
+				{
+					cnn.Close();
+				}
                
 				//check for rows if returned
 				if (rdtPartnerDetails.Rows.Count == 0)
@@ -66,8 +73,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-				cnn.Close();
 
 			}
 		
@@ -119,7 +124,14 @@ namespace DORVAVO
 
 				//load the returned rows into the table
 
-                rdtPartnerDetails.Load(cmd.ExecuteReader());
+				try
+				{
+					rdtPartnerDetails.Load(cmd.ExecuteReader());
+				}
+				finally
+				{
+					cnn.Close();
+				}
 			   
 
 				//check for rows if returned
@@ -128,9 +140,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-
-				cnn.Close();
 
 			}
 			catch (SqlException sqlEx)
@@ -189,7 +198,14 @@ namespace DORVAVO
 
 				//set the num rows effected
 
-				intNumRowsEffected = cmd.ExecuteNonQuery();
+				try
+				{
+					intNumRowsEffected = cmd.ExecuteNonQuery();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 
 				//check for rows deleted
 				if (intNumRowsEffected == 0)
@@ -197,8 +213,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-				cnn.Close();
 			}
 			catch (SqlException sqlEx)
 			{
@@ -252,7 +266,14 @@ namespace DORVAVO
 
 				//set the num rows effected
 
-				intNumRowsEffected = cmd.ExecuteNonQuery();
+				try
+				{
+					intNumRowsEffected = cmd.ExecuteNonQuery();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 
 				//check for rows deleted
 				
@@ -261,9 +282,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-				
-				cnn.Close();
 			}
 			catch (SqlException sqlEx)
 			{
@@ -321,8 +339,14 @@ namespace DORVAVO
 
 				//Insert and return the identity field value 
 
-				rintPKRowJustInserted = (int) cmd.ExecuteScalar();
-				cnn.Close();
+				try
+				{
+					rintPKRowJustInserted = (int) cmd.ExecuteScalar();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 			}
 			catch (SqlException sqlEx)
 			{
@@ -423,7 +447,14 @@ namespace DORVAVO
 
 				//set the num rows effected
 
-				intNumRowsEffected = cmd.ExecuteNonQuery();
+				try
+				{
+					intNumRowsEffected = cmd.ExecuteNonQuery();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 
 				//check for rows updated
 				if (intNumRowsEffected == 0)
@@ -431,8 +462,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-				cnn.Close();
 			}
 			catch (SqlException sqlEx)
 			{
@@ -535,7 +564,14 @@ namespace DORVAVO
 				cnn.Open();
 
 				//load the returned rows into the table
-                rdtPartnerDetails.Load(cmd.ExecuteReader());
+				try
+				{
+					rdtPartnerDetails.Load(cmd.ExecuteReader());
+				}
+				finally
+				{
+					cnn.Close();
+				}
 
 				//check for rows if returned
 				if (rdtPartnerDetails.Rows.Count == 0)
@@ -543,9 +579,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-
-				cnn.Close();
 
 			}
 			catch (SqlException sqlEx)
@@ -602,7 +635,14 @@ namespace DORVAVO
 				cnn.Open();
 
 				//set the num rows effected
-				intNumRowsEffected = cmd.ExecuteNonQuery();
+				try
+				{
+					intNumRowsEffected = cmd.ExecuteNonQuery();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 
 				//check for rows deleted
 				
@@ -611,9 +651,6 @@ namespace DORVAVO
 					flag = false;
 				}
 
-				//close the connection
-				
-				cnn.Close();
 			}
 			catch (SqlException sqlEx)
 			{
