@@ -27,7 +27,8 @@ namespace DORVAVO
                 // The result of reading the connection string is overwritten by the row check
                 // below, so it never decides what is returned.
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spSelect1PayAEO";
@@ -47,9 +48,9 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
 
-                // This close is skipped when the call throws, leaving the connection to be cleaned
-                // up by the garbage collector.
+                // The using block disposes the connection even when the call throws.
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -78,7 +79,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spSelectAllPayAEO";
@@ -94,6 +96,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -122,7 +125,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -140,6 +144,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                     cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -168,7 +173,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -184,6 +190,7 @@ namespace DORVAVO
                 }
                 
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -213,7 +220,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spInsertPayAEO";
@@ -229,6 +237,7 @@ namespace DORVAVO
                 // other type throws on the cast.
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -300,7 +309,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spUpdatePayAEO";
@@ -317,6 +327,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -388,7 +399,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // The procedure name chooses which foreign key @lngFK is matched against; the
@@ -406,6 +418,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -434,7 +447,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spSelectByFKForPayAEOByLUAEO";
@@ -450,6 +464,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -478,7 +493,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spSelectByFKForPayAEOByEmployeeAEO";
@@ -494,6 +510,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -522,7 +539,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spDeleteByFKForPayAEOByPay";
@@ -536,6 +554,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -564,7 +583,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spDeleteByFKForPayAEOByLUAEO";
@@ -578,6 +598,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
@@ -606,7 +627,8 @@ namespace DORVAVO
             {
                 clsConnection oclsConnection = new clsConnection();
                 blnSuccess = oclsConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLCommand = "spDeleteByFKForPayAEOByEmployeeAEO";
@@ -620,6 +642,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException errSQL)
             {
