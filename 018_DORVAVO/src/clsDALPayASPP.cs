@@ -34,7 +34,8 @@ namespace DORVAVO
                 // The lookup's result is kept, but the connection is still built and opened, so a
                 // bad string fails at Open.
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelect1PayASPP";
@@ -46,8 +47,7 @@ namespace DORVAVO
 
                 //add them to the command object
                 cmdDB.Connection = cnnDB;
-                // The connection is not disposed; if Load throws, Close is skipped and the
-                // connection is left open.
+                // The connection is disposed when the using block exits, even if Load throws.
                 cnnDB.Open();
                 //Load the DataTable
                 rdtPayASPP.Load(cmdDB.ExecuteReader());
@@ -57,6 +57,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -93,7 +94,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelectAllPayASPP";
@@ -111,6 +113,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -147,7 +150,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -164,6 +168,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -194,7 +199,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -210,6 +216,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -247,7 +254,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -261,6 +269,7 @@ namespace DORVAVO
                 //run the scalar, return value is the PK of the inserted Record
                 rintPKRowJustInserted = (int)cmdDB.ExecuteScalar();
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -347,7 +356,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -366,6 +376,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -453,7 +464,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelectByFKForPayASPPByPay";
@@ -475,6 +487,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -511,7 +524,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -531,6 +545,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
