@@ -85,12 +85,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
-                if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
+                    if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -180,12 +186,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                intCntRowsAffected = sqlCmd.ExecuteNonQuery();
-                if (intCntRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intCntRowsAffected = sqlCmd.ExecuteNonQuery();
+                    if (intCntRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -399,12 +411,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 				
                 sqlConn.Open();
-                rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
-                if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
+                    if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -440,12 +458,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 				
                 sqlConn.Open();
-                rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
-                if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    rdtNestSubmissionPayLink.Load(sqlCmd.ExecuteReader());
+                    if (rdtNestSubmissionPayLink.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
@@ -483,12 +507,18 @@ namespace DORVAVO
                 sqlCmd.Connection = sqlConn;
 
                 sqlConn.Open();
-                intCntRowsAffected = sqlCmd.ExecuteNonQuery();
-                if (intCntRowsAffected == 0)
+                try
                 {
-                    blnSuccess = false;
+                    intCntRowsAffected = sqlCmd.ExecuteNonQuery();
+                    if (intCntRowsAffected == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                sqlConn.Close();
+                finally
+                {
+                    sqlConn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLexc)
             {
