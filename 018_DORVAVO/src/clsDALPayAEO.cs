@@ -670,7 +670,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnRowFound = objConnection.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.CommandText = "spSelectByEnumForPayAEOByAEO";
@@ -683,6 +684,7 @@ namespace DORVAVO
                     blnRowFound = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException err)
             {
