@@ -31,7 +31,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -58,8 +59,9 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 // Close is reached only on success. When an exception is thrown above, the
-                // connection is left for the garbage collector.
+                // using block closes the connection.
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -95,7 +97,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -116,6 +119,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -149,7 +153,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -173,6 +178,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -204,7 +210,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -224,6 +231,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -256,7 +264,8 @@ public class clsDALPayCarBenefitInKind
                     clsConnection objclsConnection = new clsConnection();
                     blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                    System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                    using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                    {
 
                     System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -275,10 +284,11 @@ public class clsDALPayCarBenefitInKind
 
                     // The cast throws InvalidCastException if the procedure returns a decimal (as
                     // SCOPE_IDENTITY does) or null. The exception then leaves through the general
-                    // catch with the connection still open.
+                    // catch once the using block has closed the connection.
                     rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
                     cnn.Close();
+                    }
                 }
 
                 
@@ -358,7 +368,8 @@ public class clsDALPayCarBenefitInKind
                     clsConnection objclsConnection = new clsConnection();
                     blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                    System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                    using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                    {
 
                     System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -381,6 +392,7 @@ public class clsDALPayCarBenefitInKind
                         blnSuccessfull = false;
                     }
                     cnn.Close();
+                    }
                 }
 
                 
@@ -464,7 +476,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -487,6 +500,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -631,7 +645,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -653,6 +668,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
