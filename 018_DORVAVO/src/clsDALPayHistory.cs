@@ -36,14 +36,17 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                // DataTable.Load adds to the rows already in the table, and replaces rows whose
-                // primary key matches. The count check below therefore counts earlier rows too: a
-                // table that arrives filled returns true even when the procedure finds nothing.
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    // DataTable.Load adds to the rows already in the table, and replaces rows whose
+                    // primary key matches. The count check below therefore counts earlier rows too: a
+                    // table that arrives filled returns true even when the procedure finds nothing.
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -83,11 +86,14 @@ namespace DORVAVO
                 // included, is passed to the procedure.
                 cmd.Parameters.Add("@dtmStartDate", System.Data.SqlDbType.DateTime).Value = vdtmStartDate;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException)
             {
@@ -131,13 +137,16 @@ namespace DORVAVO
                 // 37.6f arrives as about 37.599998.
                 cmd.Parameters.Add("@dblStdHours", System.Data.SqlDbType.Float).Value = dblStdHours;
                 cmd.Connection = cnn;
-                cnn.Open();
-                // ExecuteNonQuery returns -1 when the procedure runs with SET NOCOUNT ON. -1 is
-                // not zero, so that case reports success.
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    // ExecuteNonQuery returns -1 when the procedure runs with SET NOCOUNT ON. -1 is
+                    // not zero, so that case reports success.
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -250,11 +259,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -332,13 +344,16 @@ namespace DORVAVO
                 // insert. No parameters are added here.
                 objDALPayHistoryParameter.SetParameter(ref cmd, vdrPayHistory, clsEnum.enmSQLOperation.Insert);
                 cmd.Connection = cnn;
-                cnn.Open();
-                // The procedure must return the new key as an int in the first column of the first
-                // row. A null result throws NullReferenceException, and DBNull or any other type
-                // throws InvalidCastException. Either way rintPKRowJustInserted keeps its old
-                // value.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    // The procedure must return the new key as an int in the first column of the first
+                    // row. A null result throws NullReferenceException, and DBNull or any other type
+                    // throws InvalidCastException. Either way rintPKRowJustInserted keeps its old
+                    // value.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -416,13 +431,16 @@ namespace DORVAVO
                 objDALPayHistoryParameter.SetParameter(ref cmd, vdrPayHistory, clsEnum.enmSQLOperation.Update);
 
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                // Zero rows affected means no row matched the parameters, and that gives false.
-                // With NOCOUNT on, the -1 returned reads as success.
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    // Zero rows affected means no row matched the parameters, and that gives false.
+                    // With NOCOUNT on, the -1 returned reads as success.
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
