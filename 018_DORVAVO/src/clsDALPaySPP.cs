@@ -41,6 +41,8 @@ namespace DORVAVO
         cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
         cmd.Connection = cnn;  // assign the connection to the command             
 
+        try
+        {
         cnn.Open(); // open the connection
         // DataTable.Load adds to whatever rows the caller's table already holds rather than
         // replacing them. With a primary key on the table, matching rows are merged.
@@ -51,8 +53,11 @@ namespace DORVAVO
         {
           blnFound = false;
         }
-
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -95,6 +100,8 @@ namespace DORVAVO
         cmd.CommandText = strSQLMsg; // assign the SQL Server stored procedure name
         cmd.Connection = cnn;  // assign the connection to the command             
 
+        try
+        {
         cnn.Open(); // open the connection
         // Every row returned by the procedure is loaded into the caller's table, added to any rows
         // it already had.
@@ -105,8 +112,11 @@ namespace DORVAVO
         {
           blnFound = false;
         }
-
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -154,6 +164,8 @@ namespace DORVAVO
         cmd.Connection = cnn; // assign the connection to the command            
 
         // execute
+        try
+        {
         cnn.Open(); // open the connection
         // ExecuteNonQuery gives the affected-row count. A key that matches nothing yields 0 and a
         // false return, not an exception.
@@ -164,8 +176,11 @@ namespace DORVAVO
         {
           blnAns = false;
         }
-
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -207,6 +222,8 @@ namespace DORVAVO
         cmd.Connection = cnn; // assign the connection to the command            
 
         // execute
+        try
+        {
         cnn.Open(); // open the connection
         // An already empty table affects 0 rows, so this returns false even though nothing went
         // wrong.
@@ -217,7 +234,11 @@ namespace DORVAVO
           blnAns = false;
         }
 
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -269,13 +290,18 @@ namespace DORVAVO
         cmd.Connection = cnn;  // assign the connection to the command            
 
         // execute
+        try
+        {
         cnn.Open(); // open the connection
 
         // The procedure must return the new key as an int in the first column of the first row. A
         // null or non-int result makes this cast throw.
         rintPKRowJustInserted = (int)(cmd.ExecuteScalar());
-
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -369,6 +395,8 @@ namespace DORVAVO
         cmd.Connection = cnn; // assign the connection to the command            
 
         // execute
+        try
+        {
         cnn.Open(); // open the connection
         // A row whose key no longer exists affects 0 rows and returns false rather than throwing.
         intErrorReturn = cmd.ExecuteNonQuery(); // execute the command        
@@ -378,7 +406,11 @@ namespace DORVAVO
           blnAns = false;
         }
 
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -473,6 +505,8 @@ namespace DORVAVO
         cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
         cmd.Connection = cnn;  // assign the connection to the command             
 
+        try
+        {
         cnn.Open(); // open the connection
         rdtPaySPP.Load(cmd.ExecuteReader()); // execute the command, to load the class
 
@@ -481,8 +515,11 @@ namespace DORVAVO
         {
           blnFound = false;
         }
-
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
@@ -530,6 +567,8 @@ namespace DORVAVO
         cmd.Connection = cnn; // assign the connection to the command            
 
         // execute
+        try
+        {
         cnn.Open(); // open the connection
         // The count may cover several rows. Only zero is treated as failure.
         intErrorReturn = cmd.ExecuteNonQuery(); // execute the command        
@@ -539,7 +578,11 @@ namespace DORVAVO
           blnAns = false;
         }
 
-        cnn.Close(); // close the connection
+        }
+        finally
+        {
+          cnn.Close(); // close the connection
+        }
 
       }
       catch (SqlException sex)
