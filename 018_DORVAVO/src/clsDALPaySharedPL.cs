@@ -44,20 +44,25 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and select
-                cnn.Open();
-
-                // Load adds the rows to whatever rdtPaySharedPL already holds, and merges by
-                // primary key if the table defines one. Pass an empty table if the count check
-                // below should reflect this query alone.
-                rdtPaySharedPL.Load(cmmd.ExecuteReader());
-                // This checks the whole table, not just the rows loaded now. A table that arrives
-                // with 3 rows reports success even if the procedure returns none.
-                if (rdtPaySharedPL.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    cnn.Open();
+
+                    // Load adds the rows to whatever rdtPaySharedPL already holds, and merges by
+                    // primary key if the table defines one. Pass an empty table if the count check
+                    // below should reflect this query alone.
+                    rdtPaySharedPL.Load(cmmd.ExecuteReader());
+                    // This checks the whole table, not just the rows loaded now. A table that arrives
+                    // with 3 rows reports success even if the procedure returns none.
+                    if (rdtPaySharedPL.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -96,15 +101,20 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and select
-                cnn.Open();
-
-                rdtPaySharedPL.Load(cmmd.ExecuteReader());
-                if (rdtPaySharedPL.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    cnn.Open();
 
-                cnn.Close();
+                    rdtPaySharedPL.Load(cmmd.ExecuteReader());
+                    if (rdtPaySharedPL.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -148,17 +158,22 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and delete
-                cnn.Open();
-
-                // ExecuteNonQuery reports rows affected. If the procedure uses SET NOCOUNT ON, it
-                // returns -1 instead, and the zero check below can never fire.
-                intNoOfRecordSaved = cmmd.ExecuteNonQuery();
-                if (intNoOfRecordSaved == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    cnn.Open();
 
-                cnn.Close();
+                    // ExecuteNonQuery reports rows affected. If the procedure uses SET NOCOUNT ON, it
+                    // returns -1 instead, and the zero check below can never fire.
+                    intNoOfRecordSaved = cmmd.ExecuteNonQuery();
+                    if (intNoOfRecordSaved == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -199,16 +214,21 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and delete
-                cnn.Open();
-
-                // Zero affected rows here means the table was already empty.
-                intNoOfRecordSaved = cmmd.ExecuteNonQuery();
-                if (intNoOfRecordSaved == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    cnn.Open();
 
-                cnn.Close();
+                    // Zero affected rows here means the table was already empty.
+                    intNoOfRecordSaved = cmmd.ExecuteNonQuery();
+                    if (intNoOfRecordSaved == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -252,12 +272,17 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and insert
-                cnn.Open();
+                try
+                {
+                    cnn.Open();
 
-                // Return new ID
-                rintPKRowJustInserted = (int)cmmd.ExecuteScalar();
-
-                cnn.Close();
+                    // Return new ID
+                    rintPKRowJustInserted = (int)cmmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -345,17 +370,22 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and update
-                cnn.Open();
-
-                // Ties the update's outcome to the affected-row count, so the same SET NOCOUNT
-                // caveat as for deletes applies.
-                intNoOfRecordSaved = cmmd.ExecuteNonQuery();
-                if (intNoOfRecordSaved == 0)
+                try
                 {
-                    blnSuccess = false;
+                    cnn.Open();
+
+                    // Ties the update's outcome to the affected-row count, so the same SET NOCOUNT
+                    // caveat as for deletes applies.
+                    intNoOfRecordSaved = cmmd.ExecuteNonQuery();
+                    if (intNoOfRecordSaved == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -446,15 +476,20 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and select
-                cnn.Open();
-
-                rdtPaySharedPL.Load(cmmd.ExecuteReader());
-                if (rdtPaySharedPL.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    cnn.Open();
+
+                    rdtPaySharedPL.Load(cmmd.ExecuteReader());
+                    if (rdtPaySharedPL.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -497,15 +532,20 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and select
-                cnn.Open();
-
-                rdtPaySharedPL.Load(cmmd.ExecuteReader());
-                if (rdtPaySharedPL.Rows.Count == 0)
+                try
                 {
-                    blnSuccess = false;
+                    cnn.Open();
+
+                    rdtPaySharedPL.Load(cmmd.ExecuteReader());
+                    if (rdtPaySharedPL.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
                 }
-                
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -549,16 +589,21 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and delete
-                cnn.Open();
-
-                // Affected rows may be more than 1 here, since one payment can own many rows.
-                intNoOfRecordSaved = cmmd.ExecuteNonQuery();
-                if (intNoOfRecordSaved == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    cnn.Open();
 
-                cnn.Close();
+                    // Affected rows may be more than 1 here, since one payment can own many rows.
+                    intNoOfRecordSaved = cmmd.ExecuteNonQuery();
+                    if (intNoOfRecordSaved == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -602,15 +647,20 @@ namespace DORVAVO
                 cmmd.Connection = cnn;
 
                 // open and delete
-                cnn.Open();
-
-                intNoOfRecordSaved = cmmd.ExecuteNonQuery();
-                if (intNoOfRecordSaved == 0)
+                try
                 {
-                    blnSuccess = false;
-                }
+                    cnn.Open();
 
-                cnn.Close();
+                    intNoOfRecordSaved = cmmd.ExecuteNonQuery();
+                    if (intNoOfRecordSaved == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
