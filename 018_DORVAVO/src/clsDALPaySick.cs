@@ -44,7 +44,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
 		    cmmd.CommandType = CommandType.StoredProcedure;
@@ -68,6 +69,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -101,7 +103,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -121,6 +124,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -152,7 +156,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -172,6 +177,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -204,7 +210,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -220,6 +227,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -252,7 +260,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection.
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -268,6 +277,7 @@ namespace DORVAVO
         // null or decimal result throws and leaves rintPKRowJustInserted unchanged.
         rintPKRowJustInserted = (int)cmmd.ExecuteScalar();
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -347,7 +357,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection.
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -365,6 +376,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -442,7 +454,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -463,6 +476,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
@@ -495,7 +509,8 @@ namespace DORVAVO
         blnFound = clsConnection.GetConnectionString(ref strHrsDBConString);
 
         //Open connection
-        SqlConnection cnn = new SqlConnection(strHrsDBConString);
+        using (SqlConnection cnn = new SqlConnection(strHrsDBConString))
+        {
 
         SqlCommand cmmd = new SqlCommand();
         cmmd.CommandType = CommandType.StoredProcedure;
@@ -513,6 +528,7 @@ namespace DORVAVO
           blnFound = false;
         }
         cnn.Close();
+        }
         
       }
       catch (SqlException sex)
