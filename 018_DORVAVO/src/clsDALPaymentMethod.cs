@@ -42,6 +42,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spSelect1PaymentMethod";
 
@@ -69,9 +71,12 @@ namespace DORVAVO
                     blnFoundFlag = false;
                 }
 
-                // This runs only on the success path. An exception skips it and leaves the
-                // connection to be reclaimed later.
-                cnn.Close();
+                }
+                finally
+                {
+                    // This runs on the success path and when an exception occurs.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -125,6 +130,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spSelectAllPaymentMethod";
 
@@ -148,8 +155,12 @@ namespace DORVAVO
                     blnFoundFlag = false;
                 }
 
-                // This is reached only when no exception occurred.
-                cnn.Close();
+                }
+                finally
+                {
+                    // This is reached whether or not an exception occurred.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -200,6 +211,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spDelete1PaymentMethod";
 
@@ -224,8 +237,12 @@ namespace DORVAVO
                     blnSuccessFlag = false;
                 }
 
-                // This is skipped when the command throws.
-                cnn.Close();
+                }
+                finally
+                {
+                    // This also runs when the command throws.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -275,6 +292,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spDeleteAllPaymentMethod";
 
@@ -296,8 +315,12 @@ namespace DORVAVO
                     blnSuccessFlag = false;
                 }
                 
-                // Reached only when the delete did not throw.
-                cnn.Close();
+                }
+                finally
+                {
+                    // Reached whether or not the delete threw.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -342,6 +365,8 @@ namespace DORVAVO
 
                 // Dimension and instantiate a connection object
                 SqlConnection cnn = new SqlConnection(strConn);
+                try
+                {
                 // Dimension and instantiate a command object
                 SqlCommand cmd = new SqlCommand();
 
@@ -367,8 +392,12 @@ namespace DORVAVO
                 // Execute the non-query command
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                // The connection is closed only after the new key has been read.
-                cnn.Close();
+                }
+                finally
+                {
+                    // The connection is closed after the new key has been read or the insert fails.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -494,6 +523,8 @@ namespace DORVAVO
 
                 // Open the connection
                 cnn.Open();
+                try
+                {
                 // Execute the non-query command
                 intRowsAffected = cmd.ExecuteNonQuery();
                 // Zero means no row has that key. A suppressed row count (-1) still counts as
@@ -504,8 +535,12 @@ namespace DORVAVO
                     blnSuccessFlag = false;
                 }
 
-                // This is skipped when the command throws.
-                cnn.Close();
+                }
+                finally
+                {
+                    // This also runs when the command throws.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -618,6 +653,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spSelectByFKForPaymentMethodByInvoice";
 
@@ -644,8 +681,12 @@ namespace DORVAVO
                     blnFoundFlag = false;
                 }
 
-                // Reached only when the load did not throw.
-                cnn.Close();
+                }
+                finally
+                {
+                    // Reached whether or not the load threw.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -692,6 +733,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spSelectByEnumForPaymentMethodByPaymentMethod";
 
@@ -717,8 +760,12 @@ namespace DORVAVO
                     blnFoundFlag = false;
                 }
 
-                // Skipped when an exception is thrown.
-                cnn.Close();
+                }
+                finally
+                {
+                    // Also runs when an exception is thrown.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -770,6 +817,8 @@ namespace DORVAVO
                 // Set the command object type
                 cmd.CommandType = CommandType.StoredProcedure;
 
+                try
+                {
                 // Place value in strSQL
                 strSQL = "spDeleteByFKForPaymentMethodByInvoice";
 
@@ -796,8 +845,12 @@ namespace DORVAVO
                     blnSuccessFlag = false;
                 }
 
-                // Reached only on success.
-                cnn.Close();
+                }
+                finally
+                {
+                    // Reached on success and on failure.
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
