@@ -50,16 +50,22 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                // DataTable.Load merges into whatever rdtPensionFund already holds, matching rows
-                // by primary key. Rows from an earlier call therefore stay and are counted by the
-                // check below. Pass an empty table when the result must reflect this query alone.
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    // DataTable.Load merges into whatever rdtPensionFund already holds, matching rows
+                    // by primary key. Rows from an earlier call therefore stay and are counted by the
+                    // check below. Pass an empty table when the result must reflect this query alone.
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
