@@ -48,18 +48,22 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // Load adds to rows already in the table, so pass an empty table if the
-                    // true/false result should reflect this query alone.
-                    rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPensionPaymentDue.Rows.Count == 0)
+                    try
                     {
-                         value = false;
+                         // Load adds to rows already in the table, so pass an empty table if the
+                         // true/false result should reflect this query alone.
+                         rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
+
+                         if (rdtPensionPaymentDue.Rows.Count == 0)
+                         {
+                              value = false;
+                         }
                     }
-                   
-                    // Only reached on success; any exception above skips it, leaving the
-                    // connection to be released later.
-                    thisConnection.Close();
+                    finally
+                    {
+                         // Runs on success and on error, so the connection is always released.
+                         thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -107,14 +111,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPensionPaymentDue.Rows.Count == 0)
+                    try
                     {
-                         value = false;
+                         rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
+
+                         if (rdtPensionPaymentDue.Rows.Count == 0)
+                         {
+                              value = false;
+                         }
                     }
-                   
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -167,16 +176,21 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    // Depends on the procedure reporting row counts; with NOCOUNT ON the result is
-                    // -1 and this returns true even when nothing was deleted.
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         // Depends on the procedure reporting row counts; with NOCOUNT ON the result is
+                         // -1 and this returns true even when nothing was deleted.
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -226,14 +240,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -287,11 +306,16 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // Expects an int in the first column of the first row; a null or non-int
-                    // result throws rather than returning false.
-                    rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
-
-                    thisConnection.Close();
+                    try
+                    {
+                         // Expects an int in the first column of the first row; a null or non-int
+                         // result throws rather than returning false.
+                         rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -391,14 +415,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
+
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
                     }
-                    
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -497,14 +526,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPensionPaymentDue.Rows.Count == 0)
+                    try
                     {
-                         value = false;
+                         rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
+
+                         if (rdtPensionPaymentDue.Rows.Count == 0)
+                         {
+                              value = false;
+                         }
                     }
-                   
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -552,16 +586,21 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // Rows already in the table are kept, so loading by group and then by
-                    // beneficiary into one table gives the union of both, duplicates included.
-                    rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPensionPaymentDue.Rows.Count == 0)
+                    try
                     {
-                         value = false;
+                         // Rows already in the table are kept, so loading by group and then by
+                         // beneficiary into one table gives the union of both, duplicates included.
+                         rdtPensionPaymentDue.Load(thisCommand.ExecuteReader());
+
+                         if (rdtPensionPaymentDue.Rows.Count == 0)
+                         {
+                              value = false;
+                         }
                     }
-                   
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -613,14 +652,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -670,16 +714,21 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // Runs on its own connection with no transaction, so it cannot be rolled back
-                    // together with other changes.
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         // Runs on its own connection with no transaction, so it cannot be rolled back
+                         // together with other changes.
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
