@@ -47,6 +47,8 @@
                 Cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
  
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 // Load merges the returned rows into whatever table the caller passed. It does not
                 // clear the table first, so rows already in it remain.
@@ -60,8 +62,9 @@
                 }
  
                 // Close is only reached on success. If an exception is thrown, the connection is
-                // left to pooling and garbage collection.
+                // disposed by the using block.
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -107,6 +110,8 @@
                 Cmd.CommandText = strStoredProcName;
  
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 // This fills the caller's table with every row and appends them to any rows
                 // already there.
@@ -119,6 +124,7 @@
                 }
  
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -162,6 +168,8 @@
                 Cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
  
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 // ExecuteNonQuery counts affected rows as reported by the procedure. If the
                 // procedure sets NOCOUNT on, it returns -1, which is not zero and so still counts
@@ -174,6 +182,7 @@
                     blnSuccess = false;
                 }
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -216,6 +225,8 @@
                 Cmd.CommandText = strStoredProcName;
  
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 // Returns false when the table was already empty, although nothing went wrong.
                 lngNoOfRowsAffected = Cmd.ExecuteNonQuery();
@@ -224,6 +235,7 @@
                     blnSuccess = false;
                 }
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -269,12 +281,15 @@
                 clsParam.SetParameter(ref Cmd, vdrPensionSyncSubmissionPayLink, clsEnum.enmSQLOperation.Insert);
 
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 // The direct cast requires the scalar to be a boxed int. A null result or a
                 // different numeric type, such as decimal from SCOPE_IDENTITY, throws
                 // InvalidCastException here.
                 rintPKRowJustInserted = (int)Cmd.ExecuteScalar();
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -366,6 +381,8 @@
                 // must be populated.
                 clsParam.SetParameter(ref Cmd, vdrPensionSyncSubmissionPayLink, clsEnum.enmSQLOperation.Update);
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 lngNoOfRowsAffected = Cmd.ExecuteNonQuery();
                 // Zero affected rows means no row had the key, and this is reported as false
@@ -375,6 +392,7 @@
                     blnSuccess = false;
                 }
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -461,6 +479,8 @@
                 Cmd.CommandText = strStoredProcName;
                 Cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 rdtPensionSyncSubmissionPayLink.Load(Cmd.ExecuteReader());
  
@@ -470,6 +490,7 @@
                 }
  
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -510,6 +531,8 @@
                 Cmd.CommandText = strStoredProcName;
                 Cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 rdtPensionSyncSubmissionPayLink.Load(Cmd.ExecuteReader());
  
@@ -519,6 +542,7 @@
                 }
  
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -560,6 +584,8 @@
                 Cmd.CommandText = strStoredProcName;
                 Cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 lngNoOfRowsAffected = Cmd.ExecuteNonQuery();
                 if (lngNoOfRowsAffected == 0)
@@ -567,6 +593,7 @@
                     blnSuccess = false;
                 }
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
@@ -608,6 +635,8 @@
                 Cmd.CommandText = strStoredProcName;
                 Cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 Cmd.Connection = Conn;
+                using (Conn)
+                {
                 Conn.Open();
                 lngNoOfRowsAffected = Cmd.ExecuteNonQuery();
                 if (lngNoOfRowsAffected == 0)
@@ -615,6 +644,7 @@
                     blnSuccess = false;
                 }
                 Conn.Close();
+                }
             }
             catch (SqlException myException)
             {
