@@ -171,16 +171,21 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    // ExecuteNonQuery reports -1 when the procedure sets NOCOUNT ON, so this check
-                    // only works while the procedure reports row counts.
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         // ExecuteNonQuery reports -1 when the procedure sets NOCOUNT ON, so this check
+                         // only works while the procedure reports row counts.
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -230,14 +235,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -293,12 +303,17 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // The cast needs an int result: a null result or a wider type such as decimal
-                    // throws InvalidCastException or NullReferenceException instead of returning
-                    // false.
-                    rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
-
-                    thisConnection.Close();
+                    try
+                    {
+                         // The cast needs an int result: a null result or a wider type such as decimal
+                         // throws InvalidCastException or NullReferenceException instead of returning
+                         // false.
+                         rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -399,14 +414,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
+
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
                     }
-                    
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -564,14 +584,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
