@@ -42,6 +42,8 @@ namespace DORVAVO
 
                 cmdSelect1Person.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 // DataTable.Load merges into rows already in the table rather than replacing them.
                 // If the caller passes a table that already holds rows, the count check below sees
                 // those too, so the result can be true even when the procedure returned nothing.
@@ -52,7 +54,11 @@ namespace DORVAVO
                 {
                     bRecordFound = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
 
             }
             catch (SqlException SQLExcep)
@@ -93,12 +99,18 @@ namespace DORVAVO
 
                 cmdSelectAllPersons.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 rdtPerson.Load(cmdSelectAllPersons.ExecuteReader());
                 if (rdtPerson.Rows.Count == 0)
                 {
                     bRecordFound = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -138,6 +150,8 @@ namespace DORVAVO
 
                 cmdDelete.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 // ExecuteNonQuery returns -1 when the procedure turns row counting off. That value
                 // is not zero, so such a procedure always yields true here whether or not a row
                 // was removed.
@@ -146,7 +160,11 @@ namespace DORVAVO
                 {
                     bDeleteOK = false;//pessimism came true!
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -184,12 +202,18 @@ namespace DORVAVO
 
                 cmdDelete.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 intRowsAffected = cmdDelete.ExecuteNonQuery();
                 if (intRowsAffected == 0)
                 {
                     bDeleteOK = false;//pessimism came true!
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -230,12 +254,18 @@ namespace DORVAVO
 
                 cmdInsert.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 // The procedure must return the new key as an int in the first column of the first
                 // row. A missing result gives a null, which fails the cast. A key returned as a
                 // decimal fails the cast too, with an InvalidCastException. In either case
                 // rintPKRowJustInserted is left unchanged.
                 rintPKRowJustInserted = (int)cmdInsert.ExecuteScalar();
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -318,12 +348,18 @@ namespace DORVAVO
 
                 cmdUpdate.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 intRowsAffected = cmdUpdate.ExecuteNonQuery();
                 if (intRowsAffected == 0)
                 {
                     bUpdateOK = false;//pessimism came true!
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -409,12 +445,18 @@ namespace DORVAVO
 
                 cmdSelectByFKForPersonByCompany.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 rdtPerson.Load(cmdSelectByFKForPersonByCompany.ExecuteReader());
                 if (rdtPerson.Rows.Count == 0)
                 {
                     bRecordFound = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -642,12 +684,18 @@ namespace DORVAVO
 
                 cmdSearchContactByCompany.Connection = cnn;
                 cnn.Open();
+                try
+                {
                 rdtCompanyContacts.Load(cmdSearchContactByCompany.ExecuteReader());
                 if (rdtCompanyContacts.Rows.Count == 0)
                 {
                     bRecordFound = false;
                 }
-                cnn.Close();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
