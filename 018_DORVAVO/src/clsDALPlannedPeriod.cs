@@ -64,7 +64,8 @@
                     // return, even when the query itself succeeds.
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -86,6 +87,7 @@
                     }
                     // Close is only reached on success; an exception leaves before this line.
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -138,7 +140,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -159,6 +162,7 @@
                         booReturn = false;
                     }
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -210,7 +214,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -233,6 +238,7 @@
                     }
 
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -282,7 +288,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -303,6 +310,7 @@
                     }
 
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -356,7 +364,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -370,11 +379,11 @@
                     lcnn.Open();
 
                     // The procedure must return the new key as an int in the first column of the
-                    // first row. A null or a differently typed value makes the cast throw, and the
-                    // connection is not closed on that path.
+                    // first row. A null or a differently typed value makes the cast throw.
                     rintPKRowJustInserted = (int)cmd.ExecuteScalar(); 
 
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -489,7 +498,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString); 
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -511,6 +521,7 @@
                     }
 
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -605,7 +616,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString);
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -625,6 +637,7 @@
                         booReturn = false;
                     }
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
@@ -655,7 +668,8 @@
                     clsConnection objConnection = new clsConnection();
                     booReturn = objConnection.GetConnectionString(ref strConnectionString);
 
-                    SqlConnection lcnn = new SqlConnection(strConnectionString);
+                    using (SqlConnection lcnn = new SqlConnection(strConnectionString))
+                    {
 
                     SqlCommand cmd = new SqlCommand();
                     cmd.CommandType = CommandType.StoredProcedure;
@@ -674,6 +688,7 @@
                     }
 
                     lcnn.Close();
+                    }
 
                 }
                 catch (SqlException odbE)
