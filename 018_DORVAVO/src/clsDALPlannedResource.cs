@@ -55,20 +55,23 @@ namespace DORVAVO
                 objSQLCommand.Connection = objConnection;
 
                 // now open the database connection with the Stored Procedure we have just created with this command
-                objConnection.Open();
-                // Load merges into whatever the table already holds. A table that arrives with
-                // rows makes the count check below pass even if the procedure found nothing.
-                rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
-
-                // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
-                if (rdtPlannedResource.Rows.Count == 0)
+                using (objConnection)
                 {
-                    // we could provide user feedback here in addition to the boolean
-                    blnIsSuccessful = false;
-                }
+                    objConnection.Open();
+                    // Load merges into whatever the table already holds. A table that arrives with
+                    // rows makes the count check below pass even if the procedure found nothing.
+                    rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
 
-                // the logic has done with what we want so we close the database connection (the connection is what is closed NOT the command or the data)
-                objConnection.Close();
+                    // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
+                    if (rdtPlannedResource.Rows.Count == 0)
+                    {
+                        // we could provide user feedback here in addition to the boolean
+                        blnIsSuccessful = false;
+                    }
+
+                    // the logic has done with what we want so we close the database connection (the connection is what is closed NOT the command or the data)
+                    objConnection.Close();
+                }
             }
             catch (SqlException SqlExc)
             {
@@ -127,19 +130,22 @@ namespace DORVAVO
                 objSQLCommand.Connection = objConnection;
 
                 // now open the database connection with the Stored Procedure we have just created with this command
-                objConnection.Open();
-                // As in SelectRow, existing rows in the table count toward the row check below.
-                rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
-
-                // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
-                if (rdtPlannedResource.Rows.Count == 0)
+                using (objConnection)
                 {
-                    // we could provide user feedback here in addition to the boolean
-                    blnIsSuccessful = false;
-                }
+                    objConnection.Open();
+                    // As in SelectRow, existing rows in the table count toward the row check below.
+                    rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
 
-                // the logic has done with what we want so we close the database connection (the connection is what is closed NOT the command or the data)
-                objConnection.Close();
+                    // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
+                    if (rdtPlannedResource.Rows.Count == 0)
+                    {
+                        // we could provide user feedback here in addition to the boolean
+                        blnIsSuccessful = false;
+                    }
+
+                    // the logic has done with what we want so we close the database connection (the connection is what is closed NOT the command or the data)
+                    objConnection.Close();
+                }
             }
             catch (SqlException SqlExc)
             {
@@ -181,17 +187,20 @@ namespace DORVAVO
                 objSQLCommand.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
-
-                // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
-                intResult = objSQLCommand.ExecuteNonQuery();
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT ON, so -1 still
-                // counts as success here. Only an exact zero is treated as nothing deleted.
-                if (intResult == 0)
+                using (objConnection)
                 {
-                    blnIsSuccessful = false;
+                    objConnection.Open();
+
+                    // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
+                    intResult = objSQLCommand.ExecuteNonQuery();
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT ON, so -1 still
+                    // counts as success here. Only an exact zero is treated as nothing deleted.
+                    if (intResult == 0)
+                    {
+                        blnIsSuccessful = false;
+                    }
+                    objConnection.Close();
                 }
-                objConnection.Close();
             }
             catch (SqlException SqlExc)
             {
@@ -231,17 +240,20 @@ namespace DORVAVO
 
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
-
-                // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
-                intResult = objSQLCommand.ExecuteNonQuery();
-                // Same rule as DeleteRow: zero affected rows is a failure, and -1 from NOCOUNT is
-                // not.
-                if (intResult == 0)
+                using (objConnection)
                 {
-                    blnIsSuccessful = false;
+                    objConnection.Open();
+
+                    // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
+                    intResult = objSQLCommand.ExecuteNonQuery();
+                    // Same rule as DeleteRow: zero affected rows is a failure, and -1 from NOCOUNT is
+                    // not.
+                    if (intResult == 0)
+                    {
+                        blnIsSuccessful = false;
+                    }
+                    objConnection.Close();
                 }
-                objConnection.Close();
             }
             catch (SqlException SqlExc)
             {
@@ -282,15 +294,18 @@ namespace DORVAVO
                 objPlannedResourceParameter.SetParameter(ref objSQLCommand, vdrPlannedResource, clsEnum.enmSQLOperation.Insert);
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
+                using (objConnection)
+                {
+                    objConnection.Open();
 
-                // for insert we will get back one item only - the id value
-                // cast this to an int - ID values are always integers and where this function returns it is the ID value
-                // we can then assign this to the variable coming back from the sp definition so we know what ID number will be assigned to this record
-                rintPKRowJustInserted = (int)objSQLCommand.ExecuteScalar();
+                    // for insert we will get back one item only - the id value
+                    // cast this to an int - ID values are always integers and where this function returns it is the ID value
+                    // we can then assign this to the variable coming back from the sp definition so we know what ID number will be assigned to this record
+                    rintPKRowJustInserted = (int)objSQLCommand.ExecuteScalar();
 
-                // once we use excutescalar we need specific code to accomplish the closure of the coinnection
-                objConnection.Close();
+                    // once we use excutescalar we need specific code to accomplish the closure of the coinnection
+                    objConnection.Close();
+                }
             }
             catch (SqlException SqlExc)
             {
@@ -379,15 +394,18 @@ namespace DORVAVO
                 objPlannedResourceParameter.SetParameter(ref objSQLCommand, vdrPlannedResource, clsEnum.enmSQLOperation.Update);
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
-                // A missing key affects no rows and gives false rather than an exception. With
-                // NOCOUNT ON the count is -1 and is reported as success.
-                intResult = objSQLCommand.ExecuteNonQuery();
-                if (intResult == 0)
+                using (objConnection)
                 {
-                    blnIsSuccessful = false;
+                    objConnection.Open();
+                    // A missing key affects no rows and gives false rather than an exception. With
+                    // NOCOUNT ON the count is -1 and is reported as success.
+                    intResult = objSQLCommand.ExecuteNonQuery();
+                    if (intResult == 0)
+                    {
+                        blnIsSuccessful = false;
+                    }
+                    objConnection.Close();
                 }
-                objConnection.Close();
             }
             catch (SqlException SqlExc)
             {
@@ -476,16 +494,19 @@ namespace DORVAVO
                 objSQLCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
-                rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
-
-                // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
-                if (rdtPlannedResource.Rows.Count == 0)
+                using (objConnection)
                 {
-                    // we could provide user feedback here in addition to the boolean
-                    blnIsSuccessful = false;
+                    objConnection.Open();
+                    rdtPlannedResource.Load(objSQLCommand.ExecuteReader());
+
+                    // if we don't get any rows then this has been unsuccessful and we need to feedback to the user
+                    if (rdtPlannedResource.Rows.Count == 0)
+                    {
+                        // we could provide user feedback here in addition to the boolean
+                        blnIsSuccessful = false;
+                    }
+                    objConnection.Close();
                 }
-                objConnection.Close();
             }
             catch (SqlException SqlExc)
             {
@@ -525,15 +546,18 @@ namespace DORVAVO
                 objSQLCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
                 objSQLCommand.Connection = objConnection;
-                objConnection.Open();
-
-                // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
-                intResult = objSQLCommand.ExecuteNonQuery();
-                if (intResult == 0)
+                using (objConnection)
                 {
-                    blnIsSuccessful = false;
+                    objConnection.Open();
+
+                    // we are not using a data adaptor Update() here - we are using ExecuteNonQuery for deletes
+                    intResult = objSQLCommand.ExecuteNonQuery();
+                    if (intResult == 0)
+                    {
+                        blnIsSuccessful = false;
+                    }
+                    objConnection.Close();
                 }
-                objConnection.Close();
             }
             catch (SqlException SqlExc)
             {
