@@ -36,14 +36,20 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                // Load merges with rows already in the table, so a reused table can make the
-                // result true without a match.
-                rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalAccount.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    // Load merges with rows already in the table, so a reused table can make the
+                    // result true without a match.
+                    rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalAccount.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -123,14 +129,20 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT ON. That is not 0, so
-                // this returns true whether or not a row was removed.
-                if (mintRowsAffected == 0)
+                try
                 {
-                    mblnReturn = false;
+                    mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT ON. That is not 0, so
+                    // this returns true whether or not a row was removed.
+                    if (mintRowsAffected == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -213,10 +225,16 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                // The procedure's first column of the first row must come back as a boxed int. A
-                // null, a missing row or a numeric or bigint value makes this cast throw.
-                rintPKRowJustInserted = (int)cmdInsightnet.ExecuteScalar();
-                cnnInsightnet.Close();
+                try
+                {
+                    // The procedure's first column of the first row must come back as a boxed int. A
+                    // null, a missing row or a numeric or bigint value makes this cast throw.
+                    rintPKRowJustInserted = (int)cmdInsightnet.ExecuteScalar();
+                }
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
