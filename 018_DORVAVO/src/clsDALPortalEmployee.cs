@@ -40,17 +40,23 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                // DataTable.Load adds to rows already in the table, merging on the primary key if
-                // the table has one. Pass an empty table when the result must reflect only this
-                // call.
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                // The count includes rows the caller left in the table. A table that already has 2
-                // rows returns true even when the procedure returns none.
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    // DataTable.Load adds to rows already in the table, merging on the primary key if
+                    // the table has one. Pass an empty table when the result must reflect only this
+                    // call.
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    // The count includes rows the caller left in the table. A table that already has 2
+                    // rows returns true even when the procedure returns none.
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -87,12 +93,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -134,12 +146,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException)
             {
@@ -180,12 +198,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException)
             {
@@ -222,12 +246,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException)
             {
@@ -264,12 +294,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalEmployee.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPortalEmployee.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalEmployee.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException)
             {
