@@ -534,7 +534,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -557,6 +558,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -590,7 +592,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -613,6 +616,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -700,7 +704,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -722,6 +727,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -753,7 +759,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -775,6 +782,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -808,7 +816,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -836,6 +845,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
@@ -868,7 +878,8 @@ public class clsDALPayCarBenefitInKind
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfull = objclsConnection.GetConnectionString(ref strConn);
 
-                System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConn))
+                {
 
                 System.Data.SqlClient.SqlCommand cmd = new System.Data.SqlClient.SqlCommand();
 
@@ -892,6 +903,7 @@ public class clsDALPayCarBenefitInKind
                 }
 
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exc)
