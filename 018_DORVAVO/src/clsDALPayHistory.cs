@@ -183,11 +183,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -220,11 +223,14 @@ namespace DORVAVO
                 strSQLQuery = "spSelectAllPayHistory";
                 cmd.CommandText = strSQLQuery;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -301,11 +307,14 @@ namespace DORVAVO
                 strSQLQuery = "spDeleteAllPayHistory";
                 cmd.CommandText = strSQLQuery;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -514,11 +523,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -553,11 +565,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtPayHistory.Load(cmd.ExecuteReader());
-                if (rdtPayHistory.Rows.Count == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    rdtPayHistory.Load(cmd.ExecuteReader());
+                    if (rdtPayHistory.Rows.Count == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -592,11 +607,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -632,11 +650,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQLQuery;
                 cmd.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intRowsAffected = cmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
-                { flgSuccessful = false; }
-                cnn.Close();
+                using (cnn)
+                {
+                    cnn.Open();
+                    intRowsAffected = cmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    { flgSuccessful = false; }
+                    cnn.Close();
+                }
             }
             catch (SqlException exc)
             {
