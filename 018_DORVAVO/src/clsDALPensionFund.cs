@@ -104,13 +104,19 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -148,18 +154,24 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Delete database record using ExecuteNonQuery
-                intAffectedRows = cmd.ExecuteNonQuery();
-                // ExecuteNonQuery returns the total rows affected by every statement the procedure
-                // runs, or -1 if the procedure sets NOCOUNT ON. Since -1 is not 0, that case
-                // reports true even when nothing was deleted.
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set error status
-                    blnReturn = false;
+                    // Delete database record using ExecuteNonQuery
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    // ExecuteNonQuery returns the total rows affected by every statement the procedure
+                    // runs, or -1 if the procedure sets NOCOUNT ON. Since -1 is not 0, that case
+                    // reports true even when nothing was deleted.
+                    if (intAffectedRows == 0)
+                    {
+                        // Set error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -196,15 +208,21 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Delete database record using ExecuteNonQuery
-                intAffectedRows = cmd.ExecuteNonQuery();
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set error status
-                    blnReturn = false;
+                    // Delete database record using ExecuteNonQuery
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    if (intAffectedRows == 0)
+                    {
+                        // Set error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -250,13 +268,19 @@ namespace DORVAVO
                 // Open connection, execute the query and close connection
                 cmd.Connection = cnn;
                 cnn.Open();
-                // The unboxing cast needs the procedure's first column of its first row to be an
-                // int. If the result is null, no row comes back, or it is a decimal (such as an
-                // unconverted SCOPE_IDENTITY()), the cast throws and rintPKRowJustInserted keeps
-                // the value it had before the call.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                // Close connection
-                cnn.Close();
+                try
+                {
+                    // The unboxing cast needs the procedure's first column of its first row to be an
+                    // int. If the result is null, no row comes back, or it is a decimal (such as an
+                    // unconverted SCOPE_IDENTITY()), the cast throws and rintPKRowJustInserted keeps
+                    // the value it had before the call.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -345,17 +369,23 @@ namespace DORVAVO
                 objParameter.SetParameter(ref cmd, vdrPensionFund, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Affected Rows:
-                intAffectedRows = cmd.ExecuteNonQuery();
-                // If the procedure sets NOCOUNT ON, the count is -1, and this reports true whether
-                // or not a row changed.
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set the error status
-                    blnReturn = false;
+                    // Affected Rows:
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    // If the procedure sets NOCOUNT ON, the count is -1, and this reports true whether
+                    // or not a row changed.
+                    if (intAffectedRows == 0)
+                    {
+                        // Set the error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -458,12 +488,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -525,15 +561,21 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Delete database record using ExecuteNonQuery
-                intAffectedRows = cmd.ExecuteNonQuery();
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set error status
-                    blnReturn = false;
+                    // Delete database record using ExecuteNonQuery
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    if (intAffectedRows == 0)
+                    {
+                        // Set error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -568,12 +610,18 @@ namespace DORVAVO
                 // Open connection, then populate the DataTable with data from the SQL command
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -639,12 +687,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyAutoEnrolmentStatus.Load(cmd.ExecuteReader());
-                if (rdtCompanyAutoEnrolmentStatus.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyAutoEnrolmentStatus.Load(cmd.ExecuteReader());
+                    if (rdtCompanyAutoEnrolmentStatus.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -681,12 +735,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyAutoEnrolmentForKPIs.Load(cmd.ExecuteReader());
-                if (rdtCompanyAutoEnrolmentForKPIs.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyAutoEnrolmentForKPIs.Load(cmd.ExecuteReader());
+                    if (rdtCompanyAutoEnrolmentForKPIs.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -722,12 +782,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPostStagingForKPIs.Load(cmd.ExecuteReader());
-                if (rdtPostStagingForKPIs.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPostStagingForKPIs.Load(cmd.ExecuteReader());
+                    if (rdtPostStagingForKPIs.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -760,12 +826,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyAutoEnrolmentChecklist.Load(cmd.ExecuteReader());
-                if (rdtCompanyAutoEnrolmentChecklist.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyAutoEnrolmentChecklist.Load(cmd.ExecuteReader());
+                    if (rdtCompanyAutoEnrolmentChecklist.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -798,12 +870,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyAutoEnrolmentSettingsSummary.Load(cmd.ExecuteReader());
-                if (rdtCompanyAutoEnrolmentSettingsSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyAutoEnrolmentSettingsSummary.Load(cmd.ExecuteReader());
+                    if (rdtCompanyAutoEnrolmentSettingsSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -836,12 +914,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyDefaultPensionSummary.Load(cmd.ExecuteReader());
-                if (rdtCompanyDefaultPensionSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyDefaultPensionSummary.Load(cmd.ExecuteReader());
+                    if (rdtCompanyDefaultPensionSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -881,12 +965,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentActivity.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentActivity.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentActivity.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentActivity.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -925,12 +1015,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentContributionSummary.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentContributionSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentContributionSummary.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentContributionSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -985,12 +1081,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentContributionSummary.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentContributionSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentContributionSummary.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentContributionSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1056,12 +1158,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentActivity.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentActivity.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentActivity.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentActivity.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1105,12 +1213,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentSummary.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentSummary.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1149,12 +1263,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtEmployeeAutoEnrolmentSummary.Load(cmd.ExecuteReader());
-                if (rdtEmployeeAutoEnrolmentSummary.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtEmployeeAutoEnrolmentSummary.Load(cmd.ExecuteReader());
+                    if (rdtEmployeeAutoEnrolmentSummary.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1192,12 +1312,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1237,12 +1363,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1280,12 +1412,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1326,15 +1464,21 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngenmPaymentStatus", SqlDbType.Int).Value = vintenmPaymentStatus;
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Delete database record using ExecuteNonQuery
-                intAffectedRows = cmd.ExecuteNonQuery();
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set error status
-                    blnReturn = false;
+                    // Delete database record using ExecuteNonQuery
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    if (intAffectedRows == 0)
+                    {
+                        // Set error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1374,12 +1518,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1419,12 +1569,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1460,12 +1616,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1553,12 +1715,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1609,12 +1777,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1653,16 +1827,22 @@ namespace DORVAVO
                 // Open connection, then populate the DataTable with data from the SQL command
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Fill leaves open a connection it did not open itself, so the Close below is what
-                // releases it. Like Load, Fill merges into rows already in rdtPapdis when the
-                // table has a primary key.
-                SqlDataAdapter objDataAdapter = new SqlDataAdapter(cmd);
-                objDataAdapter.Fill(rdtPapdis);
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    // Fill leaves open a connection it did not open itself, so the Close below is what
+                    // releases it. Like Load, Fill merges into rows already in rdtPapdis when the
+                    // table has a primary key.
+                    SqlDataAdapter objDataAdapter = new SqlDataAdapter(cmd);
+                    objDataAdapter.Fill(rdtPapdis);
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1705,12 +1885,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1753,12 +1939,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1800,12 +1992,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1844,12 +2042,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1890,12 +2094,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1940,12 +2150,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPapdis.Load(cmd.ExecuteReader());
-                if (rdtPapdis.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPapdis.Load(cmd.ExecuteReader());
+                    if (rdtPapdis.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -1987,16 +2203,22 @@ namespace DORVAVO
                 cmd.Parameters.Add("@lngPKBeneficiary", SqlDbType.Int).Value = vobjPapdisFilters.intPKBeneficiary;
                 cmd.Connection = cnn;
                 cnn.Open();
-                // Affected Rows:
-                intAffectedRows = cmd.ExecuteNonQuery();
-                // If the procedure sets NOCOUNT ON, the count is -1, and this returns true.
-                if (intAffectedRows == 0)
+                try
                 {
-                    // Set the error status
-                    blnReturn = false;
+                    // Affected Rows:
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    // If the procedure sets NOCOUNT ON, the count is -1, and this returns true.
+                    if (intAffectedRows == 0)
+                    {
+                        // Set the error status
+                        blnReturn = false;
+                    }
                 }
-                // Close connection
-                cnn.Close();
+                finally
+                {
+                    // Close connection
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2029,12 +2251,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyPensionSyncScope.Load(cmd.ExecuteReader());
-                if (rdtCompanyPensionSyncScope.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyPensionSyncScope.Load(cmd.ExecuteReader());
+                    if (rdtCompanyPensionSyncScope.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2071,12 +2299,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtCompanyPensionSyncScope.Load(cmd.ExecuteReader());
-                if (rdtCompanyPensionSyncScope.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtCompanyPensionSyncScope.Load(cmd.ExecuteReader());
+                    if (rdtCompanyPensionSyncScope.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2114,12 +2348,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2159,12 +2399,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2205,12 +2451,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtNESTEnrolWorkers.Load(cmd.ExecuteReader());
-                if (rdtNESTEnrolWorkers.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtNESTEnrolWorkers.Load(cmd.ExecuteReader());
+                    if (rdtNESTEnrolWorkers.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2254,12 +2506,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtNESTEnrolWorkers.Load(cmd.ExecuteReader());
-                if (rdtNESTEnrolWorkers.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtNESTEnrolWorkers.Load(cmd.ExecuteReader());
+                    if (rdtNESTEnrolWorkers.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2300,12 +2558,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtNESTContributions.Load(cmd.ExecuteReader());
-                if (rdtNESTContributions.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtNESTContributions.Load(cmd.ExecuteReader());
+                    if (rdtNESTContributions.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2346,12 +2610,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtNESTContributions.Load(cmd.ExecuteReader());
-                if (rdtNESTContributions.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtNESTContributions.Load(cmd.ExecuteReader());
+                    if (rdtNESTContributions.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2406,12 +2676,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtAEPostStagingSummaryDataTable.Load(cmd.ExecuteReader());
-                if (rdtAEPostStagingSummaryDataTable.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtAEPostStagingSummaryDataTable.Load(cmd.ExecuteReader());
+                    if (rdtAEPostStagingSummaryDataTable.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2451,12 +2727,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtAEWorkersAndContributions.Load(cmd.ExecuteReader());
-                if (rdtAEWorkersAndContributions.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtAEWorkersAndContributions.Load(cmd.ExecuteReader());
+                    if (rdtAEWorkersAndContributions.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2501,12 +2783,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFund.Load(cmd.ExecuteReader());
-                if (rdtPensionFund.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPensionFund.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2541,12 +2829,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (rdtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (rdtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2581,12 +2875,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (rdtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (rdtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2635,12 +2935,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
-                if (rdtAutoEnrolmentInsert.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
+                    if (rdtAutoEnrolmentInsert.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2675,12 +2981,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtNonEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtNonEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2719,12 +3031,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2757,12 +3075,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2814,12 +3138,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2857,12 +3187,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetters.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetters.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2897,12 +3233,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2937,12 +3279,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -2982,12 +3330,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3022,12 +3376,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3065,12 +3425,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3105,12 +3471,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3147,12 +3519,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
-                if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtAutoEnrolmentInsert.Load(cmd.ExecuteReader());
+                    if (dtAutoEnrolmentInsert.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3190,12 +3568,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtNonEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtNonEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3230,12 +3614,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtNonEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtNonEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3272,12 +3662,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
-                if (dtNonEnrolmentLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtNonEnrolmentLetter.Load(cmd.ExecuteReader());
+                    if (dtNonEnrolmentLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3312,12 +3708,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtPostponementLetter.Load(cmd.ExecuteReader());
-                if (dtPostponementLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtPostponementLetter.Load(cmd.ExecuteReader());
+                    if (dtPostponementLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3352,12 +3754,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtPostponementLetter.Load(cmd.ExecuteReader());
-                if (dtPostponementLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtPostponementLetter.Load(cmd.ExecuteReader());
+                    if (dtPostponementLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3394,12 +3802,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                dtPostponementtLetter.Load(cmd.ExecuteReader());
-                if (dtPostponementtLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    dtPostponementtLetter.Load(cmd.ExecuteReader());
+                    if (dtPostponementtLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3460,12 +3874,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionExport.Load(cmd.ExecuteReader());
-                if (rdtPensionExport.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionExport.Load(cmd.ExecuteReader());
+                    if (rdtPensionExport.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3506,12 +3926,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionExport.Load(cmd.ExecuteReader());
-                if (rdtPensionExport.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionExport.Load(cmd.ExecuteReader());
+                    if (rdtPensionExport.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3574,12 +4000,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionExport.Load(cmd.ExecuteReader());
-                if (rdtPensionExport.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionExport.Load(cmd.ExecuteReader());
+                    if (rdtPensionExport.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3619,12 +4051,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionExport.Load(cmd.ExecuteReader());
-                if (rdtPensionExport.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionExport.Load(cmd.ExecuteReader());
+                    if (rdtPensionExport.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3659,12 +4097,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPostponementLetter.Load(cmd.ExecuteReader());
-                if (rdtPostponementLetter.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPostponementLetter.Load(cmd.ExecuteReader());
+                    if (rdtPostponementLetter.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3706,12 +4150,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3753,12 +4203,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3803,12 +4259,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3851,12 +4313,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtDeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtDeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3902,12 +4370,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3949,12 +4423,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -3996,12 +4476,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -4041,12 +4527,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
-                if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtRedeclarationOfCompliance.Load(cmd.ExecuteReader());
+                    if (rdtRedeclarationOfCompliance.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -4082,12 +4574,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
-                if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
+                    if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -4122,12 +4620,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
-                if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
+                    if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -4165,12 +4669,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
-                if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionProviderAPISubmission.Load(cmd.ExecuteReader());
+                    if (rdtPensionProviderAPISubmission.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
@@ -4209,12 +4719,18 @@ namespace DORVAVO
                 // Open connection, execute the query and populate the dataset
                 cmd.Connection = cnn;
                 cnn.Open();
-                rdtPensionFundAndLastPaidPeriod.Load(cmd.ExecuteReader());
-                if (rdtPensionFundAndLastPaidPeriod.Rows.Count == 0)
+                try
                 {
-                    blnReturn = false;
+                    rdtPensionFundAndLastPaidPeriod.Load(cmd.ExecuteReader());
+                    if (rdtPensionFundAndLastPaidPeriod.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException exSql)
             {
