@@ -48,20 +48,24 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    // Load merges into whatever the table already holds, so rows already present
-                    // stay in it; the count test below counts them too, and a non-empty table
-                    // passed in can return true even if the procedure found nothing.
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        // Load merges into whatever the table already holds, so rows already present
+                        // stay in it; the count test below counts them too, and a non-empty table
+                        // passed in can return true even if the procedure found nothing.
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    // Close is reached only on success; when ExecuteReader or Load throws, the
-                    // connection is left for the garbage collector to release.
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -109,15 +113,21 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -524,15 +534,21 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
