@@ -497,12 +497,18 @@ namespace DORVAVO
 
                 cmdSelectByFKForPersonByLUTitle.Connection = cnn;
                 cnn.Open();
-                rdtPerson.Load(cmdSelectByFKForPersonByLUTitle.ExecuteReader());
-                if (rdtPerson.Rows.Count == 0)
+                try
                 {
-                    bRecordFound = false;
+                    rdtPerson.Load(cmdSelectByFKForPersonByLUTitle.ExecuteReader());
+                    if (rdtPerson.Rows.Count == 0)
+                    {
+                        bRecordFound = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -541,12 +547,18 @@ namespace DORVAVO
 
                 cmdDelete.Connection = cnn;
                 cnn.Open();
-                intRowsAffected = cmdDelete.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    bDeleteOK = false;//pessimism came true!
+                    intRowsAffected = cmdDelete.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        bDeleteOK = false;//pessimism came true!
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -584,12 +596,18 @@ namespace DORVAVO
 
                 cmdDelete.Connection = cnn;
                 cnn.Open();
-                intRowsAffected = cmdDelete.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    bDeleteOK = false;//pessimism came true!
+                    intRowsAffected = cmdDelete.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        bDeleteOK = false;//pessimism came true!
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
@@ -637,12 +655,18 @@ namespace DORVAVO
 
                 cmdSelectPersonForCompanyByContactType.Connection = cnn;
                 cnn.Open();
-                rdtPerson.Load(cmdSelectPersonForCompanyByContactType.ExecuteReader());
-                if (rdtPerson.Rows.Count == 0)
+                try
                 {
-                    bRecordFound = false;
+                    rdtPerson.Load(cmdSelectPersonForCompanyByContactType.ExecuteReader());
+                    if (rdtPerson.Rows.Count == 0)
+                    {
+                        bRecordFound = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLExcep)
             {
