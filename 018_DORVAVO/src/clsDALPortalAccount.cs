@@ -85,12 +85,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalAccount.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalAccount.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -179,12 +185,18 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
-                if (mintRowsAffected == 0)
+                try
                 {
-                    mblnReturn = false;
+                    mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
+                    if (mintRowsAffected == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -314,12 +326,18 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
-                if (mintRowsAffected == 0)
+                try
                 {
-                    mblnReturn = false;
+                    mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
+                    if (mintRowsAffected == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -396,12 +414,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalAccount.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalAccount.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -438,12 +462,18 @@ namespace DORVAVO
                 //dr = resultant datareader
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
-                if (rdtPortalAccount.Rows.Count == 0)
+                try
                 {
-                    mblnReturn = false;
+                    rdtPortalAccount.Load(cmdInsightnet.ExecuteReader());
+                    if (rdtPortalAccount.Rows.Count == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -484,12 +514,18 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
-                if (mintRowsAffected == 0)
+                try
                 {
-                    mblnReturn = false;
+                    mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
+                    if (mintRowsAffected == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
@@ -530,12 +566,18 @@ namespace DORVAVO
 
                 cmdInsightnet.Connection = cnnInsightnet;
                 cnnInsightnet.Open();
-                mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
-                if (mintRowsAffected == 0)
+                try
                 {
-                    mblnReturn = false;
+                    mintRowsAffected = cmdInsightnet.ExecuteNonQuery();
+                    if (mintRowsAffected == 0)
+                    {
+                        mblnReturn = false;
+                    }
                 }
-                cnnInsightnet.Close();
+                finally
+                {
+                    cnnInsightnet.Close();
+                }
             }
             catch (SqlException sqlEx)
             {
