@@ -48,20 +48,24 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    // Load merges into whatever the table already holds, so rows already present
-                    // stay in it; the count test below counts them too, and a non-empty table
-                    // passed in can return true even if the procedure found nothing.
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        // Load merges into whatever the table already holds, so rows already present
+                        // stay in it; the count test below counts them too, and a non-empty table
+                        // passed in can return true even if the procedure found nothing.
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    // Close is reached only on success; when ExecuteReader or Load throws, the
-                    // connection is left for the garbage collector to release.
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -109,15 +113,21 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -171,16 +181,21 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    // ExecuteNonQuery reports -1 when the procedure sets NOCOUNT ON, so this check
-                    // only works while the procedure reports row counts.
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         // ExecuteNonQuery reports -1 when the procedure sets NOCOUNT ON, so this check
+                         // only works while the procedure reports row counts.
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -230,14 +245,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -293,12 +313,17 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    // The cast needs an int result: a null result or a wider type such as decimal
-                    // throws InvalidCastException or NullReferenceException instead of returning
-                    // false.
-                    rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
-
-                    thisConnection.Close();
+                    try
+                    {
+                         // The cast needs an int result: a null result or a wider type such as decimal
+                         // throws InvalidCastException or NullReferenceException instead of returning
+                         // false.
+                         rintPKRowJustInserted = (int)thisCommand.ExecuteScalar();
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
@@ -399,14 +424,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
+
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
                     }
-                    
-                    thisConnection.Close();
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -504,15 +534,21 @@ namespace DORVAVO
                     thisCommand.Connection = thisConnection;
 
                     thisConnection.Open();
-
-                    rdtPeriodWeek.Load(thisCommand.ExecuteReader());
-                    
-                    if (rdtPeriodWeek.Rows.Count == 0)
+                    try
                     {
-                         value = false;
-                    }
+
+                        rdtPeriodWeek.Load(thisCommand.ExecuteReader());
+                    
+                        if (rdtPeriodWeek.Rows.Count == 0)
+                        {
+                             value = false;
+                        }
                    
-                    thisConnection.Close();
+                    }
+                    finally
+                    {
+                        thisConnection.Close();
+                    }
           
                }   /* END TRY */   
                catch (SqlException exSQL)
@@ -564,14 +600,19 @@ namespace DORVAVO
 
                     thisConnection.Open();
 
-                    intRecsAffected = thisCommand.ExecuteNonQuery();
-     
-                    if (intRecsAffected == 0)
+                    try
                     {
-                         value = false;
-                    }
+                         intRecsAffected = thisCommand.ExecuteNonQuery();
 
-                    thisConnection.Close();
+                         if (intRecsAffected == 0)
+                         {
+                              value = false;
+                         }
+                    }
+                    finally
+                    {
+                         thisConnection.Close();
+                    }
                     
                }  /* END TRY */   
                catch (SqlException exSQL)
