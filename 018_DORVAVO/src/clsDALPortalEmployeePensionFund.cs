@@ -27,28 +27,30 @@ namespace DORVAVO
                 // turns the return value to false.
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
-
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFund";
-
-                cmd.CommandText = strSQL;
-                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-
-                cnn.Open();
-                // DataTable.Load merges into whatever the table already holds. If the caller
-                // passes in a table that already has rows, the count below is never zero, even
-                // when the procedure found nothing.
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                // An empty result is reported as false rather than thrown, so callers must check
-                // the return value to tell "not found" from success.
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFund";
+
+                    cmd.CommandText = strSQL;
+                    cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+
+                    cnn.Open();
+                    // DataTable.Load merges into whatever the table already holds. If the caller
+                    // passes in a table that already has rows, the count below is never zero, even
+                    // when the procedure found nothing.
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    // An empty result is reported as false rather than thrown, so callers must check
+                    // the return value to tell "not found" from success.
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
@@ -83,24 +85,26 @@ namespace DORVAVO
                 clsConnection conn = new clsConnection();
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
  
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
+                {
+                    SqlCommand cmd = new SqlCommand();
 
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFundAll";
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFundAll";
 
-                cmd.CommandText = strSQL;
-                cmd.Connection = cnn;
+                    cmd.CommandText = strSQL;
+                    cmd.Connection = cnn;
 
-                cnn.Open();
-                // Rows are merged into any already in the table, so clear it first if you want
-                // only this result.
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
-                { 
-                    blnSuccessful = false;
+                    cnn.Open();
+                    // Rows are merged into any already in the table, so clear it first if you want
+                    // only this result.
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    { 
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
@@ -133,26 +137,28 @@ namespace DORVAVO
                 clsConnection conn = new clsConnection();
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
-
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFundPendingUpload";
-
-                cmd.CommandText = strSQL;
-                // The enum goes to the procedure as its underlying int. Renumbering
-                // PortalRowStatus changes which rows match unless the database values change with
-                // it.
-                cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
-                cmd.Connection = cnn;
-
-                cnn.Open();
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFundPendingUpload";
+
+                    cmd.CommandText = strSQL;
+                    // The enum goes to the procedure as its underlying int. Renumbering
+                    // PortalRowStatus changes which rows match unless the database values change with
+                    // it.
+                    cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
+                    cmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
@@ -185,25 +191,27 @@ namespace DORVAVO
                 clsConnection conn = new clsConnection();
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
-
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFundPendingUploadWhereParentSent";
-
-                cmd.CommandText = strSQL;
-                // Passed as the enum's integer value, the same way as in the other pending upload
-                // queries.
-                cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
-                cmd.Connection = cnn;
-
-                cnn.Open();
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFundPendingUploadWhereParentSent";
+
+                    cmd.CommandText = strSQL;
+                    // Passed as the enum's integer value, the same way as in the other pending upload
+                    // queries.
+                    cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
+                    cmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
@@ -236,26 +244,28 @@ namespace DORVAVO
                 clsConnection conn = new clsConnection();
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
-
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFundPendingUploadByEmployee";
-
-                cmd.CommandText = strSQL;
-                // Parameters are matched by name, not by order, so their order here does not
-                // matter for a stored procedure call.
-                cmd.Parameters.Add("@lngFKEmployee", SqlDbType.Int).Value = vlngFKEmployee;
-                cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
-                cmd.Connection = cnn;
-
-                cnn.Open();
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFundPendingUploadByEmployee";
+
+                    cmd.CommandText = strSQL;
+                    // Parameters are matched by name, not by order, so their order here does not
+                    // matter for a stored procedure call.
+                    cmd.Parameters.Add("@lngFKEmployee", SqlDbType.Int).Value = vlngFKEmployee;
+                    cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
+                    cmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
@@ -288,26 +298,28 @@ namespace DORVAVO
                 clsConnection conn = new clsConnection();
                 blnSuccessful = conn.GetConnectionString(ref strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection); //strConnection
-                SqlCommand cmd = new SqlCommand();
-
-                cmd.CommandType = System.Data.CommandType.StoredProcedure;
-                strSQL = "spxSelectPortalEmployeePensionFundPendingUploadByCompany";
-
-                cmd.CommandText = strSQL;
-                // Bound by name like the employee variant, with the company key in place of the
-                // employee key.
-                cmd.Parameters.Add("@lngFKCompany", SqlDbType.Int).Value = vlngFKCompany;
-                cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
-                cmd.Connection = cnn;
-
-                cnn.Open();
-                rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
-                if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnection)) //strConnection
                 {
-                    blnSuccessful = false;
+                    SqlCommand cmd = new SqlCommand();
+
+                    cmd.CommandType = System.Data.CommandType.StoredProcedure;
+                    strSQL = "spxSelectPortalEmployeePensionFundPendingUploadByCompany";
+
+                    cmd.CommandText = strSQL;
+                    // Bound by name like the employee variant, with the company key in place of the
+                    // employee key.
+                    cmd.Parameters.Add("@lngFKCompany", SqlDbType.Int).Value = vlngFKCompany;
+                    cmd.Parameters.Add("@lngenmPortalRowStatus", SqlDbType.Int).Value = (int)enmPortalRowStatus;
+                    cmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtPortalEmployeePensionFund.Load(cmd.ExecuteReader());
+                    if (rdtPortalEmployeePensionFund.Rows.Count == 0)
+                    {
+                        blnSuccessful = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } //try
 
             catch (SqlException)
