@@ -30,7 +30,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref    strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spxSelectByFKForPayByEmployeeWhereClosed";
@@ -130,6 +131,7 @@ namespace DORVAVO
                 // Reached only when every load succeeded. On an exception the catch blocks rethrow
                 // straight away, without reaching this line.
                 conn.Close();
+                }
             } catch (SqlException ex)
             {
                 blnRetValue = false;
@@ -155,7 +157,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPay";
@@ -171,6 +174,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -197,7 +201,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUpload";
@@ -213,6 +218,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -243,7 +249,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadWhereParentSentByCompany";
@@ -259,6 +266,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -287,7 +295,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadWhereParentSent";
@@ -301,6 +310,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -325,7 +335,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadByCompany";
@@ -340,6 +351,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -369,7 +381,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadByCompanyAndTaxPeriod";
@@ -389,6 +402,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -417,7 +431,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadByEmployee";
@@ -432,6 +447,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -459,7 +475,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayPendingUploadBySection";
@@ -474,6 +491,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
@@ -503,7 +521,8 @@ namespace DORVAVO
             {
                 clsConnection clsConnection = new clsConnection();
                 blnRetValue = clsConnection.GetConnectionString(ref strConnection);
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strProcName = "spxSelectPortalPayAll";
@@ -518,6 +537,7 @@ namespace DORVAVO
                     blnRetValue = false;
                 }
                 conn.Close();
+                }
             } catch (System.Data.SqlClient.SqlException)
             {
                 blnRetValue = false;
