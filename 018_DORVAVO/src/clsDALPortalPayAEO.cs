@@ -30,7 +30,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spxSelectPortalPayAEO";
@@ -51,6 +52,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
             {
@@ -82,7 +84,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spxSelectPortalPayAEOAll";
@@ -99,6 +102,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -135,7 +139,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spxSelectPortalPayAEOByPay";
@@ -156,6 +161,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
