@@ -25,23 +25,25 @@ namespace DORVAVO
                 clsConnection deConnection = new clsConnection();
                 String strDatabaseConnectionString = "";
                 blnSuccess = deConnection.GetConnectionString(ref strDatabaseConnectionString);
-                SqlConnection objConn = new SqlConnection(strDatabaseConnectionString);
-                SqlCommand objComm = new SqlCommand();
-                objComm.CommandType = CommandType.StoredProcedure;
-
-                strProcName = "spxSelectPortalPayHoliday";
-                objComm.CommandText = strProcName;
-                objComm.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                objComm.Connection = objConn;
-                objConn.Open();
-                // Load appends to whatever rows the table already holds. Pass an empty table to
-                // get only this query's result.
-                rdtPortalPayHoliday.Load(objComm.ExecuteReader());
-                if (rdtPortalPayHoliday.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strDatabaseConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objComm = new SqlCommand();
+                    objComm.CommandType = CommandType.StoredProcedure;
+
+                    strProcName = "spxSelectPortalPayHoliday";
+                    objComm.CommandText = strProcName;
+                    objComm.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    objComm.Connection = objConn;
+                    objConn.Open();
+                    // Load appends to whatever rows the table already holds. Pass an empty table to
+                    // get only this query's result.
+                    rdtPortalPayHoliday.Load(objComm.ExecuteReader());
+                    if (rdtPortalPayHoliday.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch (SqlException)
             {
@@ -70,21 +72,23 @@ namespace DORVAVO
                 clsConnection deConnection = new clsConnection();
                 String strDatabaseConnectionString = "";
                 blnSuccess = deConnection.GetConnectionString(ref strDatabaseConnectionString);
-                SqlConnection objConn = new SqlConnection(strDatabaseConnectionString);
-                SqlCommand objComm = new SqlCommand();
-                objComm.CommandType = CommandType.StoredProcedure;
-
-                strProcName = "spxSelectPortalPayHolidayByPay";
-                objComm.CommandText = strProcName;
-                objComm.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                objComm.Connection = objConn;
-                objConn.Open();
-                rdtPortalPayHoliday.Load(objComm.ExecuteReader());
-                if (rdtPortalPayHoliday.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strDatabaseConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objComm = new SqlCommand();
+                    objComm.CommandType = CommandType.StoredProcedure;
+
+                    strProcName = "spxSelectPortalPayHolidayByPay";
+                    objComm.CommandText = strProcName;
+                    objComm.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    objComm.Connection = objConn;
+                    objConn.Open();
+                    rdtPortalPayHoliday.Load(objComm.ExecuteReader());
+                    if (rdtPortalPayHoliday.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch (SqlException)
             {
@@ -111,20 +115,22 @@ namespace DORVAVO
                 clsConnection deConnection = new clsConnection();
                 String strDatabaseConnectionString = "";
                 blnSuccess = deConnection.GetConnectionString(ref strDatabaseConnectionString);
-                SqlConnection objConn = new SqlConnection(strDatabaseConnectionString);
-                SqlCommand objComm = new SqlCommand();
-                objComm.CommandType = CommandType.StoredProcedure;
-
-                strProcName = "spxSelectPortalPayHolidayAll";
-                objComm.CommandText = strProcName;
-                objComm.Connection = objConn;
-                objConn.Open();
-                rdtPortalPayHoliday.Load(objComm.ExecuteReader());
-                if (rdtPortalPayHoliday.Rows.Count == 0)
+                using (SqlConnection objConn = new SqlConnection(strDatabaseConnectionString))
                 {
-                    blnSuccess = false;
+                    SqlCommand objComm = new SqlCommand();
+                    objComm.CommandType = CommandType.StoredProcedure;
+
+                    strProcName = "spxSelectPortalPayHolidayAll";
+                    objComm.CommandText = strProcName;
+                    objComm.Connection = objConn;
+                    objConn.Open();
+                    rdtPortalPayHoliday.Load(objComm.ExecuteReader());
+                    if (rdtPortalPayHoliday.Rows.Count == 0)
+                    {
+                        blnSuccess = false;
+                    }
+                    objConn.Close();
                 }
-                objConn.Close();
             }
             catch (SqlException)
             {
