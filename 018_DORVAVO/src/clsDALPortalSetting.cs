@@ -49,6 +49,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure.
 				rdtPortalSetting.Load(lcmdSelectCommand.ExecuteReader());
@@ -59,9 +61,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -115,6 +120,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure.
 				rdtPortalSetting.Load(lcmdSelectCommand.ExecuteReader());
@@ -125,9 +132,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -183,6 +193,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure and find out rows affected.
 				intAffectedRows = lcmdInsertCommand.ExecuteNonQuery();
@@ -193,9 +205,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -246,6 +261,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure and find out rows affected.
 				intAffectedRows = lcmdInsertCommand.ExecuteNonQuery();
@@ -256,9 +273,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -319,12 +339,17 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Insert the details into DB.
 				rintPKRowJustInserted = (int)lcmdInsertCommand.ExecuteScalar();
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -437,6 +462,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Insert the details into DB and find out the rows affected.
 				intAffectedRows = lcmdUpdateCommand.ExecuteNonQuery();
@@ -447,9 +474,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-				
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -558,6 +588,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure.
 				rdtPortalSetting.Load(lcmdSelectCommand.ExecuteReader());
@@ -566,9 +598,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -621,6 +656,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure.
 				rdtPortalSetting.Load(lcmdSelectCommand.ExecuteReader());
@@ -629,9 +666,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -687,6 +727,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure and find out rows affected.
 				intAffectedRows = lcmdDeleteCommand.ExecuteNonQuery();
@@ -696,9 +738,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
@@ -754,6 +799,8 @@ namespace DORVAVO
 
 				//Open connection with DB.
 				lcnnSQLAccess.Open();
+				try
+				{
 
 				//Get data using supplied procedure and find out rows affected.
 				intAffectedRows = lcmdDeleteCommand.ExecuteNonQuery();
@@ -762,9 +809,12 @@ namespace DORVAVO
 				{
 					lblnSuccess = false;
 				}
-
+				}
+				finally
+				{
 				//Close connection with DB.
 				lcnnSQLAccess.Close();
+				}
 			}
 			catch(SqlException e)
 			{
