@@ -34,7 +34,8 @@ namespace DORVAVO
                 // The lookup's result is stored, but the connection is opened whatever it returns,
                 // so a failed lookup shows up as an exception from Open rather than as false.
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelect1PortalTransaction";
@@ -46,8 +47,8 @@ namespace DORVAVO
 
                 //add them to the command object
                 cmdDB.Connection = cnnDB;
-                // The connection and command are not disposed; Close is only reached on the
-                // success path, so an exception leaves the connection open until it is collected.
+                // The command is not disposed; the connection is released by the using block
+                // on both the success and the exception path.
                 cnnDB.Open();
                 //Load the DataTable
                 rdtPortalTransaction.Load(cmdDB.ExecuteReader());
@@ -58,6 +59,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -97,7 +99,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelectAllPortalTransaction";
@@ -115,6 +118,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -152,7 +156,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -170,6 +175,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -202,7 +208,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -219,6 +226,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -256,7 +264,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -270,6 +279,7 @@ namespace DORVAVO
                 //run the scalar, return value is the PK of the inserted Record
                 rintPKRowJustInserted = (int)cmdDB.ExecuteScalar();
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -357,7 +367,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -377,6 +388,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -464,7 +476,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 strSpName = "spSelectByFKForPortalTransactionByUser";
@@ -486,6 +499,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             catch (SqlException SQLex)  //incase of a sql exception, throw back to the UI layer
@@ -524,7 +538,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 //specify a stored procedure
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -543,6 +558,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
             //incase of a sql exception, throw back to the UI layer
             catch (SqlException SQLex)
@@ -577,7 +593,8 @@ namespace DORVAVO
             {
                 clsConnection clsDataConnect = new clsConnection();
                 blnRtn = clsDataConnect.GetConnectionString(ref strConnection);
-                SqlConnection cnnDB = new SqlConnection(strConnection);
+                using (SqlConnection cnnDB = new SqlConnection(strConnection))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
                 // The name is written with square brackets, which SQL Server accepts as a quoted
@@ -598,6 +615,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 cnnDB.Close();
+                }
             }
 
             //incase of a sql exception, throw back to the UI layer
