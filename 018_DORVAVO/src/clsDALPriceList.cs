@@ -41,13 +41,19 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;
 			
 				objSqlConnection.Open();
-				// Load appends to the caller's table. Existing rows count toward the check below,
-				// so false means only that the table is still empty.
-				rdtPriceList.Load(objSqlCommand.ExecuteReader());
-				//if there were no rows affected - return false
-				if (rdtPriceList.Rows.Count == 0)
-					blnRetVal = false;
-				objSqlConnection.Close();
+				try
+				{
+					// Load appends to the caller's table. Existing rows count toward the check below,
+					// so false means only that the table is still empty.
+					rdtPriceList.Load(objSqlCommand.ExecuteReader());
+					//if there were no rows affected - return false
+					if (rdtPriceList.Rows.Count == 0)
+						blnRetVal = false;
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -89,11 +95,17 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;
 			
 				objSqlConnection.Open();
-				rdtPriceList.Load(objSqlCommand.ExecuteReader());
-				//if there were no rows affected - return false
-				if (rdtPriceList.Rows.Count == 0)
-					blnRetVal = false;
-				objSqlConnection.Close();
+				try
+				{
+					rdtPriceList.Load(objSqlCommand.ExecuteReader());
+					//if there were no rows affected - return false
+					if (rdtPriceList.Rows.Count == 0)
+						blnRetVal = false;
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -137,13 +149,19 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;
 			
 				objSqlConnection.Open();
-				// Under SET NOCOUNT ON this returns -1, which passes the zero check, so the method
-				// reports success even when nothing was removed.
-				intRowsAffected = objSqlCommand.ExecuteNonQuery();
-				//if there were no rows affected - return false
-				if (intRowsAffected == 0)
-					blnRetVal = false;
-				objSqlConnection.Close();
+				try
+				{
+					// Under SET NOCOUNT ON this returns -1, which passes the zero check, so the method
+					// reports success even when nothing was removed.
+					intRowsAffected = objSqlCommand.ExecuteNonQuery();
+					//if there were no rows affected - return false
+					if (intRowsAffected == 0)
+						blnRetVal = false;
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -186,11 +204,17 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;				
 			
 				objSqlConnection.Open();
-				intRowsAffected = objSqlCommand.ExecuteNonQuery();
-				//if there were no rows affected - return false
-				if (intRowsAffected == 0)
-					blnRetVal = false;
-				objSqlConnection.Close();
+				try
+				{
+					intRowsAffected = objSqlCommand.ExecuteNonQuery();
+					//if there were no rows affected - return false
+					if (intRowsAffected == 0)
+						blnRetVal = false;
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -236,10 +260,16 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;
 
 				objSqlConnection.Open();
-				//Insert the row and retrieve the auto-incremented ID back,
-				//so that the user is able to see it (typically in a textbox or datagrid)
-				rintPKRowJustInserted = (int)objSqlCommand.ExecuteScalar();
-				objSqlConnection.Close();
+				try
+				{
+					//Insert the row and retrieve the auto-incremented ID back,
+					//so that the user is able to see it (typically in a textbox or datagrid)
+					rintPKRowJustInserted = (int)objSqlCommand.ExecuteScalar();
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -340,11 +370,17 @@ namespace DORVAVO
 				objSqlCommand.Connection = objSqlConnection;			
 
 				objSqlConnection.Open();
-				intRowsAffected = objSqlCommand.ExecuteNonQuery();
-				//if there were no rows affected - return false
-				if (intRowsAffected == 0)
-					blnRetVal = false;
-				objSqlConnection.Close();
+				try
+				{
+					intRowsAffected = objSqlCommand.ExecuteNonQuery();
+					//if there were no rows affected - return false
+					if (intRowsAffected == 0)
+						blnRetVal = false;
+				}
+				finally
+				{
+					objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
