@@ -27,23 +27,28 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelect1RTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                // Load adds to whatever the table already holds, and the count below includes
-                // those earlier rows. Pass an empty table if false is to mean the key was not
-                // found.
-                rdtRTIDetails.Load(lsqlCmd.ExecuteReader());
-                if (rdtRTIDetails.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelect1RTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    // Load adds to whatever the table already holds, and the count below includes
+                    // those earlier rows. Pass an empty table if false is to mean the key was not
+                    // found.
+                    using (SqlDataReader lsqlRdr = lsqlCmd.ExecuteReader())
+                    {
+                        rdtRTIDetails.Load(lsqlRdr);
+                    }
+                    if (rdtRTIDetails.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -70,19 +75,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelectAllRTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                rdtRTIDetails.Load(lsqlCmd.ExecuteReader());
-                if (rdtRTIDetails.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelectAllRTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    rdtRTIDetails.Load(lsqlCmd.ExecuteReader());
+                    if (rdtRTIDetails.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -110,22 +117,24 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDelete1RTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                // If the procedure suppresses row counts, ExecuteNonQuery returns -1. That is not
-                // zero, so it reads as success.
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDelete1RTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    // If the procedure suppresses row counts, ExecuteNonQuery returns -1. That is not
+                    // zero, so it reads as success.
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -152,19 +161,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDeleteAllRTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDeleteAllRTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -192,19 +203,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spInsertRTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                lobjParam.SetParameter(ref lsqlCmd, vdrRTIDetails, clsEnum.enmSQLOperation.Insert);
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                // ExecuteScalar reads the first column of the first row the procedure returns, and
-                // that value must be a boxed int. An empty result throws NullReferenceException.
-                // DBNull, or another numeric type such as decimal, throws InvalidCastException.
-                rintPKRowJustInserted = (int)(lsqlCmd.ExecuteScalar());
-                lsqlCnn.Close();
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
+                {
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spInsertRTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    lobjParam.SetParameter(ref lsqlCmd, vdrRTIDetails, clsEnum.enmSQLOperation.Insert);
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    // ExecuteScalar reads the first column of the first row the procedure returns, and
+                    // that value must be a boxed int. An empty result throws NullReferenceException.
+                    // DBNull, or another numeric type such as decimal, throws InvalidCastException.
+                    rintPKRowJustInserted = (int)(lsqlCmd.ExecuteScalar());
+                    lsqlCnn.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -268,22 +281,24 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spUpdateRTIDetails";
-                lsqlCmd.CommandText = strProcName;
-                // The operation passed to the parameter helper must agree with the procedure named
-                // above: Update here, Insert in the insert methods.
-                lobjParam.SetParameter(ref lsqlCmd, vdrRTIDetails, clsEnum.enmSQLOperation.Update);
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spUpdateRTIDetails";
+                    lsqlCmd.CommandText = strProcName;
+                    // The operation passed to the parameter helper must agree with the procedure named
+                    // above: Update here, Insert in the insert methods.
+                    lobjParam.SetParameter(ref lsqlCmd, vdrRTIDetails, clsEnum.enmSQLOperation.Update);
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -347,20 +362,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelectByFKForRTIDetailsByRTILog";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                rdtRTIDetails.Load(lsqlCmd.ExecuteReader());
-                if (rdtRTIDetails.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelectByFKForRTIDetailsByRTILog";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    rdtRTIDetails.Load(lsqlCmd.ExecuteReader());
+                    if (rdtRTIDetails.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -388,20 +405,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDeleteByFKForRTIDetailsByRTILog";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDeleteByFKForRTIDetailsByRTILog";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
