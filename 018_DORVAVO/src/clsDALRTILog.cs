@@ -32,7 +32,8 @@ namespace DORVAVO
                 // caller.
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spxSelectRTILogPendingSubmissionsForCompanyByCorrelationID";
@@ -57,6 +58,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
