@@ -27,22 +27,24 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelect1ReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                // Load adds to rows already in the table, and the count below includes them. Pass
-                // an empty table if false is to mean the key was not found.
-                rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
-                if (rdtReportDeptDivLoc.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelect1ReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    // Load adds to rows already in the table, and the count below includes them. Pass
+                    // an empty table if false is to mean the key was not found.
+                    rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
+                    if (rdtReportDeptDivLoc.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -69,19 +71,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelectAllReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
-                if (rdtReportDeptDivLoc.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelectAllReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
+                    if (rdtReportDeptDivLoc.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -109,22 +113,24 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDelete1ReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                // A procedure that suppresses row counts makes ExecuteNonQuery return -1. That is
-                // not zero, so it counts as success.
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDelete1ReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    // A procedure that suppresses row counts makes ExecuteNonQuery return -1. That is
+                    // not zero, so it counts as success.
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -151,19 +157,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDeleteAllReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDeleteAllReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -192,19 +200,21 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spInsertReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                lobjParam.SetParameter(ref lsqlCmd, vdrReportDeptDivLoc, clsEnum.enmSQLOperation.Insert);
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                // The procedure's first column of its first row must come back as a boxed int. No
-                // row throws NullReferenceException. DBNull, or another numeric type such as
-                // decimal, throws InvalidCastException.
-                rintPKRowJustInserted = (int)(lsqlCmd.ExecuteScalar());
-                lsqlCnn.Close();
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
+                {
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spInsertReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    lobjParam.SetParameter(ref lsqlCmd, vdrReportDeptDivLoc, clsEnum.enmSQLOperation.Insert);
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    // The procedure's first column of its first row must come back as a boxed int. No
+                    // row throws NullReferenceException. DBNull, or another numeric type such as
+                    // decimal, throws InvalidCastException.
+                    rintPKRowJustInserted = (int)(lsqlCmd.ExecuteScalar());
+                    lsqlCnn.Close();
+                }
             }
             catch (SqlException sqlExc)
             {
@@ -268,22 +278,24 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spUpdateReportDeptDivLoc";
-                lsqlCmd.CommandText = strProcName;
-                // The operation given to the parameter helper must agree with the procedure named
-                // above: Update here, Insert in the insert methods.
-                lobjParam.SetParameter(ref lsqlCmd, vdrReportDeptDivLoc, clsEnum.enmSQLOperation.Update);
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spUpdateReportDeptDivLoc";
+                    lsqlCmd.CommandText = strProcName;
+                    // The operation given to the parameter helper must agree with the procedure named
+                    // above: Update here, Insert in the insert methods.
+                    lobjParam.SetParameter(ref lsqlCmd, vdrReportDeptDivLoc, clsEnum.enmSQLOperation.Update);
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -347,20 +359,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelectByFKForReportDeptDivLocByReport";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
-                if (rdtReportDeptDivLoc.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelectByFKForReportDeptDivLocByReport";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
+                    if (rdtReportDeptDivLoc.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -387,20 +401,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spSelectByFKForReportDeptDivLocByCompany";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
-                if (rdtReportDeptDivLoc.Rows.Count == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spSelectByFKForReportDeptDivLocByCompany";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    rdtReportDeptDivLoc.Load(lsqlCmd.ExecuteReader());
+                    if (rdtReportDeptDivLoc.Rows.Count == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -428,20 +444,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDeleteByFKForReportDeptDivLocByReport";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDeleteByFKForReportDeptDivLocByReport";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
@@ -469,20 +487,22 @@ namespace DORVAVO
             {
                 clsConnection lobjConnection = new clsConnection();
                 blnReturn = lobjConnection.GetConnectionString(ref strCnn);
-                SqlConnection lsqlCnn = new SqlConnection(strCnn);
-                SqlCommand lsqlCmd = new SqlCommand();
-                lsqlCmd.CommandType = CommandType.StoredProcedure;
-                strProcName = "spDeleteByFKForReportDeptDivLocByCompany";
-                lsqlCmd.CommandText = strProcName;
-                lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                lsqlCmd.Connection = lsqlCnn;
-                lsqlCnn.Open();
-                intRowsAffected = lsqlCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                using (SqlConnection lsqlCnn = new SqlConnection(strCnn))
                 {
-                    blnReturn = false;
+                    SqlCommand lsqlCmd = new SqlCommand();
+                    lsqlCmd.CommandType = CommandType.StoredProcedure;
+                    strProcName = "spDeleteByFKForReportDeptDivLocByCompany";
+                    lsqlCmd.CommandText = strProcName;
+                    lsqlCmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    lsqlCmd.Connection = lsqlCnn;
+                    lsqlCnn.Open();
+                    intRowsAffected = lsqlCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnReturn = false;
+                    }
+                    lsqlCnn.Close();
                 }
-                lsqlCnn.Close();
             }
             catch (SqlException sqlExc)
             {
