@@ -43,17 +43,23 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                // DataTable.Load merges into any rows the table already holds. Those rows count in
-                // the check below, so a table passed in non-empty gives true even if the procedure
-                // returned nothing.
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                // An empty result is reported as false, not as an exception, so callers must check
-                // the return value to tell "not found" from success.
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    // DataTable.Load merges into any rows the table already holds. Those rows count in
+                    // the check below, so a table passed in non-empty gives true even if the procedure
+                    // returned nothing.
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    // An empty result is reported as false, not as an exception, so callers must check
+                    // the return value to tell "not found" from success.
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -91,12 +97,18 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -133,15 +145,21 @@ namespace DORVAVO
                 objSQLCmd.Connection = objSQLCn;
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. Because only
-                // exactly 0 counts as failure, that case returns true whether or not a row was
-                // deleted.
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    // ExecuteNonQuery returns -1 when the procedure sets NOCOUNT on. Because only
+                    // exactly 0 counts as failure, that case returns true whether or not a row was
+                    // deleted.
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -178,12 +196,18 @@ namespace DORVAVO
 
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -226,11 +250,17 @@ namespace DORVAVO
 
                 //Open connection and get the new row's primary key
                 objSQLCn.Open();
-                // The procedure must select the new key as an int in the first column of the first
-                // row. A missing result cannot be cast and throws. A numeric or bigint value is
-                // boxed as another type, so the (int) cast throws as well.
-                rintPKRowJustInserted = (int)objSQLCmd.ExecuteScalar();
-                objSQLCn.Close();
+                try
+                {
+                    // The procedure must select the new key as an int in the first column of the first
+                    // row. A missing result cannot be cast and throws. A numeric or bigint value is
+                    // boxed as another type, so the (int) cast throws as well.
+                    rintPKRowJustInserted = (int)objSQLCmd.ExecuteScalar();
+                }
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -307,12 +337,18 @@ namespace DORVAVO
 
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -390,12 +426,18 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -435,12 +477,18 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -480,12 +528,18 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -525,12 +579,18 @@ namespace DORVAVO
 
                 //Open The Connection And Fill The DataTable
                 objSQLCn.Open();
-                rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
-                if (rdtReportIRRemittance.Rows.Count == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    rdtReportIRRemittance.Load(objSQLCmd.ExecuteReader());
+                    if (rdtReportIRRemittance.Rows.Count == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -570,12 +630,18 @@ namespace DORVAVO
                 objSQLCmd.Connection = objSQLCn;
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -615,12 +681,18 @@ namespace DORVAVO
                 objSQLCmd.Connection = objSQLCn;
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -660,12 +732,18 @@ namespace DORVAVO
                 objSQLCmd.Connection = objSQLCn;
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -705,12 +783,18 @@ namespace DORVAVO
                 objSQLCmd.Connection = objSQLCn;
                 //Open The Connection And Execute The Command
                 objSQLCn.Open();
-                intRowsAffected = objSQLCmd.ExecuteNonQuery();
-                if (intRowsAffected == 0)
+                try
                 {
-                    blnOpSucceed = false;
+                    intRowsAffected = objSQLCmd.ExecuteNonQuery();
+                    if (intRowsAffected == 0)
+                    {
+                        blnOpSucceed = false;
+                    }
                 }
-                objSQLCn.Close();
+                finally
+                {
+                    objSQLCn.Close();
+                }
             }
             catch (SqlException ex)
             {
