@@ -42,6 +42,8 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				// Load adds to any rows already in the table, so the count check below only means
 				// "not found" for an empty table.
 				rdtReportPayAnomaly.Load(cmd.ExecuteReader());
@@ -51,9 +53,13 @@ namespace DORVAVO
 					blnSuccess = false;
 				}
 
-				// This line is skipped when an exception is thrown, so the connection is not
-				// closed on that path.
-				cnn.Close();
+				}
+				finally
+				{
+					// This runs on every path, so the connection is closed even when an exception
+					// is thrown.
+					cnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -96,14 +102,19 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
 				cnn.Open();
+				try
+				{
 				rdtReportPayAnomaly.Load(cmd.ExecuteReader());
 
 				if(rdtReportPayAnomaly.Rows.Count == 0)
 				{
 					blnSuccess = false;
 				}
-
-				cnn.Close();
+				}
+				finally
+				{
+					cnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -150,14 +161,19 @@ namespace DORVAVO
 
 				objcmd.Connection = objcnn;
 				objcnn.Open();
+				try
+				{
 				intRC = objcmd.ExecuteNonQuery();
 
 				if(intRC == 0)
 				{
 					blnSuccess = false;
 				}
-
-				objcnn.Close();
+				}
+				finally
+				{
+					objcnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -200,14 +216,19 @@ namespace DORVAVO
 
 				objcmd.Connection = objcnn;
 				objcnn.Open();
+				try
+				{
 				intRC = objcmd.ExecuteNonQuery();
 
 				if(intRC == 0)
 				{
 					blnSuccess = false;
 				}
-
-				objcnn.Close();
+				}
+				finally
+				{
+					objcnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -257,11 +278,16 @@ namespace DORVAVO
 
 				objcmd.Connection = objcnn;
 				objcnn.Open();
+				try
+				{
 				// Throws if the procedure returns no row, a null, or a non-int value as its first
 				// column.
 				rintPKRowJustInserted = (int)objcmd.ExecuteScalar();
-
-				objcnn.Close();
+				}
+				finally
+				{
+					objcnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -356,13 +382,18 @@ namespace DORVAVO
 
 				objcmd.Connection = objcnn;
 				objcnn.Open();
+				try
+				{
 				intRC = objcmd.ExecuteNonQuery();
 				if(intRC == 0)
 				{
 					blnSuccess = false;
 				}
-
-				objcnn.Close();
+				}
+				finally
+				{
+					objcnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
