@@ -39,6 +39,8 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
 			
+				using (cnn)
+				{
 				cnn.Open();
 				// Rows are added to what the table already holds, so a table that already has rows
 				// never returns false.
@@ -50,6 +52,7 @@ namespace DORVAVO
 				}
 
 				cnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
@@ -95,6 +98,8 @@ namespace DORVAVO
 				objcmd.Parameters.Add("@lngFK",SqlDbType.Int).Value = vintFK;
 
 				objcmd.Connection = objcnn;
+				using (objcnn)
+				{
 				objcnn.Open();
 				intRC = objcmd.ExecuteNonQuery();
 
@@ -104,6 +109,7 @@ namespace DORVAVO
 				}
 
 				objcnn.Close();
+				}
 			}
 			catch(SqlException SQLex)
 			{
