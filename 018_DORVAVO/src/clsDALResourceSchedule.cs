@@ -35,14 +35,20 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                // Load appends to the rows already in rdtResourceSchedule, so pass an empty table
-                // if only this result is wanted.
-                rdtResourceSchedule.Load(cmd.ExecuteReader());
-                if (rdtResourceSchedule.Rows.Count == 0)
+                try
                 {
-                    blnResult = false;
+                    // Load appends to the rows already in rdtResourceSchedule, so pass an empty table
+                    // if only this result is wanted.
+                    rdtResourceSchedule.Load(cmd.ExecuteReader());
+                    if (rdtResourceSchedule.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -78,12 +84,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                rdtResourceSchedule.Load(cmd.ExecuteReader());
-                if (rdtResourceSchedule.Rows.Count == 0)
+                try
                 {
-                    blnResult = false;
+                    rdtResourceSchedule.Load(cmd.ExecuteReader());
+                    if (rdtResourceSchedule.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -122,12 +134,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                vintResult = cmd.ExecuteNonQuery();
-                if (vintResult == 0)
+                try
                 {
-                    blnResult = false;
+                    vintResult = cmd.ExecuteNonQuery();
+                    if (vintResult == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -164,12 +182,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                vintResult = cmd.ExecuteNonQuery();
-                if (vintResult == 0)
+                try
                 {
-                    blnResult = false;
+                    vintResult = cmd.ExecuteNonQuery();
+                    if (vintResult == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -208,9 +232,15 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                // The procedure's first returned value must be a non-null int, or the cast throws.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                cnn.Close();
+                try
+                {
+                    // The procedure's first returned value must be a non-null int, or the cast throws.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                }
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -285,12 +315,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                vintResult = cmd.ExecuteNonQuery();
-                if (vintResult == 0)
+                try
                 {
-                    blnResult = false;
+                    vintResult = cmd.ExecuteNonQuery();
+                    if (vintResult == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -366,12 +402,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                rdtResourceSchedule.Load(cmd.ExecuteReader());
-                if (rdtResourceSchedule.Rows.Count == 0)
+                try
                 {
-                    blnResult = false;
+                    rdtResourceSchedule.Load(cmd.ExecuteReader());
+                    if (rdtResourceSchedule.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
@@ -409,12 +451,18 @@ namespace DORVAVO
                 cmd.Connection = cnn;
 
                 cnn.Open();
-                vintResult = cmd.ExecuteNonQuery();
-                if (vintResult == 0)
+                try
                 {
-                    blnResult = false;
+                    vintResult = cmd.ExecuteNonQuery();
+                    if (vintResult == 0)
+                    {
+                        blnResult = false;
+                    }
                 }
-                cnn.Close();
+                finally
+                {
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException err)
             {
