@@ -25,7 +25,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
 
@@ -74,6 +74,13 @@ namespace DORVAVO
                 blnResult = false;
                 throw Except;
             }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
+            }
 
             return blnResult;
         }
@@ -87,7 +94,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
 
@@ -127,6 +134,13 @@ namespace DORVAVO
                 blnResult = false;
                 throw Except;
             }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
+            }
 
             return blnResult;
         }
@@ -140,7 +154,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
             int intRowCount = 0;
@@ -184,6 +198,13 @@ namespace DORVAVO
                 blnResult = false;
                 throw Except;
             }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
+            }
 
             return blnResult;
         }
@@ -197,7 +218,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
             int intRowCount = 0;
@@ -238,6 +259,13 @@ namespace DORVAVO
                 blnResult = false;
                 throw Except;
             }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
+            }
 
             return blnResult;
         }
@@ -247,7 +275,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
             clsDALRoleParameter clsDALParms = new clsDALRoleParameter();
@@ -287,6 +315,13 @@ namespace DORVAVO
             {
                 blnResult = false;
                 throw Except;
+            }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
             }
 
             return blnResult;
@@ -344,7 +379,7 @@ namespace DORVAVO
         {
             Boolean blnResult = true;
             String strSQL = "";
-            SqlConnection cnn;
+            SqlConnection cnn = null;
             SqlCommand cmd;
             String strConnString = "";
             clsDALRoleParameter clsDALParms = new clsDALRoleParameter();
@@ -389,6 +424,13 @@ namespace DORVAVO
             {
                 blnResult = false;
                 throw Except;
+            }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Close();
+                }
             }
 
             return blnResult;
