@@ -174,7 +174,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelect1RTILog";
@@ -191,6 +192,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -222,7 +224,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectAllRTILog";
@@ -236,6 +239,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -268,7 +272,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDelete1RTILog";
@@ -288,6 +293,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -322,7 +328,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteAllRTILog";
@@ -336,6 +343,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -368,7 +376,8 @@ namespace DORVAVO
 				clsConnection clsConnection = new clsConnection();
 				functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection cnn = new SqlConnection(strCnn);
+				using (SqlConnection cnn = new SqlConnection(strCnn))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strSQL = "spInsertRTILog";
@@ -383,6 +392,7 @@ namespace DORVAVO
 				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException exSQL)
 			{
@@ -457,7 +467,8 @@ namespace DORVAVO
 				clsConnection clsConnection = new clsConnection();
 				functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection cnn = new SqlConnection(strCnn);
+				using (SqlConnection cnn = new SqlConnection(strCnn))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strSQL = "spUpdateRTILog";
@@ -472,6 +483,7 @@ namespace DORVAVO
 					functionReturnValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException exSQL)
 			{
@@ -548,7 +560,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByCompany";
@@ -566,6 +579,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -596,7 +610,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByDivision";
@@ -612,6 +627,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -642,7 +658,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByDepartment";
@@ -658,6 +675,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -688,7 +706,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByLocation";
@@ -704,6 +723,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -734,7 +754,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByEmployee";
@@ -750,6 +771,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -780,7 +802,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByLUPayFrequency";
@@ -796,6 +819,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -831,7 +855,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByCompany";
@@ -848,6 +873,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -881,7 +907,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByDivision";
@@ -898,6 +925,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -931,7 +959,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByDepartment";
@@ -948,6 +977,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -981,7 +1011,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByLocation";
@@ -998,6 +1029,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -1031,7 +1063,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByEmployee";
@@ -1048,6 +1081,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -1081,7 +1115,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByLUPayFrequency";
@@ -1098,6 +1133,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
