@@ -32,7 +32,8 @@ namespace DORVAVO
                 // caller.
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spxSelectRTILogPendingSubmissionsForCompanyByCorrelationID";
@@ -57,6 +58,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -172,7 +174,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 System.Data.SqlClient.SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 strSQL = "spSelect1RTILog";
@@ -189,6 +192,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -220,7 +224,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectAllRTILog";
@@ -234,6 +239,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -266,7 +272,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDelete1RTILog";
@@ -286,6 +293,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -320,7 +328,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteAllRTILog";
@@ -334,6 +343,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -366,7 +376,8 @@ namespace DORVAVO
 				clsConnection clsConnection = new clsConnection();
 				functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection cnn = new SqlConnection(strCnn);
+				using (SqlConnection cnn = new SqlConnection(strCnn))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strSQL = "spInsertRTILog";
@@ -381,6 +392,7 @@ namespace DORVAVO
 				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
 				cnn.Close();
+				}
 			}
 			catch (SqlException exSQL)
 			{
@@ -455,7 +467,8 @@ namespace DORVAVO
 				clsConnection clsConnection = new clsConnection();
 				functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection cnn = new SqlConnection(strCnn);
+				using (SqlConnection cnn = new SqlConnection(strCnn))
+				{
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strSQL = "spUpdateRTILog";
@@ -470,6 +483,7 @@ namespace DORVAVO
 					functionReturnValue = false;
 				}
 				cnn.Close();
+				}
 			}
 			catch (SqlException exSQL)
 			{
@@ -546,7 +560,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByCompany";
@@ -564,6 +579,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -594,7 +610,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByDivision";
@@ -610,6 +627,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -640,7 +658,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByDepartment";
@@ -656,6 +675,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -686,7 +706,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByLocation";
@@ -702,6 +723,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -732,7 +754,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByEmployee";
@@ -748,6 +771,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -778,7 +802,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spSelectByFKForRTILogByLUPayFrequency";
@@ -794,6 +819,7 @@ namespace DORVAVO
                     functionReturnValue = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -829,7 +855,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByCompany";
@@ -846,6 +873,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -879,7 +907,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByDivision";
@@ -896,6 +925,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -929,7 +959,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByDepartment";
@@ -946,6 +977,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -979,7 +1011,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByLocation";
@@ -996,6 +1029,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -1029,7 +1063,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByEmployee";
@@ -1046,6 +1081,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
@@ -1079,7 +1115,8 @@ namespace DORVAVO
                 clsConnection clsConnection = new clsConnection();
                 functionReturnValue = clsConnection.GetConnectionString(ref strCnn);
 
-                SqlConnection cnn = new SqlConnection(strCnn);
+                using (SqlConnection cnn = new SqlConnection(strCnn))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQL = "spDeleteByFKForRTILogByLUPayFrequency";
@@ -1096,6 +1133,7 @@ namespace DORVAVO
                 }
 
                 cnn.Close();
+                }
             }
             catch (SqlException exSQL)
             {
