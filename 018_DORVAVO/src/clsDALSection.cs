@@ -23,7 +23,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -39,9 +40,10 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                // Close runs only on the success path; on an exception the connection is left
-                // unclosed.
+                // Close runs on the success path; on an exception the using block disposes the
+                // connection.
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -66,7 +68,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -80,6 +83,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -104,7 +108,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -120,6 +125,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -148,7 +154,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -162,6 +169,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -186,7 +194,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -201,6 +210,7 @@ namespace DORVAVO
                 // identity value.
                 rintPKRowJustInserted = (int)objSQLCommand.ExecuteScalar();
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -261,7 +271,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -276,6 +287,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -341,7 +353,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -357,6 +370,7 @@ namespace DORVAVO
                     blnSuccess = false;
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -386,7 +400,8 @@ namespace DORVAVO
             {
                 clsConnection objConnection = new clsConnection();
                 blnSuccess = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
@@ -409,6 +424,7 @@ namespace DORVAVO
                     rdrCompany = dtCompany[0];
                 }
                 objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
