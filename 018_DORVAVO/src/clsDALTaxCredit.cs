@@ -33,7 +33,8 @@ namespace DORVAVO
                 // present.
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -55,9 +56,9 @@ namespace DORVAVO
                     blnAns = false;
                 }
                 
-                // Close is skipped when an exception is thrown, which leaves the connection
-                // unclosed.
+                // On an exception, the using block closes the connection instead.
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -90,7 +91,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -112,6 +114,7 @@ namespace DORVAVO
                 }
                 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -144,7 +147,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -169,6 +173,7 @@ namespace DORVAVO
                 }
 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -200,7 +205,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -222,6 +228,7 @@ namespace DORVAVO
                 }
 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -257,7 +264,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -281,6 +289,7 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)objSqlCommand.ExecuteScalar();
                 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -365,7 +374,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -391,6 +401,7 @@ namespace DORVAVO
                 }
 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -479,7 +490,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -502,6 +514,7 @@ namespace DORVAVO
                 }
                 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -534,7 +547,8 @@ namespace DORVAVO
 
                 blnAns = objClsConnection.GetConnectionString(ref strConnectionString);
 
-                SqlConnection objSqlConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSqlConnection = new SqlConnection(strConnectionString))
+                {
 
                 SqlCommand objSqlCommand;
 
@@ -557,6 +571,7 @@ namespace DORVAVO
                 }
 
                 objSqlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
