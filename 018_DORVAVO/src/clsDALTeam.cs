@@ -38,6 +38,8 @@ namespace DORVAVO
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 // Load adds to rows already in rdtTeam, so a caller that passes a filled table
                 // gets old and new rows together.
                 rdtTeam.Load(objSQLCommand.ExecuteReader());
@@ -47,9 +49,12 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                // Close is reached only on success; on an exception the connection is left for the
-                // garbage collector to release.
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    // Close runs on success and on an exception, so the connection is returned to the pool.
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -91,12 +96,18 @@ namespace DORVAVO
                 objSQLCommand.CommandText = strErrorMessage;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 rdtTeam.Load(objSQLCommand.ExecuteReader());
                 if (rdtTeam.Rows.Count == 0)
                 {
                     blnSuccess = false;
                 }
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -135,6 +146,8 @@ namespace DORVAVO
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 // The count from ExecuteNonQuery can be -1 when the procedure turns counting off,
                 // and -1 passes the zero test as success.
                 intRowsAffected = objSQLCommand.ExecuteNonQuery();
@@ -142,7 +155,11 @@ namespace DORVAVO
                 {
                     blnSuccess = false;
                 }
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -179,12 +196,18 @@ namespace DORVAVO
                 objSQLCommand.CommandText = strErrorMessage;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 intRowsAffected = objSQLCommand.ExecuteNonQuery();
                 if (intRowsAffected == 0)
                 {
                     blnSuccess = false;
                 }
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -224,10 +247,16 @@ namespace DORVAVO
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Insert);
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 // The cast needs an int from the procedure; a null or a decimal result, such as an
                 // unconverted SCOPE_IDENTITY, throws InvalidCastException here.
                 rintPKRowJustInserted = (int)objSQLCommand.ExecuteScalar();
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -301,12 +330,18 @@ namespace DORVAVO
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Update);
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 intRowsAffected = objSQLCommand.ExecuteNonQuery();
                 if (intRowsAffected == 0)
                 {
                     blnSuccess = false;
                 }
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
@@ -383,12 +418,18 @@ namespace DORVAVO
                 objSQLCommand.CommandText = strErrorMessage;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
+                try
+                {
                 rdtTeam.Load(objSQLCommand.ExecuteReader());
                 if (rdtTeam.Rows.Count == 0)
                 {
                     blnSuccess = false;
                 }
-                objSQlConnection.Close();
+                }
+                finally
+                {
+                    objSQlConnection.Close();
+                }
             }
             catch (SqlException exc)
             {
