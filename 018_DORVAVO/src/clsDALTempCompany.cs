@@ -30,7 +30,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spSelect1TempCompany";
@@ -50,6 +51,7 @@ namespace DORVAVO
 				if (rdtTempCompany.Rows.Count == 0)
 					blnRetVal = false;
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -83,7 +85,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spSelectAllTempCompany";
@@ -96,6 +99,7 @@ namespace DORVAVO
 				if (rdtTempCompany.Rows.Count == 0)
 					blnRetVal = false;
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -130,7 +134,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spDelete1TempCompany";
@@ -146,6 +151,7 @@ namespace DORVAVO
 				if (intRowsAffected == 0)
 					blnRetVal = false;
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -180,7 +186,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spDeleteAllTempCompany";
@@ -193,6 +200,7 @@ namespace DORVAVO
 				if (intRowsAffected == 0)
 					blnRetVal = false;
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -227,7 +235,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spInsertTempCompany";
@@ -242,6 +251,7 @@ namespace DORVAVO
 				//so that the user is able to see it (typically in a textbox or datagrid)
 				rintPKRowJustInserted = (int)objSqlCommand.ExecuteScalar();
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
@@ -331,7 +341,8 @@ namespace DORVAVO
 				clsConnection objClsConnection = new clsConnection();
 				blnRetVal = objClsConnection.GetConnectionString(ref strCnn);
 
-				SqlConnection objSqlConnection = new SqlConnection(strCnn);
+				using (SqlConnection objSqlConnection = new SqlConnection(strCnn))
+				{
 				SqlCommand objSqlCommand = new SqlCommand();
 				objSqlCommand.CommandType = CommandType.StoredProcedure;
 				strProdName = "spUpdateTempCompany";
@@ -347,6 +358,7 @@ namespace DORVAVO
 				if (intRowsAffected == 0)
 					blnRetVal = false;
 				objSqlConnection.Close();
+				}
 			}
 
 			catch (SqlException SQLExc)
