@@ -40,7 +40,10 @@ namespace DORVAVO
                 cnn.Open();
                 // Load appends to existing rows, so pass an empty table if the row-count result
                 // matters.
-                rdtTempEmployee.Load(cmd.ExecuteReader());
+                using (cnn)
+                {
+                    rdtTempEmployee.Load(cmd.ExecuteReader());
+                }
 
                 if (rdtTempEmployee.Rows.Count == 0)
                 {
@@ -89,7 +92,10 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
                 cnn.Open();
-                rdtTempEmployee.Load(cmd.ExecuteReader());
+                using (cnn)
+                {
+                    rdtTempEmployee.Load(cmd.ExecuteReader());
+                }
 
                 if (rdtTempEmployee.Rows.Count == 0)
                 {
@@ -141,7 +147,10 @@ namespace DORVAVO
 				 
 				cmd.Connection = cnn;
                 cnn.Open();
-                intOperationCount = cmd.ExecuteNonQuery();
+                using (cnn)
+                {
+                    intOperationCount = cmd.ExecuteNonQuery();
+                }
 
                 if (intOperationCount == 0)
                 {
@@ -191,7 +200,10 @@ namespace DORVAVO
 
 				cmd.Connection = cnn;
                 cnn.Open();
-                intOperationCount = cmd.ExecuteNonQuery();
+                using (cnn)
+                {
+                    intOperationCount = cmd.ExecuteNonQuery();
+                }
 
                 if (intOperationCount == 0)
                 {
@@ -244,7 +256,10 @@ namespace DORVAVO
 
 				// The procedure's first result value must be an int. Anything else, including no
 				// row, makes this cast throw.
-				rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+				using (cnn)
+				{
+					rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+				}
 				
 				
 				cnn.Close();
@@ -328,7 +343,10 @@ namespace DORVAVO
 				cmd.Connection = cnn;
                 cnn.Open();
 				
-				intOperationCount = cmd.ExecuteNonQuery();
+				using (cnn)
+				{
+					intOperationCount = cmd.ExecuteNonQuery();
+				}
 
                 if (intOperationCount == 0)
                 {
