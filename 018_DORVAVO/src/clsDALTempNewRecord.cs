@@ -27,7 +27,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -53,6 +53,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -80,7 +81,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRows = new SqlCommand();
 				//Set the command type as store procedure
@@ -101,6 +102,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -129,7 +131,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdDeleteRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -155,6 +157,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch, rethrow and exceptions
 			}
 			catch (SqlException SQLexc) {
@@ -182,7 +185,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdDeleteRows = new SqlCommand();
 				//Set the command type as store procedure
@@ -203,6 +206,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch, rethrow and exceptions
 			}
 			catch (SqlException SQLexc) {
@@ -233,7 +237,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdInsertRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -252,6 +256,7 @@ namespace DORVAVO {
 				rintPKRowJustInserted = (int)cmdInsertRow.ExecuteScalar();
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -322,7 +327,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdUpdateRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -345,6 +350,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -412,7 +418,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -435,6 +441,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -463,7 +470,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -486,6 +493,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -513,7 +521,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -536,6 +544,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -563,7 +572,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -590,6 +599,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -618,7 +628,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdUpdateRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -644,6 +654,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException) {
@@ -671,7 +682,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdUpdateRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -697,6 +708,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException) {
@@ -723,7 +735,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -747,6 +759,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -775,7 +788,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -799,6 +812,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
@@ -826,7 +840,7 @@ namespace DORVAVO {
 				clsConnection clsconnectionObj = new clsConnection();
 				blnRetValue = clsconnectionObj.GetConnectionString(ref strConnection);
 				//Create a new connection
-				SqlConnection objConn = new SqlConnection(strConnection);
+				using (SqlConnection objConn = new SqlConnection(strConnection)) {
 				//Create a new command
 				SqlCommand cmdSelectRow = new SqlCommand();
 				//Set the command type as store procedure
@@ -849,6 +863,7 @@ namespace DORVAVO {
 				}
 				//Close the connection
 				objConn.Close();
+				}
 				//Catch and rethrow any errors
 			}
 			catch (SqlException SQLexc) {
