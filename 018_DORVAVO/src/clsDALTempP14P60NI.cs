@@ -26,7 +26,8 @@ namespace DORVAVO
                 // The bool result of GetConnectionString is stored in blnRtn but then overwritten,
                 // so it never decides what this method returns.
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -44,9 +45,10 @@ namespace DORVAVO
                 {
                     blnRtn = false;
                 }
-                // The connection is closed only on the success path. If an exception is thrown
-                // after Open, this method never closes it.
+                // The connection is closed here on the success path. If an exception is thrown
+                // after Open, the using block closes it.
                 objCnn.Close();
+                }
             }
             catch (SqlException SQLExc)
             {
@@ -75,7 +77,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -89,6 +92,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             catch (SqlException SQLExc)
             {
@@ -115,7 +119,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -133,6 +138,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
@@ -160,7 +166,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -174,6 +181,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
@@ -201,7 +209,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -217,6 +226,7 @@ namespace DORVAVO
                 // rintPKRowJustInserted keeps its previous value.
                 rintPKRowJustInserted = (int) objCmd.ExecuteScalar();
                 objCnn.Close();
+                }
             }
 
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
@@ -287,7 +297,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -302,6 +313,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
@@ -368,7 +380,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -383,6 +396,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             catch (SqlException SQLExc)
             {
@@ -408,7 +422,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -423,6 +438,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             catch (SqlException SQLExc)
             {
@@ -448,7 +464,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -463,6 +480,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             catch (SqlException SQLExc)
             {
@@ -489,7 +507,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -504,6 +523,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
@@ -531,7 +551,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -546,6 +567,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
@@ -573,7 +595,8 @@ namespace DORVAVO
             {
                 clsConnection objClsConnection = new clsConnection();
                 blnRtn = objClsConnection.GetConnectionString(ref strCnn);
-                SqlConnection objCnn = new SqlConnection(strCnn);
+                using (SqlConnection objCnn = new SqlConnection(strCnn))
+                {
 
                 SqlCommand objCmd = new SqlCommand();
                 objCmd.CommandType = CommandType.StoredProcedure;
@@ -588,6 +611,7 @@ namespace DORVAVO
                     blnRtn = false;
                 }
                 objCnn.Close();
+                }
             }
             //This SqlExc falls through.  The exception is intentionally not logged to avoid duplication.
             catch (SqlException SQLExc)
