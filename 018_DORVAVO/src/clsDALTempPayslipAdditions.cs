@@ -22,27 +22,29 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelect1TempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                // Load merges the result into whatever the passed-in table already holds. If the
-                // table has a primary key, rows with the same key are overwritten rather than
-                // duplicated.
-                rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
-                // This counts every row in the table, not just the ones loaded now. A table that
-                // arrived non-empty therefore reports true even when nothing matched vintPK.
-                if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelect1TempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    // Load merges the result into whatever the passed-in table already holds. If the
+                    // table has a primary key, rows with the same key are overwritten rather than
+                    // duplicated.
+                    rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
+                    // This counts every row in the table, not just the ones loaded now. A table that
+                    // arrived non-empty therefore reports true even when nothing matched vintPK.
+                    if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -70,23 +72,25 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectAllTempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
-                // This is the same rule as in SelectRow: rows already in the passed-in table keep
-                // this true even if the table in the database is empty.
-                if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectAllTempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
+                    // This is the same rule as in SelectRow: rows already in the passed-in table keep
+                    // this true even if the table in the database is empty.
+                    if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -115,25 +119,27 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDelete1TempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // Zero affected rows means no row had this key, which returns false without an
-                // exception. If the procedure sets NOCOUNT ON, the count is -1 and the method
-                // returns true.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDelete1TempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // Zero affected rows means no row had this key, which returns false without an
+                    // exception. If the procedure sets NOCOUNT ON, the count is -1 and the method
+                    // returns true.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -162,23 +168,25 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteAllTempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // Deleting from an already empty table returns false, so callers must not treat
-                // false as a failed delete.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteAllTempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // Deleting from an already empty table returns false, so callers must not treat
+                    // false as a failed delete.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -208,25 +216,27 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
+                {
+                    SqlCommand cmmd = new SqlCommand();
 
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spInsertTempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spInsertTempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
 
-                // SetParameter fills the command's parameters from the row for an insert. It is
-                // called before the connection is attached, so the parameters do not depend on the
-                // connection.
-                objDALTempPayslipAdditionsParameter.SetParameter(ref cmmd, vdrTempPayslipAdditions, clsEnum.enmSQLOperation.Insert);
-                cmmd.Connection = cnn;
-                cnn.Open();
-                // ExecuteScalar takes the first column of the first row the procedure returns, and
-                // that value is unboxed straight to int. A null or DBNull result, or a
-                // numeric/decimal key such as the one SCOPE_IDENTITY() returns, throws here
-                // instead of giving a key, so the procedure must select the new key as an int.
-                rintPKRowJustInserted = ((int)(cmmd.ExecuteScalar()));
-                cnn.Close();
+                    // SetParameter fills the command's parameters from the row for an insert. It is
+                    // called before the connection is attached, so the parameters do not depend on the
+                    // connection.
+                    objDALTempPayslipAdditionsParameter.SetParameter(ref cmmd, vdrTempPayslipAdditions, clsEnum.enmSQLOperation.Insert);
+                    cmmd.Connection = cnn;
+                    cnn.Open();
+                    // ExecuteScalar takes the first column of the first row the procedure returns, and
+                    // that value is unboxed straight to int. A null or DBNull result, or a
+                    // numeric/decimal key such as the one SCOPE_IDENTITY() returns, throws here
+                    // instead of giving a key, so the procedure must select the new key as an int.
+                    rintPKRowJustInserted = ((int)(cmmd.ExecuteScalar()));
+                    cnn.Close();
+                }
             }
             catch (SqlException SQLex)
             {
@@ -301,26 +311,28 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spUpdateTempPayslipAdditions";
-                cmmd.CommandText = strProcedureName;
-
-                // The Update operation makes SetParameter include the row's key, which the
-                // procedure uses to find the row to change.
-                objDALTempPayslipAdditionsParameter.SetParameter(ref cmmd, vdrTempPayslipAdditions, clsEnum.enmSQLOperation.Update);
-                cmmd.Connection = cnn;
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // A zero count means the row's key matched nothing, so false here means "not
-                // found", not a database error.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spUpdateTempPayslipAdditions";
+                    cmmd.CommandText = strProcedureName;
+
+                    // The Update operation makes SetParameter include the row's key, which the
+                    // procedure uses to find the row to change.
+                    objDALTempPayslipAdditionsParameter.SetParameter(ref cmmd, vdrTempPayslipAdditions, clsEnum.enmSQLOperation.Update);
+                    cmmd.Connection = cnn;
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // A zero count means the row's key matched nothing, so false here means "not
+                    // found", not a database error.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -394,23 +406,25 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByFKForTempPayslipAdditionsByUser";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
-                // This counts all rows in the table, including any loaded before this call.
-                if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByFKForTempPayslipAdditionsByUser";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
+                    // This counts all rows in the table, including any loaded before this call.
+                    if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -438,24 +452,26 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByFKForTempPayslipAdditionsByPay";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
-                // This counts all rows in the table, including any loaded before this call, as in
-                // SelectByFKUser.
-                if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByFKForTempPayslipAdditionsByPay";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
+                    // This counts all rows in the table, including any loaded before this call, as in
+                    // SelectByFKUser.
+                    if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -483,24 +499,26 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByFKForTempPayslipAdditionsByEmployee";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
-                // This counts all rows in the table, including any loaded before this call, as in
-                // SelectByFKUser.
-                if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByFKForTempPayslipAdditionsByEmployee";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    rdtTempPayslipAdditions.Load(cmmd.ExecuteReader());
+                    // This counts all rows in the table, including any loaded before this call, as in
+                    // SelectByFKUser.
+                    if ((rdtTempPayslipAdditions.Rows.Count == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -529,24 +547,26 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteByFKForTempPayslipAdditionsByUser";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // Zero deleted rows, meaning nothing was linked to vintFK, returns false. This is
-                // a normal outcome, not an error.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteByFKForTempPayslipAdditionsByUser";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // Zero deleted rows, meaning nothing was linked to vintFK, returns false. This is
+                    // a normal outcome, not an error.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -575,24 +595,26 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteByFKForTempPayslipAdditionsByPay";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // Zero deleted rows, meaning no rows for this pay run, returns false rather than
-                // throwing.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteByFKForTempPayslipAdditionsByPay";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // Zero deleted rows, meaning no rows for this pay run, returns false rather than
+                    // throwing.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
@@ -621,24 +643,26 @@ namespace DORVAVO
                 clsConnection objConnection = new clsConnection();
                 string strConnectionString = "";
                 blnFlag = objConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection cnn = new SqlConnection(strConnectionString);
-                SqlCommand cmmd = new SqlCommand();
-
-                cmmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteByFKForTempPayslipAdditionsByEmployee";
-                cmmd.CommandText = strProcedureName;
-                cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmmd.Connection = cnn;
-
-                cnn.Open();
-                intResult = cmmd.ExecuteNonQuery();
-                // Zero deleted rows, meaning no rows for this employee, returns false rather than
-                // throwing.
-                if ((intResult == 0))
+                using (SqlConnection cnn = new SqlConnection(strConnectionString))
                 {
-                    blnFlag = false;
+                    SqlCommand cmmd = new SqlCommand();
+
+                    cmmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteByFKForTempPayslipAdditionsByEmployee";
+                    cmmd.CommandText = strProcedureName;
+                    cmmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmmd.Connection = cnn;
+
+                    cnn.Open();
+                    intResult = cmmd.ExecuteNonQuery();
+                    // Zero deleted rows, meaning no rows for this employee, returns false rather than
+                    // throwing.
+                    if ((intResult == 0))
+                    {
+                        blnFlag = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException SQLex)
             {
