@@ -224,7 +224,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -297,7 +304,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -375,7 +389,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmUpdate.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmUpdate.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually updated else failure
                 if (hintTemp == 0)
@@ -527,7 +548,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute scalar command get new primary key and return to caller
-                rintPKRowJustInserted = ((int)hcmmInsert.ExecuteScalar());
+                try
+                {
+                    rintPKRowJustInserted = ((int)hcmmInsert.ExecuteScalar());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //close connection
                 hcnnConnection.Close();
@@ -948,7 +976,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1088,7 +1123,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1158,7 +1200,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
