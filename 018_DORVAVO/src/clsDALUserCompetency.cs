@@ -37,15 +37,17 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                // Load merges the result into whatever the table already holds, and the check
-                // below counts the whole table. Pass an empty table if the return value should
-                // reflect this query alone.
-                rdtUserCompetency.Load(cmd.ExecuteReader());
-                if (rdtUserCompetency.Rows.Count == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    // Load merges the result into whatever the table already holds, and the check
+                    // below counts the whole table. Pass an empty table if the return value should
+                    // reflect this query alone.
+                    rdtUserCompetency.Load(cmd.ExecuteReader());
+                    if (rdtUserCompetency.Rows.Count == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -78,12 +80,14 @@ namespace DORVAVO
                 strSQL = "spSelectAllUserCompetency";
                 cmd.CommandText = strSQL;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtUserCompetency.Load(cmd.ExecuteReader());
-                if (rdtUserCompetency.Rows.Count == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    rdtUserCompetency.Load(cmd.ExecuteReader());
+                    if (rdtUserCompetency.Rows.Count == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -118,14 +122,16 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                // ExecuteNonQuery gives -1 when the procedure suppresses row counts. Only zero is
-                // treated as failure, so -1 still returns true.
-                intCount = cmd.ExecuteNonQuery();
-                if (intCount == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    // ExecuteNonQuery gives -1 when the procedure suppresses row counts. Only zero is
+                    // treated as failure, so -1 still returns true.
+                    intCount = cmd.ExecuteNonQuery();
+                    if (intCount == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -159,12 +165,14 @@ namespace DORVAVO
                 strSQL = "spDeleteAllUserCompetency";
                 cmd.CommandText = strSQL;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intCount = cmd.ExecuteNonQuery();
-                if (intCount == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    intCount = cmd.ExecuteNonQuery();
+                    if (intCount == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -202,12 +210,14 @@ namespace DORVAVO
                 // methods pass Update for their own procedure.
                 dalPar.SetParameter(ref cmd, vdrUserCompetency, clsEnum.enmSQLOperation.Insert);
                 cmd.Connection = cnn;
-                cnn.Open();
-                // The procedure must return the new key as an int in the first column of its first
-                // row. No row, DBNull or another numeric type makes this cast throw, and
-                // rintPKRowJustInserted is then left unchanged.
-                rintPKRowJustInserted = (int)(cmd.ExecuteScalar());
-                cnn.Close();
+                using (cnn) {
+                    cnn.Open();
+                    // The procedure must return the new key as an int in the first column of its first
+                    // row. No row, DBNull or another numeric type makes this cast throw, and
+                    // rintPKRowJustInserted is then left unchanged.
+                    rintPKRowJustInserted = (int)(cmd.ExecuteScalar());
+                    cnn.Close();
+                }
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -279,12 +289,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 dalPar.SetParameter(ref cmd, vdrUserCompetency, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = cnn;
-                cnn.Open();
-                intCount = cmd.ExecuteNonQuery();
-                if (intCount == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    intCount = cmd.ExecuteNonQuery();
+                    if (intCount == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -356,12 +368,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtUserCompetency.Load(cmd.ExecuteReader());
-                if (rdtUserCompetency.Rows.Count == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    rdtUserCompetency.Load(cmd.ExecuteReader());
+                    if (rdtUserCompetency.Rows.Count == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -394,12 +408,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                rdtUserCompetency.Load(cmd.ExecuteReader());
-                if (rdtUserCompetency.Rows.Count == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    rdtUserCompetency.Load(cmd.ExecuteReader());
+                    if (rdtUserCompetency.Rows.Count == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -433,12 +449,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intCount = cmd.ExecuteNonQuery();
-                if (intCount == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    intCount = cmd.ExecuteNonQuery();
+                    if (intCount == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
@@ -473,12 +491,14 @@ namespace DORVAVO
                 cmd.CommandText = strSQL;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 cmd.Connection = cnn;
-                cnn.Open();
-                intCount = cmd.ExecuteNonQuery();
-                if (intCount == 0) {
-                    blnSuccess = false;
+                using (cnn) {
+                    cnn.Open();
+                    intCount = cmd.ExecuteNonQuery();
+                    if (intCount == 0) {
+                        blnSuccess = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             } catch (SqlException sex) {
                 blnSuccess = false;
                 throw sex;
