@@ -63,7 +63,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -141,7 +148,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -682,7 +696,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -755,7 +776,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -829,7 +857,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -902,7 +937,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -1053,7 +1095,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1294,7 +1343,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -1382,7 +1438,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
