@@ -63,7 +63,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -141,7 +148,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -224,7 +238,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -297,7 +318,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -375,7 +403,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmUpdate.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmUpdate.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually updated else failure
                 if (hintTemp == 0)
@@ -527,7 +562,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute scalar command get new primary key and return to caller
-                rintPKRowJustInserted = ((int)hcmmInsert.ExecuteScalar());
+                try
+                {
+                    rintPKRowJustInserted = ((int)hcmmInsert.ExecuteScalar());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //close connection
                 hcnnConnection.Close();
@@ -654,7 +696,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -727,7 +776,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -801,7 +857,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -874,7 +937,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -948,7 +1018,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1018,7 +1095,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1088,7 +1172,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1158,7 +1249,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //execute command and set return value
-                hintTemp = hcmmDelete.ExecuteNonQuery();
+                try
+                {
+                    hintTemp = hcmmDelete.ExecuteNonQuery();
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //test if any rows were actually deleted else failure
                 if (hintTemp == 0)
@@ -1245,7 +1343,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
@@ -1333,7 +1438,14 @@ namespace DORVAVO
                 hcnnConnection.Open();
 
                 //load record
-                rdtUser.Load(hcmmSelect.ExecuteReader());
+                try
+                {
+                    rdtUser.Load(hcmmSelect.ExecuteReader());
+                }
+                finally
+                {
+                    hcnnConnection.Close();
+                }
 
                 //handle possible row not found
                 if (rdtUser.Rows.Count == 0)
