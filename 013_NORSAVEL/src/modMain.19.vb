@@ -13,7 +13,7 @@ Imports VELRERIX.clsQTACBL
 Imports TelreNia1718
 Imports Microsoft.Office.Interop
 
-Module modMain
+Partial Module modMain
 
     Public Function InsertAuditRecord(ByVal vlngFKCompany As Integer, ByVal vlngFKEmployee As Integer, ByVal vstrChangeDescription As String, ByVal vstrOldValue As String, ByVal vstrNewValue As String, ByVal vstrUserName As String, Optional ByVal vblnProcessing As Boolean = False) As Boolean
         'Purpose :  This function inserts record in Audit table.

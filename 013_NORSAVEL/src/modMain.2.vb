@@ -11,7 +11,7 @@ Imports VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum
 ''' Start-up module for the payroll application; Main is the entry point and runs every start-up
 ''' step in a fixed order.
 ''' </summary>
-Module modMain
+Partial Module modMain
 
     ''' <summary>
     ''' Order matters: INI settings come before the business layer is built, the connection before

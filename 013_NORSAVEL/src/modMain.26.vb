@@ -15,7 +15,7 @@ Imports System.Data.SqlClient
 Imports System.Data.Sql
 
 
-Module modMain
+Partial Module modMain
     ''' <summary>
     ''' Maps a tax week or month number under the old pay frequency to the number to use under the
     ''' new one. Period 0 always maps to 0. An old/new pair or period value that no Case below

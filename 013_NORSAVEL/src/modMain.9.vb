@@ -9,7 +9,7 @@ Imports System.Windows.Forms
 Imports System.Data.OleDb
 Imports DORVAVO
 
-Module modMain
+Partial Module modMain
 
 #Region "This bit prints a Calculation Audit Report"
 
