@@ -1,7 +1,7 @@
 Partial Module modReports
     ''' <summary>
     ''' Built only in NORSAVEL's reference-only stage (EvlaLioStage in NORSAVEL.vbproj), which EvlaLio builds
-    ''' against and which is never shipped: it leaves out modReports.50.vb and .51.vb, the calls into EvlaLio, so
+    ''' against and which is never shipped: it leaves out modReports.RunReportDll.vb and .GenerateInvoiceReport.vb, the calls into EvlaLio, so
     ''' their callers find RunReportDll and GenerateInvoiceReport here.
     ''' </summary>
     Public Function RunReportDll(ByVal vlngReportId As Long, ByRef rdsDatset As DataSet, ByVal vblnGlobalReport As Boolean, Optional ByVal objSelection As GalneRen.Payroll.clsSelectionActivity = Nothing) As Boolean

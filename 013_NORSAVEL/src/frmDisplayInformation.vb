@@ -1,4 +1,4 @@
-' Information window. SetCompanyInTreeView (modMain.47) declares a local of this type and never
+' Information window. SetCompanyInTreeView (modMain) declares a local of this type and never
 ' shows it, so the form has no content of its own.
 Friend Class frmDisplayInformation
     Inherits System.Windows.Forms.Form
