@@ -22,7 +22,7 @@
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	' txtCompany, chkCreateNewCompanies, cmdImport, lblDestination, prgEmployeeImport and lblInfo are
-	' declared in frmCompanyUpdate.2.vb.
+	' declared in frmCompanyUpdate.ImportSearchAndInitialise.vb.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.fraCompany = New System.Windows.Forms.GroupBox()
         Me.lblCompany = New System.Windows.Forms.Label()
