@@ -1,5 +1,5 @@
 // The adapter's connection, transaction and command plumbing, in the shape the TypedDataSetGenerator gives
-// it: the other pieces (.Designer, .2, .3) call Adapter, Connection and CommandCollection. The commands follow
+// it: the other pieces (.Designer, .Insert, .Update) call Adapter, Connection and CommandCollection. The commands follow
 // the parameter order those pieces fill.
 namespace DORVAVO.dstTempEmployeeTableAdapters {
 
