@@ -2238,7 +2238,7 @@ opt4Weekly_Click_err:
 
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optProcessPAYEOnly.CheckedChanged
+    Private Sub optProcessPAYEOnly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optProcessPAYEOnly.CheckedChanged
 
     End Sub
 End Class

@@ -193,13 +193,13 @@ ErrLabel:
 	''' <summary>
 	''' KeyPreview is on, so F1 reaches this handler whichever control has focus.
 	''' </summary>
-	Private Sub frmBureauDetails_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+	Private Sub frmAEContact_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		If e.KeyCode = Keys.F1 Then
 			ShowHelp(Me)
 		End If
 	End Sub
 	
-	Private Sub frmBureauDetails_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub frmAEContact_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		On Error GoTo ErrLabel
 		
 		Initialise()

@@ -650,7 +650,7 @@ ErrorTrap:
 
     End Sub
 
-    Private Sub frmTaxDistrict_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmAEGroup_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         On Error GoTo ErrorTrap
 
         Dim intAnswer As Integer
@@ -683,7 +683,7 @@ ErrorTrap:
 
     End Sub
 
-    Private Sub frmTaxDistrict_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAEGroup_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo ErrorTrap
 
 

@@ -290,7 +290,7 @@ Public Class frmBenefitInKindCar
 
     End Sub
 
-    Private Sub TextBox6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaymentForPrivateUse.TextChanged
+    Private Sub txtPaymentForPrivateUse_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaymentForPrivateUse.TextChanged
 
     End Sub
 

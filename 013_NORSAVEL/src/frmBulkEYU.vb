@@ -134,7 +134,7 @@ Public Class frmBulkEYU
       Me.txtImportFile.Text = OpenFileDialog1.FileName.ToString
    End Sub
 
-   Private Sub frmNILFPS_Load(sender As Object, e As EventArgs) Handles Me.Load
+   Private Sub frmBulkEYU_Load(sender As Object, e As EventArgs) Handles Me.Load
       Initialise()
    End Sub
 

@@ -172,7 +172,7 @@ Err_Handler:
     ''' <summary>
     ''' The Handles clause binds this to this form's Load event, whatever the method is called.
     ''' </summary>
-    Private Sub frmBulkEmpHoursWorked_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBulkHMRCPayFrequency_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Initialise()
     End Sub
 

@@ -618,7 +618,7 @@ PROC_ERR:
     Private Sub cboBACSFileFormat_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cboBACSFileFormat.Validating
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTestConnection.Click
+    Private Sub cmdTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTestConnection.Click
         Dim CompanyDatabaseID As Integer
         Dim SystemDatabaseID As Integer
         Dim GALRALIAServerName As String

@@ -346,7 +346,7 @@ ErrLabel:
     ''' Dirty is always set. DirtyAEPension is set only after population, so loading values does not
     ''' mark the AE pension as changed.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlreadyPaidEEPension.TextChanged
+    Private Sub txtAlreadyPaidEEPension_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlreadyPaidEEPension.TextChanged
         Dirty = True
         If Populated Then
             DirtyAEPension = True

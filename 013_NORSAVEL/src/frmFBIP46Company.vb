@@ -223,7 +223,7 @@ Validate_ERR:
 
     End Sub
 
-    Private Sub frmFBIP451_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFBIP46Company_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         ' ***************************************************************
         '

@@ -22,7 +22,7 @@ Public Class frmGALRALIAJournalExport
             ShowHelp(Me)
         End If
     End Sub
-    Private Sub frmGALRALIADatabaseSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGALRALIAJournalExport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any failure in Initialise is swallowed, so the form still opens with whatever was filled
         ' in.
         Try

@@ -174,7 +174,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
         End Try
     End Function
 
-    Private Sub frmGlobalAutomatedReportsSetupRecord_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmGlobalAutomatedReportsProcess_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Initialise()
     End Sub
 

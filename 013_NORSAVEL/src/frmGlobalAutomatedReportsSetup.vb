@@ -27,7 +27,7 @@ Friend Class frmGlobalAutomatedReportsSetup
         InitializeComponent()
     End Sub
 
-    Private Sub frmAutomatedReportsSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmGlobalAutomatedReportsSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim objDesign As NORMEVEX.Design.clsDesign
         objDesign = New NORMEVEX.Design.clsDesign()
         Try

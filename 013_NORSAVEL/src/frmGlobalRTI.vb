@@ -963,7 +963,7 @@ PROC_ERR:
         If e.KeyCode = Keys.F1 Then ShowHelp(Me)
     End Sub
 
-    Private Sub frmPaySelection_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGlobalRTI_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         On Error GoTo PROC_ERR
 

@@ -761,7 +761,7 @@ ErrLabel:
 #Region " Event Handlers "
 
 
-    Private Sub frmTaxDistrict_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPaymentSource_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         '---------------------------------------------------------------------------------------
         ' Procedure	: Sub Form_Unload
@@ -810,7 +810,7 @@ ErrLabel:
         End With
     End Sub
 
-    Private Sub frmTaxDistrict_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPaymentSource_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         '---------------------------------------------------------------------------------------
         ' Procedure	: Sub Form_Load
         ' DateTime	: 17/01/2006

@@ -484,7 +484,7 @@ ErrLabel:
     End Function
 #End Region
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWeekly.CheckedChanged
+    Private Sub chkWeekly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWeekly.CheckedChanged
         EnableControls()
     End Sub
 

@@ -197,7 +197,7 @@ PROC_ERR:
     'OnClick <Sub> Form Load
     'Load and initialise the module form.
     '****************************************************************************************************
-    Private Sub frmGlobalAutomatedReportsSetupRecord_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPensionSubmission_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call Initialise()
     End Sub
     Private Sub PopulateCompanyList()

@@ -72,7 +72,7 @@ Public Class frmPortalDownloadNewRecords
     ''' The workers are set up before Initialise because Initialise may start a download straight
     ''' away.
     ''' </summary>
-    Private Sub frmProcessUpdatesFromPortal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPortalDownloadNewRecords_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objdesign As New clsDesign
         Try
             'Design

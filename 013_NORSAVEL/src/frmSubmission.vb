@@ -1839,7 +1839,7 @@ ErrLabel:
     '-----------------------------------------------------------------------------------------------------------------
     'Overview:              Deselect all files in the list
     '*****************************************************************************************************************
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeselectAll.Click
+    Private Sub cmdDeselectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeselectAll.Click
 
         Dim vintCount As Integer
 

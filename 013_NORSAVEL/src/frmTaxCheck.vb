@@ -251,7 +251,7 @@ Public Class frmTaxCheck
 
 #Region "Event handlers"
 
-    Private Sub frmHMRCIntermediaryReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTaxCheck_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Initialise()
         Catch ex As Exception

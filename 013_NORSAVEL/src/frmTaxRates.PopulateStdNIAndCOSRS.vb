@@ -389,7 +389,7 @@ ErrLabel:
 
     End Function
 
-    Private Sub Label129_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableBUEL_2016Onwards.Click
+    Private Sub lblStdNITableBUEL_2016Onwards_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableBUEL_2016Onwards.Click
 
     End Sub
 
@@ -397,7 +397,7 @@ ErrLabel:
 
     End Sub
 
-    Private Sub Label103_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableCBand4_2016Onwards.Click
+    Private Sub lblStdNITableCBand4_2016Onwards_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableCBand4_2016Onwards.Click
 
     End Sub
 
@@ -405,15 +405,15 @@ ErrLabel:
 
     End Sub
 
-    Private Sub Label141_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNIErOver21Band6_2016Onwards.Click
+    Private Sub lblStdNIErOver21Band6_2016Onwards_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNIErOver21Band6_2016Onwards.Click
 
     End Sub
 
-    Private Sub Label145_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableHBand1_2016Onwards.Click
+    Private Sub lblStdNITableHBand1_2016Onwards_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStdNITableHBand1_2016Onwards.Click
 
     End Sub
 
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fraNMWApril.Enter
+    Private Sub fraNMWApril_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fraNMWApril.Enter
 
     End Sub
 End Class

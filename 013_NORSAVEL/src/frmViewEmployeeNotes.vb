@@ -7,7 +7,7 @@ Friend Class frmViewEmployeeNotes
 	''' Errors are shown here rather than raised, since an event handler has no caller to pass them
 	''' to.
 	''' </summary>
-	Private Sub frmAutoClose_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub frmViewEmployeeNotes_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		
 		On Error GoTo ErrLabel
 
