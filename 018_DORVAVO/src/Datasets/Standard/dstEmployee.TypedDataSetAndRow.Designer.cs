@@ -33,9 +33,9 @@ namespace DORVAVO.Datasets.Standard {
         }
 
         public partial class tblEmployeeDataTable {
-            private tblEmployeeRowChangeEventHandler pp;
-            private tblEmployeeRowChangeEventHandler pq;
-            private tblEmployeeRowChangeEventHandler pr;
+            private tblEmployeeRowChangeEventHandler tblEmployeeRowChangedEvent;
+            private tblEmployeeRowChangeEventHandler tblEmployeeRowDeletingEvent;
+            private tblEmployeeRowChangeEventHandler tblEmployeeRowDeletedEvent;
 
             public tblEmployeeDataTable() {
                 this.TableName = "tblEmployee";

@@ -18,10 +18,10 @@ namespace DORVAVO.Datasets.Standard {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             public event tblEmployeeRowChangeEventHandler tblEmployeeRowChanged {
                 add {
-                    this.pp += value;
+                    this.tblEmployeeRowChangedEvent += value;
                 }
                 remove {
-                    this.pp -= value;
+                    this.tblEmployeeRowChangedEvent -= value;
                 }
             }
             
@@ -33,10 +33,10 @@ namespace DORVAVO.Datasets.Standard {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             public event tblEmployeeRowChangeEventHandler tblEmployeeRowDeleting {
                 add {
-                    this.pq += value;
+                    this.tblEmployeeRowDeletingEvent += value;
                 }
                 remove {
-                    this.pq -= value;
+                    this.tblEmployeeRowDeletingEvent -= value;
                 }
             }
             
@@ -47,10 +47,10 @@ namespace DORVAVO.Datasets.Standard {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             public event tblEmployeeRowChangeEventHandler tblEmployeeRowDeleted {
                 add {
-                    this.pr += value;
+                    this.tblEmployeeRowDeletedEvent += value;
                 }
                 remove {
-                    this.pr -= value;
+                    this.tblEmployeeRowDeletedEvent -= value;
                 }
             }
             
