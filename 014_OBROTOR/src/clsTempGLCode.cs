@@ -330,10 +330,15 @@ namespace OBROTOR
 
 			try
 			{
-				// Unlike InsertRow and UpdateRow, SaveRow never calls clsTempGLCodeValidate, and
-				// rlsBLLMessage is left untouched. A key above zero sends the row to update. A key
+				// Like InsertRow and UpdateRow, SaveRow calls clsTempGLCodeValidate first, and
+				// validation issues are added to rlsBLLMessage. A key above zero sends the row to update. A key
 				// of zero or below sends it to insert, for example 0 or -1.
-				if (vdrTempGLCode.lngPKTempGLCode > 0)
+				if (!new clsTempGLCodeValidate().ValidateTempGLCode(vdrTempGLCode, ref rlsBLLMessage))
+				{
+					blnSuccess = false;
+				}
+
+				else if (vdrTempGLCode.lngPKTempGLCode > 0)
 				{
 					blnSuccess = dalTempGLCode.UpdateRow(vdrTempGLCode);
 				}
