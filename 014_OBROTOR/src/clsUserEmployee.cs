@@ -331,21 +331,20 @@ namespace BRASAVEL
         public Boolean SaveRow(dstUserEmployee.tblUserEmployeeRow vdrUserEmployee, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
             Boolean blnSuccessful = true;
-            clsDALUserEmployee clsDALUserEmployee = new clsDALUserEmployee();
             try
             {
                 //Check if the ID is greater than 0, if so it is an existing record
                 if (vdrUserEmployee.lngPKUserEmployee > 0)
                 {
-                    // This path calls the DAL directly and does not run ValidateUserEmployee, so
-                    // rlsBLLMessage is left as passed in.
-                    blnSuccessful = clsDALUserEmployee.UpdateRow(vdrUserEmployee);
+                    // This path runs ValidateUserEmployee through UpdateRow, so validation issues
+                    // are added to rlsBLLMessage.
+                    blnSuccessful = UpdateRow(vdrUserEmployee, ref rlsBLLMessage);
                 }
                 else
                 {
                     // The new key is written to rintPKRowJustInserted only on the insert path; on
                     // update it keeps the caller's value.
-                    blnSuccessful = clsDALUserEmployee.InsertRow(vdrUserEmployee, ref rintPKRowJustInserted);
+                    blnSuccessful = InsertRow(vdrUserEmployee, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
             }
             catch (SqlException Ex)
@@ -376,20 +375,19 @@ namespace BRASAVEL
         public Boolean SaveRow(dstUserEmployee.tblUserEmployeeRow vdrUserEmployee, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             Boolean blnSuccessful = true;
-            clsDALUserEmployee clsDALUserEmployee = new clsDALUserEmployee();
             try
             {
                 //Check if the ID is greater than 0, if so it is an existing record
                 if (vdrUserEmployee.lngPKUserEmployee > 0)
                 {
-                    // No validation is run on this path, and the caller must still commit.
-                    blnSuccessful = clsDALUserEmployee.UpdateRow(vdrUserEmployee, ref rcnn, ref rtrn);
+                    // Validation is run through UpdateRow on this path, and the caller must still commit.
+                    blnSuccessful = UpdateRow(vdrUserEmployee, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
                 else
                 {
                     // The insert joins the caller's transaction; the new key is only stored once
                     // the caller commits.
-                    blnSuccessful = clsDALUserEmployee.InsertRow(vdrUserEmployee, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccessful = InsertRow(vdrUserEmployee, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
                 }
             }
             catch (SqlException Ex)
