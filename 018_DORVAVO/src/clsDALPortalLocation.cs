@@ -44,7 +44,7 @@ namespace DORVAVO
                 lcmd.CommandType = CommandType.StoredProcedure;
 
                 // Name the required stored procedure
-                lstrSQL = "spxSelectPortalEOYTotalPendingUploadByFKCompany";
+                lstrSQL = "spxSelectPortalEOYTotal";
                 lcmd.CommandText = lstrSQL;
 
                 // Set the parameter values
