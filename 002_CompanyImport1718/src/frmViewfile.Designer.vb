@@ -56,7 +56,7 @@ Partial Class frmViewfile
 		Me.WindowState = System.Windows.Forms.FormWindowState.Normal
 		Me.Name = "frmViewfile"
 		Me.cmdPrint.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-		Me.CancelButton = Me.cmdPrint
+		Me.CancelButton = Me.cmdClose
 		Me.cmdPrint.Text = "&Print"
 		Me.cmdPrint.Size = New System.Drawing.Size(69, 29)
 		Me.cmdPrint.Location = New System.Drawing.Point(576, 344)
