@@ -987,9 +987,9 @@ WriteLogFileFooter_Err:
 
       'Check for 6 valid digits.
       For intPos = 1 To 6
-        ' Positions 3–8 are checked with signs allowed, so ValidDigit also returns non-zero for
-        ' "+" or "-" there.
-        If ValidDigit(Asc(Mid(vstrNINumber, 2 + intPos, 1)), True, False) = 0 Then
+        ' Positions 3–8 are checked with signs not allowed, so ValidDigit returns non-zero only
+        ' for digits there.
+        If ValidDigit(Asc(Mid(vstrNINumber, 2 + intPos, 1)), False, False) = 0 Then
           blnOK = False
           GoTo CheckNIFormat_Exit
 
