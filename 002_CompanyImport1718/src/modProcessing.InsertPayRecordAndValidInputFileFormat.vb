@@ -14,8 +14,8 @@ Partial Module modProcessing
 
 	''' <summary>
 	''' Writes one Pay record for the employee, then one PayNI row for each item in
-	''' vcolEmployeeBFNIs. The return value is replaced by each PayNI insert, so it shows only the
-	''' last one. If the collection is empty, it shows the Pay insert.
+	''' vcolEmployeeBFNIs. The return value is False if any PayNI insert fails. If the collection
+	''' is empty, it shows the Pay insert.
 	''' </summary>
 	Private Function InsertPayRecord(ByVal vlngFKEmployee As Integer, ByRef vobjEmployee As clsEmployee, ByVal vlngTaxWM As Integer, ByRef vobjEmployeeBF As clsEmployeeBF, ByRef vobjEmployeeBFNI As clsEmployeeBFNI, ByRef rlngPKPay As Integer, ByRef vcolEmployeeBFNIs As clsEmployeeBFNIs) As Boolean
 
@@ -317,13 +317,13 @@ Partial Module modProcessing
 						.PriTToUAPEarn = objEmployeeBFNI.PriTToUAPEarnings
 
 						If objEmployeeBFNI.NIGross = 0 Then
-							.NIGrs = .UP2LELEarn + .LELToPriTEarn + .PriTToSecTEarn + .SecT2UEL
+							.NIGrs = .UP2LELEarn + .LELToSecTEarn + .SecTToPriTEarn + .PriTToUAPEarn + .UAP2UEL
 						End If
 
 					End If
 				End With 'PayNI
 
-				InsertPayRecord = gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1)
+				If Not gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1) Then InsertPayRecord = False
 			Next objEmployeeBFNI
 		End If
 
