@@ -341,7 +341,7 @@ Partial Module modProcessing
 
             Case qgInputFileEnum.qgInputFileEmployeeBFNI
 
-                lngRequiredFieldCount = 15
+                lngRequiredFieldCount = 16
 
                 lstrFileName = "EMPLOYEEBFNI"
 
@@ -364,7 +364,7 @@ Partial Module modProcessing
 
             Case qgInputFileEnum.qgInputFileEmployeeAdditionDeduction
 
-                lngRequiredFieldCount = 105
+                lngRequiredFieldCount = 10
 
                 lstrFileName = "EMPLOYEEADDITIONDEDUCTION"
 
@@ -447,9 +447,9 @@ Partial Module modProcessing
 
         With lfsoFile
 
-            ' The True argument makes OpenTextFile create the file when it is missing instead of
-            ' failing to open it.
-            ltsFile = .OpenTextFile(lstrSourcePath & "\" & lstrFileName & ".csv", Scripting.IOMode.ForReading, True)
+            ' The False argument stops OpenTextFile creating the file when it is missing, so
+            ' opening it fails instead.
+            ltsFile = .OpenTextFile(lstrSourcePath & "\" & lstrFileName & ".csv", Scripting.IOMode.ForReading, False)
 
             With lsrcCompany
 
@@ -581,6 +581,9 @@ Partial Module modProcessing
 
         End With
 
+        ltsFile.Close()
+        ltsFile = Nothing
+
         ' After the loop, the counter shows how the scan ended. A mismatch leaves it on the
         ' failing column. A last column leaves it on that column's number. Reading all required
         ' columns without reaching a last one leaves it one past the required count.
@@ -646,6 +649,8 @@ Partial Module modProcessing
 
 
 ValidInputFields_Error:
+
+        If Not ltsFile Is Nothing Then ltsFile.Close()
 
         With Err
 
