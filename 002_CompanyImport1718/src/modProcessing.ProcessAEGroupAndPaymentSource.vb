@@ -264,7 +264,7 @@ ErrLabel:
     ErrLabel:
 
     With Err
-      If UCase(.Source) = "Company Import" Then
+      If UCase(.Source) = UCase(My.Application.Info.Title) Then
         .Source = "modProcessing.ConvertPayPeriodToPostponementIndex"
       End If
       .Raise(.Number, .Source, .Description)
@@ -300,6 +300,7 @@ ErrLabel:
 
     If lblnFound = False Then
       'add new record
+      lobjAEGroup = New clsAEGroup
       With lobjAEGroup
         .AEGroup = "(None)"
         .FKCompany = vlngTargetPKCompany
@@ -403,6 +404,7 @@ End Function
 
     If lblnFound = False Then
       'Create record
+      lobjAEGroup = New clsAEGroup
       With lobjAEGroup
         .AEGroup = vstrAEGroup
         .FKCompany = vlngTargetPKCompany
@@ -413,11 +415,11 @@ End Function
     End If
 
     ' Reloading from the database means a group inserted above is found on the next call instead
-    ' of being inserted again. The function's return value ends up as the reload result, not the
-    ' insert result.
+    ' of being inserted again. The function returns True only when the insert, if any, and the
+    ' reload both succeed.
     rcolTargetAEGroups = New clsAEGroups
     'Now reload the AEGroup entity from the DB
-    ProcessAEGroup = gobjVELRERIX.TorteTecSelectEntityByFK(lstrEntity, "Company", vlngTargetPKCompany, rcolTargetAEGroups)
+    ProcessAEGroup = gobjVELRERIX.TorteTecSelectEntityByFK(lstrEntity, "Company", vlngTargetPKCompany, rcolTargetAEGroups) And (lblnFound Or ProcessAEGroup)
 
     lobjAEGroup = Nothing
     Exit Function
@@ -465,6 +467,7 @@ ErrLabel:
 
     If lblnFound = False Then
       'Create record
+      lobjPaymentSource = New clsPaymentSource
       With lobjPaymentSource
         .PaymentSource = vstrPaymentSource
         .FKCompany = vlngTargetPKCompany
@@ -473,10 +476,11 @@ ErrLabel:
       rlngPKPaymentSource = llngPKCreated
     End If
 
-    ' Reload so later calls see the inserted source. The reload result becomes the return value.
+    ' Reload so later calls see the inserted source. True is returned only when the insert, if any,
+    ' and the reload succeed.
     rcolTargetPaymentSources = New clsPaymentSources
     'Now reload the PaymentSource entity from the DB
-    ProcessPaymentSource = gobjVELRERIX.TorteTecSelectEntityByFK(lstrEntity, "Company", vlngTargetPKCompany, rcolTargetPaymentSources)
+    ProcessPaymentSource = gobjVELRERIX.TorteTecSelectEntityByFK(lstrEntity, "Company", vlngTargetPKCompany, rcolTargetPaymentSources) And (lblnFound Or ProcessPaymentSource)
 
     lobjPaymentSource = Nothing
     Exit Function
