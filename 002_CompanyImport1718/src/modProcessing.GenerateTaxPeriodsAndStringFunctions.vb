@@ -143,7 +143,7 @@ Partial Module modProcessing
         If IsDate(lstrDate) Then
           .MonthEndDate = CDate(lstrDate)
         Else
-          lstrDate = "00" & CStr(lintFebruaryPayDate - 1)
+          lstrDate = "00" & CStr(lintFebruaryEndDate - 1)
           lstrDate = RightString(lstrDate, 2) & Mid(lstrDateAddSource, 3)
           .MonthEndDate = CDate(lstrDate)
         End If
@@ -294,7 +294,7 @@ Partial Module modProcessing
         If IsDate(lstrDate) Then
           .MonthEndDate = CDate(lstrDate)
         Else
-          lstrDate = "00" & CStr(lintFebruaryEndDate)
+          lstrDate = "00" & CStr(lintFebruaryEndDate - 1)
           lstrDate = RightString(lstrDate, 2) & Mid(lstrDateAddSource, 3)
           .MonthEndDate = CDate(lstrDate)
         End If
