@@ -181,8 +181,8 @@ Partial Module modProcessing
                 For Each objSourceEmployee In objSourceEmployees.CollectionObj
                     'sets up some screen labels
                     With gfrmMainObject
-                        .lblEmployeeQty.Text = 0
-                        .lblEmployeeCount.Text = 0
+                        .prgMigration.Value += 1
+                        .lblEmployeeCount.Text = .prgMigration.Value
                     End With 'gfrmMainOb
 
                     ' A record missing any of these three fields is logged and skipped. The rest
