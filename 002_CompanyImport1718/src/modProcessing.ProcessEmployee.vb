@@ -848,7 +848,7 @@ Partial Module modProcessing
 			vobjSourceEmployee.BankSortCode = Replace(vobjSourceEmployee.BankSortCode, "-", "")
 			If InStr(1, vobjSourceEmployee.BankSortCode, "/") > 0 Then
 				Call WriteToFile("* The Bank Sort Code for " & objEmployee.Surname & ", " & objEmployee.Forenames & " is invalid. It has temporarily been been set to 00-00-00 and will be need to be manually corrected.", False, "")
-				vobjSourceEmployee.BankSortCode = "000000"
+				.BankSortCode = "000000"
 			Else
                 ' Left-pads to six characters, so 1234 becomes 001234. A longer value keeps only
                 ' its last six characters.
@@ -1748,6 +1748,7 @@ Partial Module modProcessing
 					' The key is reset to -1 before each lookup so that, when nothing is found, no
 					' key from an earlier row is carried over.
 					IdentifyLUPaymentMethodRecord(objSourceEmpAddDedTemp.PaymentMethod, objLUPaymentMethods, lngPKLUPaymentMethod)
+					lngPKAddDedCode = 0
 					
 					' Maps the company addition or deduction number in the file to its key in this
 					' database by scanning the company list passed in.
