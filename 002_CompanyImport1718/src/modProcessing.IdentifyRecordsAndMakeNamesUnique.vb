@@ -135,16 +135,18 @@ ErrLabel:
                 .TaxDistrict = vstrTaxDistrict
                 .Description = vstrTaxDistrictName
             End With
-            ' The insert's result is overwritten by the query below, so the function returns
+            ' A successful insert's result is overwritten by the query below, so the function returns
             ' whether the new key could be read back. vcolTaxDistricts is not updated with the new
             ' entry.
             IdentifyTaxDistrictRecord = gobjVELRERIX.TorteTecInsertEntity("TaxDistrict", lobjNewTaxDistrict, -1)
 
-            lcolTaxDistricts = New clsTaxDistricts
-            ' The new key is taken from Item(1) of the latest TaxDistrict rows.
-            IdentifyTaxDistrictRecord = gobjVELRERIX.TorteTecSelectEntityLatest("TaxDistrict", 0, lcolTaxDistricts)
             If IdentifyTaxDistrictRecord = True Then
-                rlngFKTaxDistrict = lcolTaxDistricts.Item(1).PKTaxDistrict
+                lcolTaxDistricts = New clsTaxDistricts
+                ' The new key is taken from Item(1) of the latest TaxDistrict rows.
+                IdentifyTaxDistrictRecord = gobjVELRERIX.TorteTecSelectEntityLatest("TaxDistrict", 0, lcolTaxDistricts)
+                If IdentifyTaxDistrictRecord = True Then
+                    rlngFKTaxDistrict = lcolTaxDistricts.Item(1).PKTaxDistrict
+                End If
             End If
         End If
 
@@ -320,14 +322,16 @@ ErrLabel:
                 .Description = vstrSection
             End With
 
-            ' The insert's result is overwritten by the query below; the key comes from Item(1) of
+            ' A successful insert's result is overwritten by the query below; the key comes from Item(1) of
             ' the latest Section rows.
             IdentifySectionRecord = gobjVELRERIX.TorteTecInsertEntity("Section", lobjNewSection, -1)
 
-            lcolSections = New clsSections
-            IdentifySectionRecord = gobjVELRERIX.TorteTecSelectEntityLatest("Section", 0, lcolSections)
             If IdentifySectionRecord = True Then
-                rlngFKSection = lcolSections.Item(1).PKSection
+                lcolSections = New clsSections
+                IdentifySectionRecord = gobjVELRERIX.TorteTecSelectEntityLatest("Section", 0, lcolSections)
+                If IdentifySectionRecord = True Then
+                    rlngFKSection = lcolSections.Item(1).PKSection
+                End If
             End If
         End If
 
