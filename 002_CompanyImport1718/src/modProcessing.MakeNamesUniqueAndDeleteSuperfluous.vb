@@ -290,6 +290,7 @@ ErrLabel:
                                             VELRERIX.clsQTACBL.qgDisplayLevelsEnum.qgShowAll, -1, _
                                             VELRERIX.clsQTACBL.qgDisplayLevelsEnum.qgShowAll, _
                                             0, VELRERIX.clsQTACBL.enmEmployeeTypeSelection.EmployeeType_All)
+        If Not blnOK Then Exit Function
 
         objDivisionsWithEmployees = New Collection
         objDepartmentsWithEmployees = New Collection
