@@ -73,7 +73,7 @@ Partial Module modProcessing
     Dim vdtmPayDate As Date
 
     For lngMonthNo = 1 To 12
-      CalcDatesForMonth("2001-2002", lngMonthNo, vdtmStart, vdtmEnd, vdtmPayDate)
+      CalcDatesForMonth(2017, lngMonthNo, vdtmStart, vdtmEnd, vdtmPayDate)
       rudtCO.MPerEnd(lngMonthNo) = vdtmEnd.ToOADate
       rudtCO.MPayDate(lngMonthNo) = vdtmEnd.ToOADate
     Next lngMonthNo
@@ -125,9 +125,9 @@ ErrLabel:
     End If
 
     Select Case vintAMFYS
-    Case 2 ' Feb - Always 28 days
+    Case 2 ' Feb - 28 or 29 days
       rdtmPeriodStart = DateSerial(lngTaxYear2, 2, 1)
-      rdtmPeriodEnd = DateSerial(lngTaxYear2, 2, 28)
+      rdtmPeriodEnd = DateSerial(lngTaxYear2, 2, Date.DaysInMonth(lngTaxYear2, 2))
     Case 4, 6, 9, 11 ' 30 days months
       rdtmPeriodStart = DateSerial(vlngTaxYear1, vintAMFYS, 1)
       rdtmPeriodEnd = DateSerial(vlngTaxYear1, vintAMFYS, 30)
