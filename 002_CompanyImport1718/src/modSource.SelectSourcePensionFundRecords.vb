@@ -34,6 +34,7 @@ Partial Module modSource
 
 		Dim lngFilePosn As Integer
 		Dim intFileNumber As Integer
+		Dim blnFileOpen As Boolean
 
 		Dim objGL As VELRERIX.clsGeneralLedger
 		Dim colGLs As VELRERIX.clsGeneralLedgers
@@ -70,6 +71,7 @@ Partial Module modSource
 		intFileNumber = 5
 		' The record length is the size of QGOLDPF, so each FileGet reads exactly one fund record.
 		FileOpen(intFileNumber, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFilePF, OpenMode.Random, , , Len(objQGOLPF))
+		blnFileOpen = True
 
 		' Every one of the 10 slots produces a fund and a number, including blank records.
 		For lngPFNumber = 1 To 10
@@ -167,6 +169,7 @@ Partial Module modSource
 		Exit Function
 PROC_ERR:
 		Dim lErrObject As ErrObject : lErrObject = Err
+		If blnFileOpen Then FileClose(intFileNumber)
 		' The source is renamed only for errors raised in this application, so errors from other
 		' components keep their own source.
 		If UCase(lErrObject.Source) = UCase(My.Application.Info.Title) Then lErrObject.Source = "modSource.SelectSourcePensionFundRecords"
