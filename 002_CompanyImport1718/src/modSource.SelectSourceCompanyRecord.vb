@@ -428,11 +428,11 @@ Partial Module modSource
                     ' locale's separator, but the last four characters are always the year of week
                     ' 52's pay date.
                     strPayDate = Right(VB6.Format(objCompanyTwoWeek.PayDate, "dd/mm/yyyy"), 4)
-                    ' End and pay date are both the fifth of April of that year, built as day,
-                    ' month and year text with the system date separator. The text becomes a Date
-                    ' on assignment, so it is read in the current culture's order.
-                    .WeekEndDate = "05" & DateSeparator() & "04" & DateSeparator() & strPayDate
-                    .PayDate = "05" & DateSeparator() & "04" & DateSeparator() & strPayDate
+                    ' End and pay date are both the fifth of April of that year, built from the
+                    ' year, month and day numbers, so the current culture's date order does not
+                    ' affect the result.
+                    .WeekEndDate = DateSerial(CInt(strPayDate), 4, 5)
+                    .PayDate = DateSerial(CInt(strPayDate), 4, 5)
 
                 End With
 
@@ -459,8 +459,8 @@ Partial Module modSource
                     .WeekNumber = objCompanyFourWeek.WeekNumber + 4
                     .WeekStartDate = DateAdd(DateInterval.Day, 1, objCompanyFourWeek.WeekEndDate)
                     strPayDate = Right(VB6.Format(objCompanyFourWeek.PayDate, "dd/mm/yyyy"), 4)
-                    .WeekEndDate = "05" & DateSeparator() & "04" & DateSeparator() & strPayDate
-                    .PayDate = "05" & DateSeparator() & "04" & DateSeparator() & strPayDate
+                    .WeekEndDate = DateSerial(CInt(strPayDate), 4, 5)
+                    .PayDate = DateSerial(CInt(strPayDate), 4, 5)
 
                 End With
 
