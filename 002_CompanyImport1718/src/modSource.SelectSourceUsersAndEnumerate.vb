@@ -7,6 +7,7 @@ Partial Module modSource
 	
     Public Function SelectSourceUserRecords(ByRef rcolUsersSource As VELRERIX.clsUsers, ByRef rcolUserNumbers As Collection) As Boolean
         Dim lngHandle As Integer
+        Dim blnFileOpen As Boolean
         Dim lngUpperBound As Integer
         Dim lngArrayIndex As Integer
         Dim objUser As VELRERIX.clsUser
@@ -30,6 +31,7 @@ Partial Module modSource
                 ' file open at once, because FileOpen on a number already in use raises an error.
                 lngHandle = 4
                 FileOpen(lngHandle, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFileUsr, OpenMode.Random, , , Len(udtUsr))
+                blnFileOpen = True
                 ' The division is rounded to Integer under Option Strict Off, so the file length
                 ' should be a whole multiple of the record length.
                 lngUpperBound = LOF(lngHandle) / Len(udtUsr)
@@ -133,6 +135,7 @@ ErrorTrap:
         If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
             objError.Source = "modSource.SelectSourceUserRecords"
         End If
+        If blnFileOpen Then FileClose(lngHandle)
         'UPGRADE_NOTE: Raise was upgraded to Err.Raise. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
         objError.Raise(VB.Err.Number, objError.Source, VB.Err.Description)
         'UPGRADE_NOTE: Object objError may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
@@ -142,6 +145,7 @@ ErrorTrap:
 	
     Public Function SelectSourceUserRecord(ByVal vlngCompanyNumber As Integer, ByVal vlngPKCompany As Integer, ByVal vlngUserNumber As Integer, ByVal vlngPKUser As Integer, ByRef robjUserCompany As VELRERIX.clsUserCompany) As Boolean
         Dim lngHandle As Integer
+        Dim blnFileOpen As Boolean
         Dim blnAuthorised As Boolean
         Dim blnBacktrack As Boolean
         Dim strUserName As String
@@ -173,6 +177,7 @@ ErrorTrap:
 
                 lngHandle = 4
                 FileOpen(lngHandle, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFileUsr, OpenMode.Random, , , Len(udtUsr))
+                blnFileOpen = True
 
                 FileGet(lngHandle, udtUsr, vlngUserNumber)
 				
@@ -214,6 +219,7 @@ ErrorTrap:
         If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
             objError.Source = "modSource.SelectSourceUserRecord"
         End If
+        If blnFileOpen Then FileClose(lngHandle)
         'UPGRADE_NOTE: Raise was upgraded to Err.Raise. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
         objError.Raise(VB.Err.Number, objError.Source, VB.Err.Description)
         'UPGRADE_NOTE: Object objError may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
@@ -283,6 +289,7 @@ ErrorTrap:
     Public Function EnumeratePayPeriods(ByRef rcolPayPeriods As Collection) As Boolean
 
         Dim lngHandle As Integer
+        Dim blnFileOpen As Boolean
         Dim lngUpperBound As Integer
         Dim lngArrayIndex As Integer
         'UPGRADE_NOTE: Object udtPay may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
@@ -297,6 +304,7 @@ ErrorTrap:
                 ' 4.
                 lngHandle = 8
                 FileOpen(lngHandle, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFilePay, OpenMode.Random, , , Len(udtPay))
+                blnFileOpen = True
                 lngUpperBound = LOF(lngHandle) / Len(udtPay)
                 ' With zero records the bar keeps its old range and stays in its old visibility,
                 ' but the label below is still set.
@@ -344,6 +352,7 @@ ErrorTrap:
         If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
             objError.Source = "modSource.EnumeratePayPeriods"
         End If
+        If blnFileOpen Then FileClose(lngHandle)
         'UPGRADE_NOTE: Raise was upgraded to Err.Raise. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
         objError.Raise(VB.Err.Number, objError.Source, VB.Err.Description)
         'UPGRADE_NOTE: Object objError may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
