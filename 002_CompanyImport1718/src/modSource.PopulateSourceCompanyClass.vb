@@ -274,11 +274,9 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.TwoWeeklyPostponement = 2
                                     Else
-                                        ' The test looks at the characters in the text, not its
-                                        ' numeric value. For example, "3" becomes 2, while "14" is
-                                        ' stored as 14 because it contains "4", and "20" is stored
-                                        ' as 20 because it contains "2".
-                                        If strTempString.Contains("2") Or strTempString.Contains("4") Or strTempString.Contains("6") Or strTempString.Contains("8") Or strTempString.Contains("10") Or strTempString.Contains("12") Then
+                                        ' The test looks at the numeric value. For example, "3",
+                                        ' "14" and "20" all become 2.
+                                        If CDbl(strTempString) >= 2 And CDbl(strTempString) <= 12 And CDbl(strTempString) Mod 2 = 0 Then
                                             robjSourceCompany.TwoWeeklyPostponement = CLng(strTempString)
                                         Else
                                             robjSourceCompany.TwoWeeklyPostponement = 2
@@ -288,9 +286,8 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.FourWeeklyPostponement = 4
                                     Else
-                                        ' Same character test as field 45: "5" becomes 4, while
-                                        ' "14" is kept because it contains "4".
-                                        If strTempString.Contains("4") Or strTempString.Contains("8") Or strTempString.Contains("12") Then
+                                        ' Only 4, 8 or 12 is kept: "5" and "14" become 4.
+                                        If CDbl(strTempString) = 4 Or CDbl(strTempString) = 8 Or CDbl(strTempString) = 12 Then
                                             robjSourceCompany.FourWeeklyPostponement = CLng(strTempString)
                                         Else
                                             robjSourceCompany.FourWeeklyPostponement = 4
@@ -300,9 +297,8 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.MonthlyPostponement = 1
                                     Else
-                                        ' Same character test as field 45: "4" becomes 1, while
-                                        ' "10" is kept because it contains "1".
-                                        If strTempString.Contains("1") Or strTempString.Contains("2") Or strTempString.Contains("3") Then
+                                        ' Only a value from 1 to 3 is kept: "4" and "10" become 1.
+                                        If CDbl(strTempString) >= 1 And CDbl(strTempString) <= 3 Then
                                             robjSourceCompany.MonthlyPostponement = CLng(strTempString)
                                         Else
                                             robjSourceCompany.MonthlyPostponement = 1
@@ -355,7 +351,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.TwoWeeklyPostponementNewEmp = 2
                                     Else
-                                        If strTempString.Contains("2") Or strTempString.Contains("4") Or strTempString.Contains("6") Or strTempString.Contains("8") Or strTempString.Contains("10") Or strTempString.Contains("12") Then
+                                        If CDbl(strTempString) >= 2 And CDbl(strTempString) <= 12 And CDbl(strTempString) Mod 2 = 0 Then
                                             robjSourceCompany.TwoWeeklyPostponementNewEmp = CLng(strTempString)
                                         Else
                                             robjSourceCompany.TwoWeeklyPostponementNewEmp = 2
@@ -365,7 +361,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.FourWeeklyPostponementNewEmp = 4
                                     Else
-                                        If strTempString.Contains("4") Or strTempString.Contains("8") Or strTempString.Contains("12") Then
+                                        If CDbl(strTempString) = 4 Or CDbl(strTempString) = 8 Or CDbl(strTempString) = 12 Then
                                             robjSourceCompany.FourWeeklyPostponementNewEmp = CLng(strTempString)
                                         Else
                                             robjSourceCompany.FourWeeklyPostponementNewEmp = 4
@@ -375,7 +371,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.MonthlyPostponementNewEmp = 1
                                     Else
-                                        If strTempString.Contains("1") Or strTempString.Contains("2") Or strTempString.Contains("3") Then
+                                        If CDbl(strTempString) >= 1 And CDbl(strTempString) <= 3 Then
                                             robjSourceCompany.MonthlyPostponementNewEmp = CLng(strTempString)
                                         Else
                                             robjSourceCompany.MonthlyPostponementNewEmp = 1
@@ -426,7 +422,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.TwoWeeklyPostponementEJ = 2
                                     Else
-                                        If strTempString.Contains("2") Or strTempString.Contains("4") Or strTempString.Contains("6") Or strTempString.Contains("8") Or strTempString.Contains("10") Or strTempString.Contains("12") Then
+                                        If CDbl(strTempString) >= 2 And CDbl(strTempString) <= 12 And CDbl(strTempString) Mod 2 = 0 Then
                                             robjSourceCompany.TwoWeeklyPostponementEJ = CLng(strTempString)
                                         Else
                                             robjSourceCompany.TwoWeeklyPostponementEJ = 2
@@ -436,7 +432,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.FourWeeklyPostponementEJ = 4
                                     Else
-                                        If strTempString.Contains("4") Or strTempString.Contains("8") Or strTempString.Contains("12") Then
+                                        If CDbl(strTempString) = 4 Or CDbl(strTempString) = 8 Or CDbl(strTempString) = 12 Then
                                             robjSourceCompany.FourWeeklyPostponementEJ = CLng(strTempString)
                                         Else
                                             robjSourceCompany.FourWeeklyPostponementEJ = 4
@@ -446,7 +442,7 @@ Partial Module modSource
                                     If Trim(strTempString) = "" Or Not IsNumeric(strTempString) Then
                                         robjSourceCompany.MonthlyPostponementEJ = 1
                                     Else
-                                        If strTempString.Contains("1") Or strTempString.Contains("2") Or strTempString.Contains("3") Then
+                                        If CDbl(strTempString) >= 1 And CDbl(strTempString) <= 3 Then
                                             robjSourceCompany.MonthlyPostponementEJ = CLng(strTempString)
                                         Else
                                             robjSourceCompany.MonthlyPostponementEJ = 1
@@ -512,12 +508,14 @@ Partial Module modSource
                 End With
             End With
         End With
+        objTextStream.Close()
         'Can't actually return a result code from the csv populate calls
         'want to return their own id as the result code.
         PopulateSourceCompanyClass = True
         Exit Function
 
 PopulateSourceCompanyClass_err:
+        If Not objTextStream Is Nothing Then objTextStream.Close()
         With Err
             ' When the error came from this application's own code, its source is replaced with
             ' this function's name so the caller can see where it happened. The error is then
