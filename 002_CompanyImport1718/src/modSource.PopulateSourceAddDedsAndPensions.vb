@@ -177,10 +177,18 @@ Partial Module modSource
             End With
         End With
 
+        tsSource.Close()
+        tsSource = Nothing
+
         PopulateSourceAdditionDeductions = True
         Exit Function
 
 ERROR_HANDLER:
+
+        If Not tsSource Is Nothing Then
+            tsSource.Close()
+            tsSource = Nothing
+        End If
 
         With Err
             ' Only errors whose source is still the application title are relabelled. A source
@@ -355,10 +363,18 @@ ERROR_HANDLER:
             End With
         End With
 
+        tsSource.Close()
+        tsSource = Nothing
+
         PopulateSourcePensions = True
         Exit Function
 
 ERROR_HANDLER:
+
+        If Not tsSource Is Nothing Then
+            tsSource.Close()
+            tsSource = Nothing
+        End If
 
         With Err
             ' The source is relabelled only when the error started in this application and not in
