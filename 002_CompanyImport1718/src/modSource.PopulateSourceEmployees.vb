@@ -112,6 +112,7 @@ Partial Module modSource
                             Else
                                 If lngFieldLen <> 108 Then
                                     WriteToFile("Employee.csv has wrong number of columns Please get latest version of the employee.csv file.", False, "")
+                                    f.Close()
                                     ' Records already added to rcolSourceEmployees stay in the
                                     ' collection, including this partly filled one.
                                     ' rlngEmployeeNoDigits is not updated on this path.
@@ -1309,6 +1310,7 @@ Partial Module modSource
         ' the caller's value is left unchanged.
         rlngEmployeeNoDigits = lngEmployeeNoDigits
 
+        f.Close()
         Return True
 
 ' Any runtime error in the body comes here. When the error source is this application, it is
@@ -1316,6 +1318,9 @@ Partial Module modSource
 ' description are raised again unchanged. Records added before the error stay in
 ' rcolSourceEmployees.
 PopulateSourceEmployees_err:
+        If Not f Is Nothing Then
+            f.Close()
+        End If
         With Err
             If UCase(.Source) = UCase(My.Application.Info.Title) Then
                 .Source = "modSource." & THIS_PROC
