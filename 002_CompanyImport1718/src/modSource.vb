@@ -393,6 +393,7 @@ ErrLabel:
 		Dim llngOffset As Integer
 		Dim llngFileNumber As Integer
 		Dim lGLRecord As QGOLDGL
+		Dim lblnFileOpen As Boolean
 		
 		On Error GoTo ErrLabel
 		
@@ -408,6 +409,7 @@ ErrLabel:
 		' The record length is the size of QGOLDGL, so each FileGet reads one whole ledger record
 		' by its 1-based record number.
 		FileOpen(llngFileNumber, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFileGL, OpenMode.Random, , , Len(lGLRecord))
+		lblnFileOpen = True
 		
 		' Order matters: when two slots hold the same code, only the first one read creates the
 		' ledger, so its description wins.
@@ -442,6 +444,7 @@ ErrLabel:
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.SelectSourceGLRecords"
 			End If
+			If lblnFileOpen Then FileClose(llngFileNumber)
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
 		
@@ -510,6 +513,7 @@ ErrLabel:
         Dim llngOffset As Integer
         Dim lintCount As Integer
         Dim llngFileNumber As Integer
+        Dim lblnFileOpen As Boolean
         Dim lstrDescription As String
         Dim lstrGLCode As String
         Dim lobjAdditionDeduction As clsAdditionDeduction
@@ -535,6 +539,7 @@ ErrLabel:
         llngFileNumber = 3
 
         FileOpen(llngFileNumber, gobjGlobalData.SourceFolder & gobjGlobalData.SourceFilePD, OpenMode.Random, , , Len(lAddDedRecord))
+        lblnFileOpen = True
         For lintCount = 1 To 100
 
             ' Slots 2 and 4 are never imported and get no entry in rcolAddDedNumbers.
@@ -648,6 +653,7 @@ ErrLabel:
             If UCase(.Source) = UCase(My.Application.Info.Title) Then
                 .Source = "modSource.SelectSourceAddDedRecords"
             End If
+            If lblnFileOpen Then FileClose(llngFileNumber)
             .Raise(Err.Number, .Source, Err.Description)
         End With
 
