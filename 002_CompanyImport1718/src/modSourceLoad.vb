@@ -24,7 +24,7 @@ Partial Module modSource
 
     Dim strData As String
     Dim objFSO As Scripting.FileSystemObject
-    Dim objTextStream As Scripting.TextStream
+    Dim objTextStream As Scripting.TextStream = Nothing
     Dim objEmployeeAEO As clsSourceEmpAEO = Nothing
     Dim strSourceSystemPath As String
     Dim intEmployeeCodeLen As Integer
@@ -78,10 +78,12 @@ Partial Module modSource
           strEmployeeCode = Trim(strEmployeeCode)
         Else
           ' For numeric staff numbers, pad with zeros and keep the rightmost characters so both
-          ' codes have the same length. For example, employee "00123" and file code "123" give
-          ' "00000123", and the right 5 characters are "00123".
-          strEmployeeCode = StrDup((intEmployeeCodeLen), "0") & Trim(strEmployeeCode)
-          strEmployeeCode = Right(strEmployeeCode, intEmployeeCodeLen)
+          ' codes have the same length, unless that would drop non-zero digits. For example,
+          ' employee "00123" and file code "123" give "00000123", and the right 5 characters are "00123".
+          strEmployeeCode = Trim(strEmployeeCode)
+          If intEmployeeCodeLen = 0 OrElse Len(strEmployeeCode) <= intEmployeeCodeLen OrElse Replace(Left(strEmployeeCode, Len(strEmployeeCode) - intEmployeeCodeLen), "0", "") = "" Then
+            strEmployeeCode = Right(StrDup((intEmployeeCodeLen), "0") & strEmployeeCode, intEmployeeCodeLen)
+          End If
         End If
 
 
@@ -176,6 +178,7 @@ Partial Module modSource
         End If
       Loop
 
+      objTextStream.Close()
       objTextStream = Nothing
       objFSO = Nothing
 
@@ -188,6 +191,8 @@ Partial Module modSource
         Err.Source = "modSource.PopulateSourceEmployeeAEOs"
       End If
       Err.Raise(Err.Number, Err.Source, Err.Description)
+    Finally
+      If Not objTextStream Is Nothing Then objTextStream.Close()
     End Try
 
   End Function
