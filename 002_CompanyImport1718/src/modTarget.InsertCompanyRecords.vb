@@ -368,6 +368,8 @@ ErrLabel:
         Dim objEOYTotal As VELRERIX.clsEOYTotal
         Dim blnInserted As Boolean
 
+        blnInserted = True
+
         'Insert EOY totals
         For intI = 1 To 12
             objEOYTotal = New VELRERIX.clsEOYTotal
@@ -380,9 +382,9 @@ ErrLabel:
                 .MonthNumber = intI
             End With
 
-            ' blnInserted is overwritten on every pass. The function returns only the month-12
-            ' result, so a False for months 1 to 11 is not reported.
-            blnInserted = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", objEOYTotal)
+            ' blnInserted stays False once any month fails, so the function returns True only
+            ' when all twelve inserts succeed.
+            blnInserted = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", objEOYTotal) And blnInserted
 
         Next intI
 
