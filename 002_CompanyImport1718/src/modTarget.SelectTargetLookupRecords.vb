@@ -252,9 +252,9 @@ ErrLabel:
         ' list and False/True fills the additional list.
         SelectTargetLUPensionSchemeTypeRecords = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPensionSchemeType", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, rcolLUPensionSchemeTypesMain,True, False)
 
-        ' This assignment overwrites the first result, so the function's return value reflects
-        ' only the second query.
-        SelectTargetLUPensionSchemeTypeRecords = gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPensionSchemeType", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, rcolLUPensionSchemeTypesAdd,False, True)
+        ' This assignment combines both results, so the function returns True only when both
+        ' queries succeed.
+        SelectTargetLUPensionSchemeTypeRecords = SelectTargetLUPensionSchemeTypeRecords And gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPensionSchemeType", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, rcolLUPensionSchemeTypesAdd,False, True)
 
 
         Exit Function
