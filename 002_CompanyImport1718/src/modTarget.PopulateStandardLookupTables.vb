@@ -281,6 +281,7 @@ ErrorHandler:
         End With
 
         intPredefinedNICode = 0
+        PopulateLookupTableNICode = True
 
         robjLUNICode = New clsLUNICode
 
@@ -292,7 +293,9 @@ ErrorHandler:
                 .SortOrder = intPredefinedNICode
                 .Modifiable = False
                 .NICode = colNICode(intNo)
-                PopulateLookupTableNICode = gobjVELRERIX.TorteTecInsertEntity("LUNICode", robjLUNICode)
+                If Not gobjVELRERIX.TorteTecInsertEntity("LUNICode", robjLUNICode) Then
+                    PopulateLookupTableNICode = False
+                End If
             Next intNo
         End With
 
@@ -544,6 +547,7 @@ ErrorHandler:
         Dim colAEOIssuingBody As Collection = New Collection
         Dim intNo As Integer
         Dim robjLUAEOIssuingBody As clsLUAEOIssuingBody
+        Dim blnInserted As Boolean
 
         ' NEW 2003
         ' Populate AEO Issuing Body Lookup Table
@@ -557,6 +561,7 @@ ErrorHandler:
         End With
 
         robjLUAEOIssuingBody = New clsLUAEOIssuingBody
+        PopulateLookupAEOIssuingBody = True
 
         ' One object serves every row, and only AEOIssuingBody changes between inserts.
         With robjLUAEOIssuingBody
@@ -565,13 +570,17 @@ ErrorHandler:
                 ' Update the AEO Issuing Body details.
                 .AEOIssuingBody = colAEOIssuingBody(intNo)
                 ' Insert the AEO Issuing Body record.
-                PopulateLookupAEOIssuingBody = gobjVELRERIX.TorteTecInsertEntity("LUAEOIssuingBody", robjLUAEOIssuingBody)
+                blnInserted = gobjVELRERIX.TorteTecInsertEntity("LUAEOIssuingBody", robjLUAEOIssuingBody)
+                If Not blnInserted Then PopulateLookupAEOIssuingBody = False
                 ' Select the AEO Issuing Body record just entered.
                 colAEOIssuingBodys = New clsLUAEOIssuingBodys
                 ' The key is taken from the latest record straight after each insert, so this
                 ' relies on that record being the one just added.
-                PopulateLookupAEOIssuingBody = gobjVELRERIX.TorteTecSelectEntityLatest("LUAEOIssuingBody", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, colAEOIssuingBodys)
+                If Not gobjVELRERIX.TorteTecSelectEntityLatest("LUAEOIssuingBody", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, colAEOIssuingBodys) Then
+                    PopulateLookupAEOIssuingBody = False
+                End If
                 ' Update record of private key reference
+                If blnInserted Then
                 Select Case colAEOIssuingBody(intNo)
                     ' Matching is on the exact text, so "Court/Creditor" does not set the Court
                     ' key, and renaming an entry in the list above stops its key being returned.
@@ -583,6 +592,7 @@ ErrorHandler:
                         ' Main authority.
                         rlngPKAuthorityAEOIssuingBody = colAEOIssuingBodys.Item(1).PKLUAEOIssuingBody
                 End Select
+                End If
             Next
         End With
 
