@@ -937,6 +937,8 @@ Partial Module modTarget
 			.Add(0)
 			.Add(0)
 			.Add(0)
+			.Add(0)
+			.Add(0)
 		End With
 
 		' The value 50 appears only on the last row of each of the nine blocks, which is the
@@ -1473,6 +1475,7 @@ Partial Module modTarget
 			' Collection indexes are 1-based, so the loop runs from 1 to Count. Every other
 			' collection must hold at least colPayFrequency.Count entries, or Item raises an
 			' error.
+			PopulateLookupAEODeduction = True
 			For lngCtr = 1 To colPayFrequency.Count Step 1
 				' Option Strict Off lets the Object returned by Item be assigned straight to the
 				' typed properties. A value that cannot convert fails at run time and goes to the
@@ -1486,7 +1489,7 @@ Partial Module modTarget
 				' Reset before every insert so that no row starts from whatever the previous call
 				' left in lngReturn.
 				lngReturn = -1
-				PopulateLookupAEODeduction = gobjVELRERIX.TorteTecInsertEntity("LUAEODeduction", lclsLUAEODeduction, lngReturn)
+				If Not gobjVELRERIX.TorteTecInsertEntity("LUAEODeduction", lclsLUAEODeduction, lngReturn) Then PopulateLookupAEODeduction = False
 			Next
 		End With
 
