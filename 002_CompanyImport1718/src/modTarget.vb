@@ -65,6 +65,8 @@ Partial Module modTarget
 			End With
 		End With
 
+		CopyTargetDatabase = True
+
 TidyUpAndExit:
 		On Error Resume Next
 		objFile = Nothing
@@ -124,7 +126,7 @@ ErrLabel:
 			End If
 
 			If OpenTargetConnection Then
-				OpenTargetConnection = modMain.GetAuthentication(strIsIntegratedSecurity, "payroll.ini", "")
+				Call modMain.GetAuthentication(strIsIntegratedSecurity, "payroll.ini", "")
 				' The match ignores case and looks for the text anywhere in the setting. Any other
 				' value, including an empty one, leaves integrated security off.
 				If strIsIntegratedSecurity.ToUpper.Contains("WINDOWS") Then
@@ -133,7 +135,9 @@ ErrLabel:
 			End If
 
 			'Open Quantum Gold database
-			OpenTargetConnection = gobjVELRERIX.TorteTecOpenConnection(strDataBaseName, strConnection, strPassword, strProvider, strDataSource, strSourceProviderType, strUserID, "15", blnIsIntegratedSecurity)
+			If OpenTargetConnection Then
+				OpenTargetConnection = gobjVELRERIX.TorteTecOpenConnection(strDataBaseName, strConnection, strPassword, strProvider, strDataSource, strSourceProviderType, strUserID, "15", blnIsIntegratedSecurity)
+			End If
 			Call WriteToFile("Open TorteTec2 Connection", OpenTargetConnection, "")
 
 			' On failure the user sees a modal message, and End stops the whole process at once,
