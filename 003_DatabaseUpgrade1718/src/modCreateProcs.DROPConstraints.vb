@@ -18,95 +18,95 @@ Partial Friend Module modCreateProcs
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPensionFund DROP CONSTRAINT tblPensionFund_FKGeneralLedger "
+        strSQL = "ALTER TABLE tblPensionFund DROP CONSTRAINT tblPensionFund_FKGeneralLedger "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPayTaxCredit DROP CONSTRAINT tblPayTaxCredit_PK "
+        strSQL = "ALTER TABLE tblPayTaxCredit DROP CONSTRAINT tblPayTaxCredit_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPeriodMonth DROP CONSTRAINT tblPeriodMonth_FKLUTaxYear "
+        strSQL = "ALTER TABLE tblPeriodMonth DROP CONSTRAINT tblPeriodMonth_FKLUTaxYear "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPeriodWeek DROP CONSTRAINT tblPeriodWeek_FKLUTaxYear "
+        strSQL = "ALTER TABLE tblPeriodWeek DROP CONSTRAINT tblPeriodWeek_FKLUTaxYear "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPeriodMonth DROP CONSTRAINT tblPeriodMonth_PK "
+        strSQL = "ALTER TABLE tblPeriodMonth DROP CONSTRAINT tblPeriodMonth_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPersonalRep DROP CONSTRAINT tblPersonalRep_FKTitlePersonalRep "
+        strSQL = "ALTER TABLE tblPersonalRep DROP CONSTRAINT tblPersonalRep_FKTitlePersonalRep "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPeriodWeek DROP CONSTRAINT tblPeriodWeek_PK "
+        strSQL = "ALTER TABLE tblPeriodWeek DROP CONSTRAINT tblPeriodWeek_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPersonalRep DROP CONSTRAINT tblPersonalRep_FKEmployee "
+        strSQL = "ALTER TABLE tblPersonalRep DROP CONSTRAINT tblPersonalRep_FKEmployee "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPersonalRep DROP CONSTRAINT tblPersonalRep_PK "
+        strSQL = "ALTER TABLE tblPersonalRep DROP CONSTRAINT tblPersonalRep_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPreviousEmployment DROP CONSTRAINT tblPreviousEmployment_FKTaxDistrict "
+        strSQL = "ALTER TABLE tblPreviousEmployment DROP CONSTRAINT tblPreviousEmployment_FKTaxDistrict "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPreviousEmployment DROP CONSTRAINT tblPreviousEmployment_PK "
+        strSQL = "ALTER TABLE tblPreviousEmployment DROP CONSTRAINT tblPreviousEmployment_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPrinterReport DROP CONSTRAINT tblPrinterReport_FKPrinter "
+        strSQL = "ALTER TABLE tblPrinterReport DROP CONSTRAINT tblPrinterReport_FKPrinter "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPrinterReport DROP CONSTRAINT tblPrinterReport_PK "
+        strSQL = "ALTER TABLE tblPrinterReport DROP CONSTRAINT tblPrinterReport_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblPrinterReport DROP CONSTRAINT tblPrinterReport_FKReport "
+        strSQL = "ALTER TABLE tblPrinterReport DROP CONSTRAINT tblPrinterReport_FKReport "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblRegistration DROP CONSTRAINT tblRegistration_PK "
+        strSQL = "ALTER TABLE tblRegistration DROP CONSTRAINT tblRegistration_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportDeptDivLoc DROP CONSTRAINT tblReportDeptDivLoc_FKCompany "
+        strSQL = "ALTER TABLE tblReportDeptDivLoc DROP CONSTRAINT tblReportDeptDivLoc_FKCompany "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportDeptDivLoc DROP CONSTRAINT tblReportDeptDivLoc_PK "
+        strSQL = "ALTER TABLE tblReportDeptDivLoc DROP CONSTRAINT tblReportDeptDivLoc_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportImportAnomaly DROP CONSTRAINT tblReportImportAnomaly_FKUser "
+        strSQL = "ALTER TABLE tblReportImportAnomaly DROP CONSTRAINT tblReportImportAnomaly_FKUser "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportImportAnomaly DROP CONSTRAINT tblReportImportAnomaly_PK "
+        strSQL = "ALTER TABLE tblReportImportAnomaly DROP CONSTRAINT tblReportImportAnomaly_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_FKCompany "
+        strSQL = "ALTER TABLE tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_FKCompany "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_PK "
+        strSQL = "ALTER TABLE tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_FKLUPayFrequency "
+        strSQL = "ALTER TABLE tblReportIRRemittance DROP CONSTRAINT tblReportIRRemittance_FKLUPayFrequency "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
-        strSQL = "ALTER tblReportPayAnomaly DROP CONSTRAINT tblReportPayAnomaly_PK "
+        strSQL = "ALTER TABLE tblReportPayAnomaly DROP CONSTRAINT tblReportPayAnomaly_PK "
         vcmd.CommandText = strSQL
         vcmd.ExecuteNonQuery()
 
@@ -669,6 +669,7 @@ Partial Friend Module modCreateProcs
 
         strSQL = "ALTER TABLE tblPayHoliday DROP CONSTRAINT tblPayHoliday_PK "
         vcmd.CommandText = strSQL
+        vcmd.ExecuteNonQuery()
 
 
         strSQL = "ALTER TABLE tblPayHoliday DROP CONSTRAINT tblPayHoliday_FKPay "
@@ -681,6 +682,7 @@ Partial Friend Module modCreateProcs
 
         strSQL = "ALTER TABLE tblPayNI DROP CONSTRAINT tblPayNI_PK "
         vcmd.CommandText = strSQL
+        vcmd.ExecuteNonQuery()
 
 
         strSQL = "ALTER TABLE tblPayNI DROP CONSTRAINT tblPayNI_FKPay "
@@ -836,6 +838,8 @@ Partial Friend Module modCreateProcs
         vcmd.ExecuteNonQuery()
 
         strSQL = "ALTER TABLE tblLUBank DROP CONSTRAINT tblLUBank_PK "
+        vcmd.CommandText = strSQL
+        vcmd.ExecuteNonQuery()
 
         strSQL = "ALTER TABLE tblGeneralLedger DROP CONSTRAINT tblGeneralLedger_PK "
         vcmd.CommandText = strSQL
