@@ -994,7 +994,8 @@ Partial Module modCreateProcs
       cmdProcedureCreate.ExecuteNonQuery()
 
       'create procedure [qrySelectBeneficiaryType]
-      strSQL = "BEGIN" & vbNewLine & _
+      strSQL = "IF OBJECT_ID(N'dbo.qrySelectBeneficiaryType', N'P') IS NULL" & vbNewLine & _
+               "BEGIN" & vbNewLine & _
                "execute dbo.sp_executesql @statement = N'" & vbNewLine & _
                "create PROCEDURE [dbo].[qrySelectBeneficiaryType]" & vbNewLine & _
                "@lngPK integer" & vbNewLine & vbNewLine & _
