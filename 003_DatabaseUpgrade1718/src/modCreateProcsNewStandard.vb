@@ -168,37 +168,37 @@ Partial Module modCreateProcsNewStandard
 			' last four as the second. Text starting 2017 and ending 2018 gives the caption
 			' 2017-2018.
 			strSQL = strSQL & "SELECT        tblPay.lngPKPay, tblPay.dtmPayDate, left(tblLUTaxYear.strTaxYear,4) + '-' + right(tblLUTaxYear.strTaxYear,4) as strTaxYearCaption," & vbNewLine
-			' The 'MM/DD/' literals are converted to DATETIME under the session date format, so
-			' they read as month then day only where that format is month first. Periods run from
+			' The 'YYYYMMDD' strings are converted to DATETIME, a form read the same under any
+			' session date format. Periods run from
 			' the 6th to the 5th inclusive. A pay dated 15 December 2017 in the 2017-2018 year
-			' falls between 12/06/2017 and 01/05/2018 and gets period 9. The upper bound is
+			' falls between 20171206 and 20180105 and gets period 9. The upper bound is
 			' midnight on the 5th, so a later time that day matches no range. Unmatched dates get
 			' 0 and an empty caption.
-			strSQL = strSQL & "CASE when tblPay.dtmPayDate  >= '04/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '05/05/' +  left(tblLUTaxYear.strTaxYear,4)   THEN 1" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '05/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '06/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 2" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '06/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '07/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 3" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '07/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '08/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 4" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '08/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '09/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 5" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '09/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '10/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 6" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '10/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '11/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 7" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '11/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '12/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN 8" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '12/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '01/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN 9" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '01/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '02/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN 10" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '02/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '03/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN 11" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '03/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '04/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN 12" & vbNewLine
+			strSQL = strSQL & "CASE when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0406'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0505'   THEN 1" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0506'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0605' THEN 2" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0606'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0705' THEN 3" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0706'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0805' THEN 4" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0806'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0905' THEN 5" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0906'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1005' THEN 6" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1006'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1105' THEN 7" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1106'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1205' THEN 8" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1206'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0105' THEN 9" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0106'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0205' THEN 10" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0206'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0305' THEN 11" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0306'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0405' THEN 12" & vbNewLine
 			strSQL = strSQL & "else 0 end AS lngMonthlyPeriod," & vbNewLine
-			strSQL = strSQL & "CASE when tblPay.dtmPayDate  >= '04/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '05/05/' +  left(tblLUTaxYear.strTaxYear,4)   THEN '6 Apr to 5 May'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '05/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '06/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 May to 5 June'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '06/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '07/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Jun to 5 Jul'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '07/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '08/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Jul to 5 Aug'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '08/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '09/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Aug to 5 Sep'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '09/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '10/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Sept to 5 Oct'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '10/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '11/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Oct to 5 Nov'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '11/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '12/05/' +  left(tblLUTaxYear.strTaxYear,4) THEN '6 Nov to 5 Dec'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '12/06/' +  left(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '01/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN '6 Dec to 5 Jan'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '01/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '02/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN '6 Jan to 5 Feb'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '02/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '03/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN '6 Feb to 5 Mar'" & vbNewLine
-			strSQL = strSQL & "when tblPay.dtmPayDate  >= '03/06/' +  right(tblLUTaxYear.strTaxYear,4)  and tblPay.dtmPayDate <= '04/05/' +  right(tblLUTaxYear.strTaxYear,4) THEN '6 Mar to 5 Apr'" & vbNewLine
+			strSQL = strSQL & "CASE when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0406'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0505'   THEN '6 Apr to 5 May'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0506'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0605' THEN '6 May to 5 June'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0606'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0705' THEN '6 Jun to 5 Jul'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0706'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0805' THEN '6 Jul to 5 Aug'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0806'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '0905' THEN '6 Aug to 5 Sep'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '0906'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1005' THEN '6 Sept to 5 Oct'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1006'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1105' THEN '6 Oct to 5 Nov'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1106'  and tblPay.dtmPayDate <= left(tblLUTaxYear.strTaxYear,4) + '1205' THEN '6 Nov to 5 Dec'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= left(tblLUTaxYear.strTaxYear,4) + '1206'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0105' THEN '6 Dec to 5 Jan'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0106'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0205' THEN '6 Jan to 5 Feb'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0206'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0305' THEN '6 Feb to 5 Mar'" & vbNewLine
+			strSQL = strSQL & "when tblPay.dtmPayDate  >= right(tblLUTaxYear.strTaxYear,4) + '0306'  and tblPay.dtmPayDate <= right(tblLUTaxYear.strTaxYear,4) + '0405' THEN '6 Mar to 5 Apr'" & vbNewLine
 			strSQL = strSQL & "else '' end AS strMonthlyCaption" & vbNewLine
 			strSQL = strSQL & "FROM            tblPay INNER JOIN" & vbNewLine
 			strSQL = strSQL & "tblLUTaxYear ON tblPay.lngFKLUTaxYear = tblLUTaxYear.lngPKLUTaxYear" & vbNewLine
@@ -209,8 +209,8 @@ Partial Module modCreateProcsNewStandard
 			strSQL = ""
 
 			' Maps tblCompanyWeek.lngWeekNumber to the same twelve periods and captions as
-			' fnSelectReportHMRCRemittanceMonthlyPeriod. Week 13, and any number outside 1 to 52,
-			' gets period 0. Its caption is NULL because the caption CASE has no ELSE.
+			' fnSelectReportHMRCRemittanceMonthlyPeriod. Any number outside 1 to 52 gets
+			' period 0. Its caption is NULL because the caption CASE has no ELSE.
 			strSQL = strSQL & "create FUNCTION [dbo].[fnSelectReportHMRCRemittanceCompanyWeek]" & vbNewLine
 			strSQL = strSQL & "(" & vbNewLine
 			strSQL = strSQL & ")" & vbNewLine
@@ -220,7 +220,7 @@ Partial Module modCreateProcsNewStandard
 			strSQL = strSQL & "SELECT   tblCompanyWeek.lngFKCompany ,      tblCompanyWeek.lngWeekNumber, tblCompanyWeek.dtmPayDate," & vbNewLine
 			strSQL = strSQL & "CASE when tblCompanyWeek.lngWeekNumber between 1 and 4   THEN 1" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 5 and 8 THEN 2" & vbNewLine
-			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 9 and 12 THEN 3" & vbNewLine
+			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 9 and 13 THEN 3" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 14 and 17 THEN 4" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 18 and 21 THEN 5" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 22 and 26 THEN 6" & vbNewLine
@@ -234,7 +234,7 @@ Partial Module modCreateProcsNewStandard
 			strSQL = strSQL & "end AS lngMonthlyPeriod," & vbNewLine
 			strSQL = strSQL & "CASE when tblCompanyWeek.lngWeekNumber between 1 and 4   THEN '6 Apr to 5 May'" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 5 and 8 THEN '6 May to 5 June'" & vbNewLine
-			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 9 and 12 THEN '6 Jun to 5 Jul'" & vbNewLine
+			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 9 and 13 THEN '6 Jun to 5 Jul'" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 14 and 17 THEN '6 Jul to 5 Aug'" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 18 and 21 THEN '6 Aug to 5 Sep'" & vbNewLine
 			strSQL = strSQL & "when tblCompanyWeek.lngWeekNumber between 22 and 26 THEN '6 Sept to 5 Oct'" & vbNewLine
@@ -305,8 +305,8 @@ Partial Module modCreateProcsNewStandard
 
 			strSQL = ""
 
-			' End of tax month n is the tax-year start moved on n months, then n - 1 days. With a
-			' start of 6 April 2017 and n = 1 this gives 6 May 2017.
+			' End of tax month n is the tax-year start moved on n months, then back one day. With a
+			' start of 6 April 2017 and n = 1 this gives 5 May 2017.
 			strSQL = strSQL & "CREATE FUNCTION [dbo].[fnsPayGetEndOfTaxMonth]" & vbNewLine
 			strSQL = strSQL & "(" & vbNewLine
 			strSQL = strSQL & "@intTaxWM				INT," & vbNewLine
@@ -336,7 +336,7 @@ Partial Module modCreateProcsNewStandard
 			strSQL = strSQL & "		END" & vbNewLine
 			strSQL = strSQL & "" & vbNewLine
 			strSQL = strSQL & "	SET @dtmStartOfTaxYear = DATEADD(MONTH,@intTaxWM,@dtmStartOfTaxYear)" & vbNewLine
-			strSQL = strSQL & "	SET @dtmEndOfTaxMonth = DATEADD(DAY,@intTaxWM -1,@dtmStartOfTaxYear)" & vbNewLine
+			strSQL = strSQL & "	SET @dtmEndOfTaxMonth = DATEADD(DAY,-1,@dtmStartOfTaxYear)" & vbNewLine
 			strSQL = strSQL & "" & vbNewLine
 			strSQL = strSQL & "	RETURN @dtmEndOfTaxMonth" & vbNewLine
 			strSQL = strSQL & "" & vbNewLine
