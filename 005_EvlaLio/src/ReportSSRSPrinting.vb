@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.Drawing.Printing
+Imports System.Globalization
 Imports System.Text
 Imports Microsoft.Reporting.WinForms
 Imports BRASAVEL
@@ -39,7 +40,7 @@ Public Class ReportSSRSPrinting
 
             If mintPageCount <> 0 Then
                 dblPageCount = mintPageCount / fracNumber
-                strPageCount = dblPageCount.ToString()
+                strPageCount = dblPageCount.ToString(CultureInfo.InvariantCulture)
             End If
 
             ' For reports 33 and 163 with P45Part1Type 0, only every 4th or 3rd page is kept,
@@ -139,11 +140,11 @@ Public Class ReportSSRSPrinting
         Catch ex As Exception
             ' The renderer reports margins that leave no room for content as a "negative size"
             ' error, so it is shown to the user as a margin message.
-            If ex.InnerException.ToString.Contains("The negative size") = True Then
+            If ex.InnerException IsNot Nothing AndAlso ex.InnerException.ToString.Contains("The negative size") = True Then
                 MsgBox("Print is outside page boundary. Please adjust margins.")
 
             Else
-                MsgBox(ex.InnerException)
+                MsgBox(If(ex.InnerException, ex).ToString)
 
             End If
             Return False
@@ -162,6 +163,7 @@ Public Class ReportSSRSPrinting
 
         ' Draw the report content
         ev.Graphics.DrawImage(pageImage, adjustedRect)
+        pageImage.Dispose()
         ' Prepare for the next page. Make sure we haven't hit the end.
         m_currentPageIndex += 1
 
