@@ -626,10 +626,10 @@ ErrorHandler:
             ' check it is OK as part of the Message name combo
             For lngCounter = 0 To cboMessage.Items.Count - 1
                 objDataItem = CType(cboMessage.Items(lngCounter), DataItem)
-                ' The selected record's own entry is skipped, so saving message 7 under its
+                ' In update mode the selected record's own entry is skipped, so saving message 7 under its
                 ' unchanged name "Payslip" passes, while renaming it to the name held by message 9
                 ' is refused.
-                If (objDataItem.Value = strMessageName) And (objDataItem.ID <> lngMessageSelected) Then
+                If (objDataItem.Value = strMessageName) And (ModificationMode = qgModificationModeEnum.qgModificationModeInsert Or objDataItem.ID <> lngMessageSelected) Then
                     ' duplicate message name
                     Call DisplayWarningMessage("Message name already exists")
                     blnFound = True
@@ -644,12 +644,15 @@ ErrorHandler:
             If Not blnFound Then
                 ' The cases compare with the literals 1 and 0; any other mode saves nothing and
                 ' the function returns True.
+                If ModificationMode = qgModificationModeEnum.qgModificationModeUpdate And cboMessage.SelectedIndex < 0 Then
+                    ModificationMode = qgModificationModeEnum.qgModificationModeInsert
+                End If
                 Select Case ModificationMode
 
                     Case 1  ' insert
                         objMessage = New clsReportMessage
                         With objMessage
-                            .MessageName = txtMessageName.Text
+                            .MessageName = strMessageName
                             .MessageWithPlaceHolders = txtEmailMessage.Text
                         End With
 
@@ -666,8 +669,8 @@ ErrorHandler:
                         End If
                     Case 0  ' update
 
-                        ' With nothing selected in update mode nothing is written and the function
-                        ' still returns True.
+                        ' With nothing selected, update mode has already been switched to insert
+                        ' above, so a message is always selected here.
                         If cboMessage.SelectedIndex >= 0 Then
                             objDataItem = CType(cboMessage.Items(cboMessage.SelectedIndex), DataItem)
                             intMessageID = CInt(objDataItem.ID)
@@ -677,7 +680,7 @@ ErrorHandler:
                             If gobjVELRERIX.TorteTecSelectEntity("ReportMessage", intMessageID, objMessages) Then
                                 objMessage = objMessages(1)
                                 With objMessage
-                                    .MessageName = txtMessageName.Text
+                                    .MessageName = strMessageName
                                     .MessageWithPlaceHolders = txtEmailMessage.Text
                                 End With
 
