@@ -138,6 +138,11 @@ Dirty_Err:
 
         System.Windows.Forms.Cursor.Current = objCursor
 
+        If Dirty Then
+            DisplayWarningMessage("The printer adjustment could not be saved. ")
+            Exit Sub
+        End If
+
         Me.Close()
 
         Exit Sub
@@ -549,6 +554,12 @@ Update_Printer_Error:
 
             Case Is = "cboTop"
 
+                If Not IsNumeric(cboTop.Text) Then
+                    DisplayValidationMessage("A numeric value must be entered. ")
+                    cboTop.Focus()
+                    Return False
+                End If
+
                 ' Report 33 uses the wider plus or minus 2 range, in line with PopulateForm and
                 ' cmdReset_Click.
                 If gObjReportValues.ReportId = 33 Then
@@ -566,6 +577,12 @@ Update_Printer_Error:
                 End If
 
             Case Is = "cboLeft"
+
+                If Not IsNumeric(cboLeft.Text) Then
+                    DisplayValidationMessage("A numeric value must be entered. ")
+                    cboLeft.Focus()
+                    Return False
+                End If
 
 
                 If gObjReportValues.ReportId = 33 Then
