@@ -545,7 +545,7 @@ Partial Friend Class frmSelection
                 End If
             Case "163"
                 If gObjReportValues.GlobalReport Then
-                    lobjItem = cboTaxYear.Items(cboTaxYearGlobal.SelectedIndex)
+                    lobjItem = cboTaxYearGlobal.Items(cboTaxYearGlobal.SelectedIndex)
                 Else
                     lobjItem = cboTaxYear.Items(cboTaxYear.SelectedIndex)
                 End If
