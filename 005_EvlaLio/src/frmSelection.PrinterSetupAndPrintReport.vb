@@ -24,6 +24,7 @@ Partial Friend Class frmSelection
         Dim blnSuccess As Boolean
         Dim objReports As clsReports
         Dim lngPKReport As Integer
+        Dim blnRetried As Boolean
         On Error GoTo ErrorRoutine
 
         'Code Checked
@@ -48,6 +49,8 @@ Partial Friend Class frmSelection
         objUserReportPrinters = New clsUserReportPrinters
         If gobjVELRERIX.TorteTecSelectEntity("UserReportPrinter", lngPKUserReportPrinter, objUserReportPrinters) Then
             lngFKPrinter = objUserReportPrinters(1).FKPrinter
+            objPrinters = New clsPrinters
+            If gobjVELRERIX.TorteTecSelectEntity("Printer", lngFKPrinter, objPrinters) Then PrintDialog1.PrinterSettings.PrinterName = objPrinters(1).DeviceName
             ' Stored paper size and bin are matched by RawKind against what the printer offers. If
             ' nothing matches, the printer's default stays; if several match, the last one wins.
             For intCount = 0 To PrintDialog1.PrinterSettings.PaperSizes.Count - 1
@@ -72,9 +75,9 @@ Partial Friend Class frmSelection
         End If
 
         If Directory.Exists("TALMEVIK DEV MSG") Then MsgBox("PrintDialog1.ShowDialog")
-        ' The dialog result is not checked, so the duplex, printer name and paper settings below
-        ' are read and saved whether the user pressed OK or Cancel.
-        PrintDialog1.ShowDialog()
+        ' If the user does not press OK, the duplex, printer name and paper settings below are
+        ' neither applied nor saved.
+        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If Directory.Exists("TALMEVIK DEV MSG") Then MsgBox("PageSettings.PrinterSettings.RawKind")
         gobjGlobalData.Duplex = PrintDialog1.PrinterSettings.Duplex
@@ -96,10 +99,11 @@ Partial Friend Class frmSelection
 ErrorRoutine:
         With Err
             If .Source = My.Application.Info.AssemblyName Then .Source = "frmSelection.PrinterSetup"
-            If Err.Number = 5 Then
-                Me.PageSetupDialog1.PrinterSettings = New Printing.PrinterSettings
-                PageSetupDialog1.ShowNetwork = True
-                ' Error 5 gives the page-setup dialog fresh printer settings, then Resume re-runs
+            If Err.Number = 5 And Not blnRetried Then
+                blnRetried = True
+                Me.PrintDialog1.PrinterSettings = New Printing.PrinterSettings
+                PrintDialog1.ShowNetwork = True
+                ' The first error 5 gives the print dialog fresh printer settings, then Resume re-runs
                 ' the statement that raised it. Any other error is re-raised with this method
                 ' named as the source.
                 Resume
@@ -132,7 +136,7 @@ ErrorRoutine:
 
 ErrorRoutine:
         With Err
-            If UCase(.Source) = "EvlaLio" Then .Source = "frmSelection.PrintReport"
+            If UCase(.Source) = UCase("EvlaLio") Then .Source = "frmSelection.PrintReport"
             ' Errors are shown to the user here, not re-raised.
             Call DisplayErrorMessage(Err)
         End With
@@ -150,7 +154,7 @@ ErrorRoutine:
 
 ErrorRoutine:
         With Err
-            If UCase(.Source) = "EvlaLio" Then .Source = "frmSelection.AlignPrinter"
+            If UCase(.Source) = UCase("EvlaLio") Then .Source = "frmSelection.AlignPrinter"
             Call DisplayErrorMessage(Err)
         End With
     End Sub
@@ -336,7 +340,7 @@ ErrorRoutine:
 
 ErrorRoutine:
         With Err
-            If UCase(.Source) = "EvlaLio" Then .Source = "frmSelection.PopulateSections"
+            If UCase(.Source) = UCase("EvlaLio") Then .Source = "frmSelection.PopulateSections"
             .Raise(Err.Number, .Source, Err.Description)
         End With
     End Function
@@ -377,7 +381,7 @@ ErrorRoutine:
 
 ErrorRoutine:
         With Err
-            If UCase(.Source) = "EvlaLio" Then .Source = "frmSelection.SetIRRemBacsArray"
+            If UCase(.Source) = UCase("EvlaLio") Then .Source = "frmSelection.SetIRRemBacsArray"
             .Raise(Err.Number, .Source, Err.Description)
         End With
 
@@ -535,7 +539,7 @@ ErrHandler:
 
 ErrHandler:
         With Err
-            If UCase(.Source) = "EvlaLio" Then .Source = "frmSelection.cmdAddEmailMessage_Click"
+            If UCase(.Source) = UCase("EvlaLio") Then .Source = "frmSelection.cmdAddEmailMessage_Click"
             Call DisplayErrorMessage(Err)
 
         End With
