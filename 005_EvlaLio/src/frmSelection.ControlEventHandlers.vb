@@ -264,6 +264,7 @@ LocalErr:
         If gObjReportValues.ReportId = 92 Or gObjReportValues.ReportId = 93 Or
             gObjReportValues.ReportId = 120 Or gObjReportValues.ReportId = 35 Or gobjGlobalData.UseTalmevikPrinterForm Then
             pobjPrinterSettings.ShowDialog()
+            pobjPrinterSettings.Dispose()
             pobjPrinterSettings = Nothing
         Else
             PrinterSetup()
