@@ -316,11 +316,16 @@ PROC_ERR:
             End With
         End If
 
+        If objRs.State = ADODB.ObjectStateEnum.adStateOpen Then objRs.Close()
+
         Cursor.Current = objCursor
 
         Exit Sub
 
 PROC_ERR:
+        If Not objRs Is Nothing Then
+            If objRs.State = ADODB.ObjectStateEnum.adStateOpen Then objRs.Close()
+        End If
         With Err
             If UCase(.Source) = "EVLALIO" Then
                 .Source = "frmSelection.PopulateComboTaxYear"
