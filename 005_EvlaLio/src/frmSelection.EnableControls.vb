@@ -21,8 +21,8 @@ Partial Friend Class frmSelection
             ShowControlColourcbo(Me.cboEnd, qgControlTypeEnum.qgControlTypedisplay)
             ShowControlColourcbo(Me.cboStart, qgControlTypeEnum.qgControlTypedisplay)
             Me.lblGroupBylvl.Item(0).Enabled = True
-            Me.lblGroupBylvl.Item(0).Enabled = False
-            Me.lblGroupBylvl.Item(0).Enabled = False
+            Me.lblGroupBylvl.Item(1).Enabled = False
+            Me.lblGroupBylvl.Item(2).Enabled = False
             Me.cmdPrinterAlignment(ControlIndex).Visible = False
             Me.cmdTestPrint(ControlIndex).Visible = False
             Me.chkSuperceded(ControlIndex).Visible = False
@@ -401,8 +401,8 @@ ErrHandler:
                 Me.Height = TwipsToPixelsYNET(4305)
 
             Case ReportEnum.repEmailProgressbyRef, ReportEnum.repTaxYear2015
-                Me.Height = TwipsToPixelsYNET(4305)
-                fraReportControls.Height = TwipsToPixelsYNET(5275)
+                Me.Height = TwipsToPixelsYNET(5275)
+                fraReportControls.Height = TwipsToPixelsYNET(4305)
 
 
             Case Else
@@ -474,7 +474,7 @@ ErrHandler:
 
             ' If the report has no stored message, or its id is not in the list, the first message
             ' is selected instead.
-            If Me.cboEmailMessage.SelectedIndex = -1 Then
+            If Me.cboEmailMessage.SelectedIndex = -1 AndAlso Me.cboEmailMessage.Items.Count > 0 Then
                 Me.cboEmailMessage.SelectedIndex = 0
             End If
         End If
