@@ -222,6 +222,7 @@ ErrorHandler:
 				End If
 			End If
 		End If
+		PopulatePayWmCombos = True
 		Exit Function
 
 ErrorHandler:
