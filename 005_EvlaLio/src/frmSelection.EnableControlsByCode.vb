@@ -76,6 +76,7 @@ Partial Friend Class frmSelection
         End If
 
         Populated = True
+        EnableGroupBylvlControls = True
 ExitLabel:
         Exit Function
 
@@ -421,7 +422,7 @@ ErrLabel:
                     lobjVELRERIX(1).PKReport, lstrPrinter, lintOrientation,
                     lintScaling, lintLeftMargin)
             Else
-                If lstrPrinter.Length > 0 And lstrPrinter <> "null" Then
+                If lstrPrinter.Length = 0 Or lstrPrinter = "null" Then
                     'Setting the printer as windows default printer to combo box default, if nothing saved.
                     lstrPrinter = pdSettings.PrinterSettings.PrinterName
                 End If
