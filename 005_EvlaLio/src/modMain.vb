@@ -235,7 +235,7 @@ SetUpSQLConnectionErr:
         Dim strDBJetOLEDB As String = ""
         Dim strDBSourceSQL As String = ""
         Dim strConnectionString As String = ""
-        Dim strUID As String
+        Dim strUID As String = "MSSQLSERVER"
         Dim strUserID As String = "sa"
 
         On Error GoTo SQLConnectToDBErr
@@ -442,8 +442,8 @@ SQLConnectToDBErr:
         If objServiceController.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
             Try
                 objServiceController.Start()
-                ' Blocks, with no timeout, until the service reports Running.
-                objServiceController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
+                ' Blocks until the service reports Running or the connection timeout passes.
+                objServiceController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, System.TimeSpan.FromSeconds(glng_CONNECTION_TIMEOUT))
 
                 ' The 3 is passed in as the default through the ByRef string. GetINIFileString
                 ' reports True for any non-empty result, including that default, so the multiply
@@ -471,6 +471,7 @@ SQLConnectToDBErr:
                 StartServiceIfStopped = blnStarted
             End Try
         End If
+        objServiceController.Dispose()
 
     End Function
     ''' <summary>
@@ -643,14 +644,15 @@ SQLConnectToDBErr:
                             ' Named instances run as service MSSQL$ plus the instance name, so
                             ' "(local)\SQLEXPRESS" gives "MSSQL$SQLEXPRESS".
                             strUID = "MSSQL$" & name
+                        Else
+                            strUID = "MSSQLSERVER"
                         End If
                     End If
                     'Start SQL Server Service if it is stopped
                     blnConnected = StartServiceIfStopped(strUID)
                 End If
-                ' The retry always uses SQL Server login (last argument False), even when the
-                ' first attempt used Windows authentication.
-                If (gobjVELRERIX.TorteTecOpenConnection(strDBName, strDBPath, strDBPassword, strDBJetOLEDB, strDBSourceSQL, strConnectionString, strUserID, strTimeout, False) = False) Then
+                ' The retry uses the same authentication as the first attempt.
+                If (gobjVELRERIX.TorteTecOpenConnection(strDBName, strDBPath, strDBPassword, strDBJetOLEDB, strDBSourceSQL, strConnectionString, strUserID, strTimeout, blnWindows) = False) Then
                     Err.Raise(vbObjectError + 513, ".ConnectToDatabase", "Can't connect to database: " & strDBPath & strDBName)
                 End If
             End If
