@@ -103,7 +103,7 @@ PROC_ERR:
             rstrSQl = rstrSQl & " ORDER BY tblEmployee.strSurname,tblEmployee.strForenames,tblLUPayFrequency.strPayFrequency,tblPay.lngTaxWM"
 
         Case 56
-            rstrSQl = rstrSQl & " ORDER BY tblEmployee.PKEmployee"
+            rstrSQl = rstrSQl & " ORDER BY tblEmployee.lngPKEmployee"
 
         Case 193
             'NOTHING REQUIRED HERE, REPORT IS SORTED WITHIN THE QUERY QUERY.
