@@ -83,7 +83,11 @@ Partial Module modSQL
                     rstrSQLWhere = rstrSQLWhere & " (Len(" & vstrFieldName & ") = " & vvntData & " OR isnull(" & vstrFieldName & ") = true ) " ' or null value
                 Else
                     If vstrSpecialClause = "Not" Then
-                        rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <> " & vvntData
+                        If vlngType = qgFieldValueType.qgDateField Then
+                            rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) <> ( CAST('" & vvntData & "' AS DATETIME))"
+                        Else
+                            rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <> " & vvntData
+                        End If
                     Else
 
                         Select Case UCase(vstrSpecialClause)
@@ -91,7 +95,11 @@ Partial Module modSQL
                                 rstrSQLWhere = rstrSQLWhere & vstrFieldName & " IN (" & vvntData & ")"
                             Case Else
                                 If vstrSpecialClause = "<=" Then
-                                    rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <= (" & vvntData & ")"
+                                    If vlngType = qgFieldValueType.qgDateField Then
+                                        rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) <= ( CAST('" & vvntData & "' AS DATETIME))"
+                                    Else
+                                        rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <= (" & vvntData & ")"
+                                    End If
                                 Else
                                     If vstrSpecialClause = ">=" Then
                                         If vlngType = qgFieldValueType.qgDateField Then
@@ -107,7 +115,11 @@ Partial Module modSQL
                                                 rstrSQLWhere = rstrSQLWhere & vstrFieldName & " > (" & vvntData & ")"
                                             End If
                                         Else
-                                            rstrSQLWhere = rstrSQLWhere & vstrFieldName & " = " & vvntData
+                                            If vlngType = qgFieldValueType.qgDateField Then
+                                                rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) = ( CAST('" & vvntData & "' AS DATETIME))"
+                                            Else
+                                                rstrSQLWhere = rstrSQLWhere & vstrFieldName & " = " & vvntData
+                                            End If
                                         End If
                                     End If
                                 End If
@@ -221,6 +233,7 @@ ErrorHandler:
 
             End Select
 
+            BuildGroupOrderBy = True
         Else
             BuildGroupOrderBy = False
         End If
