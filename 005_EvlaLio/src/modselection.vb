@@ -110,13 +110,14 @@ Public Function RunTestReport() As Boolean
     Dim llngPKEmployeeBF As Integer
     Dim llngPKEmployeePFCurr As Integer
     Dim llngPFReportInclude As Integer
+    Dim llngSavedEmployee As Integer
+    Dim llngSavedCompany As Integer
     
     'save current values
-    llngPKEmployee = gObjReportValues.EmployeeId
-    ' These two variables are also passed ByRef to the create calls below. After a successful
-    ' chain they hold the dummy keys, and those keys are what gets written back and passed to
-    ' DeleteDummyRecords.
-    llngPKCompany = gObjReportValues.CompanyId
+    llngSavedEmployee = gObjReportValues.EmployeeId
+    ' The dummy key variables start at zero and are filled by the ByRef create calls below. Those
+    ' keys are passed to DeleteDummyRecords, and the saved keys are written back.
+    llngSavedCompany = gObjReportValues.CompanyId
     
     'create a dummy contact record
     If CreateDummyContact(llngPKContact) Then
@@ -165,8 +166,8 @@ Public Function RunTestReport() As Boolean
         ' The selection code is rebuilt from gObjReportValues.ReportId, so ReportId must still be
         ' set here.
         .SelectionCode = BuildReportSelectionCode()
-        .EmployeeId = llngPKEmployee
-        .CompanyId = llngPKCompany
+        .EmployeeId = llngSavedEmployee
+        .CompanyId = llngSavedCompany
     End With
     
     'remove dummy records from database
@@ -1111,7 +1112,7 @@ Public Sub DisplayErrorMessage(ByVal vobjErr As ErrObject)
     
     With vobjErr
         
-        Select Case gobjGlobalData.AppVariant
+        Select Case If(gobjGlobalData Is Nothing, "", gobjGlobalData.AppVariant)
         
             Case "GALRALIA":
                 strError = "Problem description: " & Err.Description & vbNewLine & "Problem occurred in: " & .Source & vbNewLine & vbNewLine & "Please note this information then contact the help desk on 01632 960001."
@@ -2132,9 +2133,9 @@ Public Function BuildReportSelectionCode() As String
 
     Case qgrpt_OverviewFullEmp ' Overview by employee full
         If gObjReportValues.GlobalReport Then
-            strSelectionCode = strSelectionCode & ",50"
+            strSelectionCode = "50"
         Else
-            strSelectionCode = strSelectionCode & ",02"
+            strSelectionCode = "02"
         End If
 
     ' An unlisted report shows a message and returns an empty string; it does not raise.
@@ -2410,8 +2411,8 @@ Public Function GetMostPopularPayPeriodForPayFreq(vstrPayFrequency As String, By
                 'If array is empty then specifically add the first entry
                 If lcolGenericStrings.Count = 0 Then
                     lclsGenericString = New clsGenericString
-                    ' Each tally entry is a four-character string: two digits of pay period
-                    ' followed by two digits of count. For example, period 5 seen once is "0501".
+                    ' Each tally entry is a string of two digits of pay period followed by the
+                    ' count, at least two digits. For example, period 5 seen once is "0501".
                     lclsGenericString.GenericString = Right("00" & CStr(lobjEmployeeForCompany.LastPayWM), 2) & "01"
                     lcolGenericStrings.Add(lclsGenericString)
                     intPayed = lobjEmployeeForCompany.LastPayWM
@@ -2422,11 +2423,11 @@ Public Function GetMostPopularPayPeriodForPayFreq(vstrPayFrequency As String, By
                     For j = 1 To lcolGenericStrings.Count
                         strCurrValue = lcolGenericStrings(j).GenericString
                         ' Only the last two digits of the period are compared, so period 105 and
-                        ' period 5 share the entry "05". The count is also kept in two digits, so
-                        ' a 100th hit turns "0599" into "0500".
+                        ' period 5 share the entry "05". The count follows the first two
+                        ' characters and grows past two digits when needed.
                         If Mid(strCurrValue, 1, 2) = Right("00" & CStr(lobjEmployeeForCompany.LastPayWM), 2) Then
                             'If it does then increment its count by 1
-                            strCurrValue = Left(strCurrValue, 2) & Right("00" & CStr(CInt(Right(strCurrValue, 2)) + 1), 2)
+                            strCurrValue = Left(strCurrValue, 2) & Right("00" & CStr(CInt(Mid(strCurrValue, 3)) + 1), Max(2, Len(CStr(CInt(Mid(strCurrValue, 3)) + 1))))
                             lclsGenericString = lcolGenericStrings(j)
                             lclsGenericString.GenericString = strCurrValue
                             lblnNewOK = True
@@ -2434,8 +2435,8 @@ Public Function GetMostPopularPayPeriodForPayFreq(vstrPayFrequency As String, By
                             ' the best so far, so on a tie the period that reached that count
                             ' first wins. For example, periods 5, 6, 6, 5 give 6, because 6
                             ' reaches two before 5 does.
-                            If CInt(Right(strCurrValue, 2)) > i Then
-                                i = CInt(Right(strCurrValue, 2))
+                            If CInt(Mid(strCurrValue, 3)) > i Then
+                                i = CInt(Mid(strCurrValue, 3))
                                 intPayed = lobjEmployeeForCompany.LastPayWM
                             End If
                             Exit For
@@ -2467,6 +2468,7 @@ Public Function GetMostPopularPayPeriodForPayFreq(vstrPayFrequency As String, By
             ' assumption before the statuses are counted.
             rlngPayAction = qgPayActionEnum.qgPayActionClose
             lblnOK = True
+            intPayed = 0
 
             For Each lobjEmployeeForCompany In lcolEmployeesForCompanys.CollectionObj
 
@@ -3669,13 +3671,14 @@ Public Function StartServiceIfStopped(vstrService As String) As Boolean
 
             If IO.Directory.Exists(My.Application.Info.DirectoryPath & "\QTAC DEV MSG") Then
                 MsgBox("Could not start the " & vstrService & " service.")
-                MsgBox(e.Message.ToString() + e.InnerException.ToString)
+                MsgBox(e.Message.ToString() + If(e.InnerException Is Nothing, "", e.InnerException.ToString))
             End If
 
         End Try
 
     End If
 
+    srvController.Dispose()
     Return StartServiceIfStopped
 
 End Function
