@@ -40,7 +40,7 @@ PROC_ERR:
         With Err
             ' Only an error whose source is this DLL gets the method name as its new source.
             ' Errors keep their number and description when re-raised.
-            If .Source = (My.Application.Info.AssemblyName & ".dll") Then
+            If .Source = My.Application.Info.AssemblyName Then
                 .Source = "clsEndOfYearPayAEOs.Add"
             End If
             'raise the error back to the calling procedure
