@@ -16,6 +16,7 @@ Partial Public Class clsImportFromTempCompany
     Dim lblnErrorInLine As Boolean
     Dim lblnProceed As Boolean
     Dim lblnNewBACSCompany As Boolean
+    Dim lblnColumnError As Boolean
 
     Dim ldtmToday As Date
     Dim ldtmPayDatePlusOne As Date
@@ -187,8 +188,8 @@ Partial Public Class clsImportFromTempCompany
       'Set and open the stream reader
       lsrCompany = New StringReader(vstrCompany)
 
-      ' The first line is skipped as a header. The first pass reads the next line without checking
-      ' for the end; later passes leave the loop when the reader returns Nothing.
+      ' The first line is skipped as a header. Each pass leaves the loop when the reader returns
+      ' Nothing.
       lstrLine = lsrCompany.ReadLine
 
       With lsrCompany
@@ -204,6 +205,12 @@ Partial Public Class clsImportFromTempCompany
           lblnCompanySaved = False
 
           lstrLine = lsrCompany.ReadLine
+
+          If lstrLine Is Nothing Then
+
+            Exit Do
+
+          End If
 
         Else
 
@@ -365,6 +372,7 @@ Partial Public Class clsImportFromTempCompany
               'only passed the Client No
 
               lblnUpdateCompany = False
+              llngBankAccountNo = 0
 
               ' A row with no client number is rejected here, an anomaly record is written, and
               ' Exit For stops reading its remaining columns.
@@ -428,24 +436,24 @@ Partial Public Class clsImportFromTempCompany
                     End If
 
                     If (Len(lclsCompany2.Address3) > 0) Or ((Len(lclsCompany2.Address1) > 0) And (Len(lclsCompany2.Address2) > 0)) Then
-                      .Address3 = lclsCompany2.Address3
                       If .Address3 <> lclsCompany2.Address3 Then
                         AddAudit(lclsAudits, lintCompanyCode, "Address 3 Changed.", lclsCompany2.Address3)
                       End If
+                      .Address3 = lclsCompany2.Address3
                     End If
 
                     If (Len(lclsCompany2.Address4) > 0) Or ((Len(lclsCompany2.Address1) > 0) And (Len(lclsCompany2.Address2) > 0)) Then
-                      .Address4 = lclsCompany2.Address4
                       If .Address4 <> lclsCompany2.Address4 Then
                         AddAudit(lclsAudits, lintCompanyCode, "Address 4 Changed.", lclsCompany2.Address4)
                       End If
+                      .Address4 = lclsCompany2.Address4
                     End If
 
                     If Len(lclsCompany2.Postcode) > 0 Then
-                      .Postcode = lclsCompany2.Postcode
                       If .Postcode <> lclsCompany2.Postcode Then
                         AddAudit(lclsAudits, lintCompanyCode, "Postcode Changed.", lclsCompany2.Postcode)
                       End If
+                      .Postcode = lclsCompany2.Postcode
                     End If
 
                     If Len(lclsCompany2.Country) > 0 Then
@@ -456,24 +464,23 @@ Partial Public Class clsImportFromTempCompany
                     End If
 
                     If Len(lclsCompany2.PhoneNumber) > 0 Then
-                      .PhoneNumber = lclsCompany2.PhoneNumber
                       If .PhoneNumber <> lclsCompany2.PhoneNumber Then
                         AddAudit(lclsAudits, lintCompanyCode, "PhoneNumber Changed.", lclsCompany2.PhoneNumber)
                       End If
+                      .PhoneNumber = lclsCompany2.PhoneNumber
                     End If
 
                     If Len(lclsCompany2.TaxRef) > 0 Then
-                      .TaxRef = lclsCompany2.TaxRef
                       If .TaxRef <> lclsCompany2.TaxRef Then
                         AddAudit(lclsAudits, lintCompanyCode, "TaxRef Changed.", lclsCompany2.TaxRef)
                       End If
+                      .TaxRef = lclsCompany2.TaxRef
                     End If
 
                     ' The tax district is taken from the file only when its key is above 1;
                     ' otherwise the stored one stays.
                     If lclsCompany2.FKTaxDistrict > 1 Then
 
-                      .FKTaxDistrict = lclsCompany2.FKTaxDistrict
                       If .FKTaxDistrict = lclsCompany2.FKTaxDistrict Then
                       Else
                         'Get the New Tax District
@@ -484,12 +491,12 @@ Partial Public Class clsImportFromTempCompany
                         Next
                         AddAudit(lclsAudits, lintCompanyCode, "TaxDistrict Changed.", lstrCO_TaxDistrict)
                       End If
+                      .FKTaxDistrict = lclsCompany2.FKTaxDistrict
                     End If
 
                     ' The NIC method, calculation type and pay frequency are always overwritten.
                     ' When their columns are blank, columns 12, 13 and 21 have already filled them
                     ' from the defaults.
-                    .NICMethod = lclsCompany2.NICMethod
                     If .NICMethod = lclsCompany2.NICMethod Then
                     Else
                       If lclsCompany2.NICMethod = 0 Then
@@ -499,8 +506,8 @@ Partial Public Class clsImportFromTempCompany
                       End If
                       AddAudit(lclsAudits, lintCompanyCode, "NICMethod Changed.", lclsCompany2.NICMethod)
                     End If
+                    .NICMethod = lclsCompany2.NICMethod
 
-                    .CalculationType = lclsCompany2.CalculationType
                     If .CalculationType = lclsCompany2.CalculationType Then
                     Else
                       If lclsCompany2.CalculationType = 0 Then
@@ -510,6 +517,7 @@ Partial Public Class clsImportFromTempCompany
                       End If
                       AddAudit(lclsAudits, lintCompanyCode, "Calculation Type Changed.", lclsCompany2.CalculationType)
                     End If
+                    .CalculationType = lclsCompany2.CalculationType
 
                     ' The stored company's bank account key is saved here before being
                     ' overwritten. Column 22 uses it below to update that same account.
@@ -523,7 +531,6 @@ Partial Public Class clsImportFromTempCompany
                       End If
                     End If
 
-                    .FKLUPayFrequency = lclsCompany2.FKLUPayFrequency
                     If .FKLUPayFrequency = lclsCompany2.FKLUPayFrequency Then
                     Else
                       For Each lclsLUPayFrequency In lclsLUPayFrequencys.CollectionObj()
@@ -533,6 +540,7 @@ Partial Public Class clsImportFromTempCompany
                       Next
                       AddAudit(lclsAudits, lintCompanyCode, "PayFrequency Changed.", lstrExistingPayFrequency)
                     End If
+                    .FKLUPayFrequency = lclsCompany2.FKLUPayFrequency
                   End With
 
                 End If
@@ -584,7 +592,7 @@ Partial Public Class clsImportFromTempCompany
 
                 If Trim(lstrFieldValue) = "" Then
                 Else
-                  lstrFieldValue.Replace(",", "")
+                  lstrFieldValue = lstrFieldValue.Replace(",", "")
                   .Address1 = lstrFieldValue
                 End If
               Case 3
@@ -592,7 +600,7 @@ Partial Public Class clsImportFromTempCompany
 
                 If Trim(lstrFieldValue) = "" Then
                 Else
-                  lstrFieldValue.Replace(",", "")
+                  lstrFieldValue = lstrFieldValue.Replace(",", "")
                   .Address2 = lstrFieldValue
                 End If
               Case 4
@@ -600,7 +608,7 @@ Partial Public Class clsImportFromTempCompany
 
                 If Trim(lstrFieldValue) = "" Then
                 Else
-                  lstrFieldValue.Replace(",", "")
+                  lstrFieldValue = lstrFieldValue.Replace(",", "")
                   .Address3 = lstrFieldValue
                 End If
               Case 5
@@ -608,7 +616,7 @@ Partial Public Class clsImportFromTempCompany
 
                 If Trim(lstrFieldValue) = "" Then
                 Else
-                  lstrFieldValue.Replace(",", "")
+                  lstrFieldValue = lstrFieldValue.Replace(",", "")
                   .Address4 = lstrFieldValue
                 End If
 
@@ -616,12 +624,12 @@ Partial Public Class clsImportFromTempCompany
                 'Postcode
                 If Trim(lstrFieldValue) = "" Then
                 Else
-                  lstrFieldValue.Replace(",", "")
+                  lstrFieldValue = lstrFieldValue.Replace(",", "")
                   .Postcode = lstrFieldValue
                 End If
               Case 7
                 'Country
-                lstrFieldValue.Replace(",", "")
+                lstrFieldValue = lstrFieldValue.Replace(",", "")
                 .Country = lstrFieldValue
 
               Case 8
@@ -1234,6 +1242,7 @@ Partial Public Class clsImportFromTempCompany
 
             rstrError = lstrCompanyError
             lblnSuccess = False
+            lblnColumnError = True
 
           End If
 
@@ -1443,8 +1452,6 @@ Partial Public Class clsImportFromTempCompany
                   InsertCompanyFourWeekRecord(lclsCompanyFourWeek)
                 Next lclsCompanyFourWeek
 
-              End If
-
               lclsDepartment = New clsDepartment
               lclsDivision = New clsDivision
               lclsLocation = New clsLocation
@@ -1470,7 +1477,9 @@ Partial Public Class clsImportFromTempCompany
                 lblnSuccess = gobjVELRERIX.TorteTecInsertEntity("CompanyExtension", lclsCompanyExtension, -1)
               End With
 
-              AddAudit(lclsAudits, lintCompanyCode, "***** " & lclsCompany.CompanyName & " " & lclsCompany.ClientNumber, "***COMPANY CREATED***")
+              AddAudit(lclsAudits, CInt(llngCompanyCode), "***** " & lclsCompany.CompanyName & " " & lclsCompany.ClientNumber, "***COMPANY CREATED***")
+
+              End If
 
 
             Else
@@ -1538,7 +1547,7 @@ Partial Public Class clsImportFromTempCompany
 
       lblnProceed = True
 
-      CSVCompanyImportSimplicity = lblnSuccess
+      CSVCompanyImportSimplicity = lblnSuccess And Not lblnColumnError
 
       Exit Function
 
