@@ -445,7 +445,9 @@ ErrLabel:
                     End With
 
                     'Insert the new UserCompany object into the table
-                    InsertUserCompanyRecord(objUserCompany)
+                    If Not InsertUserCompanyRecord(objUserCompany) Then
+                        Exit Function
+                    End If
 
 
                 End If
@@ -517,8 +519,8 @@ ErrLabel:
                 rdtmPeriodEnd = DateSerial(vlngTaxYear1, vntCalcStartMonth, 30)
             Case 2
                 rdtmPeriodStart = DateSerial(vlngCalcStartYear, 2, 1)
-                ' February always ends on the 28th, whether or not the year is a leap year.
-                rdtmPeriodEnd = DateSerial(vlngCalcStartYear, 2, 28)
+                ' February ends on the 28th, or on the 29th in a leap year.
+                rdtmPeriodEnd = DateSerial(vlngCalcStartYear, 2, DateTime.DaysInMonth(vlngCalcStartYear, 2))
             Case 1, 3
                 rdtmPeriodStart = DateSerial(vlngCalcStartYear, vntCalcStartMonth, 1)
                 rdtmPeriodEnd = DateSerial(vlngCalcStartYear, vntCalcStartMonth, 31)
