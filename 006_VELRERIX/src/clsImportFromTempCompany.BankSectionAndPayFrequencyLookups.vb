@@ -228,19 +228,18 @@ Public Function IdentifyLUPayFrequencyRecord(ByVal vstrPayFrequency As String, B
 
 	lstrPayFrequency = vstrPayFrequency
 
-	' Each entry is tested for an exact match, then for a matching first letter, before moving on.
-	' An earlier entry sharing the first letter wins over a later exact match. For example,
-	' "Weekly" picks an earlier "W..." entry first.
+	' Each entry is tested for an exact match, then for a matching first letter.
+	' An exact match anywhere wins; otherwise the earliest entry sharing the first letter is used.
+	' For example, "Weekly" picks the "Weekly" entry even after an earlier "W..." entry.
 	For llngCount = 1 To vcolLUPayFrequencys.Count()
 		lclsLUPayFrequency = vcolLUPayFrequencys.Item(llngCount)
 		If UCase(lclsLUPayFrequency.PayFrequency) = UCase(lstrPayFrequency) Then
 			rlngPKLUPayFrequency = lclsLUPayFrequency.PKLUPayFrequency
 			IdentifyLUPayFrequencyRecord = True
 			Exit For
-		ElseIf Left(UCase(lclsLUPayFrequency.PayFrequency), 1) = Left(UCase(lstrPayFrequency), 1) Then
+		ElseIf rlngPKLUPayFrequency = -1 AndAlso Left(UCase(lclsLUPayFrequency.PayFrequency), 1) = Left(UCase(lstrPayFrequency), 1) Then
 			rlngPKLUPayFrequency = lclsLUPayFrequency.PKLUPayFrequency
 			IdentifyLUPayFrequencyRecord = True
-			Exit For
 		End If
 		
 		lclsLUPayFrequency = Nothing
