@@ -327,6 +327,7 @@ Partial Public Class clsImportFromTempCompany
 
                 End If
                 strRateLine = strImportLine
+                lngCount2 = 0
                 strImportField = GetNextStr(strRateLine, ",")
                 ' The loop ends only when strRateLine becomes an empty string, so it depends on
                 ' GetNextStr taking text off the front of strRateLine.
@@ -336,8 +337,8 @@ Partial Public Class clsImportFromTempCompany
                 Loop
                 ' lngCount2 grows by the number of fields in this row. The call before the loop
                 ' takes field 1, the loop counts the rest, and this line adds field 1 back, so a
-                ' 75-field row adds 75. It is set to zero only by its declaration, so across rows
-                ' it is a running total. The guards on fields 71 to 87 compare against that total.
+                ' 75-field row adds 75. It is set to zero before each row is counted, so it holds
+                ' this row's field count. The guards on fields 71 to 87 compare against that count.
                 lngCount2 = lngCount2 + 1
                 If blnFirstRate = True Then
                     If objCompanys Is Nothing Then
@@ -860,13 +861,11 @@ Partial Public Class clsImportFromTempCompany
                                             blnDirOK = True
                                         End If
                                     End If
-                                    ' This range test reads the DirectorDate already on the
-                                    ' record, before the imported text is applied. When that date
-                                    ' lies outside the two fixed literal dates, it is reset to
-                                    ' DateNotDefined and the imported text is not used. The first
-                                    ' literal is parsed with the current culture's day and month
-                                    ' order; the second is in year-month-day form.
-                                    If CDate2Julian(.DirectorDate) < CDate2Julian(CDate("06/04/2017")) Or CDate2Julian(.DirectorDate) > CDate2Julian(CDate("2018-04-05")) Then
+                                    ' An imported date is applied first, so the range test reads
+                                    ' it, or else the DirectorDate already on the record. A date
+                                    ' outside the 2017/18 tax year is reset to DateNotDefined.
+                                    If IsDate(strImportField) Then .DirectorDate = CDate(strImportField)
+                                    If CDate2Julian(.DirectorDate) < CDate2Julian(New Date(2017, 4, 6)) Or CDate2Julian(.DirectorDate) > CDate2Julian(CDate("2018-04-05")) Then
                                         .DirectorDate = DateNotDefined()
                                     ElseIf blnFirstRateOfCity And blnDirOK = False Then
                                         .DirectorDate = DateNotDefined()
@@ -1058,14 +1057,14 @@ Partial Public Class clsImportFromTempCompany
                                     Else
                                         ' With no date and no tax period run yet (LastTaxWM 0),
                                         ' the fixed literal date is used and the employee is
-                                        ' treated as a new starter. That literal is parsed with
-                                        ' the current culture's day and month order. Otherwise the
+                                        ' treated as a new starter. That date is 6 April 2017
+                                        ' under any regional settings. Otherwise the
                                         ' date is derived from strPayFreq. Field 49 sets
                                         ' strPayFreq later in the row, so here it still holds the
                                         ' value left by the previous row, or empty on the first
                                         ' row.
                                         If .LastTaxWM = 0 Then
-                                            dtmEffDate = CDate("06/04/2017")
+                                            dtmEffDate = New Date(2017, 4, 6)
                                             blnNewStarter = True
                                         Else
                                             blnNewStarter = False
@@ -1177,8 +1176,8 @@ Partial Public Class clsImportFromTempCompany
                                                         If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgSelectActive, objTaxDistricts, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgAscending) Then
                                                             For Each objTaxDistrict In objTaxDistricts.CollectionObj
                                                                 If objTaxDistrict.Description = "(None)" Then
-                                                                    objPreviousEmployments.Item(1).FKTaxDistrict = objTaxDistricts.Item(1).PKTaxDistrict
-                                                                    lngP45FKLUBank = objTaxDistricts.Item(1).PKTaxDistrict
+                                                                    objPreviousEmployments.Item(1).FKTaxDistrict = objTaxDistrict.PKTaxDistrict
+                                                                    lngP45FKLUBank = objTaxDistrict.PKTaxDistrict
                                                                     Exit For
                                                                 End If
                                                             Next
@@ -1226,8 +1225,8 @@ Partial Public Class clsImportFromTempCompany
                                                         If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgSelectActive, objTaxDistricts, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgAscending) Then
                                                             For Each objTaxDistrict In objTaxDistricts.CollectionObj
                                                                 If objTaxDistrict.Description = "(None)" Then
-                                                                    objPreviousEmployments.Item(1).FKTaxDistrict = objTaxDistricts.Item(1).PKTaxDistrict
-                                                                    lngP45FKLUBank = objTaxDistricts.Item(1).PKTaxDistrict
+                                                                    objPreviousEmployments.Item(1).FKTaxDistrict = objTaxDistrict.PKTaxDistrict
+                                                                    lngP45FKLUBank = objTaxDistrict.PKTaxDistrict
                                                                     Exit For
                                                                 End If
                                                             Next
@@ -1272,18 +1271,20 @@ Partial Public Class clsImportFromTempCompany
                                     ElseIf Len(strImportField) > 0 Then
                                         strBankName = strImportField
                                     Else
+                                        strBankName = strImportField
                                         If blnInsert = True Then
                                             strVariance = "Bank Name"
                                             strBankName = strImportField
                                         End If
                                     End If
                                 Case 38
-                                    ' A sort code that the current culture reads as a date rejects
+                                    ' A sort code that the current culture reads as a date, and
+                                    ' that is not numeric once hyphens are removed, rejects
                                     ' the row and leaves strBankSortCode as it was. Otherwise
                                     ' hyphens are removed, then the value is left-padded with
                                     ' zeros or cut to its last 6 characters: 1-2-3 gives 000123,
                                     ' and 1234567 gives 234567.
-                                    If IsDate(strImportField) Then
+                                    If IsDate(strImportField) And Not IsNumericNet(Replace(Trim(strImportField), "-", "")) Then
                                         blnVarianceFound = True
                                         blnSaveEmployee = True
                                         strVariance = "Bank Sort code is in date format."
@@ -1359,6 +1360,8 @@ Partial Public Class clsImportFromTempCompany
                                     ' fill local strings. The bank list is reloaded for each row
                                     ' so banks changed earlier in the run are found. A sort code
                                     ' of 000000 or blank skips the bank lookup.
+                                    intFKLUBank = 0
+                                    intFKLUBank2 = 0
                                     If Len(strBankSortCode) > 0 And strBankSortCode <> "000000" Then
                                         If InStr(1, strBankSortCode, "-") > 0 Then
                                             strBankSortCode = Replace(strBankSortCode, "-", "")
@@ -1427,7 +1430,7 @@ Partial Public Class clsImportFromTempCompany
                                                     ' The chosen account gets the bank key found for
                                                     ' this row's sort code, plus only the non-blank
                                                     ' details; blank details keep their stored values.
-                                                    objBankAccounts2.Item(1).FKLUBank = intFKLUBank2
+                                                    objBankAccounts2.Item(1).FKLUBank = intFKLUBank
                                                     If Len(strBankAcname) > 0 Then
                                                         objBankAccounts2.Item(1).BankAccountName = strBankAcname
                                                     End If
@@ -1477,7 +1480,7 @@ Partial Public Class clsImportFromTempCompany
                                         ' without an account gets an empty one on bank key 1, so
                                         ' the employee is left with an account key. An employee
                                         ' that already has an account only has its bank changed,
-                                        ' and only when a sort code was given.
+                                        ' and only when this row's sort code found a bank.
                                         If .FKBankAccount = -1 Or .FKBankAccount = 0 Then
                                             objBankAccount = New clsBankAccount
                                             objBankAccount.FKLUBank = 1
@@ -1485,7 +1488,7 @@ Partial Public Class clsImportFromTempCompany
                                             objBankAccounts = New clsBankAccounts
                                             blnOK = gobjVELRERIX.TorteTecSelectEntityLatest("BankAccount", clsQTACBL.TorteTecFieldSelectionEnum.qgSelectAll, objBankAccounts)
                                             .FKBankAccount = objBankAccounts.Item(1).PKBankAccount
-                                        ElseIf Len(strBankSortCode) > 0 And strBankSortCode <> "000000" Then
+                                        ElseIf Len(strBankSortCode) > 0 And strBankSortCode <> "000000" And intFKLUBank2 <> 0 Then
                                             If objEmployee.FKBankAccount > 0 Then
                                                 objBankAccounts = New clsBankAccounts
                                                 If gobjVELRERIX.TorteTecSelectEntity("BankAccount", objEmployee.FKBankAccount, objBankAccounts) Then
@@ -2297,7 +2300,6 @@ Partial Public Class clsImportFromTempCompany
                         If gobjVELRERIX.TorteTecInsertEntity("employee", objEmployee, -1) Then
                             intInsertCount = intInsertCount + 1
                             rstrUpdateType = "Insert"
-                        End If
                         objEmployees = New clsEmployees
                         ' The new employee's key is taken from the latest Employee row. This holds
                         ' only if no other Employee is inserted between the insert and the select.
@@ -2386,6 +2388,7 @@ Partial Public Class clsImportFromTempCompany
 
                             blnOK = gobjVELRERIX.TorteTecInsertEntity("PreviousEmployment", objPreviousEmployment, -1)
                         End If
+                        End If
                     Else
                         'Just update these details for existing employee
                         If strP46Option = "C" Then
@@ -2463,7 +2466,7 @@ Partial Public Class clsImportFromTempCompany
                         ' the record is inserted instead.
                         If dblP45GP > 0 Then
                             objPreviousEmployments = New clsPreviousEmployments
-                            If gobjVELRERIX.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", objEmployee.PKEmployee, objPreviousEmployments, "") Then
+                            If gobjVELRERIX.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", objEmployee.PKEmployee, objPreviousEmployments, "") AndAlso objPreviousEmployments.Count > 0 Then
                                 objPreviousEmployment = objPreviousEmployments.Item(1)
                                 blnPreviousEmploymentsExist = True
                             Else
