@@ -374,7 +374,7 @@ ErrorHandler:
       'get the latest record id - this will be the one just inserted!!
       'even if not done by the Insert, as occurs when the record already exists.
       colLUBanks = New clsLUBanks
-      ReturnBankCodeforVP = gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionPK, colLUBanks)
+      ReturnBankCodeforVP = ReturnBankCodeforVP And gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionPK, colLUBanks)
 
       'reload the array with new table contents
       rcolLUBanks.Clear()
@@ -391,9 +391,8 @@ ErrorHandler:
       rlngReturnFK = lngArrayValue
     End If
 
-    ' Forced True, so insert and select failures never show in the return value; they surface only
-    ' as raised errors.
-    ReturnBankCodeforVP = True
+    ' Forced True when the bank already existed; a failed insert or select leaves the result False.
+    If lngArrayValue <> -1 Then ReturnBankCodeforVP = True
 
     Exit Function
 
