@@ -91,6 +91,7 @@ ErrLabel:
 
         'INITIALISE TO CONSTANTS
         blnFound = False
+        rblnLeaver = False
         ' -1 is the not-found marker tested at the end, so no real employee key may be -1.
         rlngFKEmployee = -1
 
@@ -499,6 +500,65 @@ ErrLabel:
             vintPayPeriod = 1
         End If
 
+        '========================Start Determine Secondary Pay Period Processing========================
+
+        'Determines the pay period depending
+        'on the pay frequency of the employee and it's predecessor
+
+        If (strPayfrequency = UCase("Weekly") Or strPayfrequency = UCase("2-weekly") Or strPayfrequency = UCase("4-weekly")) And _
+           (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
+
+            'convert the pay period number (in weeks) for the employee into a month 
+            Call ReturnMonthFromWeekNo(vintPayPeriod, lngTaxMonth)
+            vintPayPeriod = lngTaxMonth
+
+        ElseIf (strPayfrequency = UCase("Monthly") Or strPayfrequency = UCase("Quarterly") Or strPayfrequency = UCase("Half-Yearly") Or strPayfrequency = UCase("Annual")) And _
+               (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then
+
+            'in this scenario, the pay period of the predecessor will be either weekly, 2-weekly, or 4-Weekly and will be in terms of weekly, while
+            'the employee has a monthly, quarterly (didn't work), or annual frequency.  Determination of the month from an employees weekly pay period:
+
+            'The idea here is to ascertain the week number when the pay period changes, and then to use the same pay period number
+            'as that used by the employee at the time of leaving when he starts, since this would be the one recorded on the Evvarex
+            'system at the time.
+
+            Select Case vintPayPeriod
+                Case 0
+                    vintPayPeriod = 0
+                Case 1, 2, 3, 4
+                    vintPayPeriod = 2
+                Case 5, 6, 7, 8
+                    vintPayPeriod = 3
+                Case 9, 10, 11, 12, 13
+                    vintPayPeriod = 4
+                Case 14, 15, 16, 17
+                    vintPayPeriod = 5
+                Case 18, 19, 20, 21
+                    vintPayPeriod = 6
+                Case 22, 23, 24, 25, 26
+                    vintPayPeriod = 7
+                Case 27, 28, 29, 30
+                    vintPayPeriod = 8
+                Case 31, 32, 33, 34, 35
+                    vintPayPeriod = 9
+                Case 36, 37, 38, 39
+                    vintPayPeriod = 10
+                Case 40, 41, 42, 43
+                    vintPayPeriod = 11
+                Case 44, 45, 46, 47
+                    vintPayPeriod = 12
+                Case 48, 49, 50, 51, 52
+                    vintPayPeriod = 12
+            End Select
+
+        End If
+
+        '========================End Determine Secondary Pay Period Processing========================
+
+        If vintPayPeriod = 0 Then
+            vintPayPeriod = 1
+        End If
+
         Select Case UCase(strPayfrequency)
             Case "WEEKLY"
 
@@ -580,65 +640,6 @@ ErrLabel:
                 End If
         End Select
         '=================================End Identify 1st Day of Pay Period Processing=================================
-
-        '========================Start Determine Secondary Pay Period Processing========================
-
-        'Determines the pay period depending
-        'on the pay frequency of the employee and it's predecessor
-
-        If (strPayfrequency = UCase("Weekly") Or strPayfrequency = UCase("2-weekly") Or strPayfrequency = UCase("4-weekly")) And _
-           (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
-
-            'convert the pay period number (in weeks) for the employee into a month 
-            Call ReturnMonthFromWeekNo(vintPayPeriod, lngTaxMonth)
-            vintPayPeriod = lngTaxMonth
-
-        ElseIf (strPayfrequency = UCase("Monthly") Or strPayfrequency = UCase("Quarterly") Or strPayfrequency = UCase("Half-Yearly") Or strPayfrequency = UCase("Annual")) And _
-               (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then
-
-            'in this scenario, the pay period of the predecessor will be either weekly, 2-weekly, or 4-Weekly and will be in terms of weekly, while
-            'the employee has a monthly, quarterly (didn't work), or annual frequency.  Determination of the month from an employees weekly pay period:
-
-            'The idea here is to ascertain the week number when the pay period changes, and then to use the same pay period number
-            'as that used by the employee at the time of leaving when he starts, since this would be the one recorded on the Evvarex
-            'system at the time.
-
-            Select Case vintPayPeriod
-                Case 0
-                    vintPayPeriod = 0
-                Case 1, 2, 3, 4
-                    vintPayPeriod = 2
-                Case 5, 6, 7, 8
-                    vintPayPeriod = 3
-                Case 9, 10, 11, 12, 13
-                    vintPayPeriod = 4
-                Case 14, 15, 16, 17
-                    vintPayPeriod = 5
-                Case 18, 19, 20, 21
-                    vintPayPeriod = 6
-                Case 22, 23, 24, 25, 26
-                    vintPayPeriod = 7
-                Case 27, 28, 29, 30
-                    vintPayPeriod = 8
-                Case 31, 32, 33, 34, 35
-                    vintPayPeriod = 9
-                Case 36, 37, 38, 39
-                    vintPayPeriod = 10
-                Case 40, 41, 42, 43
-                    vintPayPeriod = 11
-                Case 44, 45, 46, 47
-                    vintPayPeriod = 12
-                Case 48, 49, 50, 51, 52
-                    vintPayPeriod = 12
-            End Select
-
-        End If
-
-        '========================End Determine Secondary Pay Period Processing========================
-
-        If vintPayPeriod = 0 Then
-            vintPayPeriod = 1
-        End If
 
         ' If no period matches, or the company's period lookup returns False, this is the Date
         ' default, 1 January 0001.
