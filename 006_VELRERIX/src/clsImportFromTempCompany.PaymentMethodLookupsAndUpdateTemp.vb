@@ -199,6 +199,7 @@ ErrLabel:
         lrecTempEmployees.Update()
         ' Set only after Update succeeds. An Update failure goes to ErrLabel and is re-raised.
         UpdateTempEmployee = True
+        CloseRecordset(lrecTempEmployees)
 
 
         Exit Function
@@ -208,7 +209,11 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "clsImportFromTempCompany.UpdateTempEmployee"
             End If
-            .Raise(.Number, .Source, .Description)
+            Dim llngErrNumber As Integer = .Number
+            Dim lstrErrSource As String = .Source
+            Dim lstrErrDescription As String = .Description
+            CloseRecordset(lrecTempEmployees)
+            .Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
         End With
     End Function
 
@@ -236,6 +241,7 @@ ErrLabel:
         lrecTempCompanies.Fields("strError").Value = vstrError
         lrecTempCompanies.Update()
         UpdateTempCompany = True
+        CloseRecordset(lrecTempCompanies)
 
 
         Exit Function
@@ -245,8 +251,22 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "clsImportFromTempCompany.UpdateTempCompany"
             End If
-            .Raise(.Number, .Source, .Description)
+            Dim llngErrNumber As Integer = .Number
+            Dim lstrErrSource As String = .Source
+            Dim lstrErrDescription As String = .Description
+            CloseRecordset(lrecTempCompanies)
+            .Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
         End With
     End Function
+
+    '--------------------------------------------------------------------
+    Private Sub CloseRecordset(ByVal vrecRecordset As ADODB.Recordset)
+        Try
+            If vrecRecordset Is Nothing Then Exit Sub
+            If vrecRecordset.State = ADODB.ObjectStateEnum.adStateClosed Then Exit Sub
+            vrecRecordset.Close()
+        Catch
+        End Try
+    End Sub
 
 End Class
