@@ -57,22 +57,22 @@ Partial Public Class clsImportFromTempCompany
                     ' Commas are stripped from addresses because the row is plain comma-joined
                     ' text. One comma inside an address would push every later column one place to
                     ' the right.
-                    If rsTemp.Fields("strAddress1").Value Is Nothing = False Then
+                    If rsTemp.Fields("strAddress1").Value Is Nothing = False AndAlso IsDBNull(rsTemp.Fields("strAddress1").Value) = False Then
                         sAddress1 = rsTemp.Fields("strAddress1").Value
                         sAddress1 = sAddress1.Replace(",", "")
                     End If
 
-                    If rsTemp.Fields("strAddress2").Value Is Nothing = False Then
+                    If rsTemp.Fields("strAddress2").Value Is Nothing = False AndAlso IsDBNull(rsTemp.Fields("strAddress2").Value) = False Then
                         sAddress2 = rsTemp.Fields("strAddress2").Value
                         sAddress2 = sAddress2.Replace(",", "")
                     End If
 
-                    If rsTemp.Fields("strAddress3").Value Is Nothing = False Then
+                    If rsTemp.Fields("strAddress3").Value Is Nothing = False AndAlso IsDBNull(rsTemp.Fields("strAddress3").Value) = False Then
                         sAddress3 = rsTemp.Fields("strAddress3").Value
                         sAddress3 = sAddress3.Replace(",", "")
                     End If
 
-                    If rsTemp.Fields("strAddress4").Value Is Nothing = False Then
+                    If rsTemp.Fields("strAddress4").Value Is Nothing = False AndAlso IsDBNull(rsTemp.Fields("strAddress4").Value) = False Then
                         sAddress4 = rsTemp.Fields("strAddress4").Value
                         sAddress4 = sAddress4.Replace(",", "")
                     End If
@@ -141,22 +141,22 @@ Partial Public Class clsImportFromTempCompany
                     sAddress3 = ""
                     sAddress4 = ""
 
-                    If rsTempEmp.Fields("strAddress1").Value Is Nothing = False Then
+                    If rsTempEmp.Fields("strAddress1").Value Is Nothing = False AndAlso IsDBNull(rsTempEmp.Fields("strAddress1").Value) = False Then
                         sAddress1 = rsTempEmp.Fields("strAddress1").Value
                         sAddress1 = sAddress1.Replace(",", "")
                     End If
 
-                    If rsTempEmp.Fields("strAddress2").Value Is Nothing = False Then
+                    If rsTempEmp.Fields("strAddress2").Value Is Nothing = False AndAlso IsDBNull(rsTempEmp.Fields("strAddress2").Value) = False Then
                         sAddress2 = rsTempEmp.Fields("strAddress2").Value
                         sAddress2 = sAddress2.Replace(",", "")
                     End If
 
-                    If rsTempEmp.Fields("strAddress3").Value Is Nothing = False Then
+                    If rsTempEmp.Fields("strAddress3").Value Is Nothing = False AndAlso IsDBNull(rsTempEmp.Fields("strAddress3").Value) = False Then
                         sAddress3 = rsTempEmp.Fields("strAddress3").Value
                         sAddress3 = sAddress3.Replace(",", "")
                     End If
 
-                    If rsTempEmp.Fields("strAddress4").Value Is Nothing = False Then
+                    If rsTempEmp.Fields("strAddress4").Value Is Nothing = False AndAlso IsDBNull(rsTempEmp.Fields("strAddress4").Value) = False Then
                         sAddress4 = rsTempEmp.Fields("strAddress4").Value
                         sAddress4 = sAddress4.Replace(",", "")
                     End If
@@ -193,10 +193,14 @@ Partial Public Class clsImportFromTempCompany
         End If
 
         ' This returns before the label so a normal run never falls into the error handler.
+        If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
+        If rsTempEmp IsNot Nothing AndAlso rsTempEmp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTempEmp.Close()
         Return True
 ' Any failure in either loop jumps here. Records after the failing one are not passed to their
 ' update call in this run.
 ErrorTrap:
+        If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
+        If rsTempEmp IsNot Nothing AndAlso rsTempEmp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTempEmp.Close()
         With Err()
             ' Only errors tagged with the generic source are renamed, so callers can see which
             ' method failed. Other sources pass through unchanged.
