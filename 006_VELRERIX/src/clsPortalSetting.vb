@@ -91,7 +91,7 @@ End Class
 '* Description: Collection class for clsPortalSetting objects.
 '*********************************************************************************************
 
-<System.Runtime.InteropServices.ProgId("clsTempHolMaint_NET.clsPortalSetting")> _
+<System.Runtime.InteropServices.ProgId("clsTempHolMaint_NET.clsPortalSettings")> _
 Public Class clsPortalSettings
 
 	Private Const mstr_MODULE_NAME As String = "clsPortalSetting"
