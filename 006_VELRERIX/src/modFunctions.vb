@@ -115,6 +115,7 @@ ErrorSection:
             ' the character count. A length of zero or less returns an empty string.
             strRandomCode &= chars(CInt(BitConverter.ToUInt32(bytRandom, 0) Mod CUInt(chars.Length)))
         Next
+        objRandom.Dispose()
 
         ' Returns adept to vblnUpper
         Return IIf(vblnUpper, strRandomCode.ToUpper, strRandomCode)
@@ -247,7 +248,7 @@ ErrorSection:
         Next
 
         For plngCount = 1 To 6
-            If ValidDigit(CShort(Asc(Mid(vstrNINumber, (plngCount + 2), 1))), True, False) = 0 Then
+            If ValidDigit(CShort(Asc(Mid(vstrNINumber, (plngCount + 2), 1))), False, False) = 0 Then
                 IsValidNINumber = False
                 Exit Function
             End If
@@ -473,25 +474,25 @@ ErrorSection:
         On Error GoTo ErrorSection
 
         blnSuccess = True
-        pstrTmpCurrentTaxYear = Right("06/04/2017", 4)
+        pstrTmpCurrentTaxYear = Right(vstrCurrentTaxYear, 4)
         If Not IsDateWithinTaxYear(pstrTmpCurrentTaxYear, vdatLeaving) Then
             pstrTmpCurrentTaxYear = CStr((CInt(pstrTmpCurrentTaxYear) + 1))
 
             If Not IsDateWithinTaxYear(pstrTmpCurrentTaxYear, vdatLeaving) Then
-                ' After the current year (2017) and the next year (2018), the date is tried
-                ' against 2011, which is seven years back from 2018.
+                ' After the current year and the next year, the date is tried against the
+                ' year seven years back from the next year.
                 pstrTmpCurrentTaxYear = CStr((CInt(pstrTmpCurrentTaxYear) - 7))
 
                 If Not IsDateWithinTaxYear(pstrTmpCurrentTaxYear, vdatLeaving) Then
-                    ' Only dates with a year before 2011 are rejected here. The 01/01/1800 value
-                    ' is exempt from this test.
+                    ' Only dates with a year before that earliest year are rejected here. The
+                    ' 01/01/1800 value is exempt from this test.
                     If Year(vdatLeaving) < CDbl(pstrTmpCurrentTaxYear) And vdatLeaving <> #1/1/1800# Then
                         rstrMsg = "Leave date is more than 6 years ago."
                         blnSuccess = False
                     End If
-                    pstrTmpCurrentTaxYear = Right("06/04/2017", 4)
-                    ' Dates that fall in no tested year but have a year between 2011 and 2018
-                    ' still pass. For example, 15/08/2014 returns True.
+                    pstrTmpCurrentTaxYear = Right(vstrCurrentTaxYear, 4)
+                    ' Dates that fall in no tested year but have a year between the earliest and
+                    ' the next year still pass. For example, with 2017, 15/08/2014 returns True.
                     If Year(vdatLeaving) > (CInt(pstrTmpCurrentTaxYear) + 1) Then
                         rstrMsg = "Leaving Date should be earlier than (or equal to) next tax year."
                         blnSuccess = False
