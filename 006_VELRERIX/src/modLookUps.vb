@@ -2081,6 +2081,40 @@ ErrorHandler:
 		If vintPayPeriod = 0 Then
 			vintPayPeriod = 1
 		End If
+		If (mstrPayFrequency = UCase("Weekly") Or mstrPayFrequency = UCase("2-weekly") Or mstrPayFrequency = UCase("4-weekly")) And (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
+			Call ReturnMonthFromWeekNo(vintPayPeriod, mintMonth)
+			vintPayPeriod = mintMonth
+		ElseIf (mstrPayFrequency = UCase("Monthly") Or mstrPayFrequency = UCase("Quarterly") Or mstrPayFrequency = UCase("Half-Yearly") Or mstrPayFrequency = UCase("Annual")) And (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then 
+			Select Case vintPayPeriod
+				Case 0
+					vintPayPeriod = 0
+				Case 1, 2, 3, 4
+					vintPayPeriod = 2
+				Case 5, 6, 7, 8
+					vintPayPeriod = 3
+				Case 9, 10, 11, 12, 13
+					vintPayPeriod = 4
+				Case 14, 15, 16, 17
+					vintPayPeriod = 5
+				Case 18, 19, 20, 21
+					vintPayPeriod = 6
+				Case 22, 23, 24, 25, 26
+					vintPayPeriod = 7
+				Case 27, 28, 29, 30
+					vintPayPeriod = 8
+				Case 31, 32, 33, 34, 35
+					vintPayPeriod = 9
+				Case 36, 37, 38, 39
+					vintPayPeriod = 10
+				Case 40, 41, 42, 43
+					vintPayPeriod = 11
+				Case 44, 45, 46, 47
+					vintPayPeriod = 12
+				Case 48, 49, 50, 51, 52
+					vintPayPeriod = 12
+			End Select
+		End If
+		If vintPayPeriod = 0 Then vintPayPeriod = 1
 		Select Case UCase(mstrPayFrequency)
 			Case "WEEKLY"
 				mobjWeeks = New clsCompanyWeeks
@@ -2151,40 +2185,6 @@ ErrorHandler:
 					Next mobjCompanyMonth
 				End If
 		End Select
-		If (mstrPayFrequency = UCase("Weekly") Or mstrPayFrequency = UCase("2-weekly") Or mstrPayFrequency = UCase("4-weekly")) And (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
-			Call ReturnMonthFromWeekNo(vintPayPeriod, mintMonth)
-			vintPayPeriod = mintMonth
-		ElseIf (mstrPayFrequency = UCase("Monthly") Or mstrPayFrequency = UCase("Quarterly") Or mstrPayFrequency = UCase("Half-Yearly") Or mstrPayFrequency = UCase("Annual")) And (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then 
-			Select Case vintPayPeriod
-				Case 0
-					vintPayPeriod = 0
-				Case 1, 2, 3, 4
-					vintPayPeriod = 2
-				Case 5, 6, 7, 8
-					vintPayPeriod = 3
-				Case 9, 10, 11, 12, 13
-					vintPayPeriod = 4
-				Case 14, 15, 16, 17
-					vintPayPeriod = 5
-				Case 18, 19, 20, 21
-					vintPayPeriod = 6
-				Case 22, 23, 24, 25, 26
-					vintPayPeriod = 7
-				Case 27, 28, 29, 30
-					vintPayPeriod = 8
-				Case 31, 32, 33, 34, 35
-					vintPayPeriod = 9
-				Case 36, 37, 38, 39
-					vintPayPeriod = 10
-				Case 40, 41, 42, 43
-					vintPayPeriod = 11
-				Case 44, 45, 46, 47
-					vintPayPeriod = 12
-				Case 48, 49, 50, 51, 52
-					vintPayPeriod = 12
-			End Select
-		End If
-		If vintPayPeriod = 0 Then vintPayPeriod = 1
 		
 		' When no row qualifies, the result is Date's default value (DateTime.MinValue). That
 		' happens, for example, with weekly period 52 and no week 53 row, or when the calendar
