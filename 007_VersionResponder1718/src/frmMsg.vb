@@ -44,8 +44,11 @@ Public Class frmMsg
 
     Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdView.Click
         If BulletinPath.Length > 0 Then
-            OpenDocument(BulletinPath)
-            CloseApp(True)
+            If OpenDocument(BulletinPath) Then
+                CloseApp(True)
+            Else
+                MsgBox("Unable to open bulletin" & vbNewLine & BulletinPath)
+            End If
         End If
     End Sub
 
@@ -116,6 +119,8 @@ Public Class frmMsg
 
         Catch ex As Exception
             MsgBox("Error in CloseApp" & vbNewLine & ex.Message)
+        Finally
+            If cnCon IsNot Nothing Then cnCon.Close()
         End Try
     End Sub
 
