@@ -16,12 +16,6 @@ Module DirectoryExample
       ' Add the new Directory Security
       strMyAcct = MyAcct.Name()
       AddDirectorySecurity( _
-        fileName, _
-        "Everyone", _
-          FileSystemRights.FullControl, _
-          AccessControlType.Allow)
-
-      AddDirectorySecurity( _
        fileName, _
         strMyAcct, _
           FileSystemRights.FullControl, _
