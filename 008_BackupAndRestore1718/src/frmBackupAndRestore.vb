@@ -11,6 +11,7 @@ Public Class frmBackupAndRestore
     Dim mstrOption As String
     Dim mblnfirsttime As Boolean
     Dim mblnConnectUsingSQLServerAuthentication As Boolean
+    Dim mblnBackupFailed As Boolean
     Dim mstrOperation As String
     Public Property Operation() As String
         Get
@@ -22,7 +23,7 @@ Public Class frmBackupAndRestore
     End Property
     ''' <summary>
     ''' Runs the backup with the authentication read from the ini, retrying the whole backup once,
-    ''' and records the archive date when a run returns True. Exceptions are swallowed.
+    ''' and records the archive date when a run returns True. Exceptions are reported to the user.
     ''' </summary>
     Public Sub BackupStart()
         Dim db As Database = New Database
@@ -42,8 +43,7 @@ Public Class frmBackupAndRestore
             strSetupPath = AppDomain.CurrentDomain.BaseDirectory
             strIniFile = strSetupPath & "datafiles\payroll.ini"
             ' The ini readers open the file before their Try. A missing payroll.ini therefore
-            ' throws here, the outer Catch swallows it, and no backup is attempted and no message
-            ' is shown.
+            ' throws here, the outer Catch reports it, and no backup is attempted.
             Dim strAuthentication As String = GetAuthentication(strIniFile)
             ' Any value without "WINDOWS" keeps SQL Server authentication, including an empty
             ' value or a missing key.
@@ -52,17 +52,18 @@ Public Class frmBackupAndRestore
             End If
 
 
-            ' BackupDatabase returns False only when both Backup calls inside it fail. A cancelled
-            ' dialog, a failed connection, a missing ini file or a caught exception all return
-            ' True, so this second run happens only after two failed backups. The archive date is
-            ' updated in those True cases too.
-            If Not BackupDatabase() Then
+            ' BackupDatabase returns False when both Backup calls inside it fail, and also for a
+            ' cancelled dialog, a failed connection, a missing ini file or a caught exception.
+            ' Only the first case is tried once more. The archive date is updated only when a
+            ' run returns True.
+            If BackupDatabase() Then
+                UpdateLastArchiveddate()
+            ElseIf mblnBackupFailed Then
                 If dirDebugMessages.Exists Then MsgBox(" *** Entire first backup failed. Try once more as this works. ***")
                 If BackupDatabase() Then UpdateLastArchiveddate()
-            Else
-                UpdateLastArchiveddate()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
     End Sub
@@ -191,6 +192,7 @@ Public Class frmBackupAndRestore
 
         blnOK2 = False
         blnOK = True
+        mblnBackupFailed = False
         strSetupPath = AppDomain.CurrentDomain.BaseDirectory
         strIniFile = strSetupPath & "datafiles\payroll.ini"
         strBackupPath = ""
@@ -448,6 +450,7 @@ Public Class frmBackupAndRestore
                             blnPathSelected = True
                         Else
                             blnPathSelected = False
+                            blnOK = False
                         End If
                         .Dispose()
                     End With
@@ -500,6 +503,7 @@ Public Class frmBackupAndRestore
                                     MsgBox("The backup failed because the folder " & strDefaultSQLServerBackupPath & " is not shared with the correct permissions. ")
                                 End If
                                 blnOK = False
+                                mblnBackupFailed = True
                             Else        'backup to the sql server backup folder was successful, so now copy the backup to the user selected backup folder
                                 If dirDebugMessages.Exists Then MsgBox("Second backup attempt succeeded. It has backed up the database into the default sql server backup folder." & vbCrLf & "Now try copying the database from there to the user specified backup folder.")
                                 strDriveLetter = Path.GetPathRoot(strDefaultSQLServerBackupPath)
@@ -556,13 +560,16 @@ Public Class frmBackupAndRestore
                 Else
                     prgBar.Value = 0
                     MsgBox("Could not connect to database.")
+                    blnOK = False
                 End If
 
             Else
                 prgBar.Value = 0
                 MsgBox("The backup has failed because " & strIniFile & " is missing. Please restore this file.")
+                blnOK = False
             End If
         Catch Excep As Exception
+            blnOK = False
             ' SMO connection failures carry "Failed to connect" in their message. Because the
             ' login is deferred, this is where a bad server or login ends up.
             If Excep.Message.ToString.ToUpper.Contains("FAILED TO CONNECT") Then
@@ -935,13 +942,12 @@ Public Class frmBackupAndRestore
                             strDefaultSQLServerBackupUNCPath = GetSQLServerDefaultBackupUNCPath(strIniFile)
                             ' The stored UNC path is used as read, so it must already end with a
                             ' backslash.
-                            strBackupFileSpec = strDefaultSQLServerBackupUNCPath & strBackupFileName
+                            strBackupFileSpec = strDefaultSQLServerBackupUNCPath & System.Guid.NewGuid().ToString("N") & "_" & strBackupFileName
 
 
                             fileTempBackup = New FileInfo(strBackupFileSpec)
-                            ' If a file of this name already exists in the default folder,
-                            ' CopyFiles leaves it and returns True. The restore then reads that
-                            ' existing file, and deletes it after success.
+                            ' The copy takes a unique name in the default folder, so an existing
+                            ' file there is never restored or deleted in its place.
                             If Not CopyFiles(strTempBackupFile, strBackupFileSpec) Then
 
                             Else
@@ -1033,11 +1039,11 @@ Public Class frmBackupAndRestore
 
         Catch mrg As SmoException
 
-            MsgBox(mrg.Message.ToString & vbCrLf & vbCrLf & mrg.InnerException.ToString)
+            MsgBox(mrg.Message.ToString & If(mrg.InnerException Is Nothing, "", vbCrLf & vbCrLf & mrg.InnerException.ToString))
             If dirDebugMessages.Exists Then
                 MsgBox("*** Microsoft.SqlServer.Management.Smo.SmoException ***")
                 MsgBox("*** SmoExceptionType = " & mrg.SmoExceptionType.ToString & " ***")
-                MsgBox("*** InnerException = " & mrg.InnerException.ToString & " ***")
+                MsgBox("*** InnerException = " & mrg.InnerException?.ToString & " ***")
                 MsgBox("*** Message = " & mrg.Message.ToString & " ***")
             End If
 
@@ -1222,18 +1228,18 @@ Public Class frmBackupAndRestore
     Public Function GetBaseName(ByVal filespec) As String
         Dim fso
         fso = CreateObject("Scripting.FileSystemObject")
-        GetBaseName = fso.GetParentFolderName(filespec)
+        GetBaseName = Path.GetFileNameWithoutExtension(fso.GetFileName(filespec))
     End Function
     Public Function GetExtensionName(ByVal filespec) As String
         Dim fso
         fso = CreateObject("Scripting.FileSystemObject")
-        GetExtensionName = fso.GetFileName(filespec)
+        GetExtensionName = Mid(Path.GetExtension(fso.GetFileName(filespec)), 2)
     End Function
 
     Public Function GetDriveLetter(ByVal filespec) As String
         Dim fso
         fso = CreateObject("Scripting.FileSystemObject")
-        GetDriveLetter = fso.Getd(filespec)
+        GetDriveLetter = fso.GetDriveName(filespec)
     End Function
 
 
@@ -1323,8 +1329,8 @@ Public Class frmBackupAndRestore
     Public Function MakeStringFromDateTime() As String
         Dim retDateTime As String = ""
         Try
-            ' "hh" is the 12-hour clock, so times twelve hours apart give the same text.
-            retDateTime = Format(Now, "yyyy-MM-dd@hhmmss")
+            ' "HH" is the 24-hour clock, so times twelve hours apart give different text.
+            retDateTime = Format(Now, "yyyy-MM-dd@HHmmss")
 
         Catch excep As Exception
             Throw
@@ -1659,20 +1665,22 @@ Public Class frmBackupAndRestore
         Dim myProcess As Process = New Process
         Dim strMessage As String
         Dim strCommand As String
+        Dim blnOK As Boolean = True
 
         Try
 
             'Pass in a share name and directory to share
-            strCommand = "cmd /c net share " & vstrShareName & "=" & Chr(34) & vstrShareFolder & Chr(34) & " /unlimited"
-            myProcess = Process.Start(strCommand)
+            strCommand = "/c net share " & vstrShareName & "=" & Chr(34) & vstrShareFolder & Chr(34) & " /unlimited"
+            myProcess = Process.Start("cmd", strCommand)
 
             If myProcess.Responding = False Then
                 strMessage = "The " & vstrShareFolder & " could not be shared. Please share the folder manually."
                 MsgBox(strMessage)
             End If
         Catch ex As Exception
+            blnOK = False
         Finally
-            ShareFolder = True
+            ShareFolder = blnOK
         End Try
 
     End Function
@@ -1713,6 +1721,7 @@ Public Class frmBackupAndRestore
         y = Timer
         ' Timer counts seconds since midnight. DoEvents keeps the form repainting during the wait.
         Do While Timer < y + x
+            If Timer < y Then y = y - 86400
             Application.DoEvents()
         Loop
         TimeDelay = True
