@@ -13,7 +13,12 @@ Public Class Dialogs
 
     Private Sub Class_Terminate_Renamed()
         mdlg.Close()
+        mdlg.Dispose()
         mdlg = Nothing
+    End Sub
+    Protected Overrides Sub Finalize()
+        Class_Terminate_Renamed()
+        MyBase.Finalize()
     End Sub
 
     Public Sub ShowAbout()
