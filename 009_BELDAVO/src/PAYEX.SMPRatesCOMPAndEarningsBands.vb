@@ -339,9 +339,9 @@ eHandler:
 					If dblVLELplusX <> vdblEarnings Then
 						dblVLELplusX = dblCOMPEarnings - (TableM / 2)
 						If TaxYear > 2008 Then
-							If vdblEarnings >= NICBandM(3) Then dblVLELplusX = NICBandM(3)
+							If vdblEarnings >= NICBandA(3) Then dblVLELplusX = NICBandA(3)
 						Else
-							If vdblEarnings >= NICBandM(7) Then dblVLELplusX = NICBandM(7)
+							If vdblEarnings >= NICBandA(7) Then dblVLELplusX = NICBandA(7)
 						End If
 					End If
 
