@@ -725,8 +725,8 @@ OSPP_ERR:
                 Else
                     dblEarningsLessSecThreshold = vdblGP - PayonOtherNICodeForDirectorYTD - vdblEarningsUptoLEL
                 End If
-            ElseIf vdblGP > vdblSecThreshold Then
-                dblEarningsLessSecThreshold = vdblSecThreshold - PayonOtherNICodeForDirectorYTD
+            ElseIf vdblGP > RoundUp(CDec(vdblSecThreshold * vlngP / vlngWM)) Then
+                dblEarningsLessSecThreshold = RoundUp(CDec(vdblSecThreshold * vlngP / vlngWM)) - PayonOtherNICodeForDirectorYTD
             Else
                 If vdblEarningsUptoLEL < 0 Then
                     ' vdblEarningsUptoLEL is passed ByVal, so clearing a negative value here only
