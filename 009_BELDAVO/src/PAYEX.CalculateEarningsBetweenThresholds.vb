@@ -558,12 +558,14 @@ catchme:
                 Me.EePensPay3 = PensionablePayBetweenQEThresholds(Me.PensPay3)
                 Me.EePensPay4 = PensionablePayBetweenQEThresholds(Me.PensPay3)
                 Me.EEPensionablePayAdjustedByQEThresholds = True
+                blnOk = True
             End If
         End If
         If Me.ERCalcAELowerAndUpper3 Then
             If Not Me.ERPensionablePayAdjustedByQEThresholds Then
                 Me.ErPensPay3 = PensionablePayBetweenQEThresholds(Me.PensPay3)
                 Me.ERPensionablePayAdjustedByQEThresholds = True
+                blnOk = True
             End If
         End If
         Return blnOk
