@@ -96,6 +96,8 @@ Partial Public Class PAYEX
                                 ldblNIGrossPay = ldblNIGrossPay - lintLoopThis
                             End If
 
+                            If ldblNIGrossPay > vdblGrossPay Then ldblNIGrossPay = Int(vdblGrossPay)
+
                             ''''''''''''''''BAND CHECK '''''''''''''''''
                             Select Case True
 
