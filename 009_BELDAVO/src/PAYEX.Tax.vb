@@ -710,6 +710,7 @@ Partial Public Class PAYEX
         End If
 
         For Pass = 1 To NoPeriods
+            PayWks = StoreWks
             'this section sets up the rate bands to use before doing the calcs
             If ScotTax <> 0 Then
                 For X = 0 To 4
@@ -826,7 +827,7 @@ Partial Public Class PAYEX
                         ' same fields; pass 3 adds them back.
                         tpTDbal2 = CFPayTD
                         tpFreepayTD2 = FreePayTD
-                        tpFreepay2 = FreePayTD
+                        tpFreepay2 = AddPayTD
                         tpTaxabletp2 = taxabletp
                         tpTaxDueTD2 = TaxDueTD
                         tpKTaxDue2 = KTaxDue
@@ -851,7 +852,7 @@ Partial Public Class PAYEX
                         'add both parts together
                         FreePayTD = FreePayTD + tpFreepayTD2
                         AddPayTD = AddPayTD + tpFreepay2
-                        taxabletp = taxabletp + tpTaxabletp2 + BFTaxableBenefit + TaxableBenefitTP
+                        taxabletp = taxabletp + tpTaxabletp2
                         TaxDueTD = TaxDueTD + tpTaxDueTD2
                         KTaxDue = KTaxDue + tpKTaxDue2
                         KRegLimit = KRegLimit + tpKreglimit2
@@ -897,7 +898,7 @@ Partial Public Class PAYEX
                         CFTaxPaid = TaxDueTD
                         TaxTP = CFTaxPaid - BFTaxPaid
                     End If
-                    TaxSplit(Gpointer) = TaxDueTD
+                    If NCret = -1 Then TaxSplit(Gpointer) = TaxTP Else TaxSplit(Gpointer) = TaxDueTD
                     Exit For
                 ElseIf Left$(sEmergCode, 1) = "D" Then
                     ' Before 2009, D codes are always worked on a week-1 basis and a message
@@ -1259,6 +1260,14 @@ Partial Public Class PAYEX
                     End If
                 End If
             Next Pass2
+            If NoPeriods2 = 3 Then
+                ' The split period's whole pay, weeks and cumulative basis are put back for the
+                ' cap below and for any later pass.
+                PayTP = WholePeriodPay
+                WksUsed = SecondWksUsed
+                StoreWks = FirstWeeks + SecondWeeks
+                NCret = 0
+            End If
 
             ' From 2015 the same cap applies to every other code. With no pay this period, the
             ' cap is taken from pay to date instead.
