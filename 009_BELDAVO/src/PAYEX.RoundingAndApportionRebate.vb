@@ -17,7 +17,7 @@ Partial Public Class PAYEX
     ' To Calculate Round Up to nearest whole pound
     Private Function RoundUp(ByRef NIVal As Decimal) As Decimal
         ' 10.01 gives 11, while 10.00 stays 10.
-        Return Int(NIVal + 0.99)
+        Return Decimal.Ceiling(NIVal)
     End Function
     ' To Calculate Round Up to nearest penny
     ' Modified 05/08/2008 to allow for values of xxxx.nn and not calculate unnecessarily
@@ -35,7 +35,7 @@ Partial Public Class PAYEX
         If IsPoundPence = True Then
             Return NIVal
         Else
-            Return Decimal.Divide(Decimal.Round(NIVal * 100 + 0.5), 100)
+            Return Decimal.Divide(Decimal.Ceiling(NIVal * 100), 100)
         End If
     End Function
     ' To Calculate nearest whole pound
