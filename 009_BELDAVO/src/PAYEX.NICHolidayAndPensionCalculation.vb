@@ -33,6 +33,7 @@ Partial Public Class PAYEX
         CURERRe = NIErRebate
         CUREE2E = EeT2ErTEarn
         CURER2U = ErT2UELEarn
+        Dim CURCONTOUT = NIContOut
 
         ' Forcing category A with no contracted-out element makes NIC work at the standard rate.
         NICode = "A"
@@ -53,6 +54,7 @@ Partial Public Class PAYEX
         NIErRebate = CURERRe
         EeT2ErTEarn = CUREE2E
         ErT2UELEarn = CURER2U
+        NIContOut = CURCONTOUT
 
         Exit Sub
 
@@ -346,8 +348,9 @@ INERR:
 
                 ' PensWks is compared with a string and relies on Option Strict Off for the
                 ' conversion. A value of 3 or 6 replaces the monthly result with the quarterly or
-                ' biannual band whenever pay reaches that band's lower threshold.
+                ' biannual band, which is 0 when pay is below that band's lower threshold.
                 If PensWks = "3" Then
+                    vdblPayBetweenThresholds = 0
                     If vdblPensionablePay >= WorkplacePensionQualEarnLETQuarterly Then
                         If vdblPensionablePay > WorkplacePensionQualEarnUETQuarterly Then
                             vdblPayBetweenThresholds = WorkplacePensionQualEarnUETQuarterly - WorkplacePensionQualEarnLETQuarterly
@@ -359,6 +362,7 @@ INERR:
 
 
                 If PensWks = "6" Then
+                    vdblPayBetweenThresholds = 0
                     If vdblPensionablePay >= WorkplacePensionQualEarnLETBiannually Then
                         If vdblPensionablePay > WorkplacePensionQualEarnUETBiannually Then
                             vdblPayBetweenThresholds = WorkplacePensionQualEarnUETBiannually - WorkplacePensionQualEarnLETBiannually
