@@ -98,11 +98,11 @@ Partial Public Class PAYEX
 
         'Validate PENSION3, PENSION3EE/PENSION3ER
         PAYErr = 100
-        ' Exits in the pension 3 and 4 checks leave PAYErr at 0.
-        PAYErr = 0
+        ' Exits in the pension 3 and 4 checks leave PAYErr at 100.
         If Pens3EeCont < 0 And Pens3EePerc = 0 Then Exit Sub
         If Pens3ErCont < 0 And Pens3ErPerc = 0 Then Exit Sub
         If Pens4EeCont < 0 And Pens4EePerc = 0 Then Exit Sub
+        PAYErr = 0
 
         ' -------------------------------------------------------------------------------------------
         PAYErr = 31
@@ -176,6 +176,8 @@ Partial Public Class PAYEX
 
         If EeCalcAboveLEL3 Then EePensPay3 = AdjustPensionablePayAboveLEL(PensPay3) : EePensPay4 = AdjustPensionablePayAboveLEL(PensPay3)  ' Pension3EE
         If ErCalcAboveLEL3 Then ErPensPay3 = AdjustPensionablePayAboveLEL(PensPay3)                      ' Pension3ER
+
+        If PAYErr <> 0 Then Exit Sub
 
         ' ------------------------------------------------------------------------------------------
 
@@ -574,9 +576,16 @@ Top:
                     Or vintenmNetToGrossPensionOperation = 1 And NetPayArrangementPens3 = qgPensionCalculationOperation.qgPensionCalculationOperationReliefAtSource Then
                     RecalculatePension()
                     RecalculateNetPay()
-                    ' This uses exact equality rather than the half-penny tolerance above, and
+                    ' This uses the same half-penny tolerance and pass limit as above, and
                     ' only operation 1 loops back from here.
-                    If Not (TargetNetPay = NetPay) And vintenmNetToGrossPensionOperation = 1 Then GoTo Top
+                    If System.Math.Abs(NetPay - TargetNetPay) >= 0.005 And vintenmNetToGrossPensionOperation = 1 Then
+                        N2GCnt = N2GCnt + 1
+                        If N2GCnt > 100 Then
+                            PAYErr = 95
+                            Exit Sub
+                        End If
+                        GoTo Top
+                    End If
                 End If
 
             End If
