@@ -223,6 +223,7 @@ Partial Public Class clsImportFromTempCompany
                 ' blnFatalError is reset per line, not per field, so one fatal field rejects
                 ' the whole line. blnError and blnErrorWS are reset again for each field.
                 blnFatalError = False
+                lngBankAccountRef = 0
                 ' The line read before the loop is discarded on the first pass, so the first
                 ' line of vstrCompany is never parsed as a company and acts as a header.
                 If blnFirstAdded Then
@@ -318,12 +319,9 @@ Partial Public Class clsImportFromTempCompany
                             End If
                         End If
 
-                        ' The contact is inserted before any field of the line is checked, and
+                        ' The contact is inserted only when a new company is saved, and
                         ' the first title in the lookup table is used for it.
                         objContact = New clsContact
-                        objLUTitles = New clsLUTitles
-                        SelectLUTitleRecords(objLUTitles)
-                        InsertContactRecord(objContact, objLUTitles.Item(1).PKLUTitle)
 
 
                         ' A new object per line keeps values of the previous line from
@@ -447,10 +445,10 @@ Partial Public Class clsImportFromTempCompany
                                     ' "Town" and Address3 "" leave Address3 blank.
                                     If Len(objCompany.Address3) > 0 Or Len(objCompany.Address1) > 0 And Len(objCompany.Address2) > 0 Then
 
-                                        .Address3 = objCompany.Address3
                                         If Not .Address3 = objCompany.Address3 Then
                                             AddAudit(objAudits, intPKCompany, "Address 3 Changed.", objCompany.Address3)
                                         End If
+                                        .Address3 = objCompany.Address3
 
                                     End If
                                     ' Same rule as Address3: an empty Address4 overwrites the
@@ -466,10 +464,10 @@ Partial Public Class clsImportFromTempCompany
                                     End If
                                     If Len(objCompany.Postcode) > 0 Then
 
-                                        .Postcode = objCompany.Postcode
                                         If Not .Postcode = objCompany.Postcode Then
                                             AddAudit(objAudits, intPKCompany, "Postcode Changed.", objCompany.Postcode)
                                         End If
+                                        .Postcode = objCompany.Postcode
 
                                     End If
                                     If Len(objCompany.Country) > 0 Then
@@ -492,10 +490,10 @@ Partial Public Class clsImportFromTempCompany
 
                                     If Len(objCompany.TaxRef) > 0 Then
 
-                                        .TaxRef = objCompany.TaxRef
                                         If Not .TaxRef = objCompany.TaxRef Then
                                             AddAudit(objAudits, intPKCompany, "TaxRef Changed.", objCompany.TaxRef)
                                         End If
+                                        .TaxRef = objCompany.TaxRef
 
                                     End If
 
@@ -520,7 +518,6 @@ Partial Public Class clsImportFromTempCompany
                                     ' frequency are replaced every time. When the column was
                                     ' blank, the incoming value is the default company's, not
                                     ' the stored one.
-                                    .NICMethod = objCompany.NICMethod
                                     If Not .NICMethod = objCompany.NICMethod Then
                                         If objCompany.NICMethod = 0 Then
                                             strNICMethod = "Exact"
@@ -530,8 +527,8 @@ Partial Public Class clsImportFromTempCompany
                                         End If
                                         AddAudit(objAudits, intPKCompany, "NICMethod Changed.", objCompany.NICMethod)
                                     End If
+                                    .NICMethod = objCompany.NICMethod
 
-                                    .CalculationType = objCompany.CalculationType
                                     If Not .CalculationType = objCompany.CalculationType Then
 
                                         If objCompany.CalculationType = 0 Then
@@ -543,6 +540,7 @@ Partial Public Class clsImportFromTempCompany
                                         AddAudit(objAudits, intPKCompany, "Calculation Type Changed.", objCompany.CalculationType)
 
                                     End If
+                                    .CalculationType = objCompany.CalculationType
 
                                     ' lngBankAccountRef keeps the stored company's account key
                                     ' before it is overwritten. The incoming key at this point
@@ -557,8 +555,6 @@ Partial Public Class clsImportFromTempCompany
 
                                     End If
 
-                                    .FKLUPayFrequency = objCompany.FKLUPayFrequency
-
                                     If Not .FKLUPayFrequency = objCompany.FKLUPayFrequency Then
 
                                         For Each objPayFreq In objLUPayFrequencys.CollectionObj
@@ -570,6 +566,7 @@ Partial Public Class clsImportFromTempCompany
                                         AddAudit(objAudits, intPKCompany, "PayFrequency Changed.", strPayFrequency)
 
                                     End If
+                                    .FKLUPayFrequency = objCompany.FKLUPayFrequency
                                 End With
 
 
@@ -1183,6 +1180,10 @@ Partial Public Class clsImportFromTempCompany
                             ' intCurrentCompanyRef receives the new key. The GL code layout is
                             ' set only after this, so the row is written a second time by the
                             ' update that follows.
+                            objLUTitles = New clsLUTitles
+                            SelectLUTitleRecords(objLUTitles)
+                            InsertContactRecord(objContact, objLUTitles.Item(1).PKLUTitle)
+                            objCurrentCompany.FKContact = objContact.PKContact
                             If gobjRALTAVO.TorteTecInsertEntity("company", objCurrentCompany, intCurrentCompanyRef) Then
                                 intRecCompanyAdded = intRecCompanyAdded + 1
                                 NewCompanyCreated = True
@@ -1440,7 +1441,7 @@ Partial Public Class clsImportFromTempCompany
                             objCompanyExtension.FKCompany = objCurrentCompany.PKCompany
                             blnOK = gobjRALTAVO.TorteTecInsertEntity("CompanyExtension", objCompanyExtension, -1)
 
-                            AddAudit(objAudits, intPKCompany, "***** " & objCurrentCompany.CompanyName & " " & objCurrentCompany.ClientNumber, "***COMPANY CREATED***")
+                            AddAudit(objAudits, CInt(objCurrentCompany.PKCompany), "***** " & objCurrentCompany.CompanyName & " " & objCurrentCompany.ClientNumber, "***COMPANY CREATED***")
 
                         Else
 
