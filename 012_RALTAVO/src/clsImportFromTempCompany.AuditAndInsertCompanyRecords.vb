@@ -27,7 +27,7 @@ Partial Public Class clsImportFromTempCompany
       .NewValue = vstrNewValue
     End With
 
-   
+    AddAudit = True
     Exit Function
 
 ErrLabel:
@@ -586,9 +586,8 @@ SelectSourceUserRecord_Err:
         'For each user company we need FKUser, if the FKUser is the one we need for SVR break out of the for loop
         For Each objUserCompany In objUserCompanys.CollectionObj
           If objUserCompany.FKUser = lngPKUser And objUserCompany.FKCompany = vlngPKCompany Then
-            ' Leaving here returns False, the default value, because no result was assigned. Any
-            ' later users named SVR are then not checked.
-            Exit Function
+            ' This user already has a row, so move on to any later users named SVR.
+            GoTo NextSVRUser
           End If
         Next objUserCompany
 
@@ -605,11 +604,13 @@ SelectSourceUserRecord_Err:
           .FKUser = lngPKUser
           .FKCompany = vlngPKCompany
         End With
-        ' The Boolean result of the insert is ignored, so a failed insert still ends in Return
-        ' True.
-        InsertUserCompanyRecord(objUserCompany)
+        ' A failed insert ends in Return False.
+        If Not InsertUserCompanyRecord(objUserCompany) Then
+          Return False
+        End If
       End If
 
+NextSVRUser:
     Next objUser
     'if you get this far.. exit successfully
     Return True
@@ -663,14 +664,14 @@ AddUserCompanyForSVR_Err:
     End If
 
     ' January, February and March fall in intTaxYear2 and every other month falls in vlngTaxYear1.
-    ' Day counts are fixed per month: February always ends on day 28.
+    ' Day counts are fixed per month, except February, which ends on its last day (28 or 29).
     Select Case intMonthNumber
       Case 4, 6, 9, 11
         rdtmPeriodStart = DateSerial(vlngTaxYear1, intMonthNumber, 1)
         rdtmPeriodEnd = DateSerial(vlngTaxYear1, intMonthNumber, 30)
       Case 2
         rdtmPeriodStart = DateSerial(intTaxYear2, intMonthNumber, 1)
-        rdtmPeriodEnd = DateSerial(intTaxYear2, intMonthNumber, 28)
+        rdtmPeriodEnd = DateSerial(intTaxYear2, intMonthNumber, Date.DaysInMonth(intTaxYear2, intMonthNumber))
       Case 1, 3
         rdtmPeriodStart = DateSerial(intTaxYear2, intMonthNumber, 1)
         rdtmPeriodEnd = DateSerial(intTaxYear2, intMonthNumber, 31)
