@@ -290,11 +290,10 @@ ErrLabel:
 					rlngPKLUPayFrequency = .PKLUPayFrequency
 					blnReturn = True
 					Exit For
-				ElseIf Left(UCase(.PayFrequency), 1) = Left(UCase(strPayFrequency), 1) Then
+				ElseIf rlngPKLUPayFrequency = -1 AndAlso Left(UCase(.PayFrequency), 1) = Left(UCase(strPayFrequency), 1) Then
 					'Set the return argument
 					rlngPKLUPayFrequency = .PKLUPayFrequency
 					blnReturn = True
-					Exit For
 				End If
 			End With
 			objLUPayFrequency = Nothing
