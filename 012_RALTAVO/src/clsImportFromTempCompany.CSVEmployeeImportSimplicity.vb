@@ -993,6 +993,8 @@ Partial Public Class clsImportFromTempCompany
                                     End If
                                 End If
 
+                                ' An imported date is applied first, so the range test reads it.
+                                If IsDate(vstrValue) Then vobjEmployee.DirectorDate = CDate(vstrValue)
                                 If (CDate2Julian(vobjEmployee.DirectorDate) < CDate2Julian("06/04/2015")) Or (CDate2Julian(vobjEmployee.DirectorDate) > CDate2Julian("2016-04-05")) Then
                                     vobjEmployee.DirectorDate = DateNotDefined()
                                 ElseIf (vblnVotedNotImporting) And (vblnExcludeForMinimumWage = False) Then
@@ -1338,6 +1340,7 @@ Partial Public Class clsImportFromTempCompany
                                     ' returns no rows, or fails, marks the row for insert at
                                     ' the end of the line instead.
                                     If vblnInsertEmployeeSafe = False Then
+                                        vobjPreviousEmployments = New clsPreviousEmployments
                                         If gobjRALTAVO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", vobjEmployee.PKEmployee, vobjPreviousEmployments, "") = True Then
                                             If vobjPreviousEmployments.Count = 0 Then
                                                 vblnIsP45DataThere = True
@@ -1355,8 +1358,8 @@ Partial Public Class clsImportFromTempCompany
                                                     If gobjRALTAVO.TorteTecSelectEntities("TaxDistrict", 2, vobjTaxDistricts, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgAscending) = True Then
                                                         For Each vobjTaxDistrict In vobjTaxDistricts.CollectionObj
                                                             If vobjTaxDistrict.Description = "(None)" Then
-                                                                vobjPreviousEmployments.Item(1).FKTaxDistrict = vobjTaxDistricts.Item(1).PKTaxDistrict
-                                                                vlngFKTaxDistrict = vobjTaxDistricts.Item(1).PKTaxDistrict
+                                                                vobjPreviousEmployments.Item(1).FKTaxDistrict = vobjTaxDistrict.PKTaxDistrict
+                                                                vlngFKTaxDistrict = vobjTaxDistrict.PKTaxDistrict
                                                                 Exit For
                                                             End If
                                                         Next
@@ -1364,7 +1367,7 @@ Partial Public Class clsImportFromTempCompany
                                                 End If
                                             End If
 
-                                            If gobjRALTAVO.TorteTecUpdateEntity("PreviousEmployment", vobjPreviousEmployments.Item(1)) = True Then
+                                            If vobjPreviousEmployments.Count > 0 AndAlso gobjRALTAVO.TorteTecUpdateEntity("PreviousEmployment", vobjPreviousEmployments.Item(1)) = True Then
                                             End If
                                         Else
                                             vblnIsP45DataThere = True
@@ -1412,8 +1415,8 @@ Partial Public Class clsImportFromTempCompany
                                                     If gobjRALTAVO.TorteTecSelectEntities("TaxDistrict", 2, vobjTaxDistricts, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgAscending) = True Then
                                                         For Each vobjTaxDistrict In vobjTaxDistricts.CollectionObj
                                                             If vobjTaxDistrict.Description = "(None)" Then
-                                                                vobjPreviousEmployments.Item(1).FKTaxDistrict = vobjTaxDistricts.Item(1).PKTaxDistrict
-                                                                vlngFKTaxDistrict = vobjTaxDistricts.Item(1).PKTaxDistrict
+                                                                vobjPreviousEmployments.Item(1).FKTaxDistrict = vobjTaxDistrict.PKTaxDistrict
+                                                                vlngFKTaxDistrict = vobjTaxDistrict.PKTaxDistrict
                                                                 Exit For
                                                             End If
                                                         Next
@@ -1421,7 +1424,7 @@ Partial Public Class clsImportFromTempCompany
                                                 End If
                                             End If
 
-                                            If gobjRALTAVO.TorteTecUpdateEntity("PreviousEmployment", vobjPreviousEmployments.Item(1)) = True Then
+                                            If vobjPreviousEmployments.Count > 0 AndAlso gobjRALTAVO.TorteTecUpdateEntity("PreviousEmployment", vobjPreviousEmployments.Item(1)) = True Then
                                             End If
                                         Else
                                             vblnIsP45DataThere = True
@@ -1462,7 +1465,7 @@ Partial Public Class clsImportFromTempCompany
                                     vstrFilterOption = vstrMsg
                                 ElseIf Len(vstrValue) > 0 Then
                                     vstrBankName = vstrValue
-                                ElseIf vblnInsertEmployeeSafe = True Then
+                                Else
                                     vstrMsg = "Bank Name"
                                     vstrBankName = vstrValue
                                 End If
@@ -1562,6 +1565,8 @@ Partial Public Class clsImportFromTempCompany
                                     vstrBOBS = vstrValue
                                 End If
 
+                                vlngLUBankReturn = 0
+                                lngLUBankID = 0
                                 ' Columns 37 to 42 only collect values. The bank lookup and
                                 ' the bank account are written here at column 43, so those
                                 ' columns must stay ahead of this one.
@@ -1636,9 +1641,9 @@ Partial Public Class clsImportFromTempCompany
                                         ' ReturnBankAccount can then pick an account matching
                                         ' the account number from the loaded list.
                                         If vobjEmployee.FKBankAccount > 0 Then
-                                            vobjBankAccounts = New clsBankAccounts
+                                            vobjSelectedBankAccounts = New clsBankAccounts
 
-                                            If gobjRALTAVO.TorteTecSelectEntity("BankAccount", vobjEmployee.FKBankAccount, vobjBankAccounts) = True Then
+                                            If gobjRALTAVO.TorteTecSelectEntity("BankAccount", vobjEmployee.FKBankAccount, vobjSelectedBankAccounts) = True Then
                                                 vlngReturnCount = vobjEmployee.FKBankAccount
                                             End If
                                         End If
@@ -1654,7 +1659,7 @@ Partial Public Class clsImportFromTempCompany
                                             vobjSelectedBankAccounts = New clsBankAccounts
 
                                             If gobjRALTAVO.TorteTecSelectEntity("BankAccount", vlngReturnCount, vobjSelectedBankAccounts) = True Then
-                                                vobjSelectedBankAccounts.Item(1).FKLUBank = lngLUBankID
+                                                vobjSelectedBankAccounts.Item(1).FKLUBank = vlngLUBankReturn
 
                                                 If Len(vstrBankAccountName) > 0 Then
                                                     vobjSelectedBankAccounts.Item(1).BankAccountName = vstrBankAccountName
@@ -1729,16 +1734,16 @@ Partial Public Class clsImportFromTempCompany
 
                                     vobjEmployee.FKBankAccount = vobjBankAccounts.Item(1).PKBankAccount
 
-                                ElseIf (Len(vstrBankSortCode) > 0) And (vstrBankSortCode <> "000000") Then
+                                ElseIf (Len(vstrBankSortCode) > 0) And (vstrBankSortCode <> "000000") And (lngLUBankID <> 0) Then
                                     ' A sort code without an account number only moves the
                                     ' linked account to that bank.
                                     If vobjEmployee.FKBankAccount > 0 Then
-                                        vobjBankAccounts = New clsBankAccounts
+                                        vobjSelectedBankAccounts = New clsBankAccounts
 
-                                        If gobjRALTAVO.TorteTecSelectEntity("BankAccount", vobjEmployee.FKBankAccount, vobjBankAccounts) = True Then
-                                            vobjBankAccounts.Item(1).FKLUBank = lngLUBankID
+                                        If gobjRALTAVO.TorteTecSelectEntity("BankAccount", vobjEmployee.FKBankAccount, vobjSelectedBankAccounts) = True Then
+                                            vobjSelectedBankAccounts.Item(1).FKLUBank = lngLUBankID
 
-                                            vblnOK = gobjRALTAVO.TorteTecUpdateEntity("BankAccount", vobjBankAccounts.Item(1))
+                                            vblnOK = gobjRALTAVO.TorteTecUpdateEntity("BankAccount", vobjSelectedBankAccounts.Item(1))
                                         End If
                                     End If
                                 End If
@@ -2001,6 +2006,7 @@ Partial Public Class clsImportFromTempCompany
                                 ' This runs only when the stored new tax code is not Nothing.
                                 ' A blank column with a stored code sets vblnNewTaxCode, which
                                 ' stops column 58 from changing the effective date.
+                                vblnNewTaxCode = False
                                 If Not (vobjEmployee.NewTaxCode Is Nothing) Then
                                     If vobjEmployee.NewTaxCode.Length > 0 And vstrValue.Length = 0 Then
                                         vblnNewTaxCode = True
@@ -2601,7 +2607,8 @@ Partial Public Class clsImportFromTempCompany
 
                         ' Once one insert succeeds, rstrUpdateType stays Insert for the rest
                         ' of the import.
-                        If gobjRALTAVO.TorteTecInsertEntity("employee", vobjEmployee, -1) = True Then
+                        vblnOK = gobjRALTAVO.TorteTecInsertEntity("employee", vobjEmployee, -1)
+                        If vblnOK = True Then
                             vlngNoEmployeeAdded = vlngNoEmployeeAdded + 1
                             rstrUpdateType = "Insert"
                         End If
@@ -2610,32 +2617,33 @@ Partial Public Class clsImportFromTempCompany
                         ' The newest Employee row is taken as the one just inserted. That
                         ' holds only while no other employee is inserted between the two
                         ' calls.
-                        If gobjRALTAVO.TorteTecSelectEntityLatest("Employee", 0, vobjEmployees) = True Then
+                        If vblnOK = True AndAlso gobjRALTAVO.TorteTecSelectEntityLatest("Employee", 0, vobjEmployees) = True Then
                             If Len(vstrDirectorCodeBar) > 0 Then
                                 vobjP46Declaration = New clsP46Declaration
                                 vobjP46Declaration.SLoan = vobjEmployee.StudentLoan
                                 vobjP46Declaration.FKEmployee = vobjEmployees.Item(1).PKEmployee
-                                If vstrValue = "A" Then
+                                If vstrDirectorCodeBar = "A" Then
                                     vobjP46Declaration.Declaration1 = True
                                     vobjP46Declaration.Declaration2 = False
                                     vobjP46Declaration.Declaration3 = False
                                     vobjP46Declaration.Declaration4 = False
-                                ElseIf vstrValue = "B" Then
+                                ElseIf vstrDirectorCodeBar = "B" Then
                                     vobjP46Declaration.Declaration1 = False
                                     vobjP46Declaration.Declaration2 = True
                                     vobjP46Declaration.Declaration3 = False
                                     vobjP46Declaration.Declaration4 = False
-                                ElseIf vstrValue = "C" Then
+                                ElseIf vstrDirectorCodeBar = "C" Then
                                     vobjP46Declaration.Declaration1 = False
                                     vobjP46Declaration.Declaration2 = False
                                     vobjP46Declaration.Declaration3 = True
                                     vobjP46Declaration.Declaration4 = False
-                                ElseIf vstrValue = "C" Then
+                                ElseIf vstrDirectorCodeBar = "2" Then
                                     vobjP46Declaration.Declaration1 = False
                                     vobjP46Declaration.Declaration2 = False
                                     vobjP46Declaration.Declaration3 = False
                                     vobjP46Declaration.Declaration4 = True
                                 End If
+                                gobjRALTAVO.TorteTecInsertEntity("P46Declaration", vobjP46Declaration, -1)
                             Else
                                 ' With no P46 option, a default P46 declaration is inserted
                                 ' for the new employee.
@@ -2645,11 +2653,12 @@ Partial Public Class clsImportFromTempCompany
 
                         ' The pay-history row uses the effective date from column 28 or 49 and
                         ' the calculation type read back from the saved record.
-                        InsertPayHistory(vsngCurSalary, vsngPayRate, vsngStdHours, vdtmEffectiveDate, vobjEmployees.Item(vobjEmployees.Count).PKEmployee, vstrSalaried, vobjEmployees.Item(vobjEmployees.Count).CalculationType, vlngFKPayFrequency)
+                        If vblnOK = True Then InsertPayHistory(vsngCurSalary, vsngPayRate, vsngStdHours, vdtmEffectiveDate, vobjEmployees.Item(vobjEmployees.Count).PKEmployee, vstrSalaried, vobjEmployees.Item(vobjEmployees.Count).CalculationType, vlngFKPayFrequency)
 
                         ' A previous-employment row is inserted only when gross pay is above
                         ' zero. The P45 tax is stored both as P45 tax and as P11 tax.
-                        If vsngP45GrossPay > 0 And vblnIsP45DataThere Then
+                        If vsngP45GrossPay > 0 And vblnIsP45DataThere And vblnOK Then
+                            vobjPreviousEmployment = New clsPreviousEmployment
                             With vobjPreviousEmployment
                                 .FKEmployee = vobjEmployees.Item(1).PKEmployee
                                 .P45Tax = vsngP45Tax
@@ -2781,6 +2790,7 @@ Partial Public Class clsImportFromTempCompany
                                 vobjPreviousEmployment = vobjPreviousEmployments.Item(1)
                                 vblnIsP45DataThere = False
                             Else
+                                vobjPreviousEmployment = New clsPreviousEmployment
                                 vblnIsP45DataThere = True
                             End If
                         End If
@@ -2879,6 +2889,15 @@ Partial Public Class clsImportFromTempCompany
                 vdtmEffectiveDate = vdtmNullDate
                 vsngStdHours = 0
                 vblnPayHistoryUpdated = False
+                vstrTaxDis = ""
+                vdatRehiredate = vdtmNullDate
+                vstrNewTaxCode2 = ""
+                vblnChildB = False
+                vblnStudentLoan = False
+                vStrRef = ""
+                vblnMonth1 = False
+                vblnNOPAY = False
+                vlngLastpayPeriod = 0
                 rstrMsg = Left(rstrMsg & " " & vstrFilterOption, 255)
             End While
 
