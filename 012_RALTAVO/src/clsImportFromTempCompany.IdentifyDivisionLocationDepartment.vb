@@ -107,6 +107,7 @@ Err_Trap:
         On Error GoTo Err_Trap
 
         blnFound = False
+        rblnLeaver = False
         rlngFKEmployee = -1
 
         Dim strLookUp As String = Trim(vstrStaffNO)
@@ -393,6 +394,48 @@ Err_Trap:
         ' Period 0 is treated as period 1, so it yields the start date of period 2.
         If vintPayPeriod = 0 Then vintPayPeriod = 1
 
+        'Select appropriate days, if import is weekly into monthly or quarterly etc...
+        If (strLUPayFrequency = UCase("Weekly") Or strLUPayFrequency = UCase("2-weekly") Or strLUPayFrequency = UCase("4-weekly")) And _
+           (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
+            ' vstrPayFrequency is compared with upper-case literals here, so it must arrive in
+            ' upper case to take either branch.
+            ReturnMonthFromWeekNo(vintPayPeriod, lngMonth)
+            vintPayPeriod = lngMonth
+        ElseIf (strLUPayFrequency = UCase("Monthly") Or strLUPayFrequency = UCase("Quarterly") Or strLUPayFrequency = UCase("Half-Yearly") Or strLUPayFrequency = UCase("Annual")) And _
+           (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then
+            ' Weeks map to the month after the one that holds them: weeks 1 to 4 give 2 and weeks
+            ' 9 to 13 give 4. Weeks 44 to 52 all give 12, and any other value is left as it is.
+            Select Case vintPayPeriod
+                Case 0
+                    vintPayPeriod = 0
+                Case 1 To 4
+                    vintPayPeriod = 2
+                Case 5 To 8
+                    vintPayPeriod = 3
+                Case 9 To 13
+                    vintPayPeriod = 4
+                Case 14 To 17
+                    vintPayPeriod = 5
+                Case 18 To 21
+                    vintPayPeriod = 6
+                Case 22 To 26
+                    vintPayPeriod = 7
+                Case 27 To 30
+                    vintPayPeriod = 8
+                Case 31 To 35
+                    vintPayPeriod = 9
+                Case 36 To 39
+                    vintPayPeriod = 10
+                Case 40 To 43
+                    vintPayPeriod = 11
+                Case 44 To 47
+                    vintPayPeriod = 12
+                Case 48 To 52
+                    vintPayPeriod = 12
+            End Select
+        End If
+        If vintPayPeriod = 0 Then vintPayPeriod = 1
+
         Select Case UCase(strLUPayFrequency)
             Case "WEEKLY"
                 objCompWeeks = New clsCompanyWeeks
@@ -452,47 +495,6 @@ Err_Trap:
                     Next
                 End If
         End Select
-        'Select appropriate days, if import is weekly into monthly or quarterly etc...
-        If (strLUPayFrequency = UCase("Weekly") Or strLUPayFrequency = UCase("2-weekly") Or strLUPayFrequency = UCase("4-weekly")) And _
-           (vstrPayFrequency = UCase("Monthly") Or vstrPayFrequency = UCase("Quarterly") Or vstrPayFrequency = UCase("Half-Yearly") Or vstrPayFrequency = UCase("Annual")) Then
-            ' vstrPayFrequency is compared with upper-case literals here, so it must arrive in
-            ' upper case to take either branch.
-            ReturnMonthFromWeekNo(vintPayPeriod, lngMonth)
-            vintPayPeriod = lngMonth
-        ElseIf (strLUPayFrequency = UCase("Monthly") Or strLUPayFrequency = UCase("Quarterly") Or strLUPayFrequency = UCase("Half-Yearly") Or strLUPayFrequency = UCase("Annual")) And _
-           (vstrPayFrequency = UCase("Weekly") Or vstrPayFrequency = UCase("2-weekly") Or vstrPayFrequency = UCase("4-weekly")) Then
-            ' Weeks map to the month after the one that holds them: weeks 1 to 4 give 2 and weeks
-            ' 9 to 13 give 4. Weeks 44 to 52 all give 12, and any other value is left as it is.
-            Select Case vintPayPeriod
-                Case 0
-                    vintPayPeriod = 0
-                Case 1 To 4
-                    vintPayPeriod = 2
-                Case 5 To 8
-                    vintPayPeriod = 3
-                Case 9 To 13
-                    vintPayPeriod = 4
-                Case 14 To 17
-                    vintPayPeriod = 5
-                Case 18 To 21
-                    vintPayPeriod = 6
-                Case 22 To 26
-                    vintPayPeriod = 7
-                Case 27 To 30
-                    vintPayPeriod = 8
-                Case 31 To 35
-                    vintPayPeriod = 9
-                Case 36 To 39
-                    vintPayPeriod = 10
-                Case 40 To 43
-                    vintPayPeriod = 11
-                Case 44 To 47
-                    vintPayPeriod = 12
-                Case 48 To 52
-                    vintPayPeriod = 12
-            End Select
-        End If
-        If vintPayPeriod = 0 Then vintPayPeriod = 1
 
         ReturnEffectiveDate = msngEffectiveDate
 
