@@ -349,6 +349,7 @@ Public Function AddNoneRecordForPaymentSource(vlngTargetPKCompany As Long) As Bo
 
   If lblnFound = False Then
     'add new record
+    lobjPaymentSource = New clsPaymentSource
     With lobjPaymentSource
       .PaymentSource = "(None)"
       .FKCompany = vlngTargetPKCompany
