@@ -444,18 +444,18 @@ ErrLabel:
         If llngMonth > 12 Then llngMonth = llngMonth - 12
 
         ' January to March fall in the calendar year after vlngTaxYear1 and use llngYear. April to
-        ' December use vlngTaxYear1 itself. For tax year Y, tax month 11 gives 1 to 28 February of
-        ' Y + 1.
+        ' December use vlngTaxYear1 itself. For tax year Y, tax month 11 gives 1 February to
+        ' the last day of February of Y + 1.
         Select Case llngMonth
             Case 4, 6, 9, 11
                 ' Months of April, June, September & November:
                 rdtmPeriodStart = DateSerial(vlngTaxYear1, llngMonth, 1)
                 rdtmPeriodEnd = DateSerial(vlngTaxYear1, llngMonth, 30)
-            ' February always ends on the 28th here, whatever the year.
+            ' February ends on the 28th, or on the 29th in a leap year.
             Case 2
                 ' February. Pays go out on last possible pay date, so can be last date of month:
                 rdtmPeriodStart = DateSerial(llngYear, 2, 1)
-                rdtmPeriodEnd = DateSerial(llngYear, 2, 28)
+                rdtmPeriodEnd = DateSerial(llngYear, 2, Date.DaysInMonth(llngYear, 2))
             Case 1, 3    ' January & March:
                 rdtmPeriodStart = DateSerial(llngYear, llngMonth, 1)
                 rdtmPeriodEnd = DateSerial(llngYear, llngMonth, 31)
