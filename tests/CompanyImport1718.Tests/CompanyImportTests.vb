@@ -173,4 +173,10 @@ Public Class CompanyImportTests
         Assert.Equal(0.0, dblTax)
     End Sub
 
+    <Fact>
+    Public Sub NINumber_TakesOnlyDigitsAfterThePrefix()
+        Assert.True(IsValidNINumber("AB123456C"))
+        Assert.False(IsValidNINumber("AB12+456C"))
+    End Sub
+
 End Class
