@@ -179,4 +179,15 @@ Public Class CompanyImportTests
         Assert.False(IsValidNINumber("AB12+456C"))
     End Sub
 
+    <Fact>
+    Public Sub MonthDates_FebruaryEndsOnItsLastDayInALeapYear()
+        ' Tax month 11 of 2019-20 is February 2020.
+        Dim dtmStart, dtmEnd, dtmPayDate As Date
+
+        Assert.True(CalcDatesForMonth(2019, 11, dtmStart, dtmEnd, dtmPayDate))
+
+        Assert.Equal(#2/29/2020#, dtmEnd)
+        Assert.Equal(#2/29/2020#, dtmPayDate)
+    End Sub
+
 End Class
