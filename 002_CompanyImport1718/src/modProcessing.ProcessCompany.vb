@@ -292,10 +292,8 @@ Partial Module modProcessing
         ' example, a pay date of 30/03/2018 gives "2018", and the closing period ends and pays on
         ' 05/04/2018.
         lstrTempString1 = RightString(FormatString(CStr(objQCompanyTwoWeek2.PayDate), "dd/MM/yyyy"), 4)
-        ' The text is built day first and CDate parses it with the current culture, so it is read
-        ' as 5 April only under a day-before-month date format.
-        .WeekEndDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & lstrTempString1)
-        .PayDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & lstrTempString1)
+        .WeekEndDate = DateSerial(CInt(lstrTempString1), 4, 5)
+        .PayDate = DateSerial(CInt(lstrTempString1), 4, 5)
         .FKCompany = lintNewCompanyPK
       End With
 
@@ -331,8 +329,8 @@ Partial Module modProcessing
         .WeekNumber = objQCompanyFourWeek.WeekNumber + 1
         .WeekStartDate = DateAdd(DateInterval.Day, 1, objQCompanyFourWeek.WeekEndDate)
         lstrTempString1 = RightString(FormatString(CStr(objQCompanyFourWeek.PayDate), "dd/MM/yyyy"), 4)
-        .WeekEndDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & lstrTempString1)
-        .PayDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & lstrTempString1)
+        .WeekEndDate = DateSerial(CInt(lstrTempString1), 4, 5)
+        .PayDate = DateSerial(CInt(lstrTempString1), 4, 5)
         .FKCompany = lintNewCompanyPK
       End With
 
