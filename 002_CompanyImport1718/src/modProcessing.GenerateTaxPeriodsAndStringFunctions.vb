@@ -402,10 +402,8 @@ Partial Module modProcessing
           Dim lstrYearEndDate As String
           Dim lstrLastFourWeekPayDate As String
           lstrLastFourWeekPayDate = RightString(FormatString(CStr(.PayDate), "dd/MM/yyyy"), 4)
-          ' The year end text is day, month and year joined by the system date separator, so CDate
-          ' reads it as 5 April only where dates are read day first; its year is the last pay
-          ' date's year.
-          lstrYearEndDate = "05" & DateSeparator() & "04" & DateSeparator() & lstrLastFourWeekPayDate
+          ' The year end is 5 April of the last pay date's year.
+          lstrYearEndDate = CStr(DateSerial(CInt(lstrLastFourWeekPayDate), 4, 5))
           ' The last four-week period is stored as week 56.
           .WeekNumber = 56
 
@@ -451,7 +449,7 @@ Partial Module modProcessing
           Dim lstrYearEndDate As String
           Dim lstrLastTwoWeekPayDate As String
           lstrLastTwoWeekPayDate = RightString(FormatString(CStr(.PayDate), "dd/MM/yyyy"), 4)
-          lstrYearEndDate = "05" & DateSeparator() & "04" & DateSeparator() & lstrLastTwoWeekPayDate
+          lstrYearEndDate = CStr(DateSerial(CInt(lstrLastTwoWeekPayDate), 4, 5))
           ' The last two-week period is stored as week 54.
           .WeekNumber = 54
 
@@ -499,7 +497,7 @@ Partial Module modProcessing
         Dim lstrLastWeekPayDate As String
 
         lstrLastWeekPayDate = RightString(FormatString(CStr(rcolCompanyWeeks.Item(lintCounter).PayDate), "dd/MM/yyyy"), 4)
-        lstrYearEndDate = "05" & DateSeparator() & "04" & DateSeparator() & lstrLastWeekPayDate
+        lstrYearEndDate = CStr(DateSerial(CInt(lstrLastWeekPayDate), 4, 5))
 
         ' The Year end date and the Last pay date are compared to make sure the last pay date is not after the year end date.
         If CDate(rcolCompanyWeeks.Item(lintCounter).PayDate) > CDate(lstrYearEndDate) Then rcolCompanyWeeks.Item(lintCounter).PayDate = CDate(lstrYearEndDate)
