@@ -242,6 +242,7 @@ Partial Module modSource
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -252,6 +253,7 @@ PopulateSourceEmployeePensions_EXIT:
 		
 PopulateSourceEmployeePensions_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			' Errors are raised to the caller rather than returned as False. The source is
 			' replaced with this function's name only when it still holds the application title,
@@ -443,6 +445,7 @@ PopulateSourceEmployeePensions_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -453,6 +456,7 @@ PopulateSourceEmployeeAdditionDeductions_EXIT:
 		
 PopulateSourceEmployeeAdditionDeductions_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeAdditionDeductions"
@@ -665,6 +669,7 @@ PopulateSourceEmployeeAdditionDeductions_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -675,6 +680,7 @@ PopulateSourceEmployeeBFs_EXIT:
 		
 PopulateSourceEmployeeBFs_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeBFs"
@@ -883,6 +889,7 @@ PopulateSourceEmployeeBFs_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -893,6 +900,7 @@ PopulateSourceEmployeeBFNIs_EXIT:
 		
 PopulateSourceEmployeeBFNIs_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeBFNIs"
