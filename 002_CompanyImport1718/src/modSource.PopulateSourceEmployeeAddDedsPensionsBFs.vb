@@ -108,9 +108,11 @@ Partial Module modSource
 						strTempStaff = Trim(strTempStaff)
 					Else
 						' Pad with zeros to the width of the wanted number and keep the rightmost
-						' characters, so a row holding 42 matches employee number 0042 ("000042"
-						' cut to "0042").
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						' characters, unless that would drop non-zero digits, so a row holding 42
+						' matches employee number 0042 ("000042" cut to "0042").
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 					End If
 					
 					' In the numeric case an empty employee number gives width 0, so every row's
@@ -356,7 +358,9 @@ PopulateSourceEmployeePensions_ERROR:
 						
 						strTempStaff = Trim(strTempStaff)
 					Else
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 					End If
 					
 					If strTempStaff = Trim(vstrEmployeeNumber) Then
@@ -559,7 +563,9 @@ PopulateSourceEmployeeAdditionDeductions_ERROR:
 						' Both sides are padded to the caller's width here because the number
 						' passed in may be shorter than the stored one. With width 6, 42 and
 						' 000042 both become 000042.
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 						' vstrEmployeeNumber is ByVal, so the caller's value is unchanged. Padding
 						' an already padded value to the same width leaves it as it is, so
 						' repeating this for each row gives the same result.
@@ -779,7 +785,9 @@ PopulateSourceEmployeeBFs_ERROR:
 						
 						strTempStaff = Trim(strTempStaff)
 					Else
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 						' Same padding as the staff number, to the width passed in, for the
 						' reasons given in PopulateSourceEmployeeBFs.
 						vstrEmployeeNumber = VB.Right(New String("0", lngStaffNoDigits) & Trim(vstrEmployeeNumber), lngStaffNoDigits)
