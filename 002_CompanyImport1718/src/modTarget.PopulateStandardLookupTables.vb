@@ -359,7 +359,7 @@ ErrorHandler:
                 .Title = colTitle(intNo)
                 ' Gender is derived from .Title, so the title must be assigned first.
                 .Gender = ReturnGenderFromTitle(.Title)
-                PopulateLookupTableTitle = gobjVELRERIX.TorteTecInsertEntity("LUTitle", robjLUTitle)
+                PopulateLookupTableTitle = gobjVELRERIX.TorteTecInsertEntity("LUTitle", robjLUTitle) And (intNo = 1 Or PopulateLookupTableTitle)
             Next intNo
         End With
 
@@ -420,7 +420,7 @@ ErrorHandler:
                 .SortOrder = lngPKLUTaxYear
                 .Modifiable = False
                 .TaxYear = gobjGlobalData.TaxYears(intTaxYear)
-                PopulateLookupTableTaxYear = gobjVELRERIX.TorteTecInsertEntity("LUTaxYear", robjLUTaxYear)
+                PopulateLookupTableTaxYear = gobjVELRERIX.TorteTecInsertEntity("LUTaxYear", robjLUTaxYear) And (intTaxYear = 1 Or PopulateLookupTableTaxYear)
                 ' Select latest tax year record default.
                 If (intTaxYear = 1) Then
                     ' NEW 11/11/2003
@@ -512,7 +512,7 @@ ErrorHandler:
                 ' AdditionalPension True.
                 .MainPension = (InStr(colFlags(intNo), "M") > 0)
                 .AdditionalPension = (InStr(colFlags(intNo), "A") > 0)
-                PopulateLookupTablePensionSchemeType = gobjVELRERIX.TorteTecInsertEntity("LUPensionSchemeType", robjLUPensionSchemeType)
+                PopulateLookupTablePensionSchemeType = gobjVELRERIX.TorteTecInsertEntity("LUPensionSchemeType", robjLUPensionSchemeType) And (intNo = 1 Or PopulateLookupTablePensionSchemeType)
             Next
         End With
 
@@ -694,7 +694,7 @@ ErrorHandler:
                 .FKLUAEOIssuingBody = colAEOIssuingBodys(intNo)
                 .Description = colAEODescription(intNo)
                 .CFDeficit = colCFDeficit(intNo)
-                PopulateLookupAEO = gobjVELRERIX.TorteTecInsertEntity("LUAEO", robjLUAEO)
+                PopulateLookupAEO = gobjVELRERIX.TorteTecInsertEntity("LUAEO", robjLUAEO) And (intNo = 1 Or PopulateLookupAEO)
             Next intNo
         End With
 
