@@ -46,9 +46,9 @@ Partial Module modTarget
         .Modifiable = False
         .PayFrequency = colPayFreq.Item(lngIndex)
         ' The same objLUPayFrequency is refilled and inserted on each pass, so every field the
-        ' insert uses must be set inside the loop. blnOK keeps only the last insert's result, and
-        ' that alone decides the log entry and the return value.
-        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPayFrequency", objLUPayFrequency, -1)
+        ' insert uses must be set inside the loop. blnOK stays False once any insert fails, and
+        ' it decides the log entry and the return value.
+        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPayFrequency", objLUPayFrequency, -1) And (lngIndex = 1 Or blnOK)
       Next
     End With
 
@@ -112,9 +112,9 @@ PROC_ERR:
         .SortOrder = lngRecordCount
         .Modifiable = False
         .PayrollStatus = colPayrollStatus.Item(lngIndex)
-        ' As with pay frequencies, the object is reused per row and only the last insert's result
-        ' is kept in blnOK.
-        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPayrollStatus", objLUPayrollStatus, -1)
+        ' As with pay frequencies, the object is reused per row and blnOK stays False once any
+        ' insert fails.
+        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPayrollStatus", objLUPayrollStatus, -1) And (lngIndex = 1 Or blnOK)
       Next
     End With
 
@@ -182,9 +182,9 @@ PROC_ERR:
         .SortOrder = lngRecordCount
         .Modifiable = False
         .PaymentMethod = colPaymentMethod.Item(lngIndex)
-        ' As with pay frequencies, the object is reused per row and only the last insert's result
-        ' is kept in blnOK.
-        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPaymentMethod", objLUPaymentMethod, -1)
+        ' As with pay frequencies, the object is reused per row and blnOK stays False once any
+        ' insert fails.
+        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUPaymentMethod", objLUPaymentMethod, -1) And (lngIndex = 1 Or blnOK)
       Next
     End With
 
@@ -247,9 +247,9 @@ PROC_ERR:
         .SortOrder = lngRecordCount
         .Modifiable = False
         .BACSFileFormat = colBACSFileFormat.Item(lngIndex)
-        ' As with pay frequencies, the object is reused per row and only the last insert's result
-        ' is kept in blnOK.
-        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUBACSFileFormat", objLUBACSFileFormat, -1)
+        ' As with pay frequencies, the object is reused per row and blnOK stays False once any
+        ' insert fails.
+        blnOK = gobjVELRERIX.TorteTecInsertEntity("LUBACSFileFormat", objLUBACSFileFormat, -1) And (lngIndex = 1 Or blnOK)
       Next
     End With
 
