@@ -460,7 +460,7 @@ InsertCompanyFourWeeks_Error:
                 .FKCompany = vlngFKCompany
                 .MonthNumber = intCount
             End With
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", objEOYTotal)
+            blnOK = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", objEOYTotal) And (intCount = 1 Or blnOK)
         Next
 
         InsertEOYTotals = blnOK
