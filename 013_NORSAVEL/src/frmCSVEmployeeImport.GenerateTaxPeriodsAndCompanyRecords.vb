@@ -338,8 +338,8 @@ InsertCompanyTwoWeekRecord_Error:
         Dim robjEOYTotal As clsEOYTotal
         Dim vobjEOYTotal As clsEOYTotal
         On Error GoTo InsertEOYTotals_Error
-        ' Inserts one row for each of months 1 to 12. The return value holds only the last
-        ' insert's result.
+        ' Inserts one row for each of months 1 to 12. The return value is False once any insert
+        ' fails.
         For vlngCount = 1 To 12
             robjEOYTotal = New clsEOYTotal
             vobjEOYTotal = robjEOYTotal
@@ -348,7 +348,7 @@ InsertCompanyTwoWeekRecord_Error:
                 .FKCompany = vlngFKCompany
                 .MonthNumber = vlngCount
             End With
-            InsertEOYTotals = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", robjEOYTotal)
+            InsertEOYTotals = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", robjEOYTotal) And (vlngCount = 1 Or InsertEOYTotals)
 
         Next vlngCount
         Exit Function
