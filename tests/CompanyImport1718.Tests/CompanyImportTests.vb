@@ -190,4 +190,18 @@ Public Class CompanyImportTests
         Assert.Equal(#2/29/2020#, dtmPayDate)
     End Sub
 
+    <Fact>
+    Public Sub CompanyCsv_PostponementOutsideTheOfferedChoicesTakesTheDefault()
+        ' The company screen offers 2 to 12 two-weekly (even), 4, 8 or 12 four-weekly and 1 to 3 months.
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "Company.csv", COMPANY_HEADINGS,
+                 CompanyLine("1", "ACME Ltd", "45", "14", "46", "14", "47", "10", "52", "12", "53", "8", "54", "3"))
+        Dim objCompany As clsSourceCompany = Nothing
+
+        Assert.True(PopulateSourceCompanyClass(strSource, "ACME", objCompany))
+
+        Assert.Equal({2L, 4L, 1L}, {objCompany.TwoWeeklyPostponement, objCompany.FourWeeklyPostponement, objCompany.MonthlyPostponement})
+        Assert.Equal({12L, 8L, 3L}, {objCompany.TwoWeeklyPostponementNewEmp, objCompany.FourWeeklyPostponementNewEmp, objCompany.MonthlyPostponementNewEmp})
+    End Sub
+
 End Class
