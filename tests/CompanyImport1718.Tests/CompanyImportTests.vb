@@ -204,4 +204,27 @@ Public Class CompanyImportTests
         Assert.Equal({12L, 8L, 3L}, {objCompany.TwoWeeklyPostponementNewEmp, objCompany.FourWeeklyPostponementNewEmp, objCompany.MonthlyPostponementNewEmp})
     End Sub
 
+    <Fact>
+    Public Sub CsvReaders_ReleaseTheirFiles()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        Dim strFiles() As String = {"Company.csv", "AdditionDeduction.csv", "Pension.csv", "EmployeeAEO.csv", "EmployeePension.csv", "EmployeeAdditionDeduction.csv", "EmployeeBF.csv", "EmployeeBFNI.csv"}
+        For Each strFile As String In strFiles
+            WriteCsv(strSource, "ACME", strFile, "Heading")
+        Next
+
+        PopulateSourceCompanyClass(strSource, "ACME", Nothing)
+        PopulateSourceAdditionDeductions(strSource, "ACME", Nothing)
+        PopulateSourcePensions(strSource, "ACME", Nothing)
+        PopulateSourceEmployeeAEOs(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeePensions(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeeAdditionDeductions(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeeBFs(strSource, "ACME", "1", Nothing, False, 1)
+        PopulateSourceEmployeeBFNIs(strSource, "ACME", "1", Nothing, False, 1)
+
+        ' A reader still open makes an exclusive open fail with a sharing violation.
+        For Each strFile As String In strFiles
+            File.Open(Path.Combine(strSource.TrimEnd("\"c), "ACME", strFile), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        Next
+    End Sub
+
 End Class
