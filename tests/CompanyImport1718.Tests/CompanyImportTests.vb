@@ -227,4 +227,16 @@ Public Class CompanyImportTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub EmployeeAEOCsv_ALongerStaffNumberIsAnotherEmployee()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "EmployeeAEO.csv", "StaffNo,AEOType", "1123,DEO", "0123,CTO")
+        Dim colOrders As clsSourceEmpAEOs = Nothing
+
+        Assert.True(PopulateSourceEmployeeAEOs(strSource, "ACME", "123", colOrders, False))
+
+        Assert.Equal(1, colOrders.Count)
+        Assert.Equal("CTO", colOrders.Item(1).AEOType)
+    End Sub
+
 End Class
