@@ -239,4 +239,16 @@ Public Class CompanyImportTests
         Assert.Equal("CTO", colOrders.Item(1).AEOType)
     End Sub
 
+    <Fact>
+    Public Sub EmployeeAdditionDeductionCsv_ALongerStaffNumberIsAnotherEmployee()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "EmployeeAdditionDeduction.csv", "StaffNo,FKAdditionDeduction", "1123,7", "0123,5")
+        Dim colAddDeds As clsSourceEmpAddDeds = Nothing
+
+        Assert.True(PopulateSourceEmployeeAdditionDeductions(strSource, "ACME", "123", colAddDeds, False))
+
+        Assert.Equal(1, colAddDeds.Count)
+        Assert.Equal("5", colAddDeds.Item(1).FKAdditionDeduction)
+    End Sub
+
 End Class
