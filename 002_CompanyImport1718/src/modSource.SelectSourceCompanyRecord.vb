@@ -636,6 +636,7 @@ Partial Module modSource
 ' by a deeper call is kept.
 ErrHand:
 
+        If lngFileNumber <> 0 Then FileClose(lngFileNumber)
         With Err
             If UCase$(.Source) = UCase$(My.Application.Info.Title) Then
                 .Source = "modSource." & THIS_PROC
