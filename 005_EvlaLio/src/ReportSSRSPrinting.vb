@@ -79,7 +79,7 @@ Public Class ReportSSRSPrinting
 
             If mintPageCount <> 0 Then
                 dblPageCount = mintPageCount / fracNumber
-                strPageCount = dblPageCount.ToString()
+                strPageCount = dblPageCount.ToString(CultureInfo.InvariantCulture)
             End If
             If strPageCount.Contains(".") = False Then
                 m_streams.Add(mystream)
