@@ -43,4 +43,16 @@ Public Class ReportBridgeTests
                         File.ReadAllText(Path.Combine(strData, "ERRORLOG.TXT")))
     End Sub
 
+    <Fact>
+    Public Sub SSRSPdfExport_ToAMissingFolder_ReportsTheFailureAndReturns()
+        gObjReportValues = New clsReportValues With {.ExportPDF = True,
+            .ExportPDFPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "Report.pdf")}
+        Dim dsReport As New DataSet
+        dsReport.Tables.Add("qryReport")
+
+        Using objPrinting As New ReportSSRSPrinting
+            objPrinting.PrintSSRSReport(".Report.rdlc", "qryReport", dsReport, "8.27in", "11.69in", "0", "0", 0)
+        End Using
+    End Sub
+
 End Class
