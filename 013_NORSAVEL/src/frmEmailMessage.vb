@@ -562,6 +562,9 @@ ModificationDelete_VErr:
             Next
 
             If Not blnExists Then
+                If Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate AndAlso cboMessage.SelectedIndex < 0 Then
+                    Me.ModificationMode = qgModificationModeEnum.qgModificationModeInsert
+                End If
                 Select Case Me.ModificationMode
 
                     Case qgModificationModeEnum.qgModificationModeInsert
@@ -569,7 +572,7 @@ ModificationDelete_VErr:
 
                         Dim ob As New VELRERIX.clsReportMessage
                         With ob
-                            .MessageName = txtMessageName.Text
+                            .MessageName = strMessageName
                             .MessageWithPlaceHolders = txtEmailMessage.Text
 
                         End With
@@ -596,7 +599,7 @@ ModificationDelete_VErr:
                             ' before the update.
                             If gobjVELRERIX.TorteTecSelectEntity("ReportMessage", lngID, objReportMessages) Then
                                 objReportMessage = objReportMessages.Item(1)
-                                objReportMessage.MessageName = Me.txtMessageName.Text
+                                objReportMessage.MessageName = strMessageName
                                 objReportMessage.MessageWithPlaceHolders = Me.txtEmailMessage.Text
                                 blnSuccessful = gobjVELRERIX.TorteTecUpdateEntity("ReportMessage", objReportMessage)
 
