@@ -130,6 +130,10 @@ ErrHandler:
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		ModificationActions(qgModificationActionEnum.qgModificationActionSave)
 		System.Windows.Forms.Cursor.Current = SaveCursor
+		If Dirty Then
+			DisplayWarningMessage("The printer adjustment could not be saved. ")
+			Exit Sub
+		End If
 		Me.Close()
 
 		Exit Sub
@@ -547,6 +551,13 @@ ErrHandler:
 
 			Case "cboTop"
 
+				If Not IsNumeric(cboTop.Text) Then
+					DisplayValidationMessage("A numeric value must be entered. ")
+					cboTop.Focus()
+					ValidateControl = False
+					Exit Function
+				End If
+
 				' The limits must match the item ranges in PopulateForm: +/-2 for report 33 and
 				' +/-1 for others.
 				If gObjReportValues.ReportId = 33 Then
@@ -566,6 +577,13 @@ ErrHandler:
 				End If
 
 			Case "cboLeft"
+
+				If Not IsNumeric(cboLeft.Text) Then
+					DisplayValidationMessage("A numeric value must be entered. ")
+					cboLeft.Focus()
+					ValidateControl = False
+					Exit Function
+				End If
 
 				If gObjReportValues.ReportId = 33 Then
 					If CDbl(cboLeft.Text) > 2 Or CDbl(cboLeft.Text) < -2 Then
