@@ -59,6 +59,17 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub PrinterAdjustment_RefusesAnOffsetThatIsNotANumber()
+        gObjReportValues = New clsReportValues
+        Dim frmAdjustment As New frmPrinterAdjustment
+        frmAdjustment.Show()
+
+        Assert.Equal({True, False}, {"0.5", "abc"}.Select(Function(s) Leaves(frmAdjustment.cboTop, s)))
+        Assert.False(Leaves(frmAdjustment.cboLeft, "abc"))
+        frmAdjustment.Hide()
+    End Sub
+
+    <Fact>
     Public Sub AutomatedReports_AnEditMarksItDirtyOnceFilled()
         Dim frmReports As New frmAutomatedReports
         frmReports.Show()
