@@ -255,6 +255,7 @@ ErrHandler:
 		Dim lobjPrinter As clsPrinter
 		Dim iLoop As Integer
 		Dim lobjPrintDocument As PrintDocument = New PrintDocument
+		Dim blnRetried As Boolean
 		
 		On Error GoTo ErrHandler
 		
@@ -281,6 +282,8 @@ ErrHandler:
 		lobjUserReportPrinters = New clsUserReportPrinters
 		If gobjVELRERIX.TorteTecSelectEntity("UserReportPrinter", lintPrinterKey, lobjUserReportPrinters) Then
 			lintFKPrinter = lobjUserReportPrinters(1).FKPrinter
+			lobjPrinters = New clsPrinters
+			If gobjVELRERIX.TorteTecSelectEntity("Printer", lintFKPrinter, lobjPrinters) Then PrintDialog1.PrinterSettings.PrinterName = lobjPrinters(1).DeviceName
 			For iLoop = 0 To PrintDialog1.PrinterSettings.PaperSizes.Count - 1
 				If lobjUserReportPrinters(1).PaperSize = PrintDialog1.PrinterSettings.PaperSizes(iLoop).RawKind Then
 					PrintDialog1.PrinterSettings.DefaultPageSettings.PaperSize = PrintDialog1.PrinterSettings.PaperSizes(iLoop)
@@ -311,7 +314,7 @@ ErrHandler:
 			MsgBox("PrintDialog1.ShowDialog", MsgBoxStyle.OkOnly)
 		End If
 		
-		PrintDialog1.ShowDialog()
+		If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 		
 		If IO.Directory.Exists("TALMEVIK DEV MSG") Then
 			MsgBox("PageSettings.PrinterSettings.RawKind", MsgBoxStyle.OkOnly)
@@ -340,9 +343,10 @@ ErrHandler:
 		
 		With Err
 			If .Source = My.Application.Info.AssemblyName Then .Source = "frmSelection.PrinterSetup"
-			If Err.Number = 5 Then
-				PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
-				PageSetupDialog1.ShowNetwork = True
+			If Err.Number = 5 And Not blnRetried Then
+				blnRetried = True
+				PrintDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+				PrintDialog1.ShowNetwork = True
 				Resume
 			End If
 			.Raise(Err.Number, .Source, Err.Description)
