@@ -362,12 +362,14 @@ ErrorHandler:
         If gobjGlobalData.IRRemPrinter = True And gObjReportValues.ReportId = 82 Then
             'Call a new form to setup printing on these by using Word rather than Crystal
             Call objPrinterSetup.ShowDialog()
+            objPrinterSetup.Dispose()
             objPrinterSetup = Nothing
 
         ElseIf gObjReportValues.ReportId = 92 Or gObjReportValues.ReportId = 93 Or gObjReportValues.ReportId = 120 Or _
             gObjReportValues.ReportId = 35 Or gobjGlobalData.UseTalmevikPrinterForm Then 'IT PAYM AND PRESENCE
             'Call a new form to setup printing on these by using Word rather than Crystal
             Call objPrinterSetup.ShowDialog()
+            objPrinterSetup.Dispose()
             objPrinterSetup = Nothing
 
         Else
