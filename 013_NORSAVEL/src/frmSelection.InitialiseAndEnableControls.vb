@@ -248,8 +248,8 @@ PROC_ERR:
     ShowControlColourcbo(cboStart, qgControlTypeEnum.qgControlTypedisplay)
 
     lblGroupBylvl(0).Enabled = True
-    lblGroupBylvl(0).Enabled = False
-    lblGroupBylvl(0).Enabled = False
+    lblGroupBylvl(1).Enabled = False
+    lblGroupBylvl(2).Enabled = False
 
 
     Me.cmdPrinterAlignment(ControlIndex).Visible = False
