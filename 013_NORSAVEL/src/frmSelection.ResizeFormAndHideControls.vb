@@ -98,10 +98,9 @@ Partial Friend Class frmSelection
                     End If
                 End If
             End With
-            ' Falls back to the first message when the stored key matched no combo item. This
-            ' assumes PopulateMessageCombo added at least one item; on an empty list this
-            ' assignment raises and goes to the handler.
-            If cboEmailMessage.SelectedIndex = -1 Then cboEmailMessage.SelectedIndex = 0
+            ' Falls back to the first message when the stored key matched no combo item. An empty
+            ' list is left with nothing selected.
+            If cboEmailMessage.SelectedIndex = -1 AndAlso cboEmailMessage.Items.Count > 0 Then cboEmailMessage.SelectedIndex = 0
 
         End If
         Exit Function
