@@ -361,6 +361,7 @@ ErrorHandler:
             End If
         End If
 
+        PopulatePayWmCombos = True
         Exit Function
 ErrorHandler:
         With Err()
