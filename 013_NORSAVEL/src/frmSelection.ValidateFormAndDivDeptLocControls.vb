@@ -241,8 +241,8 @@ ProcError:
                         ShowControlColourcbo(cboLocFrom, qgControlTypeEnum.qgControlTypedisplay)
                         ShowControlColourcbo(cboLocTo, qgControlTypeEnum.qgControlTypedisplay)
 
-                        cboDivFrom.SelectedIndex = 0
-                        cboDivTo.SelectedIndex = 0
+                        cboDeptFrom.SelectedIndex = 0
+                        cboDeptTo.SelectedIndex = 0
                         cboLocFrom.SelectedIndex = 0
                         cboLocTo.SelectedIndex = 0
 
