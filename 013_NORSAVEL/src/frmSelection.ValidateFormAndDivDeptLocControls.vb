@@ -619,6 +619,7 @@ ProcError:
         End If
 
         Populated = True
+        lblnSuccess = True
 
         EnableGroupBylvlControls = lblnSuccess
 
