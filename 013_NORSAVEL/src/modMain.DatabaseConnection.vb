@@ -151,12 +151,13 @@ Partial Module modMain
 
                             ' The instance is everything after the first backslash, so
                             ' ".\SQLEXPRESS" gives the service "MSSQL$SQLEXPRESS". Without a
-                            ' backslash, "." or "(local)" is passed on unchanged as the service
-                            ' name.
+                            ' backslash, "." or "(local)" is the default instance, "MSSQLSERVER".
                             ltIntPos = ltstrDatasource.IndexOf("\")
                             ltstrServiceToStartIfStopped = ltstrDatasource.Substring(ltIntPos + 1)
                             ltstrInstanceName = "MSSQL$" & ltstrServiceToStartIfStopped
 
+                        Else
+                            ltstrInstanceName = "MSSQLSERVER"
                         End If
 
                     End If
@@ -167,10 +168,10 @@ Partial Module modMain
 
                 End If
 
-                ' This is the second and last attempt, and it passes False for integrated security
-                ' whatever the INI file says. A failure raises 513, which the handler turns into
-                ' the help prompt and the end of the application.
-                If gobjVELRERIX.TorteTecOpenConnection(ltstrDatabaseName, ltstrFileSpec, ltstrDataBasePassword, ltstrDatabaseProvider, ltstrDatasource, ltstrConnectionString, ltstrUserID, gobjGlobalData.ConnectionTimeout, False) = False Then
+                ' This is the second and last attempt, with the integrated security setting of the
+                ' first. A failure raises 513, which the handler turns into the help prompt and the
+                ' end of the application.
+                If gobjVELRERIX.TorteTecOpenConnection(ltstrDatabaseName, ltstrFileSpec, ltstrDataBasePassword, ltstrDatabaseProvider, ltstrDatasource, ltstrConnectionString, ltstrUserID, gobjGlobalData.ConnectionTimeout, lblnNTSecurity) = False Then
                     Err.Raise(vbObjectError + 513, "modMain.ConnectToDatabase", "Can't connect to database: " & ltstrFileSpec & ltstrDatabaseName)
                 End If
 
@@ -312,6 +313,8 @@ Err_Handler:
                             ltIntPos = ltstrDatasource.IndexOf("\")
                             ltstrServiceToStartIfStopped = ltstrDatasource.Substring(ltIntPos + 1)
                             ltstrInstanceName = "MSSQL$" & ltstrServiceToStartIfStopped
+                        Else
+                            ltstrInstanceName = "MSSQLSERVER"
                         End If
 
                     End If
