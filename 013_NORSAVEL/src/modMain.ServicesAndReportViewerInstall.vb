@@ -24,9 +24,8 @@ Partial Module modMain
             If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then MsgBox("The SQL service has stopped. Attempting to restart the service.")
             Try
                 objServer.Start()
-                ' Without a timeout this waits until the service reports Running, however long
-                ' that takes.
-                objServer.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
+                ' This waits until the service reports Running or the connection timeout passes.
+                objServer.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, TimeSpan.FromSeconds(glng_CONNECTION_TIMEOUT))
 
                 lngDelay = 3
 
@@ -54,6 +53,7 @@ Partial Module modMain
             Finally
             End Try
         End If
+        objServer.Dispose()
 
     End Function
 
