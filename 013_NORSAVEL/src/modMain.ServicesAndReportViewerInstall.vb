@@ -48,7 +48,7 @@ Partial Module modMain
 
                 If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
                     MsgBox("Could not start the " & vstrService & " service.")
-                    MsgBox(ex.Message.ToString & ex.InnerException.ToString)
+                    MsgBox(ex.Message.ToString & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString))
                 End If
             Finally
             End Try
