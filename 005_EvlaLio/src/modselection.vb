@@ -3643,9 +3643,8 @@ Public Function StartServiceIfStopped(vstrService As String) As Boolean
         Try
 
             srvController.Start()
-            ' WaitForStatus has no timeout here, so this call blocks until the service reports
-            ' Running.
-            srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
+            ' This blocks until the service reports Running or the connection timeout passes.
+            srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, TimeSpan.FromSeconds(glng_CONNECTION_TIMEOUT))
 
             'the delay is stored in the payroll.ini file
             'We initialise the delay to 3 in case there is no entry in payroll.ini
