@@ -641,9 +641,8 @@ RemoveColPayItemsByPayFreq_Error:
             'use a collection to hold the unique values for processing
             colPayPeriods = New Collection
 
-            ' Each entry is "PPCC": a two-digit period followed by a two-digit employee count. For
-            ' example, period 7 held by 3 employees is "0703". Both parts keep only two digits, so
-            ' counts must stay under 100.
+            ' Each entry is a two-digit period followed by the employee count, two digits or more.
+            ' For example, period 7 held by 3 employees is "0703".
             strAdjustedPayPeriod = ""
 
             'loop round each matching pay frequency item for the current company
@@ -655,7 +654,7 @@ RemoveColPayItemsByPayFreq_Error:
 
                     If colPayPeriods.Count = 0 Then
                         clsGenericString = New clsGenericString
-                        'pay period string is the 2 digit pay week/month followed by a 2 digit count of employees
+                        'pay period string is the 2 digit pay week/month followed by a count of employees of 2 digits or more
                         clsGenericString.GenericString = Right("00" & objEmployeesForCompany.LastPayWM, 2) & "01"
                         colPayPeriods.Add(clsGenericString)
 
@@ -671,18 +670,18 @@ RemoveColPayItemsByPayFreq_Error:
                             If Mid(strPayPeriodToCheck, 1, 2) = Right("00" & objEmployeesForCompany.LastPayWM, 2) Then
 
                                 'add 1 to the count of employees for this pay period
-                                strPayPeriodToCheck = Left(strPayPeriodToCheck, 2) & Right("00" & CStr(CInt(Right(strPayPeriodToCheck, 2)) + 1), 2)
+                                strPayPeriodToCheck = Left(strPayPeriodToCheck, 2) & Format(CInt(Mid(strPayPeriodToCheck, 3)) + 1, "00")
                                 clsGenericString = colPayPeriods(lngLoop)
                                 clsGenericString.GenericString = strPayPeriodToCheck
                                 blnKeepSeperate = True
 
                                 'set the most popular pay period if the current one is higher than all others within the collection
-                                If CInt(Right(strPayPeriodToCheck, 2)) > lngMostPopularPayPeriodCount Then
+                                If CInt(Mid(strPayPeriodToCheck, 3)) > lngMostPopularPayPeriodCount Then
 
                                     ' The test is strictly greater, so on a tie the period that
                                     ' reached the count first stays most popular. For example,
                                     ' count 2 for week 5 then count 2 for week 6 leaves week 5.
-                                    lngMostPopularPayPeriodCount = CInt(Right(strPayPeriodToCheck, 2))
+                                    lngMostPopularPayPeriodCount = CInt(Mid(strPayPeriodToCheck, 3))
 
                                     lngMostPopularPayPeriod = objEmployeesForCompany.LastPayWM
                                 End If
