@@ -71,13 +71,23 @@ Partial Module modSQL
                     & vvntData & " OR isnull(" & vstrFieldName _
                     & ") = true ) "
             ElseIf vstrSpecialClause = "Not" Then
-                rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <> " & vvntData
+                If vlngType = qgFieldValueType.qgDateField Then
+                    rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) <> ( CAST('" & _
+                                   vvntData & "' AS DATETIME))"
+                Else
+                    rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <> " & vvntData
+                End If
             ElseIf UCase(vstrSpecialClause) = "IN" Then
                 rstrSQLWhere = rstrSQLWhere & vstrFieldName & " IN (" & _
                     vvntData & ")"
             ElseIf vstrSpecialClause = "<=" Then
-                rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <= (" & _
-                    vvntData & ")"
+                If vlngType = qgFieldValueType.qgDateField Then
+                    rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) <= ( CAST('" & _
+                                   vvntData & "' AS DATETIME))"
+                Else
+                    rstrSQLWhere = rstrSQLWhere & vstrFieldName & " <= (" & _
+                        vvntData & ")"
+                End If
             ElseIf vstrSpecialClause = ">=" Then
                 If vlngType = qgFieldValueType.qgDateField Then
                     rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) >= ( CAST('" & _
@@ -97,6 +107,9 @@ Partial Module modSQL
                         vvntData & ")"
                 End If
 
+            ElseIf vlngType = qgFieldValueType.qgDateField Then
+                rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) = ( CAST('" & _
+                               vvntData & "' AS DATETIME))"
             Else
                 rstrSQLWhere = rstrSQLWhere & vstrFieldName & " = " & vvntData
             End If
@@ -185,6 +198,8 @@ Err_Handler:
                     rstrSQLGroupBy = rstrSQLGroupBy & " tblLocation.lngPKLocation,"
                     rstrSQLOrderBy = rstrSQLOrderBy & " tblLocation.lngPKLocation DESC,"
             End Select
+
+            BuildGroupOrderBy = True
         Else
             BuildGroupOrderBy = False
         End If
