@@ -63,6 +63,14 @@ Public Class ReportMenuTests
         Assert.Contains("Selection Criteria for P60 Pressure Seal (PS66)", mcolCaptions)
     End Sub
 
+    <Fact>
+    Public Sub SelectionWhere_ComparesADateAsADate()
+        Dim strWhere As String = ""
+        BuildSQLWhereCondition("01/01/2018", VELRERIX.modEnums.qgFieldValueType.qgDateField, "tblPay.dtmPayDate", strWhere, "<=")
+
+        Assert.Equal(" WHERE CAST(tblPay.dtmPayDate AS DATETIME) <= ( CAST('01/01/2018' AS DATETIME))", strWhere)
+    End Sub
+
 End Class
 
 <CollectionDefinition("Report menus", DisableParallelization:=True)>
