@@ -276,6 +276,7 @@ ErrLabel:
 		lrecTempEmployee.Update()
 		
 		UpdateTempEmployee = True
+		CloseRecordset(lrecTempEmployee)
 		
 		Exit Function
 		
@@ -284,7 +285,11 @@ ErrLabel:
 			If UCase(.Source) = "QTAC1516" Then
 				.Source = mstrClassName & ".UpdateTempEmployee"
 			End If
-			.Raise(.Number, .Source, .Description)
+			Dim llngErrNumber As Integer = .Number
+			Dim lstrErrSource As String = .Source
+			Dim lstrErrDescription As String = .Description
+			CloseRecordset(lrecTempEmployee)
+			.Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
 		End With
 		
 	End Function
@@ -319,6 +324,7 @@ ErrLabel:
 		lrecTempCompany.Update()
 		
 		UpdateTempCompany = True
+		CloseRecordset(lrecTempCompany)
 
 Exit Function
 
@@ -327,9 +333,22 @@ ErrLabel:
             If UCase(.Source) = "QTAC1516" Then
                 .Source = mstrClassName & ".UpdateTempCompany"
             End If
-            .Raise(.Number, .Source, .Description)
+            Dim llngErrNumber As Integer = .Number
+            Dim lstrErrSource As String = .Source
+            Dim lstrErrDescription As String = .Description
+            CloseRecordset(lrecTempCompany)
+            .Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
         End With
 
 	End Function
+
+	Private Sub CloseRecordset(ByVal vrecRecordset As ADODB.Recordset)
+		Try
+			If vrecRecordset Is Nothing Then Exit Sub
+			If vrecRecordset.State = ADODB.ObjectStateEnum.adStateClosed Then Exit Sub
+			vrecRecordset.Close()
+		Catch
+		End Try
+	End Sub
 
 End Class
