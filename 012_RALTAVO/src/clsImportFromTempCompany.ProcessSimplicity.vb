@@ -175,6 +175,7 @@ Partial Public Class clsImportFromTempCompany
 
         gobjRALTAVO.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.qgAllFields, objTempConfiguration, , clsQTACBL.TorteTecSortOrderEnum.qgAscending)
 
+        If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
         rsTemp = New ADODB.Recordset
 
         strSelectEmployee = "SELECT * FROM tblTempEmployee WHERE lngStatusEnum = 0"
@@ -326,10 +327,12 @@ Partial Public Class clsImportFromTempCompany
 
         ' Reached whether or not either select succeeded. Only a raised error keeps the caller
         ' from getting True.
+        If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
         Return True
 
 ErrLabel:
 
+        If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
         With Err
             ' UCase makes the comparison ignore case. Errors from any other source keep their
             ' source unchanged.
