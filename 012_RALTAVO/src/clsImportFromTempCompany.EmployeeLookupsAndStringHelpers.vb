@@ -458,14 +458,13 @@ ErrLabel:
 			With objLUBank
 				.BankSortCode = vstrField
 				.Modifiable = True
-        ' The insert result is overwritten by the select below. Only the select decides whether
-        ' rlngReturnFK is set.
+        ' The insert and the select below must both succeed for rlngReturnFK to be set.
         ReturnBankCodeforVP = gobjRALTAVO.TorteTecInsertEntity("LuBank", objLUBank, -1)
 			End With
 			
       
 			Dim luBank As New clsLUBanks
-        ReturnBankCodeforVP = gobjRALTAVO.TorteTecSelectEntityLatest("LuBank", 0, luBank)
+        ReturnBankCodeforVP = ReturnBankCodeforVP And gobjRALTAVO.TorteTecSelectEntityLatest("LuBank", 0, luBank)
 			
 			rcolLUBanks.Clear()
 			' The caller's bank list is reloaded so later lookups see the new bank.
@@ -478,9 +477,8 @@ ErrLabel:
 			rlngReturnFK = llngBankId
 		End If
 		
-		' The function always reports True once it gets this far, whatever the insert or select
-		' returned.
-		ReturnBankCodeforVP = True
+		' Forced True when the bank already existed; a failed insert or select leaves the result False.
+		If llngBankId <> -1 Then ReturnBankCodeforVP = True
 		
 		Exit Function
 		
