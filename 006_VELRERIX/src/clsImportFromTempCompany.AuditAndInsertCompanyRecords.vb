@@ -28,6 +28,7 @@ Partial Public Class clsImportFromTempCompany
             .ChangeDescription = vstrChangeDescription
             .NewValue = vstrNewValue
         End With
+        AddAudit = True
 
 ExitSub:
 
@@ -423,11 +424,9 @@ ErrLabel:
 
                     'loop thru the UserCompany records
                     For Each objUserCompany In objUserCompanys.CollectionObj
-                        ' Leaving here returns False without inserting, because the result is set
-                        ' to True only after the loop.
+                        ' This user already has a row, so move on to any later users named SVR.
                         If objUserCompany.FKUser = lngPKUser And objUserCompany.FKCompany = vlngPKCompany Then
-                            'already exists, simply exit
-                            Exit Function
+                            GoTo NextSVRUser
                         End If
                     Next
 
@@ -454,6 +453,7 @@ ErrLabel:
 
             End With
 
+NextSVRUser:
         Next
         ' True is returned even when no user named SVR exists.
         AddUserCompanyForSVR = True
