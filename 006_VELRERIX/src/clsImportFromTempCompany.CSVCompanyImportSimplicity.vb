@@ -315,14 +315,8 @@ Partial Public Class clsImportFromTempCompany
               End If
 
 
-              ' A contact is inserted for every row before the client number is known, so rows
-              ' that become updates or errors also add one.
+              ' The contact is inserted only when a new company is saved.
               lclsContact = New clsContact
-              lclsLUTitles = New clsLUTitles
-              SelectLUTitleRecords(lclsLUTitles)
-              With lclsLUTitles
-                InsertContactRecord(lclsContact, lclsLUTitles.Item(1).PKLUTitle)
-              End With
 
               lclsCompany = New clsCompany
 
@@ -1258,6 +1252,10 @@ Partial Public Class clsImportFromTempCompany
 
             If lblnNewBACSCompany Then
 
+              lclsLUTitles = New clsLUTitles
+              SelectLUTitleRecords(lclsLUTitles)
+              InsertContactRecord(lclsContact, lclsLUTitles.Item(1).PKLUTitle)
+              lclsCompany.FKContact = lclsContact.PKContact
               If gobjVELRERIX.TorteTecInsertEntity("company", lclsCompany, llngCompanyCode) Then
 
                 lintPayrollReports = lintPayrollReports + 1
