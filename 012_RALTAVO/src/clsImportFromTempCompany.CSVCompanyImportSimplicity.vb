@@ -71,6 +71,7 @@ Partial Public Class clsImportFromTempCompany
         Dim objCompanyExtension As clsCompanyExtension
 
         Dim blnOK As Boolean
+        Dim blnColumnError As Boolean
         Dim blnFatalError As Boolean
         Dim blnError As Boolean
         Dim blnErrorWS As Boolean
@@ -229,6 +230,9 @@ Partial Public Class clsImportFromTempCompany
                 If blnFirstAdded Then
                     blnFirstAdded = False
                     strLine = strReader.ReadLine
+                    If strLine Is Nothing Then
+                        Exit Do
+                    End If
                 Else
                     strLine = strReader.ReadLine
                     If strLine Is Nothing Then
@@ -456,10 +460,10 @@ Partial Public Class clsImportFromTempCompany
                                     ' given.
                                     If Len(objCompany.Address4) > 0 Or Len(objCompany.Address1) > 0 And Len(objCompany.Address2) > 0 Then
 
-                                        .Address4 = objCompany.Address4
                                         If Not .Address4 = objCompany.Address4 Then
                                             AddAudit(objAudits, intPKCompany, "Address 4 Changed.", objCompany.Address4)
                                         End If
+                                        .Address4 = objCompany.Address4
 
                                     End If
                                     If Len(objCompany.Postcode) > 0 Then
@@ -481,10 +485,10 @@ Partial Public Class clsImportFromTempCompany
                                     End If
                                     If Len(objCompany.PhoneNumber) > 0 Then
 
-                                        .PhoneNumber = objCompany.PhoneNumber
                                         If Not .PhoneNumber = objCompany.PhoneNumber Then
                                             AddAudit(objAudits, intPKCompany, "PhoneNumber Changed.", objCompany.PhoneNumber)
                                         End If
+                                        .PhoneNumber = objCompany.PhoneNumber
 
                                     End If
 
@@ -502,7 +506,6 @@ Partial Public Class clsImportFromTempCompany
                                     ' key comes from the default company unless column 11
                                     ' matched a tax district.
                                     If objCompany.FKTaxDistrict > 1 Then
-                                        .FKTaxDistrict = objCompany.FKTaxDistrict
                                         If Not .FKTaxDistrict = objCompany.FKTaxDistrict Then
                                             For Each objTaxDistrict In objTaxDistricts.CollectionObj
                                                 If objTaxDistrict.PKTaxDistrict = objCompany.FKTaxDistrict Then
@@ -511,6 +514,7 @@ Partial Public Class clsImportFromTempCompany
                                             Next
                                             AddAudit(objAudits, intPKCompany, "TaxDistrict Changed.", strTaxDistricts)
                                         End If
+                                        .FKTaxDistrict = objCompany.FKTaxDistrict
                                     End If
 
 
@@ -1155,6 +1159,7 @@ Partial Public Class clsImportFromTempCompany
                         ' recent message of the run.
                         rstrError = strValue
                         blnOK = False
+                        blnColumnError = True
                     End If
 
                     intFile = intFile + 1
@@ -1418,7 +1423,6 @@ Partial Public Class clsImportFromTempCompany
                                 Next
 
 
-                            End If
 
                             ' The department, division, location and extension rows are keyed
                             ' to objCurrentCompany.PKCompany.
@@ -1442,6 +1446,8 @@ Partial Public Class clsImportFromTempCompany
                             blnOK = gobjRALTAVO.TorteTecInsertEntity("CompanyExtension", objCompanyExtension, -1)
 
                             AddAudit(objAudits, CInt(objCurrentCompany.PKCompany), "***** " & objCurrentCompany.CompanyName & " " & objCurrentCompany.ClientNumber, "***COMPANY CREATED***")
+
+                            End If
 
                         Else
 
@@ -1487,7 +1493,7 @@ Partial Public Class clsImportFromTempCompany
         strReader.Close()
         strReader = Nothing
         blnCompleted = True
-        Return blnOK
+        Return blnOK And Not blnColumnError
 
 
 vbtErrorHandler:
