@@ -251,6 +251,15 @@ Partial Public Class clsImportFromTempCompany
                 blnP45Found = False
                 blnSaveEmployee = False
                 strP46Option = ""
+                strTaxDistrict = ""
+                dtmDateLeft = #12/30/1899#
+                strCurTaxCd = ""
+                blnCumulativeTaxBasis = False
+                blnStudentLoan = False
+                strTaxRef = ""
+                blnWeekly = False
+                blnNoPayUntilApril = False
+                lngLastPayPeriod = 0
 
                 If blnUseTextQualifier = True Then
                     blnUseTextQualifier = False
@@ -1184,7 +1193,7 @@ Partial Public Class clsImportFromTempCompany
                                                         End If
                                                     End If
                                                 End If
-                                                If gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1)) Then
+                                                If objPreviousEmployments.Count > 0 AndAlso gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1)) Then
                                                     ' ignore result
                                                 End If
                                             Else
@@ -1233,7 +1242,7 @@ Partial Public Class clsImportFromTempCompany
                                                         End If
                                                     End If
                                                 End If
-                                                If gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1)) Then
+                                                If objPreviousEmployments.Count > 0 AndAlso gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1)) Then
                                                     ' ignore result
                                                 End If
                                             Else
@@ -1414,8 +1423,8 @@ Partial Public Class clsImportFromTempCompany
 
                                         If Len(strBankAcNo) < 16 Then
                                             If objEmployee.FKBankAccount > 0 Then
-                                                objBankAccounts = New clsBankAccounts
-                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", objEmployee.FKBankAccount, objBankAccounts) Then
+                                                objBankAccounts2 = New clsBankAccounts
+                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", objEmployee.FKBankAccount, objBankAccounts2) Then
                                                     intFKBankAccount = objEmployee.FKBankAccount
                                                 End If
                                             End If
@@ -1490,10 +1499,10 @@ Partial Public Class clsImportFromTempCompany
                                             .FKBankAccount = objBankAccounts.Item(1).PKBankAccount
                                         ElseIf Len(strBankSortCode) > 0 And strBankSortCode <> "000000" And intFKLUBank2 <> 0 Then
                                             If objEmployee.FKBankAccount > 0 Then
-                                                objBankAccounts = New clsBankAccounts
-                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", objEmployee.FKBankAccount, objBankAccounts) Then
-                                                    objBankAccounts.Item(1).FKLUBank = intFKLUBank2
-                                                    blnOK = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", objBankAccounts.Item(1))
+                                                objBankAccounts2 = New clsBankAccounts
+                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", objEmployee.FKBankAccount, objBankAccounts2) Then
+                                                    objBankAccounts2.Item(1).FKLUBank = intFKLUBank2
+                                                    blnOK = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", objBankAccounts2.Item(1))
                                                 End If
                                             End If
                                         End If
@@ -1738,6 +1747,7 @@ Partial Public Class clsImportFromTempCompany
                                     End If
                                 Case 56
                                     strImportField = Trim(strImportField)
+                                    blnCtaxFound = False
                                     If .NewTaxCode IsNot Nothing Then
                                         ' A stored new tax code is kept when this field is blank,
                                         ' and blnCtaxFound then stops field 58 from changing its
@@ -2348,6 +2358,7 @@ Partial Public Class clsImportFromTempCompany
                         ' (None) district's key when it meets one. The P45 tax figure is written
                         ' to both P45Tax and P11Tax.
                         If dblP45GP > 0 And blnP45Found Then
+                            objPreviousEmployment = New clsPreviousEmployment
                             objPreviousEmployment.FKEmployee = objEmployees.Item(1).PKEmployee
                             objPreviousEmployment.P45Tax = dblP45Tax
                             objPreviousEmployment.P11Tax = dblP45Tax
@@ -2470,6 +2481,7 @@ Partial Public Class clsImportFromTempCompany
                                 objPreviousEmployment = objPreviousEmployments.Item(1)
                                 blnPreviousEmploymentsExist = True
                             Else
+                                objPreviousEmployment = New clsPreviousEmployment
                                 blnPreviousEmploymentsExist = False
                             End If
                         End If
