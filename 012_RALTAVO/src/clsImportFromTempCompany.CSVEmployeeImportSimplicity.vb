@@ -995,7 +995,7 @@ Partial Public Class clsImportFromTempCompany
 
                                 ' An imported date is applied first, so the range test reads it.
                                 If IsDate(vstrValue) Then vobjEmployee.DirectorDate = CDate(vstrValue)
-                                If (CDate2Julian(vobjEmployee.DirectorDate) < CDate2Julian("06/04/2015")) Or (CDate2Julian(vobjEmployee.DirectorDate) > CDate2Julian("2016-04-05")) Then
+                                If (CDate2Julian(vobjEmployee.DirectorDate) < CDate2Julian(New Date(2015, 4, 6))) Or (CDate2Julian(vobjEmployee.DirectorDate) > CDate2Julian("2016-04-05")) Then
                                     vobjEmployee.DirectorDate = DateNotDefined()
                                 ElseIf (vblnVotedNotImporting) And (vblnExcludeForMinimumWage = False) Then
                                     vobjEmployee.DirectorDate = DateNotDefined()
@@ -1223,7 +1223,7 @@ Partial Public Class clsImportFromTempCompany
                                         vstrFilterOption = vstrMsg
                                     End If
                                 ElseIf vobjEmployee.LastTaxWM = 0 Then
-                                    vdtmEffectiveDate = CDate("06/04/2015")
+                                    vdtmEffectiveDate = New Date(2015, 4, 6)
                                     vblnYearStartDate = True
                                 Else
                                     vblnYearStartDate = False
@@ -1472,7 +1472,7 @@ Partial Public Class clsImportFromTempCompany
 
                             Case 38
                                 'Bank Sort Code
-                                If IsDate(vstrValue) = True Then
+                                If IsDate(vstrValue) = True And Not IsNumericNet(Replace(Trim(vstrValue), "-", "")) Then
                                     vblnValueTooLarge = True
                                     vblnErrorFound = True
                                     vstrMsg = "Bank Sort code is in date format."
@@ -2786,7 +2786,7 @@ Partial Public Class clsImportFromTempCompany
                         ' and True means insert.
                         If vsngP45GrossPay > 0 Then
                             vobjPreviousEmployments = New clsPreviousEmployments
-                            If gobjRALTAVO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", vobjEmployee.PKEmployee, vobjPreviousEmployments, "") = True Then
+                            If gobjRALTAVO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", vobjEmployee.PKEmployee, vobjPreviousEmployments, "") = True AndAlso vobjPreviousEmployments.Count > 0 Then
                                 vobjPreviousEmployment = vobjPreviousEmployments.Item(1)
                                 vblnIsP45DataThere = False
                             Else
