@@ -63,4 +63,17 @@ Public Class BusinessLogicTests
     Assert.Equal(0, colCompanys.Count)
   End Sub
 
+  <Fact>
+  Public Sub AFebruaryMonthPeriodEndsOnTheLastDayOfALeapYearFebruary()
+    Dim objImport As New clsImportFromTempCompany
+    Dim dtmStart As Date
+    Dim dtmEnd As Date
+    Dim dtmPayDate As Date
+
+    Assert.True(objImport.CalcDatesForMonth(2019, 11, dtmStart, dtmEnd, dtmPayDate))
+    Assert.Equal(New Date(2020, 2, 1), dtmStart)
+    Assert.Equal(New Date(2020, 2, 29), dtmEnd)
+    Assert.Equal(New Date(2020, 2, 29), dtmPayDate)
+  End Sub
+
 End Class
