@@ -41,7 +41,7 @@ Imports System.Runtime.InteropServices
 
 PROC_ERR:
         With Err
-            If .Source = (My.Application.Info.AssemblyName & ".dll") Then
+            If .Source = My.Application.Info.AssemblyName Then
                 .Source = "clsEmployeeSMPs.Add"
             End If
             'raise the error back to the calling procedure
