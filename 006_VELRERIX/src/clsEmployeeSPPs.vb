@@ -36,7 +36,7 @@ Imports System.Runtime.InteropServices
 
 PROC_ERR:
         With Err
-            If .Source = (My.Application.Info.AssemblyName & ".dll") Then
+            If .Source = My.Application.Info.AssemblyName Then
                 .Source = "clsEmployeeSPPs.Add"
             End If
             'raise the error back to the calling procedure
