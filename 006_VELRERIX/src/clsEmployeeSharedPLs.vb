@@ -37,10 +37,10 @@ Imports System.Runtime.InteropServices
 
 PROC_ERR:
         With Err
-            ' Only a source equal to this assembly's DLL name is replaced with the method name.
+            ' Only a source equal to this assembly's name is replaced with the method name.
             ' Any other source passes through unchanged, so the caller still sees where the error
             ' began.
-            If .Source = (My.Application.Info.AssemblyName & ".dll") Then
+            If .Source = My.Application.Info.AssemblyName Then
                 .Source = "clsEmployeeSharedPLs.Add"
             End If
             'raise the error back to the calling procedure
