@@ -36,6 +36,20 @@ Public Class BusinessLogicTests
   End Sub
 
   <Fact>
+  Public Sub RefusesAnNINumberWithASignAmongItsDigits()
+    Assert.True(modFunctions.IsValidNINumber("AB123456C"))
+    Assert.False(modFunctions.IsValidNINumber("AB12+456C"))
+  End Sub
+
+  <Fact>
+  Public Sub ChecksALeavingDateAgainstTheTaxYearItIsGiven()
+    Dim strMsg As String = ""
+
+    Assert.True(modFunctions.ValidateLeavingDate(#8/15/2024#, strMsg, False, "2024"))
+    Assert.Equal("", strMsg)
+  End Sub
+
+  <Fact>
   Public Sub CopiesEveryStoredValueFromOneEntityToAnother()
     Dim objBL As New clsQTACBL
     Dim objSource As New clsCompany
