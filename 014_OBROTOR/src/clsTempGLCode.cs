@@ -379,9 +379,14 @@ namespace OBROTOR
 
 			try
 			{
-				// Same split as the other SaveRow, with no validation. Both branches use the
+				// Same validation and split as the other SaveRow. Both branches use the
 				// caller's connection and transaction.
-				if (vdrTempGLCode.lngPKTempGLCode > 0)
+				if (!new clsTempGLCodeValidate().ValidateTempGLCode(vdrTempGLCode, ref rlsBLLMessage))
+				{
+					blnSuccess = false;
+				}
+
+				else if (vdrTempGLCode.lngPKTempGLCode > 0)
 				{
 					blnSuccess = dalTempGLCode.UpdateRow(vdrTempGLCode, ref rcnn, ref rtrn);
 				}
