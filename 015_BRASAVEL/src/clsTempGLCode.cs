@@ -387,8 +387,8 @@ namespace BRASAVEL
         }
 
         /// <summary>
-        /// Chooses insert or update from the row's key. ValidateTempGLCode is not called here, so
-        /// rlsBLLMessage is left as passed in.
+        /// Chooses insert or update from the row's key. ValidateTempGLCode runs through UpdateRow or
+        /// InsertRow, so validation issues are added to rlsBLLMessage.
         /// </summary>
         public Boolean SaveRow(
             dstTempGLCode.tblTempGLCodeRow vdrTempGLCode,
@@ -397,9 +397,6 @@ namespace BRASAVEL
         )
         {
             Boolean blnRtn = true;
-
-            clsDALTempGLCode clsDALTempGLCode =
-                new clsDALTempGLCode();
 
             try
             {
@@ -413,8 +410,9 @@ namespace BRASAVEL
                 )
                 {
                     blnRtn =
-                        clsDALTempGLCode.UpdateRow(
-                            (dstTempGLCode.tblTempGLCodeRow)vdrTempGLCode
+                        UpdateRow(
+                            (dstTempGLCode.tblTempGLCodeRow)vdrTempGLCode,
+                            ref rlsBLLMessage
                         );
                 }
                 else
@@ -422,9 +420,10 @@ namespace BRASAVEL
                     // rintPKRowJustInserted is filled only on the insert path. After an update it
                     // keeps its incoming value.
                     blnRtn =
-                        clsDALTempGLCode.InsertRow(
+                        InsertRow(
                             (dstTempGLCode.tblTempGLCodeRow)vdrTempGLCode,
-                            ref rintPKRowJustInserted
+                            ref rintPKRowJustInserted,
+                            ref rlsBLLMessage
                         );
                 }
             }
@@ -459,9 +458,6 @@ namespace BRASAVEL
         {
             Boolean blnRtn = true;
 
-            clsDALTempGLCode clsDALTempGLCode =
-                new clsDALTempGLCode();
-
             try
             {
                 if (
@@ -471,8 +467,9 @@ namespace BRASAVEL
                 )
                 {
                     blnRtn =
-                        clsDALTempGLCode.UpdateRow(
+                        UpdateRow(
                             (dstTempGLCode.tblTempGLCodeRow)vdrTempGLCode,
+                            ref rlsBLLMessage,
                             ref rcnn,
                             ref rtrn
                         );
@@ -480,9 +477,10 @@ namespace BRASAVEL
                 else
                 {
                     blnRtn =
-                        clsDALTempGLCode.InsertRow(
+                        InsertRow(
                             (dstTempGLCode.tblTempGLCodeRow)vdrTempGLCode,
                             ref rintPKRowJustInserted,
+                            ref rlsBLLMessage,
                             ref rcnn,
                             ref rtrn
                         );
