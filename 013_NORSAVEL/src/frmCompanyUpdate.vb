@@ -294,13 +294,8 @@ Partial Friend Class frmCompanyUpdate
                             End If
                         End If
 
+                        ' The contact is inserted only when a new company is saved.
                         objContact = New clsContact
-                        objLUTitles = New clsLUTitles
-                        SelectLUTitleRecords(objLUTitles)
-                        ' A contact row is inserted for every data row, before the client number
-                        ' is looked up and even when the row is later rejected. The first title in
-                        ' the list is used, so at least one title must exist.
-                        Call InsertContactRecord(objContact, objLUTitles.Item(1).PKLUTitle)
                         objCompany = New clsCompany
                         With objCompany
                             ' lngBankAccountID is the blank bank account found once before the
@@ -351,6 +346,7 @@ Partial Friend Class frmCompanyUpdate
                     ' number, or the fresh default-built one otherwise.
                     If intCount = 22 Then
                         blnAEGroupFound = False
+                        lngCount = 0
                         ' An empty client number rejects the whole row. Exit Do leaves the field
                         ' loop, so fields 22–63 are not read.
                         If strLineRead = "" Then
@@ -414,24 +410,24 @@ Partial Friend Class frmCompanyUpdate
                                     End If
 
                                     If Len(objNewCompany.Address3) > 0 Or Len(objNewCompany.Address1) > 0 And Len(objNewCompany.Address2) > 0 Then
-                                        .Address3 = objNewCompany.Address3
                                         If .Address3 <> objNewCompany.Address3 Then
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "Address 3 Changed.", objNewCompany.Address3)
                                         End If
+                                        .Address3 = objNewCompany.Address3
                                     End If
 
                                     If Len(objNewCompany.Address4) > 0 Or Len(objNewCompany.Address1) > 0 And Len(objNewCompany.Address2) > 0 Then
-                                        .Address4 = objNewCompany.Address4
                                         If .Address4 <> objNewCompany.Address4 Then
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "Address 4 Changed.", objNewCompany.Address4)
                                         End If
+                                        .Address4 = objNewCompany.Address4
                                     End If
 
                                     If Len(objNewCompany.Postcode) > 0 Then
-                                        .Postcode = objNewCompany.Postcode
                                         If .Postcode <> objNewCompany.Postcode Then
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "Postcode Changed.", objNewCompany.Postcode)
                                         End If
+                                        .Postcode = objNewCompany.Postcode
                                     End If
 
                                     If Len(objNewCompany.Country) > 0 Then
@@ -442,22 +438,21 @@ Partial Friend Class frmCompanyUpdate
                                     End If
 
                                     If Len(objNewCompany.PhoneNumber) > 0 Then
-                                        .PhoneNumber = objNewCompany.PhoneNumber
                                         If .PhoneNumber <> objNewCompany.PhoneNumber Then
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "PhoneNumber Changed.", objNewCompany.PhoneNumber)
                                         End If
+                                        .PhoneNumber = objNewCompany.PhoneNumber
                                     End If
 
                                     If Len(objNewCompany.TaxRef) > 0 Then
-                                        .TaxRef = objNewCompany.TaxRef
                                         If .TaxRef <> objNewCompany.TaxRef Then
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "TaxRef Changed.", objNewCompany.TaxRef)
                                         End If
+                                        .TaxRef = objNewCompany.TaxRef
                                     End If
 
                                     ' Only a tax district key above 1 replaces the stored one.
                                     If objNewCompany.FKTaxDistrict > 1 Then
-                                        .FKTaxDistrict = objNewCompany.FKTaxDistrict
                                         If .FKTaxDistrict <> objNewCompany.FKTaxDistrict Then
                                             For Each objTaxDistrict In objTaxDistricts.CollectionObj
                                                 If objTaxDistrict.PKTaxDistrict = objNewCompany.FKTaxDistrict Then
@@ -466,13 +461,13 @@ Partial Friend Class frmCompanyUpdate
                                             Next
                                             Call AddAudit(objAudits, lngCompanyFoundNumber, "TaxDistrict Changed.", strCompanyTaxRef)
                                         End If
+                                        .FKTaxDistrict = objNewCompany.FKTaxDistrict
                                     End If
 
                                     ' NIC method, calculation type, bank account and pay frequency
                                     ' are always taken from the row. When their CSV fields were
                                     ' blank, the row holds the section defaults filled in for
                                     ' them.
-                                    .NICMethod = objNewCompany.NICMethod
                                     If .NICMethod <> objNewCompany.NICMethod Then
                                         If objNewCompany.NICMethod = 0 Then
                                             strTypeToUse = "Exact"
@@ -481,9 +476,9 @@ Partial Friend Class frmCompanyUpdate
                                         End If
                                         Call AddAudit(objAudits, lngCompanyFoundNumber, "NICMethod Changed.", objNewCompany.NICMethod)
                                     End If
+                                    .NICMethod = objNewCompany.NICMethod
 
 
-                                    .CalculationType = objNewCompany.CalculationType
                                     If .CalculationType <> objNewCompany.CalculationType Then
                                         If objNewCompany.CalculationType = 0 Then
                                             strBonus = "Gross to Net"
@@ -492,6 +487,7 @@ Partial Friend Class frmCompanyUpdate
                                         End If
                                         Call AddAudit(objAudits, lngCompanyFoundNumber, "Calculation Type Changed.", objNewCompany.CalculationType)
                                     End If
+                                    .CalculationType = objNewCompany.CalculationType
 
                                     ' lngCount keeps the bank account key the stored company had
                                     ' before the next line replaces it with the row's default
@@ -505,7 +501,6 @@ Partial Friend Class frmCompanyUpdate
                                         End If
                                     End If
 
-                                    .FKLUPayFrequency = objNewCompany.FKLUPayFrequency
                                     If .FKLUPayFrequency <> objNewCompany.FKLUPayFrequency Then
                                         For Each objLUPayFrequency In objLUPayFrequencys.CollectionObj
                                             If objLUPayFrequency.PKLUPayFrequency = objNewCompany.FKLUPayFrequency Then
@@ -514,6 +509,7 @@ Partial Friend Class frmCompanyUpdate
                                         Next
                                         Call AddAudit(objAudits, lngCompanyFoundNumber, "PayFrequency Changed.", strMessage4)
                                     End If
+                                    .FKLUPayFrequency = objNewCompany.FKLUPayFrequency
                                     ' This company is already in the system you are not inserting a new Company
                                     If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
                                         .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
@@ -1367,6 +1363,10 @@ Partial Friend Class frmCompanyUpdate
                         ' in above code we are looking to see if the company exists, if it exists, fine, if it does not and we have elected only to update
                         ' then we don't add it.
                         If blnNoCompanyFound Then
+                            objLUTitles = New clsLUTitles
+                            SelectLUTitleRecords(objLUTitles)
+                            Call InsertContactRecord(objContact, objLUTitles.Item(1).PKLUTitle)
+                            objCompany.FKContact = objContact.PKContact
                             ' lngStaffId receives the new company's key. Every dependent row below
                             ' is keyed on it.
                             If gobjVELRERIX.TorteTecInsertEntity("company", objCompany, lngStaffId) Then
@@ -1567,7 +1567,6 @@ Partial Friend Class frmCompanyUpdate
                                     InsertCompanyFourWeekRecord(objCompanyFourWeek)
                                 Next
 
-                            End If
                             ' These rows are inserted for every created company, keyed on the new
                             ' company's key.
                             Dim objDepartment As New clsDepartment
@@ -1582,7 +1581,9 @@ Partial Friend Class frmCompanyUpdate
                             objLocation.FKCompany = objCompany.PKCompany
                             blnUpdatedOk = gobjVELRERIX.TorteTecInsertEntity("Location", objLocation, -1)
 
-                            Call AddAudit(objAudits, lngCompanyFoundNumber, "***** " & objCompany.CompanyName & " " & objCompany.ClientNumber, "***COMPANY CREATED***")
+                            Call AddAudit(objAudits, objCompany.PKCompany, "***** " & objCompany.CompanyName & " " & objCompany.ClientNumber, "***COMPANY CREATED***")
+
+                            End If
                         Else
                             If IsNothing(objCompany.CompanyName) Then
                                 strCompName = ""
