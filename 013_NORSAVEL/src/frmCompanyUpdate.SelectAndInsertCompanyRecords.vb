@@ -320,7 +320,7 @@ ErrLabel:
 
     ''' <summary>
     ''' Makes sure each SVR user has a UserCompany record with full rights for vlngPKCompany.
-    ''' Returns True once all users are processed, and False when a matching record already existed.
+    ''' Returns True once all users are processed, and False when an insert fails.
     ''' </summary>
     Private Function AddUserCompanyForSVR(ByVal vlngPKCompany As Integer) As Boolean
         ' DESCRIPTION:
@@ -361,12 +361,9 @@ ErrLabel:
                 lblnOK = gobjVELRERIX.TorteTecSelectEntityByFK("UserCompany", "Company", vlngPKCompany, larrSVRUserCompanys, "")
                 ' Ensure no UserCompany object already exists for SVR user & the current company:
                 For Each lobjUsercompany In larrSVRUserCompanys.CollectionObj
-                    ' An existing record for this company ends the routine with the default False
-                    ' result, and any further SVR users in the list are not checked. False here
-                    ' means the record was already present, not that something failed.
+                    ' This user already has a row, so move on to any later users named SVR.
                     If lobjUsercompany.FKUser = lintPKUser And lobjUsercompany.FKCompany = vlngPKCompany Then
-                        ' Pre-existing user_company record for supervisor & current company detected. Abort this process & revert to calling routine.
-                        Exit Function
+                        GoTo NextSVRUser
                     End If
                 Next
                 ' If pre-existing SVR & company user_company record not detected, add SVR User-Company record:
@@ -382,8 +379,11 @@ ErrLabel:
                     .FKCompany = vlngPKCompany
                 End With
                 ' The new record grants the same full rights that SelectSourceUserRecord sets.
-                InsertUserCompanyRecord(lobjNewUserCompany)
+                If Not InsertUserCompanyRecord(lobjNewUserCompany) Then
+                    Exit Function
+                End If
             End If
+NextSVRUser:
         Next
 
         Return True
