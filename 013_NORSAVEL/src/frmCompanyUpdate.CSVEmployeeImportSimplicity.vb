@@ -266,9 +266,9 @@ Partial Friend Class frmCompanyUpdate
 
                 Do While mstrFTP IsNot Nothing
 
-                    ' The P45 figures, the rejection flag and the P46 option are reset for each
-                    ' row. The other pay values carried between columns are reset after the row
-                    ' instead.
+                    ' The P45 figures, the rejection flag, the P46 option and the previous
+                    ' employment columns 78 to 86 are reset for each row. The other pay values
+                    ' carried between columns are reset after the row instead.
                     mdblP45GPCheck = 0.0
                     mdblP45TaxCheck = 0.0
 
@@ -276,6 +276,16 @@ Partial Friend Class frmCompanyUpdate
 
                     mblnCSVAnomalies = False
                     mstrRecordIndicator = ""
+                    mstrOverpaymentReason = ""
+                    mdtePaymentDateLeft = #1/1/1800#
+                    mstrTaxCode = ""
+                    mblnCumTaxBasis = False
+                    mblnStudentLoan = False
+                    mstrTaxRefNo = ""
+                    mblnWeekly = False
+                    mstrTaxPeriod = "Monthly"
+                    mblnNoPayUntilApril = False
+                    mlngLastPayPeriod = 0
                     ' Both branches read the next line. The flag only records that the first pass
                     ' has run. A Nothing result means the text has ended and stops the row loop.
                     If mblnFirstEmployee = True Then
@@ -1071,7 +1081,10 @@ Partial Friend Class frmCompanyUpdate
                                                 mblnZeroFound = True
                                             End If
                                         End If
-                                        If (CDate2Julian(.DirectorDate) < CDate2Julian("06/04/2017") Or CDate2Julian(.DirectorDate) > CDate2Julian("2018-04-05") Or (vblnGalralia And mblnZeroFound = False)) Then
+                                        ' An imported date is applied first, so the range test reads
+                                        ' it, or else the DirectorDate already on the record.
+                                        If IsDate(mstrFileStaffNo) Then .DirectorDate = CDate(mstrFileStaffNo)
+                                        If (CDate2Julian(.DirectorDate) < CDate2Julian(New Date(2017, 4, 6)) Or CDate2Julian(.DirectorDate) > CDate2Julian("2018-04-05") Or (vblnGalralia And mblnZeroFound = False)) Then
                                             .DirectorDate = DateNotDefined()
                                         Else
                                             If IsDate(mstrFileStaffNo) Then
@@ -1337,7 +1350,7 @@ Partial Friend Class frmCompanyUpdate
                                             End If
                                         Else
                                             If .LastTaxWM = 0 Then
-                                                mdtePayDate = CDate("06/04/2017")
+                                                mdtePayDate = New Date(2017, 4, 6)
                                                 mblnInvalidWM = True
                                             Else
                                                 mblnInvalidWM = False
@@ -1493,8 +1506,8 @@ Partial Friend Class frmCompanyUpdate
                                                                 If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
                                                                     For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                                         If mobjTaxDistrict.Description = "(None)" Then
-                                                                            mcolPreviousEmployments.Item(1).FKTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
-                                                                            mlngTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
+                                                                            mcolPreviousEmployments.Item(1).FKTaxDistrict = mobjTaxDistrict.PKTaxDistrict
+                                                                            mlngTaxDistrict = mobjTaxDistrict.PKTaxDistrict
                                                                             Exit For
                                                                         End If
                                                                     Next
@@ -1502,7 +1515,7 @@ Partial Friend Class frmCompanyUpdate
                                                             End If
                                                         End If
 
-                                                        If gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", mcolPreviousEmployments.Item(1)) Then
+                                                        If mcolPreviousEmployments.Count > 0 AndAlso gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", mcolPreviousEmployments.Item(1)) Then
                                                         End If
                                                     Else
                                                         mblnPreviousEmploymentExists = True
@@ -1565,8 +1578,8 @@ Partial Friend Class frmCompanyUpdate
                                                                 If gobjVELRERIX.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts, , 0) Then
                                                                     For Each mobjTaxDistrict In mcolTaxDistricts.CollectionObj
                                                                         If mobjTaxDistrict.Description = "(None)" Then
-                                                                            mcolPreviousEmployments.Item(1).FKTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
-                                                                            mlngTaxDistrict = mcolTaxDistricts.Item(1).PKTaxDistrict
+                                                                            mcolPreviousEmployments.Item(1).FKTaxDistrict = mobjTaxDistrict.PKTaxDistrict
+                                                                            mlngTaxDistrict = mobjTaxDistrict.PKTaxDistrict
                                                                             Exit For
                                                                         End If
                                                                     Next
@@ -1574,7 +1587,7 @@ Partial Friend Class frmCompanyUpdate
                                                             End If
                                                         End If
 
-                                                        If gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", mcolPreviousEmployments.Item(1)) Then
+                                                        If mcolPreviousEmployments.Count > 0 AndAlso gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", mcolPreviousEmployments.Item(1)) Then
                                                         End If
                                                     Else
                                                         mblnPreviousEmploymentExists = True
@@ -1623,6 +1636,7 @@ Partial Friend Class frmCompanyUpdate
                                             If Len(mstrFileStaffNo) > 0 Then
                                                 mstrBankName = mstrFileStaffNo
                                             Else
+                                                mstrBankName = mstrFileStaffNo
                                                 If mblnNewEmployee Then
                                                     mstrP46Declaration = "Bank Name"
                                                     mstrBankName = mstrFileStaffNo
@@ -1631,13 +1645,14 @@ Partial Friend Class frmCompanyUpdate
                                         End If
 
                                     Case 38
-                                        ' A sort code that IsDate accepts is rejected, for example
-                                        ' a value such as 01-02-03. Otherwise hyphens are removed
+                                        ' A sort code that IsDate accepts, and that is not numeric
+                                        ' once hyphens are removed, is rejected, for example a
+                                        ' value such as 01/02/03. Otherwise hyphens are removed
                                         ' and the value is left-padded with zeros to 6 characters,
                                         ' keeping only the last six. Examples: 1-23-45 becomes
                                         ' 012345, and 12345678 becomes 345678. A blank column
                                         ' becomes 000000, which column 43 treats as no sort code.
-                                        If IsDate(mstrFileStaffNo) Then
+                                        If IsDate(mstrFileStaffNo) And Not IsNumericNet(Replace(Trim(mstrFileStaffNo), "-", "")) Then
                                             mblnAllChecked = True
                                             mblnCSVAnomalies = True
                                             mstrP46Declaration = "Bank Sort code is in date format."
@@ -1720,6 +1735,8 @@ Partial Friend Class frmCompanyUpdate
                                         End If
                                         'Add tests for bank details values for VP
 
+                                        mintLUBank = 0
+                                        mintLUBank1 = 0
                                         If Len(mstrBankSortCode) > 0 And mstrBankSortCode <> "000000" Then
 
                                             If InStr(1, mstrBankSortCode, "-") > 0 Then
@@ -1798,14 +1815,14 @@ Partial Friend Class frmCompanyUpdate
 
                                             If Len(mstrBankNo) < 16 Then
 
-                                                ' The employee's current account is loaded first, so
-                                                ' it is the collection ReturnBankAccount is given.
+                                                ' The employee's current account, when it loads, is
+                                                ' the starting candidate passed to ReturnBankAccount.
                                                 If mclsEmployee.FKBankAccount > 0 Then
 
-                                                    mcolBankAccount = New clsBankAccounts
+                                                    mcolBankAccounts = New clsBankAccounts
 
                                                     If gobjVELRERIX.TorteTecSelectEntity _
-                                                        ("BankAccount", mclsEmployee.FKBankAccount, mcolBankAccount) Then
+                                                        ("BankAccount", mclsEmployee.FKBankAccount, mcolBankAccounts) Then
                                                         mintBankAccount = mclsEmployee.FKBankAccount
                                                     End If
 
@@ -1818,12 +1835,12 @@ Partial Friend Class frmCompanyUpdate
                                                 ' A positive key updates that account. Only
                                                 ' non-blank buffered values replace stored ones,
                                                 ' except FKLUBank, which is always set from
-                                                ' mintLUBank1.
+                                                ' this row's mintLUBank.
                                                 If mintBankAccount > 0 Then
                                                     mcolBankAccounts = New clsBankAccounts
                                                     If gobjVELRERIX.TorteTecSelectEntity("BankAccount", mintBankAccount, mcolBankAccounts) Then
 
-                                                        mcolBankAccounts.Item(1).FKLUBank = mintLUBank1
+                                                        mcolBankAccounts.Item(1).FKLUBank = mintLUBank
 
                                                         If Len(mstrBankAccountName) > 0 Then
                                                             mcolBankAccounts.Item(1).BankAccountName = mstrBankAccountName
@@ -1885,9 +1902,9 @@ Partial Friend Class frmCompanyUpdate
                                             ' With no usable account number or bank, an employee
                                             ' with no account (key -1 or 0) gets an empty account
                                             ' with FKLUBank set to 1, read back the same way. An
-                                            ' employee who already has an account keeps it. When a
-                                            ' sort code was given, that account is re-pointed at
-                                            ' mintLUBank1.
+                                            ' employee who already has an account keeps it. When
+                                            ' this row's sort code found a bank, that account is
+                                            ' re-pointed at mintLUBank1.
                                             If .FKBankAccount = -1 Or .FKBankAccount = 0 Then
                                                 mobjBankAccount = New clsBankAccount
                                                 mobjBankAccount.FKLUBank = 1
@@ -1898,15 +1915,15 @@ Partial Friend Class frmCompanyUpdate
                                                            mcolBankAccount)
                                                 .FKBankAccount = mcolBankAccount.Item(1).PKBankAccount
                                             Else
-                                                If Len(mstrBankSortCode) > 0 And mstrBankSortCode <> "000000" Then
+                                                If Len(mstrBankSortCode) > 0 And mstrBankSortCode <> "000000" And mintLUBank1 <> 0 Then
                                                     If mclsEmployee.FKBankAccount > 0 Then
 
-                                                        mcolBankAccount = New clsBankAccounts
+                                                        mcolBankAccounts = New clsBankAccounts
 
                                                         If gobjVELRERIX.TorteTecSelectEntity _
-                                                            ("BankAccount", mclsEmployee.FKBankAccount, mcolBankAccount) Then
-                                                            mcolBankAccount.Item(1).FKLUBank = mintLUBank1
-                                                            mblnOK = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", mcolBankAccount.Item(1))
+                                                            ("BankAccount", mclsEmployee.FKBankAccount, mcolBankAccounts) Then
+                                                            mcolBankAccounts.Item(1).FKLUBank = mintLUBank1
+                                                            mblnOK = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", mcolBankAccounts.Item(1))
                                                         End If
 
                                                     End If
@@ -2190,6 +2207,7 @@ Partial Friend Class frmCompanyUpdate
 
                                     Case 56
                                         mstrFileStaffNo = Trim(mstrFileStaffNo)
+                                        mblnChangeTaxBasis = False
                                         ' If the employee already has a new tax code and the
                                         ' column is blank, mblnChangeTaxBasis stops column 58 from
                                         ' setting the effective date. If NewTaxCode is Nothing,
@@ -2748,7 +2766,7 @@ Partial Friend Class frmCompanyUpdate
                                         If Not mlngCount < 84 Then
                                             ' mstrTaxPeriod is the period passed to P45Check: N
                                             ' gives Monthly and Y gives Weekly. Any other value
-                                            ' keeps the last setting.
+                                            ' keeps Monthly.
                                             If UCase(Trim(mstrFileStaffNo)) = "N" Then
                                                 mblnWeekly = False
                                                 mstrTaxPeriod = "Monthly"
@@ -2904,12 +2922,11 @@ Partial Friend Class frmCompanyUpdate
                             ' Insert the entity in the database
                             If gobjVELRERIX.TorteTecInsertEntity("employee", mclsEmployee) Then
                                 mintCount = mintCount + 1
-                            End If
 
-                            ' The new employee's key is read back as the latest Employee row by
-                            ' primary key. This assumes no other Employee insert happens between
-                            ' the insert and this read. The P46 declaration, pay history and
-                            ' previous employment all use this key.
+                            ' Only after a successful insert, the new employee's key is read back
+                            ' as the latest Employee row by primary key. This assumes no other
+                            ' Employee insert happens between the insert and this read. The P46
+                            ' declaration, pay history and previous employment all use this key.
                             mcolEmployees = New clsEmployees
                             If gobjVELRERIX.TorteTecSelectEntityLatest("Employee", _
                                     clsQTACBL.TorteTecFieldSelectionEnum.qgSortPrimaryKey, _
@@ -2957,7 +2974,7 @@ Partial Friend Class frmCompanyUpdate
                                 End If
                             End If
 
-                            ' A new employee always gets a pay history, built from the row's
+                            ' An inserted employee always gets a pay history, built from the row's
                             ' salary, rate, hours, pay date, salaried flag and frequency.
                             InsertPayHistory(mdblNewSalary, _
                                                                       mdblNewRate, mdblNewStdHours, mdtePayDate, mcolEmployees.Item(mcolEmployees.Count).PKEmployee, mstrSalaried, mcolEmployees.Item(mcolEmployees.Count).CalculationType, _
@@ -2970,6 +2987,7 @@ Partial Friend Class frmCompanyUpdate
                             If mdblP45GPCheck > 0 And mblnPreviousEmploymentExists Then
 
                                 'Add previous employment
+                                mobjPreviousEmployment = New clsPreviousEmployment
                                 With mobjPreviousEmployment
                                     .FKEmployee = mcolEmployees.Item(1).PKEmployee
                                     .P45Tax = mdblP45TaxCheck
@@ -3034,6 +3052,7 @@ Partial Friend Class frmCompanyUpdate
 
                                 mresult = gobjVELRERIX.TorteTecInsertEntity("PreviousEmployment", mobjPreviousEmployment)
 
+                            End If
                             End If
 
                         Else
@@ -3137,11 +3156,12 @@ Partial Friend Class frmCompanyUpdate
                                 If gobjVELRERIX.TorteTecSelectEntityByFK _
                                 ("PreviousEmployment", "Employee", _
                                 mclsEmployee.PKEmployee, _
-                                mcolPreviousEmployments) Then
+                                mcolPreviousEmployments) AndAlso mcolPreviousEmployments.Count > 0 Then
 
                                     mobjPreviousEmployment = mcolPreviousEmployments.Item(1)
                                     mblnPreviousEmploymentExists = False
                                 Else
+                                    mobjPreviousEmployment = New clsPreviousEmployment
                                     mblnPreviousEmploymentExists = True
                                 End If
                             End If
