@@ -285,14 +285,25 @@ Partial Module modMain
             With lobjReader
                 lblnFirstLine = True
                 ' Per-row state is reset here: the P45 figures, the insert-previous-employment
-                ' flag, the row error flag and the P46 option. Pay rate, salary, pay date, hours
-                ' and the salaried flag are reset at the end of the row instead.
+                ' flag, the row error flag, the P46 option and the previous employment columns 78
+                ' to 86. Pay rate, salary, pay date, hours and the salaried flag are reset at the
+                ' end of the row instead.
                 Do While Not lobjReader.EndOfStream
                     ldblP45GP = 0
                     ldblP45Tax = 0
                     lblnInsertPreviousEmployment = False
                     lblnError = False
                     lstrP46 = ""
+                    lstrTaxDistrict = ""
+                    ldtmDateLeft = #1/1/1800#
+                    lstrP45TaxCode = ""
+                    lblnP45Cumulative = False
+                    lblnP45StudentLoan = False
+                    lstrP45TaxRef = ""
+                    lblnP45Weekly = False
+                    lstrPayfreq = "Monthly"
+                    lblnNoPayUntilApril = False
+                    llngLastPayPeriod = 0
 
                     ' The first line is the header and is skipped; the second line is read in its
                     ' place.
@@ -955,13 +966,11 @@ Partial Module modMain
                                                     lblnDirectorZero = True
                                                 End If
                                             End If
-                                            ' The stored director date is tested first. If it lies
-                                            ' outside 6 April 2017 to 5 April 2018, it is cleared
-                                            ' and the column text is not used for this row.
-                                            ' CDate("06/04/2017") depends on the culture and gives
-                                            ' 6 April only under a day-first culture such as
-                                            ' en-GB; "2018-04-05" is read the same everywhere.
-                                            If modGeneric.CDate2Julian(.DirectorDate) < modGeneric.CDate2Julian(CDate("06/04/2017")) Or modGeneric.CDate2Julian(.DirectorDate) > modGeneric.CDate2Julian(CDate("2018-04-05")) Then
+                                            ' An imported date is applied first, so the range test
+                                            ' reads it, or else the stored director date. A date
+                                            ' outside 6 April 2017 to 5 April 2018 is cleared.
+                                            If IsDate(lstrText) Then .DirectorDate = CDate(lstrText)
+                                            If modGeneric.CDate2Julian(.DirectorDate) < modGeneric.CDate2Julian(New Date(2017, 4, 6)) Or modGeneric.CDate2Julian(.DirectorDate) > modGeneric.CDate2Julian(CDate("2018-04-05")) Then
                                                 .DirectorDate = modGeneric.DateNotDefined()
                                             ElseIf vblnGalralia And Not lblnDirectorZero Then
                                                 .DirectorDate = modGeneric.DateNotDefined()
@@ -1161,8 +1170,8 @@ Partial Module modMain
                                             End If
 
                                         ' For a blank pay date with no last tax period, the date
-                                        ' defaults to 6 April 2017 under a day-first culture and
-                                        ' is marked as defaulted. Otherwise it is derived from the
+                                        ' defaults to 6 April 2017 under any culture and is
+                                        ' marked as defaulted. Otherwise it is derived from the
                                         ' last tax period and lstrPayFrequency. lstrPayFrequency
                                         ' is set only in column 49, so here it still holds the
                                         ' previous row's value, or is empty on the first row.
@@ -1178,7 +1187,7 @@ Partial Module modMain
                                                     lstrErrorDetails = lstrAnomalyDetail
                                                 End If
                                             ElseIf .LastTaxWM = 0 Then
-                                                ldtmPayDate = CDate("06/04/2017")
+                                                ldtmPayDate = New Date(2017, 4, 6)
                                                 lblnPayDateDefaulted = True
                                             Else
                                                 lblnPayDateDefaulted = False
@@ -1296,7 +1305,7 @@ Partial Module modMain
                                                                     End If
                                                                 End If
                                                             End If
-                                                            gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", lobjPreviousEmployments(1))
+                                                            If lobjPreviousEmployments.Count > 0 Then gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", lobjPreviousEmployments(1))
                                                         Else
                                                             lblnInsertPreviousEmployment = True
                                                         End If
@@ -1343,7 +1352,7 @@ Partial Module modMain
                                                                     End If
                                                                 End If
                                                             End If
-                                                            gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", lobjPreviousEmployments(1))
+                                                            If lobjPreviousEmployments.Count > 0 Then gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", lobjPreviousEmployments(1))
                                                         Else
                                                             lblnInsertPreviousEmployment = True
                                                         End If
@@ -1379,13 +1388,14 @@ Partial Module modMain
                                                 lstrBankName = lstrText
                                             End If
 
-                                        ' Sort code text that IsDate accepts is an error.
+                                        ' Sort code text that IsDate accepts, and that is not
+                                        ' numeric once dashes are removed, is an error.
                                         ' Otherwise dashes are removed and the last 6 characters
                                         ' are kept after left-padding with zeros. "12-34-56" gives
                                         ' "123456", "12345" gives "012345", and a blank gives
                                         ' "000000", which column 43 treats as no sort code.
                                         Case 38
-                                            If IsDate(lstrText) Then
+                                            If IsDate(lstrText) And Not modGeneric.IsNumericNet(Replace(Trim(lstrText), "-", "")) Then
                                                 lblnAnomaly = True
                                                 lblnError = True
                                                 lstrAnomalyDetail = "Bank Sort code is in date format."
@@ -1470,6 +1480,8 @@ Partial Module modMain
                                             ' branch are then updated from columns 37 and 39 when
                                             ' given. lintPKLUBank keeps the bank for the account
                                             ' update below.
+                                            lintLUBankID = 0
+                                            lintPKLUBank = 0
                                             If Len(lstrBankSortCode) > 0 And lstrBankSortCode <> "000000" Then
                                                 If InStr(1, lstrBankSortCode, "-") > 0 Then
                                                     lstrBankSortCode = Replace(lstrBankSortCode, "-", "")
@@ -1521,8 +1533,8 @@ Partial Module modMain
                                             If lstrBankAccountNumber <> "" And lintLUBankID <> 0 Then
                                                 If Len(lstrBankAccountNumber) < 16 Then
                                                     If lclsEmp.FKBankAccount > 0 Then
-                                                        lclsBankAccounts = New clsBankAccounts()
-                                                        If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccounts) Then
+                                                        lclsBankAccount = New clsBankAccounts()
+                                                        If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccount) Then
                                                             lintFKBankAccount = CInt(lclsEmp.FKBankAccount)
                                                         End If
                                                     End If
@@ -1532,7 +1544,7 @@ Partial Module modMain
                                                     If lintFKBankAccount > 0 Then
                                                         lclsBankAccount = New clsBankAccounts()
                                                         If gobjVELRERIX.TorteTecSelectEntity("BankAccount", lintFKBankAccount, lclsBankAccount) Then
-                                                            lclsBankAccount(1).FKLUBank = lintPKLUBank
+                                                            lclsBankAccount(1).FKLUBank = lintLUBankID
                                                             If Len(lstrBankAccountName) > 0 Then
                                                                 lclsBankAccount(1).BankAccountName = lstrBankAccountName
                                                             End If
@@ -1583,30 +1595,30 @@ Partial Module modMain
                                                 lclsBankAccounts = New clsBankAccounts()
                                                 lblnSuccess = gobjVELRERIX.TorteTecSelectEntityLatest("BankAccount", 0, lclsBankAccounts)
                                                 .FKBankAccount = lclsBankAccounts(1).PKBankAccount
-                                            ElseIf Len(lstrBankSortCode) > 0 And lstrBankSortCode <> "000000" Then
+                                            ElseIf Len(lstrBankSortCode) > 0 And lstrBankSortCode <> "000000" And lintPKLUBank <> 0 Then
                                                 If lclsEmp.FKBankAccount > 0 Then
-                                                    lclsBankAccounts = New clsBankAccounts()
-                                                    If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccounts) Then
-                                                        lclsBankAccounts(1).FKLUBank = lintPKLUBank
-                                                        lblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", lclsBankAccounts(1))
+                                                    lclsBankAccount = New clsBankAccounts()
+                                                    If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccount) Then
+                                                        lclsBankAccount(1).FKLUBank = lintPKLUBank
+                                                        lblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", lclsBankAccount(1))
                                                     End If
                                                 End If
                                             ElseIf lclsEmp.FKBankAccount > 0 Then
-                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccounts) Then
+                                                If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(lclsEmp.FKBankAccount), lclsBankAccount) Then
                                                     If lclsLUBanks.Count > 0 Then
                                                         If lstrBankAccountNumber.Trim().Length > 0 Then
-                                                            lclsBankAccounts(1).BankAccountNo = lstrBankAccountNumber
+                                                            lclsBankAccount(1).BankAccountNo = lstrBankAccountNumber
                                                         End If
                                                         If lstrBankAccountName.Trim().Length > 0 Then
-                                                            lclsBankAccounts(1).BankAccountName = lstrBankAccountName
+                                                            lclsBankAccount(1).BankAccountName = lstrBankAccountName
                                                         End If
                                                         If lstrBSocRollNo.Trim().Length > 0 Then
-                                                            lclsBankAccounts(1).BSocRollNo = lstrBSocRollNo
+                                                            lclsBankAccount(1).BSocRollNo = lstrBSocRollNo
                                                         End If
                                                         If lstrBOBSAutopayNo.Trim().Length > 0 Then
-                                                            lclsBankAccounts(1).BOBSAutopayNo = lstrBOBSAutopayNo
+                                                            lclsBankAccount(1).BOBSAutopayNo = lstrBOBSAutopayNo
                                                         End If
-                                                        lblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", lclsBankAccounts(1))
+                                                        lblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("BankAccount", lclsBankAccount(1))
                                                     End If
                                                 End If
                                             End If
@@ -1853,6 +1865,7 @@ Partial Module modMain
                                         ' column is ignored. Codes over 8 characters are cut.
                                         Case 56
                                             lstrText = Trim(lstrText)
+                                            lblnNewTaxCodeBlank = False
                                             If .NewTaxCode IsNot Nothing Then
                                                 If .NewTaxCode.Length > 0 And lstrText.Length = 0 Then
                                                     lblnNewTaxCodeBlank = True
@@ -2664,10 +2677,10 @@ Partial Module modMain
                                 End If
                             End With
 
-                            ' Only a successful insert counts as created.
+                            ' Only a successful insert counts as created, and only then is
+                            ' the rest of the new employee's data saved.
                             If gobjVELRERIX.TorteTecInsertEntity("employee", lclsEmp, -1) Then
                                 lintEmployeesCreated += 1
-                            End If
 
                             ' The new employee's key is taken from the latest Employee row. This
                             ' is right only while no other employee is inserted in between.
@@ -2795,6 +2808,7 @@ Partial Module modMain
 
                             ' A previous employment is inserted only for a positive P45 gross pay.
                             If ldblP45GP > 0 And lblnInsertPreviousEmployment Then
+                                lclsPreviousEMployment = New clsPreviousEmployment()
                                 With lclsPreviousEMployment
                                     .FKEmployee = CInt(lclsEmployees(1).PKEmployee)
                                     .P45Tax = ldblP45Tax
@@ -2841,6 +2855,7 @@ Partial Module modMain
                                     End If
                                 End With
                                 lblnPreviousEmploymentSaved = gobjVELRERIX.TorteTecInsertEntity("PreviousEmployment", lclsPreviousEMployment, -1)
+                            End If
                             End If
                         Else
                             ' On update, P46 option "C" also forces tax code BR on a
@@ -2915,10 +2930,11 @@ Partial Module modMain
                             ' 35 wrote earlier in the row.
                             If ldblP45GP > 0 Then
                                 lobjPreviousEmployments = New clsPreviousEmployments()
-                                If gobjVELRERIX.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", CInt(lclsEmp.PKEmployee), lobjPreviousEmployments, "") Then
+                                If gobjVELRERIX.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", CInt(lclsEmp.PKEmployee), lobjPreviousEmployments, "") AndAlso lobjPreviousEmployments.Count > 0 Then
                                     lclsPreviousEMployment = lobjPreviousEmployments(1)
                                     lblnInsertPreviousEmployment = False
                                 Else
+                                    lclsPreviousEMployment = New clsPreviousEmployment()
                                     lblnInsertPreviousEmployment = True
                                 End If
                             End If
