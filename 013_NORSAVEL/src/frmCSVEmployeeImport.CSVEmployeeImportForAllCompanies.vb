@@ -162,12 +162,18 @@ Partial Class frmCSVEmployeeImport
             'Read our file until all lines have been read in. We only require the line so
             'no field delimiters are required.
             While .EndOfStream = False
-                ' The P45 figures, the full-P45 flag and the error flag belong to one row and must
-                ' start clear, because checks later in the row read them.
+                ' The P45 figures, the full-P45 flag, the error flag and the previous-employment
+                ' values that a blank cell leaves alone belong to one row and must start clear,
+                ' because checks later in the row read them.
                 dblP45GP = 0 'P45 Gross Pay
                 dblP45Tax = 0 'P45 Tax
                 blnFullP45Data = False
                 blnEmployeeAddressError = False
+                dtmDateLeft = #1/1/1800#
+                strEmpCode = ""
+                blnWeeklyPayrollFrequency = False
+                strSCONPayPeriodType = "Monthly"
+                lngLastPayPeriod = 0
                 ' The first line is the header and is skipped. A file holding only a header leaves
                 ' the loop without importing anything, and an empty file never enters it.
                 If blnFirstLine Then 'Ignore field headers line
@@ -567,11 +573,11 @@ Partial Class frmCSVEmployeeImport
                                     End If
                                 Case 19 'Director Date
                                     strEmpTaxCode = "Director date"
-                                    ' The stored director date is tested first. If it lies outside
-                                    ' the window between these two dates, it is cleared and the
-                                    ' cell is not read for this row. Only a stored date inside the
-                                    ' window lets the cell replace it.
-                                    If CDate2Julian(.DirectorDate) < CDate2Julian(CDate("06/04/2017")) Or CDate2Julian(.DirectorDate) > CDate2Julian(CDate("2018-04-05")) Then
+                                    ' An imported date is applied first, so the range test reads it,
+                                    ' or else the stored director date. A date outside the window
+                                    ' between these two dates is cleared.
+                                    If IsDate(strHold) Then .DirectorDate = CDate(strHold)
+                                    If CDate2Julian(.DirectorDate) < CDate2Julian(New Date(2017, 4, 6)) Or CDate2Julian(.DirectorDate) > CDate2Julian(CDate("2018-04-05")) Then
                                         .DirectorDate = DateNotDefined()
                                     ElseIf IsDate(strHold) Then
                                         .DirectorDate = CDate(strHold)
@@ -734,7 +740,7 @@ Partial Class frmCSVEmployeeImport
                                         End If
                                     Else
                                         If .CurTaxPeriodWM = 0 Then
-                                            dtmHoldPayDate = CDate("06/04/2017")
+                                            dtmHoldPayDate = New Date(2017, 4, 6)
                                             ' blnP45GPChecked marks the date as derived, so column
                                             ' 49 may recompute it with this row's pay frequency.
                                             blnP45GPChecked = True
@@ -847,7 +853,7 @@ Partial Class frmCSVEmployeeImport
                                                         End If
                                                     End If
                                                 End If
-                                                gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1))
+                                                If objPreviousEmployments.Count > 0 Then gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1))
                                             Else
                                                 blnFullP45Data = True
                                             End If
@@ -887,7 +893,7 @@ Partial Class frmCSVEmployeeImport
                                                         End If
                                                     End If
                                                 End If
-                                                gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1))
+                                                If objPreviousEmployments.Count > 0 Then gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments.Item(1))
                                             Else
                                                 blnFullP45Data = True
                                             End If
@@ -1269,6 +1275,7 @@ Partial Class frmCSVEmployeeImport
                                     ' blank, blnNewTaxCodeIsNull is set, which makes column 58
                                     ' skip the effective date. Codes over 8 characters are cut to
                                     ' 8.
+                                    blnNewTaxCodeIsNull = False
                                     If .NewTaxCode.Length > 0 And strHold.Length = 0 Then
                                         blnNewTaxCodeIsNull = True
                                     Else
@@ -1984,6 +1991,7 @@ Partial Class frmCSVEmployeeImport
                             ' given and columns 34 or 35 found no existing record to update
                             ' (blnFullP45Data). The values held from columns 78 to 86 fill it.
                             If dblP45GP > 0 And blnFullP45Data Then
+                                objPreviousEmployment = New clsPreviousEmployment
                                 With objPreviousEmployment
                                     .FKEmployee = objEmpComps(1).PKEmployee
                                     .P45Tax = dblP45Tax
