@@ -545,17 +545,16 @@ PROC_ERR:
         For intCount = 1 To vcolLUPayFrequencys.Count
             objLUPayFrequency = vcolLUPayFrequencys.Item(intCount)
             ' Each record is tested for a case-insensitive exact match and then for the same first
-            ' letter before the loop moves on. The earliest record sharing the initial letter
-            ' therefore wins, even if a later record matches exactly. The input is not trimmed, so
-            ' a leading space defeats both tests.
+            ' letter. An exact match anywhere wins; otherwise the earliest record sharing the
+            ' initial letter is used. The input is not trimmed, so a leading space defeats both
+            ' tests.
             If UCase(objLUPayFrequency.PayFrequency) = UCase(strText) Then
                 rlngPKLUPayFrequency = objLUPayFrequency.PKLUPayFrequency
                 IdentifyLUPayFrequencyRecord = True
                 Exit For
-            ElseIf Left(UCase(objLUPayFrequency.PayFrequency), 1) = Left(UCase(strText), 1) Then
+            ElseIf rlngPKLUPayFrequency = -1 AndAlso Left(UCase(objLUPayFrequency.PayFrequency), 1) = Left(UCase(strText), 1) Then
                 rlngPKLUPayFrequency = objLUPayFrequency.PKLUPayFrequency
                 IdentifyLUPayFrequencyRecord = True
-                Exit For
             End If
             objLUPayFrequency = Nothing
         Next intCount
@@ -2126,8 +2125,7 @@ PROC_ERR:
     ''' <summary>
     ''' Finds an employee by staff number even when the import and the stored value carry different
     ''' numbers of leading zeros. Returns True only for a current employee. A leaver still gets
-    ''' rlngFKEmployee set, but the result is False and rblnLeaver is True. rblnLeaver must come in
-    ''' as False, because it is read after every pass, even when nothing has matched.
+    ''' rlngFKEmployee set, but the result is False and rblnLeaver is True.
     ''' </summary>
     Public Function IdentifyEmployeeRecordByStaffNo(ByVal vstrStaffNO As String, _
                                                         ByVal vcolEmployeesForCompanys As VELRERIX.clsEmployeesForCompanys, _
@@ -2148,6 +2146,7 @@ PROC_ERR:
         On Error GoTo PROC_ERR
 
         IdentifyEmployeeRecordByStaffNo = False
+        rblnLeaver = False
         rlngFKEmployee = -1
         strCurrentStaffNo = Trim(vstrStaffNO)
         strLeaverStaffNo = Trim(vstrStaffNO)
