@@ -206,7 +206,7 @@ ErrLabel:
 				
 			End With
 			obj_LUBanks = New clsLUBanks
-			rblnok = gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_LUBanks)
+			rblnok = rblnok And gobjVELRERIX.TorteTecSelectEntityLatest("LuBank", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, obj_LUBanks)
 			
 			' The list is passed by value, so it is cleared and refilled in place, letting the
 			' caller's list see the new bank.
@@ -219,7 +219,8 @@ ErrLabel:
 			rlngReturnFK = lngLUBankId
 		End If
 		
-		ReturnBankCodeforVP = True
+		' True when the bank already existed; a failed insert or select leaves the result False.
+		ReturnBankCodeforVP = rblnok Or lngLUBankId <> -1
 		
 		Exit Function 
 ErrLabel: 
@@ -2102,6 +2103,7 @@ ErrLabel:
 							Loop
 						End If
 					End If
+					If rstTempEmp.State = ADODB.ObjectStateEnum.adStateOpen Then rstTempEmp.Close()
 					
 					objFrmCompanyUpdate = New frmCompanyUpdate
 					With objFrmCompanyUpdate
@@ -2112,11 +2114,14 @@ ErrLabel:
 				Loop
 			End If
 		End If
+		If rstCompany.State = ADODB.ObjectStateEnum.adStateOpen Then rstCompany.Close()
 		rstCompany = Nothing
 		
 		Exit Function
 		
 ErrLabel: 
+		If rstCompany IsNot Nothing AndAlso rstCompany.State = ADODB.ObjectStateEnum.adStateOpen Then rstCompany.Close()
+		If rstTempEmp IsNot Nothing AndAlso rstTempEmp.State = ADODB.ObjectStateEnum.adStateOpen Then rstTempEmp.Close()
 		If UCase(Err.Source) = "NORSAVEL" Then
 			' Errors from this routine are reported under the name CheckSimplicityTables.
 			Err.Source = "modvizualPayroll.CheckSimplicityTables"
