@@ -170,6 +170,66 @@ CleanUpAndExit:
             vintPayPeriod = 1
         End If
 
+        'convert the pay period between week based and month based frequencies
+        If (lstrPayFrequency = UCase$("Weekly") _
+        Or lstrPayFrequency = UCase$("2-weekly") _
+        Or lstrPayFrequency = UCase$("4-weekly")) _
+        And (vstrPayFrequency = UCase$("Monthly") _
+        Or vstrPayFrequency = UCase$("Quarterly") _
+        Or vstrPayFrequency = UCase$("Half-Yearly") _
+        Or vstrPayFrequency = UCase$("Annual")) Then
+
+            'find the corresponding month
+            ReturnMonthFromWeekNo(vintPayPeriod, MonthNo)
+
+            'set the pay period to be this month
+            vintPayPeriod = MonthNo
+
+        ElseIf (lstrPayFrequency = UCase$("Monthly") _
+        Or lstrPayFrequency = UCase$("Quarterly") _
+        Or lstrPayFrequency = UCase$("Half-Yearly") _
+        Or lstrPayFrequency = UCase$("Annual")) _
+        And (vstrPayFrequency = UCase$("Weekly") _
+        Or vstrPayFrequency = UCase$("2-weekly") _
+        Or vstrPayFrequency = UCase$("4-weekly")) Then
+
+
+            Select Case vintPayPeriod
+                Case 0
+                    vintPayPeriod = 0
+                Case 1, 2, 3, 4
+                    vintPayPeriod = 2
+                Case 5, 6, 7, 8
+                    vintPayPeriod = 3
+                Case 9, 10, 11, 12, 13
+                    vintPayPeriod = 4
+                Case 14, 15, 16, 17
+                    vintPayPeriod = 5
+                Case 18, 19, 20, 21
+                    vintPayPeriod = 6
+                Case 22, 23, 24, 25, 26
+                    vintPayPeriod = 7
+                Case 27, 28, 29, 30
+                    vintPayPeriod = 8
+                Case 31, 32, 33, 34, 35
+                    vintPayPeriod = 9
+                Case 36, 37, 38, 39
+                    vintPayPeriod = 10
+                Case 40, 41, 42, 43
+                    vintPayPeriod = 11
+                Case 44, 45, 46, 47
+                    vintPayPeriod = 12
+                Case 48, 49, 50, 51, 52
+                    vintPayPeriod = 12
+            End Select
+
+        End If
+
+        'If this is missing then set to 1
+        If vintPayPeriod = 0 Then
+            vintPayPeriod = 1
+        End If
+
         ' Case Else also catches Monthly and any other frequency, including the empty string left
         ' when the lookup fails, so those all use the company months.
         Select Case UCase$(lstrPayFrequency)
@@ -248,66 +308,6 @@ CleanUpAndExit:
                     Next
                 End If
         End Select
-
-        'convert the pay period between week based and month based frequencies
-        If (lstrPayFrequency = UCase$("Weekly") _
-        Or lstrPayFrequency = UCase$("2-weekly") _
-        Or lstrPayFrequency = UCase$("4-weekly")) _
-        And (vstrPayFrequency = UCase$("Monthly") _
-        Or vstrPayFrequency = UCase$("Quarterly") _
-        Or vstrPayFrequency = UCase$("Half-Yearly") _
-        Or vstrPayFrequency = UCase$("Annual")) Then
-
-            'find the corresponding month
-            ReturnMonthFromWeekNo(vintPayPeriod, MonthNo)
-
-            'set the pay period to be this month
-            vintPayPeriod = MonthNo
-
-        ElseIf (lstrPayFrequency = UCase$("Monthly") _
-        Or lstrPayFrequency = UCase$("Quarterly") _
-        Or lstrPayFrequency = UCase$("Half-Yearly") _
-        Or lstrPayFrequency = UCase$("Annual")) _
-        And (vstrPayFrequency = UCase$("Weekly") _
-        Or vstrPayFrequency = UCase$("2-weekly") _
-        Or vstrPayFrequency = UCase$("4-weekly")) Then
-
-
-            Select Case vintPayPeriod
-                Case 0
-                    vintPayPeriod = 0
-                Case 1, 2, 3, 4
-                    vintPayPeriod = 2
-                Case 5, 6, 7, 8
-                    vintPayPeriod = 3
-                Case 9, 10, 11, 12, 13
-                    vintPayPeriod = 4
-                Case 14, 15, 16, 17
-                    vintPayPeriod = 5
-                Case 18, 19, 20, 21
-                    vintPayPeriod = 6
-                Case 22, 23, 24, 25, 26
-                    vintPayPeriod = 7
-                Case 27, 28, 29, 30
-                    vintPayPeriod = 8
-                Case 31, 32, 33, 34, 35
-                    vintPayPeriod = 9
-                Case 36, 37, 38, 39
-                    vintPayPeriod = 10
-                Case 40, 41, 42, 43
-                    vintPayPeriod = 11
-                Case 44, 45, 46, 47
-                    vintPayPeriod = 12
-                Case 48, 49, 50, 51, 52
-                    vintPayPeriod = 12
-            End Select
-
-        End If
-
-        'If this is missing then set to 1
-        If vintPayPeriod = 0 Then
-            vintPayPeriod = 1
-        End If
 
         ' If no period matched, or the company periods could not be read, the default Date value
         ' is returned rather than an error.
