@@ -127,4 +127,17 @@ Public Class StartAndScreenTests
         frmRates.Hide()
     End Sub
 
+    <Fact>
+    Public Sub CompanyUpdate_EndsALeapYearFebruaryPeriodOnThe29th()
+        ' Tax month 11 of 2019/20, as the import builds a new company's month periods.
+        Dim dtmStart, dtmEnd, dtmPayDate As Date
+        Using frmUpdate As New frmCompanyUpdate
+            Assert.True(frmUpdate.CalcDatesForMonth(2019, 11, dtmStart, dtmEnd, dtmPayDate))
+        End Using
+
+        Assert.Equal(New Date(2020, 2, 1), dtmStart)
+        Assert.Equal(New Date(2020, 2, 29), dtmEnd)
+        Assert.Equal(New Date(2020, 2, 29), dtmPayDate)
+    End Sub
+
 End Class
