@@ -585,9 +585,8 @@ ErrLabel:
                     If objUserCompany.FKUser = lngSVRUserPK And _
                        objUserCompany.FKCompany = vlngPKCompany Then
 
-                        ' This returns the result of the UserCompany select, not the True set at
-                        ' ExitLabel.
-                        Return blnOK 'its already there no need to go on
+                        ' This user already has a row, so move on to any later users named SVR.
+                        GoTo NextSVRUser
 
                     End If
 
@@ -608,10 +607,13 @@ ErrLabel:
 
                 End With
 
-                Call modTarget.InsertUserCompanyRecord(objUserCompany)
+                If Not modTarget.InsertUserCompanyRecord(objUserCompany) Then
+                    Exit Function
+                End If
 
             End If
 
+NextSVRUser:
         Next objUser
 
         '-----------------------------------------------------------------
