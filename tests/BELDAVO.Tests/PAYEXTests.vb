@@ -55,6 +55,38 @@ Public Class PAYEXTests
     End Sub
 
     <Fact>
+    Public Sub Week1Basis_ScottishAndBRCodes()
+        ' Month 1 basis, £2,500, PayWks left at 0. S1150L: each of the three Scottish passes works
+        ' one month, 2,500 - 959.09 = 1,540 x 20% = 308.00. BR: 2,500 x 20% = 500.00, all of it
+        ' in the basic rate band.
+        Dim objPAYE = NewPayee(2017, "M", "S1150L", 2500D, "A", "E")
+        objPAYE.TaxBasis = 1
+        objPAYE.Tax()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(308D, objPAYE.TaxTP)
+
+        objPAYE = NewPayee(2017, "M", "BR", 2500D, "A", "E")
+        objPAYE.TaxBasis = 1
+        objPAYE.Tax()
+        Assert.Equal(500D, objPAYE.TaxTP)
+        Assert.Equal(500D, objPAYE.TaxSplit(1))
+    End Sub
+
+    <Fact>
+    Public Sub Week53_SplitPeriod_ScottishCode()
+        ' Week 53, £600 for two weeks, £20,000 pay and £1,700 tax brought forward. The first week
+        ' is taxed cumulatively as week 52: 20,300 - 11,509.68 = 8,790 x 20% = 1,758.00, less
+        ' 1,700.00 paid = 58.00. The last week on a week-1 basis: 300 - 221.34 = 78 x 20% = 15.60.
+        ' Every Scottish pass splits the whole £600.
+        Dim objPAYE = NewPayee(2017, "W", "S1150L", 600D, "A", "E")
+        objPAYE.TaxWM = 53 : objPAYE.PayWks = 2 : objPAYE.BFPayTD = 20000D : objPAYE.BFTaxPaid = 1700D
+        objPAYE.Tax()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(73.6D, objPAYE.TaxTP)
+        Assert.Equal(20600D, objPAYE.CFPayTD)
+    End Sub
+
+    <Fact>
     Public Sub ContractedOutNI_2013_Rebates()
         ' Monthly £3,000, letter D (contracted out, salary related), 2013/14.
         ' Employee (3,000 - 646) x 10.6% = 249.52, less rebate (646 - 473) x 1.4% = 2.42.
