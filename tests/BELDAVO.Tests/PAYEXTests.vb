@@ -41,6 +41,17 @@ Public Class PAYEXTests
     End Sub
 
     <Fact>
+    Public Sub Pension_MonthlyPayForAQuarterUnderTheQuarterlyThreshold()
+        ' £1,000 paid monthly for a quarter (PensWks 3) is below the quarterly lower threshold of
+        ' £1,469, so there are no qualifying earnings and no contribution.
+        Dim objPAYE = NewPayee(2017, "M", "1150L", 1000D, "A", "E")
+        objPAYE.PensWks = 3 : objPAYE.PensPay3 = 1000D : objPAYE.EECalcAELowerAndUpper3 = True : objPAYE.Pens3EeCont = 5
+        objPAYE.Pension()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(0D, objPAYE.EePens3)
+    End Sub
+
+    <Fact>
     Public Sub WeeklyPAYE_2013_TableMethod()
         ' Week 1, 944L, £401. Tax: 401 - 181.72 free pay = 219 x 20% = 43.80.
         ' NI A from the weekly table (the middle of the £1 step, £401.50): employee (401.50 - 149)
