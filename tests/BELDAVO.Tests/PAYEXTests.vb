@@ -52,6 +52,21 @@ Public Class PAYEXTests
     End Sub
 
     <Fact>
+    Public Sub NetToGross_ReliefAtSourceComesBack()
+        ' Operation 1, relief at source pension 3 under the AE thresholds and a main pension on
+        ' pay less basic rate tax: the passes after the pensions are reworked count towards the
+        ' 100-pass limit, so the call returns.
+        Dim objPAYE = NewPayee(2017, "M", "1150L", 0D, "A", "E")
+        objPAYE.NetPayArrangementPens3 = PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationReliefAtSource
+        objPAYE.ERCalcAELowerAndUpper3 = True : objPAYE.Pens3EeCont = 3
+        objPAYE.Pens1Scheme = "B" : objPAYE.Pens1EeCont = 5 : objPAYE.EeGrossLessBasicRateTax1 = True
+        objPAYE.TargetNetPay = 2000D
+        Dim thdCalc As New Threading.Thread(Sub() objPAYE.NET2GROSS(False, "", 1)) With {.IsBackground = True}
+        thdCalc.Start()
+        Assert.True(thdCalc.Join(60000), "NET2GROSS did not return")
+    End Sub
+
+    <Fact>
     Public Sub WeeklyPAYE_2013_TableMethod()
         ' Week 1, 944L, £401. Tax: 401 - 181.72 free pay = 219 x 20% = 43.80.
         ' NI A from the weekly table (the middle of the £1 step, £401.50): employee (401.50 - 149)
