@@ -108,9 +108,11 @@ Partial Module modSource
 						strTempStaff = Trim(strTempStaff)
 					Else
 						' Pad with zeros to the width of the wanted number and keep the rightmost
-						' characters, so a row holding 42 matches employee number 0042 ("000042"
-						' cut to "0042").
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						' characters, unless that would drop non-zero digits, so a row holding 42
+						' matches employee number 0042 ("000042" cut to "0042").
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 					End If
 					
 					' In the numeric case an empty employee number gives width 0, so every row's
@@ -242,6 +244,7 @@ Partial Module modSource
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -252,6 +255,7 @@ PopulateSourceEmployeePensions_EXIT:
 		
 PopulateSourceEmployeePensions_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			' Errors are raised to the caller rather than returned as False. The source is
 			' replaced with this function's name only when it still holds the application title,
@@ -354,7 +358,9 @@ PopulateSourceEmployeePensions_ERROR:
 						
 						strTempStaff = Trim(strTempStaff)
 					Else
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 					End If
 					
 					If strTempStaff = Trim(vstrEmployeeNumber) Then
@@ -443,6 +449,7 @@ PopulateSourceEmployeePensions_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -453,6 +460,7 @@ PopulateSourceEmployeeAdditionDeductions_EXIT:
 		
 PopulateSourceEmployeeAdditionDeductions_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeAdditionDeductions"
@@ -555,7 +563,9 @@ PopulateSourceEmployeeAdditionDeductions_ERROR:
 						' Both sides are padded to the caller's width here because the number
 						' passed in may be shorter than the stored one. With width 6, 42 and
 						' 000042 both become 000042.
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 						' vstrEmployeeNumber is ByVal, so the caller's value is unchanged. Padding
 						' an already padded value to the same width leaves it as it is, so
 						' repeating this for each row gives the same result.
@@ -665,6 +675,7 @@ PopulateSourceEmployeeAdditionDeductions_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -675,6 +686,7 @@ PopulateSourceEmployeeBFs_EXIT:
 		
 PopulateSourceEmployeeBFs_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeBFs"
@@ -773,7 +785,9 @@ PopulateSourceEmployeeBFs_ERROR:
 						
 						strTempStaff = Trim(strTempStaff)
 					Else
-						strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						If lngStaffNoDigits = 0 OrElse Len(strTempStaff) <= lngStaffNoDigits OrElse VB.Replace(Left(strTempStaff, Len(strTempStaff) - lngStaffNoDigits), "0", "") = "" Then
+							strTempStaff = VB.Right(New String("0", lngStaffNoDigits) & Trim(strTempStaff), lngStaffNoDigits)
+						End If
 						' Same padding as the staff number, to the width passed in, for the
 						' reasons given in PopulateSourceEmployeeBFs.
 						vstrEmployeeNumber = VB.Right(New String("0", lngStaffNoDigits) & Trim(vstrEmployeeNumber), lngStaffNoDigits)
@@ -883,6 +897,7 @@ PopulateSourceEmployeeBFs_ERROR:
 			End With
 			
 		End With
+		ptsSource.Close()
 		
 		blnOK = True
 		
@@ -893,6 +908,7 @@ PopulateSourceEmployeeBFNIs_EXIT:
 		
 PopulateSourceEmployeeBFNIs_ERROR: 
 		
+		If Not ptsSource Is Nothing Then ptsSource.Close()
 		With Err
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.PopulateSourceEmployeeBFNIs"

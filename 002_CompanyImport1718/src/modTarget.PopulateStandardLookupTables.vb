@@ -281,6 +281,7 @@ ErrorHandler:
         End With
 
         intPredefinedNICode = 0
+        PopulateLookupTableNICode = True
 
         robjLUNICode = New clsLUNICode
 
@@ -292,7 +293,9 @@ ErrorHandler:
                 .SortOrder = intPredefinedNICode
                 .Modifiable = False
                 .NICode = colNICode(intNo)
-                PopulateLookupTableNICode = gobjVELRERIX.TorteTecInsertEntity("LUNICode", robjLUNICode)
+                If Not gobjVELRERIX.TorteTecInsertEntity("LUNICode", robjLUNICode) Then
+                    PopulateLookupTableNICode = False
+                End If
             Next intNo
         End With
 
@@ -356,7 +359,7 @@ ErrorHandler:
                 .Title = colTitle(intNo)
                 ' Gender is derived from .Title, so the title must be assigned first.
                 .Gender = ReturnGenderFromTitle(.Title)
-                PopulateLookupTableTitle = gobjVELRERIX.TorteTecInsertEntity("LUTitle", robjLUTitle)
+                PopulateLookupTableTitle = gobjVELRERIX.TorteTecInsertEntity("LUTitle", robjLUTitle) And (intNo = 1 Or PopulateLookupTableTitle)
             Next intNo
         End With
 
@@ -417,7 +420,7 @@ ErrorHandler:
                 .SortOrder = lngPKLUTaxYear
                 .Modifiable = False
                 .TaxYear = gobjGlobalData.TaxYears(intTaxYear)
-                PopulateLookupTableTaxYear = gobjVELRERIX.TorteTecInsertEntity("LUTaxYear", robjLUTaxYear)
+                PopulateLookupTableTaxYear = gobjVELRERIX.TorteTecInsertEntity("LUTaxYear", robjLUTaxYear) And (intTaxYear = 1 Or PopulateLookupTableTaxYear)
                 ' Select latest tax year record default.
                 If (intTaxYear = 1) Then
                     ' NEW 11/11/2003
@@ -509,7 +512,7 @@ ErrorHandler:
                 ' AdditionalPension True.
                 .MainPension = (InStr(colFlags(intNo), "M") > 0)
                 .AdditionalPension = (InStr(colFlags(intNo), "A") > 0)
-                PopulateLookupTablePensionSchemeType = gobjVELRERIX.TorteTecInsertEntity("LUPensionSchemeType", robjLUPensionSchemeType)
+                PopulateLookupTablePensionSchemeType = gobjVELRERIX.TorteTecInsertEntity("LUPensionSchemeType", robjLUPensionSchemeType) And (intNo = 1 Or PopulateLookupTablePensionSchemeType)
             Next
         End With
 
@@ -544,6 +547,7 @@ ErrorHandler:
         Dim colAEOIssuingBody As Collection = New Collection
         Dim intNo As Integer
         Dim robjLUAEOIssuingBody As clsLUAEOIssuingBody
+        Dim blnInserted As Boolean
 
         ' NEW 2003
         ' Populate AEO Issuing Body Lookup Table
@@ -557,6 +561,7 @@ ErrorHandler:
         End With
 
         robjLUAEOIssuingBody = New clsLUAEOIssuingBody
+        PopulateLookupAEOIssuingBody = True
 
         ' One object serves every row, and only AEOIssuingBody changes between inserts.
         With robjLUAEOIssuingBody
@@ -565,13 +570,17 @@ ErrorHandler:
                 ' Update the AEO Issuing Body details.
                 .AEOIssuingBody = colAEOIssuingBody(intNo)
                 ' Insert the AEO Issuing Body record.
-                PopulateLookupAEOIssuingBody = gobjVELRERIX.TorteTecInsertEntity("LUAEOIssuingBody", robjLUAEOIssuingBody)
+                blnInserted = gobjVELRERIX.TorteTecInsertEntity("LUAEOIssuingBody", robjLUAEOIssuingBody)
+                If Not blnInserted Then PopulateLookupAEOIssuingBody = False
                 ' Select the AEO Issuing Body record just entered.
                 colAEOIssuingBodys = New clsLUAEOIssuingBodys
                 ' The key is taken from the latest record straight after each insert, so this
                 ' relies on that record being the one just added.
-                PopulateLookupAEOIssuingBody = gobjVELRERIX.TorteTecSelectEntityLatest("LUAEOIssuingBody", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, colAEOIssuingBodys)
+                If Not gobjVELRERIX.TorteTecSelectEntityLatest("LUAEOIssuingBody", clsQTACBL.TorteTecFieldSelectionEnum.qgfsAll, colAEOIssuingBodys) Then
+                    PopulateLookupAEOIssuingBody = False
+                End If
                 ' Update record of private key reference
+                If blnInserted Then
                 Select Case colAEOIssuingBody(intNo)
                     ' Matching is on the exact text, so "Court/Creditor" does not set the Court
                     ' key, and renaming an entry in the list above stops its key being returned.
@@ -583,6 +592,7 @@ ErrorHandler:
                         ' Main authority.
                         rlngPKAuthorityAEOIssuingBody = colAEOIssuingBodys.Item(1).PKLUAEOIssuingBody
                 End Select
+                End If
             Next
         End With
 
@@ -684,7 +694,7 @@ ErrorHandler:
                 .FKLUAEOIssuingBody = colAEOIssuingBodys(intNo)
                 .Description = colAEODescription(intNo)
                 .CFDeficit = colCFDeficit(intNo)
-                PopulateLookupAEO = gobjVELRERIX.TorteTecInsertEntity("LUAEO", robjLUAEO)
+                PopulateLookupAEO = gobjVELRERIX.TorteTecInsertEntity("LUAEO", robjLUAEO) And (intNo = 1 Or PopulateLookupAEO)
             Next intNo
         End With
 

@@ -28,6 +28,7 @@ Partial Public Class clsImportFromTempCompany
             .ChangeDescription = vstrChangeDescription
             .NewValue = vstrNewValue
         End With
+        AddAudit = True
 
 ExitSub:
 
@@ -423,11 +424,9 @@ ErrLabel:
 
                     'loop thru the UserCompany records
                     For Each objUserCompany In objUserCompanys.CollectionObj
-                        ' Leaving here returns False without inserting, because the result is set
-                        ' to True only after the loop.
+                        ' This user already has a row, so move on to any later users named SVR.
                         If objUserCompany.FKUser = lngPKUser And objUserCompany.FKCompany = vlngPKCompany Then
-                            'already exists, simply exit
-                            Exit Function
+                            GoTo NextSVRUser
                         End If
                     Next
 
@@ -445,13 +444,16 @@ ErrLabel:
                     End With
 
                     'Insert the new UserCompany object into the table
-                    InsertUserCompanyRecord(objUserCompany)
+                    If Not InsertUserCompanyRecord(objUserCompany) Then
+                        Exit Function
+                    End If
 
 
                 End If
 
             End With
 
+NextSVRUser:
         Next
         ' True is returned even when no user named SVR exists.
         AddUserCompanyForSVR = True
@@ -517,8 +519,8 @@ ErrLabel:
                 rdtmPeriodEnd = DateSerial(vlngTaxYear1, vntCalcStartMonth, 30)
             Case 2
                 rdtmPeriodStart = DateSerial(vlngCalcStartYear, 2, 1)
-                ' February always ends on the 28th, whether or not the year is a leap year.
-                rdtmPeriodEnd = DateSerial(vlngCalcStartYear, 2, 28)
+                ' February ends on the 28th, or on the 29th in a leap year.
+                rdtmPeriodEnd = DateSerial(vlngCalcStartYear, 2, DateTime.DaysInMonth(vlngCalcStartYear, 2))
             Case 1, 3
                 rdtmPeriodStart = DateSerial(vlngCalcStartYear, vntCalcStartMonth, 1)
                 rdtmPeriodEnd = DateSerial(vlngCalcStartYear, vntCalcStartMonth, 31)

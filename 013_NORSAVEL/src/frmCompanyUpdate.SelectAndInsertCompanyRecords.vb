@@ -320,7 +320,7 @@ ErrLabel:
 
     ''' <summary>
     ''' Makes sure each SVR user has a UserCompany record with full rights for vlngPKCompany.
-    ''' Returns True once all users are processed, and False when a matching record already existed.
+    ''' Returns True once all users are processed, and False when an insert fails.
     ''' </summary>
     Private Function AddUserCompanyForSVR(ByVal vlngPKCompany As Integer) As Boolean
         ' DESCRIPTION:
@@ -361,12 +361,9 @@ ErrLabel:
                 lblnOK = gobjVELRERIX.TorteTecSelectEntityByFK("UserCompany", "Company", vlngPKCompany, larrSVRUserCompanys, "")
                 ' Ensure no UserCompany object already exists for SVR user & the current company:
                 For Each lobjUsercompany In larrSVRUserCompanys.CollectionObj
-                    ' An existing record for this company ends the routine with the default False
-                    ' result, and any further SVR users in the list are not checked. False here
-                    ' means the record was already present, not that something failed.
+                    ' This user already has a row, so move on to any later users named SVR.
                     If lobjUsercompany.FKUser = lintPKUser And lobjUsercompany.FKCompany = vlngPKCompany Then
-                        ' Pre-existing user_company record for supervisor & current company detected. Abort this process & revert to calling routine.
-                        Exit Function
+                        GoTo NextSVRUser
                     End If
                 Next
                 ' If pre-existing SVR & company user_company record not detected, add SVR User-Company record:
@@ -382,8 +379,11 @@ ErrLabel:
                     .FKCompany = vlngPKCompany
                 End With
                 ' The new record grants the same full rights that SelectSourceUserRecord sets.
-                InsertUserCompanyRecord(lobjNewUserCompany)
+                If Not InsertUserCompanyRecord(lobjNewUserCompany) Then
+                    Exit Function
+                End If
             End If
+NextSVRUser:
         Next
 
         Return True
@@ -444,18 +444,18 @@ ErrLabel:
         If llngMonth > 12 Then llngMonth = llngMonth - 12
 
         ' January to March fall in the calendar year after vlngTaxYear1 and use llngYear. April to
-        ' December use vlngTaxYear1 itself. For tax year Y, tax month 11 gives 1 to 28 February of
-        ' Y + 1.
+        ' December use vlngTaxYear1 itself. For tax year Y, tax month 11 gives 1 February to
+        ' the last day of February of Y + 1.
         Select Case llngMonth
             Case 4, 6, 9, 11
                 ' Months of April, June, September & November:
                 rdtmPeriodStart = DateSerial(vlngTaxYear1, llngMonth, 1)
                 rdtmPeriodEnd = DateSerial(vlngTaxYear1, llngMonth, 30)
-            ' February always ends on the 28th here, whatever the year.
+            ' February ends on the 28th, or on the 29th in a leap year.
             Case 2
                 ' February. Pays go out on last possible pay date, so can be last date of month:
                 rdtmPeriodStart = DateSerial(llngYear, 2, 1)
-                rdtmPeriodEnd = DateSerial(llngYear, 2, 28)
+                rdtmPeriodEnd = DateSerial(llngYear, 2, Date.DaysInMonth(llngYear, 2))
             Case 1, 3    ' January & March:
                 rdtmPeriodStart = DateSerial(llngYear, llngMonth, 1)
                 rdtmPeriodEnd = DateSerial(llngYear, llngMonth, 31)

@@ -41,6 +41,32 @@ Public Class PAYEXTests
     End Sub
 
     <Fact>
+    Public Sub Pension_MonthlyPayForAQuarterUnderTheQuarterlyThreshold()
+        ' £1,000 paid monthly for a quarter (PensWks 3) is below the quarterly lower threshold of
+        ' £1,469, so there are no qualifying earnings and no contribution.
+        Dim objPAYE = NewPayee(2017, "M", "1150L", 1000D, "A", "E")
+        objPAYE.PensWks = 3 : objPAYE.PensPay3 = 1000D : objPAYE.EECalcAELowerAndUpper3 = True : objPAYE.Pens3EeCont = 5
+        objPAYE.Pension()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(0D, objPAYE.EePens3)
+    End Sub
+
+    <Fact>
+    Public Sub NetToGross_ReliefAtSourceComesBack()
+        ' Operation 1, relief at source pension 3 under the AE thresholds and a main pension on
+        ' pay less basic rate tax: the passes after the pensions are reworked count towards the
+        ' 100-pass limit, so the call returns.
+        Dim objPAYE = NewPayee(2017, "M", "1150L", 0D, "A", "E")
+        objPAYE.NetPayArrangementPens3 = PAYEX.qgPensionCalculationOperation.qgPensionCalculationOperationReliefAtSource
+        objPAYE.ERCalcAELowerAndUpper3 = True : objPAYE.Pens3EeCont = 3
+        objPAYE.Pens1Scheme = "B" : objPAYE.Pens1EeCont = 5 : objPAYE.EeGrossLessBasicRateTax1 = True
+        objPAYE.TargetNetPay = 2000D
+        Dim thdCalc As New Threading.Thread(Sub() objPAYE.NET2GROSS(False, "", 1)) With {.IsBackground = True}
+        thdCalc.Start()
+        Assert.True(thdCalc.Join(60000), "NET2GROSS did not return")
+    End Sub
+
+    <Fact>
     Public Sub WeeklyPAYE_2013_TableMethod()
         ' Week 1, 944L, £401. Tax: 401 - 181.72 free pay = 219 x 20% = 43.80.
         ' NI A from the weekly table (the middle of the £1 step, £401.50): employee (401.50 - 149)
@@ -52,6 +78,38 @@ Public Class PAYEXTests
         Assert.Equal(30.3D, objPAYE.NIEE)
         Assert.Equal(34.98D, objPAYE.NIER)
         Assert.Equal(401D - 43.8D - 30.3D, objPAYE.NetPay)
+    End Sub
+
+    <Fact>
+    Public Sub Week1Basis_ScottishAndBRCodes()
+        ' Month 1 basis, £2,500, PayWks left at 0. S1150L: each of the three Scottish passes works
+        ' one month, 2,500 - 959.09 = 1,540 x 20% = 308.00. BR: 2,500 x 20% = 500.00, all of it
+        ' in the basic rate band.
+        Dim objPAYE = NewPayee(2017, "M", "S1150L", 2500D, "A", "E")
+        objPAYE.TaxBasis = 1
+        objPAYE.Tax()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(308D, objPAYE.TaxTP)
+
+        objPAYE = NewPayee(2017, "M", "BR", 2500D, "A", "E")
+        objPAYE.TaxBasis = 1
+        objPAYE.Tax()
+        Assert.Equal(500D, objPAYE.TaxTP)
+        Assert.Equal(500D, objPAYE.TaxSplit(1))
+    End Sub
+
+    <Fact>
+    Public Sub Week53_SplitPeriod_ScottishCode()
+        ' Week 53, £600 for two weeks, £20,000 pay and £1,700 tax brought forward. The first week
+        ' is taxed cumulatively as week 52: 20,300 - 11,509.68 = 8,790 x 20% = 1,758.00, less
+        ' 1,700.00 paid = 58.00. The last week on a week-1 basis: 300 - 221.34 = 78 x 20% = 15.60.
+        ' Every Scottish pass splits the whole £600.
+        Dim objPAYE = NewPayee(2017, "W", "S1150L", 600D, "A", "E")
+        objPAYE.TaxWM = 53 : objPAYE.PayWks = 2 : objPAYE.BFPayTD = 20000D : objPAYE.BFTaxPaid = 1700D
+        objPAYE.Tax()
+        Assert.Equal(0, objPAYE.PAYErr)
+        Assert.Equal(73.6D, objPAYE.TaxTP)
+        Assert.Equal(20600D, objPAYE.CFPayTD)
     End Sub
 
     <Fact>

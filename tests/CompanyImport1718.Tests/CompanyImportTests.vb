@@ -173,4 +173,82 @@ Public Class CompanyImportTests
         Assert.Equal(0.0, dblTax)
     End Sub
 
+    <Fact>
+    Public Sub NINumber_TakesOnlyDigitsAfterThePrefix()
+        Assert.True(IsValidNINumber("AB123456C"))
+        Assert.False(IsValidNINumber("AB12+456C"))
+    End Sub
+
+    <Fact>
+    Public Sub MonthDates_FebruaryEndsOnItsLastDayInALeapYear()
+        ' Tax month 11 of 2019-20 is February 2020.
+        Dim dtmStart, dtmEnd, dtmPayDate As Date
+
+        Assert.True(CalcDatesForMonth(2019, 11, dtmStart, dtmEnd, dtmPayDate))
+
+        Assert.Equal(#2/29/2020#, dtmEnd)
+        Assert.Equal(#2/29/2020#, dtmPayDate)
+    End Sub
+
+    <Fact>
+    Public Sub CompanyCsv_PostponementOutsideTheOfferedChoicesTakesTheDefault()
+        ' The company screen offers 2 to 12 two-weekly (even), 4, 8 or 12 four-weekly and 1 to 3 months.
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "Company.csv", COMPANY_HEADINGS,
+                 CompanyLine("1", "ACME Ltd", "45", "14", "46", "14", "47", "10", "52", "12", "53", "8", "54", "3"))
+        Dim objCompany As clsSourceCompany = Nothing
+
+        Assert.True(PopulateSourceCompanyClass(strSource, "ACME", objCompany))
+
+        Assert.Equal({2L, 4L, 1L}, {objCompany.TwoWeeklyPostponement, objCompany.FourWeeklyPostponement, objCompany.MonthlyPostponement})
+        Assert.Equal({12L, 8L, 3L}, {objCompany.TwoWeeklyPostponementNewEmp, objCompany.FourWeeklyPostponementNewEmp, objCompany.MonthlyPostponementNewEmp})
+    End Sub
+
+    <Fact>
+    Public Sub CsvReaders_ReleaseTheirFiles()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        Dim strFiles() As String = {"Company.csv", "AdditionDeduction.csv", "Pension.csv", "EmployeeAEO.csv", "EmployeePension.csv", "EmployeeAdditionDeduction.csv", "EmployeeBF.csv", "EmployeeBFNI.csv"}
+        For Each strFile As String In strFiles
+            WriteCsv(strSource, "ACME", strFile, "Heading")
+        Next
+
+        PopulateSourceCompanyClass(strSource, "ACME", Nothing)
+        PopulateSourceAdditionDeductions(strSource, "ACME", Nothing)
+        PopulateSourcePensions(strSource, "ACME", Nothing)
+        PopulateSourceEmployeeAEOs(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeePensions(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeeAdditionDeductions(strSource, "ACME", "1", Nothing, False)
+        PopulateSourceEmployeeBFs(strSource, "ACME", "1", Nothing, False, 1)
+        PopulateSourceEmployeeBFNIs(strSource, "ACME", "1", Nothing, False, 1)
+
+        ' A reader still open makes an exclusive open fail with a sharing violation.
+        For Each strFile As String In strFiles
+            File.Open(Path.Combine(strSource.TrimEnd("\"c), "ACME", strFile), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeAEOCsv_ALongerStaffNumberIsAnotherEmployee()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "EmployeeAEO.csv", "StaffNo,AEOType", "1123,DEO", "0123,CTO")
+        Dim colOrders As clsSourceEmpAEOs = Nothing
+
+        Assert.True(PopulateSourceEmployeeAEOs(strSource, "ACME", "123", colOrders, False))
+
+        Assert.Equal(1, colOrders.Count)
+        Assert.Equal("CTO", colOrders.Item(1).AEOType)
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeAdditionDeductionCsv_ALongerStaffNumberIsAnotherEmployee()
+        Dim strSource As String = MakeSourceFolder("ACME")
+        WriteCsv(strSource, "ACME", "EmployeeAdditionDeduction.csv", "StaffNo,FKAdditionDeduction", "1123,7", "0123,5")
+        Dim colAddDeds As clsSourceEmpAddDeds = Nothing
+
+        Assert.True(PopulateSourceEmployeeAdditionDeductions(strSource, "ACME", "123", colAddDeds, False))
+
+        Assert.Equal(1, colAddDeds.Count)
+        Assert.Equal("5", colAddDeds.Item(1).FKAdditionDeduction)
+    End Sub
+
 End Class

@@ -36,6 +36,20 @@ Public Class BusinessLogicTests
   End Sub
 
   <Fact>
+  Public Sub RefusesAnNINumberWithASignAmongItsDigits()
+    Assert.True(modFunctions.IsValidNINumber("AB123456C"))
+    Assert.False(modFunctions.IsValidNINumber("AB12+456C"))
+  End Sub
+
+  <Fact>
+  Public Sub ChecksALeavingDateAgainstTheTaxYearItIsGiven()
+    Dim strMsg As String = ""
+
+    Assert.True(modFunctions.ValidateLeavingDate(#8/15/2024#, strMsg, False, "2024"))
+    Assert.Equal("", strMsg)
+  End Sub
+
+  <Fact>
   Public Sub CopiesEveryStoredValueFromOneEntityToAnother()
     Dim objBL As New clsQTACBL
     Dim objSource As New clsCompany
@@ -61,6 +75,19 @@ Public Class BusinessLogicTests
     Dim objError = Assert.ThrowsAny(Of Exception)(Sub() objBL.TorteTecSelectEntity("Company", 1, colCompanys))
     Assert.IsNotType(Of NullReferenceException)(objError)
     Assert.Equal(0, colCompanys.Count)
+  End Sub
+
+  <Fact>
+  Public Sub AFebruaryMonthPeriodEndsOnTheLastDayOfALeapYearFebruary()
+    Dim objImport As New clsImportFromTempCompany
+    Dim dtmStart As Date
+    Dim dtmEnd As Date
+    Dim dtmPayDate As Date
+
+    Assert.True(objImport.CalcDatesForMonth(2019, 11, dtmStart, dtmEnd, dtmPayDate))
+    Assert.Equal(New Date(2020, 2, 1), dtmStart)
+    Assert.Equal(New Date(2020, 2, 29), dtmEnd)
+    Assert.Equal(New Date(2020, 2, 29), dtmPayDate)
   End Sub
 
 End Class
