@@ -2427,7 +2427,7 @@ Public Function GetMostPopularPayPeriodForPayFreq(vstrPayFrequency As String, By
                         ' characters and grows past two digits when needed.
                         If Mid(strCurrValue, 1, 2) = Right("00" & CStr(lobjEmployeeForCompany.LastPayWM), 2) Then
                             'If it does then increment its count by 1
-                            strCurrValue = Left(strCurrValue, 2) & Right("00" & CStr(CInt(Mid(strCurrValue, 3)) + 1), Max(2, Len(CStr(CInt(Mid(strCurrValue, 3)) + 1))))
+                            strCurrValue = Left(strCurrValue, 2) & Format(CInt(Mid(strCurrValue, 3)) + 1, "00")
                             lclsGenericString = lcolGenericStrings(j)
                             lclsGenericString.GenericString = strCurrValue
                             lblnNewOK = True
