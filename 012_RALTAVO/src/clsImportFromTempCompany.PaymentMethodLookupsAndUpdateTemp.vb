@@ -346,6 +346,9 @@ ErrLabel:
 		Try
 			If vrecRecordset Is Nothing Then Exit Sub
 			If vrecRecordset.State = ADODB.ObjectStateEnum.adStateClosed Then Exit Sub
+			' Close fails while an edit is pending (a field write or Update failed), so the edit is
+			' cancelled first. EditMode itself fails when there is no current record.
+			If Not vrecRecordset.EOF AndAlso vrecRecordset.EditMode <> ADODB.EditModeEnum.adEditNone Then vrecRecordset.CancelUpdate()
 			vrecRecordset.Close()
 		Catch
 		End Try
