@@ -145,7 +145,7 @@ Partial Public Class clsImportFromTempCompany
                             "" & "," & rsTemp.Fields("strFBIUserID").Value & "," & _
                             rsTemp.Fields("strFBIPassword").Value & ","
 
-                    strClientNumber = rsTemp.Fields("strClientNumber").Value
+                    strClientNumber = rsTemp.Fields("strClientNumber").Value & ""
 
                     If objImportFromTempCompany.CSVCompanyImportSimplicity(strData, strEmployeeData, strErrorData, strStaffNos) = True Then
 
