@@ -120,7 +120,7 @@ PROC_ERR:
                 Resume Next
             End If
             If UCase(.Source) = UCase(My.Application.Info.Title) Then
-                .Source = "clsQTACBL."" & str_PROC_NAME"
+                .Source = "clsQTACBL.CopyRstToCollForPortalSetting"
             End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
