@@ -641,6 +641,7 @@ Error_Handler:
             rstSelect = New ADODB.Recordset
             rstSelect = mcnnTorteTec.Execute("SELECT @@Identity")
             rlngPKJustInserted = rstSelect(0).Value            'The PK of the just inserted record.
+            rstSelect.Close()
             rstSelect = Nothing
         End If
 
