@@ -130,9 +130,9 @@ ErrLabel:
 		'Destroy the command object
 		objCmd = Nothing
 
-		'Check to see that one row was deleted. If not, the execution was not
+		'Check to see that at least one row was deleted. If not, the execution was not
 		'successful
-		If (lngRecsAffected <> 1) Then
+		If (lngRecsAffected < 1) Then
 			blnSuccess = False
 		End If
 
@@ -250,7 +250,7 @@ ErrLabel:
 			blnStatus = True
 		End If
 		
-		strADOCommandAnd = strADOCommandAnd & ")"
+		If blnStatus Then strADOCommandAnd = strADOCommandAnd & ")"
 		
 		'Combines all the Update statments into one Sql statment to execute
 		strADOCommand_Open = strUpdateOpenTable & strADOCommandFrom & strADOCommandAnd
@@ -273,7 +273,7 @@ ErrLabel:
 		objADOCommand_Open.CommandText = strADOCommand_Paid
 		
 		'Execute the command against the database
-		blnSuccess = mobjTalmevikDA.TalmevikExecuteCommand(objADOCommand_Open, intRecordsAffected_Paid, "")
+		blnSuccess = mobjTalmevikDA.TalmevikExecuteCommand(objADOCommand_Open, intRecordsAffected_Paid, "") And blnSuccess
 		
 		'Destroy the command object
 		objADOCommand_Open = Nothing
@@ -385,6 +385,7 @@ ErrLabel:
 						rsCompanyIndex.Fields("lngCompanyIndex").Value = lngCount
 						rsCompanyIndex.Update()
 					End If
+					If rsCompanyIndex.State = ADODB.ObjectStateEnum.adStateOpen Then rsCompanyIndex.Close()
 					
 					.MoveNext()
 					' The counter advances for every listed company, so the sort order alone
@@ -398,6 +399,7 @@ ErrLabel:
 		
 		'Destroy the command object
 		objADOCommand = Nothing
+		If rsCompany.State = ADODB.ObjectStateEnum.adStateOpen Then rsCompany.Close()
 		rsCompany = Nothing
 		rsCompanyIndex = Nothing
 		objADOCommandTest = Nothing
@@ -760,9 +762,9 @@ ErrLabel:
 		'Destroy the command object
 		objCmd = Nothing
 
-		'Check to see that one row was deleted. If not, the execution was not
+		'Check to see that at least one row was deleted. If not, the execution was not
 		'successful
-		If (lngRecsAffected <> 1) Then
+		If (lngRecsAffected < 1) Then
 			blnSuccess = False
 		End If
 
