@@ -512,6 +512,7 @@ Public Function TorteTecSelectEntitiesLookup(ByVal vstrEntityType As String, ByV
   End Select
   End If
 
+  If rst.State <> ObjectStateEnum.adStateClosed Then rst.Close()
   rst = Nothing
 
     ' False here means either the recordset fetch or the copy routine reported failure. When the
@@ -521,6 +522,9 @@ Public Function TorteTecSelectEntitiesLookup(ByVal vstrEntityType As String, ByV
 ' Reached only through On Error. The Return above keeps the normal path from falling into this
 ' handler.
 ErrorHandler:
+  If Not rst Is Nothing Then
+    If rst.State <> ObjectStateEnum.adStateClosed Then rst.Close()
+  End If
   With Err
     ' Only errors whose Source equals this application's title are retagged with this method's
     ' name. Errors carrying another source, such as those raised by ADODB, keep it.
