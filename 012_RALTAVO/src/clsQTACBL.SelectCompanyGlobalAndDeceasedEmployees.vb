@@ -127,7 +127,7 @@ Partial Public Class clsQTACBL
 				' Q-PAY MODE.....
 				If vlngGroupByLevel = qgDisplayLevelsEnum.qgDisplayLevelNone Then
 					' These name columns come from the department, location and division joins
-					' that only the Q-Pay FROM clause adds. Because those are inner joins, an
+					' that the Q-Pay FROM clause adds. Because those are inner joins, an
 					' employee without a matching row in all three tables is not returned.
 					lstrSQL = lstrSQL & ",tblLocation.strLocationName, tblDivision.strDivisionName, tblDepartment.strDepartmentName"
 				End If
@@ -147,6 +147,11 @@ Partial Public Class clsQTACBL
 				" tblLUPayFrequency.lngPKLUPayFrequency = tblEmployee.lngFKLUPayFrequency) ON " & _
 				" tblLUPayrollStatus.lngPKLUPayrollStatus = tblEmployee.lngFKLUPayrollStatus) " & _
 				" INNER JOIN tblUserEmployee ON tblEmployee.lngPKEmployee = tblUserEmployee.lngFKEmployee"
+				If vlngGroupByLevel <> qgDisplayLevelsEnum.qgDisplayLevelNone Then
+					lstrSQL = lstrSQL & " LEFT JOIN tblDepartment ON tblEmployee.lngFKDepartment = tblDepartment.lngPKDepartment" & _
+						" LEFT JOIN tblLocation ON tblEmployee.lngFKLocation = tblLocation.lngPKLocation" & _
+						" LEFT JOIN tblDivision ON tblEmployee.lngFKDivision = tblDivision.lngPKDivision "
+				End If
 
 			End If
 
@@ -203,7 +208,7 @@ Partial Public Class clsQTACBL
 						' The suffix length comes from the trimmed value. For "son" this builds
 						' RIGHT(strSurname,3)='son'.
 						lstrLengthRight = Len(Trim(vstrSearchValue))
-						lstrSQLWhere = "RIGHT(" & lstrNewSearchField & "," & lstrLengthRight & ")='" & Replace(vstrSearchValue, "'", "''") & "'"
+						lstrSQLWhere = "RIGHT(" & lstrNewSearchField & "," & lstrLengthRight & ")='" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
 					Case Else
 				End Select
 			End If
@@ -464,13 +469,13 @@ ErrorTrap:
 			Else
 
 				' Q-HR MODE.....
-				lstrSQL = lstrSQL & " FROM tblEmployee "
+				lstrSQL = lstrSQL & " FROM tblEmployee, tblCompany, "
 				lintSearchMode = 0
 
 			End If
 
 			' Tables are joined through WHERE conditions over a comma-separated FROM list. The
-			' trailing comma left by the Q-Pay branch leads into the lookup tables added here.
+			' trailing comma left by either branch leads into the lookup tables added here.
 			' lintSearchMode supplies the same 1/0 flag as vblnQPayMode.
 			lstrSQL = lstrSQL & " tblLUPayFrequency, tblLUPayrollStatus WHERE tblEmployee.lngFKLUPayrollStatus = tblLUPayrollStatus.lngPKLUPayrollStatus AND" & _
 					" tblEmployee.lngFKLUPayFrequency =" & _
@@ -496,7 +501,7 @@ ErrorTrap:
 						lstrSQLWhere = lstrNewSearchField & " LIKE '%" & Replace(vstrSearchValue, "'", "''") & "%'"
 					Case TorteTecSearchComparison.qgSearchComparisonEndsWith
 						lstrLengthRight = Len(Trim(vstrSearchValue))
-						lstrSQLWhere = "RIGHT(" & lstrNewSearchField & "," & lstrLengthRight & ")='" & Replace(vstrSearchValue, "'", "''") & "'"
+						lstrSQLWhere = "RIGHT(" & lstrNewSearchField & "," & lstrLengthRight & ")='" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
 					Case Else
 				End Select
 			End If
@@ -668,9 +673,8 @@ ErrorTrap:
 					lobjCommand.Parameters.Append(lobjCommand.CreateParameter("lngFKCompany" & lcolCompanyParams.Count, ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, CInt(lstrCompanyID.Trim())))
 				End If
 			Next
-			' This assignment replaces the single-employee filter built above, so when a company
-			' list is given the vlngPKEmployee restriction is not applied.
-			lstrEmployee = " and tblEmployee.lngFKCompany IN  (" & String.Join(",", lcolCompanyParams.ToArray()) & ") "
+			' The company filter is added to any single-employee filter built above.
+			lstrEmployee = lstrEmployee & " and tblEmployee.lngFKCompany IN  (" & String.Join(",", lcolCompanyParams.ToArray()) & ") "
 		End If
 
 		With lobjCommand
