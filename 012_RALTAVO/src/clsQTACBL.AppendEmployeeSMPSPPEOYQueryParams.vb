@@ -222,9 +222,9 @@ ErrHandler:
 			.Parameters.Append(.CreateParameter("dblOSPPCompensation:", adDouble, adParamInput, , vobjEOYTotal.OSPPCompensation))
 			.Parameters.Append(.CreateParameter("lngFKRTILog:", adInteger, adParamInput, , vobjEOYTotal.FKRTILog))
 			If vobjEOYTotal.RTIError Is Nothing Then vobjEOYTotal.RTIError = ""
-			' Size 25 is much shorter than the 250 used for the CIS error text, so RTI error text
-			' is bound with a smaller limit.
-			.Parameters.Append(.CreateParameter("strRTIError:", adVarChar, adParamInput, 25, vobjEOYTotal.RTIError))
+			' The size follows the length of the RTI error text, with a minimum of 1, so the whole
+			' text is bound.
+			.Parameters.Append(.CreateParameter("strRTIError:", adVarChar, adParamInput, Math.Max(1, Len(vobjEOYTotal.RTIError)), vobjEOYTotal.RTIError))
 			.Parameters.Append(.CreateParameter("dblNICHoliday:", adDouble, adParamInput, , vobjEOYTotal.NICHoliday))
 			If vobjEOYTotal.Notes Is Nothing Then vobjEOYTotal.Notes = ""
 			.Parameters.Append(.CreateParameter("strNotes:", adVarChar, adParamInput, 250, vobjEOYTotal.Notes))
