@@ -165,6 +165,7 @@ ErrHandler:
             ' locations.
             .Parameters.Append(.CreateParameter("strGLCode:", adVarChar, adParamInput, 20, vobjGeneralLedger.GLCode))
             .Parameters.Append(.CreateParameter("blnModifiable:", adBoolean, adParamInput, 0, vobjGeneralLedger.Modifiable))
+            If vobjGeneralLedger.GLDescription Is Nothing Then vobjGeneralLedger.GLDescription = ""
             .Parameters.Append(.CreateParameter("strGLDescription:", adVarChar, adParamInput, 40, vobjGeneralLedger.GLDescription))
         End With
 
