@@ -159,7 +159,7 @@ PROC_ERR:
             objTempEmployeeForCompany.LastPayStatus = .Fields("lngLastPayStatus").Value
             objTempEmployeeForCompany.PayFrequencyDescription = "" & .Fields("strPayFrequency").Value
             objTempEmployeeForCompany.PayRollStatus = "" & .Fields("strPayrollStatus").Value
-            objTempEmployeeForCompany.StartPayWM = CLng("" & .Fields("lngStartPayWM").Value)
+            objTempEmployeeForCompany.StartPayWM = If(IsDBNull(.Fields("lngStartPayWM").Value), -1, CLng(.Fields("lngStartPayWM").Value))
             objTempEmployeeForCompany.Notes = .Fields("strNotes").Value
             objTempEmployeeForCompany.Subcontractor = .Fields("blnSubcontractor").Value
             objTempEmployeeForCompany.Locked = .Fields("blnLocked").Value
@@ -225,7 +225,6 @@ PROC_ERR:
     rcolEmployees = colTempEmployeesForCompany
     objTempEmployeeForCompany = Nothing
     colTempEmployeesForCompany = Nothing
-    CopyEmployeesForCompanyRstToColl = True
 
     Exit Function
 
@@ -287,7 +286,6 @@ PROC_ERR:
     rcolEmployees = colTempEmployeesForBatch
     objTempEmployeeForBatch = Nothing
     colTempEmployeesForBatch = Nothing
-    CopyEmployeesForBatchRstToColl = True
 
     Exit Function
 
