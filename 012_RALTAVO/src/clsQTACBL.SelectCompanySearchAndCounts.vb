@@ -452,8 +452,8 @@ PROC_ERR:
         " AND (tblEmployee.lngLastPayStatus " & strClosed & _
         " or tblEmployee.lngLastPayStatus = 0 )" & _
         " AND tblCompany.lngFKSection = " & vlngCurrentSection & _
-        " and tblCompanyMonth.dtmPayDate >=  '" & Format(vdtmStartDate, "MM/dd/yyyy") & _
-        "' and tblCompanyMonth.dtmPayDate <=   '" & Format(vdtmEndDate, "MM/dd/yyyy") & "'"
+        " and tblCompanyMonth.dtmPayDate >=  '" & Format(vdtmStartDate, "yyyyMMdd") & _
+        "' and tblCompanyMonth.dtmPayDate <=   '" & Format(vdtmEndDate, "yyyyMMdd") & "'"
 
         If vblnQPayMode Then
             strSQL = strSQL & " AND tblEmployee.blnQPayMode = 1"
