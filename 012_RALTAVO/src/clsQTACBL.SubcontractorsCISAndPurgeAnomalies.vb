@@ -370,7 +370,7 @@ ErrorTrap:
         If lblnOK Then
 
             With lrecADO
-                .MoveFirst()
+                If Not (.BOF And .EOF) Then .MoveFirst()
                 Do While Not .EOF
                     lintRecCount = lintRecCount + 1
                     .MoveNext()
@@ -413,7 +413,7 @@ ErrorTrap:
         With lcmdCommand
             .ActiveConnection = mcnnTorteTec
             .CommandType = CommandTypeEnum.adCmdText
-            lstrSQL = "SELECT    count(*) FROM tblCompany INNER JOIN tblEmployee ON tblCompany.lngPKCompany = tblEmployee.lngFKCompany INNER JOIN tblPay ON tblEmployee.lngPKEmployee = tblPay.lngFKEmployee INNER JOIN tblLUPayFrequency ON tblPay.lngFKLUPayFrequency = tblLUPayFrequency.lngPKLUPayFrequency where  (tblPay.lngTaxWM = 1 and strPayFrequency = 'Monthly') or (tblPay.lngTaxWM = 1 and strPayFrequency = 'Weekly') or (tblPay.lngTaxWM = 2 and strPayFrequency = '2-weekly') or (tblPay.lngTaxWM = 4 and strPayFrequency = '4-weekly') and  tblCompany.lngPKCompany = " & vlngPKCompany
+            lstrSQL = "SELECT    count(*) FROM tblCompany INNER JOIN tblEmployee ON tblCompany.lngPKCompany = tblEmployee.lngFKCompany INNER JOIN tblPay ON tblEmployee.lngPKEmployee = tblPay.lngFKEmployee INNER JOIN tblLUPayFrequency ON tblPay.lngFKLUPayFrequency = tblLUPayFrequency.lngPKLUPayFrequency where  ((tblPay.lngTaxWM = 1 and strPayFrequency = 'Monthly') or (tblPay.lngTaxWM = 1 and strPayFrequency = 'Weekly') or (tblPay.lngTaxWM = 2 and strPayFrequency = '2-weekly') or (tblPay.lngTaxWM = 4 and strPayFrequency = '4-weekly')) and  tblCompany.lngPKCompany = " & vlngPKCompany
             .CommandText = lstrSQL
         End With
 
@@ -426,10 +426,7 @@ ErrorTrap:
 
             With lrecADO
                 .MoveFirst()
-                Do While Not .EOF
-                    lintRecCount = lintRecCount + 1
-                    .MoveNext()
-                Loop
+                lintRecCount = .Fields(0).Value
             End With
 
         Else
