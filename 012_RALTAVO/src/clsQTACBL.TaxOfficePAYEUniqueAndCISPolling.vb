@@ -52,6 +52,7 @@ Partial Public Class clsQTACBL
 			rlngRecordsReturned = lngRecordCount
 		Else
             lngRecordCount = 0
+            rlngRecordsReturned = lngRecordCount
 		End If
 
 		cmdQtac = Nothing
