@@ -630,7 +630,7 @@ ErrLabel:
 
                 Do While .EOF = False
                   If vblnClientCode Then
-                    strCompanyCodeName = lobjRecordset.Fields("strClientNumber").Value
+                    strCompanyCodeName = Convert.ToString(lobjRecordset.Fields("strClientNumber").Value)
                     ' When client codes are requested, the company name is used for any company
                     ' with an empty client number.
                     If Len(strCompanyCodeName) = 0 Then
