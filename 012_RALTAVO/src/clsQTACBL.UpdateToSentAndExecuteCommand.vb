@@ -296,7 +296,7 @@ ErrorTrap:
             .CommandType = ADODB.CommandTypeEnum.adCmdText
             ' The company filter is on tblEmployee.lngFKCompany, and only rows whose strP453Status
             ' is 'P' qualify.
-            .CommandText = "UPDATE tblEmployee " & _
+            .CommandText = "UPDATE tblPreviousEmployment " & _
                     "SET  tblPreviousEmployment.strP453Status = 'S' " & _
                     "FROM tblEmployee LEFT OUTER JOIN  tblPreviousEmployment ON tblEmployee.lngPKEmployee = tblPreviousEmployment.lngFKEmployee LEFT OUTER JOIN tblCompany ON tblEmployee.lngFKCompany = tblCompany.lngPKCompany " & _
                     " WHERE tblPreviousEmployment.strP453Status='P' AND tblEmployee.lngFKCompany in " & vstrSQLCompanies
