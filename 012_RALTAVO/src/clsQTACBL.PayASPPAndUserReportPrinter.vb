@@ -284,12 +284,16 @@ PROC_ERR:
             End If
         End With
 
+        If lrstPrinters.State <> ObjectStateEnum.adStateClosed Then lrstPrinters.Close()
         lrstPrinters = Nothing
 
 PROC_EXIT:
         Exit Function
 
 PROC_ERR:
+        If Not lrstPrinters Is Nothing Then
+            If lrstPrinters.State <> ObjectStateEnum.adStateClosed Then lrstPrinters.Close()
+        End If
         With Err
             If UCase(.Source) = UCase(My.Application.Info.Title) Then .Source = "clsQTACBL.TorteTecReturnPrinterPK"
             .Raise(Err.Number, .Source, Err.Description)
@@ -344,12 +348,16 @@ PROC_ERR:
             End If
         End With
 
+        If lrstPrinters.State <> ObjectStateEnum.adStateClosed Then lrstPrinters.Close()
         lrstPrinters = Nothing
 
 PROC_EXIT:
         Exit Function
 
 PROC_ERR:
+        If Not lrstPrinters Is Nothing Then
+            If lrstPrinters.State <> ObjectStateEnum.adStateClosed Then lrstPrinters.Close()
+        End If
         With Err
             If UCase(.Source) = UCase(My.Application.Info.Title) Then .Source = "clsQTACBL.TorteTecReturnUserReportPrinterPK"
             .Raise(Err.Number, .Source, Err.Description)
