@@ -93,7 +93,7 @@ PROC_ERR:
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				' Only errors raised within this application get this procedure name as their
 				' source. Errors from other components keep their own source.
-				.Source = "clsQTACBL.TorteTecValidateCompany"
+				.Source = "clsQTACBL.TorteTecValidateCompanyMonth"
 			End If
 			
 			'raise this error to the calling procedure
