@@ -502,7 +502,7 @@ HandleError:
 
         'raise an error to the client
         If UCase$(objError.Source) = UCase$(My.Application.Info.Title) Then
-            objError.Source = "clsQTACBL."" & str_PROC_NAME"
+            objError.Source = "clsQTACBL.CopyRstToCollForTempPayslipAdditions"
         End If
         ' The error is raised again with its own number and description, so the caller sees the
         ' same error. The Source is rewritten only when it matches the application title.
