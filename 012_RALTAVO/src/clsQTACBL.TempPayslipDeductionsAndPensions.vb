@@ -328,7 +328,7 @@ Err_Trap:
         ' Any other error is re-raised with its original number and description.
         With Err
             If UCase(.Source) = UCase(My.Application.Info.Title) Then
-                .Source = "clsQTACBL."" & str_PROC_NAME"
+                .Source = "clsQTACBL.CopyRstToCollForTempPayslipDeductions"
             End If
             .Raise(.Number, .Source, .Description)
         End With
