@@ -135,7 +135,7 @@ ErrLabel:
         ' again. Errors from ADO or other components keep their own source, number and
         ' description.
         If UCase(.Source) = UCase(My.Application.Info.Title) Then
-            .Source = "clsQTACBL."" & str_PROC_NAME"
+            .Source = "clsQTACBL.CopyRstToCollForTempPayslipPensions"
         End If
         .Raise(.Number, .Source, .Description)
     End With
