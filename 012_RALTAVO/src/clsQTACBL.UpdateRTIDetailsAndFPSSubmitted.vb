@@ -694,9 +694,9 @@ ErrHandler:
             .Parameters.Append( _
                 .CreateParameter( _
                     "strP451CorrelationID:", _
-                    adInteger, _
+                    adVarChar, _
                     adParamInput, _
-                    0, _
+                    Math.Max(1, Len(vstrP451CorrelationID)), _
                     vstrP451CorrelationID))
             .Parameters.Append( _
                   .CreateParameter( _
