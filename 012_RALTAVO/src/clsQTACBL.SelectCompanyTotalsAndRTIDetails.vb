@@ -184,7 +184,11 @@ ErrHandler:
 		blnOK = mobjTalmevikDA.TalmevikGetRecordset(cmdQGEns, rsttemp, 1)
 		If rsttemp.RecordCount > 0 Then
 			rsttemp.MoveFirst()
-			rdblTotalTaxAndNI = rsttemp.Fields("dblTotalTaxAndNIForCompany").Value
+			If IsDBNull(rsttemp.Fields("dblTotalTaxAndNIForCompany").Value) Then
+				rdblTotalTaxAndNI = 0
+			Else
+				rdblTotalTaxAndNI = rsttemp.Fields("dblTotalTaxAndNIForCompany").Value
+			End If
 			TALMEVIKSelectCompanyTotalTaxAndNI = True
 		Else
 			' With no rows the caller gets 0 and False. A True result means a row was found.
