@@ -245,16 +245,6 @@ Partial Public Class clsQTACBL
                 End With
             End If
 
-            If (blnMarriedWomanReducedRate = True) And ((.Gender = 0) Or (.MaritalStatus <> 1)) Then
-                strError = "Gender and/or Marital Status incompatible with Married Woman's Reduced rate NI Contribution letter"
-                clsError = rcolErrors.Add("")
-                With clsError
-                    .ErrorPropertyName = "FKLUNICode"
-                    .ErrorDescription = strError
-                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
-                End With
-            End If
-
             '+ Check for Temporary NI Number (TNXXXXX)
             If Left(Trim(.NINumber), 2) = "TN" Then
                 strError = "Temporary NI Numbers are no longer valid." & vbNewLine & "If the NI Number is unknown please leave as blank and complete form CA6855 NI Number Trace to obtain it." & vbNewLine & "Please contact your tax office for further details."
@@ -298,11 +288,21 @@ Partial Public Class clsQTACBL
 
             For Each objLUNICode In colLUNICodes.CollectionObj
                 '+ Set Married Woman's Reduced Rate flag if required
-                If .FKLUNICode = objLUNICode.PKLUNICode And InStr(objLUNICode.NICode, Left("B|E|G -", 1)) > 0 Then
+                If .FKLUNICode = objLUNICode.PKLUNICode And InStr("B|E|G", Left(objLUNICode.NICode, 1)) > 0 Then
                     blnMarriedWomanReducedRate = True
                     Exit For
                 End If
             Next objLUNICode
+
+            If (blnMarriedWomanReducedRate = True) And ((.Gender = 0) Or (.MaritalStatus = 0) Or (.MaritalStatus = 3)) Then
+                strError = "Gender and/or Marital Status incompatible with Married Woman's Reduced rate NI Contribution letter"
+                clsError = rcolErrors.Add("")
+                With clsError
+                    .ErrorPropertyName = "FKLUNICode"
+                    .ErrorDescription = strError
+                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceCritical
+                End With
+            End If
 
             colLUPensionSchemeTypes = New clsLUPensionSchemeTypes
             blnOK = TorteTecSelectEntitiesLookup("LUPensionSchemeType", TorteTecFieldSelectionEnum.TorteTecAllFields, colLUPensionSchemeTypes, False, False)
@@ -316,7 +316,7 @@ Partial Public Class clsQTACBL
                 End If
             Next
 
-            If InStr(1, strLUPensionSchemeType, "A|B|C|D|E|F|G|S") > 0 Then
+            If strLUPensionSchemeType <> "" AndAlso InStr(1, "A|B|C|D|E|F|G|S", strLUPensionSchemeType) > 0 Then
                 blnEmployeeAutoEnrolCOSR = True
             End If
 
@@ -330,6 +330,7 @@ Partial Public Class clsQTACBL
                         Exit For
                     End If
                 Next objLUNICode
+                strError = ""
                 Select Case strLUPensionSchemeType
                     Case "A"
                         If InStr(1, "C|D|E", strNICode) = 0 Then
@@ -344,12 +345,14 @@ Partial Public Class clsQTACBL
                             strError = "NI code must be F,G,S in respect of COMP pension contributions"
                         End If
                 End Select
-                clsError = rcolErrors.Add("")
-                With clsError
-                    .ErrorPropertyName = "FKLUPensionSchemeType"
-                    .ErrorDescription = strError
-                    .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceWarning
-                End With
+                If strError <> "" Then
+                    clsError = rcolErrors.Add("")
+                    With clsError
+                        .ErrorPropertyName = "FKLUPensionSchemeType"
+                        .ErrorDescription = strError
+                        .ErrorImportance = clsTALMEVIKError.qgErrorImportanceEnum.qgErrorImportanceWarning
+                    End With
+                End If
             End If
             'fault 8941 - end of changes
 
