@@ -107,7 +107,7 @@ LocalError:
 			' Only errors whose source is this application get relabelled. Errors from ADO or
 			' elsewhere keep their own source.
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
-				.Source = "clsQTACBL." & """ & str_PROC_NAME"
+				.Source = "clsQTACBL.CopyRstToCollForPensionExportDetail"
 			End If
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
@@ -277,7 +277,7 @@ LocalError:
 				Resume Next
 			End If
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
-				.Source = "clsQTACBL." & """ & str_PROC_NAME"
+				.Source = "clsQTACBL.CopyRstToCollForPensionExportField"
 			End If
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
@@ -379,7 +379,7 @@ LocalError:
 				Resume Next
 			End If
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
-				.Source = "clsQTACBL." & """ & str_PROC_NAME"
+				.Source = "clsQTACBL.CopyRstToCollForPensionExportGroup"
 			End If
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
@@ -473,7 +473,7 @@ LocalError:
 				Resume Next
 			End If
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
-				.Source = "clsQTACBL." & """ & str_PROC_NAME"
+				.Source = "clsQTACBL.CopyRstToCollForBeneficiaryType"
 			End If
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
