@@ -160,7 +160,7 @@ PROC_ERR:
         ' Only errors raised by this application get their source changed. Others keep the source
         ' they had.
         If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
-            Err.Source = "clsQTACBL."" & str_PROC_NAME"
+            Err.Source = "clsQTACBL.CopyRstToCollForAEContact"
         End If
         ' Raises the error again with the same number and description.
         Err.Raise(Err.Number, Err.Source, Err.Description)
