@@ -276,11 +276,13 @@ PROC_ERR:
     Dim mlngCounter As Int64
     Dim mobjStreamReader As System.IO.StreamReader
     Dim mstrLineRead As String
+    Dim mblnFound As Boolean
 
     mstrSearchString = ""
     mlngCounter = 0
-    ' The reader is opened before the Try and before File.Exists, so a missing file raises from
-    ' the constructor instead of returning False.
+    ' The reader is opened before the Try, once File.Exists has confirmed the file, so a missing
+    ' file returns False.
+    If Not System.IO.File.Exists(vstrFileName) Then Return False
     mobjStreamReader = New System.IO.StreamReader(vstrFileName)
 
     ' The key is matched case-insensitively at the start of a line, and the first matching line
@@ -300,6 +302,7 @@ PROC_ERR:
           If mstrLineRead.Length >= mlngCounter Then
             If UCase(mstrLineRead.Substring(0, mlngCounter)) = UCase(vstrKeyName) Then
               rstrReturn = mstrLineRead.Substring(mlngCounter)
+              mblnFound = True
               Exit Do
             End If
 
@@ -319,9 +322,9 @@ PROC_ERR:
       mobjStreamReader.Close()
       mobjStreamReader = Nothing
 
-      ' The result tests rstrReturn, which is never cleared here. A value the caller passed in is
+      ' The result needs a matching line and a non-empty value. A value the caller passed in is
       ' kept when no line matches, and a line such as "Key=" with nothing after it returns False.
-      If Len(rstrReturn) > 0 Then
+      If mblnFound AndAlso Len(rstrReturn) > 0 Then
         GetINIFileString = True
       Else
         GetINIFileString = False
@@ -647,6 +650,10 @@ PROC_ERR:
     Dim mblnOK As Boolean
     Dim mcolUsers As clsUsers
     Dim mobjUser As clsUser
+    Dim mblnInTransaction As Boolean
+    Dim mlngErrNumber As Integer
+    Dim mstrErrSource As String
+    Dim mstrErrDescription As String
 
     'Rule #1 : always read before writing to avoid losing data
     mcolUsers = New clsUsers
@@ -654,6 +661,7 @@ PROC_ERR:
     ' Begin, select, update and commit run as one unit. The commit below runs whether or not the
     ' select or update succeeded, and the return value reports that outcome separately.
     mblnOK = mobjQtacDA.QtacBeginTransaction
+    mblnInTransaction = mblnOK
 
     If mblnOK Then
 
@@ -718,6 +726,13 @@ PROC_EXIT:
 PROC_ERR:
     If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
       Err.Source = "clsQTACBL.TorteTecLockUnlockUser"
+    End If
+    If mblnInTransaction Then
+      mlngErrNumber = Err.Number
+      mstrErrSource = Err.Source
+      mstrErrDescription = Err.Description
+      mobjQtacDA.QtacRollbackTransaction()
+      Err.Raise(mlngErrNumber, mstrErrSource, mstrErrDescription)
     End If
     Err.Raise(Err.Number, Err.Source, Err.Description)
     GoTo PROC_EXIT
