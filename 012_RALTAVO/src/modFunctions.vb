@@ -70,7 +70,7 @@ ErrorHandler:
 
 	Public Function GenerateRandomString(ByVal vintStringLength As Integer, ByVal vblnUpper As Boolean) As String
 		Dim objRandom As New System.Security.Cryptography.RNGCryptoServiceProvider()
-		Dim arrAllowedChars() As Char = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789".ToCharArray
+		Dim arrAllowedChars() As Char = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789".ToCharArray
 		Dim arrRandomBytes(3) As Byte
 		Dim intNext As Integer
 
@@ -103,8 +103,8 @@ ErrorHandler:
 					Select Case (InStr(1, "NT|BR|D0|0T|CT|D1", strTaxCode))
 						' -----------------------------------------------------------------------------   TCs without K
 						Case 0
-							Select Case (Left(strTaxCode, 1) = "K")
-								Case True
+							Select Case True
+								Case Left(strTaxCode, 1) = "K"
 									If Not IsNumeric(Right(strTaxCode, 1)) Then
 										IsValidTaxCode = False
 									End If
@@ -123,8 +123,8 @@ ErrorHandler:
 							End If
 					End Select
 				Case Else  ' --------------------------------------------------- More than 2 CHAR
-					Select Case (Left(strTaxCode, 1) = "K")
-						Case True
+					Select Case True
+						Case Left(strTaxCode, 1) = "K"
 							If Not IsNumeric(Mid(strTaxCode, 2)) Then
 								IsValidTaxCode = False
 							End If
@@ -174,7 +174,7 @@ ErrorHandler:
 
 			' Suffix test 6 numbers
 			For intCounter = 1 To 6
-				If ValidDigit(Asc(Mid$(vstrNINumber, (2 + intCounter), 1)), True, False) = 0 Then
+				If ValidDigit(Asc(Mid$(vstrNINumber, (2 + intCounter), 1)), False, False) = 0 Then
 					IsValidNINumber = False
 					Exit Function
 				End If
