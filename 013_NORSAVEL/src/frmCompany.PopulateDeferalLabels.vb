@@ -170,7 +170,7 @@ Partial Friend Class frmCompany
 							ReturnStartandEndTaxWeek(mcolCompanyTwoWeeks.Item(mcolCompanyTwoWeeks.Count).WeekNumber, datTempDate, datCurrentDate, "2-weekly")
 							' The loop runs while the selection exists and the bound checked
 							' against the window end is still within it.
-							Do While booExit = False And cboTwoWeeks.SelectedIndex <> -1 And (CDate2Julian(datCurrentDate) <= CDate2Julian(datUseDate))
+							Do While booExit = False And cboTwoWeeks.SelectedIndex <> -1 And (CDate2Julian(datTempDate) <= CDate2Julian(datUseDate))
 								datTempDate = DateAdd(Microsoft.VisualBasic.DateInterval.WeekOfYear, 2, datTempDate)
 								If CDate2Julian(datTempDate) <= CDate2Julian(mecStagingDate.Text) Then
 									Do While CDate2Julian(datTempDate) < CDate2Julian(mecStagingDate.Text)
@@ -191,7 +191,7 @@ Partial Friend Class frmCompany
 					' selected. Otherwise the label is cleared instead of showing the placeholder.
 					If cboFourWeeks.SelectedIndex <> -1 Then
 						If CDate2Julian(mecStagingDate.Text) < CDate2Julian(CDate("01/04/2017")) Then
-							ReturnStartandEndTaxWeek(mcolCompanyTwoWeeks.Item(1).WeekNumber, datTempDate, datCurrentDate, "4-weekly")
+							ReturnStartandEndTaxWeek(mcolCompanyFourWeeks.Item(1).WeekNumber, datTempDate, datCurrentDate, "4-weekly")
 							datExternalDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 1, datCurrentDate)
 							
 							datLoopDate = datExternalDate
@@ -212,7 +212,7 @@ Partial Friend Class frmCompany
 						
 						If Not (booExit) Then
 							For Each objFourWeek In mcolCompanyFourWeeks.CollectionObj
-								ReturnStartandEndTaxWeek(objFourWeek.WeekNumber, datTempDate, datCurrentDate, "2-weekly")
+								ReturnStartandEndTaxWeek(objFourWeek.WeekNumber, datTempDate, datCurrentDate, "4-weekly")
 								If CDate2Julian(datTempDate) > CDate2Julian(mecStagingDate.Text) And (CDate2Julian(objFourWeek.WeekEndDate) <= CDate2Julian(datUseDate)) Then
 									If intLoopCounter = cboFourWeeks.SelectedIndex Then
 										ReturnStartandEndTaxWeek(objFourWeek.WeekNumber, datTempDate, datCurrentDate, "4-weekly")
@@ -226,7 +226,7 @@ Partial Friend Class frmCompany
 							Next objFourWeek
 							If Not (booExit) Then
 								ReturnStartandEndTaxWeek(mcolCompanyFourWeeks.Item(mcolCompanyFourWeeks.Count).WeekNumber, datTempDate, datCurrentDate, "4-weekly")
-								Do While booExit = False And cboFourWeeks.SelectedIndex <> -1 And CDate2Julian(datCurrentDate) <= CDate2Julian(datUseDate)
+								Do While booExit = False And cboFourWeeks.SelectedIndex <> -1 And CDate2Julian(datTempDate) <= CDate2Julian(datUseDate)
 									datTempDate = DateAdd(Microsoft.VisualBasic.DateInterval.WeekOfYear, 4, datTempDate)
 									If CDate2Julian(datTempDate) <= CDate2Julian(mecStagingDate.Text) Then
 										Do While CDate2Julian(datTempDate) < CDate2Julian(mecStagingDate.Text)
@@ -285,7 +285,7 @@ Partial Friend Class frmCompany
 						Next objMonth
 						If Not (booExit) Then
 							ReturnStartandEndTaxWeek(mcolCompanyMonths.Item(mcolCompanyMonths.Count).MonthNumber, datTempDate, datCurrentDate, "Monthly")
-							Do While booExit = False And cboMonthly.SelectedIndex <> -1 And CDate2Julian(datCurrentDate) <= CDate2Julian(datUseDate)
+							Do While booExit = False And cboMonthly.SelectedIndex <> -1 And CDate2Julian(datTempDate) <= CDate2Julian(datUseDate)
 								datTempDate = DateAdd(Microsoft.VisualBasic.DateInterval.Month, 1, datTempDate)
 								If CDate2Julian(datTempDate) <= CDate2Julian(mecStagingDate.Text) Then
 									Do While CDate2Julian(datTempDate) < CDate2Julian(mecStagingDate.Text)
