@@ -343,7 +343,7 @@ Public Class LoadingPanel
     ''' raised to the button handler.
     ''' </summary>
     Private Sub DisplayErrorsForm()
-        Dim frmDisplayError As frmDisplayErrors
+        Dim frmDisplayError As frmDisplayErrors = Nothing
         Try
             ' Create error form
             frmDisplayError = New frmDisplayErrors
@@ -361,6 +361,8 @@ Public Class LoadingPanel
             End With
         Catch thisException As Exception
             gobjMessage.DisplayExceptionError(thisException)
+        Finally
+            If frmDisplayError IsNot Nothing Then frmDisplayError.Dispose()
         End Try
     End Sub
 
