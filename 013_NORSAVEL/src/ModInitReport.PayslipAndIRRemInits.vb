@@ -40,7 +40,7 @@ Partial Module ModInitReport
             robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = .WindowedOHPZ1
         End With
 
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("strPayFreq").Text = "'" & gObjReportValues.PayFrequency & "'"
         robjReport.DataDefinition.FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
 
@@ -122,8 +122,8 @@ ErrorHandler:
         robjReport.DataDefinition.FormulaFields("blnClientCodeSet").Text = gobjGlobalData.CurrentConfiguration.ClientCodeSet
         robjReport.DataDefinition.FormulaFields("blnGlobalReport").Text = gObjReportValues.GlobalReport
         robjReport.DataDefinition.FormulaFields("strPdfPayslipFilePath").Text = "'" & gobjGlobalData.CurrentConfiguration.EPayslipFolderPath & "'"
-        robjReport.DataDefinition.FormulaFields("strStartPeriod").Text = gObjReportValues.TaxPeriodStart
-        robjReport.DataDefinition.FormulaFields("strEndPeriod").Text = gObjReportValues.TaxPeriodEnd
+        robjReport.DataDefinition.FormulaFields("strStartPeriod").Text = "'" & gObjReportValues.TaxPeriodStart & "'"
+        robjReport.DataDefinition.FormulaFields("strEndPeriod").Text = "'" & gObjReportValues.TaxPeriodEnd & "'"
 
         With gobjGlobalData.CurrentCompany
             robjReport.DataDefinition.FormulaFields("blnShowPayMethod").Text = .ShowPayMethod
