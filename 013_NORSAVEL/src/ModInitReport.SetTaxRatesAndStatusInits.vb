@@ -75,7 +75,7 @@ ErrHandler:
 	
 	
 	''' <summary>
-	''' Fills the "Post" counterparts of the rptrates fields. Unlike the Pre function, PAYErr is not
+	''' Fills the "Post" counterparts of the rptrates fields. Like the Pre function, PAYErr is
 	''' checked after Tax().
 	''' </summary>
 	Private Function SetTaxRatesPost18May(ByRef vobjpaye As BELDAVO.PAYEX, ByRef vstrTaxYear As String, ByVal robjReport As rptrates) As Boolean
@@ -98,6 +98,10 @@ ErrHandler:
 		' function writes only the "Post" fields and the other writes only the plain ones, so both
 		' can fill the same report in either order.
 		vobjpaye.Tax()
+		If vobjpaye.PAYErr Then
+			Err.Raise(-2147221503, "ModInitReport.SetTaxRatesPost18may", "Error " & vobjpaye.PAYErr & " occurred in PAYE1718.DLL")
+			Exit Function
+		End If
 		
 		robjReport.DataDefinition.FormulaFields.Item("txtTaxBand1Post").Text = "'" & FormatString(CStr(vobjpaye.TaxBand(1)), "######") & "'"
 		robjReport.DataDefinition.FormulaFields.Item("txtTaxBand2Post").Text = "'" & FormatString(CStr(vobjpaye.TaxBand(2)), "######") & "'"
@@ -142,9 +146,9 @@ ErrHandler:
     Public Sub PayslipCynetecInit(ByVal robjReport As rptpayslipCynetec)
         On Error GoTo ErrHandler
         ' Values are wrapped in single quotes so Crystal reads each formula as a string literal.
-        robjReport.DataDefinition.FormulaFields.Item("strTitle").Text = "'" & gObjReportValues.CompanyName & "'"
-        robjReport.DataDefinition.FormulaFields.Item("strNameValue").Text = "'" & gObjReportValues.EmployeeName & "'"
-        robjReport.DataDefinition.FormulaFields.Item("strPayslipMsg").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strTitle").Text = "'" & Replace(gObjReportValues.CompanyName, "'", "''") & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strNameValue").Text = "'" & Replace(gObjReportValues.EmployeeName, "'", "''") & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strPayslipMsg").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
 
         Exit Sub
 
@@ -211,7 +215,7 @@ ErrHandler:
         Dim strPayString As String
         With gobjGlobalData.CurrentBulkPayHeader
             'Set Titles
-            robjReport.DataDefinition.FormulaFields.Item("strCompTitle").Text = "'" & .CompanyName & " " & .Department & " " & .Division & " " & .Location & "'"
+            robjReport.DataDefinition.FormulaFields.Item("strCompTitle").Text = "'" & Replace(.CompanyName & " " & .Department & " " & .Division & " " & .Location, "'", "''") & "'"
             ' Both branches start with frequency and hourly/salary. Only the salary-percentage
             ' branch uses the fixed wording instead of IncreaseDecrease.
             If .PerofSalary Then
@@ -245,7 +249,7 @@ ErrHandler:
 
         With gobjGlobalData.CurrentBulkPayHeader
             'Set Titles
-            robjReport.DataDefinition.FormulaFields.Item("strCompTitle").Text = "'" & .CompanyName & " " & .Department & " " & .Division & " " & .Location & "'"
+            robjReport.DataDefinition.FormulaFields.Item("strCompTitle").Text = "'" & Replace(.CompanyName & " " & .Department & " " & .Division & " " & .Location, "'", "''") & "'"
 
         End With
 
