@@ -161,13 +161,13 @@ PROC_ERR:
         ' This e-mail report receives the short year code '1718', unlike the '2017-2018' form used
         ' by the exception reports.
         robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'1718'"
-        robjReport.DataDefinition.FormulaFields.Item("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         robjReport.DataDefinition.FormulaFields.Item("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields.Item("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields.Item("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         robjReport.DataDefinition.FormulaFields.Item("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
-        robjReport.DataDefinition.FormulaFields.Item("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
 PROC_EXIT:
         Exit Sub
@@ -203,7 +203,7 @@ PROC_ERR:
         Dim strTitle As String
 
         On Error GoTo PROC_ERR
-        robjReport.DataDefinition.FormulaFields.Item("strCompany").Text = "'" & gobjGlobalData.CurrentCompany.CompanyName & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strCompany").Text = "'" & Replace(gobjGlobalData.CurrentCompany.CompanyName, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & gobjGlobalData.TaxYear & "'"
 
 
