@@ -24,9 +24,9 @@ Partial Module ModInitReport
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        ' The single quotes make the message a string literal in the report formula. The message
-        ' text goes in as it stands, with nothing escaped.
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        ' The single quotes make the message a string literal in the report formula. Any single
+        ' quote in the message text is doubled so the literal stays whole.
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
 
@@ -61,7 +61,7 @@ CatchAllError:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         ' This flag comes from the current user, not the company, so the same company can print
         ' differently for different users.
@@ -103,7 +103,7 @@ CatchAllError:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
@@ -141,7 +141,7 @@ CatchAllError:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
@@ -177,7 +177,7 @@ CatchAllError:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
 
         Return
@@ -211,7 +211,7 @@ CatchAllError:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
 
         Return
