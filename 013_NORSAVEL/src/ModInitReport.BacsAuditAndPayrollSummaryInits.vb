@@ -283,12 +283,12 @@ AnomaliesInit_Err:
             .FormulaFields("strPdfPayslipFilePath").Text = "'" & gobjGlobalData.CurrentConfiguration.EPayslipFolderPath & "'"
             .FormulaFields("strStartPeriod").Text = "'" & gObjReportValues.TaxPeriodStart & "'"
             .FormulaFields("strEndPeriod").Text = "'" & gObjReportValues.TaxPeriodEnd & "'"
-            .FormulaFields("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
-            .FormulaFields("strPayslipMsgTextBox").Text = "'" & gObjReportValues.PayslipMessage & "'"
+            .FormulaFields("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
+            .FormulaFields("strPayslipMsgTextBox").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
             .FormulaFields("strPayFreq").Text = "'" & gObjReportValues.PayFrequency & "'"
 
             .FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
-            .FormulaFields("strTaxYear").Text = "'1718'"
+            .FormulaFields("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
             .FormulaFields("blnEncrypt").Text = gobjGlobalData.CurrentCompany.Encryptemail
         End With
 
@@ -314,7 +314,7 @@ PayslipMacProInit_Err:
             .FormulaFields("strPayFreq").Text = "'" & gObjReportValues.PayFrequency & "'"
 
             .FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
-            .FormulaFields("strTaxYear").Text = "'1718'"
+            .FormulaFields("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
 
             ' The logo image shows only for specialist users who also search all companies for an
             ' employee. Every other combination suppresses it.
@@ -324,7 +324,7 @@ PayslipMacProInit_Err:
             Else
                 .FormulaFields("blnSuppressImage").Text = True
             End If
-            .FormulaFields("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+            .FormulaFields("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
         End With
 
         Exit Sub
@@ -402,14 +402,14 @@ PayrollSummary2Init_Err:
             .FormulaFields("strPayFreq").Text = "'" & gObjReportValues.PayFrequency & "'"
 
             .FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
-            .FormulaFields("strTaxYear").Text = "'1718'"
+            .FormulaFields("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
 
             If gobjGlobalData.Specialist = True And gobjGlobalData.CurrentConfiguration.SearchAllCompaniesForEmployee = True Then
                 .FormulaFields("blnSuppressImage").Text = False
             Else
                 .FormulaFields("blnSuppressImage").Text = True
             End If
-            .FormulaFields("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+            .FormulaFields("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         End With
 
