@@ -22,8 +22,8 @@ Partial Module ModInitReport
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         ' The value goes inside single quotes so the formula reads it as a string literal. A
-        ' single quote inside the message would end that literal early.
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        ' single quote inside the message is doubled so it stays part of that literal.
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         ' The subreport is picked by position, not by name, so reordering subreports in the design
         ' changes which one receives this field.
@@ -54,7 +54,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         ' QPayMode comes from the current user, not the company, so two users can print the same
         ' payslips differently.
@@ -84,7 +84,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
@@ -112,7 +112,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
@@ -141,7 +141,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
 
         ' Unlike the other bln fields, this value is quoted, so the report gets the text 'True' or
         ' 'False' rather than a boolean.
@@ -192,7 +192,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
 
         robjReport.DataDefinition.FormulaFields("blnPrintBoxesOnMasterMailer").Text = "'" & gobjGlobalData.CurrentCompany.PrintBoxesOnMasterMailer & "'"
 
@@ -226,7 +226,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        robjReport.DataDefinition.FormulaFields("strCompNameTitle").Text = "'" & gObjReportValues.CompanyName & "'"
+        robjReport.DataDefinition.FormulaFields("strCompNameTitle").Text = "'" & Replace(gObjReportValues.CompanyName, "'", "''") & "'"
         ' Tax year is quoted, so the report treats it as text even if it looks numeric.
         robjReport.DataDefinition.FormulaFields("strTaxYear").Text = "'" & gobjGlobalData.TaxYear & "'"
         ' Replace cannot be called on Nothing. When the name is Nothing the concatenation below
@@ -280,7 +280,7 @@ ErrHandler:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = gobjGlobalData.CurrentCompany.SuppressTitles
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = gobjGlobalData.CurrentCompany.ForenamesOnPayslip
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = gobjGlobalData.CurrentCompany.WindowedOHPZ1
         robjReport.DataDefinition.FormulaFields("blnShowPayMethod").Text = gobjGlobalData.CurrentCompany.ShowPayMethod
