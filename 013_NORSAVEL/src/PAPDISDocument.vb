@@ -375,32 +375,32 @@ Public Class PostalAddress
    <XmlElement("Postcode")>
    Public Postcode As String
 
-   Public Function ShouldSerializeEmploymentAddress1() As Boolean
-      If Address1.Length > 0 Then
+   Public Function ShouldSerializeAddress1() As Boolean
+      If Len(Address1) > 0 Then
          Return True
       Else
          Return False
       End If
    End Function
 
-   Public Function ShouldSerializeEmploymentAddress2() As Boolean
-      If Address2.Length > 0 Then
+   Public Function ShouldSerializeAddress2() As Boolean
+      If Len(Address2) > 0 Then
          Return True
       Else
          Return False
       End If
    End Function
 
-   Public Function ShouldSerializeEmploymentAddress3() As Boolean
-      If Address3.Length > 0 Then
+   Public Function ShouldSerializeAddress3() As Boolean
+      If Len(Address3) > 0 Then
          Return True
       Else
          Return False
       End If
    End Function
 
-   Public Function ShouldSerializeEmploymentPostcode() As Boolean
-      If Postcode.Length > 0 Then
+   Public Function ShouldSerializePostcode() As Boolean
+      If Len(Postcode) > 0 Then
          Return True
       Else
          Return False
