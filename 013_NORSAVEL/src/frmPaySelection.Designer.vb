@@ -161,6 +161,7 @@ Partial Class frmPaySelection
         'cmdCancel
         '
         Me.cmdCancel.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdCancel.CausesValidation = False
         Me.cmdCancel.Cursor = System.Windows.Forms.Cursors.Default
         Me.cmdCancel.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdCancel.ForeColor = System.Drawing.SystemColors.ControlText

@@ -326,7 +326,7 @@ PopulateForm_err:
                     ' index of 52. The index is pulled back to the last item, so the final period
                     ' is shown instead.
                     DisplayWarningMessage("Employee has reached last pay period.")
-                    vintAddInteger = vlngEndLimit - 1
+                    vintAddInteger = CInt(vlngEndLimit / vlngStep) - 1
                     Me.cboFromPayPeriod.SelectedIndex = vintAddInteger
                 Else
                     ' Without the minus one, paying selects the period after the given one. Weekly
@@ -697,6 +697,8 @@ cmdContinue_Click_err:
         Dim objErr As ErrObject = Err()
         If UCase(objErr.Source) = "NORSAVEL" Then objErr.Source = "frmPaySelection.cmdContinue_Click"
         Call DisplayErrorMessage(Err)
+        gobjGlobalData.PaySelection = False
+        Me.cmdContinue.Enabled = True
 
     End Sub
 
@@ -1187,6 +1189,7 @@ PopulateCompanyListFaster_Err:
 
 PayCompany_err:
         Dim objErr As ErrObject = Err()
+        gobjGlobalData.BulkProcess = False
         If UCase(objErr.Source) = "NORSAVEL" Then objErr.Source = "frmPaySelection.PayCompany"
         objErr.Raise(Err.Number, objErr.Source, Err.Description)
 
@@ -1643,7 +1646,7 @@ RecalculateTotals_Err:
             Case qgPayFrequencyEnum.qgPayFrequencyAnnually
                 Me.radAnnual.Checked = True
 
-                vstrFrequency = "Annually"
+                vstrFrequency = "Annual"
                 Me.fraPayslipdate.Enabled = True
                 Me.fraPayPeriod.Enabled = False
                 Me.mecStartDate.Text = "06/04/2017"
@@ -1698,7 +1701,7 @@ RecalculateTotals_Err:
                     If vlngStartPeriod < 10 Then
                         vlngStartPeriod = vlngStartPeriod + 3
                     End If
-                    If vlngStartPeriod < 10 Then
+                    If vlngEndPeriod < 10 Then
                         vlngEndPeriod = vlngEndPeriod + 3
                     End If
                 ElseIf vlngFKCompanyPayFrequency = qgPayFrequencyEnum.qgPayFrequencyHalfYearly Then
@@ -1924,7 +1927,7 @@ opt4Weekly_Click_err:
                         vlngStartPeriod = vlngStartPeriod + 3
                     End If
 
-                    If vlngStartPeriod < 10 Then
+                    If vlngEndPeriod < 10 Then
 
                         vlngEndPeriod = vlngEndPeriod + 3
                     End If
@@ -2138,6 +2141,7 @@ opt4Weekly_Click_err:
             ' On failure the box gets focus back with its text selected, but only while it is
             ' enabled.
             If Not vblnIsValid Then
+                e.Cancel = True
                 If Me.mecStartDate.Enabled Then
                     SelectMaskedEditText(Me.mecStartDate, 0)
                     Me.mecStartDate.Focus()
@@ -2213,6 +2217,7 @@ opt4Weekly_Click_err:
 
             End If
             If Not vblnIsValid Then
+                e.Cancel = True
                 If Me.mecEndDate.Enabled Then
                     SelectMaskedEditText(Me.mecEndDate, 0)
                     Me.mecEndDate.Focus()
