@@ -556,6 +556,11 @@ ErrLabel:
 		
 		Dim blnFound As Boolean
 		
+		Dim strFirstGLCodeEvent As String
+		Dim strFirstDescription As String
+		Dim strFirstFullGLCode As String
+		Dim dblFirstAmount As Double
+		
 		On Error GoTo ErrLabel
 		
 		UpdatePayDeductionsRS = False
@@ -583,8 +588,17 @@ ErrLabel:
 				Else
 					' An unmatched row is built into the collection's first entry and inserted
 					' from it, so vcolTempGLCode must hold at least one entry before this runs.
+					' The fields BuildDeductions sets are put back on that entry afterwards.
+					strFirstGLCodeEvent = vcolTempGLCode.Item(1).GLCodeEvent
+					strFirstDescription = vcolTempGLCode.Item(1).Description
+					strFirstFullGLCode = vcolTempGLCode.Item(1).FullGLCode
+					dblFirstAmount = vcolTempGLCode.Item(1).Amount
 					Call BuildDeductions(vcolTempGLCode.Item(1), rstPayDeduction, vrstCompanyTotals)
 					UpdatePayDeductionsRS = gobjVELRERIX.TorteTecInsertEntity("TempGLCode", vcolTempGLCode.Item(1), -1)
+					vcolTempGLCode.Item(1).GLCodeEvent = strFirstGLCodeEvent
+					vcolTempGLCode.Item(1).Description = strFirstDescription
+					vcolTempGLCode.Item(1).FullGLCode = strFirstFullGLCode
+					vcolTempGLCode.Item(1).Amount = dblFirstAmount
 					
 				End If
 				
@@ -1331,7 +1345,7 @@ ErrLabel:
 		For	Each objTempGLCode In rcolTempGLCodes.CollectionObj
 			If CDbl(objTempGLCode.GLTypeEvent) = NetPay Then
 				
-				objTempGLCode.Amount = objTempGLCode.Amount + dblCFRound
+				objTempGLCode.Amount = objTempGLCode.Amount + vrstCompanyTotals.Fields("dblNetPay").Value
 				blnResult = gobjVELRERIX.TorteTecUpdateEntity("TempGLCode", objTempGLCode)
 				Exit For
 			End If
@@ -1722,7 +1736,7 @@ ErrLabel:
 			robjTempGLCode.Description = GetGLCodeDescriptionFromGLCode(vrstCompanyTotals.Fields("expPLNetERNIGLCode").Value)
 			robjTempGLCode.GLTypeEvent = strEventCode
 			Call BuildGLCode(strFullGLCode, vrstCompanyTotals, vrstCompanyTotals.Fields("expPLNetERNIGLCode").Value, strEventCode)
-			robjTempGLCode.FullGLCode = strEventCode
+			robjTempGLCode.FullGLCode = strFullGLCode
 			robjTempGLCode.GLCodeEvent = strEventCode
 			If robjTempGLCode.GLCodeEvent = "" Then
 				robjTempGLCode.GLTypeEvent = 0
