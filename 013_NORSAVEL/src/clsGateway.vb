@@ -163,6 +163,7 @@ RaiseError:
 
         objHTTP.open("POST", mstrURL, False, mstrUsername, mstrPassword)
         objHTTP.send(strDummy)
+        objHTTP.open("POST", mstrURL, False, mstrUsername, mstrPassword)
         objHTTP.send(objMessage.XML)
 
         objResponse.HTTPStatus = objHTTP.status
@@ -192,6 +193,7 @@ ErrorHandler:
 
             Case Else
                 objResponse.StateText = lngErrorNumber & ": " & strErrorDescription
+                On Error GoTo 0
                 Err.Raise(lngErrorNumber, strErrorSource, strErrorDescription & ", line: " & Err.Erl, Nothing, Nothing)
 
         End Select
