@@ -308,11 +308,11 @@ Friend Class clsGlobalData
         End Set
     End Property
 
-    Public Property PortalToken As Boolean
+    Public Property PortalToken As String
         Get
             PortalToken = mstrPortalToken
         End Get
-        Set(ByVal value As Boolean)
+        Set(ByVal value As String)
             mstrPortalToken = value
         End Set
     End Property
