@@ -298,7 +298,7 @@ Public Function BuildHeader(ByRef rxdocGovTalk As MSXML2.DOMDocument30, _
   
   ' The document is still empty here, so the declaration goes in ahead of everything and the root
   ' appended later follows it.
-  xpiVersion = rxdocGovTalk.createProcessingInstruction("xml", "version=""1.0"" encoding=""UTF-8""?>")
+  xpiVersion = rxdocGovTalk.createProcessingInstruction("xml", "version=""1.0"" encoding=""UTF-8""")
   rxdocGovTalk.insertBefore(xpiVersion, rxdocGovTalk.childNodes.item(0))
   
   'Root Element
