@@ -84,7 +84,8 @@ ErrLabel:
 			On Error GoTo ErrLabel
 			
 			mstrMessageText = Value
-			' force process mstrmessagetext if not already done
+			mobjDocument = Nothing
+			' force process mstrmessagetext
 			Dim lobjDocument As MSXML2.DOMDocument30
 			' Reading Document here makes a parse error show at assignment rather than on the
 			' first property read.
@@ -110,7 +111,8 @@ ErrLabel:
 			On Error GoTo ErrLabel
 			
 			mstrMessageText = Value
-			' force process mstrmessagetext if not already done
+			mobjDocument = Nothing
+			' force process mstrmessagetext
 			Dim lobjDocument As MSXML2.DOMDocument30
 			lobjDocument = Document
 			
@@ -154,6 +156,7 @@ ErrLabel:
 			
 			Exit Property
 ErrLabel: 
+			mobjDocument = Nothing
 			With Err
 				.Source = "clsMessage.Document"
 				Call modGeneric.DisplayErrorMessage(Err)
