@@ -711,8 +711,11 @@ ErrLabel:
 
         ' The 1/1/1901 date is written only when there is no NINO; with a NINO it is left out. Any
         ' other value is written if IsDate accepts it. blnIsDate starts False, so a failed IsDate
-        ' omits the element. CDate raises for text it cannot parse, which ends up at ErrLabel.
-        If CDate(DOB) = #1/1/1901# And Len(NINO) = 0 Then
+        ' omits the element. Text IsDate rejects, such as an empty DOB, is left out before CDate
+        ' is reached.
+        If Not IsDate(DOB) Then
+            blnIsDate = False
+        ElseIf CDate(DOB) = #1/1/1901# And Len(NINO) = 0 Then
             blnIsDate = True
         ElseIf CDate(DOB) = #1/1/1901# Then
             blnIsDate = False
