@@ -166,10 +166,9 @@ Class clsP453
             ThisEmpPay = mstrThisEmpPay
         End Get
         Set(ByVal Value As String)
-            ' Stored as given. ThisEmpTax here and ThisEmpPay in clsP451 both go through
-            ' RoundDecimalPlaces, so pay and tax in this record may hold a different number of
-            ' decimal places.
-            mstrThisEmpPay = Value
+            ' Goes through RoundDecimalPlaces, as ThisEmpTax here and ThisEmpPay in clsP451 do,
+            ' so pay and tax in this record hold the same number of decimal places.
+            mstrThisEmpPay = RoundDecimalPlaces(Value, 2)
         End Set
     End Property
     Public Property ThisEmpTax() As String
