@@ -336,6 +336,7 @@ ErrLabel:
 			Case "txtEmail"
 				If Not ValidateEmailAddress(txtEmail.Text) Then
 					DisplayWarningMessage("Email Address is not valid")
+					ValidateControl = False
 				End If
 		End Select
 		
@@ -598,7 +599,10 @@ ErrLabel:
 				ModificationAddNew()
 			Case qgModificationActionEnum.qgModificationActionDelete
 				ModificationDeleteData()
+				' Clearing Dirty forces update mode, so the mode the reload left is put back.
+				Dim lngMode As qgModificationModeEnum = ModificationMode
 				Dirty = False
+				ModificationMode = lngMode
 			Case qgModificationActionEnum.qgModificationActionClose
 				Me.Close()
 			Case qgModificationActionEnum.qgModificationActionSave
@@ -708,7 +712,11 @@ ErrLabel:
 			' record.
 			If Not blnCancel Then
 				blnOK = gobjVELRERIX.TorteTecDeleteEntity("AEContact", objAEContacts(1))
-				DisplayInformationMessage(strCompanyName & " deleted by user request")
+				If blnOK Then
+					DisplayInformationMessage(strCompanyName & " deleted by user request")
+				Else
+					DisplayInformationMessage("AE Contact could not be deleted")
+				End If
 				
 				' In update mode the reload asks for the deleted contact's old position, which now
 				' falls on the next contact. Deleting the 3rd of 3 asks for 3, and
@@ -1002,8 +1010,6 @@ ErrLabel:
 				If Not gobjVELRERIX.TorteTecRollbackTransaction() Then
 					strError = "Failed to rollback the transaction"
 					blnOK = False
-				Else
-					strError = "Failed to commit transaction"
 				End If
 			End If
 		Else
@@ -1416,10 +1422,12 @@ ErrLabel:
 			End If
 		End With
 		
-		' mcolAEContacts.Item is indexed from 1, like lngIndex. When no position matched, the
-		' first contact is used.
+		' mcolAEContacts.Item is indexed from 1, like lngIndex. A position past the end uses the
+		' last contact, and otherwise when no position matched, the first contact is used.
 		If lngSelectedIndex > 0 Then
 			mobjAEContact = mcolAEContacts.Item(lngSelectedIndex)
+		ElseIf vlngIndex > mcolAEContacts.Count AndAlso mcolAEContacts.Count > 0 Then
+			mobjAEContact = mcolAEContacts.Item(mcolAEContacts.Count)
 		ElseIf mcolAEContacts.Count > 0 Then 
 			mobjAEContact = mcolAEContacts.Item(1)
 		End If
