@@ -430,6 +430,9 @@ ErrorTrap:
         lngPrevModificationMode = ModificationMode
 
         ClearCurrentControls()
+        If lngPrevModificationMode = 0 And lst.SelectedIndex >= 0 Then
+            txtAEGroup.Text = lst.SelectedItem.ToString
+        End If
 
         ModificationUndo = True
 
@@ -495,7 +498,11 @@ ErrorTrap:
 
 ErrorTrap:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAEGroup.InsertData"
-        Err.Raise(Err.Number, Err.Source, Err.Description)
+        Dim lngInsErrNumber As Integer = Err.Number
+        Dim strInsErrSource As String = Err.Source
+        Dim strInsErrDescription As String = Err.Description
+        If blnOK Then gobjVELRERIX.TorteTecRollbackTransaction()
+        Err.Raise(lngInsErrNumber, strInsErrSource, strInsErrDescription)
 
     End Function
 
@@ -543,7 +550,7 @@ ErrorTrap:
         On Error GoTo ErrorTrap
 
         ' Begin new database transaction
-        blnOK = True
+        blnOK = False
         blnOK = gobjVELRERIX.TorteTecBeginTransaction
 
         If blnOK Then
@@ -590,7 +597,11 @@ ErrorTrap:
 
 ErrorTrap:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAEGroup.UpdateData"
-        Err.Raise(Err.Number, Err.Source, Err.Description)
+        Dim lngUpdErrNumber As Integer = Err.Number
+        Dim strUpdErrSource As String = Err.Source
+        Dim strUpdErrDescription As String = Err.Description
+        If blnOK Then gobjVELRERIX.TorteTecRollbackTransaction()
+        Err.Raise(lngUpdErrNumber, strUpdErrSource, strUpdErrDescription)
 
     End Function
 
@@ -726,9 +737,9 @@ ErrorTrap:
         Exit Sub
 
 ErrorTrap:
-        ' Every error from the save path ends here with this one fixed message. The error's own
-        ' number and description are not shown.
-        DisplayInformationMessage("This Tax District has already been entered")
+        ' Every error from the save path ends here and is displayed with its own details.
+        If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmAEGroup.cmdSave_Click"
+        DisplayErrorMessage(Err)
 
     End Sub
 
@@ -767,6 +778,7 @@ ErrorTrap:
                 ' Setting the text fires TextChanged, which sets Dirty and switches buttons to
                 ' modification state.
                 txtAEGroup.Text = lst.SelectedItem.ToString
+                Dirty = False
                 ' This comes after the text assignment, so the default button state overrides the
                 ' one the text change just set.
                 EnableControls(qgFormStateEnum.qgFormStateDefault)
