@@ -94,8 +94,8 @@ Public Class frmAEHealthCheck
         intRowCountTotal = 0
         Try
 
-            ' Each call replaces mobjDataGridView, so the page number and rows per page restart at
-            ' 1 and 25 whatever cboPageSize shows.
+            ' Each call replaces mobjDataGridView, so the page number restarts at 1 and rows per
+            ' page is taken from cboPageSize once it has a selection, else 25.
             mobjDataGridView = New clsDataGridView(PL.DataGridView.Enums.DataGridViewType.AEHealthCheck, dgvAEHealthCheck, pnlPaging, 1)
             objDALCompanyFilters.intPKCompany = vintPKCompany
 
@@ -109,7 +109,7 @@ Public Class frmAEHealthCheck
             If mobjDataGridView.GetTotalNumberOfRows(intRowCountTotal) Then
 
                 ' Rows per page must be set before the page count is worked out from it.
-                objDALPagingFilters.intRowsPerPage = 25
+                objDALPagingFilters.intRowsPerPage = If(cboPageSize.SelectedIndex >= 0, Convert.ToInt32(cboPageSize.Text), 25)
 
                 'Get Total Number of Pages 
                 mobjDataGridView.intTotalNumberOfPages = mobjDataGridView.GetTotalNumberOfPages(intRowCountTotal, objDALPagingFilters.intRowsPerPage)
@@ -220,13 +220,14 @@ Public Class frmAEHealthCheck
     Public Function PopulateListWithSelectedEmployees(ByRef rlstEmployeesSelected As List(Of clsSelectionAEHealthCheck)) As Boolean
         Dim blnSuccess As Boolean = True
         Dim objAEHealthCheck As New clsAEHealthCheck
-        ' The filter object is new here and only its page fields are set; the company chosen in
-        ' cboCompany is not passed on.
+        ' The filter object is new here; the company is taken from the grid's current filter and
+        ' the page fields are set below.
         Dim objDALCompanyFilters As New clsDALCompanyFilters
         Dim dtaAEHealthCheck As New dstxAEHealthCheck.vwAEHealthCheckDataTable
 
         Try
             objDALCompanyFilters.intPageNumber = 1
+            objDALCompanyFilters.intPKCompany = mobjDataGridView.objDALCompanyFilters.intPKCompany
 
             'Sets the pagesize
             objDALCompanyFilters.intRowsPerPage = 1000000
