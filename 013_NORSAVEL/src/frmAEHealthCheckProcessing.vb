@@ -89,7 +89,8 @@ Public Class frmAEHealthCheckProcessing
                     Me.bgWorker.ReportProgress(0)
 
                     'Process the issue
-                    If ProcessAEIssue(objSelectionAEHealthCheck, objMessage) = False Then lsMessage.Add(objMessage)
+                    objMessage = Nothing
+                    If ProcessAEIssue(objSelectionAEHealthCheck, objMessage) = False AndAlso objMessage IsNot Nothing Then lsMessage.Add(objMessage)
 
                 Next
 
@@ -112,9 +113,9 @@ Public Class frmAEHealthCheckProcessing
             End If
 
         Catch ex As Exception
-            ' Exceptions caught here are shown from the worker thread and never reach
-            ' RunWorkerCompleted, so e.Error stays Nothing for them.
-            gobjMessage.DisplayExceptionError(ex)
+            ' Exceptions caught here are passed on so they reach RunWorkerCompleted
+            ' through e.Error.
+            Throw
 
         End Try
 
