@@ -192,7 +192,7 @@ ErrLabel:
             imgPayrollManager.Visible = False
             imgPayrollManagerPro.Visible = False
             imgPayrollAssistant.Visible = False
-            imgPayrollAssistant.Visible = False
+            picSpecialist.Visible = False
             Select Case gobjGlobalData.CurrentVariant.VariantType
                 Case GalneRen.Payroll.Enums.VariantType.TALMEVIK
                     imgTALMEVIKPayroll.Visible = True
