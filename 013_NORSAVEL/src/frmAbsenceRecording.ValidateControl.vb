@@ -289,8 +289,8 @@ Err_Handler:
 
                         ' The saved expected date is read from the second column of the selected
                         ' row. This is checked only in update mode, and only when the list holds
-                        ' more than one item.
-                        If lvwAbsence.Items.Count > 1 Then
+                        ' at least one item.
+                        If lvwAbsence.Items.Count > 0 Then
                             Select Case cboAbsenceType.Text
                                 Case "SMP"
                                     ' Can't change the expected date!!
@@ -389,7 +389,7 @@ Err_Handler:
                     If gobjGlobalData.CurrentEmployee.JoinDate = DateNotDefined() Then
                         strMessageText = strMessageText & " - Employees must have a date joined in order to claim " & cboAbsenceType.Text & ". Please enter a joined date in the Employee Maintenance menu."
                         fOK = False
-                    ElseIf (mecExpectedDate.Text <> DateEmpty()) And (chkAdoption.CheckState = System.Windows.Forms.CheckState.Unchecked) Then
+                    ElseIf (mecExpectedDate.Text <> DateEmpty()) Then
                         ' For SAP with a certificate date, the week runs from the Sunday on or
                         ' before that date to the following Saturday.
                         If (((cboAbsenceType.Text = "SPP") And (chkAdoption.CheckState = System.Windows.Forms.CheckState.Checked)) Or (cboAbsenceType.Text = "SAP")) And (mecDateCertificateIssued.Text <> DateEmpty()) Then
