@@ -124,12 +124,11 @@ ErrorHandler:
 
     Dim vblnOK As Boolean = True
 
-    ' Type index 2 with both adoption and certificate checked fails validation after the
-    ' information message.
+    ' Type index 2 with both adoption and certificate checked shows an information message;
+    ' validation continues.
     If cboAbsenceType.SelectedIndex = 2 Then
       If chkAdoption.CheckState = System.Windows.Forms.CheckState.Checked And chkCertificate.CheckState = System.Windows.Forms.CheckState.Checked Then
         DisplayInformationMessage("Please keep SC3 tear off slip provided by employee")
-        vblnOK = False
       End If
     End If
 
@@ -256,6 +255,7 @@ ErrorHandler:
         vobjAverageWeeklyEarningsObject.ShowDialog()
         vdatAverageWeeklyEarnings = vobjAverageWeeklyEarningsObject.AverageWeeklyEarnings
         PopulateAverageWeeklyEarnings(vobjAverageWeeklyEarningsObject, vblnAWECreated)
+        vobjAverageWeeklyEarningsObject.Dispose()
       End If
 
       ' Rounds through a string to five decimal places before storing, e.g. 123.456789 becomes
@@ -312,9 +312,9 @@ ErrorHandler:
       vlngWeeksInPreviousTaxYear = 33
     End If
 
-    ' The 1/1/1800 placeholder sorts before 6 April 2017, so a leave start that was never notified
-    ' also fetches the previous year's rate here.
-    If CDate2Julian(mcolEmployeeSMPs.Item(vlngSMPWeek).NotifiedLeaveStart) < CDate2Julian(CDate("06/04/2017")) Then
+    ' The effective leave start (notified, else expected) decides whether the previous year's rate
+    ' is fetched here.
+    If CDate2Julian(vdatSMPLeaveStart) < CDate2Julian(CDate("06/04/2017")) Then
       vintSMPDate = RightString("06/04/2017", 4) - 1
       vobjPayEx = New BELDAVO.PAYEX
       With vobjPayEx
@@ -382,7 +382,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_0.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
-      ' Only the first payslip line sets the created flag.
+      ' Each inserted payslip line sets the created flag.
       rblnAWECreated = True
     End If
 
@@ -395,6 +395,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_1.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate3.Text) And vobjAverageWeeklyEarningsObject._txtAmount_2.Text <> "" Then
@@ -406,6 +407,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_2.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate4.Text) And vobjAverageWeeklyEarningsObject._txtAmount_3.Text <> "" Then
@@ -417,6 +419,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_3.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate5.Text) And vobjAverageWeeklyEarningsObject._txtAmount_4.Text <> "" Then
@@ -428,6 +431,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_4.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate6.Text) And vobjAverageWeeklyEarningsObject._txtAmount_5.Text <> "" Then
@@ -439,6 +443,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_5.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate7.Text) And vobjAverageWeeklyEarningsObject._txtAmount_6.Text <> "" Then
@@ -450,6 +455,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_6.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     If IsDate(vobjAverageWeeklyEarningsObject.mecPayDate8.Text) And vobjAverageWeeklyEarningsObject._txtAmount_7.Text <> "" Then
@@ -461,6 +467,7 @@ ErrorHandler:
         .GrossPay = vobjAverageWeeklyEarningsObject._txtAmount_7.Text
         vblnOK = gobjVELRERIX.TorteTecInsertEntity("AverageWeeklyEarnings", vobjAverageWeeklyEarnings, -1)
       End With
+      rblnAWECreated = True
     End If
 
     ' Always returns True; insert failures do not change the result.
