@@ -82,9 +82,9 @@ Partial Class frmAbsenceRecording
                         If gobjGlobalData.CurrentEmployee.Gender = 1 Then
                             'if female check 
                             intNumWeeks = DateDiff(DateInterval.Day, datActual, datLeaveStart)
-                            ' This count is in days. A leave start 13 or more days after the
+                            ' This count is in days. A leave start 14 or more days after the
                             ' actual date passes. The message offers the actual date plus 14 days.
-                            If intNumWeeks < 13 Then
+                            If intNumWeeks < 14 Then
                                 datEarliestDate = DateAdd(DateInterval.Day, 14, datActual)
                                 Dim strEarliestDate As String
                                 strEarliestDate = FormatString(datEarliestDate, "dd/MM/yyyy")
@@ -122,6 +122,10 @@ Partial Class frmAbsenceRecording
                     Dim dateMatchDate As Date
                     Dim strDateStringWarningMessage As String
                     'workout the qualifying week for adoption case.
+                    If mecDateCertificateIssued.Text = DateEmpty() Then
+                        Call DisplayWarningMessage("The Date certificate issued must be entered before an adoption ShPP record can be saved.")
+                        blnValidateForm = False
+                    Else
                     dateSunday = CDate(mecDateCertificateIssued.Text)
                     ' With Sunday as the first day, Weekday returns 1 for Sunday, so this steps
                     ' back at most six days. A Sunday issue date is left as it is.
@@ -143,8 +147,9 @@ Partial Class frmAbsenceRecording
                         Call DisplayInformationMessage(strDateStringWarningMessage)
                         blnValidateForm = False
                     End If
+                    End If
                 End If
-                ' The day thresholds are the same as on the birth path (13 and 1). For both
+                ' The day thresholds are 13 and 1. For both
                 ' genders, the suggested earliest date is the actual date plus 140 days.
                 If blnValidateForm = True Then
                     If gobjGlobalData.CurrentEmployee.Gender = 1 Then
@@ -174,6 +179,7 @@ Partial Class frmAbsenceRecording
 
                 End If
 
+            End If
                 Dim datMaxDate As Date
                 If blnValidateForm = True Then
                     ' DateAdd with WeekOfYear adds whole 7-day units, so the limit is 357 days
@@ -195,7 +201,6 @@ Partial Class frmAbsenceRecording
                 End If
 
 
-            End If
         End If
 
 
@@ -230,7 +235,7 @@ ErrHandler:
 
         ' The dates are held as strings and compared with a Date through implicit conversion, so
         ' both CStr and the comparisons use the current culture's date order.
-        strTaxYearOneStartDate = CStr(DateAdd(DateInterval.Year, -2, CDate("06/04/2017")))
+        strTaxYearOneStartDate = CStr(DateAdd(DateInterval.Year, -1, CDate("06/04/2017")))
         strTaxYearStartDate = "06/04/2017"
 
         If vdatQualifyingWeek < strTaxYearOneStartDate Then
