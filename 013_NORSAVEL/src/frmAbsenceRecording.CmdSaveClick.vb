@@ -18,6 +18,7 @@ Partial Friend Class frmAbsenceRecording
 		
 		Dim blnOK As Boolean
 		Dim blnSave As Boolean
+		Dim blnValid As Boolean
 		Dim dtLeaveDate As Date
 		Dim iCtr As Integer
 		Dim iPKEmployeeSAP As Integer
@@ -38,9 +39,10 @@ Partial Friend Class frmAbsenceRecording
 		blnOK = True
 
         ' VB's And does not short-circuit, so ValidateForm runs even when ValidateControl fails.
-        ' Only the record edits sit inside this If. The leave-date status update and the save call
-        ' further down run either way.
+        ' Only the record edits sit inside this If. The save call further down runs either way;
+        ' the leave-date status update needs this If to pass.
         If ValidateControl("") And ValidateForm() Then
+            blnValid = True
             ' Only the update mode edits an existing entry. Every other modification mode falls to
             ' Case Else and adds a new one.
             Select Case ModificationMode
@@ -227,9 +229,13 @@ Partial Friend Class frmAbsenceRecording
 
                                     ' The end date is always derived from the start, not entered.
                                     ' A start on the 1st gives an end on the 14th, i.e. 14 days
-                                    ' counting both ends. There is no blank check, so an empty
-                                    ' start gives DateNotDefined plus 13 days.
-                                    .NotifiedLeaveEnd = .NotifiedLeaveStart.AddDays(13)
+                                    ' counting both ends. An empty start leaves the end undefined
+                                    ' too.
+                                    If .NotifiedLeaveStart = DateNotDefined() Then
+                                        .NotifiedLeaveEnd = DateNotDefined()
+                                    Else
+                                        .NotifiedLeaveEnd = .NotifiedLeaveStart.AddDays(13)
+                                    End If
 
                                     .Adoption = chkAdoption.CheckState
                                     .StillBirth = chkStillBorn.CheckState
@@ -377,6 +383,11 @@ Partial Friend Class frmAbsenceRecording
                 ' Add path. Each type creates a fresh collection entry and fills it from the
                 ' screen.
                 Case Else
+                    If mecLeaveStart.Text = DateEmpty() Then
+                        dtLeaveDate = DateNotDefined()
+                    Else
+                        dtLeaveDate = CDate(mecLeaveStart.Text)
+                    End If
 
                     Select Case cboAbsenceType.SelectedIndex
                         Case 0
@@ -537,9 +548,13 @@ Partial Friend Class frmAbsenceRecording
                                         .NotifiedLeaveStart = CDate(mecLeaveStart.Text)
                                     End If
 
-                                    ' Same rule as the update path: the end is always start plus
-                                    ' 13 days, i.e. a two-week span.
-                                    .NotifiedLeaveEnd = .NotifiedLeaveStart.AddDays(13)
+                                    ' Same rule as the update path: the end is start plus 13 days,
+                                    ' i.e. a two-week span, or undefined when the start is blank.
+                                    If .NotifiedLeaveStart = DateNotDefined() Then
+                                        .NotifiedLeaveEnd = DateNotDefined()
+                                    Else
+                                        .NotifiedLeaveEnd = .NotifiedLeaveStart.AddDays(13)
+                                    End If
                                     .Adoption = chkAdoption.CheckState
 
                                     If mecDateCertificateIssued.Text = DateEmpty() Then
@@ -587,20 +602,18 @@ Partial Friend Class frmAbsenceRecording
                                     dtLeaveDate = CDate(mecActualDate.Text)
                                 End If
 
-                                ' The shared leave entry is added before the partner name check
-                                ' below. It stays in the collection even when that check fails;
-                                ' only the final save is stopped.
+                                ' The shared leave entry is only added once the partner name
+                                ' check passes.
+                                ' The name check runs only when adding. It trims first, so
+                                ' names made only of spaces are rejected too.
+                                If Trim(txtSurname.Text).Length = 0 Or Trim(txtForenames.Text).Length = 0 Then
+                                    blnOK = False
+                                    blnSave = False
+                                    DisplayWarningMessage("You must enter partner surname and forename.")
+                                Else
                                 objShPL = mcolEmployeeShPLs.Add("")
                                 With objShPL
                                     .PKEmployeeSharedPL = -1
-                                    ' The name check runs only when adding. It trims first, so
-                                    ' names made only of spaces are rejected too. Filling
-                                    ' continues after the warning.
-                                    If Trim(txtSurname.Text).Length = 0 Or Trim(txtForenames.Text).Length = 0 Then
-                                        blnOK = False
-                                        blnSave = False
-                                        DisplayWarningMessage("You must enter partner surname and forename.")
-                                    End If
 
                                     If mecExpectedDate.Text = DateEmpty() Then
                                         .ExpectedDateofBirthOrAdoption = DateNotDefined()
@@ -688,6 +701,7 @@ Partial Friend Class frmAbsenceRecording
                                         .EmployerPostCode = txtCoPostCode.Text
                                     End With
                                 End With
+                                End If
                             Else
                                 ' Same as the update path: a failed ValidateShPP only clears
                                 ' blnOK.
@@ -705,15 +719,15 @@ Partial Friend Class frmAbsenceRecording
             End If
         End If
 
-        ' This block sits outside the validation If. It runs even when validation failed or a
+        ' This block sits outside the validation If. It runs only when validation passed and no
         ' branch above refused the record.
-        If DirtyLeaveDate Then
+        If DirtyLeaveDate And blnValid And blnSave And blnOK Then
 
             ' The status is set on the in-memory employee before TorteTecUpdateEntity, so the stored
             ' employee carries it.
             gobjGlobalData.CurrentEmployee.LastPayStatus = modEnums.qgPayStatus.qgPayStatusSavedAndEmpChanged
 
-            ' This overwrites any False put into blnSave by the branches above.
+            ' blnSave takes the result of the employee update.
             blnSave = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 
             ' The tree is rebuilt from the current company, so the changed pay status shows there.
