@@ -221,6 +221,7 @@ ErrLabel:
                     Loop
                 End If
                 'close and clear the recordset
+                If a_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then a_Rst.Close()
                 a_Rst = Nothing
 
                 'Select the first item
@@ -228,7 +229,7 @@ ErrLabel:
                 If .Items.Count > 0 Then
                     .SelectedIndex = 0
                     'Store the selected pkEmployee - the pk in the tblEmployee table
-                    a_lngPKEmployee = mcolEmployeesForCompanys.Item(1).PKEmployee
+                    a_lngPKEmployee = CInt(CType(.Items(.SelectedIndex), DataItem).ID)
                     'Read the employee object as normal
                     a_objEmployees = New clsEmployees
                     a_blnOK = gobjVELRERIX.TorteTecSelectEntity("Employee", a_lngPKEmployee, a_objEmployees)
@@ -249,6 +250,9 @@ ErrLabel:
         Exit Sub
 
 ErrLabel:
+        If Not a_Rst Is Nothing Then
+            If a_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then a_Rst.Close()
+        End If
         If UCase(Err.Source) = "NORSAVEL" Then
             Err.Source = "frmEmployeeChanges.PopulateEmployeeCombo"
         End If
