@@ -715,6 +715,9 @@ Partial Friend Class frmAbsenceRecording
 
 PopulateAbsenceListView_Error:
 
+        lvwAbsence.Visible = True
+        System.Windows.Forms.Cursor.Current = oldCursor
+
         With Err()
             ' Only an error whose Source is the bare project name is relabelled with this method's
             ' location; a Source already set by lower code is kept. The error is always raised
