@@ -234,6 +234,8 @@ Partial Class frmAbsenceRecording
 
 PopulateCurrentAbsence_Error:
 
+        Populated = blnPopulated
+
         Dim objErr As ErrObject
         objErr = Err
         With objErr
