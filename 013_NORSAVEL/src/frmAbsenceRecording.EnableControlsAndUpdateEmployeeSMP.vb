@@ -367,10 +367,12 @@ Partial Friend Class frmAbsenceRecording
                         objemployeeSMP.FKEmployee = vlngFKEmployee
                         blnOk = gobjVELRERIX.TorteTecInsertEntity("EmployeeSMP", objemployeeSMP, lngPKEmployeeSMP)
 
-                        InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee SMP Record" & " - Expected Date : " & CStr(objemployeeSMP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                        If blnOk Then
+                            InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee SMP Record" & " - Expected Date : " & CStr(objemployeeSMP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
 
-                        ' Set the PK of the new object (so that the object in the collection has the correct PK)
-                        mcolEmployeeSMPs(lngItemCount).PKEmployeeSMP = lngPKEmployeeSMP
+                            ' Set the PK of the new object (so that the object in the collection has the correct PK)
+                            mcolEmployeeSMPs(lngItemCount).PKEmployeeSMP = lngPKEmployeeSMP
+                        End If
                     Else
                         blnOk = gobjVELRERIX.TorteTecUpdateEntity("EmployeeSMP", objemployeeSMP)
                         InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** Change Employee SMP Record " & " - Expected Date : " & CStr(objemployeeSMP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
