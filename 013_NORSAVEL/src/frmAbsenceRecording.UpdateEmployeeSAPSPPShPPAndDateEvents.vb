@@ -81,7 +81,9 @@ Partial Friend Class frmAbsenceRecording
                     If .PKEmployeeSAP = -1 Then
                         .FKEmployee = vlngFKEmployee
                         UpdateEmployeeSAP = gobjVELRERIX.TorteTecInsertEntity("EmployeeSAP", lobjClassSAP, -1)
-                        InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee SAP Record - Expected Date : " & CStr(lobjClassSAP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                        If UpdateEmployeeSAP Then
+                            InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee SAP Record - Expected Date : " & CStr(lobjClassSAP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                        End If
                     Else
                         UpdateEmployeeSAP = gobjVELRERIX.TorteTecUpdateEntity("EmployeeSAP", lobjClassSAP)
                         If UpdateEmployeeSAP Then
@@ -243,7 +245,9 @@ ErrLabel:
                     If .PKEmployeeSPP = -1 Then
                         .FKEmployee = vlngFKEmployee
                         UpdateEmployeeSPP = gobjVELRERIX.TorteTecInsertEntity("EmployeeSPP", lobjClassSPP, -1)
-                        InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee OSPP Record - Expected Date : " & CStr(lobjClassSPP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                        If UpdateEmployeeSPP Then
+                            InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee OSPP Record - Expected Date : " & CStr(lobjClassSPP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                        End If
                     Else
                         UpdateEmployeeSPP = gobjVELRERIX.TorteTecUpdateEntity("EmployeeSPP", lobjClassSPP)
                         InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** Change Employee OSPP Record  - Expected Date : " & CStr(lobjClassSPP.ExpectedDate), "", "", gobjGlobalData.CurrentUser.UserName, False)
@@ -355,8 +359,8 @@ ErrLabel:
                     End If
 
                     ' In the adoption branch the Leave Start checks run only when an Expected Date
-                    ' is set, whether or not a Leave Start was entered.
-                    If .ExpectedDateofBirthOrAdoption <> DateNotDefined() Then
+                    ' is set and a Leave Start was entered.
+                    If .ExpectedDateofBirthOrAdoption <> DateNotDefined() And .LeaveStartDate <> DateNotDefined() Then
                         If .LeaveStartDate < .ActualDateofBirthOrAdoption Then
                             lstrMessage = lstrMessage & " - Leave Start Date cannot be before Actual Date for ShPP."
                             lstrMessage = lstrMessage & VB.vbNewLine
@@ -386,7 +390,9 @@ ErrLabel:
                             If gobjVELRERIX.TorteTecInsertEntity("PartnerDetails", mcolPartnerDetailss(1), lngPartnerDetailID) Then
                                 .FKPartnerDetails = lngPartnerDetailID
                                 UpdateEmployeeShPP = gobjVELRERIX.TorteTecInsertEntity("EmployeeSharedPL", lobjClassShPP, -1)
-                                InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee ShPP Record - Expected Date : " & CStr(lobjClassShPP.ExpectedDateofBirthOrAdoption), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                                If UpdateEmployeeShPP Then
+                                    InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee ShPP Record - Expected Date : " & CStr(lobjClassShPP.ExpectedDateofBirthOrAdoption), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                                End If
                             Else
                                 ' The function result is still False here. Because this is the
                                 ' only record, the loop ends and the caller sees a failed save.
@@ -398,15 +404,16 @@ ErrLabel:
                             ' key, so that row must already have been saved.
                             .FKPartnerDetails = mcolPartnerDetailss(1).PKPartnerDetails
                             UpdateEmployeeShPP = gobjVELRERIX.TorteTecInsertEntity("EmployeeSharedPL", lobjClassShPP, -1)
-                            InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee ShPP Record - Expected Date : " & CStr(lobjClassShPP.ExpectedDateofBirthOrAdoption), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                            If UpdateEmployeeShPP Then
+                                InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** INSERT Employee ShPP Record - Expected Date : " & CStr(lobjClassShPP.ExpectedDateofBirthOrAdoption), "", "", gobjGlobalData.CurrentUser.UserName, False)
+                            End If
                         End If
                     Else
                         'BUG 521 UPDATE PARTNER CHANGES DIRECT TO DB
                         UpdateEmployeeShPP = gobjVELRERIX.TorteTecUpdateEntity("PartnerDetails", mcolPartnerDetailss(1))
                         ' Partner details are written before the ShPP record. The value returned
-                        ' is the result of this ShPP update, which replaces the partner update
-                        ' result on the line above.
-                        UpdateEmployeeShPP = gobjVELRERIX.TorteTecUpdateEntity("EmployeeSharedPL", lobjClassShPP)
+                        ' is True only if both the partner update and this ShPP update succeed.
+                        UpdateEmployeeShPP = gobjVELRERIX.TorteTecUpdateEntity("EmployeeSharedPL", lobjClassShPP) And UpdateEmployeeShPP
                         'Audit changes every time
                         InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, "*** Change Employee ShPP Record  - Expected Date : " & CStr(lobjClassShPP.ExpectedDateofBirthOrAdoption), "", "", gobjGlobalData.CurrentUser.UserName, False)
                     End If
