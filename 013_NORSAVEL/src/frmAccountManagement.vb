@@ -267,7 +267,7 @@ Public Class frmAccountManagement
         Dim objFrmAccountManagementManageRecord As frmAccountManagementManageRecord
         Try
             objFrmAccountManagementManageRecord = New frmAccountManagementManageRecord
-            With frmAccountManagementManageRecord
+            With objFrmAccountManagementManageRecord
                 'Parent company
                 If mlngFKCompany > 0 Then
                     ' The owner comes from the combo, so a new account goes under whichever
@@ -301,11 +301,13 @@ Public Class frmAccountManagement
         Try
             objDataGridViewRow = dgvAccounts.SelectedRows(0)
 
-            With frmAccountManagementManageRecord
+            With objFrmAccountManagementManageRecord
                 .lngPKCredential = objDataGridViewRow.Cells("lngPKCredential").Value
                 .lngFKCompany = mlngFKCompany
                 .ShowDialog()
                 PopulateCredentials()
+
+                .Dispose()
             End With
         Catch excError As Exception
             gobjMessage.DisplayExceptionError(excError)
