@@ -259,9 +259,13 @@ Public Class frmAccountManagementManageRecord
 
             'Save account and credential record
             If lblnSuccess Then
-                lclsAccount.SaveCompanyAccount(ltblCredential, ltblAccount, mlngFKCompany, larrBLLMessages)
+                lblnSuccess = lclsAccount.SaveCompanyAccount(ltblCredential, ltblAccount, mlngFKCompany, larrBLLMessages)
+                If Not lblnSuccess Then
+                    lclsNotificationPanel.Show("The account could not be saved.", larrBLLMessages)
+                End If
             End If
         Catch ex As Exception
+            lblnSuccess = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
         Return lblnSuccess
@@ -327,9 +331,13 @@ Public Class frmAccountManagementManageRecord
 
             'Save account and credential record
             If lblnSuccess Then
-                lclsAccount.SaveBureauAccount(ltblCredential, ltblAccount, mlngFKBureau, larrBLLMessages)
+                lblnSuccess = lclsAccount.SaveBureauAccount(ltblCredential, ltblAccount, mlngFKBureau, larrBLLMessages)
+                If Not lblnSuccess Then
+                    lclsNotificationPanel.Show("The account could not be saved.", larrBLLMessages)
+                End If
             End If
         Catch ex As Exception
+            lblnSuccess = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
         Return lblnSuccess
@@ -396,9 +404,13 @@ Public Class frmAccountManagementManageRecord
 
             'Save account and credential record
             If lblnSuccess Then
-                lclsAccount.SaveDBAccount(ltblCredential, ltblAccount, larrBLLMessages)
+                lblnSuccess = lclsAccount.SaveDBAccount(ltblCredential, ltblAccount, larrBLLMessages)
+                If Not lblnSuccess Then
+                    lclsNotificationPanel.Show("The account could not be saved.", larrBLLMessages)
+                End If
             End If
         Catch ex As Exception
+            lblnSuccess = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
         Return lblnSuccess
