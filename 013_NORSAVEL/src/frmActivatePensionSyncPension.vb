@@ -106,6 +106,8 @@ Public Class frmActivatePensionSyncPension
         Try
             If pnlStep1.Visible = True Then
                 bw_Scope.RunWorkerAsync()
+            Else
+                bw_Credentials.RunWorkerAsync()
             End If
 
         Catch ex As Exception
@@ -297,6 +299,7 @@ Public Class frmActivatePensionSyncPension
             e.Cancel = True
 
         Else
+            mlsBLLMessage.Clear()
             mstrCurrentProcess = "Submitting to Pension Sync..."
             bw_Scope.ReportProgress(0)
 
@@ -374,6 +377,7 @@ Public Class frmActivatePensionSyncPension
             e.Cancel = True
 
         Else
+            mlsBLLMessage.Clear()
             mstrCurrentProcess = "Submitting Credentials to Pension Sync..."
             bw_Credentials.ReportProgress(0)
 
