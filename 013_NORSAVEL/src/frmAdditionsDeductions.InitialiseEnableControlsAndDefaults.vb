@@ -495,10 +495,10 @@ PROC_ERR:
                         End If
                         'If variable then Rate must be > 0
                         If chkVar.CheckState = CheckState.Checked Then
-                            ' For a variable-rate addition, a one-character rate is replaced by
-                            ' 1.00. The rate factor is reset to 1.00 as well, and the user is
-                            ' warned.
-                            If Len(txtRateHours.Text) = 1 Or txtRateHours.Text = "0.00 " Then
+                            ' For a variable-rate addition, a one-character or zero rate is
+                            ' replaced by 1.00. The rate factor is reset to 1.00 as well, and the
+                            ' user is warned.
+                            If Len(txtRateHours.Text) = 1 Or CDbl(txtRateHours.Text) = 0 Then
                                 txtRateHours.Text = "1.00"
                                 txtRateFactor.Text = "1.00"
                                 Call DisplayValidationMessage(("You must have default hours for variable rate additions."))
