@@ -32,6 +32,7 @@ Partial Friend Class frmAdditionsDeductions
             ' payment type, 17 department. Flag columns count as set only when the text is exactly
             ' "Y". Any other text, including "" or "y", unchecks the box.
             If objListView.Items.Count > 0 Then
+                If objListView.FocusedItem Is Nothing = False Then
                 txtAddition.Text = objListView.FocusedItem.Text
                 objListItem = objListView.FocusedItem.SubItems(1)
                 txtAdditionShortDesc.Text = objListItem.Text
@@ -140,6 +141,7 @@ Partial Friend Class frmAdditionsDeductions
                     objListItem = objListView.FocusedItem.SubItems(17)
                     cboDepartment.SelectedIndex = GetListIndexFromItemDataCbo(cboDepartment, CInt(objListItem.Tag))
                 End If
+                End If
             Else
                 ' Empty list: every addition control is blanked and every combo is set to no
                 ' selection.
@@ -154,7 +156,7 @@ Partial Friend Class frmAdditionsDeductions
                 chkCISDedn.CheckState = System.Windows.Forms.CheckState.Unchecked
                 chkUmbrellaExp.CheckState = System.Windows.Forms.CheckState.Unchecked
                 chkVar.CheckState = System.Windows.Forms.CheckState.Unchecked
-                chkVar.CheckState = System.Windows.Forms.CheckState.Unchecked
+                chkAttachableEarnings.CheckState = System.Windows.Forms.CheckState.Unchecked
                 chkQE.CheckState = System.Windows.Forms.CheckState.Unchecked
                 txtRateHours.Text = ""
                 txtRateFactor.Text = ""
