@@ -37,6 +37,8 @@ Partial Friend Class frmAdditionsDeductions
 		Dim genericList As List(Of clsBLLMessage) = New List(Of clsBLLMessage)
 		Dim lngselectAdditionLvw As Integer
 		Dim strTypeAddDed As String
+		Dim blnDeleteBatchInput As Boolean = False
+		Dim blnTransaction As Boolean = False
 
 		On Error GoTo PROC_ERR
 
@@ -81,8 +83,8 @@ Partial Friend Class frmAdditionsDeductions
 							DisplayInformationMessage("Deletion cancelled because Pay " & strTypeAddDed & " Exists.")
 							blnCancelling = True
 						Else
-							'Remove the related Temp Batch Input data
-							blnOK = gobjVELRERIX.TorteTecDeleteEntityByFK("TempBatchInput", "AdditionDeduction", lngselectAdditionLvw)
+							'Remove the related Temp Batch Input data together with the record below
+							blnDeleteBatchInput = True
 						End If
 					End If
 				Else
@@ -134,10 +136,25 @@ Partial Friend Class frmAdditionsDeductions
 						objAddDedData = udtAdditionDeduction.Item(1)
 					End If
 
-					' Only rows with portal status 1 or 2 get a TempSync row. A failed SaveRow
-					' sets blnOK to False, which stops the delete below.
-					If CLng(objAddDedData.enmPortalRowStatus) = 2 Or _
-						CLng(objAddDedData.enmPortalRowStatus) = 1 Then
+					' The batch input and the record are deleted in one transaction, and only if
+					' the copy worked.
+					If blnOK Then
+						blnOK = gobjVELRERIX.TorteTecBeginTransaction()
+						blnTransaction = blnOK
+					End If
+
+					If blnOK And blnDeleteBatchInput Then
+						blnOK = gobjVELRERIX.TorteTecDeleteEntityByFK("TempBatchInput", "AdditionDeduction", lngselectAdditionLvw)
+					End If
+
+					If blnOK Then
+						blnOK = gobjVELRERIX.TorteTecDeleteEntity("additiondeduction", objAddDedData)
+					End If
+
+					' Only rows with portal status 1 or 2 get a TempSync row, saved after the
+					' delete worked. A failed SaveRow sets blnOK to False, which rolls the delete back.
+					If blnOK And (CLng(objAddDedData.enmPortalRowStatus) = 2 Or _
+						CLng(objAddDedData.enmPortalRowStatus) = 1) Then
 
 
 						TempSyncRow.strEntityName = "AdditionDeduction"
@@ -151,11 +168,12 @@ Partial Friend Class frmAdditionsDeductions
 						End If
 					End If
 
-
-					' The record is deleted only if the copy worked and any needed sync row was
-					' saved.
 					If blnOK Then
-						blnOK = gobjVELRERIX.TorteTecDeleteEntity("additiondeduction", objAddDedData)
+						If gobjVELRERIX.TorteTecCommitTransaction() = False Then
+							blnOK = False
+						End If
+					ElseIf blnTransaction Then
+						gobjVELRERIX.TorteTecRollbackTransaction()
 					End If
 
 					If blnOK Then
