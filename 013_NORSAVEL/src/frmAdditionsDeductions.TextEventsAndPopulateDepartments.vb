@@ -58,12 +58,15 @@ Partial Friend Class frmAdditionsDeductions
             ' selection.
             SetListviewFocus = False
         Else
+            SetListviewFocus = False
             ' The list gets keyboard focus only when it is enabled.
             If tabAdditionDeduction.SelectedIndex = qgTabNumberEnum.qgTabAddition Then
                 If lvwAddition.Enabled Then
                     lvwAddition.Focus()
                     If lvwAddition.FocusedItem Is Nothing Then
-                        lvwAddition.FocusedItem = lvwAddition.Items(0)
+                        If lvwAddition.Items.Count > 0 Then
+                            lvwAddition.FocusedItem = lvwAddition.Items(0)
+                        End If
                     Else
                         lvwAddition.FocusedItem.Selected = True
                     End If
@@ -72,7 +75,9 @@ Partial Friend Class frmAdditionsDeductions
                 If lvwDeduction.Enabled Then
                     lvwDeduction.Focus()
                     If lvwDeduction.FocusedItem Is Nothing Then
-                        lvwDeduction.FocusedItem = lvwDeduction.Items(0)
+                        If lvwDeduction.Items.Count > 0 Then
+                            lvwDeduction.FocusedItem = lvwDeduction.Items(0)
+                        End If
                     Else
                         lvwDeduction.FocusedItem.Selected = True
                     End If
