@@ -226,6 +226,7 @@ PROC_ERR:
 				PrintReports(True)
 				MsgBox("Reports Exported to pdf in folder " & Trim(gobjGlobalData.CurrentCompany.AutoReportsFolder))
 			End If
+			.Dispose()
 		End With
 	End Sub
 	Private Sub cmdPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
