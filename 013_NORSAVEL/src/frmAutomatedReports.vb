@@ -346,6 +346,8 @@ PrintReports_Error:
 
         DisplayErrorMessage(Err)
 
+        gobjGlobalData.AutomatedReports = False
+
         GoTo PrintReports_CloseAndExit
 
 
