@@ -1152,7 +1152,7 @@
 		'
 		'frmBACS
 		'
-		Me.AcceptButton = Me.cmdCancel
+		Me.AcceptButton = Me.cmdOK
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.AutoScroll = True
