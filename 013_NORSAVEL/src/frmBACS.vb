@@ -85,6 +85,11 @@ Friend Class frmBACS
                 End If
             End If
 
+            If Not lblnOK Then
+                MsgBox("There are no company bank account details set up.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
+                GoTo cmdOK_Click_Exit
+            End If
+
         End If
 
         ' These five formats must pass the processing date check before anything is stored. A
@@ -1124,7 +1129,7 @@ optBACS_Click_Err:
 			DisplayValidationMessage("You must enter a date no more than 28 days in the future.")
 			SelectMaskedEditText(mecProcessing, 0)
 			lblnValid = False
-		ElseIf CDate2Julian(CDate(strProcessingDate)) > CDate2Julian(DateAdd(Microsoft.VisualBasic.DateInterval.Day, 2, Now)) Then
+		ElseIf CDate2Julian(CDate(strProcessingDate)) < CDate2Julian(DateAdd(Microsoft.VisualBasic.DateInterval.Day, 2, Now)) Then
 			If optBACSCrownLine.Checked Then
 				DisplayValidationMessage("You must enter a date more than 2 days into the future.")
 				SelectMaskedEditText(mecProcessing, 0)
