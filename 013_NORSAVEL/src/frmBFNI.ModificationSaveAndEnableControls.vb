@@ -265,11 +265,11 @@ ErrLabel:
         'Bug NC010329
         With frmMain
             ' The main form's first PayNI item is always used. When the collection is empty, a
-            ' blank item is added and linked to the pay record's PKPay, so Item(1) exists from
-            ' here on.
+            ' blank item is added and linked to the pay record's PKPay when there is one, so
+            ' Item(1) exists from here on.
             If .PayNIs.Count < 1 Then
                 .PayNIs.Add("")
-                .PayNIs.Item(1).FKPay = .Pay.PKPay
+                If Not .Pay Is Nothing Then .PayNIs.Item(1).FKPay = .Pay.PKPay
                 mobjPayNI = .PayNIs.Item(1)
             Else
                 mobjPayNI = .PayNIs.Item(1)
