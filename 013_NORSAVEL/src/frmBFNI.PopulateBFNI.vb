@@ -28,7 +28,7 @@ Partial Friend Class frmBFNI
 
         With mobjPayNI
             ' The year must match one of these strings exactly, in the form "1999-2000". Any other
-            ' value, empty included, falls to Case Else. That covers "2012-2013" and every year
+            ' value, empty included, falls to Case Else. That covers every year
             ' after "2015-2016".
             Select Case vstrTaxYear
                 ' For these three years no total is worked out here. BFNITotal goes straight into
@@ -461,7 +461,7 @@ Partial Friend Class frmBFNI
 
                     '' ER Uplift - IR35 Project
                     '' New year section for 2013-14, 2014-15 and 2015-16
-                Case "2013-2014", "2014-2015", "2015-2016"
+                Case "2012-2013", "2013-2014", "2014-2015", "2015-2016"
                     If (.BFNIGrs = 0) Then
                         _txtBFNI_0.Text = "0.00"
                     Else
