@@ -216,12 +216,11 @@ Partial Friend Class frmBFNI
                         .BFNIGrs = CDbl(FormatString(Me._txtBFNI_0.Text, mstr_CURRENCY_FORMAT))
 					End If
 					
-					' Box 1 is not read for these years. It is overwritten from the value already
-					' held in BFUP2LELEarn, and a zero value shows as "0.00".
-					If .BFUP2LELEarn = 0 Then
-						Me._txtBFNI_1.Text = "0.00"
+					' Box 1 fills BFUP2LELEarn for these years.
+					If CDbl(Me._txtBFNI_1.Text) = 0 Then
+						.BFUP2LELEarn = CDbl("0.00")
 					Else
-                        Me._txtBFNI_1.Text = FormatString(CStr(.BFUP2LELEarn), mstr_CURRENCY_FORMAT)
+                        .BFUP2LELEarn = CDbl(FormatString(Me._txtBFNI_1.Text, mstr_CURRENCY_FORMAT))
 					End If
 					
 					If CDbl(Me._txtBFNI_2.Text) = 0 Then
@@ -527,7 +526,7 @@ Partial Friend Class frmBFNI
 					End If
 					
 				' Same box layout as the Else branch of 2012-2013, with no flag check.
-				Case "2013-2014", "2014-2015", "2015-2016"
+				Case "2011-2012", "2013-2014", "2014-2015", "2015-2016"
 					
 					If CDbl(Me._txtBFNI_0.Text) = 0 Then
 						.BFNIGrs = CDbl("0.00")
