@@ -862,6 +862,7 @@ cmdAddBank_Click_ERR:
         'Cancel the Unload if the user changed their mind
         Dim lngResponse As Integer
         Dim strMessage As String
+        Dim lngFKLUPaymentMethod As Integer
 
         On Error GoTo Form_Unload_ERR
 
@@ -871,7 +872,9 @@ cmdAddBank_Click_ERR:
 
             lngResponse = MsgBox(strMessage, MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.CurrentVariant.ApplicationTitle)
             If lngResponse = MsgBoxResult.Yes Then
+                lngFKLUPaymentMethod = gobjGlobalData.FKLUPaymentMethod
                 ClearCurrentControls()
+                gobjGlobalData.FKLUPaymentMethod = lngFKLUPaymentMethod
 
                 TidyForm()
 
@@ -940,8 +943,10 @@ Form_Load_ERR:
         Exit Sub
 
 cmdSave_Click_ERR:
-        'This code is added because exception is raised when user attenpt to add another record for the same combination of company and payroll year.
-        DisplayInformationMessage("This company has already been entered")
+        If UCase(Err.Source) = "NORSAVEL" Then
+            Err.Source = mstr_MODULE_NAME & ".cmdSave_Click"
+        End If
+        DisplayErrorMessage(Err)
 
     End Sub
 
