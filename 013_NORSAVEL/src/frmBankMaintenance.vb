@@ -227,7 +227,7 @@ EnableControls_Error:
         On Error GoTo EnableRecord_Error
         ' Existing banks flagged as not modifiable are shown read-only. In Insert mode the fields
         ' are always editable.
-        If mobjLUBank.Modifiable = False And Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
+        If Not mobjLUBank Is Nothing AndAlso (mobjLUBank.Modifiable = False And Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate) Then
 
             mecBankSortCode.Enabled = False
             txtBankName.Enabled = False
@@ -539,7 +539,8 @@ PopulateForm_Error:
             ' The first bank becomes current until the user picks another row.
             mobjLUBank = mcolLUBanks.Item(1)
             PopulateControls()
-
+        Else
+            PopulateControls()
         End If
 
 
@@ -1366,10 +1367,13 @@ cmdAddNew_Click_Error:
 
         Exit Sub
 
-' Any error raised during validation or saving arrives here and is reported with this one message.
+' Any error raised during validation or saving arrives here and is reported.
 cmdSave_Click_Error:
         With Err
-            Call DisplayInformationMessage("This company has already been entered")
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = mstr_MODULE_NAME & ".cmdSave_Click"
+            End If
+            Call DisplayErrorMessage(Err)
         End With
 
     End Sub
