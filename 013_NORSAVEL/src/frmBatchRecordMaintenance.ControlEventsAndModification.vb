@@ -178,6 +178,7 @@ PROC_ERR:
     If ReturnDescriptionforAddDed(lngReqTag, strOutDescription, eBatchInputType) Then
       txtAdditionDeductionDescription.Text = strOutDescription
       Call ColourTextbyInputType(eBatchInputType)
+      EnableControlsShortDesc(eBatchInputType)
     End If
     Dirty = True
 
