@@ -395,7 +395,7 @@ LocalError:
                 ' first, so "56.4" passes and "56.6" becomes 57 and fails.
                 If Len(txtTaxWM.Text) > 0 Then
                     If IsNumericNet(txtTaxWM.Text) Then
-                        If CInt(txtTaxWM.Text) = 0 Or CInt(txtTaxWM.Text) > 56 Then
+                        If CInt(txtTaxWM.Text) <= 0 Or CInt(txtTaxWM.Text) > 56 Then
                             ValidateControl = False
                         End If
                     Else
