@@ -28,11 +28,16 @@ Partial Friend Class frmBatchRecordMaintenance
 
         Dim blnOK As Boolean
         Dim strWYT As String = ""
+        Dim blnTransOpen As Boolean
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         blnOK = True
 
         '   open transaction
         blnOK = gobjVELRERIX.TorteTecBeginTransaction
+        blnTransOpen = blnOK
         ' If the transaction cannot be opened, nothing is inserted, and blnOK is already False
         ' from the call above.
         If blnOK Then
@@ -60,6 +65,7 @@ Partial Friend Class frmBatchRecordMaintenance
                     blnOK = False
                 End If
             End If
+            blnTransOpen = False
 
         Else
             strWYT = "Failed to open transaction"
@@ -79,7 +85,11 @@ PROC_ERR:
         ' Only errors whose source is still this project get the procedure name. Errors from lower
         ' layers keep their own source, and all errors are raised again to the caller.
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmBatchRecordMaintenance.InsertData"
-        Err.Raise(Err.Number, Err.Source, Err.Description)
+        lngErrNumber = Err.Number
+        strErrSource = Err.Source
+        strErrDescription = Err.Description
+        If blnTransOpen Then Call gobjVELRERIX.TorteTecRollbackTransaction()
+        Err.Raise(lngErrNumber, strErrSource, strErrDescription)
 
     End Function
 
@@ -385,10 +395,10 @@ PROC_ERR:
             ' The collection is 1-based.
             For intCount = 1 To objTempBatchInputs.Count
 
-                ' Records with both keys 0 carry neither an addition/deduction nor an extra input
+                ' Records with both keys 0 or -1 carry neither an addition/deduction nor an extra input
                 ' type, so they are not listed.
-                If objTempBatchInputs.Item(intCount).BatchExtraInputType = 0 And _
-                    objTempBatchInputs.Item(intCount).FKAdditionDeduction = 0 Then
+                If objTempBatchInputs.Item(intCount).BatchExtraInputType <= 0 And _
+                    objTempBatchInputs.Item(intCount).FKAdditionDeduction <= 0 Then
                     '   Skip this record
                 ElseIf (objTempBatchInputs.Item(intCount).BatchExtraInputType = 9) And _
                     (gobjGlobalData.CurrentCompany.AllowHolAccRelease = True) Then
@@ -674,7 +684,7 @@ PROC_ERR:
                     'Holiday Accrual flag
                     objLVWSubItem = objLVW.SubItems.Add("")
                     objLVWSubItem.Text = "HOLACC"
-                    objLVWSubItem.Tag = CStr(mlngBasicThisPeriod)
+                    objLVWSubItem.Tag = CStr(mlngHolAcc)
 
                     objLVWSubItem = objLVW.SubItems.Add("")
                     objLVWSubItem.Text = "Holiday Accrual"
