@@ -418,17 +418,16 @@ ErrLabel:
             .FKAdditionDeduction = -1
             .Hours = 0
             .Value = ""
-            ' Formatting to dd/MM/yyyy and converting back drops the time of day. CDate parses the
-            ' string with the current culture.
-            .CreatedDate = CDate(FormatString(Now, "dd/MM/yyyy"))
+            ' Only the date part is kept, so the time of day is dropped.
+            .CreatedDate = Now.Date
         End With
-        ' The result reflects only the last insert made. When the weeks row is also written, its
-        ' outcome replaces this one.
+        ' The weeks row is written only when this insert succeeds, and its outcome then becomes
+        ' the result.
         InsertBatchPayWM = gobjVELRERIX.TorteTecInsertEntity("TempBatchInput", objTempBatchInput, -1)
 
         'Insert the number of weeks (if required)
         '----------------------------------------
-        If Len(txtNoWeeks.Text) > 0 Then
+        If InsertBatchPayWM AndAlso Len(txtNoWeeks.Text) > 0 Then
             ' The same object is reused, so the weeks row (type 17) carries the same batch,
             ' company, employee and sequence number as the pay row.
             objTempBatchInput.Amount = CDbl(txtNoWeeks.Text)
