@@ -200,11 +200,13 @@ ErrLabel:
 
             ' 6 is the Yes result of MsgBox; any other answer leaves the data unchanged.
             If response = 6 Then
-                DeleteItem(CInt(Me.lvwBatch.FocusedItem.Text))
+                If DeleteItem(CInt(Me.lvwBatch.FocusedItem.Text)) Then
+                    Call PopulateListView()
 
-                Call PopulateListView()
-
-                msg = "Batch Code " & CustID & " Deleted."
+                    msg = "Batch Code " & CustID & " Deleted."
+                Else
+                    msg = "Batch Code " & CustID & " could not be deleted."
+                End If
 
                 DisplayInformationMessage(msg)
             End If
@@ -231,6 +233,7 @@ ErrLabel:
         Dim i As Integer
         Dim lvwItem As System.Windows.Forms.ListViewItem
         Dim strMsg As String
+        Dim blnDeleted As Boolean = True
 
         If (Me.lvwBatch.Items.Count > 0) Then
             strMsg = "Are you sure you want to delete all Batch records for " & gobjGlobalData.CurrentCompany.CompanyName & " ?"
@@ -243,12 +246,16 @@ ErrLabel:
                 With Me.lvwBatch
                     For i = 0 To .Items.Count - 1
                         lvwItem = .Items.Item(i)
-                        DeleteItem(CInt(lvwItem.Text))
+                        If Not DeleteItem(CInt(lvwItem.Text)) Then blnDeleted = False
                     Next
 
                     Call PopulateListView()
 
-                    strMsg = "All Batch Codes for company " & gobjGlobalData.CurrentCompany.CompanyName & " Deleted."
+                    If blnDeleted Then
+                        strMsg = "All Batch Codes for company " & gobjGlobalData.CurrentCompany.CompanyName & " Deleted."
+                    Else
+                        strMsg = "Not all Batch Codes for company " & gobjGlobalData.CurrentCompany.CompanyName & " could be deleted."
+                    End If
 
                     DisplayInformationMessage(strMsg)
                 End With
@@ -297,7 +304,7 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmBatchSelection.cmdOK_Click"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            DisplayErrorMessage(Err)
         End With
     End Sub
 
@@ -325,7 +332,7 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmBatchSelection.cmdReport_Click"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            DisplayErrorMessage(Err)
         End With
     End Sub
 
@@ -459,6 +466,7 @@ ErrLabel:
                 For Each lobjTempBatchInput In lobjTempBatchInputs2.CollectionObj
 
                     lobjTempBatchInputs = New clsTempBatchInputs
+                    llngPayWM = -1
                     If gobjVELRERIX.TorteTecSelectEntityBylng("TempBatchInput", "BatchCode", lobjTempBatchInput.BatchCode, lobjTempBatchInputs) Then
                         blnFirst = True
                         For Each lobjTempBatchInput2 In lobjTempBatchInputs.CollectionObj
@@ -572,7 +580,6 @@ ErrLabel:
 
             Select Case vlngEntity
                 Case qgCboEntityEnum.qgCompanyAddition
-                    lobjAdditionDeductions = New clsAdditionDeductions
                     For Each lobjAdditionDeduction In lobjAdditionDeductions.CollectionObj
                         Dim test As String = lobjAdditionDeduction.Description
 
@@ -582,7 +589,6 @@ ErrLabel:
                     lobjAdditionDeduction = Nothing
 
                 Case qgCboEntityEnum.qgCompanydeduction
-                    lobjDeductions = New clsAdditionDeductions
                     For Each lobjDeduction In lobjDeductions.CollectionObj
                         .Items.Add(New DataItem(lobjDeduction.PKAdditionDeduction, lobjDeduction.Description))
                     Next
