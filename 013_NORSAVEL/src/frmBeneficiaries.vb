@@ -351,7 +351,7 @@ ErrLabel:
 
         ' A locked beneficiary in Update mode has its name, type and Pension box shown
         ' display-only, and Delete is disabled whatever the state.
-        If mobjBeneficiary.Locked And Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
+        If mobjBeneficiary IsNot Nothing AndAlso mobjBeneficiary.Locked And Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
             Call ShowControlColourTextBox(txtBeneficiary, qgControlTypeEnum.qgControlTypedisplay)
             Call ShowControlColourcbo(Me.cboBeneficiaryType, qgControlTypeEnum.qgControlTypedisplay)
             Call ShowControlColourControl(chkPension, qgControlTypeEnum.qgControlTypedisplay)
@@ -644,10 +644,14 @@ ErrLabel:
         If blnDeleteOK Then
             blnDeleteOK = gobjVELRERIX.TorteTecDeleteEntity("Beneficiary", objBeneficiaries.Item(1))
 
-            DisplayInformationMessage(strBeneficiary & " deleted by user request")
+            If blnDeleteOK Then
+                DisplayInformationMessage(strBeneficiary & " deleted by user request")
 
-            'repopulate the form
-            Call Me.PopulateForm()
+                'repopulate the form
+                Call Me.PopulateForm()
+            Else
+                DisplayInformationMessage(strBeneficiary & " could not be deleted")
+            End If
 
         End If
 
@@ -673,6 +677,7 @@ ErrLabel:
         Dim vobjLUBank As Object
         Dim blnValid As Boolean
         Dim blnAdd As Boolean = True
+        Dim blnSortCodeFound As Boolean = False
 
         ' For example, "12345" fails this length check, while an empty code passes it.
         If Len(cboBankSortCode.Text) <> 6 And Len(cboBankSortCode.Text) <> 0 Then
@@ -682,7 +687,7 @@ ErrLabel:
         End If
         For Each vobjLUBank In mcolLUBanks.CollectionObj
             If vobjLUBank.BankSortCode = cboBankSortCode.Text Then
-                blnAdd = True
+                blnSortCodeFound = True
                 ' A bank entry with an empty sort code matched, so the first combo item is
                 ' selected.
                 If vobjLUBank.BankSortCode = "" Then
@@ -691,6 +696,12 @@ ErrLabel:
                 Exit For
             End If
         Next
+
+        If blnAdd And Not blnSortCodeFound Then
+            blnAdd = False
+            DisplayValidationMessage("Please enter a Sort Code from the dropdown list.")
+            cboBankSortCode.Focus()
+        End If
 
         ' A name made only of spaces counts as empty. For example, "   " trims to length 0.
         blnValid = (Len(Trim(txtBeneficiary.Text)) <> 0)
@@ -817,7 +828,8 @@ ErrLabel:
                     gobjVELRERIX.TorteTecSelectEntity("BankAccount", lngPKBankAccount, objBankAccounts)
                     blnDummy = True
                     mobjBankAccount = objBankAccounts.Item(1)
-
+                Else
+                    mobjBankAccount = Nothing
                 End If
 
             End With
@@ -895,6 +907,7 @@ ErrLabel:
             Case "txtEmail"
                 If Not ValidateEmailAddress(txtEmail.Text) Then
                     DisplayWarningMessage("Email Address is not valid")
+                    ValidateControl = False
                 End If
 
             Case "cboBankSortCode"
@@ -974,6 +987,11 @@ ErrLabel:
         Dim lngPKBeneficiary As Long
         Dim intPortalRowStatus As Integer
         Dim strError As String = ""
+        Dim blnInTransaction As Boolean
+        Dim blnDummy As Boolean
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         On Error GoTo ErrLabel
 
@@ -984,6 +1002,7 @@ ErrLabel:
         'If begin transaction successful carry on else display error
 
         If gobjVELRERIX.TorteTecBeginTransaction Then
+            blnInTransaction = True
 
             'insert new bank account to get PK to use as Beneficiary.FKBankAccount
 
@@ -1022,6 +1041,7 @@ ErrLabel:
                     InsertData = (False)
                 End If
             End If
+            blnInTransaction = False
         Else
             strError = "Failed to open transaction"
         End If
@@ -1037,8 +1057,13 @@ ErrLabel:
 ErrLabel:
         With Err
             If UCase(.Source) = "NORSAVEL" Then .Source = mstr_MODULE_NAME & ".InsertData"
-            .Raise(Err.Number, .Source, Err.Description)
+            lngErrNumber = .Number
+            strErrSource = .Source
+            strErrDescription = .Description
         End With
+        ' An open transaction is rolled back before the error is passed on.
+        If blnInTransaction Then blnDummy = gobjVELRERIX.TorteTecRollbackTransaction
+        Err.Raise(lngErrNumber, strErrSource, strErrDescription)
 
     End Function
 
@@ -1146,12 +1171,11 @@ ErrLabel:
                 UpdateData = InsertBankAccount(lngPKBankAccount)
             End If
 
-            objBeneficiary = New clsBeneficiary
-            If CopyControlsToBeneficiaryObject(objBeneficiary, lngPKBankAccount) Then
+            objBeneficiary = mobjBeneficiary
+            If UpdateData AndAlso CopyControlsToBeneficiaryObject(objBeneficiary, lngPKBankAccount) Then
 
-                ' Only the primary key comes from the loaded record. Every other field is taken
-                ' from the controls or from a new clsBeneficiary's defaults, so a field with no
-                ' control on this form is written with that default.
+                ' The loaded record is updated in place, so a field with no control on this form
+                ' keeps its stored value.
                 objBeneficiary.PKBeneficiary = mobjBeneficiary.PKBeneficiary
                 If gobjVELRERIX.TorteTecUpdateEntity("Beneficiary", objBeneficiary) Then
                     UpdateData = (True)
@@ -1535,6 +1559,7 @@ ErrLabel:
                             ' The dialog's NewSortCode is read again after it closes, because the
                             ' user may have changed the code.
                             strSearch = .NewSortCode
+                            .Dispose()
                         End With
 
                         objFrm = Nothing
@@ -1660,6 +1685,7 @@ ErrLabel:
         objFrm = New frmBankMaintenance
         With objFrm
             Call .ShowDialog()
+            .Dispose()
         End With
 
         objFrm = Nothing
