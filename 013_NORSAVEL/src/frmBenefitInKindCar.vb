@@ -386,10 +386,11 @@ Public Class frmBenefitInKindCar
                         .blnNoApprovedCO2EmissionsFigure = False
                     End If
 
-                    ' Without an Else, a blank engine size leaves whatever value the row already
-                    ' holds, instead of setting 0 as the other numeric fields do.
+                    ' A blank engine size sets 0, as the other numeric fields do.
                     If txtEngineSize.Text.Trim.Length > 0 Then
                         .lngEngineSize = Convert.ToInt32(txtEngineSize.Text)
+                    Else
+                        .lngEngineSize = 0
                     End If
 
                     .lngenmFuelOrPowerType = CType(cboFuelType.SelectedValue, Integer)
@@ -471,11 +472,11 @@ Public Class frmBenefitInKindCar
                 'Check whether the RTI fields changed
                 'If the RTI fields haven't been updated see if they need updating
                 If Not mdrEmployeeCarBenefitInKind.blnRTIFieldsUpdated Then
-                    ' The flag is set only when one of the fields compared in CarRowHasChanged
-                    ' differs. Editing only the registration number, registration date, engine
-                    ' size, accessories, capital contributions, payment for private use or free
-                    ' fuel reinstated does not set it.
-                    If CarRowHasChanged(dtlEmployeeCarBenefitInKind.Rows(0), mdrEmployeeCarBenefitInKind) Then
+                    ' The flag is set when the loaded row already had it set, or when one of the
+                    ' fields compared in CarRowHasChanged differs. Otherwise, editing only the
+                    ' registration number, registration date, engine size, accessories, capital
+                    ' contributions, payment for private use or free fuel reinstated does not set it.
+                    If CType(dtlEmployeeCarBenefitInKind.Rows(0), dstEmployeeCarBenefitInKind.tblEmployeeCarBenefitInKindRow).blnRTIFieldsUpdated OrElse CarRowHasChanged(dtlEmployeeCarBenefitInKind.Rows(0), mdrEmployeeCarBenefitInKind) Then
                         mdrEmployeeCarBenefitInKind.blnRTIFieldsUpdated = True
                     End If
                 End If
@@ -485,6 +486,7 @@ Public Class frmBenefitInKindCar
                 If objclsEmployeeCarBenefitInKind.SaveRow(mdrEmployeeCarBenefitInKind, lngPK, lstMessages) Then
                     objclsNotificationPanel.Show("Successfully Saved", lstMessages)
 
+                    SaveEmployeeBenefitInKind()
                     Dispose()
 
                 Else
@@ -565,7 +567,7 @@ Public Class frmBenefitInKindCar
 
     ''' <summary>
     ''' Writes the summed car and fuel cash equivalents into the employee's benefit-in-kind row of
-    ''' type 6. Errors from SaveRow are collected in lstMessages but not shown.
+    ''' type 6. A failed SaveRow is reported in a message box.
     ''' </summary>
     Private Function SaveEmployeeBenefitInKind()
 
@@ -619,13 +621,32 @@ Public Class frmBenefitInKindCar
 
                         .dblAnnualTaxableBenefit = dblCashEquivalentOfCar
                     End With
-                    objBenefitInKind.SaveRow(drwBenefitInKind, lngPK, lstMessages)
+                    If Not objBenefitInKind.SaveRow(drwBenefitInKind, lngPK, lstMessages) Then
+                        blnSuccess = False
+                    End If
                 Else
                     'update
                     drwBenefitInKind = dltBenefitInKind.Rows(0)
                     drwBenefitInKind.dblAnnualTaxableBenefit = dblCashEquivalentOfCar
-                    objBenefitInKind.SaveRow(drwBenefitInKind, lngPK, lstMessages)
+                    If Not objBenefitInKind.SaveRow(drwBenefitInKind, lngPK, lstMessages) Then
+                        blnSuccess = False
+                    End If
                 End If
+            ElseIf objBenefitInKind.GetEmployeeBenefitInKindByFKEmployeeWherelngenmBenefitInKindTypeEqualsRows(Me.mlngPKEmployee, 6, dltBenefitInKind) Then
+                ' With no cars left, an existing type 6 row has its total set to zero.
+                drwBenefitInKind = dltBenefitInKind.Rows(0)
+                drwBenefitInKind.dblAnnualTaxableBenefit = dblCashEquivalentOfCar
+                If Not objBenefitInKind.SaveRow(drwBenefitInKind, lngPK, lstMessages) Then
+                    blnSuccess = False
+                End If
+            End If
+
+            If Not blnSuccess Then
+                Dim frmMessage As New frmDisplayMessage
+                frmMessage.strFormTitle = "Car benefit"
+                frmMessage.strMessage = "The employee's car benefit total could not be saved."
+                frmMessage.strHyperlink = ""
+                frmMessage.ShowDialog()
             End If
 
         Catch objException
@@ -641,6 +662,7 @@ Public Class frmBenefitInKindCar
         Try
             ' The Close button has CausesValidation False, so an invalid field whose Validating
             ' cancels does not block closing.
+            SaveEmployeeBenefitInKind()
             Dispose()
 
         Catch objException As Exception
