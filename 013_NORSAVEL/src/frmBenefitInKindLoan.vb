@@ -120,6 +120,7 @@ Public Class frmBenefitInKindLoan
             Else
                 ' Zero means the employee has no saved loan, so Save will create a new row.
                 mlngPKEmployeeLoanBenefitInKind = 0
+                PopulateLoanCombo()
             End If
             Populated = True
 
@@ -530,6 +531,11 @@ Public Class frmBenefitInKindLoan
                 strValue = CType(cboLoan.SelectedItem, KeyValuePair(Of Integer, String)).Value
 
                 mlngPKEmployeeLoanBenefitInKind = intKey
+                For Each drLoan As tblEmployeeLoanBenefitInKindRow In mdtEmployeeLoanBenefitInKind.Rows
+                    If drLoan.lngPKEmployeeLoanBenefitInKind = intKey Then
+                        mdrEmployeeLoanBenefitInKind = drLoan
+                    End If
+                Next
                 PopulateLoanBenefitInKind(mlngPKEmployeeLoanBenefitInKind)
             End If
         End If
