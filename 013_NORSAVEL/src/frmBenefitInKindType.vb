@@ -580,65 +580,72 @@ Public Class frmBenefitInKindType
                     ' Case and returns 0.
                     lngSelectedValue = CInt(Me.cboBenefitInKindType.SelectedValue)
                     enmBenefitInKindType = CType(lngSelectedValue, GalneRen.Payroll.Enums.BenefitsInKindType)
+                    ' An empty or blank box counts as 0, as it does when the record is saved.
+                    If Me.txtValue1.Text.Trim.Length > 0 Then
+                        dblValue1 = CDbl(Me.txtValue1.Text)
+                    End If
+                    If Me.txtValue2.Text.Trim.Length > 0 Then
+                        dblValue2 = CDbl(Me.txtValue2.Text)
+                    End If
                     'Calculate the Annualtaxablebenefit based on benefitinkindtype value.
                     Select Case enmBenefitInKindType
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.Accommodation
                             'MarketValue – contribution - £75,000 characteristics
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.AssetLoaned
                             'Tax + NICs
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text)
+                            dblAnnualTaxableBenefit = dblValue1
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.CarFuel
                             'Gross receipt less amount made good to the Company
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.ChildcareNursery
                             'Gross amount less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.CarNew
                             'All cars/vans taxed on list price less any contributions
                             dblAnnualTaxableBenefit = 0
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.CarUsed
                             'Cash equivalent less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.GuaranteeAsset
                             'Value less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.LoanCheaper
                             'Excess not made good to the company
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text)
+                            dblAnnualTaxableBenefit = dblValue1
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.MobileTelephone
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.Other
                             'Market Value less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.ParkingPlace
                             'Cost of parking in or near place of work or residence less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.PaymentOnBehalf
                             'Costs less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.PrivateTaxPaidbyEE
                             'Grossed up cost of all tax not deducted from salary in year
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text)
+                            dblAnnualTaxableBenefit = dblValue1
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.RelocationExpense
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.SubsidisedMeal
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.Representative
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.Travel
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.TravelSubsistence
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                         Case GalneRen.Payroll.Enums.BenefitsInKindType.VoucherCredit
                             'Cost less amount made good
-                            dblAnnualTaxableBenefit = Convert.ToDouble(Me.txtValue1.Text) - Convert.ToDouble(Me.txtValue2.Text)
+                            dblAnnualTaxableBenefit = dblValue1 - dblValue2
                     End Select
                 End If
             End If
