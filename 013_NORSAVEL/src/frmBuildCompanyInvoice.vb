@@ -219,6 +219,17 @@ Public Class frmBuildCompanyInvoice
         RepopulateAutomaticCharges()
     End Sub
 
+    Private Sub dtpInvoiceDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInvoiceDate.ValueChanged
+        Try
+            If mblnPopulated Then
+                GetCurrentVATRate()
+                CalculateAndSetTotals()
+            End If
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        End Try
+    End Sub
+
 #End Region
 
 #Region "Methods"
@@ -285,6 +296,10 @@ Public Class frmBuildCompanyInvoice
 
                 'Set Date time pickers values
                 PopulateDateTimePickers()
+
+                'Take the VAT rate for the invoice date now held by the picker
+                GetCurrentVATRate()
+                CalculateAndSetTotals()
 
                 'Changes to the invoice number.  Which will populate only if new invoice else will populate with invoice number of invoice to be edited
                 PopulateTextFields()
@@ -498,13 +513,13 @@ Public Class frmBuildCompanyInvoice
             Else
 
                 If mdtmExpectedInvoiceDate > Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE Then
-                    dtpInvoiceDate.Value = dtmDefaultInvoiceDate
-                    objBLLInvoice.GetPaymentDueDate(dtmDefaultInvoiceDate, mdrCompany.lngInvoiceDueDays, dtmDueDate)
+                    dtpInvoiceDate.Value = mdtmExpectedInvoiceDate
+                    objBLLInvoice.GetPaymentDueDate(mdtmExpectedInvoiceDate, mdrCompany.lngInvoiceDueDays, dtmDueDate)
                 Else
                     dtpInvoiceDate.Value = dtmDefaultInvoiceDate
                     objBLLInvoice.GetPaymentDueDate(dtmDefaultInvoiceDate, mdrCompany.lngInvoiceDueDays, dtmDueDate)
                 End If
-                ' dtmDueDate is filled by GetPaymentDueDate from the default invoice date and the
+                ' dtmDueDate is filled by GetPaymentDueDate from the invoice date and the
                 ' company's due days.
                 dtpInvoiceDueDate.Value = dtmDueDate
             End If
@@ -682,9 +697,9 @@ Public Class frmBuildCompanyInvoice
 
             'Call function to obtain the VAT rate if VAT is applicable
             If mdrCompany.blnVATApplicable = True Then
-                ' Populate calls this before PopulateDateTimePickers, so the rate is looked up for
-                ' whatever date the picker holds at that moment. When VAT does not apply,
-                ' mdblVATRate stays 0 and the VAT works out as zero.
+                ' Populate calls this again after PopulateDateTimePickers, and it is called when
+                ' the invoice date changes, so the rate follows the picker's date. When VAT does
+                ' not apply, mdblVATRate stays 0 and the VAT works out as zero.
                 objBLLInvoice.GetCurrentVATRate(CDate(dtpInvoiceDate.Text), mdblVATRate)
             End If
 
@@ -705,6 +720,7 @@ Public Class frmBuildCompanyInvoice
         ' This table is only used here to read the column names of the grid cells.
         Dim dstInvoiceItem As New dstInvoiceItem.tblInvoiceItemDataTable
         Dim row As DataGridViewRow
+        Dim dblDiscountableSubTotal As Double = 0
 
         Try
 
@@ -722,10 +738,11 @@ Public Class frmBuildCompanyInvoice
                 mdblSubTotal += Convert.ToDouble(row.Cells(dstInvoiceItem.dblSubTotalColumn.ToString).Value)
 
                 If CBool(row.Cells(dstInvoiceItem.blnDiscountableColumn.ToString).Value) Then
-                    ' The discount is worked out again from the running sub-total each time a
-                    ' discountable row is read. After the loop it holds the last such value, and
-                    ' it stays 0 when no row is discountable.
-                    mdblDiscountAmount = (mdblSubTotal / 100) * mdblDiscountPerc
+                    ' The discount is worked out again from the running total of discountable rows
+                    ' each time a discountable row is read. After the loop it holds the last such
+                    ' value, and it stays 0 when no row is discountable.
+                    dblDiscountableSubTotal += Convert.ToDouble(row.Cells(dstInvoiceItem.dblSubTotalColumn.ToString).Value)
+                    mdblDiscountAmount = (dblDiscountableSubTotal / 100) * mdblDiscountPerc
                 End If
 
                 ' VAT and total are recomputed on every row, so only the values from the last row
