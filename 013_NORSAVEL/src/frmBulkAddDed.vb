@@ -114,6 +114,7 @@ ErrLabel:
       End If
       DisplayErrorMessage(Err)
     End With
+    blnGoldPurge = gobjVELRERIX.TorteTecPurgeEntities("tempbulkpayment", lngRowCount)
   End Sub
 
   Private Sub frmBulkAddDed_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -277,7 +278,7 @@ ErrLabel:
     End If
 
     'Trap for more than 1 decimal place
-    If (txtUplift.Text.IndexOf(".") > 0 And eventArgs.KeyChar = ".") Then
+    If (txtUplift.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = ".") Then
       strMessage = "Only one decimal place may be entered."
       DisplayValidationMessage(strMessage)
       eventArgs.Handled = True
@@ -651,16 +652,16 @@ End Function
     Select Case vintRounding
       Case 4 '".005 Down"
         rdblUpdatedPay *= 100
-        rdblUpdatedPay = System.Math.Round(rdblUpdatedPay, MidpointRounding.ToEven)
+        rdblUpdatedPay = System.Math.Ceiling(rdblUpdatedPay - 0.5)
         rdblUpdatedPay /= 100
       Case 3 '".005 Up"
         rdblUpdatedPay *= 100
         rdblUpdatedPay = System.Math.Round(rdblUpdatedPay, MidpointRounding.AwayFromZero)
         rdblUpdatedPay /= 100
       Case 0 'Penny Down
-        ' Half a penny is taken off before Format rounds to two places, so 12.349 becomes 12.34.
-        ' The formatted string is then converted back to Double.
-        rdblUpdatedPay = Format(rdblUpdatedPay - 0.005, "0.00")
+        ' The amount is taken down to the penny in Decimal, so 12.349 becomes 12.34 and an exact
+        ' 12.34 stays 12.34. The result is then converted back to Double.
+        rdblUpdatedPay = CDbl(System.Math.Floor(CDec(rdblUpdatedPay) * 100) / 100)
       Case 1 'Penny Up
         rdblUpdatedPay = RoundUpToNearestPenny(rdblUpdatedPay)
     End Select
@@ -1073,7 +1074,7 @@ ErrLabel:
     End If
 
     'Trap for more than 1 decimal place
-    If (txtNewAmount.Text.IndexOf(".") > 0 And eventArgs.KeyChar = ".") Then
+    If (txtNewAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = ".") Then
       strMessage = "Only one decimal place may be entered."
       DisplayValidationMessage(strMessage)
       eventArgs.Handled = True
@@ -1135,7 +1136,9 @@ ErrLabel:
     grpRounding.Enabled = False
     optIncrease(1).Enabled = True
     optIncrease(0).Enabled = True
-
+    If optFixNewAmount.Checked Then
+      chkPercentage.CheckState = System.Windows.Forms.CheckState.Unchecked
+    End If
 
     lblAmount.Text = "Amount"
     fraIncreaseDecrease.Text = "Increase/Decrease"
@@ -1147,7 +1150,7 @@ ErrLabel:
     fraChangeAmount.Enabled = False
     grpRounding.Enabled = True
     ' Percentage of Salary always sets the amount from salary, so percentage is forced on and
-    ' increase/decrease is locked. Switching to another mode leaves chkPercentage ticked.
+    ' increase/decrease is locked. Switching to Increase/Decrease leaves chkPercentage ticked.
     chkPercentage.Checked = True
     chkPercentage.Enabled = False
     optIncrease(1).Enabled = False
