@@ -91,9 +91,8 @@ Public Class frmBulkEYU
          Exit Sub
       End If
 
-      ' The checks above use the trimmed path, while CreateBulkEYU receives the text box contents
-      ' as typed.
-      CreateBulkEYU(txtImportFile.Text, Me.chkVSIPS.Checked)
+      ' The checks above use the trimmed path, and CreateBulkEYU receives the same trimmed path.
+      CreateBulkEYU(strImportFile, Me.chkVSIPS.Checked)
 
    End Sub
 
