@@ -75,6 +75,7 @@ HandleException:
       Dim oSection As VELRERIX.clsSections = New VELRERIX.clsSections
 
       blnOK = gobjVELRERIX.TorteTecSelectEntity("Section", gobjGlobalData.CurrentCompany.FKSection, oSection)
+      If Not blnOK OrElse oSection.Count = 0 Then Exit Sub
 
       ' The section name in the prompt comes from the first item the lookup placed in oSection.
       If MsgBox("Do you want to update all companies in Section " & oSection.Item(1).Section & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.CurrentVariant.ApplicationTitle) = MsgBoxResult.Yes Then
