@@ -124,6 +124,10 @@ Err_Handler:
 
         'retrieve records
         blnResult = gobjVELRERIX.TorteTecSelectEntity("Section", gobjGlobalData.CurrentCompany.FKSection, objSections)
+        If Not blnResult OrElse objSections.Count = 0 Then
+            Call DisplayInformationMessage("Section record not found.")
+            Exit Sub
+        End If
 
         ' The section name shown in the prompt is read from item 1 of the collection filled by the
         ' select above.
