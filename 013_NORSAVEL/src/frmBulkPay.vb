@@ -89,7 +89,7 @@ ErrHandler:
                     End If
                 End With
             End If
-            If ProcessPay() And Not lblnBadDate Then
+            If Not lblnBadDate AndAlso ProcessPay() Then
                 lstrSearchOn = "Do you wish to view Bulk Pay Amendment Audit Report"
                 lintResult = MsgBox(lstrSearchOn, Microsoft.VisualBasic.MsgBoxStyle.Question + Microsoft.VisualBasic.MsgBoxStyle.YesNo, gobjGlobalData.ApplicationTitle)
                 ' 6 is the Yes result of MsgBox.
@@ -207,7 +207,7 @@ ErrHandler:
         End If
 
         ' A second decimal point is refused with a message.
-        If txtUplift.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtUplift.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             lstrMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(lstrMessage)
             eventArgs.Handled = True
@@ -415,11 +415,11 @@ ErrHandler:
                         .EmployeeNumber = lclsEmployee.StaffNo
                         If optPayRateIndicator(0).Checked Then
                             .PreviousRate = lclsEmployee.Salary
-                            Call UpdatePay(lclsEmployees.Item(1).Salary, ldblUpdatedPay)
+                            If Not UpdatePay(lclsEmployees.Item(1).Salary, ldblUpdatedPay) Then Exit Function
                             ldblSalary = ldblUpdatedPay
                         Else
                             .PreviousRate = lclsEmployee.PayRate
-                            Call UpdatePay(lclsEmployees.Item(1).PayRate, ldblUpdatedPay)
+                            If Not UpdatePay(lclsEmployees.Item(1).PayRate, ldblUpdatedPay) Then Exit Function
                             ldblPayRate = ldblUpdatedPay
                         End If
                     End With
@@ -567,6 +567,7 @@ ErrHandler:
             lclsCompany = gobjGlobalData.CurrentCompany
             prgBulkPay.Minimum = 0
             prgBulkPay.Maximum = lclsEmployeesForCompanys.Count
+            prgBulkPay.Value = 0
             For Each lclsEmployeesForCompany In lclsEmployeesForCompanys.CollectionObj
                 prgBulkPay.Value = prgBulkPay.Value + 1
                 lblnFound = False
