@@ -345,6 +345,7 @@ ErrLabel:
                     If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Automatic Then
                         If Not proceed Then
                             With objTempBatchInput
+                                SetCurrentEmployee(.FKEmployee)
                                 dtmPayslipDate = GetPayslipdateForPayPeriod(.Amount, gobjGlobalData.CurrentEmployee.FKLUPayFrequency)
 
                                 If NESTCalculationChecks(dtmPayslipDate, gobjGlobalData.CurrentEmployee.FKLUPayFrequency, .Amount) Then
@@ -413,7 +414,9 @@ ErrLabel:
                     End If
                     ' lngNewPayIndicator is what carries the warning count through
                     ' ProcessBatchInput, ProcessEmployee and RunAnomalyReport.
-                    ProcessEmployee(blnStdHoursChanged, dblStdHours, lngKEmployee, lngAnomaliesCount, lngPaidCount, dblBasicPay, blnBasicPayChanged, lngNewPayIndicator, blnRunAnomaly)
+                    If Not EmpChangesOnly Then
+                        ProcessEmployee(blnStdHoursChanged, dblStdHours, lngKEmployee, lngAnomaliesCount, lngPaidCount, dblBasicPay, blnBasicPayChanged, lngNewPayIndicator, blnRunAnomaly)
+                    End If
 
                     Dim clsEmp As New clsEmployee
                     WriteAuditPayment(gobjGlobalData.CurrentCompany, clsEmp, "COMPANY", gobjGlobalData.CurrentEmployee.CurTaxAtWM, "")
@@ -465,6 +468,12 @@ ErrLabel:
             End If
             Call DisplayErrorMessage(Err)
         End With
+        gobjGlobalData.BulkProcess = False
+        gobjGlobalData.BureauBulkPay = False
+        prgEmployeesProcessed.Visible = False
+        If Not objSavedCompany Is Nothing Then
+            gobjGlobalData.CurrentCompany = objSavedCompany
+        End If
 
     End Function
 
@@ -576,6 +585,7 @@ ErrLabel:
         ' CurrentCompany.
         blnOK = gobjVELRERIX.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
 
+        Me.cmdContinue.Enabled = False
         If BulkProcess() Then
             lblTitle2.Text = "All Batches Processed " & vbCrLf & "for Company " & gobjGlobalData.CurrentCompany.CompanyName & "."
         Else
@@ -659,10 +669,17 @@ ErrLabel:
                 SetCurrentEmployee(vobjTempBatchInput.FKEmployee)
                 gobjGlobalData.EmployeeAlreadyPaid = False
             End If
+            Dim objWeekEmployee As clsEmployee = gobjGlobalData.CurrentEmployee
+            If rlngPKEmployee <> 0 And rlngPKEmployee <> vobjTempBatchInput.FKEmployee Then
+                Dim objWeekEmployees As New clsEmployees
+                If gobjVELRERIX.TorteTecSelectEntity("Employee", vobjTempBatchInput.FKEmployee, objWeekEmployees) Then
+                    objWeekEmployee = objWeekEmployees.Item(1)
+                End If
+            End If
             gobjGlobalData.PayFrequency = modMain.ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee, "")
-            If vobjTempBatchInput.Amount < gobjGlobalData.CurrentEmployee.LastPayWM Then
+            If vobjTempBatchInput.Amount < objWeekEmployee.LastPayWM Then
                 rlngAnomaliesCount = rlngAnomaliesCount + 1
-                blnOK = InsertReportPayAnomalyRecord(gobjGlobalData.CurrentEmployee.Surname & ", " & gobjGlobalData.CurrentEmployee.Forenames, gobjGlobalData.CurrentEmployee.StaffNo, _
+                blnOK = InsertReportPayAnomalyRecord(objWeekEmployee.Surname & ", " & objWeekEmployee.Forenames, objWeekEmployee.StaffNo, _
                             "Pay Period has already been processed.", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
                 blnOK = False
                 ' ProcessBatchInput is never assigned on this path, so it returns False.
@@ -1389,7 +1406,7 @@ ErrLabel:
 
                             rblnEmployeeDirty = True
                         End If
-                    Else
+                    ElseIf Not EmpChangesOnly Then
                         rstrMsg = "Holiday Days has not been set up."
                         ProcessExtraInputType = False
                     End If
@@ -1603,6 +1620,11 @@ ErrLabel:
                                 Exit For
                             End If
                         Next
+                        If lngPensionFund = 0 Then
+                            rstrMsg = "Pension fund has not been set up."
+                            ProcessExtraInputType = False
+                            Exit Function
+                        End If
                         objSchemeTypes = New clsLUPensionSchemeTypes
                         If gobjVELRERIX.TorteTecSelectEntities("LUPensionSchemeType", clsQTACBL.TorteTecFieldSelectionEnum.Selection_Basic, objSchemeTypes) Then
                             For Each objSchemeType In objSchemeTypes.CollectionObj
@@ -1886,7 +1908,7 @@ ErrLabel:
                         End If
                     End If
                     .Rate = FormatString(.Rate, "###################0.0000")
-                    If vobjAddition.Var Then
+                    If vobjAddition.Var And .OriginalRateForVar = 0 Then
                         .OriginalRateForVar = FormatString(gobjGlobalData.CurrentEmployee.PayRate, "###################0.0000")
                     End If
                     .Amount = FormatString(.Rate * .NumberOfHours, "################0.00")
@@ -2042,9 +2064,8 @@ ErrLabel:
 
         Else
 
-            ' VB And does not short-circuit and ValidateEmployee is called first. It can therefore
-            ' log anomalies even when EmpChangesOnly is set, for example when BulkProcess flushes
-            ' the last employee.
+            ' VB And does not short-circuit and ValidateEmployee is called first. It would therefore
+            ' log anomalies even if EmpChangesOnly were set.
             If ValidateEmployee(rlngAnomaliesCount, gobjGlobalData.PaySelectionTaxWm) And Not EmpChangesOnly Then
                 If PayEmployee(gobjGlobalData.PaySelectionTaxWm, rlngPaidCount, rlngAnomaliesCount, lngPayInterval, rblnRunAnomaly, rlngWarningsCount) Then
 
@@ -2421,6 +2442,7 @@ ErrLabel:
                     Else
 
                         rlngAnomaliesCount = rlngAnomaliesCount + 1
+                        InsertReportPayAnomalyRecord(strEmployeeName, strStaffNo, "Calculate failed.", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
                         PayEmployee = False
                     End If
                 End With
