@@ -651,14 +651,14 @@ Err_Handler:
 
             If lstBureau.Items.Count > 0 And ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
                 'Select the  last item that was selected
-                lngIndex = lstBureau.SelectedIndex
+                lngIndex = lstBureau.SelectedIndex + 1
             Else
                 ' In insert mode the index is one past the old row count, and PopulateBureauList
                 ' reads it as one-based. This selects the record just added when it comes last:
                 ' with 3 rows before the insert, lngIndex is 4 and SelectedIndex becomes 3, the
                 ' fourth row.
                 If ModificationMode = qgModificationModeEnum.qgModificationModeInsert Then
-                    lngIndex = lstBureau.Items.Count + 1
+                    lngIndex = Math.Min(lstBureau.Items.Count + 1, mcolBureauContacts.Count)
                 End If
             End If
 
@@ -949,10 +949,14 @@ Err_Handler:
 
             If Not blnFound Then
                 ModificationDeleteData = gobjVELRERIX.TorteTecDeleteEntity("Contact", cllContacts(1))
-                DisplayInformationMessage(strName & " deleted by user request")
-                ' The list and controls are reloaded from the database, so the deleted row
-                ' disappears and another record is shown.
-                PopulateForm()
+                If ModificationDeleteData Then
+                    DisplayInformationMessage(strName & " deleted by user request")
+                    ' The list and controls are reloaded from the database, so the deleted row
+                    ' disappears and another record is shown.
+                    PopulateForm()
+                Else
+                    DisplayInformationMessage(strName & " could not be deleted")
+                End If
             End If
         End If
 
@@ -1098,11 +1102,13 @@ Err_Handler:
                         blnOK = False
                         strMessage = "Contact logo could not be inserted"
                     End If
-                    If UpdateInvoiceLogo(CInt(lngContactKey), txtInvoiceLogo.Text) Then
-                        blnOK = True
-                    Else
-                        blnOK = False
-                        strMessage = "Invoice logo could not be inserted"
+                    If blnOK Then
+                        If UpdateInvoiceLogo(CInt(lngContactKey), txtInvoiceLogo.Text) Then
+                            blnOK = True
+                        Else
+                            blnOK = False
+                            strMessage = "Invoice logo could not be inserted"
+                        End If
                     End If
                 Else
                     blnOK = False
@@ -1261,11 +1267,13 @@ Err_Handler:
                         blnOK = False
                         strMessage = "Contact logo could not be inserted"
                     End If
-                    If UpdateInvoiceLogo(CInt(rclsContact.PKContact), txtInvoiceLogo.Text) Then
-                        blnOK = True
-                    Else
-                        blnOK = False
-                        strMessage = "Invoice logo could not be inserted"
+                    If blnOK Then
+                        If UpdateInvoiceLogo(CInt(rclsContact.PKContact), txtInvoiceLogo.Text) Then
+                            blnOK = True
+                        Else
+                            blnOK = False
+                            strMessage = "Invoice logo could not be inserted"
+                        End If
                     End If
                 Else
                     blnOK = False
@@ -1286,7 +1294,7 @@ Err_Handler:
                     strMessage = "Failed to rollback the transaction"
                     blnOK = False
                 Else
-                    strMessage = "Failed to commit transaction"
+                    If strMessage = "" Then strMessage = "Failed to commit transaction"
                 End If
             End If
         Else
@@ -1383,7 +1391,9 @@ Err_Handler:
 
             ' Both pictures are cleared first, so a record with no stored logo does not go on
             ' showing the previous record's image.
+            If imgLogo.Image IsNot Nothing Then imgLogo.Image.Dispose()
             imgLogo.Image = Nothing
+            If imgInvoiceLogo.Image IsNot Nothing Then imgInvoiceLogo.Image.Dispose()
             imgInvoiceLogo.Image = Nothing
 
             If rclsContact.LogoLocation = "" Then
@@ -1775,7 +1785,7 @@ Err_Handler:
                 ' The current company's bureau contact becomes the default record, unless
                 ' vlngIndex names another one further on.
                 If gobjGlobalData.CurrentCompany.FKContactBureau = rclsContact.PKContact Then
-                    idxSame = idxCount
+                    idxSame = idx + 1
                     mobjContact = rclsContact
                 End If
                 idx = idx + 1
@@ -2207,7 +2217,7 @@ Err_Handler:
             .ShowReadOnly = False
             .FileName = strFileName
             .Filter = strFilter
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then .FileName = ""
         End With
         ' Setting txtLogo.Text fires txtLogo_TextChanged, which marks the form Dirty. The picture
         ' is loaded at once, so the preview appears before saving.
@@ -2385,7 +2395,7 @@ Err_Handler:
             .ShowReadOnly = False
             .FileName = strFileName
             .Filter = strFilter
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then .FileName = ""
         End With
         ' Setting txtInvoiceLogo.Text marks the form Dirty, and the preview loads straight from
         ' the chosen file.
