@@ -351,7 +351,8 @@ ErrLabel:
 						Else
 							gobjGlobalData.TestMessage = "Live"
 						End If
-						If BuildCISXMLFile(xdocGovTalk, objGT, mlngCurrentCompany, gobjGlobalData.CurrentEmployee.PKEmployee, colCompanys.Item(1).CompanyName, strMsgText, lngModMode) = True Then
+						blnReturn = BuildCISXMLFile(xdocGovTalk, objGT, mlngCurrentCompany, gobjGlobalData.CurrentEmployee.PKEmployee, colCompanys.Item(1).CompanyName, strMsgText, lngModMode)
+						If blnReturn = True Then
 							
 						End If
 					End If
@@ -707,11 +708,13 @@ ErrLabel:
 					If colCompanyExtensions.Item(1).ContractorUTR > 0 And (Len(mobjCompany.AccountOfficeRef) > 0) Then
 						If colCompanyExtensions.Item(1).NextCISDue > 0 Then
 							
-							' NextCISDue is read as an OLE Automation date and only its calendar
-							' month is used. Payroll rows with lngLastPayWM at or below that month
+							' NextCISDue holds the tax month number saved with the inactivity
+							' tick. Payroll rows with lngLastPayWM at or below that month
 							' are excluded.
-							intMonth = Month(DateTime.FromOADate(colCompanyExtensions.Item(1).NextCISDue))
+							intMonth = CInt(colCompanyExtensions.Item(1).NextCISDue)
 							strOpeningQuery = " AND tblEmployee.lngLastPayWM > " & intMonth
+						Else
+							strOpeningQuery = ""
 						End If
 						
 						colSubcontractors = New clsEmployeesForCompanys
@@ -895,6 +898,7 @@ ErrLabel:
 		datToDate = ""
 		datFromDate = ""
 		colCompanyExtensions = New clsCompanyExtensions
+		blnReturn = gobjVELRERIX.TorteTecSelectEntityByFK("Companyextension", "Company", vlngPKCompany, colCompanyExtensions)
 		colCISMonthlyReturns = New clsCISMonthlyReturns
 
 		' A company with no declaration row gets one built from the current ticks and is reloaded.
@@ -1035,7 +1039,7 @@ ErrLabel:
 				strLvQuery = strQuery2
 			Else
 				If colCompanyExtensions.Item(1).NextCISDue > 0 Then
-					intMonth = Month(DateTime.FromOADate(colCompanyExtensions.Item(1).NextCISDue))
+					intMonth = CInt(colCompanyExtensions.Item(1).NextCISDue)
 					'is the begining of the contractor year. Need use company work pattern monthend
 					strOpeningQuery = strQuery2 & " AND tblEmployee.lngLastPayWM > " & intMonth
 					strLvQuery = strQuery2 & " AND tblEmployee.lngLastPayWM > " & intMonth
@@ -1089,13 +1093,13 @@ ErrLabel:
 						'UPGRADE_WARNING: Couldn't resolve default property of object colSubcontractors.PKEmployee. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 						dblDeductions = gobjVELRERIX.TorteTecSelectAllowableTaxDed(colSubcontractors.Item(intCounter).PKEmployee, strLvQuery)
 						lvsiSubItem = objListviewSubcontractor.SubItems.Add("")
-						' The Payments column shows gross - materials - non-taxable additions +
+						' The Payments column shows gross - materials - non-taxable additions -
 						' deductions. Example: gross 1000, materials 200, non-taxable 50,
-						' deductions 30 shows 780.00.
-						lvsiSubItem.Text = FormatString((dblGrossPayments - dblMaterials - dblNonTaxableAdditions + dblDeductions), "################0.00")
+						' deductions 30 shows 720.00.
+						lvsiSubItem.Text = FormatString((dblGrossPayments - dblMaterials - dblNonTaxableAdditions - dblDeductions), "################0.00")
 						'If the user has ticked nil return no amounts should be entered here
 						If chkNilReturn.CheckState = System.Windows.Forms.CheckState.Checked And dblGrossPayments - dblMaterials - dblNonTaxableAdditions - dblDeductions > 0 Then
-							' The nil-return test subtracts deductions instead: 1000 - 200 - 50 -
+							' The nil-return test also subtracts deductions: 1000 - 200 - 50 -
 							' 30 = 720 > 0, so the tick is cleared. The change is also written
 							' back to the stored declaration at once.
 							chkNilReturn.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -1285,7 +1289,8 @@ ErrLabel:
 			Next intEmployee
 			If fnrReturn = False Then
 				lstCompany.SelectedIndex = 0
-				Call PopulateCurrentCompany("0", False)
+				objDataItem = lstCompany.Items.Item(0)
+				Call PopulateCurrentCompany(objDataItem.ID, False)
 			End If
 		ElseIf lstCompany.Items.Count = 1 Then 
 			objDataItem = lstCompany.Items.Item(lstCompany.SelectedIndex)
@@ -1728,7 +1733,7 @@ ErrLabel:
 									.tmrQueryStatus.Enabled = True
 									.cmdSubmit.Enabled = False
 								End If
-								.CompanyName_Renamed = gobjGlobalData.CurrentCompany.CompanyName
+								.CompanyName_Renamed = colCompanys.Item(1).CompanyName
 								.PKCompany = mlngCurrentCompany
 								.xdocGovTalk = xdocGovTalk
 								.GovTalkData = objGT
