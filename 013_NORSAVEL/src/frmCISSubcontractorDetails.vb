@@ -193,7 +193,9 @@ PrintErr:
                 blnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", (CType(mcolEmployees.Item(1), VELRERIX.clsEmployee)))
             End If
         End If
-        Dirty = False
+        If blnOK = True Then
+            Dirty = False
+        End If
 
         Exit Sub
 
@@ -285,7 +287,7 @@ PrintErr:
             'Validate the form
             If ValidateForm() Then
                 'First copy the data INTO the relevant employee record, then rewrite the employee record
-                If CopyControlsToEmployeeObject(gobjGlobalData.CurrentEmployee) = True Then
+                If CopyControlsToEmployeeObject(mcolEmployees.Item(1)) = True Then
                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", (CType(mcolEmployees.Item(1), VELRERIX.clsEmployee))) = True Then
 
                         'Check whether company and employee accounts are complete
@@ -869,6 +871,7 @@ EventExitSub:
         If KeyAscii = 22 Then
             Me.txtRetypePassword.Text = ""
             DisplayValidationMessage("You can not copy your password into this field.")
+            KeyAscii = 0
         End If
 
         eventArgs.KeyChar = Chr(KeyAscii)
