@@ -329,10 +329,12 @@ ErrLabel:
                     End If
 
                     objCIS = New clsCISXMLs
+                    Dim objSelCompanys As New VELRERIX.clsCompanys
+                    gobjVELRERIX.TorteTecSelectEntity("Company", mlngCurrentCompany, objSelCompanys)
                     ' objCIS is passed in so that the subcontractors gathered for this company can
                     ' be counted and split into batches below. The -1 is passed where cmdBuildXML
                     ' passes a counter.
-                    If BuildCISXMLFile(objDoc, objGovTalkData, mlngCurrentCompany, -1, gobjGlobalData.CurrentCompany.CompanyName, strFileName, lngAction, objCIS) Then
+                    If BuildCISXMLFile(objDoc, objGovTalkData, mlngCurrentCompany, -1, objSelCompanys.Item(1).CompanyName, strFileName, lngAction, objCIS) Then
 
                         ' Rounds up to whole batches of 100. For example, 250 subcontractors gives
                         ' Int(349 / 100) = 3 submissions, 100 gives 1, and 0 gives 0.
@@ -384,7 +386,7 @@ ErrLabel:
                                     objContact = New VELRERIX.clsContacts
                                     blnError = gobjVELRERIX.TorteTecSelectEntity("Contact", objReg.Item(1).FKContact, objContact)
                                     objContact1 = New VELRERIX.clsContacts
-                                    blnError = gobjVELRERIX.TorteTecSelectEntity("Contact", gobjGlobalData.CurrentCompany.FKContact, objContact1)
+                                    blnError = gobjVELRERIX.TorteTecSelectEntity("Contact", objSelCompanys.Item(1).FKContact, objContact1)
                                     ' Prepare sender
                                     Call PrepIRHeader(objIRHeader, objReg.Item(1), objContact.Item(1), objContact1.Item(1), mlngCurrentCompany, strCompanyName)
                                 End If
@@ -412,18 +414,18 @@ ErrLabel:
                                 strXML = Replace(strXML, "'", "&apos;")
                                 objDoc.loadXML(strXML)
                                 ' Create the temporary XML file
-                                strCompanyName = gobjGlobalData.CurrentCompany.CompanyName
+                                strCompanyName = objSelCompanys.Item(1).CompanyName
                                 RemoveIllegalFileNameCharacters(strCompanyName)
                                 gobjGlobalData.UniqueID = ""
                                 strFileName = ReturnFBIFileName(gobjGlobalData.FBIType, strCompanyName, mlngCurrentCompany, qgXMLFileType.qgXMLFile, gobjGlobalData.UniqueID)
                                 ' UniqueID is global and is set only after the base file name is
                                 ' taken, so the name below has no batch suffix yet. The value "_n"
-                                ' stays behind after this loop and is read later by
-                                ' ScheduleSubmission.
+                                ' stays behind after this loop; ScheduleSubmission clears it
+                                ' before use.
                                 gobjGlobalData.UniqueID = "_" & i.ToString
                                 ' Gives each batch its own file. For example, "Name.xml" becomes
                                 ' "Name_2.xml" for batch 2.
-                                strFileName = strFileName.Replace(".", "_" & i.ToString & ".")
+                                strFileName = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFileName), System.IO.Path.GetFileNameWithoutExtension(strFileName) & "_" & i.ToString & System.IO.Path.GetExtension(strFileName))
 
                                 ' StreamWriter(path) overwrites any existing file of the same
                                 ' name.
@@ -437,7 +439,7 @@ ErrLabel:
                                 Dim objSubmission As frmFBIMain
                                 objSubmission = New frmFBIMain
                                 With objSubmission
-                                    .CompanyName_Renamed = gobjGlobalData.CurrentCompany.CompanyName
+                                    .CompanyName_Renamed = objSelCompanys.Item(1).CompanyName
                                     .PKCompany = mlngCurrentCompany
                                     .xdocGovTalk = objDoc
                                     .GovTalkData = objGovTalkData
@@ -464,7 +466,7 @@ ErrLabel:
                             Dim objSubmission As frmFBIMain
                             objSubmission = New frmFBIMain
                             With objSubmission
-                                .CompanyName_Renamed = gobjGlobalData.CurrentCompany.CompanyName
+                                .CompanyName_Renamed = objSelCompanys.Item(1).CompanyName
                                 .PKCompany = mlngCurrentCompany
                                 .xdocGovTalk = objDoc
                                 .GovTalkData = objGovTalkData
@@ -777,9 +779,9 @@ ErrLabel:
                     lngAction = modEnums.qgAction.qgActionVerify
                 End If
                 Me.Close()
-                ' The name uses the global UniqueID. After a batched Transmit this still holds
-                ' "_n", so the file checked and written here depends on what ran earlier in the
-                ' session.
+                ' The name uses the global UniqueID. A batched Transmit may leave "_n" in it, so it
+                ' is cleared before the name is taken.
+                gobjGlobalData.UniqueID = ""
                 strXMLFileName = ReturnFBIFileName(gobjGlobalData.FBIType, strCompanyName, mlngCurrentCompany, qgXMLFileType.qgXMLFile, gobjGlobalData.UniqueID)
                 ' Check whether the XML file already exists for this company
                 If System.IO.File.Exists(strXMLFileName) Then
