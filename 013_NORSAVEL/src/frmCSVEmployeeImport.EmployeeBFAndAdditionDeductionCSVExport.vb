@@ -83,7 +83,8 @@ Partial Friend Class frmCSVEmployeeImport
 
 
         'UPGRADE_WARNING: Screen property Screen.MousePointer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        rsEmployee.Close()
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         EmployeeBFCSVExport = blnEmployeeBFCSVExport
         Exit Function
 
@@ -94,6 +95,7 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmCSVEmployeeImport.EmployeeBFCSVExport"
             End If
+            If Not rsEmployee Is Nothing AndAlso rsEmployee.State <> ADODB.ObjectStateEnum.adStateClosed Then rsEmployee.Close()
             .Raise(Err.Number, .Source, Err.Description, vbNullString, vbNullString)
         End With
     End Function
@@ -169,7 +171,8 @@ ErrLabel:
         End If
 
         'UPGRADE_WARNING: Screen property Screen.MousePointer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        rsNIEmp.Close()
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         EmployeeBFNICSVExport = blnEmployeeBFNICSVExport
         Exit Function
 ErrLabel:
@@ -177,6 +180,7 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmCSVEmployeeImport.EmployeeBFNICSVExport"
             End If
+            If Not rsNIEmp Is Nothing AndAlso rsNIEmp.State <> ADODB.ObjectStateEnum.adStateClosed Then rsNIEmp.Close()
             .Raise(Err.Number, .Source, Err.Description, vbNullString, vbNullString)
         End With
     End Function
@@ -268,7 +272,8 @@ ErrLabel:
         End If
 
         'UPGRADE_WARNING: Screen property Screen.MousePointer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        rsEmployee.Close()
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         EmployeeAdditionDeductionCSVExport = blnEmployeeAdditionDeductionCSVExport
         Exit Function
 ErrLabel:
@@ -276,6 +281,7 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmCSVEmployeeImport.EmployeeAdditionDeductionCSVExport"
             End If
+            If Not rsEmployee Is Nothing AndAlso rsEmployee.State <> ADODB.ObjectStateEnum.adStateClosed Then rsEmployee.Close()
             .Raise(Err.Number, .Source, Err.Description, vbNullString, vbNullString)
         End With
     End Function
