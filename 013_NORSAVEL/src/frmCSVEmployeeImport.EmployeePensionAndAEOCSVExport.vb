@@ -193,7 +193,9 @@ Partial Friend Class frmCSVEmployeeImport
 
         End If
 
-        Cursor.Current = Cursors.WaitCursor
+        rst.Close()
+
+        Cursor.Current = Cursors.Default
 
         ' Returning here keeps a successful run from falling into the error handler below.
         Return blnOK
@@ -203,6 +205,8 @@ PROC_ERR:
 
         'capture the error information
         objError = Err
+
+        If Not rst Is Nothing AndAlso rst.State <> ObjectStateEnum.adStateClosed Then rst.Close()
 
         With objError
             'pass source if first time through
@@ -360,7 +364,9 @@ PROC_ERR:
 
         End If
 
-        Cursor.Current = Cursors.WaitCursor
+        rst.Close()
+
+        Cursor.Current = Cursors.Default
 
         Return blnOK
 
@@ -369,6 +375,8 @@ PROC_ERR:
 
         'capture the error information
         objError = Err
+
+        If Not rst Is Nothing AndAlso rst.State <> ObjectStateEnum.adStateClosed Then rst.Close()
 
         With objError
             'pass source if first time through
