@@ -352,7 +352,7 @@ Partial Friend Class frmCSVEmployeeImport
         ' The count is appended whether or not the save succeeded.
         lblInfo.Text = lblInfo.Text & lngI & " Companys Created. " & vbCrLf
 
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Exit Function
 
