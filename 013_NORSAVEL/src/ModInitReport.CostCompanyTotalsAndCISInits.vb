@@ -84,7 +84,7 @@ ErrLabel:
         robjreport.DataDefinition.FormulaFields("blnShowHolidayPay").Text = CStr(gobjGlobalData.CurrentCompany.ShowHolidayPay)
         robjreport.DataDefinition.FormulaFields("blnShowHolidayCredits").Text = CStr(gobjGlobalData.CurrentCompany.ShowHolidayCredits)
         robjreport.DataDefinition.FormulaFields("blnShowERNI").Text = CStr(gobjGlobalData.CurrentCompany.ShowERNI)
-        robjreport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjreport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjreport.DataDefinition.FormulaFields("blnSuppressTitles").Text = CStr(gobjGlobalData.CurrentCompany.SuppressTitles)
         robjreport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = CStr(gobjGlobalData.CurrentCompany.WindowedOHPZ1)
         robjreport.DataDefinition.FormulaFields("blnQpayMode").Text = CStr(gobjGlobalData.CurrentUser.QPayMode)
@@ -327,9 +327,9 @@ ErrLabel:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = CStr(gobjGlobalData.CurrentCompany.PrintSalutation)
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = CStr(gobjGlobalData.CurrentCompany.SuppressTitles)
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = CStr(gobjGlobalData.CurrentCompany.ForenamesOnPayslip)
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = CStr(gobjGlobalData.CurrentUser.QPayMode)
-        robjReport.DataDefinition.FormulaFields("strEmployeeName").Text = "'" & gObjReportValues.EmployeeName & "'"
+        robjReport.DataDefinition.FormulaFields("strEmployeeName").Text = "'" & Replace(gObjReportValues.EmployeeName, "'", "''") & "'"
 
         Exit Sub
 ErrLabel:
@@ -362,7 +362,7 @@ ErrLabel:
         robjReport.DataDefinition.FormulaFields("blnPrintSalutation").Text = CStr(gobjGlobalData.CurrentCompany.PrintSalutation)
         robjReport.DataDefinition.FormulaFields("blnSuppressTitles").Text = CStr(gobjGlobalData.CurrentCompany.SuppressTitles)
         robjReport.DataDefinition.FormulaFields("blnForenamesOnPayslip").Text = CStr(gobjGlobalData.CurrentCompany.ForenamesOnPayslip)
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = CStr(gobjGlobalData.CurrentCompany.WindowedOHPZ1)
         ' This field belongs to the subreport at index 1, not to the main report. Reordering
         ' subreports in the design changes which one receives it.
