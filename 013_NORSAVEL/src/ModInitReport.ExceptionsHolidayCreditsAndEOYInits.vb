@@ -158,9 +158,9 @@ PROC_ERR:
         ' trailing backslash so file names can be appended directly.
         robjReport.DataDefinition.FormulaFields.Item("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF\'"
 
-        ' This e-mail report receives the short year code '1718', unlike the '2017-2018' form used
+        ' This e-mail report receives the short year code ('1718'), unlike the '2017-2018' form used
         ' by the exception reports.
-        robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'1718'"
+        robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
         robjReport.DataDefinition.FormulaFields.Item("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         robjReport.DataDefinition.FormulaFields.Item("blnPrintSalutation").Text = gobjGlobalData.CurrentCompany.PrintSalutation
