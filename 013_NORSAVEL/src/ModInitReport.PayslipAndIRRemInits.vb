@@ -45,16 +45,16 @@ Partial Module ModInitReport
         robjReport.DataDefinition.FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
 
         'To show Tax Year
-        robjReport.DataDefinition.FormulaFields("strTaxYear").Text = "'" & "1718" & "'"
+        robjReport.DataDefinition.FormulaFields("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
         robjReport.DataDefinition.FormulaFields("blnEncrypt").Text = gobjGlobalData.CurrentCompany.Encryptemail
 
         'To show payslip subject
-        robjReport.DataDefinition.FormulaFields("strPayslipEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields("strPayslipEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         robjReport.DataDefinition.FormulaFields("blnPasswordEmployeePayslips").Text = gobjGlobalData.CurrentConfiguration.PasswordEmployeePayslips
         ' Both subject fields receive the same configured payslip subject.
-        robjReport.DataDefinition.FormulaFields("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         'Customer type enum
         robjReport.DataDefinition.FormulaFields("lngCustomerType").Text = gobjGlobalData.CurrentConfiguration.CustomerTypeEnum
@@ -137,7 +137,7 @@ ErrorHandler:
             robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = .WindowedOHPZ1
         End With
 
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
         Exit Sub
