@@ -478,8 +478,8 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        ' PayslipMessage goes inside the literal as it stands.
-        robjReport.DataDefinition.FormulaFields.Item("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        ' A single quote in PayslipMessage is doubled so it stays inside the literal.
+        robjReport.DataDefinition.FormulaFields.Item("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
 
         Exit Sub
 
@@ -702,7 +702,7 @@ ErrHandler:
         On Error GoTo ErrHandler
 
 
-        robjReport.DataDefinition.FormulaFields.Item("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields.Item("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         ' txtDuplicate shows only when DuplicateP14P60 is True.
         If gobjGlobalData.DuplicateP14P60 = True Then
             robjReport.Section1.ReportObjects.Item("txtDuplicate").ObjectFormat.EnableSuppress = False
