@@ -1,0 +1,36 @@
+Imports MSXML2
+Imports NORSAVEL
+Imports Xunit
+
+''' <summary>
+''' What the report and return builders hand on, on plain input: the formula text a payslip
+''' report is given, and the GovTalk and P14 parts of an end-of-year return.
+''' </summary>
+<Collection("Program state")>
+Public Class ReportInitTests
+
+    Shared Sub New()
+        CloseModalBoxes()
+    End Sub
+
+    Public Sub New()
+        gobjGlobalData = New clsGlobalData
+        gobjGlobalData.CurrentVariant = New VELRERIX.clsVariant
+        gobjGlobalData.CurrentCompany = New VELRERIX.clsCompany
+        gobjGlobalData.CurrentConfiguration = New VELRERIX.clsConfiguration
+        gobjGlobalData.CurrentEmployee = New VELRERIX.clsEmployee
+        ' As Sub Main sets it.
+        gobjGlobalData.DateSeparator = DateSeparator()
+    End Sub
+
+    <Fact>
+    Public Sub GovTalkHeader_BuildsWithTheXMLDeclarationFirst()
+        Dim xdocGovTalk As New DOMDocument30
+        Dim xeleRoot As IXMLDOMElement = Nothing
+        Dim xeleHeader As IXMLDOMElement = Nothing
+
+        Assert.True(New clsGovTalkData With {.EnvelopeVersion = "2.0"}.BuildHeader(xdocGovTalk, xeleRoot, xeleHeader))
+        Assert.StartsWith("<?xml version=""1.0""?>" & vbCrLf & "<GovTalkMessage", xdocGovTalk.xml)
+    End Sub
+
+End Class
