@@ -33,4 +33,16 @@ Public Class ReportInitTests
         Assert.StartsWith("<?xml version=""1.0""?>" & vbCrLf & "<GovTalkMessage", xdocGovTalk.xml)
     End Sub
 
+    <Fact>
+    Public Sub P14_AnEmployeeWithNoDateOfBirthIsWrittenWithoutOne()
+        Dim xdocGovTalk As New DOMDocument30
+        Dim xeleP14 As IXMLDOMElement = xdocGovTalk.createElement("P14")
+        ' 1/1/1800 is the program's "no date of birth".
+        Dim objP14 As New clsP14XML With {.Surname = "Smith", .Forename1 = "Jo", .DOB = "01/01/1800", .Sex = "F", .NINO = "AB123456C"}
+
+        Assert.True(objP14.BuildPersonnelDetails(xdocGovTalk, xeleP14))
+        Assert.Null(xeleP14.selectSingleNode("DOB"))
+        Assert.Equal("AB123456C", xeleP14.selectSingleNode("NINO").text)
+    End Sub
+
 End Class
