@@ -45,4 +45,18 @@ Public Class ReportInitTests
         Assert.Equal("AB123456C", xeleP14.selectSingleNode("NINO").text)
     End Sub
 
+    <Fact>
+    Public Sub EmailedPayslip_KeepsAnApostropheInTheMessageAndShowsTheSelectedTaxYear()
+        gObjReportValues = New clsReportValues With {.PayslipMessage = "Don't forget the party"}
+        gobjGlobalData.TaxYear = "2016-2017"
+        Dim rptPayslip As New rptpayslipmacpro
+
+        PayslipMacProInit(rptPayslip)
+
+        With rptPayslip.DataDefinition
+            Assert.Equal("'Don''t forget the party'", .FormulaFields("strPayslipMsgTextBox").Text)
+            Assert.Equal("'1617'", .FormulaFields("strTaxYear").Text)
+        End With
+    End Sub
+
 End Class
