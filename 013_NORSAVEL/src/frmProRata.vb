@@ -285,7 +285,8 @@ ErrLabel:
         Exit Sub
 ErrLabel:
         With Err()
-            DisplayInformationMessage("This Tax District has already been entered")
+            If UCase(.Source) = "NORSAVEL" Then .Source = "frmProRata.cmdSave_Click"
+            Call DisplayErrorMessage(Err())
 
         End With
     End Sub
