@@ -48,4 +48,29 @@ Public Class AbsenceAndAETests
         Assert.True(Check(frmAbsence, "ValidateForm"))
     End Sub
 
+    <Fact>
+    Public Sub AbsenceRecording_ShPPAfterABirthStartsFrom2WeeksToAYearOn()
+        With gobjGlobalData.CurrentEmployee
+            .Gender = 1
+            .JoinDate = #1/4/2010#
+            .TUPE = #1/1/1800#
+        End With
+        Dim frmAbsence As frmAbsenceRecording = NewAbsenceScreen()
+        frmAbsence.cboAbsenceType.SelectedIndex = 3
+        frmAbsence.chkAdoption.CheckState = CheckState.Unchecked
+        frmAbsence.lblQualifyingWeek.Text = "18/02/2017"
+        frmAbsence.mecExpectedDate.Text = "01062017"
+        frmAbsence.mecActualDate.Text = "01062017"
+        frmAbsence.chkDeclarationProvided.Checked = True
+        frmAbsence.txtSurname.Text = "Smith"
+        frmAbsence.txtForenames.Text = "Alex"
+
+        ' Born on 1 June: 13 days on is too soon, 14 days on is allowed, two years on is too late.
+        Assert.Equal({False, True, False}, {"14062017", "15062017", "01062019"}.Select(
+            Function(s)
+                frmAbsence.mecLeaveStart.Text = s
+                Return Check(frmAbsence, "ValidateShPP")
+            End Function))
+    End Sub
+
 End Class
