@@ -225,9 +225,8 @@ PROC_ERR:
                 .Processed = False
             End If
 
-            ' The created date is stored as a day-first string, for example 05/03/2024 for 5
-            ' March, not as a date value.
-            .CreatedDate = FormatString(Now(), "dd/MM/yyyy")
+            ' Only the date part is kept, so the time of day is dropped.
+            .CreatedDate = Now.Date
 
 
         End With
