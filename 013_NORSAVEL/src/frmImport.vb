@@ -1078,11 +1078,11 @@ ErrLabel:
                         End If
                 End Select
             End If
-            ' Every entry gets the batch number and the date, fixed as dd/MM/yyyy text whatever
-            ' the culture. Sequence, company and employee are filled only for fields with a value.
+            ' Every entry gets the batch number and the date, without the time of day. Sequence,
+            ' company and employee are filled only for fields with a value.
             ' The company is whichever is current at that moment.
             .BatchCode = vlngNextBatchNumber
-            .CreatedDate = FormatString(Now(), "dd/MM/yyyy")
+            .CreatedDate = Now.Date
             .FKEmployee = rlngPKEmployee
 
             If Not rblnNoValue Then
@@ -1451,7 +1451,7 @@ ErrLabel:
 
             End Select
             .BatchCode = vlngNextBatchNumber
-            .CreatedDate = FormatString(Now(), "dd/MM/yyyy")
+            .CreatedDate = Now.Date
 
             ' No-value entries skip these assignments; they are not added to the batch anyway.
             If Not rblnNoValue Then
