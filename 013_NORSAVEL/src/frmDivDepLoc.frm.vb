@@ -32,9 +32,10 @@ Partial Friend Class frmDivDepLoc
 Err_Renamed: 
         Dim objError As ErrObject
         objError = Err
-        ' Every error raised while saving reaches the user as this duplicate-company message,
-        ' whatever its cause.
-        Call DisplayInformationMessage("This company has already been entered")
+        If UCase(objError.Source) = "NORSAVEL" Then
+            objError.Source = "frmDivDepLoc.cmdSave_Click"
+        End If
+        Call DisplayErrorMessage(Err)
         objError = Nothing
     End Sub
     Private Sub cmdUndo_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles cmdUndo.Click
