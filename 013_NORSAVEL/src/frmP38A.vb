@@ -218,12 +218,14 @@ PROC_ERR:
 		
 		Exit Sub
 		
-' Every error raised during the save is reported with this one message and is not re-raised. This
-' includes an unparsable date from CDate in CopyControlsToP38AObject and errors from the
-' transaction calls.
+' Every error raised during the save is reported here and is not re-raised. This includes an
+' unparsable date from CDate in CopyControlsToP38AObject and errors from the transaction calls.
 PROC_ERR: 
 		With VB.Err
-			DisplayInformationMessage("This company has already been entered")
+			If UCase(.Source) = "NORSAVEL" Then
+				.Source = "frmP38A.cmdSave_Click"
+			End If
+			DisplayErrorMessage(VB.Err)
 		End With
 	End Sub
 	
