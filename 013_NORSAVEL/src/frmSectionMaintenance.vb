@@ -1169,11 +1169,14 @@ ErrLabel:
         Exit Sub
 
 
-' Every error raised on the save path lands here and shows this one message. That includes
-' transaction and business-layer errors from ModificationSave, which has no handler of its own.
+' Every error raised on the save path lands here and is shown. That includes transaction and
+' business-layer errors from ModificationSave, which has no handler of its own.
 ErrLabel:
         With Err
-            DisplayInformationMessage("This company has already been entered")
+            If UCase(Err.Source) = "NORSAVEL" Then
+                Err.Source = "frmSectionMaintenance.cmdSave_Click"
+            End If
+            DisplayErrorMessage(Err)
         End With
     End Sub
 
