@@ -426,10 +426,10 @@ PROC_ERR:
         Exit Sub
 
 PROC_ERR:
-        ' Every error raised during the save is reported with this duplicate-company message,
-        ' whatever its cause. That includes a combo left without a selection, and the original
-        ' error text is not shown.
-        lngErrorCode = DisplayInformationMessage("This company has already been entered")
+        If UCase(Err.Source) = "NORSAVEL" Then
+            Err.Source = "frmStandardGLCodes.cmdSave_Click"
+        End If
+        lngErrorCode = DisplayErrorMessage(Err)
     End Sub
 
     Private Sub cboSSP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
