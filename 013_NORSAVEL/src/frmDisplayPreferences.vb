@@ -1301,7 +1301,11 @@ ErrorTrap:
 
 ErrorTrap:
 
-        DisplayInformationMessage("This company has already been entered")
+        If UCase(Err.Source) = "NORSAVEL" Then
+            Err.Source = "frmDisplayPreferences.cmdSave_Click"
+        End If
+
+        Call DisplayErrorMessage(Err)
     End Sub
 	
 	Private Sub cboCompany_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboCompany.SelectedIndexChanged
