@@ -61,4 +61,12 @@ Public Class AccountAndBatchTests
         Assert.Equal(strBoxes, SavedAndShownAgain("2011-2012", strBoxes))
     End Sub
 
+    <Fact>
+    Public Sub BFNI_2012To2013_TheFiguresEnteredComeBackAfterSaving()
+        Dim strBoxes() As String = {"5000.00", "1000.00", "200.00", "300.00", "400.00", "500.00", "600.00",
+            "300.00", "150.00", "180.00", "10.00", "20.00"}
+
+        Assert.Equal(strBoxes, SavedAndShownAgain("2012-2013", strBoxes))
+    End Sub
+
 End Class
