@@ -69,4 +69,17 @@ Public Class AccountAndBatchTests
         Assert.Equal(strBoxes, SavedAndShownAgain("2012-2013", strBoxes))
     End Sub
 
+    <Fact>
+    Public Sub BACS_CrownLineTakesADateAWeekAheadButNotTomorrow()
+        Dim frmBACS As New frmBACS
+        frmBACS.optBACSCrownLine.Checked = True
+
+        ' A date more than 2 days ahead is what Crown Line asks for; tomorrow is too soon (the
+        ' refusal's message box is closed).
+        frmBACS.mecProcessing.Text = Today.AddDays(7).ToString("dd/MM/yyyy")
+        Assert.True(CBool(Run(frmBACS, "ValidatemecProcessing")))
+        frmBACS.mecProcessing.Text = Today.AddDays(1).ToString("dd/MM/yyyy")
+        Assert.False(CBool(Run(frmBACS, "ValidatemecProcessing")))
+    End Sub
+
 End Class
