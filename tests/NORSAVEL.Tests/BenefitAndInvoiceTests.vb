@@ -48,4 +48,23 @@ Public Class BenefitAndInvoiceTests
         frmBenefit.Hide()
     End Sub
 
+    <Fact>
+    Public Sub BuildCompanyInvoice_TakesTheDiscountOnTheDiscountableItemsOnly()
+        ' A 10% company discount; an item of 100.00 that takes no discount, then one of 100.00 that
+        ' does. (The grid as the load fills it, with the two columns the sums read.)
+        Dim frmInvoice As New frmBuildCompanyInvoice
+        GetType(frmBuildCompanyInvoice).GetField("mdblDiscountPerc", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmInvoice, 10.0)
+        With frmInvoice.dgvInvoiceItems
+            .Columns.Add("dblSubTotal", "Sub total")
+            .Columns.Add("blnDiscountable", "Discountable")
+            .Rows.Add(100.0, False)
+            .Rows.Add(100.0, True)
+        End With
+
+        Run(frmInvoice, "CalculateAndSetTotals")
+
+        Assert.Equal({"£200.00", "£10.00", "£190.00"}, {frmInvoice.lblSubTotal.Text, frmInvoice.lblDiscount.Text, frmInvoice.lblTotal.Text})
+        frmInvoice.Dispose()
+    End Sub
+
 End Class
