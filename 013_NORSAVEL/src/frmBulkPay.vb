@@ -129,6 +129,7 @@ ErrHandler:
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmBulkPay.cmdProcess_Click"
             DisplayErrorMessage(Err)
         End With
+        llngReturn = gobjVELRERIX.TorteTecPurgeEntities("tempbulkpayment", lintTempBlkPaymentDeleted)
 
     End Sub
 
