@@ -64,6 +64,7 @@ Partial Friend Class frmEmployeeChanges
         If KeyAscii = 22 Then
             txtRetypePassword.Text = ""
             DisplayValidationMessage("You can not copy your password into this field.")
+            KeyAscii = 0
         End If
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
