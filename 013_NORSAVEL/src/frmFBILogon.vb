@@ -150,7 +150,7 @@ ErrorHandler:
 		If KeyAscii = 22 Then
 			txtRetypePassword.Text = ""
 			Call DisplayValidationMessage("You can not copy your password into this field.")
-			
+			KeyAscii = 0
 		End If
 		eventArgs.KeyChar = Chr(KeyAscii)
 		If KeyAscii = 0 Then
