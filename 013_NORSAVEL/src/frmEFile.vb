@@ -446,6 +446,7 @@ ExitLabel:
             txtRetypePassword.Text = ""
 
             DisplayValidationMessage("You can not copy your password into this field.")
+            KeyAscii = 0
         End If
 
         eventArgs.KeyChar = Chr(KeyAscii)
