@@ -1007,7 +1007,7 @@ Partial Friend Class frmCSVEmployeeImport
         EmployeeCSVExport = PrintVPRecord(strTemp, vstrFilePath)
         ' Reports every row built across all chunks.
         lblInfo.Text = lngRecords & " Employees Created." & vbNewLine
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Exit Function
 
