@@ -240,7 +240,7 @@ Partial Friend Class frmCSVEmployeeImport
         Else
             DisplayInformationMessage("No records Created.")
         End If
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Return blnSuccess
 
