@@ -261,6 +261,7 @@ ERROR_HANDLER:
 		With gobjVELRERIX
 
 			blnOK = .TorteTecSelectEntity("Section", gobjGlobalData.CurrentCompany.FKSection, clsSection)
+			If Not blnOK OrElse clsSection.Count = 0 Then Exit Sub
 
 			' The collection is indexed from 1 and needs at least one section returned for the
 			' company's FKSection.
