@@ -98,7 +98,7 @@ Partial Public Class clsImportFromTempCompany
                     ' The empty string fills the SAUTR column.
                     sCSVDataHeader = sCSVDataHeader & rsTemp.Fields("strCoTaxUTR").Value & "," & "" & "," & rsTemp.Fields("strFBIUserID").Value & "," & rsTemp.Fields("strFBIPassword").Value & ","
 
-                    Dim sPPEClientNumber As String = rsTemp.Fields("strClientNumber").Value
+                    Dim sPPEClientNumber As String = rsTemp.Fields("strClientNumber").Value & ""
 
                     ' strSQL is handed to the import and then on to the status update for the same
                     ' record.
