@@ -101,7 +101,7 @@ ErrorSection:
     Public Function GenerateRandomString(ByVal vintStringLength As Integer, ByVal vblnUpper As Boolean) As String
         ' Takes stringLength to determine how many characters to be put in string
         Dim chars() As Char
-        Dim kstrValidCharacters = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789"
+        Dim kstrValidCharacters = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
         Dim intCounter As Integer
         Dim objRandom As New System.Security.Cryptography.RNGCryptoServiceProvider()
         Dim bytRandom(3) As Byte
