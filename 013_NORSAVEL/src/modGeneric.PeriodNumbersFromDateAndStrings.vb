@@ -584,7 +584,7 @@ RaiseError:
 
         Dim lobjRandomNumberGenerator As New Random()
         Dim lstrChars As Char() =
-            "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789".ToCharArray()
+            "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789".ToCharArray()
         Dim lstrResult As String = String.Empty
 
         '   ***************************************************************
