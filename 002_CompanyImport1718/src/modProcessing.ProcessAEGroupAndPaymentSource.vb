@@ -186,7 +186,7 @@ ErrLabel:
 
     Dim yrnd As New Random
     Dim yString() As Char
-    Dim ychrValues As String = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789"
+    Dim ychrValues As String = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
     yString = ychrValues.ToCharArray
     Dim yresult As String = String.Empty
     For yint = 0 To vintStringLength - 1
