@@ -564,7 +564,7 @@ namespace GalneRen.Generic
         {
             Random ran = new Random();
             StringBuilder sbString = new StringBuilder();
-            char[] possibleChars = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789".ToCharArray();
+            char[] possibleChars = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789".ToCharArray();
             var strRandomString = string.Empty;
             for (int i = 0; i <= intStringLength - 1; i++)
             {
