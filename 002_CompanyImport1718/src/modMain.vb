@@ -552,6 +552,7 @@ DisplayMessageExclamation_Err:
     Dim sIniFileStream As StreamReader
     Dim lngKeyLen As Long
     Dim strTemp As String
+    Dim blnFound As Boolean
 
     strTemp = ""
     lngKeyLen = 0
@@ -569,6 +570,7 @@ DisplayMessageExclamation_Err:
           If strReadLine.Length >= lngKeyLen Then
             If VB.UCase(strReadLine.Substring(0, lngKeyLen)) = VB.UCase(vstrKeyName) Then
               rstrReturn = strReadLine.Substring(lngKeyLen)
+              blnFound = True
               Exit While
             End If
           End If
@@ -581,9 +583,9 @@ DisplayMessageExclamation_Err:
       sIniFileStream.Close()
       sIniFileStream = Nothing
 
-      ' rstrReturn is unchanged when no key matches, so the caller must pass an initialised
-      ' string; Nothing would raise here. The callers in this module pass "".
-      If rstrReturn.ToString.Length > 0 Then
+      ' rstrReturn is unchanged when no key matches, and the result is then False whatever the
+      ' caller passed in.
+      If blnFound AndAlso rstrReturn.ToString.Length > 0 Then
         'empty config value not encountered
         GetINIFileString = True
       Else
