@@ -251,4 +251,18 @@ Public Class CompanyImportTests
         Assert.Equal("5", colAddDeds.Item(1).FKAdditionDeduction)
     End Sub
 
+    <Fact>
+    Public Sub IniKey_MissingAfterAFoundOne_IsNotFound()
+        ' The division loop reads keys 001, 002, 003 into one variable; 002 is not in the file.
+        Dim strIniFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        File.WriteAllLines(strIniFile, {"[Divisions]", "001=North", "003=South"})
+        Dim strName As String = ""
+
+        Assert.True(GetINIFileString(strIniFile, "Divisions", "001", strName))
+        Assert.Equal("North", strName)
+        Assert.False(GetINIFileString(strIniFile, "Divisions", "002", strName))
+        Assert.True(GetINIFileString(strIniFile, "Divisions", "003", strName))
+        Assert.Equal("South", strName)
+    End Sub
+
 End Class
