@@ -94,7 +94,7 @@ PROC_ERR:
             ' Only errors raised inside this application get their source renamed. Errors from ADO
             ' or the provider keep their own source when re-raised.
             If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
-                Err.Source = "clsQTACBL."" & str_PROC_NAME"
+                Err.Source = "clsQTACBL.CopyRstToCollForReportMessageLink"
             End If
             Call Err.Raise(Err.Number, Err.Source, Err.Description)
         End If
@@ -240,7 +240,7 @@ PROC_ERR:
             Resume Next
         Else
             If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
-                Err.Source = "clsQTACBL."" & str_PROC_NAME"
+                Err.Source = "clsQTACBL.CopyRstToCollForReportFPSSubmission"
             End If
             Call Err.Raise(Err.Number, Err.Source, Err.Description)
         End If
@@ -353,7 +353,7 @@ PROC_ERR:
             Resume Next
         Else
             If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
-                Err.Source = "clsQTACBL."" & str_PROC_NAME"
+                Err.Source = "clsQTACBL.CopyRstToCollForAverageWeeklyEarnings"
             End If
             Call Err.Raise(Err.Number, Err.Source, Err.Description)
         End If
@@ -472,7 +472,7 @@ PROC_ERR:
             Resume Next
         Else
             If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
-                Err.Source = "clsQTACBL."" & str_PROC_NAME"
+                Err.Source = "clsQTACBL.CopyRstToCollForEYUNI"
             End If
             Call Err.Raise(Err.Number, Err.Source, Err.Description)
         End If
