@@ -76,7 +76,7 @@ Partial Public Class clsQTACBL
                 'case if the user wants the company field to end with the given string
             Case TorteTecSearchComparison.qgSearchComparisonEndsWith
                 intStringLenth = Len(Trim(vstrSearchValue))
-                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & strSafeSearchValue & "'"
+                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
             Case Else
                 'case if the user wants all records for the given filed
 
@@ -197,7 +197,7 @@ PROC_ERR:
                 'case if the user wants the company field to end with the given string
             Case TorteTecSearchComparison.qgSearchComparisonEndsWith
                 intStringLenth = Len(Trim(vstrSearchValue))
-                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & strSafeSearchValue & "'"
+                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
             Case Else
                 'case if the user wants all records for the given filed
 
