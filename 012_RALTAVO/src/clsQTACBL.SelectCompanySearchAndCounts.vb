@@ -76,7 +76,7 @@ Partial Public Class clsQTACBL
                 'case if the user wants the company field to end with the given string
             Case TorteTecSearchComparison.qgSearchComparisonEndsWith
                 intStringLenth = Len(Trim(vstrSearchValue))
-                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & strSafeSearchValue & "'"
+                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
             Case Else
                 'case if the user wants all records for the given filed
 
@@ -197,7 +197,7 @@ PROC_ERR:
                 'case if the user wants the company field to end with the given string
             Case TorteTecSearchComparison.qgSearchComparisonEndsWith
                 intStringLenth = Len(Trim(vstrSearchValue))
-                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & strSafeSearchValue & "'"
+                SearchString = "RIGHT(" & strField & "," & intStringLenth & ")=" & "'" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
             Case Else
                 'case if the user wants all records for the given filed
 
@@ -452,8 +452,8 @@ PROC_ERR:
         " AND (tblEmployee.lngLastPayStatus " & strClosed & _
         " or tblEmployee.lngLastPayStatus = 0 )" & _
         " AND tblCompany.lngFKSection = " & vlngCurrentSection & _
-        " and tblCompanyMonth.dtmPayDate >=  '" & Format(vdtmStartDate, "MM/dd/yyyy") & _
-        "' and tblCompanyMonth.dtmPayDate <=   '" & Format(vdtmEndDate, "MM/dd/yyyy") & "'"
+        " and tblCompanyMonth.dtmPayDate >=  '" & Format(vdtmStartDate, "yyyyMMdd") & _
+        "' and tblCompanyMonth.dtmPayDate <=   '" & Format(vdtmEndDate, "yyyyMMdd") & "'"
 
         If vblnQPayMode Then
             strSQL = strSQL & " AND tblEmployee.blnQPayMode = 1"

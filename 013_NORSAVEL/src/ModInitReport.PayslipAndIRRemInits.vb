@@ -40,21 +40,21 @@ Partial Module ModInitReport
             robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = .WindowedOHPZ1
         End With
 
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("strPayFreq").Text = "'" & gObjReportValues.PayFrequency & "'"
         robjReport.DataDefinition.FormulaFields("strAppPath").Text = "'" & My.Application.Info.DirectoryPath & "\PDF'"
 
         'To show Tax Year
-        robjReport.DataDefinition.FormulaFields("strTaxYear").Text = "'" & "1718" & "'"
+        robjReport.DataDefinition.FormulaFields("strTaxYear").Text = "'" & Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2) & "'"
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
         robjReport.DataDefinition.FormulaFields("blnEncrypt").Text = gobjGlobalData.CurrentCompany.Encryptemail
 
         'To show payslip subject
-        robjReport.DataDefinition.FormulaFields("strPayslipEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields("strPayslipEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         robjReport.DataDefinition.FormulaFields("blnPasswordEmployeePayslips").Text = gobjGlobalData.CurrentConfiguration.PasswordEmployeePayslips
         ' Both subject fields receive the same configured payslip subject.
-        robjReport.DataDefinition.FormulaFields("strEmailSubject").Text = "'" & gobjGlobalData.CurrentConfiguration.PayslipEmailSubject & "'"
+        robjReport.DataDefinition.FormulaFields("strEmailSubject").Text = "'" & Replace(gobjGlobalData.CurrentConfiguration.PayslipEmailSubject, "'", "''") & "'"
 
         'Customer type enum
         robjReport.DataDefinition.FormulaFields("lngCustomerType").Text = gobjGlobalData.CurrentConfiguration.CustomerTypeEnum
@@ -122,8 +122,8 @@ ErrorHandler:
         robjReport.DataDefinition.FormulaFields("blnClientCodeSet").Text = gobjGlobalData.CurrentConfiguration.ClientCodeSet
         robjReport.DataDefinition.FormulaFields("blnGlobalReport").Text = gObjReportValues.GlobalReport
         robjReport.DataDefinition.FormulaFields("strPdfPayslipFilePath").Text = "'" & gobjGlobalData.CurrentConfiguration.EPayslipFolderPath & "'"
-        robjReport.DataDefinition.FormulaFields("strStartPeriod").Text = gObjReportValues.TaxPeriodStart
-        robjReport.DataDefinition.FormulaFields("strEndPeriod").Text = gObjReportValues.TaxPeriodEnd
+        robjReport.DataDefinition.FormulaFields("strStartPeriod").Text = "'" & gObjReportValues.TaxPeriodStart & "'"
+        robjReport.DataDefinition.FormulaFields("strEndPeriod").Text = "'" & gObjReportValues.TaxPeriodEnd & "'"
 
         With gobjGlobalData.CurrentCompany
             robjReport.DataDefinition.FormulaFields("blnShowPayMethod").Text = .ShowPayMethod
@@ -137,7 +137,7 @@ ErrorHandler:
             robjReport.DataDefinition.FormulaFields("blnWindowedOHPZ1").Text = .WindowedOHPZ1
         End With
 
-        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & gObjReportValues.PayslipMessage & "'"
+        robjReport.DataDefinition.FormulaFields("strpayslipMessage").Text = "'" & Replace(gObjReportValues.PayslipMessage, "'", "''") & "'"
         robjReport.DataDefinition.FormulaFields("blnQpayMode").Text = gobjGlobalData.CurrentUser.QPayMode
 
         Exit Sub
