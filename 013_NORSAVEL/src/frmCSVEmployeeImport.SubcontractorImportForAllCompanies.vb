@@ -118,7 +118,7 @@ ErrorHandler:
         ' A missing file ends the function with its default result of False, before anything is
         ' read or backed up.
         If Len(Dir(vstrFilePath)) = 0 Then
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
 
             Exit Function
         End If
@@ -760,7 +760,7 @@ ErrorHandler:
 
         prgEmployeeImport.Visible = False
 
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Return blnSuccess
 
@@ -770,6 +770,12 @@ ErrorHandler:
         Dim tmpex As ErrObject = Err()
         If UCase(tmpex.Source) = "NORSAVEL" Then
             tmpex.Source = "frmCSVEmployeeImport.SubcontractorImportForAllCompanies"
+        End If
+
+        If acctSoftInFile IsNot Nothing Then
+            acctSoftInFile.Close()
+            acctSoftInFile.Dispose()
+            acctSoftInFile = Nothing
         End If
 
         tmpex.Raise(Err.Number, tmpex.Source, Err.Description)
