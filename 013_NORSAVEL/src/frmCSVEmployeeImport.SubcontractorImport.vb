@@ -47,6 +47,7 @@ Partial Friend Class frmCSVEmployeeImport
         Dim lngCurrentRecord As Integer
         Dim objCurrentCompanyObj As VELRERIX.clsCompany
         Dim objCurrentEmployeeObj As VELRERIX.clsEmployee = New VELRERIX.clsEmployee
+        Dim objOpenReader As System.IO.StreamReader = Nothing
 
         'Boolean variables
 
@@ -70,7 +71,7 @@ Partial Friend Class frmCSVEmployeeImport
         'Does the file exist?
 
         If Len(Dir$(vstrFilePath)) = 0 Then
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Exit Function
         End If
 
@@ -139,6 +140,7 @@ Partial Friend Class frmCSVEmployeeImport
             ' The file is reopened so that reading starts again at the header after the
             ' counting pass.
             objStreamReader = System.IO.File.OpenText(vstrFilePath)
+            objOpenReader = objStreamReader
 
             'Now process each record
 
@@ -247,6 +249,8 @@ Partial Friend Class frmCSVEmployeeImport
                                 blnFlaggedAnErrorField = True
                                 blnFileHasAnError = True
                                 strInvalidFieldMessage = "Employee doesn't exist" + " for staff number " + strFieldContents
+                                objCurrentEmployeeObj = New VELRERIX.clsEmployee
+                                objCurrentEmployeeObj.StaffNo = strFieldContents
                             End If
                         End If
 
@@ -712,7 +716,7 @@ Partial Friend Class frmCSVEmployeeImport
         End If
 
         prgEmployeeImport.Visible = False
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         SubcontractorImport = blnOK
 
@@ -722,6 +726,7 @@ Err_Handler:
 
         ' Errors are re-raised to the caller with the source renamed when it was "NORSAVEL".
         ' On this path the progress bar and cursor are not reset.
+        If objOpenReader IsNot Nothing Then objOpenReader.Close()
         With Err
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmCSVEmployeeImport.SubcontractorImport"
             .Raise(Err.Number, .Source, Err.Description)
