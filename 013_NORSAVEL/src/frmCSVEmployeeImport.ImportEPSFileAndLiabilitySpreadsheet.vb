@@ -15,6 +15,7 @@ Partial Friend Class frmCSVEmployeeImport
 
         Dim objClsEoytotals As clsEoytotals
         Dim mblnlAddEoyTotalToDB As Boolean
+        Dim blnEoyTotalFound As Boolean
         Dim blnKeysProcessed As Boolean
         Dim mblnIsEPS As Boolean
         Dim strName As String
@@ -63,6 +64,7 @@ Partial Friend Class frmCSVEmployeeImport
                     ' before anything is saved.
                     If strEmployeeRef <> "1718".Substring(0, 2) & "-" & "1718".Substring(2, 2) Then
                         DisplayWarningMessage("FPS XML is for year " & strEmployeeRef)
+                        objXMLReader.Close()
                         Exit Function
                     End If
                 Case "Class"
@@ -71,6 +73,7 @@ Partial Friend Class frmCSVEmployeeImport
                     objXMLReader.Read()
                     If mblnIsEPS = False Then
                         DisplayWarningMessage("XML is not a EPS XML Document")
+                        objXMLReader.Close()
                         Exit Function
                     End If
                 ' Only the first Keys element is used. Its first child's text is matched against
@@ -122,6 +125,7 @@ Partial Friend Class frmCSVEmployeeImport
                                 objClsEOYTotal = objClsEoytotals.Item(1)
                                 mblnlAddEoyTotalToDB = False
                             End If
+                            blnEoyTotalFound = True
 
                         End If
                     Else
@@ -181,8 +185,13 @@ Partial Friend Class frmCSVEmployeeImport
 
 
 
-        blnRollback = gobjVELRERIX.TorteTecBeginTransaction()
-        If blnRollback = False Then
+        objXMLReader.Close()
+        If blnEoyTotalFound Then
+            blnRollback = gobjVELRERIX.TorteTecBeginTransaction()
+        Else
+            blnRollback = False
+        End If
+        If blnRollback = False And blnEoyTotalFound Then
             If Not gobjVELRERIX.TorteTecRollbackTransaction Then
                 strMsg = "Failed to rollback the transaction"
                 blnRollback = False
@@ -192,10 +201,12 @@ Partial Friend Class frmCSVEmployeeImport
 
         ' The flag set when the company was matched decides between adding a new row and updating
         ' the existing one.
-        If mblnlAddEoyTotalToDB Then
-            blnRollback = gobjVELRERIX.TorteTecInsertEntity("EoyTotal", objClsEOYTotal, -1)
-        Else
-            blnRollback = gobjVELRERIX.TorteTecUpdateEntity("EoyTotal", objClsEOYTotal)
+        If blnRollback Then
+            If mblnlAddEoyTotalToDB Then
+                blnRollback = gobjVELRERIX.TorteTecInsertEntity("EoyTotal", objClsEOYTotal, -1)
+            Else
+                blnRollback = gobjVELRERIX.TorteTecUpdateEntity("EoyTotal", objClsEOYTotal)
+            End If
         End If
         ' The commit is attempted only when the save succeeded. A failed commit turns the result
         ' to False.
@@ -219,16 +230,21 @@ Partial Friend Class frmCSVEmployeeImport
 
         Else
 
-            DisplayInformationMessage("No records Imported.")
+            If strMsg.Length > 0 Then
+                DisplayInformationMessage(strMsg)
+            Else
+                DisplayInformationMessage("No records Imported.")
+            End If
 
         End If
 
-        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         Return blnRollback
 
 ' If the error came from this project, its Source is replaced with this method's name. The error
 ' is then raised again for the caller to handle.
 ErrLabel:
+        If objXMLReader IsNot Nothing Then objXMLReader.Close()
 
         With Err()
 
@@ -312,6 +328,7 @@ ErrLabel:
                     objXMLReader.Read()
                     If blnIsFPS = False Then
                         DisplayWarningMessage("XML is not a FPS XML Document")
+                        objXMLReader.Close()
                         Exit Function
                     End If
                 Case "RelatedTaxYear"
@@ -322,6 +339,7 @@ ErrLabel:
                     ' import.
                     If Not (strTaxYear = "1718".Substring(0, 2) & "-" & "1718".Substring(2, 2)) And Not (strTaxYear = "1617".Substring(0, 2) & "-" & "1617".Substring(2, 2)) Then
                         DisplayWarningMessage("FPS XML is for year " & strTaxYear)
+                        objXMLReader.Close()
                         Exit Function
                     End If
                 Case "Fore"
@@ -459,11 +477,11 @@ ErrLabel:
                     ' same for each, so every employee adds two. An odd count above 2 means the
                     ' next employee has just started, and the values gathered so far belong to the
                     ' previous one. For example, counts 1 and 2 are the first employee's tags, and
-                    ' count 3 writes that employee's row. CStr(3 / 2) is "1.5", which contains a
-                    ' point; an even count such as 4 gives "2".
+                    ' count 3 writes that employee's row. 3 Mod 2 is 1, while an even count such
+                    ' as 4 gives 0.
                     If intEmployeeDetailsCount > 2 Then
                         strHalf = CStr(intEmployeeDetailsCount / 2)
-                        If strHalf.Contains(".") Then
+                        If intEmployeeDetailsCount Mod 2 = 1 Then
                             ' The column order here must stay identical to the final append after
                             ' the loop, or the last row will not line up with the others. Fields
                             ' are reset afterwards so that missing elements in the next employee
@@ -494,12 +512,14 @@ ErrLabel:
                             dblEmpeeContribns = 0
                             strStudentLoansTD = CStr(0)
                             dblStudentLoanRecovered = 0
+                            dblTaxablePay = 0
                         End If
                     End If
             End Select
 
         End While
 
+        objXMLReader.Close()
         ' The CSV takes the source file's name with its extension replaced, so returns.xml becomes
         ' returns.csv in the same folder.
         vstrFilePath = System.IO.Path.ChangeExtension(vstrFilePath, "csv")
@@ -519,7 +539,7 @@ ErrLabel:
         ' Two tags per employee, so 6 counted tags report 3 employees.
         intEmployeeCount = intEmployeeDetailsCount \ 2
         If Not blnResult Then
-            DisplayInformationMessage(strMsg)
+            strMsg = "Failed to write " & vstrFilePath
         End If
 
         rprgEmployeeImport.Value = rprgEmployeeImport.Maximum
@@ -540,12 +560,13 @@ ErrLabel:
             End If
         End If
 
-        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         Return blnResult
 
 ' Same handling as the EPS import: a project-level Source is renamed to this method before the
 ' error is raised again.
 ErrLabel:
+        If objXMLReader IsNot Nothing Then objXMLReader.Close()
 
         With Err()
 
