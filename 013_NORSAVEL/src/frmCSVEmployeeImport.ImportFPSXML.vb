@@ -27,6 +27,7 @@ Partial Friend Class frmCSVEmployeeImport
         Dim lintCounter As Integer
 
         Dim lbooCanProceed As Boolean
+        Dim lbooTransactionOpen As Boolean
 
         Dim lbooFPS As Boolean
 
@@ -155,6 +156,7 @@ Partial Friend Class frmCSVEmployeeImport
         ' Every insert from here to the commit shares this transaction, and a failed step rolls it
         ' back.
         lbooCanProceed = gobjVELRERIX.TorteTecBeginTransaction
+        lbooTransactionOpen = lbooCanProceed
 
         Do While lxml.Read
 
@@ -176,6 +178,9 @@ Partial Friend Class frmCSVEmployeeImport
                     lxml.Read()
 
                     If lbooFPS = False Then
+                        If lbooTransactionOpen Then gobjVELRERIX.TorteTecRollbackTransaction()
+                        lxml.Close()
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                         DisplayWarningMessage("XML is not a FPS XML Document")
                         Exit Function
                     End If
@@ -343,6 +348,9 @@ Partial Friend Class frmCSVEmployeeImport
                     ' "1718" is split into "17" and "18", so only a RelatedTaxYear of exactly
                     ' "17-18" lets the import continue.
                     If (lstrTaxYear <> ("1718".Substring(0, 2) & "-" & "1718".Substring(2, 2))) Then
+                        If lbooTransactionOpen Then gobjVELRERIX.TorteTecRollbackTransaction()
+                        lxml.Close()
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                         DisplayWarningMessage("FPS XML is for year " & lstrTaxYear)
                         Exit Function
                     End If
@@ -409,7 +417,7 @@ Partial Friend Class frmCSVEmployeeImport
                         lclsEmployee.Gender = 0
                     ElseIf lstrGender = "M" Then
                         ' When lstrTitle is empty, a male employee defaults to the "Mr" title.
-                        ' lstrTitle holds the last Ttl read and is not cleared between employees.
+                        ' lstrTitle holds the last Ttl read and is cleared between employees.
                         If (lstrTitle.Length = 0) Then
                             For Each lvntTitle As Object In lclsLUTitles.CollectionObj
                                 If lvntTitle.Title = "Mr" Then
@@ -622,7 +630,7 @@ Partial Friend Class frmCSVEmployeeImport
 
                         With lclsPayeX
                             ' The first four characters of the global tax year give the numeric
-                            ' year, which LELtoPTYTD reuses.
+                            ' year.
                             llngTaxYearAsLongNumber = CInt(LeftString(gobjGlobalData.TaxYear, 4))
                             .TaxYear = llngTaxYearAsLongNumber
                             .PAYErr = 32767
@@ -637,11 +645,11 @@ Partial Friend Class frmCSVEmployeeImport
                 Case "LELtoPTYTD"
 
                     lxml.Read()
-                    ' The tax year comes from AtLELYTD, where it is only set for weekly-type
-                    ' frequencies with positive earnings.
+                    ' The numeric tax year is taken from the global tax year, as in AtLELYTD.
                     lclsPayeX = New BELDAVO.PAYEX
 
                     With lclsPayeX
+                        llngTaxYearAsLongNumber = CInt(LeftString(gobjGlobalData.TaxYear, 4))
                         .TaxYear = llngTaxYearAsLongNumber
                         .PAYErr = 32767
                         .NIC()
@@ -660,9 +668,9 @@ Partial Friend Class frmCSVEmployeeImport
                                 End If
                                 lsdrUpperEarningsLimitYTD = (.NICBandW(1) - .NICBandW(0)) * lintWeeksMonths
                             Case "Monthly", "Quarterly", "Half-Yearly"
-                                lsdrUpperEarningsLimitYTD = (.NICBandM(1) - .NICBandW(0)) * lintWeeksMonths
+                                lsdrUpperEarningsLimitYTD = (.NICBandM(1) - .NICBandM(0)) * lintWeeksMonths
                             Case "Annual"
-                                lsdrUpperEarningsLimitYTD = (.NICBandA(1) - .NICBandW(0)) * lintWeeksMonths
+                                lsdrUpperEarningsLimitYTD = (.NICBandA(1) - .NICBandA(0)) * lintWeeksMonths
                         End Select
 
                         ' Earnings above the cap go to the secondary-to-primary band. For example,
@@ -782,6 +790,8 @@ Partial Friend Class frmCSVEmployeeImport
                                     lbooCanProceed = False
                                     Exit Do
                                 End If
+                                lbooTransactionOpen = False
+                                Exit Do
                             End If
 
                             lbooCanProceed = gobjVELRERIX.TorteTecSelectDivisionsForCompany(llngCompanyPKID, lclsDivisions)
@@ -831,9 +841,9 @@ Partial Friend Class frmCSVEmployeeImport
                     ' An odd count from 3 on (3, 5, 7 and so on) marks the start of the next
                     ' employee. The employee gathered since the previous start tag is inserted
                     ' now; for example, a count of 5 gives "2.5" and inserts the second employee.
-                    ' The dot test relies on the current culture formatting halves with a dot.
+                    ' The dot test relies on the invariant culture formatting halves with a dot.
                     If lintNumberOfRows > 2 Then
-                        lstrNumberOfRows = CStr(lintNumberOfRows / 2)
+                        lstrNumberOfRows = (lintNumberOfRows / 2).ToString(System.Globalization.CultureInfo.InvariantCulture)
 
                         If lstrNumberOfRows.Contains(".") Then
 
@@ -862,6 +872,8 @@ Partial Friend Class frmCSVEmployeeImport
                                     lbooCanProceed = False
                                     Exit Do
                                 End If
+                                lbooTransactionOpen = False
+                                Exit Do
                             Else
                                 ' The brought-forward pay and NI rows are written only after the
                                 ' employee insert returns its key.
@@ -895,6 +907,7 @@ Partial Friend Class frmCSVEmployeeImport
                             lclsEmployee.DirectorDate = #1/1/1800#
 
                             lintTempNILetterFKLUNICode = 0
+                            lstrTitle = ""
                         End If
 
                     End If
@@ -902,6 +915,8 @@ Partial Friend Class frmCSVEmployeeImport
             End Select
 
         Loop
+
+        lxml.Close()
 
         ' A count of exactly 2 means the file held a single employee. The count-3 branch never
         ' ran, so the company and its default division, department and location are set up here
@@ -916,36 +931,37 @@ Partial Friend Class frmCSVEmployeeImport
                         lstrErrorMessage = "Failed to rollback the transaction"
                         lbooCanProceed = False
                     End If
+                    lbooTransactionOpen = False
+                Else
+                    lbooCanProceed = gobjVELRERIX.TorteTecSelectDivisionsForCompany(llngCompanyPKID, lclsDivisions)
+                    lclsDepartments = New clsDepartments
+                    lbooCanProceed = gobjVELRERIX.TorteTecSelectDepartmentsForCompany(llngCompanyPKID, lclsDepartments)
+                    lclsLocations = New clsLocations
+                    lbooCanProceed = gobjVELRERIX.TorteTecSelectLocationsForCompany(llngCompanyPKID, lclsLocations)
+                    For Each lclsDivision In lclsDivisions.CollectionObj
+                        If lclsDivision.DivisionName = "" Then
+                            llngDivisionIndex = lclsDivision.PKDivision
+                        End If
+                    Next
+                    For Each lclsDepartment In lclsDepartments.CollectionObj
+                        If lclsDepartment.DepartmentName = "" Then
+                            llngDepartmentIndex = lclsDepartment.PKDepartment
+                        End If
+                    Next
+                    For Each lclsLocation In lclsLocations.CollectionObj
+                        If lclsLocation.LocationName = "" Then
+                            llngLocationIndex = lclsLocation.PKLocation
+                        End If
+                    Next
+
+                    SelectLUPaymentMethodRecords(lclsLUPaymentMethods)
+                    IdentifyLUPaymentMethodRecord("N/A", lclsLUPaymentMethods, lintLUPMIndex)
+                    gobjVELRERIX.TorteTecSelectPrimaryKeyNone("LUVPDBName", llngCompanyPKID, llngLUVPDBNamePKID)
                 End If
-
-                lbooCanProceed = gobjVELRERIX.TorteTecSelectDivisionsForCompany(llngCompanyPKID, lclsDivisions)
-                lclsDepartments = New clsDepartments
-                lbooCanProceed = gobjVELRERIX.TorteTecSelectDepartmentsForCompany(llngCompanyPKID, lclsDepartments)
-                lclsLocations = New clsLocations
-                lbooCanProceed = gobjVELRERIX.TorteTecSelectLocationsForCompany(llngCompanyPKID, lclsLocations)
-                For Each lclsDivision In lclsDivisions.CollectionObj
-                    If lclsDivision.DivisionName = "" Then
-                        llngDivisionIndex = lclsDivision.PKDivision
-                    End If
-                Next
-                For Each lclsDepartment In lclsDepartments.CollectionObj
-                    If lclsDepartment.DepartmentName = "" Then
-                        llngDepartmentIndex = lclsDepartment.PKDepartment
-                    End If
-                Next
-                For Each lclsLocation In lclsLocations.CollectionObj
-                    If lclsLocation.LocationName = "" Then
-                        llngLocationIndex = lclsLocation.PKLocation
-                    End If
-                Next
-
-                SelectLUPaymentMethodRecords(lclsLUPaymentMethods)
-                IdentifyLUPaymentMethodRecord("N/A", lclsLUPaymentMethods, lintLUPMIndex)
-                gobjVELRERIX.TorteTecSelectPrimaryKeyNone("LUVPDBName", llngCompanyPKID, llngLUVPDBNamePKID)
 
             End If
 
-            If lbooCanProceed = False Then
+            If lbooCanProceed = False And lbooTransactionOpen Then
                 If gobjVELRERIX.TorteTecRollbackTransaction = False Then         'Rollback any amendments
                     lstrErrorMessage = "Failed to rollback the transaction"
                     lbooCanProceed = False
@@ -964,35 +980,37 @@ Partial Friend Class frmCSVEmployeeImport
         ' The last employee in the file is never followed by another EmployeeDetails start tag, so
         ' it is inserted here from whatever the loop left in lclsEmployee, lclsEmployeeBF and
         ' lclsEmployeeBFNI.
-        lbooCanProceed = InsertEmployee(llngCurrentUserPKID, llngLocationIndex, llngDepartmentIndex, llngDivisionIndex, llngCompanyPKID, llngLUVPDBNamePKID, lintLUPMIndex, llngLUPayFrequencyPKID, lsdrCurrency, lintWeeksMonths, lclsDefaultCompany, lclsEmployee, llngEmployeePKID)
+        If lbooTransactionOpen Then
+            lbooCanProceed = InsertEmployee(llngCurrentUserPKID, llngLocationIndex, llngDepartmentIndex, llngDivisionIndex, llngCompanyPKID, llngLUVPDBNamePKID, lintLUPMIndex, llngLUPayFrequencyPKID, lsdrCurrency, lintWeeksMonths, lclsDefaultCompany, lclsEmployee, llngEmployeePKID)
 
-        lintCounter = lintCounter + 1
+            lintCounter = lintCounter + 1
 
-        If lbooCanProceed = False Then
-            If gobjVELRERIX.TorteTecRollbackTransaction = False Then         'Rollback any amendments
-                lstrErrorMessage = "Failed to rollback the transaction"
-                lbooCanProceed = False
-            End If
-        Else
-            lclsEmployeeBF.FKEmployee = llngEmployeePKID
-            lclsEmployeeBF.TaxWM = lintWeeksMonths
-            If gobjVELRERIX.TorteTecInsertEntity("EmployeeBf", lclsEmployeeBF, -1) Then
-                lclsEmployeeBFNI.FKEmployee = llngEmployeePKID
-                lclsEmployeeBFNI.FKLUNICode = lintTempNILetterFKLUNICode
-                If gobjVELRERIX.TorteTecInsertEntity("EmployeeBFNI", lclsEmployeeBFNI, -1) Then
-                    lbooCanProceed = True
-                Else
+            If lbooCanProceed = False Then
+                If gobjVELRERIX.TorteTecRollbackTransaction = False Then         'Rollback any amendments
+                    lstrErrorMessage = "Failed to rollback the transaction"
                     lbooCanProceed = False
                 End If
             Else
-                lbooCanProceed = False
+                lclsEmployeeBF.FKEmployee = llngEmployeePKID
+                lclsEmployeeBF.TaxWM = lintWeeksMonths
+                If gobjVELRERIX.TorteTecInsertEntity("EmployeeBf", lclsEmployeeBF, -1) Then
+                    lclsEmployeeBFNI.FKEmployee = llngEmployeePKID
+                    lclsEmployeeBFNI.FKLUNICode = lintTempNILetterFKLUNICode
+                    If gobjVELRERIX.TorteTecInsertEntity("EmployeeBFNI", lclsEmployeeBFNI, -1) Then
+                        lbooCanProceed = True
+                    Else
+                        lbooCanProceed = False
+                    End If
+                Else
+                    lbooCanProceed = False
+                End If
             End If
-        End If
 
-        If lbooCanProceed = False Then
-            If gobjVELRERIX.TorteTecRollbackTransaction = False Then         'Rollback any amendments
-                lstrErrorMessage = "Failed to rollback the transaction"
-                lbooCanProceed = False
+            If lbooCanProceed = False Then
+                If gobjVELRERIX.TorteTecRollbackTransaction = False Then         'Rollback any amendments
+                    lstrErrorMessage = "Failed to rollback the transaction"
+                    lbooCanProceed = False
+                End If
             End If
         End If
 
@@ -1003,6 +1021,7 @@ Partial Friend Class frmCSVEmployeeImport
                 lbooCanProceed = False
             End If
         End If
+        lbooTransactionOpen = False
 
         If lbooCanProceed = False Then
             DisplayInformationMessage(lstrErrorMessage)
@@ -1071,7 +1090,12 @@ Partial Friend Class frmCSVEmployeeImport
 ErrLabel:
         With Err()
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmCSVEmployeeImport.ImportFPSXML"
-            .Raise(Err.Number, .Source, Err.Description)
+            Dim lintErrNumber As Integer = .Number
+            Dim lstrErrSource As String = .Source
+            Dim lstrErrDescription As String = .Description
+            If lbooTransactionOpen Then gobjVELRERIX.TorteTecRollbackTransaction()
+            If lxml IsNot Nothing Then lxml.Close()
+            .Raise(lintErrNumber, lstrErrSource, lstrErrDescription)
         End With
 
     End Function
