@@ -67,6 +67,7 @@ Partial Friend Class frmCSVEmployeeImport
                 End With
                 lblnResult = gobjVELRERIX.TorteTecInsertEntity("Section", lobjSection, llngPKSection)
             End If
+            lrecW4CompanyData.Close()
             robjCompany.FKSection = llngPKSection
         End If
 
@@ -593,7 +594,7 @@ Error_Trap:
                 lobjPeriodMonth.MonthEndDate = CDate(lstrDate2)
             Else
                 'print at end of month
-                lstrDate2 = RightString("00" & (llngYear - 1), 2) & Mid(lstrDate, 3)
+                lstrDate2 = RightString("00" & (lintEndDayNumber - 1), 2) & Mid(lstrDate, 3)
                 lobjPeriodMonth.MonthEndDate = CDate(lstrDate2)
             End If
 
