@@ -21,7 +21,8 @@ Partial Friend Class frmCSVEmployeeImport
 
         Catch ex As Exception
 
-            MsgBox("RecordsetFromXMLString " & ex.Message)
+            MsgBox("RecordsetFromXMLDocument " & ex.Message)
+            Throw
 
         End Try
 
@@ -57,6 +58,7 @@ Partial Friend Class frmCSVEmployeeImport
         Catch ex As Exception
 
             MsgBox("RecordsetFromXMLString " & ex.Message)
+            Throw
 
         End Try
 
