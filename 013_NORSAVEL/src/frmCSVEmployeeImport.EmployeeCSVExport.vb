@@ -252,6 +252,7 @@ Partial Friend Class frmCSVEmployeeImport
                 End If
 
                 'Replace Marital Statuses with full statuses
+                strMaritalStatus = ""
 
                 If rstEmployees.Fields("lngMaritalStatus").Value = qgMaritalStatusEnum.qgMaritalStatusDivorced Then
                     strMaritalStatus = "Divorced"
@@ -336,6 +337,7 @@ Partial Friend Class frmCSVEmployeeImport
 
                 ' Status text maps to short codes: Active to A, Due to Leave to DL, Left to L,
                 ' On-hold to H, Deceased to D, and Trade Dispute to T.
+                strPayStatus = ""
                 If rstEmployees.Fields("strPayrollStatus").Value = "Active" Then
                     strPayStatus = "A"
                 Else
@@ -507,9 +509,10 @@ Partial Friend Class frmCSVEmployeeImport
 
                 strPartnershipName = Replace(rstEmployees.Fields("strPartnershipName").Value, ",", " ")
 
-                ' A fresh declarations object is created for each employee. strP46Option changes
-                ' only when the lookup returns True.
+                ' A fresh declarations object is created for each employee. strP46Option is cleared
+                ' for each employee and set only when the lookup returns True.
                 objjP46Dec = New clsP46Declarations
+                strP46Option = ""
 
                 'Call TorteTecSelectEntityByFK (from BL) to retrieve declaration details
                 If gobjVELRERIX.TorteTecSelectEntityByFK("P46Declaration", _
