@@ -158,7 +158,7 @@ Partial Friend Class frmCSVEmployeeImport
                     Case "Miss"
                         lstrTitle = "10"
                     Case Else
-
+                        lstrTitle = ""
                 End Select
 
                 ' Marital status values 0 to 3 pass through as they are, and anything else becomes
@@ -185,6 +185,8 @@ Partial Friend Class frmCSVEmployeeImport
             Loop
         End If
 
+        lrstEmployee.Close()
+
         ' The whole file is built in memory and written in a single call, so nothing is written
         ' until every row has been read.
         lstrExportText = lstrOutputString
@@ -202,6 +204,8 @@ Partial Friend Class frmCSVEmployeeImport
         Exit Function
 
 err_cmdPreviewReport_Click:
+
+        If lrstEmployee.State = ObjectStateEnum.adStateOpen Then lrstEmployee.Close()
 
         ' Errors are re-raised to the caller rather than handled, and the source is renamed to
         ' this method only when it is the generic "NORSAVEL" name, compared case-insensitively.
