@@ -353,6 +353,7 @@ PROC_ERR:
             .ShowDialog()
         End With
         fSelectFolder.Close()
+        fSelectFolder.Dispose()
         fSelectFolder = Nothing
         ' For these modes the label shows the chosen folder and file name, and nothing is saved to
         ' the variant.
@@ -491,7 +492,7 @@ PROC_ERR:
                 strLocation = objLocations(1).LocationName & " "
             End If
 
-            gobjGlobalData.FileName = "Pension YTD " & txtCompany.Text & " " & strDepartment & strDivision & strLocation & Format(Now(), "dd/MM/yyyy") & ".csv"
+            gobjGlobalData.FileName = "Pension YTD " & txtCompany.Text & " " & strDepartment & strDivision & strLocation & Format(Now(), "ddMMyyyy") & ".csv"
             strExportPath = gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName
         ElseIf ImportHRToolkit Then
             Me.Text = "Update employees from MyHRToolKit"
@@ -542,9 +543,9 @@ PROC_ERR:
         ElseIf FPSXML Or EPSXML Or LiabilitySpreadsheet Then
             lblDestination.Text = gobjGlobalData.FilePath
         ElseIf ExportHRToolkit Then
-            ' The company name here is used unstripped. No backslash is added before it because
+            ' The stripped company name is used here. No backslash is added before it because
             ' both possible Datafiles paths already end with one.
-            gobjGlobalData.FileName = gobjGlobalData.CurrentCompany.CompanyName & " Employees " & Format(Now(), "ddMMyyyy") & ".csv"
+            gobjGlobalData.FileName = strCompanyName & " Employees " & Format(Now(), "ddMMyyyy") & ".csv"
             lblDestination.Text = gobjGlobalData.FilePath & gobjGlobalData.FileName
         ElseIf EmployeeImport Or ImportHRToolkit Then
             ' Both import modes default to employee.csv in the chosen folder.
