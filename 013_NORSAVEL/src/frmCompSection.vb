@@ -457,7 +457,7 @@ ErrLabel:
 				.Source = "frmCompSection.cmdSave_Click"
 			End If
 
-			.Raise(.Number, .Source, .Description)
+			Call DisplayErrorMessage(Err)
 		End With
 	End Sub
 
@@ -559,7 +559,7 @@ ErrLabel:
 			For Each objSection In objTempSections.CollectionObj
 				' find (none) section
 				If objSection.Section = "(None)" Then
-					lngNoneSection = objTempSections.Item(1).PKSection
+					lngNoneSection = objSection.PKSection
 				End If
 			Next
 
@@ -652,6 +652,8 @@ ErrLabel:
 				rsTemp.MoveNext()
 			Loop
 		End If
+
+		If rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
 
 		Cursor.Current = enumCurrentState
 
@@ -944,9 +946,12 @@ ErrLabel:
 		blnOK = gobjVELRERIX.TorteTecSelectEntities("Section", clsQTACBL.TorteTecFieldSelectionEnum.[Select], objSections)
 
 		If blnOK Then
-			' The first section returned by the query is the one unassigned companies are written
-			' to.
-			lngNoneSection = objSections.Item(1).PKSection
+			' The (None) section is the one unassigned companies are written to.
+			For Each objSection In objSections.CollectionObj
+				If objSection.Section = "(None)" Then
+					lngNoneSection = objSection.PKSection
+				End If
+			Next
 
 			With lstSectionlessCompanies
 				For idxLst = 0 To .Items.Count - 1
@@ -961,7 +966,16 @@ ErrLabel:
 				' Remove comma off end
 				strCompanies = LeftString(strCompanies, Len(strCompanies) - 1)
 				blnSaved = gobjVELRERIX.TorteTecUpdateCompanySection(strCompanies, lngNoneSection, lngError)
+				If Not blnSaved Then
+					DisplayWarningMessage("The companies could not be saved")
+					ModificationSave = False
+					Exit Function
+				End If
 			End If
+		Else
+			DisplayWarningMessage("Sections have not been set up correctly")
+			ModificationSave = False
+			Exit Function
 		End If
 
 		' Put the others in.
@@ -983,6 +997,11 @@ ErrLabel:
 			strCompanies = LeftString(strCompanies, Len(strCompanies) - 1)
 			oItem = CType(cboSection.Items(cboSection.SelectedIndex), DataItem)
 			blnSaved = gobjVELRERIX.TorteTecUpdateCompanySection(strCompanies, oItem.ID, lngError)
+			If Not blnSaved Then
+				DisplayWarningMessage("The companies could not be saved")
+				ModificationSave = False
+				Exit Function
+			End If
 		End If
 
 		' Clearing Dirty disables Save and resets the mode to Update.
