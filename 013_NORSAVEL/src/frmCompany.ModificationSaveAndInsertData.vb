@@ -47,13 +47,17 @@ Partial Friend Class frmCompany
             objTempBatchInputs = New clsTempBatchInputs
             ' Bureau batch input rows for the company are deleted outright once the user confirms.
             ' Declining stops the whole deletion and returns False.
-            If gobjVELRERIX.TorteTecSelectEntityByFK("TempBatchInput", "Company", gobjGlobalData.CurrentCompany.PKCompany, objTempBatchInputs) = True Then
+            If gobjVELRERIX.TorteTecSelectEntityByFK("TempBatchInput", "Company", mobjCompany.PKCompany, objTempBatchInputs) = True Then
                 strResponse = "This Company has related Bureau Batch Input data " & vbCrLf _
                             & "which will be lost. " & vbCrLf & vbCrLf _
-                            & "Are you sure you want to delete " & gobjGlobalData.CurrentCompany.CompanyName & " ?"
+                            & "Are you sure you want to delete " & mobjCompany.CompanyName & " ?"
                 lngReply = MsgBox(strResponse, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
                 If lngReply = vbYes Then
-                    blnOK = gobjVELRERIX.TorteTecDeleteEntityByFK("TempBatchInput", "Company", gobjGlobalData.CurrentCompany.PKCompany)
+                    blnOK = gobjVELRERIX.TorteTecDeleteEntityByFK("TempBatchInput", "Company", mobjCompany.PKCompany)
+                    If blnOK = False Then
+                        DisplayInformationMessage("Company Bureau Batch Input data could not be deleted")
+                        Exit Function
+                    End If
                 Else
                     ' exit
                     DisplayInformationMessage("Company deletion cancelled by user request")
@@ -243,10 +247,12 @@ ErrLabel:
                                     ' New registrations always default to GBP.
                                     objFBIRegistration.DefaultCurrency = "GBP"
 
-                                    blnOK = gobjVELRERIX.TorteTecInsertEntity("FBIRegistration" _
-                                                                                    , objFBIRegistration)
-                                    ' This result decides blnSuccess, so it replaces the outcome
-                                    ' of the sender lookup above.
+                                    If blnOK = True Then
+                                        blnOK = gobjVELRERIX.TorteTecInsertEntity("FBIRegistration" _
+                                                                                        , objFBIRegistration)
+                                    End If
+                                    ' The insert only runs when the sender lookup succeeded, and
+                                    ' this result decides blnSuccess.
                                     If blnOK = True Then
                                         blnSuccess = True
                                         gobjGlobalData.FBIRegistered = True
@@ -415,6 +421,7 @@ ErrLabel:
         Dim lngFKContact As Int32
         Dim blnOK As Boolean
         Dim blnSuccess As Boolean
+        Dim blnInTransaction As Boolean
 
         Dim strMessage As String
 
@@ -427,6 +434,7 @@ ErrLabel:
         ' Every insert below runs inside this one transaction. Any failed step leaves blnSuccess
         ' False and the whole company is rolled back, so no half-built company is left behind.
         blnSuccess = gobjVELRERIX.TorteTecBeginTransaction()
+        blnInTransaction = blnSuccess
 
         If blnSuccess = True Then
 
@@ -587,7 +595,13 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmCompany.InsertData"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            Dim lngErrNumber As Int32 = .Number
+            Dim strErrSource As String = .Source
+            Dim strErrDescription As String = .Description
+            If blnInTransaction = True Then
+                gobjVELRERIX.TorteTecRollbackTransaction()
+            End If
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
 
     End Function
@@ -828,7 +842,7 @@ ErrLabel:
             If lngWPKCompany > 0 Then
                 .WFKCompany = lngWPKCompany
             End If
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("PaymentSource", objPaymentSource)
+            blnOK = blnOK AndAlso gobjVELRERIX.TorteTecInsertEntity("PaymentSource", objPaymentSource)
         End With
 
         objDepartment = New clsDepartment
@@ -836,7 +850,7 @@ ErrLabel:
             .FKCompany = vlngPKCompany
             .Modifiable = False
             .DepartmentName = "(None)"
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("Department", objDepartment)
+            blnOK = blnOK AndAlso gobjVELRERIX.TorteTecInsertEntity("Department", objDepartment)
         End With
 
         objDivision = New clsDivision
@@ -844,7 +858,7 @@ ErrLabel:
             .FKCompany = vlngPKCompany
             .Modifiable = False
             .DivisionName = "(None)"
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("Division", objDivision)
+            blnOK = blnOK AndAlso gobjVELRERIX.TorteTecInsertEntity("Division", objDivision)
         End With
 
         objLocation = New clsLocation
@@ -852,7 +866,7 @@ ErrLabel:
             .FKCompany = vlngPKCompany
             .Modifiable = False
             .LocationName = "(None)"
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("Location", objLocation)
+            blnOK = blnOK AndAlso gobjVELRERIX.TorteTecInsertEntity("Location", objLocation)
         End With
 
         objGeneralLedger = New clsGeneralLedger
@@ -861,7 +875,7 @@ ErrLabel:
             .GLCode = ""
             .Modifiable = False
             .GLDescription = ""
-            blnOK = gobjVELRERIX.TorteTecInsertEntity("GeneralLedger", objGeneralLedger)
+            blnOK = blnOK AndAlso gobjVELRERIX.TorteTecInsertEntity("GeneralLedger", objGeneralLedger)
         End With
 
         objDivision = Nothing
