@@ -20,11 +20,16 @@ Partial Friend Class frmCompany
 
         Dim vblnHMRCSaved As Boolean = False
         Dim vblnTransOK As Boolean
+        Dim vblnTransOpen As Boolean
+        Dim vlngErrNumber As Integer
+        Dim vstrErrSource As String
+        Dim vstrErrDescription As String
 
         On Error GoTo ErrLabel
 
         vblnTransOK = True
         vblnTransOK = gobjVELRERIX.TorteTecBeginTransaction
+        vblnTransOpen = vblnTransOK
 
         If vblnTransOK Then
 
@@ -51,7 +56,7 @@ Partial Friend Class frmCompany
             ' The HMRC account is handled before the company record because both HMRC branches set
             ' mobjCompany.FKBankAccountHMRC. UpdateCompany then writes mobjCompany, so moving this
             ' block after it would leave the new key unsaved.
-            If UpdateBankAccount(vlngPKBankAccount:=mobjBankAccount.PKBankAccount) Then
+            If vblnHMRCSaved AndAlso UpdateBankAccount(vlngPKBankAccount:=mobjBankAccount.PKBankAccount) Then
                 vlngFKContact = mobjCompany.FKContact
                 If UpdateContact(vlngFKContact, Me) Then
 
@@ -197,6 +202,7 @@ Partial Friend Class frmCompany
                     vblnTransOK = False
                 End If
             End If
+            vblnTransOpen = False
 
         Else
             ' transaction begin failed
@@ -212,12 +218,20 @@ Partial Friend Class frmCompany
         UpdateData = vblnTransOK
         Exit Function
 ErrLabel:
+        vlngErrNumber = Err.Number
+        vstrErrSource = Err.Source
+        vstrErrDescription = Err.Description
+        ' An error that arrives while the transaction is open rolls the transaction back and
+        ' releases the company lock before the error is raised again.
+        If vblnTransOpen Then
+            If gobjVELRERIX.TorteTecRollbackTransaction Then vblnTransOpen = False
+            If mobjCompany.Locked = True Then LockUnlockCompany(mobjCompany.PKCompany, VELRERIX.clsQTACBL.TorteTecRecLockEnum.RecUnLock, gobjGlobalData.CurrentUser.UserName, vlocCompanyLocked)
+        End If
         With Err
             ' Errors raised in this project get the form and routine name as their source, then
-            ' are raised again to the caller. An error jumps here past the commit and rollback
-            ' calls, so neither is made on that path.
-            If UCase(.Source) = "NORSAVEL" Then .Source = "frmCompany." & mcstrRoutine
-            .Raise(Err.Number, .Source, Err.Description)
+            ' are raised again to the caller.
+            If UCase(vstrErrSource) = "NORSAVEL" Then vstrErrSource = "frmCompany." & mcstrRoutine
+            .Raise(vlngErrNumber, vstrErrSource, vstrErrDescription)
         End With
     End Function
 
@@ -650,12 +664,12 @@ ErrLabel:
         Me.mecMth12PayPeriodEnd.Text = DateEmpty()
         Me.mecMth12PayslipDate.Text = DateEmpty()
 
-        PopulateCompanyMonthsOther = gobjVELRERIX.TorteTecSelectEntity("CompanyMonthsForCompany", vlngPKCompany, vobjCompanyMonths)
+        PopulateCompanyMonthsOther = gobjVELRERIX.TorteTecSelectEntity("CompanyMonthsForCompany", vlngPKCompany, vobjCompanyMonths) AndAlso vobjCompanyMonths.Count >= 12
 
-        PopulateCompanyMonthsOther = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", gobjGlobalData.CurrentCompany.FKLUPayFrequency, vobjLUPayFrequencys)
+        PopulateCompanyMonthsOther = PopulateCompanyMonthsOther AndAlso gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", gobjGlobalData.CurrentCompany.FKLUPayFrequency, vobjLUPayFrequencys)
 
-        ' Only the pay-frequency lookup result is tested here. The month read result is replaced
-        ' by the assignment before it.
+        ' Both the month read, which must return every month indexed below, and the pay-frequency
+        ' lookup must succeed.
         If PopulateCompanyMonthsOther Then
 
             vstrPayFrequency = UCase(vobjLUPayFrequencys.Item(1).PayFrequency)
@@ -763,6 +777,7 @@ ErrLabel:
                             UpdateCompanyMonthsOther(vobjCompanyMonth)
 
                             vblnOK = gobjVELRERIX.TorteTecUpdateEntity("CompanyMonth", vobjCompanyMonth)
+                            If Not vblnOK Then Exit For
 
                         Else
                             vblnOK = False
