@@ -38,8 +38,7 @@ Partial Friend Class frmCompany
                 Else
 
                     ' An empty collection writes nothing and leaves the result False. The result
-                    ' holds only the outcome of the last update, so a later success replaces an
-                    ' earlier failed write.
+                    ' holds the outcome of the last update, and a failed write ends the loop.
                     For Each objCompanyWeek In mcolCompanyWeeks.CollectionObj
 
                         ' validate the company week
@@ -64,6 +63,7 @@ Partial Friend Class frmCompany
                         ' records after it are not saved in this call.
                         If booValid = True Then
                             UpdateCompanyWeeks = gobjVELRERIX.TorteTecUpdateEntity("CompanyWeek", objCompanyWeek)
+                            If UpdateCompanyWeeks = False Then Exit For
                         Else
                             UpdateCompanyWeeks = False
                             Exit For
@@ -149,6 +149,7 @@ PROC_ERR:
                         ' later two-week records are not saved.
                         If booValid = True Then
                             UpdateCompanyTwoWeeks = gobjVELRERIX.TorteTecUpdateEntity("CompanyTwoWeek", objCompanyTwoWeek)
+                            If UpdateCompanyTwoWeeks = False Then Exit For
                         Else
                             UpdateCompanyTwoWeeks = False
                             Exit For
@@ -300,6 +301,7 @@ PROC_ERR:
                         ' later four-week records are not saved.
                         If booValid = True Then
                             UpdateCompanyFourWeeks = gobjVELRERIX.TorteTecUpdateEntity("CompanyFourWeek", objCompanyFourWeek)
+                            If UpdateCompanyFourWeeks = False Then Exit For
                         Else
                             UpdateCompanyFourWeeks = False
                             Exit For
