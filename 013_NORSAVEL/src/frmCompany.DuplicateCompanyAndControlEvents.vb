@@ -332,6 +332,7 @@ ErrLabel:
                             .ShowDialog()
                             strSortCodeName = .NewSortCode
                         End With
+                        objForm.Dispose()
                         objForm = Nothing
 
                         ' The bank list is reloaded before the text is set, so a bank added in the
@@ -407,7 +408,7 @@ ErrLabel:
         Dim lngSectionId As Long
         Dim strSectionName As String = ""
 
-        If Me.Populated Then
+        If Me.Populated AndAlso Me.cboSection.SelectedIndex <> -1 Then
             objDataItem = Me.cboSection.Items.Item(Me.cboSection.SelectedIndex)
             lngSectionId = objDataItem.ID
             Call SetSectionDescription(lngSectionId, strSectionName)
@@ -491,6 +492,7 @@ EventExitSub:
                             .ShowDialog()
                             strTaxRef = .TaxRef
                         End With
+                        objForm.Dispose()
                         objForm = Nothing
 
                         ' The district list is reloaded before the text is set, so a district
@@ -698,6 +700,7 @@ ErrLabel:
 		With objForm
 			.ShowDialog()
 		End With
+		objForm.Dispose()
 
 		objForm = Nothing
 
