@@ -83,7 +83,9 @@ ErrLabel:
             ' Test for nothing.            
             If (Not dlgBrowseOpen.FileName = "") And System.IO.File.Exists(dlgBrowseOpen.FileName) Then
                 txtLogo.Text = dlgBrowseOpen.FileName
+                Dim objOldImage As Image = imgLogo.Image
                 imgLogo.Image = Image.FromFile(dlgBrowseOpen.FileName)
+                If objOldImage IsNot Nothing Then objOldImage.Dispose()
             End If
 
         End With
@@ -116,7 +118,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         ' The last item cannot move down.
-        If lstGLCodeFormat.SelectedIndex < (lstGLCodeFormat.Items.Count - 1) Then
+        If lstGLCodeFormat.SelectedIndex >= 0 And lstGLCodeFormat.SelectedIndex < (lstGLCodeFormat.Items.Count - 1) Then
             intOriginalItemIndex = lstGLCodeFormat.SelectedIndex
             intNewItemIndex = intOriginalItemIndex + 1
             objColOfLineItems = New Collection
