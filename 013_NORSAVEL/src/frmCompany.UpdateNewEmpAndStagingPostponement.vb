@@ -29,6 +29,7 @@ Partial Friend Class frmCompany
     Private Function UpdateNewEmpPostponement(ByVal vblnPRPalignedToTaxperiod As Boolean, ByVal vlngenmPayPeriodPRPType As GalneRen.AutoEnrolment.Enums.PayPeriodPRPType) As Boolean
         Dim mobjPay As New BRASAVEL.clsPay
         Dim mblnSuccess As Boolean
+        Dim blnSaveFailed As Boolean
         Const cstrMODULE_NAME As String = "frmCompany"
 
         Dim mobjEmployee As VELRERIX.clsEmployee
@@ -113,12 +114,14 @@ Partial Friend Class frmCompany
                             'Or if the company is on monthly staging we may not have enough new employees in a month to need the X+1 calc
                             mobjLUPayFrequency.GetEnumFromPK(intPayFrequency, mobjEmployee.FKLUPayFrequency)
 
+                            dtmNewEmployeePostponementEndDate = mobjEmployee.WorkerPostponeDate
                             If objclsCompany.GetCompanyRow(gobjGlobalData.CurrentCompany.PKCompany, objCompany) Then
 
                                 ' The end date is only set when the company row is read. If that
-                                ' read fails, dtmNewEmployeePostponementEndDate keeps its previous
-                                ' value, because it is declared outside the loop.
+                                ' read or the derivation fails, the employee keeps its stored
+                                ' postponement date.
                                 mblnSuccess = objEmployee.GetDerivedNewEmployeePostponementEndDate(intPayFrequency, objCompany, mobjEmployee.JoinDate, dtmNewEmployeePostponementEndDate)
+                                If Not mblnSuccess Then dtmNewEmployeePostponementEndDate = mobjEmployee.WorkerPostponeDate
 
                             End If
                         Else
@@ -146,10 +149,11 @@ Partial Friend Class frmCompany
                             mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
-                        ' mblnSuccess is overwritten for each employee, so the function returns
-                        ' only the last save's result. It returns False when no employee
+                        ' A failed save is recorded in blnSaveFailed, so the function returns
+                        ' False if any save fails. It returns False when no employee
                         ' qualifies.
                         mblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", mobjEmployee)
+                        If Not mblnSuccess Then blnSaveFailed = True
 
                     Else
 
@@ -163,13 +167,14 @@ Partial Friend Class frmCompany
                         mobjEmployee.NoPostponement = False
 
                         mblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", mobjEmployee)
+                        If Not mblnSuccess Then blnSaveFailed = True
                     End If
                 End If
             Next
         End If
         'Dispose of objects
         mobjEmployee = Nothing
-        Return mblnSuccess
+        Return mblnSuccess And Not blnSaveFailed
 
 ' Any runtime error in the loop jumps here and ends the function, so later employees are not
 ' processed and earlier saves stay in place. No Return runs on this path, so the result is the
@@ -403,6 +408,7 @@ ErrorHandler:
         End If
         'Dispose of objects
         mobjEmployee = Nothing
+        Return mblnSuccess
     End Function
 
 End Class
