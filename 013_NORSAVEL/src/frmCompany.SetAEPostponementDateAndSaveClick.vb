@@ -269,6 +269,7 @@ Partial Class frmCompany
         ' All flags are cleared whether the user said Yes or No, so the next save does not ask
         ' again for the same change. This is skipped when an error jumps to the handler, so the
         ' flags stay set after a failure.
+        DirtyStagingDate = False
         DirtyDelayAssessment = False
         Dirty2WeeklyPostponement = False
         Dirty4WeeklyPostponement = False
