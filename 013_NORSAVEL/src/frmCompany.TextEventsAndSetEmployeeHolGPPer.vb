@@ -140,7 +140,7 @@ Partial Friend Class frmCompany
 				txtInvoiceScheduleTemplate.Text = dlgBrowseOpen.FileName
 			Case 2
 				If dlgBrowseOpen.FileName <> "Select Folder" Then
-					strFileSpec = UCase(LeftString(dlgBrowseOpen.FileName, Len(dlgBrowseOpen.FileName) - Len(dlgBrowseOpen.FileName)))
+					strFileSpec = UCase(LeftString(dlgBrowseOpen.FileName, Len(dlgBrowseOpen.FileName) - Len(GetFileNameFromFileSpec(dlgBrowseOpen.FileName))))
 					txtInvoiceFolder.Text = strFileSpec
 				End If
 
