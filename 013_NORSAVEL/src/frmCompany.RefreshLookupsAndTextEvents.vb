@@ -85,7 +85,7 @@ Partial Friend Class frmCompany
     End Sub
 
     Private Sub txtRetypePassword_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRetypePassword.Enter
-        SelectText(txtEmailPassword)
+        SelectText(txtRetypePassword)
     End Sub
     Private Sub txtRetypePassword_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRetypePassword.TextChanged
         Dirty = True
@@ -630,9 +630,10 @@ Err_PopulateLUTitles:
                 CType(objitems, IDisposable).Dispose()
             End If
         End With
-        ' Needs at least one item. On an empty list, such as the Umbrella method for a
-        ' non-Specialist user, this raises and the handler re-raises.
-        cboPayslipType.SelectedIndex = 0
+        ' Skipped on an empty list, such as the Umbrella method for a non-Specialist user.
+        If cboPayslipType.Items.Count > 0 Then
+            cboPayslipType.SelectedIndex = 0
+        End If
 
         System.Windows.Forms.Cursor.Current = varOldCursor
 
