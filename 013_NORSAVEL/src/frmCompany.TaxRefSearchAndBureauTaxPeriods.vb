@@ -374,7 +374,7 @@ PROC_ERR:
                 lng4WeeklyCurrentTaxPeriod = 0
                 lngMonthlyCurrentTaxPeriod = 0
                 'Note may not use the same period swinging latest from different paid companies
-                blnValidityFlag = gobjVELRERIX.TorteTecSelectLatestTaxPeriodForAllPayFreqs(mobjCompany.PKCompany, lngWeeklyCurrentTaxPeriod, lng2WeeklyCurrentTaxPeriod, lng4WeeklyCurrentTaxPeriod, lngMonthlyCurrentTaxPeriod)
+                blnValidityFlag = blnValidityFlag And gobjVELRERIX.TorteTecSelectLatestTaxPeriodForAllPayFreqs(mobjCompany.PKCompany, lngWeeklyCurrentTaxPeriod, lng2WeeklyCurrentTaxPeriod, lng4WeeklyCurrentTaxPeriod, lngMonthlyCurrentTaxPeriod)
                 'No need to check whether latest is mon/others as does not matter
                 'just display values of them all
                 'now changed to checkboxes instead of option buttons
@@ -475,10 +475,10 @@ PROC_ERR:
                 'Bug fix 69143 EDI Changes new flags set
                 colEmployees.Item(1).HolCreditsChanged = True
                 colEmployees.Item(1).RecalcHolCredits = True
-                If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-                    gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                If colEmployees.Item(1).enmPortalRowStatus = 1 Then
+                    colEmployees.Item(1).enmPortalRowStatus = 2
                 End If
-                UpdateBFHolidayCredits = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
+                UpdateBFHolidayCredits = gobjVELRERIX.TorteTecUpdateEntity("Employee", colEmployees.Item(1))
             End If
             ' The EmployeeBF row is written only after the employee update succeeded. The function
             ' returns False when the PayHoliday or employee row is not found.
