@@ -223,7 +223,6 @@ PROC_ERR:
                         End While
                     End If
 
-
                     Dim objCompanys As New VELRERIX.clsCompanys
 
                     ' Looks up the company being edited by its original key. On insert that key is
@@ -241,6 +240,7 @@ PROC_ERR:
                 End If
             End If
 
+            If rsNoOfParts.State = ADODB.ObjectStateEnum.adStateOpen Then rsNoOfParts.Close()
         End If
 
 PROC_EXIT:
@@ -479,7 +479,9 @@ PROC_ERR:
                 End If
             Else
                 'all is well - show the image
+                Dim imgOldLogo As System.Drawing.Image = imgLogo.Image
                 imgLogo.Image = System.Drawing.Image.FromFile(gobjGlobalData.CurrentCompany.LogoLocation)
+                If imgOldLogo IsNot Nothing Then imgOldLogo.Dispose()
                 ' Lets the picture paint straight away. The file loaded by Image.FromFile stays
                 ' locked until that image is disposed.
                 System.Windows.Forms.Application.DoEvents()
