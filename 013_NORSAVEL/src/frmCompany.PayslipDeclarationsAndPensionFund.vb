@@ -270,7 +270,7 @@ Partial Friend Class frmCompany
 
         blnOK = gobjVELRERIX.TorteTecSelectEntityByFK("P35Detail", "Company", vlngPKCompany, objP35Detail, "")
 
-        If blnOK Then
+        If blnOK And objP35Detail.Count > 0 Then
 
             ' Only one button of each pair is set here. Most of these buttons' handlers set Dirty
             ' without checking Populated, so this load leaves the form dirty unless the caller
