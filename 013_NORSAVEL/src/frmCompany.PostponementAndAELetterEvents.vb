@@ -484,15 +484,16 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         If ValidateAELetters() Then
-            ' A new collection is built on every save, so only the letter of the current fund is
-            ' staged. Nothing is written here; UpdateCompanyAELetters persists it later, which is
+            ' Letters staged for other funds are kept; a fund that is saved again reuses its staged
+            ' record. Nothing is written here; UpdateCompanyAELetters persists it later, which is
             ' why Dirty is set on the form below.
-            mcolSavedCompanyAELetterss = New clsCompanyAELetterss
+            If mcolSavedCompanyAELetterss Is Nothing Then mcolSavedCompanyAELetterss = New clsCompanyAELetterss
             If ModificationModeAELetter = qgModificationModeEnum.qgModificationModeInsert Then
 
                 If cboAELetterPension.SelectedIndex >= 0 Then
 
-                    objCompanyLetters = mcolSavedCompanyAELetterss.Add("")
+                    objDataItem = cboAELetterPension.Items(cboAELetterPension.SelectedIndex)
+                    objCompanyLetters = GetStagedAELetter(CLng(objDataItem.ID))
                     With objCompanyLetters
                         ' -1 marks the record for insertion in UpdateCompanyAELetters; any other
                         ' key is sent as an update.
@@ -538,8 +539,8 @@ ErrLabel:
                         End If
 
 
-                        .HowToOptInNewEmp = txtHowToOptInNewEmp.Text
-                        .HowToOptOut = txtHowToOptOut.Text
+                        .HowToOptInNewEmp = Replace(Me.txtHowToOptInNewEmp.Text, Environment.NewLine, "<BR/>")
+                        .HowToOptOut = Replace(Me.txtHowToOptOut.Text, Environment.NewLine, "<BR/>")
 
                     End With
                 Else
@@ -548,7 +549,8 @@ ErrLabel:
 
             Else
                 If cboAELetterPension.SelectedIndex >= 0 Then
-                    objCompanyLetters = mcolSavedCompanyAELetterss.Add("")
+                    objDataItem = cboAELetterPension.Items(cboAELetterPension.SelectedIndex)
+                    objCompanyLetters = GetStagedAELetter(CLng(objDataItem.ID))
                     With objCompanyLetters
                         ' Update mode needs mobjCompanyAELetters to have been loaded by a fund
                         ' selection or undo.
@@ -619,6 +621,16 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmCompany.SaveAELetters"
             DisplayErrorMessage(Err)
         End With
+    End Function
+
+    Private Function GetStagedAELetter(ByVal lngPKPensionFund As Long) As clsCompanyAELetters
+        Dim objStaged As clsCompanyAELetters
+        For Each objStaged In mcolSavedCompanyAELetterss.CollectionObj
+            If objStaged.FKPensionFund = lngPKPensionFund Then
+                Return objStaged
+            End If
+        Next objStaged
+        Return mcolSavedCompanyAELetterss.Add("")
     End Function
     Private Function ValidateAELetters() As Boolean
         Dim blnOK As Boolean = True
@@ -706,6 +718,9 @@ ErrLabel:
                     Exit For
                 End If
             Next objCompanyAELetterss
+            ' Staged letters are kept across fund changes, so once written they are let go, or a
+            ' later save would insert them again.
+            If blnOK Then mcolSavedCompanyAELetterss = Nothing
         End If
 
         Return blnOK
