@@ -633,6 +633,11 @@ Err_Handler:
 
             gobjMessage.DisplayExceptionError(ex)
 
+        Finally
+
+            frmDisplayQuestion1.Dispose()
+            frmDisplayMessage1.Dispose()
+
         End Try
 
 
