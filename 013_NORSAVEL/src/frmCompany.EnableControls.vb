@@ -50,9 +50,10 @@ Partial Friend Class frmCompany
                     mecMth12PayslipDate.Enabled = True
                     mecMth12PayPeriodEnd.Enabled = True
                     grpOtherPayFreq.Enabled = True
-                ' The month-12 controls are not set for annual pay, so they keep whatever state
-                ' they already had.
+                ' Annual pay uses only the month-12 controls.
                 Case "ANNUAL"
+                    mecMth12PayslipDate.Enabled = True
+                    mecMth12PayPeriodEnd.Enabled = True
                     mecMth3PayslipDate.Enabled = False
                     mecMth3PayPeriodEnd.Enabled = False
                     mecMth6PayslipDate.Enabled = False
@@ -422,6 +423,9 @@ ErrorHandler:
                 If objRs.RecordCount < 10 Then
                     blnAllowAdd = True
                 End If
+            End If
+            If (objRs.State And ObjectStateEnum.adStateOpen) <> 0 Then
+                objRs.Close()
             End If
 
             If blnAllowAdd Then
