@@ -112,6 +112,9 @@ Partial Friend Class frmCompany
             ' mobjCompany is only replaced when the select succeeds.
             If gobjVELRERIX.TorteTecSelectEntity("Company", lngPKCompany, objCompanys) Then
                 mobjCompany = objCompanys.Item(1)
+            Else
+                Cursor.Current = objCursor
+                Exit Sub
             End If
             'mobjBankAccount is a single object and a second one holds the 2nd bank account details
             'mobjBankAccount is used as the 'current' bank account line throughout the screen
