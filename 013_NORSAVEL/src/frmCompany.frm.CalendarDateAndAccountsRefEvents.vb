@@ -24,6 +24,7 @@ Partial Friend Class frmCompany
             Else
                 'inform the user a value is required for day
                 Call DisplayValidationMessage("A value is required for day number.")
+                Exit Sub
             End If
         Else
             If radLastDayOfMonth.Checked = True Then
@@ -135,8 +136,8 @@ ErrorHandler:
         ElseIf Me.cboBACSFileFormat.Text = "Northern Bank" Then
             Me.lblCustNo.Text = "Customer Number"
             Me.lblReference.Text = "Company BACS Number"
-            If Me.txtAutopayCustomerNumber.Text.Length > 6 Then
-                Me.txtAutopayCustomerNumber.Text = Me.txtAutopayCustomerNumber.Text.Substring(0, 6)
+            If Me.txtAutopayReference.Text.Length > 6 Then
+                Me.txtAutopayReference.Text = Me.txtAutopayReference.Text.Substring(0, 6)
             End If
             Me.txtAutopayReference.MaxLength = 6
             Me.txtAutopayCustomerNumber.MaxLength = 8
