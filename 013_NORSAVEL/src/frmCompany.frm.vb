@@ -641,6 +641,9 @@ ErrLabel:
 			Call PopulateStagingPostponement(mobjCompany, blnChanged)
 			If blnChanged Then
 				blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Company", mobjCompany)
+				If Not blnSuccess Then
+					DisplayWarningMessage("The Company staging postponement settings could not be saved.")
+				End If
 			End If
 		End If
 		
