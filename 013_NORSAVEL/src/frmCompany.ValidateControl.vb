@@ -229,8 +229,8 @@ Partial Friend Class frmCompany
                     Else
                         If IsDate(mecStagingDate.Text) Then
                             'staging date +3 months must be >= delay assessment date
-                            If CDate2Julian(strDateStart) >= CDate2Julian(DateAdd(DateInterval.Month, 3, CDate(mecStagingDate.Text))) _
-                                    Or CDate2Julian(mecStagingDate.Text) > CDate2Julian(strDateStart) Then
+                            If CDate2Julian(strDateStart) > CDate2Julian(DateAdd(DateInterval.Month, 3, CDate(mecStagingDate.Text))) _
+                                    Or CDate2Julian(mecStagingDate.Text) >= CDate2Julian(strDateStart) Then
 
                                 DisplayValidationMessage("'Delay Assessment Until' date must be between [DutyStartDate] and [DutyStartDate + 3 months].")
                                 SelectMaskedEditText(mecDelayAssessmentDate, 0)
@@ -530,7 +530,7 @@ Partial Friend Class frmCompany
                                 Then
                             '20040602 Fault 9208 - Allow for April Tax Months
                             'Previously Dates were entered as the first of each month.
-                            If Month(datPayslipDate) = 4 And DatePart(DateInterval.Day, datPayslipDate) < 6 Then
+                            If Month(datPayslipDate) = 4 And DatePart(DateInterval.Day, datPayslipDate) < 6 And intCount > 0 Then
                                 ' The field is overwritten with the stored pay date, which the
                                 ' step above may already have moved forward a month. The result is
                                 ' left True and no message is shown.
@@ -591,17 +591,17 @@ Partial Friend Class frmCompany
                                         ' Outside the quarterly, half-yearly and annual
                                         ' frequencies, the period runs from the 6th of the mapped
                                         ' calendar month to the 5th of the following month. The
-                                        ' year comes from the first four characters of the fixed
-                                        ' literal.
-                                        datPayPeriodStart = CDate("06" & DateSeparator() & strSearch & DateSeparator() & LeftString("2018-04-05", 4))
+                                        ' year is the later calendar year of the current tax
+                                        ' year.
+                                        datPayPeriodStart = CDate("06" & DateSeparator() & strSearch & DateSeparator() & CStr(CInt(strTaxYear) + 1))
 
                                         'Add A Month For Payslip Date
-                                        datPayPeriodEnd = CDate("05" & DateSeparator() & strSearch & DateSeparator() & LeftString("2018-04-05", 4))
+                                        datPayPeriodEnd = CDate("05" & DateSeparator() & strSearch & DateSeparator() & CStr(CInt(strTaxYear) + 1))
                                         datPayPeriodEnd = DateAdd(DateInterval.Month, 1, datPayPeriodEnd)
 
                                         ' Tax months 1 to 9 fall in the earlier calendar year of
                                         ' the tax year, so both ends of the period are moved back
-                                        ' one year. Tax months 10 to 12 keep the literal's year.
+                                        ' one year. Tax months 10 to 12 keep the later year.
                                         If Not lblnAfterFifthOct Then
                                             datPayPeriodStart = DateAdd(DateInterval.Year, -1, datPayPeriodStart)
                                             datPayPeriodEnd = DateAdd(DateInterval.Year, -1, datPayPeriodEnd)
@@ -646,12 +646,12 @@ Partial Friend Class frmCompany
 
 
                             '20060619 Fault 11389 - Staff getting Pay Period End Dates of 2105 when entering a new company
-                            'Checking to see if the PPED is within 40 days of the 06/04/2017.
-                            'Checking to see if the PPED is within 1 year of the 06/04/2017.
-                            If CDate(mecMonthPayPeriodEnd.Text) < (CDate("06/04/2017").AddDays(-40)) Then
+                            'Checking to see if the PPED is within 40 days of the start of the tax year.
+                            'Checking to see if the PPED is within 1 year of the start of the tax year.
+                            If CDate(mecMonthPayPeriodEnd.Text) < (CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddDays(-40)) Then
                                 DisplayWarningMessage("Pay Period End Date is not within 40 days of start of tax year.")
                                 ValidateControl = False
-                            ElseIf CDate(mecMonthPayPeriodEnd.Text) > CDate("06/04/2017").AddYears(1) Then
+                            ElseIf CDate(mecMonthPayPeriodEnd.Text) > CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddYears(1) Then
                                 DisplayWarningMessage("Pay Period End Date is not in current tax year.")
                                 ValidateControl = False
                             End If
@@ -659,10 +659,11 @@ Partial Friend Class frmCompany
 
                             'Quarterly ,Half Yearly Annually don't need pay date to be close to pay period end date.
                             lclsLUPayFrequencys = New clsLUPayFrequencys
-                            ' The lookup result again replaces any False set by the range checks
-                            ' just above. An end date that failed those checks is accepted if this
-                            ' lookup succeeds.
-                            ValidateControl = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", gobjGlobalData.CurrentCompany.FKLUPayFrequency, lclsLUPayFrequencys)
+                            ' A failed lookup also sets the result False. A False already set by
+                            ' the range checks just above is kept.
+                            If Not gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", gobjGlobalData.CurrentCompany.FKLUPayFrequency, lclsLUPayFrequencys) Then
+                                ValidateControl = False
+                            End If
 
                             If ValidateControl Then
                                 lstrPayFrequency = VB.UCase(lclsLUPayFrequencys.Item(1).PayFrequency)
@@ -758,15 +759,15 @@ Partial Friend Class frmCompany
                         ValidateControl = False
                     Else
                         If cboTaxFourWeek.SelectedIndex >= 0 Then
-                            ' The year passed in is the last four characters of the fixed literal.
+                            ' The year passed in is the start year of the current tax year.
                             ' An end date outside that tax year but within the 40-day and one-year
                             ' bounds is neither rejected nor stored.
-                            If Not IsDateWithinTaxYear(RightString("06/04/2017", 4), CDate(mecFourWeekPayPeriodEnd.Text)) Then
-                                If CDate(mecFourWeekPayPeriodEnd.Text) < (CDate("06/04/2017").AddDays(-40)) Then
+                            If Not IsDateWithinTaxYear(LeftString(gobjGlobalData.TaxYear, 4), CDate(mecFourWeekPayPeriodEnd.Text)) Then
+                                If CDate(mecFourWeekPayPeriodEnd.Text) < (CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddDays(-40)) Then
                                     DisplayWarningMessage("Pay Period End Date is not within 40 days of start of tax year.")
                                     ValidateControl = False
 
-                                ElseIf CDate(mecFourWeekPayPeriodEnd.Text) > CDate("06/04/2017").AddYears(1) Then
+                                ElseIf CDate(mecFourWeekPayPeriodEnd.Text) > CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddYears(1) Then
                                     DisplayWarningMessage("Pay Period End Date is not in current tax year.")
                                     ValidateControl = False
                                 End If
@@ -840,11 +841,11 @@ Partial Friend Class frmCompany
                         ValidateControl = False
                     Else
                         If cboTaxTwoWeek.SelectedIndex >= 0 Then
-                            If Not IsDateWithinTaxYear(RightString("06/04/2017", 4), CDate(mecTwoWeekPayPeriodEnd.Text)) Then
-                                If CDate(mecTwoWeekPayPeriodEnd.Text) < (CDate("06/04/2017").AddDays(-40)) Then
+                            If Not IsDateWithinTaxYear(LeftString(gobjGlobalData.TaxYear, 4), CDate(mecTwoWeekPayPeriodEnd.Text)) Then
+                                If CDate(mecTwoWeekPayPeriodEnd.Text) < (CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddDays(-40)) Then
                                     DisplayWarningMessage("Pay Period End Date is not within 40 days of start of tax year.")
                                     ValidateControl = False
-                                ElseIf CDate(mecTwoWeekPayPeriodEnd.Text) > CDate("06/04/2017").AddYears(1) Then
+                                ElseIf CDate(mecTwoWeekPayPeriodEnd.Text) > CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddYears(1) Then
                                     DisplayWarningMessage("Pay Period End Date is not in current tax year.")
                                     ValidateControl = False
                                 End If
@@ -917,11 +918,11 @@ Partial Friend Class frmCompany
                         ValidateControl = False
                     Else
                         If cboTaxWeek.SelectedIndex >= 0 Then
-                            If Not IsDateWithinTaxYear(RightString("06/04/2017", 4), CDate(mecWeekPayPeriodEnd.Text)) Then
-                                If CDate(mecWeekPayPeriodEnd.Text) < (CDate("06/04/2017").AddDays(-40)) Then
+                            If Not IsDateWithinTaxYear(LeftString(gobjGlobalData.TaxYear, 4), CDate(mecWeekPayPeriodEnd.Text)) Then
+                                If CDate(mecWeekPayPeriodEnd.Text) < (CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddDays(-40)) Then
                                     DisplayWarningMessage("Pay Period End Date is not within 40 days of start of tax year.")
                                     ValidateControl = False
-                                ElseIf CDate(mecWeekPayPeriodEnd.Text) > CDate("06/04/2017").AddYears(1) Then
+                                ElseIf CDate(mecWeekPayPeriodEnd.Text) > CDate("06/04/" & LeftString(gobjGlobalData.TaxYear, 4)).AddYears(1) Then
                                     DisplayWarningMessage("Pay Period End Date is not in current tax year.")
                                     ValidateControl = False
                                 End If
@@ -1203,7 +1204,7 @@ Partial Friend Class frmCompany
                         ' reordered form. Both have to parse for the employees to be updated.
                         If IsDate(mecDateCessation.Text) Then
                             '20050222 Fault 10072
-                            If Not IsDateWithinTaxYear(RightString("06/04/2017", 4), CDate(mecDateCessation.Text)) Then
+                            If Not IsDateWithinTaxYear(LeftString(gobjGlobalData.TaxYear, 4), CDate(mecDateCessation.Text)) Then
                                 DisplayWarningMessage("Date Ceased Trading is not in current tax year.")
                                 ValidateControl = False
                             Else
