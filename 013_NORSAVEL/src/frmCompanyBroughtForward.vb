@@ -345,7 +345,7 @@ Public Class frmCompanyBroughtForward
         Dim colMessages As New List(Of BRASAVEL.clsBLLMessage)
         Dim objNotificationPanel As NORMEVEX.clsNotificationPanel = New NORMEVEX.clsNotificationPanel(pnlNotification, lblNotificationDescription, lnkNotificationDetails, lnkNotificationClose, pnlMain)
         ' Nothing is written to the row unless every control in pnlMain passes validation.
-        If objDesign.ValidateControl(pnlMain) Then
+        If mdrCompany IsNot Nothing And objDesign.ValidateControl(pnlMain) Then
             With mdrCompany
                 ' The amount is rounded to two decimals through the format string, for example
                 ' 100.456 is saved as 100.46.
@@ -454,6 +454,8 @@ Public Class frmCompanyBroughtForward
                     ' several.
                     Call DisplayWarningMessage(colMessages(0).MessageDescription)
 
+                Else
+                    blnReturn = True
                 End If
 
             Case "txtBFApprenticeLevyPaid"
@@ -461,6 +463,8 @@ Public Class frmCompanyBroughtForward
 
                     Call DisplayWarningMessage(colMessages(0).MessageDescription)
 
+                Else
+                    blnReturn = True
                 End If
 
         End Select
