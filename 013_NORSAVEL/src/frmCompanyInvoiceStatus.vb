@@ -176,13 +176,16 @@ Public Class frmCompanyInvoiceStatus
                 If drowCompanies.Count > 0 Then
                     drowCompany = drowCompanies(0)
                     'RETRIEVE DATAGRID ROW FROM DATA ROW
-                    dgvrowCompany = dgvCompanies.Rows.Item(mdtInvoiceStatus.Rows.IndexOf(drowCompany))
-                    dgvSelectCompany = dgvrowCompany.Cells("colSelect")
-                    dgvSelectCompany.Value = dgvSelectCompany.TrueValue
-                    dgvCompanies.Select()
-                    ' The scroll offset uses 25 pixels per row. For example, the row at index 10
-                    ' scrolls to y = 250.
-                    pnlContainer.AutoScrollPosition = New Point(0, drowCompanies(0).Table.Rows.IndexOf(drowCompany) * 25)
+                    Dim intRowIndex As Integer = mdtInvoiceStatus.Rows.IndexOf(drowCompany) - (mintPageNumber - 1) * mobjPagingFilters.intRowsPerPage
+                    If intRowIndex >= 0 AndAlso intRowIndex < dgvCompanies.Rows.Count Then
+                        dgvrowCompany = dgvCompanies.Rows.Item(intRowIndex)
+                        dgvSelectCompany = dgvrowCompany.Cells("colSelect")
+                        dgvSelectCompany.Value = dgvSelectCompany.TrueValue
+                        dgvCompanies.Select()
+                        ' The scroll offset uses 25 pixels per row. For example, the row at index 10
+                        ' scrolls to y = 250.
+                        pnlContainer.AutoScrollPosition = New Point(0, intRowIndex * 25)
+                    End If
                 End If
             End If
 
@@ -217,11 +220,14 @@ Public Class frmCompanyInvoiceStatus
                     If drowCompanies.Count > 0 Then
                         drowCompany = drowCompanies(0)
                         'RETRIEVE DATAGRID ROW FROM DATA ROW
-                        dgvrowCompany = dgvCompanies.Rows.Item(mdtInvoiceStatus.Rows.IndexOf(drowCompany))
-                        dgvSelectCompany = dgvrowCompany.Cells("colSelect")
-                        dgvSelectCompany.Value = dgvSelectCompany.TrueValue
-                        dgvCompanies.Select()
-                        pnlContainer.AutoScrollPosition = New Point(0, drowCompanies(0).Table.Rows.IndexOf(drowCompany) * 25)
+                        Dim intRowIndex As Integer = mdtInvoiceStatus.Rows.IndexOf(drowCompany) - (mintPageNumber - 1) * mobjPagingFilters.intRowsPerPage
+                        If intRowIndex >= 0 AndAlso intRowIndex < dgvCompanies.Rows.Count Then
+                            dgvrowCompany = dgvCompanies.Rows.Item(intRowIndex)
+                            dgvSelectCompany = dgvrowCompany.Cells("colSelect")
+                            dgvSelectCompany.Value = dgvSelectCompany.TrueValue
+                            dgvCompanies.Select()
+                            pnlContainer.AutoScrollPosition = New Point(0, intRowIndex * 25)
+                        End If
                     End If
                 End If
             End If
@@ -354,11 +360,18 @@ Public Class frmCompanyInvoiceStatus
                     If dgvrow.Cells(dtrInvoiceStatus.lngenmStatusColumn.ColumnName).Value = GalneRen.Invoicing.Enums.InvoiceStatus.Building Then
                         If dgvrow.Cells(dtrInvoiceStatus.lngPKInvoiceLatestColumn.ColumnName).Value > 0 Then
                             'Update invoice with the generated status
+                            Dim intMessageCount As Integer = lstMessages.Count
                             objInvoice.SetInvoiceStatusToGenerated(CInt(dgvrow.Cells(dtrInvoiceStatus.lngPKInvoiceLatestColumn.ColumnName).Value), lstMessages)
-                            dgvrow.Cells("Next Invoice Status").Value = "Generated"
+                            If lstMessages.Count = intMessageCount Then
+                                dgvrow.Cells("Next Invoice Status").Value = "Generated"
+                            End If
                         End If
                     End If
                 Next
+
+                If lstMessages.Count > 0 Then
+                    DisplayInformationMessage("Unable to set one or more invoices to generated.")
+                End If
 
                 'Refresh the datagrid view
                 RefreshDGV()
@@ -377,6 +390,7 @@ Public Class frmCompanyInvoiceStatus
         ' This guard ignores the change events raised while Populate fills the list and selects
         ' the current company's section.
         If mblnPopulated Then
+            mintPageNumber = 1
             SetFilters()
             PopulateDGV()
         End If
@@ -444,6 +458,8 @@ Public Class frmCompanyInvoiceStatus
                             frmDisplayMessage.strMessage = "The selected company has not been assigned to a bureau. Please click more information for help assigning this company to a bureau."
                             frmDisplayMessage.strHyperlink = "https://help.payrollsuite.example/knowledgebase/assign-company-to-a-bureau/"
                             frmDisplayMessage.ShowDialog()
+                            frmDisplayMessage.Dispose()
+                            .Dispose()
 
                         End If
 
@@ -618,9 +634,10 @@ Public Class frmCompanyInvoiceStatus
 
     Private Sub cboPageSize_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboPageSize.SelectedIndexChanged
         'Setup the filters and then refresh the datagrid
+        mintPageNumber = 1
         SetFilters()
         ' This is a full reload because the page count depends on the page size. mintPageNumber is
-        ' kept as it was.
+        ' reset to the first page.
         PopulateDGV()
     End Sub
 
@@ -712,6 +729,7 @@ Public Class frmCompanyInvoiceStatus
 
             'SHOW FORM
             frmCompanyInvoiceSettings.ShowDialog()
+            frmCompanyInvoiceSettings.Dispose()
 
             'REFRESH DATAGRIDVIEW
             PopulateDGV()
