@@ -515,7 +515,9 @@ Public Class frmCompanyInvoiceWizard
                                 drCompanyRegularCharge.lngenmAmountType = CInt(GalneRen.Generic.Enums.AmountType.Value)
                                 drCompanyRegularCharge.lngFKCompany = mlngFKCompany
                                 drCompanyRegularCharge.lngFKLURegularCharge = drLURegularCharge.lngPKLURegularCharge
-                                objCompanyRegularCharge.SaveRow(drCompanyRegularCharge, intPKCompany, dtMessages)
+                                If CType(objCompanyRegularCharge.SaveRow(drCompanyRegularCharge, intPKCompany, dtMessages), Boolean) = False Then
+                                    blnResult = False
+                                End If
 
                             End If
 
@@ -525,7 +527,9 @@ Public Class frmCompanyInvoiceWizard
                             ' As with the company fields, an empty combo saves 0 as the price list
                             ' key.
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3MultiPriceListMonthly.SelectedValue, Integer)
-                            objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages)
+                            If CType(objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages), Boolean) = False Then
+                                blnResult = False
+                            End If
 
                             ' A new row is taken for the weekly list so that it is a separate
                             ' record from the monthly one just saved.
@@ -534,19 +538,27 @@ Public Class frmCompanyInvoiceWizard
                             drCompanyPriceList.lngFKCompany = mlngFKCompany
                             drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, Integer)
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3MultiPriceListWeekly.SelectedValue, Integer)
-                            objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages)
+                            If CType(objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages), Boolean) = False Then
+                                blnResult = False
+                            End If
 
 
                         Case CInt(BillingModel.SinglePriceList)
                             drCompanyPriceList.lngFKCompany = mlngFKCompany
                             drCompanyPriceList.lngenmPriceListFrequency = CType(GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone, Integer)
                             drCompanyPriceList.lngFKPriceList = CType(cboStep3SinglePriceList.SelectedValue, Integer)
-                            objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages)
+                            If CType(objCompanyPriceList.SaveRow(drCompanyPriceList, lngCompanyPK, dtMessages), Boolean) = False Then
+                                blnResult = False
+                            End If
                     End Select
 
-                    ' The form closes after these saves whatever they returned. Closing this way
+                    ' The form closes only when these saves succeeded. Closing this way
                     ' does not run btnClose_Click, so the regular items are kept.
-                    Me.Close()
+                    If blnResult = True Then
+                        Me.Close()
+                    Else
+                        MessageBox.Show("The invoicing details could not be saved.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    End If
                 Else
 
                 End If
@@ -845,6 +857,7 @@ Public Class frmCompanyInvoiceWizard
                         dgvInvoices.Rows.RemoveAt(dgvInvoices.SelectedRows(0).Index)
                         PopulateDGV()
                     End If
+                    .Dispose()
                 End With
 
 
