@@ -55,7 +55,7 @@ Partial Friend Class frmCompanyUpdate
 					intReturn = MsgBox("Folder already exists. Do you wish to continue?", MsgBoxStyle.YesNo, gobjGlobalData.ApplicationTitle)
 					' 6 is the Yes result of MsgBox.
 					If intReturn = 6 Then
-						System.IO.Directory.Delete(strMainFolder)
+						System.IO.Directory.Delete(strMainFolder, True)
 						System.IO.Directory.CreateDirectory(strMainFolder)
 						blnContinue = True
 					Else
@@ -149,6 +149,8 @@ ErrorHandler:
 			Call DisplayErrorMessage(Err)
 		End If
 		lcError = Nothing
+		gobjGlobalData.CompanyUpdate = False
+		prgEmployeeImport.Visible = False
 	End Sub
 
 	Private Sub cmdSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSearch.Click
@@ -169,6 +171,7 @@ ErrorHandler:
 			.ShowDialog()
 		End With
 		frmSF.Close()
+		frmSF.Dispose()
 		frmSF = Nothing
 		If ImportExportOption = qgImportExportOption.qgCompanyUpdateImport Then
 			If RightString(gobjGlobalData.FilePath, 1) = "\" Then
@@ -315,7 +318,8 @@ ErrorHandler:
 				' When the remembered drive is missing, the application's own drive letter
 				' replaces the first character, so "E:\Exports" becomes "C:\Exports" if the
 				' application runs from C:.
-				System.IO.Directory.CreateDirectory(LeftString(My.Application.Info.DirectoryPath, 1) & RightString(gobjGlobalData.FilePath, Len(gobjGlobalData.FilePath) - 1))
+				gobjGlobalData.FilePath = LeftString(My.Application.Info.DirectoryPath, 1) & RightString(gobjGlobalData.FilePath, Len(gobjGlobalData.FilePath) - 1)
+				System.IO.Directory.CreateDirectory(gobjGlobalData.FilePath)
 			End If
 		End If
 		If System.IO.Directory.Exists(gobjGlobalData.FilePath) = False And System.IO.Directory.Exists(gobjGlobalData.FilePath) = False Then
