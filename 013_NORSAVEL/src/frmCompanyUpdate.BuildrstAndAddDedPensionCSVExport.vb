@@ -570,11 +570,11 @@ ErrLabel:
                     strString1 &= vbCrLf
                 End If
 
-                ' Values are placed between commas without quoting, in the same order as the
-                ' header.
+                ' Values are placed between commas, in the same order as the header. The
+                ' description and short name are quoted when they hold a comma.
                 strString1 = strString1 & rstAdditionDeduction.Fields("lngPKAdditionDeduction").Value & "," _
-                              & rstAdditionDeduction.Fields("strDescription").Value & "," _
-                              & rstAdditionDeduction.Fields("strShortDesc").Value & "," _
+                              & QuoteCSVField(rstAdditionDeduction.Fields("strDescription").Value) & "," _
+                              & QuoteCSVField(rstAdditionDeduction.Fields("strShortDesc").Value) & "," _
                               & strAddition & "," _
                               & strTax & "," _
                               & strNIC & "," _
@@ -616,7 +616,7 @@ ErrLabel:
         End If
 
         '   Initialize the mouse pointer
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Return fOK
 
@@ -738,7 +738,7 @@ ErrLabel:
         End If
 
         '   Initialize the mouse pointer
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Return fOK
 
@@ -750,6 +750,15 @@ ErrLabel:
         objError.Raise(Err.Number, objError.Source, Err.Description)
         objError = Nothing
 
+    End Function
+
+    Private Function QuoteCSVField(ByVal vobjValue As Object) As String
+        Dim strValue As String = ""
+        If vobjValue IsNot Nothing AndAlso Not IsDBNull(vobjValue) Then strValue = CStr(vobjValue)
+        If strValue.IndexOf(","c) >= 0 Then
+            strValue = """" & strValue.Replace("""", """""") & """"
+        End If
+        Return strValue
     End Function
 
 End Class
