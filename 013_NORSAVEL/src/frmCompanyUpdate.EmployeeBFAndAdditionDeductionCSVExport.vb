@@ -77,12 +77,14 @@ Partial Friend Class frmCompanyUpdate
 			EmployeeBFCSVExport = PrintVPRecord(strFinalRecord, vstrFilePath)
 		End If
 
-		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+		If Not rdoQuery Is Nothing AndAlso rdoQuery.State <> ADODB.ObjectStateEnum.adStateClosed Then rdoQuery.Close()
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 PROC_EXIT:
 		Exit Function
 
 PROC_ERR:
+		If Not rdoQuery Is Nothing AndAlso rdoQuery.State <> ADODB.ObjectStateEnum.adStateClosed Then rdoQuery.Close()
 		With Err
 			' Only errors whose source is the project default are renamed, so a source set deeper
 			' in the call chain is kept. Raise then hands the error to the caller.
@@ -139,7 +141,7 @@ PROC_ERR:
 			EmployeeBFNICSVExport = PrintVPRecord(strFinalRecord, vstrFilePath)
 		End If
 
-		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 PROC_EXIT:
 		Exit Function
@@ -219,7 +221,7 @@ PROC_ERR:
 		End If
 
 
-		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 PROC_EXIT:
 		Exit Function
