@@ -96,7 +96,7 @@ Partial Friend Class frmCompanyUpdate
             EmployeePensionCSVExport = PrintVPRecord(strRecord, vstrFilePath)
         End If
 
-        Cursor.Current = Cursors.No
+        Cursor.Current = Cursors.Default
 Exit Function
 
 Err_Handler:
@@ -227,7 +227,7 @@ End Function
             EmployeeAEOCSVExport = PrintVPRecord(strRecord, vstrFilePath)
         End If
 
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 Exit Function
 
 Err_Handler:
@@ -387,7 +387,7 @@ End Function
 
         CompanyCSVExport = PrintVPRecord(strRecord, vstrFilePath)
 
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 Exit Function
 
 Err_Handler:
