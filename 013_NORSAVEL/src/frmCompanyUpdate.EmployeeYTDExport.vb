@@ -75,6 +75,7 @@ Partial Friend Class frmCompanyUpdate
                 ' An empty client number falls back to the company name, so the first column is
                 ' filled whenever a company name is held.
                 If strClientRef.Length = 0 Then strClientRef = CStr(rrstEmployee![strCompanyName].Value)
+                If strClientRef.IndexOf(","c) >= 0 Then strClientRef = """" & strClientRef.Replace("""", """""") & """"
 
                 strPayHistory = strPayHistory & strClientRef & "," _
                 & rrstEmployee!strStaffNo.Value & "," _
@@ -106,6 +107,7 @@ Partial Friend Class frmCompanyUpdate
 
 
 PROC_EXIT:
+        If Not rrstEmployee Is Nothing AndAlso rrstEmployee.State <> CInt(ObjectStateEnum.adStateClosed) Then rrstEmployee.Close()
         Cursor.Current = Cursors.Default
         Exit Function
 
@@ -115,6 +117,7 @@ PROC_ERR:
         If UCase(Err.Source) = "NORSAVEL" Then
             Err.Source = "frmCompanyUpdate.EmployeeYTDExport"
         End If
+        If Not rrstEmployee Is Nothing AndAlso rrstEmployee.State <> CInt(ObjectStateEnum.adStateClosed) Then rrstEmployee.Close()
         Err.Raise(Err.Number, Err.Source, Err.Description)
         Resume PROC_EXIT
 
