@@ -93,7 +93,9 @@ Public Class frmCompanyInvoiceSettings
                 Call .PopulateLUPayFrequencys(objComboBox)
             End With
 
+            cboSection.SelectedValue = gobjGlobalData.CurrentCompany.FKSection
             Call PopulateCompanies(cboSection.SelectedValue)
+            lstCompanies.SelectedValue = gobjGlobalData.CurrentCompany.PKCompany
             Call PopulateDGV(0)
             Call SetDefaultControlValues()
             Call SetControlsFromObject()
@@ -141,6 +143,7 @@ Public Class frmCompanyInvoiceSettings
 
         Catch ex As Exception
             Call gobjMessage.DisplayExceptionError(ex)
+            Return False
         End Try
 
         Return True
@@ -424,12 +427,12 @@ Public Class frmCompanyInvoiceSettings
             ' first company itself.
             If mblnPopulated Then
 
-                LoadCompany()
+                If Not LoadCompany() Then mdrCompany = Nothing
                 ' Defaults go in first so that any field not set from the row does not keep the
                 ' previous company's value.
                 SetDefaultControlValues()
 
-                SetControlsFromObject()
+                If mdrCompany IsNot Nothing Then SetControlsFromObject()
                 PopulateDGV(0)
 
             End If
@@ -518,9 +521,9 @@ Public Class frmCompanyInvoiceSettings
     ' Only Numbers
     Private Sub txtInvoiceSeed_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtInvoiceSeed.KeyPress
 
-        ' Only allows for numbers, full-stops and the control character
+        ' Only allows for numbers and the control character
         ' to be entered.
-        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             ' Replacing the key with ChrW(0) stops it being inserted into the box.
             e.KeyChar = ChrW(0)
         End If
