@@ -311,7 +311,7 @@ ErrLabel:
     End Sub
     Private Sub btnSetAllCompanies_event_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetAllCompanies_event.Click
 
-        Dim args As Object = New Object()
+        Dim args As Object = New String() {txtMessage.Text, txtSubject.Text}
 
         On Error GoTo ErrorLabel
 
@@ -347,6 +347,7 @@ ByVal e As System.ComponentModel.DoWorkEventArgs)
         BackgroundWorker)
         Dim objCos As New VELRERIX.clsCompanys
         Dim objCo As New VELRERIX.clsCompany
+        Dim strTexts As String() = CType(e.Argument, String())
 
         Try
 
@@ -360,11 +361,11 @@ ByVal e As System.ComponentModel.DoWorkEventArgs)
                     ' other pair is left as it was.
                     If CompanyEmail = True Then
 
-                        objCo.CompanyEmailMessage = txtMessage.Text()
-                        objCo.CompanyEmailSubject = txtSubject.Text()
+                        objCo.CompanyEmailMessage = strTexts(0)
+                        objCo.CompanyEmailSubject = strTexts(1)
                     Else
-                        objCo.EmailMessage = txtMessage.Text()
-                        objCo.EmailSubject = txtSubject.Text()
+                        objCo.EmailMessage = strTexts(0)
+                        objCo.EmailSubject = strTexts(1)
 
                     End If
 
@@ -376,7 +377,7 @@ ByVal e As System.ComponentModel.DoWorkEventArgs)
             End If
 
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
 
         Return
@@ -397,6 +398,13 @@ ByVal e As System.ComponentModel.DoWorkEventArgs)
     Private Sub bw_Completed(ByVal sender As Object, _
 ByVal e As RunWorkerCompletedEventArgs)
         Try
+
+            If e.Error IsNot Nothing Then
+                imgLoading.Visible = False
+                lblAction_h2.Visible = False
+                gobjMessage.DisplayExceptionError(e.Error)
+                Return
+            End If
 
             lblAction_h2.Text = "All Companies Updated"
             imgLoading.Visible = False
