@@ -246,6 +246,7 @@ Public Class frmContactCreate
 
         Catch exError As Exception
             gobjMessage.DisplayExceptionError(exError)
+            blnFunctionReturn = False
         End Try
         Return blnFunctionReturn
     End Function
@@ -265,6 +266,7 @@ Public Class frmContactCreate
 
         Catch exError As Exception
             gobjMessage.DisplayExceptionError(exError)
+            blnFunctionReturn = False
         End Try
         Return blnFunctionReturn
     End Function
@@ -363,7 +365,7 @@ Public Class frmContactCreate
 
         Catch exError As Exception
             gobjMessage.DisplayExceptionError(exError)
-
+            blnFunctionReturn = False
         End Try
         Return blnFunctionReturn
     End Function
