@@ -606,6 +606,10 @@ LocalErr:
 		strRecord = "EMP NAME," & "EMP NO," & "TAXWM," & "NOWEEKS" & vstrShortCodes & "," & ";" & vbCrLf
 		
 		blnOK = BuildStringForEachEmployee(vlngColumnNumber, strEmployeeLine)
+		If Not blnOK Then
+			BuildImportFile = False
+			Exit Function
+		End If
 		
 		strRecord = strRecord & strEmployeeLine
 		
@@ -728,10 +732,11 @@ LocalErr:
 					Else
 						lngResponse = CInt(MsgBox("A staff number is required for Employee : " & objEmployeesForCompany.Surname & ", " & objEmployeesForCompany.Forenames & "." & vbNewLine & "No record will be created for this employee." & vbNewLine & "Do you wish to continue?", MsgBoxStyle.YesNo, gobjGlobalData.ApplicationTitle))
 						If lngResponse = MsgBoxResult.No Then
-							' Answering No stops adding rows but keeps the rows already built.
-							' The function still returns True, so the file is written with
-							' only the employees before this one.
-							Exit For
+							' Answering No stops the export. The function returns False, so
+							' no file is written.
+							BuildStringForEachEmployee = False
+							objFrmMain = Nothing
+							Exit Function
 						End If
 					End If
 				End If
@@ -783,6 +788,7 @@ LocalErr:
 				Case 4 ' Monthly
 					mstrPayFrequency = "Monthly"
 					gobjGlobalData.PayFrequency = modEnums.qgPayFrequencyEnum.qgPayFrequencyMonthly
+					txtNoWeeks.Text = ""
 					txtNoWeeks.Visible = False
 					lblNoWeeks.Visible = False
 			End Select
