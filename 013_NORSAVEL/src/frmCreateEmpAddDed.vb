@@ -68,6 +68,8 @@ ErrHandler:
         Dim pstrMessage As String
         Dim AuditPurgField As Integer
 
+        ' Rows left by an earlier run that stopped with an error are cleared before this run.
+        pblnOK = gobjVELRERIX.TorteTecPurgeEntities("TempBulkEmpAddDed", AuditPurgField)
 
         pblnOK = ProcessAddDed()
 
@@ -299,10 +301,15 @@ ErrHandler:
         Dim strLocation As String = ""
 
         blnSuccess = False
-        ' A node must be selected here, because its name is read directly.
-        strSelectedItem = frmMainForm.tvwCompany.SelectedNode.Name
+        ' With no node selected the name is empty and the whole company is processed, as the
+        ' label set by Initialise states.
+        If frmMainForm.tvwCompany.SelectedNode Is Nothing Then
+            strSelectedItem = ""
+        Else
+            strSelectedItem = frmMainForm.tvwCompany.SelectedNode.Name
+        End If
 
-        If LeftString(strSelectedItem, 3) = "Com" Then
+        If LeftString(strSelectedItem, 3) = "Com" Or strSelectedItem = "" Then
             ' The header is rebuilt on each run. Company and single-employee scopes leave
             ' department, division and location empty.
             Call SetBulkPayHeader("", "", "")
@@ -372,14 +379,12 @@ ErrHandler:
             prgBulkEmpAddDed.Maximum = pcolEmps.Count
             prgBulkEmpAddDed.Value = 0
 
-            ' pblnOK is overwritten on each pass, so the value returned reflects only the last
-            ' employee. A leaver at the end of the list gives False, and the "No Employee Addition
-            ' Deductions records were created" message, even when earlier employees got records.
-            ' With no employees the loop does not run and the True from the select call is
-            ' returned.
+            ' The value returned is True when at least one employee got a record. With no
+            ' employees the loop does not run and True is returned.
+            pblnOK = (pcolEmps.Count = 0)
             For Each pobjEmpForCompany In pcolEmps.CollectionObj
                 prgBulkEmpAddDed.Value = prgBulkEmpAddDed.Value + 1
-                pblnOK = UpdateEmpAddDedForEmployee(pobjEmpForCompany.PKEmployee)
+                pblnOK = UpdateEmpAddDedForEmployee(pobjEmpForCompany.PKEmployee) Or pblnOK
             Next pobjEmpForCompany
         End If
 
@@ -566,12 +571,13 @@ ErrHandler:
             prgBulkEmpAddDed.Maximum = pcolEmps.Count
             prgBulkEmpAddDed.Value = 0
 
-            ' As in the company loop, only the last employee's result is returned, and an empty
-            ' list returns the True from the select call.
+            ' As in the company loop, True is returned when at least one employee got a record,
+            ' and an empty list returns True.
+            pblnOK = (pcolEmps.Count = 0)
             For Each pobjEmpForCompany In pcolEmps.CollectionObj
                 prgBulkEmpAddDed.Value = prgBulkEmpAddDed.Value + 1
                 blnEndStaffGroup = False
-                pblnOK = UpdateEmpAddDedForEmployee(pobjEmpForCompany.PKEmployee)
+                pblnOK = UpdateEmpAddDedForEmployee(pobjEmpForCompany.PKEmployee) Or pblnOK
             Next pobjEmpForCompany
 
             bobjLevel = Nothing
@@ -882,9 +888,9 @@ ErrHandler:
 
         Dim pstrMessage As String
 
-        ' A second decimal point is refused. The test looks at the existing text, so the point is
-        ' refused even when it would replace a selected point.
-        If (txtAmount.Text.IndexOf(".") >= 0) _
+        ' A second decimal point is refused. A point that would replace a selected point is
+        ' accepted.
+        If (txtAmount.Text.IndexOf(".") >= 0) And (txtAmount.SelectedText.IndexOf(".") < 0) _
         And (eventArgs.KeyChar = ".") Then
             pstrMessage = "Only one decimal place may be entered."
             Call DisplayValidationMessage(pstrMessage)
