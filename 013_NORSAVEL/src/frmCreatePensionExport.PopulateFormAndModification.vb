@@ -454,6 +454,8 @@ ErrLabel:
 
         End With
 
+        Cursor.Current = objCursor
+
         Exit Function
 
 ErrLabel:
@@ -582,8 +584,10 @@ ErrLabel:
             ' The new entry is then reselected by the key InsertPensionExport stored.
             If txtPensionDefinitionFileName.Text.Trim.Length > 0 Then
                 ModificationActions(modEnums.qgModificationActionEnum.qgModificationActionSave)
-                Me.lst.SelectedIndex = GetListIndexFromItemDataListBox(Me.lst, mlngPKPensionExport)
-                ModificationMode = qgModificationModeEnum.qgModificationModeEdit
+                If Not Dirty Then
+                    Me.lst.SelectedIndex = GetListIndexFromItemDataListBox(Me.lst, mlngPKPensionExport)
+                    ModificationMode = qgModificationModeEnum.qgModificationModeEdit
+                End If
 
             End If
 
@@ -640,6 +644,8 @@ ErrLabel:
 
         Catch ex
 
+            MessageBox.Show(ex.Message.ToString)
+
             ' Either branch reloads from the database, so grid edits that failed to save are
             ' replaced.
             If ex.Message.ToLower.Contains("concurrency violation") Then
@@ -680,6 +686,9 @@ ErrLabel:
             Case qgModificationActionEnum.qgModificationActionUndo
 
                 Call ModificationUndo()
+                If Me.lst.Items.Count > 0 Then
+                    ModificationMode = modEnums.qgModificationModeEnum.qgModificationModeEdit
+                End If
                 Dirty = False
 
             Case qgModificationActionEnum.qgModificationActionClose
@@ -822,6 +831,9 @@ ErrLabel:
     Private Function InsertData() As Boolean
 
         Dim strMessage As String
+        Dim blnInTransaction As Boolean
+        Dim intErrNumber As Integer
+        Dim strErrSource As String
 
         strMessage = ""
 
@@ -831,6 +843,7 @@ ErrLabel:
 
         ' The insert runs inside a transaction, committed on success and rolled back on failure.
         InsertData = gobjVELRERIX.TorteTecBeginTransaction()
+        blnInTransaction = InsertData
 
         If InsertData Then
 
@@ -844,6 +857,8 @@ ErrLabel:
                 ' it here; only transaction failures are reported.
                 strMessage = ""
             End If
+
+            blnInTransaction = False
 
             If InsertData Then
 
@@ -874,6 +889,13 @@ ErrLabel:
 ErrLabel:
         If UCase(Err.Source) = "NORSAVEL" Then
             Err.Source = mstr_MODULE_NAME & ".InsertData"
+        End If
+        If blnInTransaction Then
+            intErrNumber = Err.Number
+            strErrSource = Err.Source
+            strMessage = Err.Description
+            gobjVELRERIX.TorteTecRollbackTransaction()
+            Err.Raise(intErrNumber, strErrSource, strMessage)
         End If
         Err.Raise(Err.Number, Err.Source, Err.Description)
 
