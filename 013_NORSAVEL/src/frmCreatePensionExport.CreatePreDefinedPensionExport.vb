@@ -152,6 +152,7 @@ Partial Public Class frmCreatePensionExport
             End If
         Catch ex As Exception
             CreatePreDefinedPensionExport = 0
+            MsgBox(ex.Message.ToString())
         Finally
 
         End Try
@@ -216,7 +217,7 @@ Partial Public Class frmCreatePensionExport
             InsertPensionExportDetailRow(vlngPKPensionExport, "Address Line 1", "Address Line 1", "", 43, vlngPKPensionExportGroupDetail, "")
             InsertPensionExportDetailRow(vlngPKPensionExport, "Address Line 2", "Address Line 2", "", 44, vlngPKPensionExportGroupDetail, "")
             InsertPensionExportDetailRow(vlngPKPensionExport, "Address Line 3", "Address Line 3", "", 45, vlngPKPensionExportGroupDetail, "")
-            InsertPensionExportDetailRow(vlngPKPensionExport, "Address Line 4", "Address Line 4", "A", 46, vlngPKPensionExportGroupDetail, "")
+            InsertPensionExportDetailRow(vlngPKPensionExport, "Address Line 4", "Address Line 4", "", 46, vlngPKPensionExportGroupDetail, "")
             InsertPensionExportDetailRow(vlngPKPensionExport, "Post Code", "Postcode", "", 47, vlngPKPensionExportGroupDetail, "")
             InsertPensionExportDetailRow(vlngPKPensionExport, "In Scope of AE", "In Scope for AE", "", 48, vlngPKPensionExportGroupDetail, "")
             InsertPensionExportDetailRow(vlngPKPensionExport, "Phone Number 1", "Telephone Number", "", 49, vlngPKPensionExportGroupDetail, "")
@@ -312,6 +313,7 @@ Partial Public Class frmCreatePensionExport
         Finally
             ' This assignment runs after the Catch, so it always decides the result.
             GetPensionExportFieldPK = lintPKPensionExportField
+            If lrecPensionExportDetails IsNot Nothing AndAlso lrecPensionExportDetails.State <> ObjectStateEnum.adStateClosed Then lrecPensionExportDetails.Close()
         End Try
     End Function
     ''' <summary>
@@ -338,6 +340,7 @@ Partial Public Class frmCreatePensionExport
             GetBeneficiaryPK = 0
         Finally
             GetBeneficiaryPK = lintPK
+            If lrecPensionExportDetails IsNot Nothing AndAlso lrecPensionExportDetails.State <> ObjectStateEnum.adStateClosed Then lrecPensionExportDetails.Close()
         End Try
     End Function
 
