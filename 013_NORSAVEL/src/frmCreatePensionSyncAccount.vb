@@ -105,6 +105,7 @@ Public Class frmCreatePensionSyncAccount
             ' RunWorkerAsync throws if the worker is already running, so a repeated click only
             ' re-shows the loading panel.
             If Not BW.IsBusy Then
+                Me.mlsBLLMessage.Clear()
                 BW.RunWorkerAsync()
             End If
 
@@ -135,6 +136,7 @@ Public Class frmCreatePensionSyncAccount
             ' are shown once the worker completes.
             If Not clsPensionSync.SubmitCreateIntermediaryToPensionSync(gobjGlobalData.CurrentCompany.PKCompany, Me.mlsBLLMessage) Then
                 e.Cancel = True
+                Return
             End If
 
             'Sleep for higher progress percent
