@@ -242,8 +242,11 @@ cmdSave_Click_End:
 		Exit Sub
 		
 cmdSave_Click_Err: 
-		' Every error raised while saving is shown with this one message, whatever its cause.
-		Call DisplayInformationMessage("This Section has no companies in it.")
+		' Errors raised while saving are shown with their own message.
+		With Err
+			If UCase(.Source) = gstr_PROJECT_NAME Then .Source = "frmCurrentSection.cmdSave_Click"
+			Call DisplayErrorMessage(Err)
+		End With
 		
 	End Sub
 	
@@ -310,7 +313,7 @@ cmdClose_Click_Err:
 			
 			' Setting SelectedIndex raises SelectedIndexChanged, which loads the description and
 			' sets Dirty to True, so Save becomes enabled while the form is still loading.
-			.SelectedIndex = 0
+			If .Items.Count > 0 Then .SelectedIndex = 0
 			
 			For intLoop = 0 To cboSection.Items.Count - 1
 				objcurrentSection = cboSection.Items.Item(intLoop)
