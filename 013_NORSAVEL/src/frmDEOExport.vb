@@ -735,6 +735,12 @@ cmdCreateFile_ClickERR:
         Next
 
         Dim strfinal As String
+        If objXmlDoc Is Nothing Then
+            objProgress.Close()
+            objProgress = Nothing
+            DisplayInformationMessage("DEO export file not created.")
+            Exit Function
+        End If
         strfinal = objXmlDoc.xml
 
         ' StreamWriter writes UTF-8 by default, which matches the declaration because it names no
@@ -761,6 +767,7 @@ BuildSchemeExportErr:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmDEOExport.BuildXML"
             End If
+            If Not objProgress Is Nothing Then objProgress.Close()
             .Raise(Err.Number, .Source, Err.Description)
         End With
 
@@ -884,6 +891,8 @@ BuildSchemeExportErr:
 
 
         Else
+            objProgress.Close()
+            objProgress = Nothing
             DisplayInformationMessage("DEO export file not created.")
 
         End If
@@ -898,6 +907,7 @@ BuildSchemeExportErr:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmDEOExport.BuildCSV"
             End If
+            If Not objProgress Is Nothing Then objProgress.Close()
             .Raise(Err.Number, .Source, Err.Description)
         End With
 
