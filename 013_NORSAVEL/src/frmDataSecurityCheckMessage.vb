@@ -165,6 +165,8 @@ Public Class frmDataSecurityCheckMessage
             Me.Close()
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 End Class
