@@ -150,7 +150,7 @@ Public Class frmDataSecurityCheckPasswordGenerator
 
             End If
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
 
     End Sub
@@ -169,6 +169,7 @@ Public Class frmDataSecurityCheckPasswordGenerator
             If mlsSelectedRowsEmployee.Count > 0 Then
 
                 For Each drwSelectedRows In mlsSelectedRowsEmployee
+                    Try
 
                     ' Set before ReportProgress so bw_Progress, which runs on the UI thread, can
                     ' show which row is being handled.
@@ -186,11 +187,15 @@ Public Class frmDataSecurityCheckPasswordGenerator
                                                             "Successfully processed password for " & drwSelectedRows.Cells(dstEmployee.strForenamesColumn.ColumnName).Value & " " & drwSelectedRows.Cells(dstEmployee.strSurnameColumn.ColumnName).Value, _
                                                             BRASAVEL.clsEnum.enmMessageType.Success))
                     End If
+                    Catch ex As Exception
+                        blnOK = False
+                        mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
+                    End Try
 
                 Next
             End If
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
         ' Holds only the last row's result, so earlier failures show only through the message
         ' list.
@@ -209,6 +214,7 @@ Public Class frmDataSecurityCheckPasswordGenerator
             If mlsSelectedRowsCompany.Count > 0 Then
 
                 For Each drwSelectedRows In mlsSelectedRowsCompany
+                    Try
 
                     ' Set before ReportProgress so bw_Progress, which runs on the UI thread, can
                     ' show which company is being handled.
@@ -226,11 +232,15 @@ Public Class frmDataSecurityCheckPasswordGenerator
                                                                             "Successfully processed password for " + drwSelectedRows.Cells(dstCompany.strCompanyNameColumn.ColumnName).Value.ToString, _
                                                                             BRASAVEL.clsEnum.enmMessageType.Success))
                     End If
+                    Catch ex As Exception
+                        blnOK = False
+                        mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
+                    End Try
 
                 Next
             End If
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
         ' Holds only the last row's result, so earlier failures show only through the message
         ' list.
@@ -259,7 +269,7 @@ Public Class frmDataSecurityCheckPasswordGenerator
                 ' Set the title of the error list
                 Me.LoadingPanel.ErrorFormTitle = "Password Processing Errors"
                 ' Add the error to the messaging class
-                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Error))
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(e.Error.Message.ToString + " - " + Convert.ToString(e.Error.InnerException), BRASAVEL.clsEnum.enmMessageType.Error))
                 ' Add the messages to the list of errors
                 Me.LoadingPanel.ErrorList = mlsBLLMessage
 
