@@ -105,6 +105,7 @@ Public Class frmDataSecurityManagement
                         ' removed.
                         dgvCompanyPasswords.Rows.Item(0).Selected = False
                     End If
+                    NoDGVRowsCompany(dgvCompanyPasswords.Rows.Count)
                 Else
                     frmMessage.strFormTitle = "No companies selected"
                     frmMessage.strMessage = "You must select a company to process"
@@ -136,6 +137,7 @@ Public Class frmDataSecurityManagement
                         dgvEmployeePasswords.ClearSelection()
                         dgvEmployeePasswords.Rows.Item(0).Selected = False
                     End If
+                    NoDGVRowsEmployee(dgvEmployeePasswords.Rows.Count)
                 Else
                     frmMessage.strFormTitle = "No employees selected"
                     frmMessage.strMessage = "You must select an employee to process"
@@ -148,7 +150,7 @@ Public Class frmDataSecurityManagement
 
 
         Catch ex As Exception
-
+            gobjMessage.DisplayExceptionError(ex)
         End Try
     End Sub
 
