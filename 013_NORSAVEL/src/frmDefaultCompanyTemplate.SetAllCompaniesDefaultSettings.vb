@@ -99,7 +99,6 @@ Partial Friend Class frmDefaultCompanyTemplate
                 mobjCompany.FourWeeklyPostponement = .FourWeeklyPostponement
                 mobjCompany.MonthlyPostponement = .MonthlyPostponement
                 mobjCompany.HMRCPayment = .HMRCPayment
-                mobjCompany.FKTaxDistrict = .FKTaxDistrict
                 mobjCompany.NICMethod = .NICMethod
                 mobjCompany.SchemeType = .SchemeType
                 mobjCompany.FKLUNICode = .FKLUNICode
@@ -178,8 +177,8 @@ Partial Friend Class frmDefaultCompanyTemplate
             End With
 
             GenerateTaxWeeks(mobjDefaultCompany.FirstWeeklyPayslipDate, mobjDefaultCompany.FirstWeeklyPayPeriodEndDate, mobjCompany.PKCompany)
-            GenerateTaxTwoWeeks(mobjDefaultCompany.FirstTwoWeeklyPayslipDate, mobjDefaultCompany.FirstTwoWeeklyPayslipDate, mobjCompany.PKCompany)
-            GenerateTaxFourWeeks(mobjDefaultCompany.FirstFourWeeklyPayslipDate, mobjDefaultCompany.FirstFourWeeklyPayslipDate, mobjCompany.PKCompany)
+            GenerateTaxTwoWeeks(mobjDefaultCompany.FirstTwoWeeklyPayslipDate, mobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate, mobjCompany.PKCompany)
+            GenerateTaxFourWeeks(mobjDefaultCompany.FirstFourWeeklyPayslipDate, mobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate, mobjCompany.PKCompany)
             If _optMonthRepeatedType_0.Checked = True Then
                 GenerateTaxMonthsWithSameDates(mobjDefaultCompany.DateOfEachMonth, mobjDefaultCompany.FirstMonthlyPayPeriodEndDate, mobjCompany.PKCompany)
             Else
