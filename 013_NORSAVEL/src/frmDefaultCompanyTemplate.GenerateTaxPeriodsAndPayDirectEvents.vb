@@ -210,7 +210,7 @@ Partial Friend Class frmDefaultCompanyTemplate
             With objCompanyMonth
                 lngDayNumber = lngPayslipDayNumber
                 lngEndDayNumber = lngDateForMonthNumber
-                If lngDayNumber < 6 Then
+                If lngDayNumber < 6 AndAlso .MonthNumber = 1 Then
                     intTaxMonthNumber = intTaxMonthNumber + 1
                 End If
                 ' intTaxMonthNumber is a calendar month, starting at 4 for April, and wraps from
@@ -254,13 +254,13 @@ Partial Friend Class frmDefaultCompanyTemplate
                         End If
                 End Select
 
-                ' The pay date text is built as dd/MM/yyyy. Its year is Year(CDate("06/04/2017")),
-                ' which is 2017 whether the culture reads the text day-first or month-first.
-                dtmTaxMonthEndDate = RightString("00" & lngDayNumber, 2) & "/" & IIf(intTaxMonthNumber.ToString.Length = 1, "0" & intTaxMonthNumber, intTaxMonthNumber) & "/" & Year(CDate("06/04/2017"))
+                ' The pay date text is built as dd/MM/yyyy. Its year is the year of the month's
+                ' start date, plus one when the calendar month has wrapped past December.
+                dtmTaxMonthEndDate = RightString("00" & lngDayNumber, 2) & "/" & IIf(intTaxMonthNumber.ToString.Length = 1, "0" & intTaxMonthNumber, intTaxMonthNumber) & "/" & (Year(.MonthStartDate) + If(intTaxMonthNumber < Month(.MonthStartDate), 1, 0))
                 If IsDate(dtmTaxMonthEndDate) Then
                     .PayDate = dtmTaxMonthEndDate
                 Else
-                    dtmTaxMonthEndDate = RightString("00" & lngDayNumber - 1, 2) & "/" & IIf(intTaxMonthNumber.ToString.Length = 1, "0" & intTaxMonthNumber, intTaxMonthNumber) & "/" & Year(CDate("06/04/2017"))
+                    dtmTaxMonthEndDate = RightString("00" & lngDayNumber - 1, 2) & "/" & IIf(intTaxMonthNumber.ToString.Length = 1, "0" & intTaxMonthNumber, intTaxMonthNumber) & "/" & (Year(.MonthStartDate) + If(intTaxMonthNumber < Month(.MonthStartDate), 1, 0))
                     If IsDate(dtmTaxMonthEndDate) Then
                         .PayDate = dtmTaxMonthEndDate
                     Else
@@ -305,7 +305,7 @@ Partial Friend Class frmDefaultCompanyTemplate
                 If IsDate(dtmTaxMonthEndDate) Then
                     .MonthEndDate = CDate(dtmTaxMonthEndDate)
                 Else
-                    dtmTaxMonthEndDate = RightString("00" & lngDayNumber - 1, 2) & Mid(dtmTaxMonthPayDate, 3)
+                    dtmTaxMonthEndDate = RightString("00" & lngEndDayNumber - 1, 2) & Mid(dtmTaxMonthPayDate, 3)
                     .MonthEndDate = CDate(dtmTaxMonthEndDate)
                 End If
                 .MonthStartDate = DateAdd(DateInterval.Month, -1, CDate(dtmTaxMonthEndDate))
