@@ -91,7 +91,7 @@ Partial Friend Class frmDefaultCompanyTemplate
             End If
 
             'Select the first item in the list
-            cboSection.SelectedIndex = 0
+            If cboSection.Items.Count > 0 Then cboSection.SelectedIndex = 0
 
             'Check if a casc has hardlinked
             For lngCount = 0 To cboSection.Items.Count - 1
