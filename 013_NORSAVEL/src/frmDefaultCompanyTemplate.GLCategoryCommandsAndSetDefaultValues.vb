@@ -274,8 +274,8 @@ ErrLabel:
         Dim strCurrentItem As String = ""
         Dim colGLCodes As Microsoft.VisualBasic.Collection
 
-        ' Nothing happens when the last entry is selected.
-        If lstGLCodeFormat.SelectedIndex < (lstGLCodeFormat.Items.Count - 1) Then
+        ' Nothing happens when the last entry is selected or when nothing is selected.
+        If lstGLCodeFormat.SelectedIndex >= 0 AndAlso lstGLCodeFormat.SelectedIndex < (lstGLCodeFormat.Items.Count - 1) Then
 
             lngCurrentItem = lstGLCodeFormat.SelectedIndex
 
