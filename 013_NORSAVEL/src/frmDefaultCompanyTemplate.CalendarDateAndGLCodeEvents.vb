@@ -326,7 +326,7 @@ PROC_ERR:
     Private Sub txtDayNumber_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtDayNumber.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
         ' Day numbers above 30 are capped at 30.
-        If CInt(txtDayNumber.Text) > 30 Then txtDayNumber.Text = "30"
+        If Val(txtDayNumber.Text) > 30 Then txtDayNumber.Text = "30"
 
         ' Pads one digit to two, e.g. "5" becomes "05", so the date text has a two-digit day.
         If Len(txtDayNumber.Text) = 1 Then txtDayNumber.Text = "0" & txtDayNumber.Text
