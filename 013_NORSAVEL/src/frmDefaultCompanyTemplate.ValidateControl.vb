@@ -111,10 +111,10 @@ Partial Friend Class frmDefaultCompanyTemplate
 
                     strYear = LeftString(gobjGlobalData.TaxYear, 4)
                     ' This test uses the typed text, not the adjusted PayDate. A 1 to 5 April
-                    ' entry outside the year is written back from PayDate instead of being
-                    ' rejected.
+                    ' entry outside the year is written back from PayDate when the adjusted
+                    ' PayDate is within the year.
                     If Not IsDateWithinTaxYear(strYear, CDate(FormatString(mecMonthPayslipDate.Text, "dd/MM/yyyy"))) Then
-                        If Month(CDate(FormatString(mecMonthPayslipDate.Text, "dd/MM/yyyy"))) = 4 And DatePart(DateInterval.Day, CDate(FormatString(mecMonthPayslipDate.Text, "dd/MM/yyyy"))) < 6 Then
+                        If Month(CDate(FormatString(mecMonthPayslipDate.Text, "dd/MM/yyyy"))) = 4 And DatePart(DateInterval.Day, CDate(FormatString(mecMonthPayslipDate.Text, "dd/MM/yyyy"))) < 6 And IsDateWithinTaxYear(strYear, mcolCompanyMonths.Item(intPeriodNo).PayDate) Then
                             mecMonthPayslipDate.Text = FormatString(mcolCompanyMonths.Item(intPeriodNo).PayDate, "dd/MM/yyyy")
                         Else
                             DisplayValidationMessage("The payslip date must be within the current tax year")
@@ -131,10 +131,10 @@ Partial Friend Class frmDefaultCompanyTemplate
                         End If
                         ' With strMonthNo fixed at 1, strMonth is 4 and blnAprilPayment is False,
                         ' so the window is 06/04/2017 to 05/05/2017: the max is min plus one
-                        ' month, and both are then moved back a year. The years come from the
-                        ' literal, not from strYear.
-                        strFPDND = "06" & DateSeparator() & strMonth & DateSeparator() & LeftString("2018-04-05", 4)
-                        strMinFPDND = "05" & DateSeparator() & strMonth & DateSeparator() & LeftString("2018-04-05", 4)
+                        ' month, and both are then moved back a year. The years start one after
+                        ' strYear, so the window falls in strYear.
+                        strFPDND = "06" & DateSeparator() & strMonth & DateSeparator() & CStr(CInt(strYear) + 1)
+                        strMinFPDND = "05" & DateSeparator() & strMonth & DateSeparator() & CStr(CInt(strYear) + 1)
                         strMaxFPDND = DateAdd(DateInterval.Month, 1, strMinFPDND)
                         If Not blnAprilPayment Then
                             strFPDND = DateAdd(DateInterval.Year, -1, strFPDND)
@@ -194,8 +194,8 @@ Partial Friend Class frmDefaultCompanyTemplate
                     ' This only warns and never fails. The accepted band is 35 days before to 14
                     ' days after the payslip date. CDate must be able to read the payslip box, or
                     ' the error is re-raised.
-                    If CDate(strText) < System.DateTime.FromOADate(CDate(mecFourWeekPayslipDate.Text).ToOADate - 35) Or _
-                            CDate(strText) > System.DateTime.FromOADate(CDate(mecFourWeekPayslipDate.Text).ToOADate + 14) Then
+                    If mecFourWeekPayslipDate.Text <> DateEmpty AndAlso (CDate(strText) < System.DateTime.FromOADate(CDate(mecFourWeekPayslipDate.Text).ToOADate - 35) Or _
+                            CDate(strText) > System.DateTime.FromOADate(CDate(mecFourWeekPayslipDate.Text).ToOADate + 14)) Then
                         DisplayWarningMessage("Warning Pay Period End Date " & mecFourWeekPayPeriodEnd.Text & " is not near the Payslip Date")
                     End If
                     ' The end date is stored even when the warning was shown.
@@ -244,8 +244,8 @@ Partial Friend Class frmDefaultCompanyTemplate
 
                     ' The band for two-weekly pay is 21 days before to 14 days after the payslip
                     ' date. It only warns.
-                    If CDate(strText) < System.DateTime.FromOADate(CDate(mecTwoWeekPayslipDate.Text).ToOADate - 21) Or _
-                            CDate(strText) > System.DateTime.FromOADate(CDate(mecTwoWeekPayslipDate.Text).ToOADate + 14) Then
+                    If mecTwoWeekPayslipDate.Text <> DateEmpty AndAlso (CDate(strText) < System.DateTime.FromOADate(CDate(mecTwoWeekPayslipDate.Text).ToOADate - 21) Or _
+                            CDate(strText) > System.DateTime.FromOADate(CDate(mecTwoWeekPayslipDate.Text).ToOADate + 14)) Then
                         DisplayWarningMessage("Warning Pay Period End Date " & mecTwoWeekPayPeriodEnd.Text & " is not near the Payslip Date")
                     End If
                     mcolCompanyTwoWeeks.Item(1).WeekEndDate = CDate(strText)
@@ -295,8 +295,8 @@ Partial Friend Class frmDefaultCompanyTemplate
 
                     ' The band for weekly pay is 14 days either side of the payslip date. It only
                     ' warns.
-                    If CDate(strText) < System.DateTime.FromOADate(CDate(mecWeekPayslipDate.Text).ToOADate - 14) Or _
-                        CDate(strText) > System.DateTime.FromOADate(CDate(mecWeekPayslipDate.Text).ToOADate + 14) Then
+                    If mecWeekPayslipDate.Text <> DateEmpty AndAlso (CDate(strText) < System.DateTime.FromOADate(CDate(mecWeekPayslipDate.Text).ToOADate - 14) Or _
+                        CDate(strText) > System.DateTime.FromOADate(CDate(mecWeekPayslipDate.Text).ToOADate + 14)) Then
                         DisplayWarningMessage("Warning Pay Period End Date " & mecWeekPayPeriodEnd.Text & " is not near the Payslip Date")
                     End If
                     mcolCompanyWeeks.Item(1).WeekEndDate = CDate(strText)
@@ -385,11 +385,10 @@ Err_ValidateControl:
                         intCategoryLength = CInt(Mid(strListervalue, intCategoryStart + 1))
                     End If
 
-                    ' Items whose name contains the category being edited are left out of the
+                    ' Items whose name is the category being edited are left out of the
                     ' total, so re-entering an existing category's length is not counted twice. A
-                    ' blank category matches every item, because InStr finds an empty string at
-                    ' position 1, so the limit becomes 16.
-                    If InStr(1, strGLCategoryName, Trim(txtCategory.Text)) = 0 Then
+                    ' blank category matches every item, so the limit becomes 16.
+                    If Trim(txtCategory.Text) <> "" And Trim(strGLCategoryName) <> Trim(txtCategory.Text) Then
                         intTotalCategoryLength = intTotalCategoryLength + intCategoryLength
                     End If
                 Next intGLCategoryNo
