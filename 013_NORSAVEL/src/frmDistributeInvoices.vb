@@ -170,6 +170,8 @@ Public Class frmDistributeInvoices
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+        Finally
+            lfrmInvoiceSelection.Dispose()
         End Try
 
     End Function
@@ -264,8 +266,13 @@ Public Class frmDistributeInvoices
 
             'Get filters object to store the page number and rows per page
             lobjDALFilters.intPageNumber = mintPageNumber
-            ' Rows per page is taken from the combo box text.
-            lobjDALFilters.intRowsPerPage = cboPageSize.Text
+            ' Rows per page is taken from the combo box text, or the value above when the text is not a number.
+            Dim lintTextRowsPerPage As Integer
+            If Integer.TryParse(cboPageSize.Text, lintTextRowsPerPage) Then
+                lobjDALFilters.intRowsPerPage = lintTextRowsPerPage
+            Else
+                lobjDALFilters.intRowsPerPage = lintRowsPerPage
+            End If
 
             'Now page dgvControl
             lobjdgv.PageDataGridView(lobjdgv, mdtInvoiceDistribution, lobjDALFilters, pnlPaging)
