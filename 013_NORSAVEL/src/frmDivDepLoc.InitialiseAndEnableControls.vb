@@ -153,7 +153,7 @@ Partial Friend Class frmDivDepLoc
                 'enable/disable the screen controls based on the dirty state
                 EnableControls(lngCurrentState)
                 EnableTabs(tabDivDepLocGL.SelectedIndex)
-                EnableRecord(lngTabNumber)
+                EnableRecord(tabDivDepLocGL.SelectedIndex)
             End If
             Exit Property
 
@@ -541,8 +541,6 @@ ErrLabel:
                     End If
                     If mobjCompany.GLCodeEventLength > 0 Then
                         lblLocationGLCode.Enabled = True
-                        txtGLCode.Enabled = True
-                        txtGLCodeDescription.Enabled = True
                         txtGLCode.MaxLength = CInt(mobjCompany.GLCodeEventLength)
                     Else
                         txtGLCode.Enabled = False
