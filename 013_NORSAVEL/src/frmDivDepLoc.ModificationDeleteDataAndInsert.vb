@@ -47,6 +47,7 @@ Partial Friend Class frmDivDepLoc
         Dim lobjPensionFund As clsPensionFund
         Dim lstrLockedBy As String
         Dim lblnResult As Boolean
+        Dim lblnCascadeOK As Boolean = True
         Dim lstrConfirmMessage As String = ""
 
         'Set the cursor to the hourglass (default)
@@ -163,7 +164,7 @@ Partial Friend Class frmDivDepLoc
                                     For Each lobjEmployee In lcolEmployees.CollectionObj
                                         If lobjEmployee.FKDivision = mobjDivision.PKDivision Then
                                             lobjEmployee.FKDivision = lintToLocation
-                                            lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
+                                            If Not gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee) Then lblnCascadeOK = False
                                         End If
                                         ' Pay rows are fetched for every employee, not only for
                                         ' those moved above, because a pay row carries its own
@@ -173,23 +174,17 @@ Partial Friend Class frmDivDepLoc
                                         For Each lobjPay In lcolPays.CollectionObj
                                             If lobjPay.FKDivision = mobjDivision.PKDivision Then
                                                 lobjPay.FKDivision = lintToLocation
-                                                lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay)
+                                                If Not gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay) Then lblnCascadeOK = False
                                             End If
                                         Next lobjPay
                                     Next lobjEmployee
                                 End If
                                 ' The delete runs after the reassignment, so no loaded employee or
                                 ' pay row still carries the deleted key when it goes.
-                                lblnResult = gobjVELRERIX.TorteTecDeleteEntity("Division", mobjDivision)
+                                lblnResult = lblnCascadeOK AndAlso gobjVELRERIX.TorteTecDeleteEntity("Division", mobjDivision)
                                 If lblnResult Then
                                     Call WriteAuditDivision(gobjGlobalData.CurrentCompany, mobjDivision, "DELETE")
                                     lstrConfirmMessage = "Division " & Trim(mobjDivision.DivisionName) & " deleted"
-                                    Call DisplayInformationMessage(lstrConfirmMessage)
-                                    'Remove Division from list on Locations Tab etc.
-                                    Call PopulateDivisionList(CInt(mobjCompany.PKCompany))
-                                    If mcolDivisions.Count = 0 Then
-                                        Call ClearCurrentTabControls()
-                                    End If
                                 Else
                                     lstrConfirmMessage = "Division " & Trim(mobjDivision.DivisionName) & " could not be deleted"
                                     Call DisplayInformationMessage(lstrConfirmMessage)
@@ -202,28 +197,22 @@ Partial Friend Class frmDivDepLoc
                                     For Each lobjEmployee In lcolEmployees.CollectionObj
                                         If lobjEmployee.FKDepartment = mobjDepartment.PKDepartment Then
                                             lobjEmployee.FKDepartment = lintToLocation
-                                            lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
+                                            If Not gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee) Then lblnCascadeOK = False
                                         End If
                                         lcolPays = New clsPays
                                         lblnResult = gobjVELRERIX.TorteTecSelectPayForEmployee(CInt(lobjEmployee.PKEmployee), lcolPays)
                                         For Each lobjPay In lcolPays.CollectionObj
                                             If lobjPay.FKDepartment = mobjDepartment.PKDepartment Then
                                                 lobjPay.FKDepartment = lintToLocation
-                                                lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay)
+                                                If Not gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay) Then lblnCascadeOK = False
                                             End If
                                         Next lobjPay
                                     Next lobjEmployee
                                 End If
-                                lblnResult = gobjVELRERIX.TorteTecDeleteEntity("Department", mobjDepartment)
+                                lblnResult = lblnCascadeOK AndAlso gobjVELRERIX.TorteTecDeleteEntity("Department", mobjDepartment)
                                 If lblnResult Then
                                     Call WriteAuditDepartment(gobjGlobalData.CurrentCompany, mobjDepartment, "DELETE")
                                     lstrConfirmMessage = "Department " & Trim(mobjDepartment.DepartmentName) & " deleted"
-                                    Call DisplayInformationMessage(lstrConfirmMessage)
-                                    'Remove Department from list on Location Tab etc.
-                                    Call PopulateDepartmentList(CInt(mobjCompany.PKCompany))
-                                    If mcolDepartments.Count = 0 Then
-                                        Call ClearCurrentTabControls()
-                                    End If
                                 Else
                                     lstrConfirmMessage = "Department " & Trim(mobjDepartment.DepartmentName) & " could not be deleted"
                                     Call DisplayInformationMessage(lstrConfirmMessage)
@@ -236,28 +225,22 @@ Partial Friend Class frmDivDepLoc
                                     For Each lobjEmployee In lcolEmployees.CollectionObj
                                         If lobjEmployee.FKLocation = mobjLocation.PKLocation Then
                                             lobjEmployee.FKLocation = lintToLocation
-                                            lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
+                                            If Not gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee) Then lblnCascadeOK = False
                                         End If
                                         lcolPays = New clsPays
                                         lblnResult = gobjVELRERIX.TorteTecSelectPayForEmployee(CInt(lobjEmployee.PKEmployee), lcolPays)
                                         For Each lobjPay In lcolPays.CollectionObj
                                             If lobjPay.FKLocation = mobjLocation.PKLocation Then
                                                 lobjPay.FKLocation = lintToLocation
-                                                lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay)
+                                                If Not gobjVELRERIX.TorteTecUpdateEntity("Pay", lobjPay) Then lblnCascadeOK = False
                                             End If
                                         Next lobjPay
                                     Next lobjEmployee
                                 End If
-                                lblnResult = gobjVELRERIX.TorteTecDeleteEntity("Location", mobjLocation)
+                                lblnResult = lblnCascadeOK AndAlso gobjVELRERIX.TorteTecDeleteEntity("Location", mobjLocation)
                                 If lblnResult Then
                                     Call WriteAuditLocation(gobjGlobalData.CurrentCompany, mobjLocation, "DELETE")
                                     lstrConfirmMessage = "Location " & Trim(mobjLocation.LocationName) & " deleted"
-                                    Call DisplayInformationMessage(lstrConfirmMessage)
-                                    'Remove Location from list on Location Tab etc.
-                                    Call PopulateLocationList(CInt(mobjCompany.PKCompany))
-                                    If mcolLocations.Count = 0 Then
-                                        Call ClearCurrentTabControls()
-                                    End If
                                 Else
                                     lstrConfirmMessage = "Location " & Trim(mobjLocation.LocationName) & " could not be deleted"
                                     Call DisplayInformationMessage(lstrConfirmMessage)
@@ -305,12 +288,6 @@ Partial Friend Class frmDivDepLoc
                                 If lblnResult Then
                                     Call WriteAuditGeneralLedger(gobjGlobalData.CurrentCompany, mobjGeneralLedger, "DELETE")
                                     lstrConfirmMessage = "General Ledger Code " & Trim(mobjGeneralLedger.GLCode) & " deleted"
-                                    Call DisplayInformationMessage(lstrConfirmMessage)
-                                    'Remove GL Code from list on GL Tab
-                                    Call PopulateGeneralLedgerListView(CInt(mobjCompany.PKCompany))
-                                    If mcolGeneralLedgers.Count = 0 Then
-                                        Call ClearCurrentTabControls()
-                                    End If
                                 Else
                                     lstrConfirmMessage = "General Ledger Code " & Trim(mobjGeneralLedger.GLCode) & " could not be deleted"
                                     Call DisplayInformationMessage(lstrConfirmMessage)
@@ -319,6 +296,7 @@ Partial Friend Class frmDivDepLoc
                         lstrLockedBy = gobjGlobalData.CurrentUser.UserName
                         If Not LockUnlockCompany(CInt(mobjCompany.PKCompany), clsQTACBL.TorteTecRecLockEnum.qgRecLockUnlock, lstrLockedBy, ldtmLockedDate) Then
                             lblnResult = False
+                            lstrConfirmMessage = "The record could not be deleted"
                             Call DisplayWarningMessage("Company record was locked by " & lstrLockedBy & " at " & CStr(ldtmLockedDate) & ".")
                         End If
                     Else
@@ -331,12 +309,37 @@ Partial Friend Class frmDivDepLoc
                 End If 'If gobjVELRERIX.TorteTecBeginTransaction Then
 
                 ' Commit or rollback depends only on the last value of lblnResult: the delete
-                ' result, or False from a failed lock or unlock. Each cascade update above
-                ' overwrites it before the delete runs.
+                ' result, or False from a failed lock or unlock. A failed cascade update stops
+                ' the delete, so lblnResult is then False.
                 If lblnResult Then
                     If Not gobjVELRERIX.TorteTecCommitTransaction() Then
                         lstrConfirmMessage = "Failed to commit transaction"
                         lblnResult = False
+                    Else
+                        Call DisplayInformationMessage(lstrConfirmMessage)
+                        'Remove the deleted entry from its list
+                        Select Case lintTabNumber
+                            Case 0
+                                Call PopulateDivisionList(CInt(mobjCompany.PKCompany))
+                                If mcolDivisions.Count = 0 Then
+                                    Call ClearCurrentTabControls()
+                                End If
+                            Case 1
+                                Call PopulateDepartmentList(CInt(mobjCompany.PKCompany))
+                                If mcolDepartments.Count = 0 Then
+                                    Call ClearCurrentTabControls()
+                                End If
+                            Case 2
+                                Call PopulateLocationList(CInt(mobjCompany.PKCompany))
+                                If mcolLocations.Count = 0 Then
+                                    Call ClearCurrentTabControls()
+                                End If
+                            Case 3
+                                Call PopulateGeneralLedgerListView(CInt(mobjCompany.PKCompany))
+                                If mcolGeneralLedgers.Count = 0 Then
+                                    Call ClearCurrentTabControls()
+                                End If
+                        End Select
                     End If
                 Else
                     If Not gobjVELRERIX.TorteTecRollbackTransaction() Then
@@ -608,7 +611,7 @@ ErrorHandler:
                     End If
                 End If
             End If
-            Call WriteAuditDivision(gobjGlobalData.CurrentCompany, lobjDivision, "INSERT")
+            If InsertDivision Then Call WriteAuditDivision(gobjGlobalData.CurrentCompany, lobjDivision, "INSERT")
         End If
 
         lobjDivision = Nothing
@@ -658,10 +661,10 @@ ErrorHandler:
 
         If lblnValid Then
             'Data is valid so do Insert
-            Call WriteAuditDepartment(gobjGlobalData.CurrentCompany, lobjDepartment, "INSERT")
             ' -1 is passed where InsertDivision receives the new key, so the new department's key
             ' is not captured here.
             InsertDepartment = gobjVELRERIX.TorteTecInsertEntity("Department", lobjDepartment, -1)
+            If InsertDepartment Then Call WriteAuditDepartment(gobjGlobalData.CurrentCompany, lobjDepartment, "INSERT")
         End If
 
         lobjDepartment = Nothing
