@@ -53,12 +53,10 @@ Partial Friend Class frmDivDepLoc
         End If
 
         If blnOK = True Then
-            ' The audit entry is written before the insert, so it is recorded even if
-            ' TorteTecInsertEntity then returns False.
-            Call WriteAuditLocation(gobjGlobalData.CurrentCompany, objLocation, "INSERT")
             InsertLocation = _
                 gobjVELRERIX.TorteTecInsertEntity( _
                     "Location", objLocation, -1)
+            If InsertLocation Then Call WriteAuditLocation(gobjGlobalData.CurrentCompany, objLocation, "INSERT")
         End If
 
         objLocation = Nothing
@@ -110,11 +108,10 @@ ErrLabel:
         End If
 
         If blnOK = True Then
-            ' The audit entry comes before the insert, so it exists even when the insert fails.
-            Call WriteAuditGeneralLedger(gobjGlobalData.CurrentCompany, objGeneralLedger, "INSERT")
             InsertGLCodes = _
                 gobjVELRERIX.TorteTecInsertEntity( _
                     "GeneralLedger", objGeneralLedger, -1)
+            If InsertGLCodes Then Call WriteAuditGeneralLedger(gobjGlobalData.CurrentCompany, objGeneralLedger, "INSERT")
         End If
 
         objGeneralLedger = Nothing
@@ -302,7 +299,7 @@ ErrLabel:
                                 "Division", objDivision)
                         ' The logo path from the text box is saved as a separate step after the
                         ' division entity.
-                        If UpdateDivisionLogo(objDivision.PKDivision, txtDivisionLogo.Text) = True Then
+                        If UpdateDivisions = True AndAlso UpdateDivisionLogo(objDivision.PKDivision, txtDivisionLogo.Text) = True Then
                             UpdateDivisions = True
                         Else
                             UpdateDivisions = False
