@@ -299,10 +299,10 @@ Form_Load_Err:
         Select Case ModificationMode
 
             Case qgModificationModeEnum.qgModificationModeInsert
-                InsertEOYTotal()
+                blnSaved = InsertEOYTotal()
 
             Case qgModificationModeEnum.qgModificationModeUpdate
-                UpdateEOYTotal()
+                blnSaved = UpdateEOYTotal()
 
         End Select
 
@@ -310,8 +310,8 @@ Form_Load_Err:
         ' existing, so saving it again updates it instead of inserting a second record.
         BuildColEOYTotals(mcolEOYTotals, gobjGlobalData.CurrentCompany.PKCompany)
 
-        ' blnSaved is never changed, so this returns True whenever the insert or update raises no
-        ' error, whatever those functions return.
+        ' blnSaved holds the result of the insert or update, so this returns False when nothing
+        ' was written.
         ModificationSave = blnSaved
 
     End Function
@@ -328,7 +328,7 @@ Form_Load_Err:
         CopyControlsToEOYTotalObject(objEOYTotal)
         InsertEOYTotal = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", objEOYTotal, -1)
 
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 InsertEOYTotal_Exit:
         Exit Function
@@ -364,7 +364,7 @@ InsertEOYTotal_Err:
 
         End If
 
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 UpdateEOYTotal_Exit:
         Exit Function
@@ -420,7 +420,7 @@ Initialise_Err:
         ' Setting Text on this drop-down list selects item "1" and raises
         ' cboMonth_SelectedIndexChanged straight away. That runs before BuildColEOYTotals fills
         ' mcolEOYTotals, so month 1 is first loaded as defaults in insert mode, and Populated
-        ' becomes True there rather than in Initialise.
+        ' becomes True there until PopulateForm clears it again.
         cboMonth.Text = CStr(1)
 
 PopulateCbo_Exit:
@@ -561,7 +561,7 @@ PopulateCbo_Err:
                 If gobjGlobalData.CurrentUserCompany.CompanyEdit Then
                     cmdSave.Enabled = True
                 Else
-                    cmdSave.Enabled = True
+                    cmdSave.Enabled = False
                 End If
 
                 cmdClose.Enabled = True
@@ -592,6 +592,8 @@ EnableControls_Err:
         SetDefaultValues()
 
         PopulateCbo()
+
+        Populated = False
 
         ' If BuildColEOYTotals returns False, the boxes keep the 0.00 defaults set above.
         If BuildColEOYTotals(mcolEOYTotals, mlngCompanyId) Then
