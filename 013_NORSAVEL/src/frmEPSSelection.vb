@@ -92,7 +92,7 @@ Public Class frmEPSSelection
             '
             ' Return Success
             '
-            Initialise = True
+            Initialise = Populated
         End Try
 
     End Function
@@ -320,9 +320,9 @@ PopulatePeriodCombo_Error:
 
             gobjGlobalData.TimeStamp = CType(Today, String)
 
-            ' True only when the test panel is shown. The typed text must then convert to a date,
-            ' or the conversion throws and the error handler reports it.
-            If mecTimeStamp.Visible Then
+            ' True only when the test panel is shown and the box is not blank. The typed text must
+            ' then convert to a date, or the conversion throws and the error handler reports it.
+            If mecTimeStamp.Visible AndAlso Trim(Replace(mecTimeStamp.Text, "/", "")) <> "" Then
                 gobjGlobalData.TimeStamp = CType(mecTimeStamp.Text, Date)
             End If
 
@@ -377,7 +377,7 @@ PopulatePeriodCombo_Error:
                 ' The build-only path uses the company's own pay frequency and passes False as the
                 ' tenth argument. The submit path uses the Monthly frequency and passes True.
                 If vblnBuildXMLOnly Then
-                    SubmitRTIDocument(qgRTISubmissionTypeEnum.Employer, _
+                    blnSchemaValid = SubmitRTIDocument(qgRTISubmissionTypeEnum.Employer, _
                                         gobjGlobalData.CurrentCompany, _
                                         gobjGlobalData.CurrentCompany.FKLUPayFrequency, _
                                         CType(cboPeriod.Text, Integer), _
@@ -392,7 +392,7 @@ PopulatePeriodCombo_Error:
                                         False, _
                                         -1)
                 Else
-                    SubmitRTIDocument(qgRTISubmissionTypeEnum.Employer, _
+                    blnSchemaValid = SubmitRTIDocument(qgRTISubmissionTypeEnum.Employer, _
                                         gobjGlobalData.CurrentCompany, _
                                         lngPayFreq, _
                                         CType(cboPeriod.Text, Integer), _
@@ -499,7 +499,7 @@ PopulatePeriodCombo_Error:
             Else
                 gobjGlobalData.TestMessage = "Live"
             End If
-            If SubmitEPS(False) Then
+            If SubmitEPS(True) Then
                 ' Shown only when SubmitEPS returns True.
                 DisplayInformationMessage("EPS has been built.")
                 Close()
@@ -599,6 +599,7 @@ PopulatePeriodCombo_Error:
             .Timestamp = mecTimeStamp.Text
             .ShowDialog()
         End With
+        Form.Dispose()
         ' This form closes once the dialog is dismissed, whatever the user did there.
         Me.Close()
     End Sub
