@@ -196,7 +196,7 @@ Public Class frmEmailMessageManagement
         Try
 
             ' Get current item
-            If dgv.Rows.Count > 0 Then
+            If dgv.SelectedRows.Count > 0 Then
 
                 ' The selected row's position is kept so the grid returns to it after the dialog
                 ' closes. On an empty grid it stays 0.
