@@ -590,6 +590,7 @@ PropertyError:
         Dim lstrSmtpSSL As String = "False"
 
         Dim lobjValidate As New BRASAVEL.clsValidate
+        Dim lblnAnyFailed As Boolean = False
         Dim lobjBll As New BRASAVEL.clsEmployee
         Dim llstMessage As New Generic.List(Of BRASAVEL.clsBLLMessage)
         Dim lintAuditID As Integer
@@ -720,6 +721,9 @@ PropertyError:
                                 lblnAllOK = False
                                 Exit Function
                             End If
+                        Else
+                            lrowEmployee.Cells("Status").Value = "No delivery method specified. Set delivery method in Company Maintenance > Reports."
+                            lblnAllOK = False
                         End If
 
                         'Set the status message.
@@ -750,12 +754,15 @@ PropertyError:
                 ' Reset for each row, so a failure on one employee does not stop the P60 flag
                 ' being saved for the next one. Exit Function returns False straight away, and
                 ' rows after it keep whatever status they already had.
+                If Not lblnAllOK Then lblnAnyFailed = True
                 lblnAllOK = True
 
             Next
+            lblnAllOK = Not lblnAnyFailed
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+            lblnAllOK = False
 
         End Try
         Return lblnAllOK
@@ -901,8 +908,8 @@ PropertyError:
                         For Each lrowEmployee In dgvEmailEmployees.Rows
                             lrowEmployee.Cells("Status").Value = "Unable to connect to SMTP."
                             lblnAllOK = False
-                            Exit Function
                         Next
+                        Exit Function
                     End If
                 Else
                     For Each lrowEmployee In dgvEmailEmployees.Rows
