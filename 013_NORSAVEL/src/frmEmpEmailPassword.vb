@@ -73,7 +73,7 @@ Friend Class frmEmpEmailPassword
         '
         Dim lngUpdates As Integer
         '
-        If gobjVELRERIX.TorteTecUpdateEmployeePassword(gobjGlobalData.CurrentCompany.PKCompany, Me.txtPassword.Text, lngUpdates) Then
+        If Me.txtPassword.Text = Me.txtRetypePassword.Text AndAlso gobjVELRERIX.TorteTecUpdateEmployeePassword(gobjGlobalData.CurrentCompany.PKCompany, Me.txtPassword.Text, lngUpdates) Then
             ' The count is reported only when the update call returns True. For example, 1 gives
             ' "1 Employee Password updated." and 0 gives "0 Employee Passwords updated."
             If lngUpdates = 1 Then
