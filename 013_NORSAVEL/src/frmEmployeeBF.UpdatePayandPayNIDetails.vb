@@ -54,7 +54,11 @@ Partial Friend Class frmEmployeeBF
         blnFalse = gobjVELRERIX.TorteTecSelectEntity("Pay", vlngPKPay, objPays)
 
         ' Collections here are indexed from 1. This takes the first Pay record for vlngPKPay.
-        objNewPay = objPays(1)
+        If blnFalse = True AndAlso objPays.Count > 0 Then
+            objNewPay = objPays(1)
+        Else
+            blnFalse = False
+        End If
 
         dblNILEL = GetNILELForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee)
 
@@ -341,9 +345,9 @@ Partial Friend Class frmEmployeeBF
                                 End If
 
                                 If blnPositiveMatchFound = True Then
-                                    blnFalse = gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1)
+                                    blnFalse = gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1) AndAlso blnFalse
                                 Else
-                                    blnFalse = gobjVELRERIX.TorteTecUpdateEntity("PayNI", objPayNI)
+                                    blnFalse = gobjVELRERIX.TorteTecUpdateEntity("PayNI", objPayNI) AndAlso blnFalse
                                 End If
 
                             End If
@@ -359,8 +363,8 @@ Partial Friend Class frmEmployeeBF
         objNewPay = Nothing
         objPayNI = Nothing
 
-        ' Returns the result of the last select or save attempted. With several NI columns, that
-        ' is the last PayNI insert or update.
+        ' Returns False if the select, the Pay update or any PayNI insert or update attempted
+        ' fails.
         Return blnFalse
 
     End Function
@@ -777,6 +781,7 @@ UpdateHolCreditsDetails_Error:
 
             Dim pob = New frmNIPriTEarnings()
             pob.ShowDialog()
+            pob.Dispose()
             pob = Nothing
             Exit Sub
         Else
