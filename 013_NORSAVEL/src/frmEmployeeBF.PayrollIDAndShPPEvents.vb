@@ -74,7 +74,7 @@ Partial Friend Class frmEmployeeBF
             Select Case enuFrequency
                 Case qgPayFrequencyEnum.qgPayFrequencyAnnually
                     GetNILELForEmployee = .NICBandA(0)
-                Case qgPayFrequencyEnum.qgPayFrequencyMonthly, qgPayFrequencyEnum.qgPayFrequencyFourWeekly, qgPayFrequencyEnum.qgPayFrequencyWeekly
+                Case qgPayFrequencyEnum.qgPayFrequencyFourWeekly, qgPayFrequencyEnum.qgPayFrequencyWeekly
                     GetNILELForEmployee = .NICBandW(0)
                 Case Else
                     GetNILELForEmployee = .NICBandM(0)
