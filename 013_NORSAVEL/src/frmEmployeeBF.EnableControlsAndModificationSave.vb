@@ -345,7 +345,7 @@ ErrLabel:
             lblnOK = False
         ElseIf ValidatePayrollID() = False Then
             lblnOK = False
-        ElseIf CDbl(txtGrossPay.Text) > 0 And cboNICode(0).SelectedIndex <> 0 Then
+        ElseIf IsNumeric(txtGrossPay.Text) AndAlso CDbl(txtGrossPay.Text) > 0 And cboNICode(0).SelectedIndex <> 0 Then
 
             Select Case ModificationMode
                 Case qgModificationModeEnum.qgModificationModeInsert
@@ -444,10 +444,15 @@ ErrLabel:
         Dim lobjPay As VELRERIX.clsPay
         Dim lintPKPay As Integer
         Dim lstrMessage As String = ""
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
 
         ' The BF, BF NI, pay and holiday credit writes share this transaction. It is committed
         ' only if lblnOK is True when the commit step is reached; otherwise it is rolled back.
         lblnOK = gobjVELRERIX.TorteTecBeginTransaction
+        lblnInTransaction = lblnOK
         If lblnOK = True Then
             ' DirtyEmpBF is set by tax period edits, and DirtyEmpBFNI by NI code edits after
             ' population.
@@ -456,7 +461,7 @@ ErrLabel:
             End If
 
 
-            If DirtyEmpBFNI = True Then
+            If DirtyEmpBFNI = True And lblnOK = True Then
                 ' Requires an employee to be selected. A SelectedIndex of -1 makes Items() raise,
                 ' which goes to ErrLabel while the transaction is still open.
                 lobjItemData = cboEmployee.Items(cboEmployee.SelectedIndex)
@@ -464,21 +469,23 @@ ErrLabel:
                 lblnOK = UpdateEmployeeBFNIs(lintPKEmployee)
             End If
 
-            lobjPays = New VELRERIX.clsPays
-            lblnOK = gobjVELRERIX.TorteTecSelectPayForEmployee(mobjEmployee.PKEmployee, lobjPays)
+            If lblnOK = True Then
+                lobjPays = New VELRERIX.clsPays
+                lblnOK = gobjVELRERIX.TorteTecSelectPayForEmployee(mobjEmployee.PKEmployee, lobjPays)
 
-            ' Only the first pay record whose PayStatus is not 4 is updated, then the loop stops.
-            ' If every record has status 4, no pay record is written. An insert is made only when
-            ' the employee has no pay records at all.
-            If lobjPays.Count > 0 Then
-                For Each lobjPay In lobjPays.CollectionObj
-                    If lobjPay.PayStatus <> 4 Then
-                        lblnOK = UpdatePayandPayNIDetails(mobjEmployee.PKEmployee, mobjEmployee, cboTaxPeriod.Text, lobjPay.PKPay)
-                        Exit For
-                    End If
-                Next lobjPay
-            Else
-                lblnOK = InsertPayandPayNIDetails(mobjEmployee.PKEmployee, mobjEmployee, cboTaxPeriod.Text)
+                ' Only the first pay record whose PayStatus is not 4 is updated, then the loop stops.
+                ' If every record has status 4, no pay record is written. An insert is made only when
+                ' the employee has no pay records at all.
+                If lobjPays.Count > 0 Then
+                    For Each lobjPay In lobjPays.CollectionObj
+                        If lobjPay.PayStatus <> 4 Then
+                            lblnOK = UpdatePayandPayNIDetails(mobjEmployee.PKEmployee, mobjEmployee, cboTaxPeriod.Text, lobjPay.PKPay)
+                            Exit For
+                        End If
+                    Next lobjPay
+                Else
+                    lblnOK = InsertPayandPayNIDetails(mobjEmployee.PKEmployee, mobjEmployee, cboTaxPeriod.Text)
+                End If
             End If
 
             If lblnOK = False Then
@@ -531,6 +538,7 @@ ErrLabel:
                     lblnOK = False
                 End If
             End If
+            lblnInTransaction = False
         Else
             lstrMessage = "Failed to open transaction"
         End If
@@ -540,6 +548,18 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        If lblnInTransaction = True Then
+            lintErrNumber = Err.Number
+            lstrErrSource = Err.Source
+            lstrErrDescription = Err.Description
+            lblnOK = gobjVELRERIX.TorteTecRollbackTransaction
+            If Not mobjEmployee Is Nothing Then
+                lblnOK = LockUnlockEmployee(mobjEmployee.PKEmployee, VELRERIX.clsQTACBL.TorteTecRecLockEnum.UnLock, strUserName, dtmLockDate)
+            End If
+            Err.Number = lintErrNumber
+            Err.Source = lstrErrSource
+            Err.Description = lstrErrDescription
+        End If
         With VB.Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmEmployeeBF.UpdateData"
@@ -736,8 +756,8 @@ ErrLabel:
             End If
         End If
 
-        SetBackgroundBFNIControls(False, lintIndex)
-        If cboNICode(lintIndex).Text <> "(None)" Then
+        If cboNICode(lintIndex).Text <> "X" Then SetBackgroundBFNIControls(False, lintIndex)
+        If cboNICode(lintIndex).Text <> "(None)" And cboNICode(lintIndex).Text <> "X" Then
             Me.cmdLELtoPTEarnAvail.Enabled = True
         End If
 
