@@ -54,8 +54,10 @@ Partial Friend Class frmEmployeeBF
             cboTaxPeriod.SelectedIndex = 0
         End If
 
-        ' This marks the brought-forward data as changed once the unlock routine has run.
-        DirtyEmpBF = True
+        ' This marks the brought-forward data as changed once the user has confirmed the unlock.
+        If lngResponse = MsgBoxResult.Yes Then
+            DirtyEmpBF = True
+        End If
 
         Exit Sub
 
@@ -207,9 +209,10 @@ cmdClose_Click_Error:
         Exit Sub
 
 cmdSave_Click_Error:
-        ' Every error raised while saving is reported with this single message, whatever its
-        ' cause.
-        Call DisplayInformationMessage("This Employee has already been entered")
+        ' Every error raised while saving is reported with its own source and description.
+        If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmEmployeeBF.cmdSave_Click"
+
+        Call DisplayErrorMessage(Err)
 
     End Sub
 
@@ -523,10 +526,10 @@ CopyControlsToEmployeeBFObject_Error:
                         End If
                     Case 1
                         If gobjGlobalData.STGreaterThanPT Then
-                            If txtLELtoPT0.Text = "" Then
+                            If txtLELtoPT1.Text = "" Then
                                 .LELToPriTEarnings = 0
                             Else
-                                .LELToPriTEarnings = CDbl(txtLELtoPT0.Text)
+                                .LELToPriTEarnings = CDbl(txtLELtoPT1.Text)
                             End If
                             If txtPTtoST1.Text = "" Then
                                 .PriTToSecTEarnings = 0
@@ -539,10 +542,10 @@ CopyControlsToEmployeeBFObject_Error:
                                 .SecTToUAPEarnings = CDbl(txtSTtoUEL1.Text)
                             End If
                         Else
-                            If txtLELtoPT0.Text = "" Then
+                            If txtLELtoPT1.Text = "" Then
                                 .LELToSecTEarnings = 0
                             Else
-                                .LELToSecTEarnings = CDbl(txtLELtoPT0.Text)
+                                .LELToSecTEarnings = CDbl(txtLELtoPT1.Text)
                             End If
                             If txtPTtoST1.Text = "" Then
                                 .SecTToPriTEarnings = 0
