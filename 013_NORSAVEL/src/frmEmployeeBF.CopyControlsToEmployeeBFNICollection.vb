@@ -143,10 +143,10 @@ Partial Friend Class frmEmployeeBF
 		With objNICode
 			
 			'** PKEmployeeNICode
-			If txtPKEmployeeBFNI.Item(intNICode0).Text = "" Then
+			If txtPKEmployeeBFNI.Item(1).Text = "" Then
 				.PKEmployeeBFNI = -1
 			Else
-				.PKEmployeeBFNI = CInt(txtPKEmployeeBFNI.Item(intNICode0).Text)
+				.PKEmployeeBFNI = CInt(txtPKEmployeeBFNI.Item(1).Text)
 			End If
 			
 			'** FKLUNICode - DataItem is Class in frmCodeSelect
@@ -238,10 +238,10 @@ Partial Friend Class frmEmployeeBF
 		With objNICode
 			
 			'** PKEmployeeNICode
-			If txtPKEmployeeBFNI.Item(intNICode0).Text = "" Then
+			If txtPKEmployeeBFNI.Item(2).Text = "" Then
 				.PKEmployeeBFNI = -1
 			Else
-				.PKEmployeeBFNI = CInt(txtPKEmployeeBFNI.Item(intNICode0).Text)
+				.PKEmployeeBFNI = CInt(txtPKEmployeeBFNI.Item(2).Text)
 			End If
 			
 			'** FKLUNICode - DataItem is Class in frmCodeSelect
@@ -310,12 +310,13 @@ Partial Friend Class frmEmployeeBF
 			'**  NIEarnings
 			'*******************************CHANGED FOR FISCAL YEAR 09/10
 			If gobjGlobalData.STGreaterThanPT Then
-				' For the third column only the first three bands are summed, and NIGross equals
-				' NIEarnings with no AboveUEL added. When the flag is false, neither total is
-				' assigned here.
-				.NIEarnings = .UpToLELEarnings + .LELToPriTEarnings + .PriTToSecTEarnings
-				.NIGross = .UpToLELEarnings + .LELToPriTEarnings + .PriTToSecTEarnings
+				' Same sums as the first column. NIGross exceeds NIEarnings by exactly AboveUEL
+				' until the limit test below.
+				.NIEarnings = .UpToLELEarnings + .LELToPriTEarnings + .PriTToSecTEarnings + .SecTToUAPEarnings + .UAP2UEL
+				.NIGross = .UpToLELEarnings + .LELToPriTEarnings + .PriTToSecTEarnings + .SecTToUAPEarnings + .UAP2UEL + .AboveUEL
 			Else
+				.NIEarnings = .UpToLELEarnings + .LELToSecTEarnings + .SecTToPriTEarnings + .PriTToUAPEarnings + .UAP2UEL
+				.NIGross = .UpToLELEarnings + .LELToSecTEarnings + .SecTToPriTEarnings + .PriTToUAPEarnings + .UAP2UEL + .AboveUEL
 			End If
 			
 			'** Stick in 0's if below Lower Earnings Limit
