@@ -214,7 +214,7 @@ ErrLabel:
                     txtTotalNI1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
 
                     txtEeNI1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
-                    If cboNICode1.Text = "C" Or cboNICode0.Text = "X" Then
+                    If cboNICode1.Text = "C" Or cboNICode1.Text = "X" Then
                         txtEeNI1.Enabled = False
                         txtEeNI1.Text = "0.00"
                         txtEeNI1.ReadOnly = True
@@ -226,7 +226,7 @@ ErrLabel:
                     End If
 
                     txtErNI1.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
-                    If cboNICode1.Text = "H" Or cboNICode1.Text = "M" Or cboNICode1.Text = "Z" Or cboNICode0.Text = "X" Then
+                    If cboNICode1.Text = "H" Or cboNICode1.Text = "M" Or cboNICode1.Text = "Z" Or cboNICode1.Text = "X" Then
                         txtErNI1.Enabled = False
                         txtErNI1.Text = "0.00"
                         txtErNI1.ReadOnly = True
@@ -245,7 +245,7 @@ ErrLabel:
                     txtTotalNI2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
 
                     txtEeNI2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
-                    If cboNICode2.Text = "C" Or cboNICode0.Text = "X" Then
+                    If cboNICode2.Text = "C" Or cboNICode2.Text = "X" Then
                         txtEeNI2.Enabled = False
                         txtEeNI2.Text = "0.00"
                         txtEeNI2.ReadOnly = True
@@ -257,7 +257,7 @@ ErrLabel:
                     End If
 
                     txtErNI2.BackColor = System.Drawing.ColorTranslator.FromOle(lngBackGroundColour)
-                    If cboNICode2.Text = "H" Or cboNICode2.Text = "M" Or cboNICode2.Text = "Z" Or cboNICode0.Text = "X" Then
+                    If cboNICode2.Text = "H" Or cboNICode2.Text = "M" Or cboNICode2.Text = "Z" Or cboNICode2.Text = "X" Then
                         txtErNI2.Enabled = False
                         txtErNI2.Text = "0.00"
                         txtErNI2.ReadOnly = True
@@ -577,12 +577,12 @@ ErrLabel:
         End If
 
         ' Fallback order: the combo selection, then the global current employee, then the combo's
-        ' selected item.
+        ' selected item, or its first item when none is selected.
         If lngPKEmployee <= 0 Then
             lngPKEmployee = gobjGlobalData.CurrentEmployee.PKEmployee
             If lngPKEmployee <= 0 Then
                 If cboEmployee.Items.Count > 0 Then
-                    objItem = cboEmployee.Items(cboEmployee.SelectedIndex)
+                    objItem = cboEmployee.Items(Math.Max(cboEmployee.SelectedIndex, 0))
                     lngPKEmployee = objItem.ID
                 End If
             End If
