@@ -203,9 +203,9 @@ Partial Friend Class frmEmployeeBF
                         If objBFNIWork.NIEe = 0 Then
                             txtEeNI0.Text = "0.00"
                         Else
-                            ' Subtracts NIErRebate from NIEe. For example NIEe 200.00 and
-                            ' NIErRebate 30.00 show as 170.00.
-                            txtEeNI0.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIErRebate)
+                            ' Subtracts NIEeRebate from NIEe. For example NIEe 200.00 and
+                            ' NIEeRebate 30.00 show as 170.00.
+                            txtEeNI0.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIEeRebate)
                             FormatNumber_Renamed(txtEeNI0, 2)
                         End If
 
@@ -266,7 +266,7 @@ Partial Friend Class frmEmployeeBF
                         If objBFNIWork.NIEe = 0 Then
                             txtEeNI1.Text = "0.00"
                         Else
-                            txtEeNI1.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIErRebate)
+                            txtEeNI1.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIEeRebate)
                             FormatNumber_Renamed(txtEeNI1, 2)
                         End If
 
@@ -278,7 +278,7 @@ Partial Friend Class frmEmployeeBF
                         End If
 
                     Case 2
-                        cboNICode2.SelectedIndex = GetListIndexFromItemDataCbo(cboNICode1, CInt(objBFNIWork.FKLUNICode))
+                        cboNICode2.SelectedIndex = GetListIndexFromItemDataCbo(cboNICode2, CInt(objBFNIWork.FKLUNICode))
 
                         If objBFNIWork.UpToLELEarnings = 0 Then
                             txtUptoLEL2.Text = "0.00"
@@ -325,7 +325,7 @@ Partial Friend Class frmEmployeeBF
                         If objBFNIWork.NIEe = 0 Then
                             txtEeNI2.Text = "0.00"
                         Else
-                            txtEeNI2.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIErRebate)
+                            txtEeNI2.Text = CStr(objBFNIWork.NIEe - objBFNIWork.NIEeRebate)
                             FormatNumber_Renamed(txtEeNI2, 2)
                         End If
 
@@ -371,6 +371,10 @@ ErrLabel:
         Dim lngPKSelectedEmployee As Integer
         Dim objSelectedEmployee As DataItem
         Dim strErrorMessage As String = ""
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
 
         On Error GoTo ErrLabel
 
@@ -378,6 +382,7 @@ ErrLabel:
 
         ' Replaces the True set above, so a failed begin returns False without running any step.
         InsertData = gobjVELRERIX.TorteTecBeginTransaction
+        lblnInTransaction = InsertData
 
         If InsertData = True Then
 
@@ -387,11 +392,11 @@ ErrLabel:
             lngPKSelectedEmployee = CInt(objSelectedEmployee.ID)
 
             If DirtyEmpBF Then
-                InsertEmployeeBF(lngPKSelectedEmployee)
+                InsertData = InsertEmployeeBF(lngPKSelectedEmployee)
 
                 ' Uses mobjEmployee.PKEmployee and the tax period combo's text, not the selected
                 ' employee's ID read above. The combo text must be numeric or CInt raises.
-                InsertData = InsertPayandPayNIDetails(CInt(mobjEmployee.PKEmployee), mobjEmployee, CInt(cboTaxPeriod.Text))
+                If InsertData = True Then InsertData = InsertPayandPayNIDetails(CInt(mobjEmployee.PKEmployee), mobjEmployee, CInt(cboTaxPeriod.Text))
 
                 ' Holiday credits are written only for Bureau or Specialist setups, and only if
                 ' the pay details step returned True.
@@ -401,7 +406,7 @@ ErrLabel:
 
             End If
 
-            If DirtyEmpBFNI Then
+            If DirtyEmpBFNI And InsertData = True Then
                 ' This result replaces InsertData, so when this call runs it alone decides the
                 ' commit or rollback below.
                 InsertData = InsertEmployeeBFNIs(lngPKSelectedEmployee)
@@ -420,6 +425,7 @@ ErrLabel:
                     InsertData = False
                 End If
             End If
+            lblnInTransaction = False
 
         Else
             strErrorMessage = "Failed to open transaction"
@@ -437,6 +443,15 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        If lblnInTransaction = True Then
+            lintErrNumber = Err.Number
+            lstrErrSource = Err.Source
+            lstrErrDescription = Err.Description
+            gobjVELRERIX.TorteTecRollbackTransaction()
+            Err.Number = lintErrNumber
+            Err.Source = lstrErrSource
+            Err.Description = lstrErrDescription
+        End If
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmEmployeeBF.InsertData"
