@@ -55,8 +55,7 @@ Partial Friend Class frmEmployeeBF
             End If
             If blnInsert = True Then
                 ' Select Case True takes the first case that holds. A row with no stored key and
-                ' "(None)" chosen matches no case, so blnTemp keeps its value from the previous
-                ' row.
+                ' "(None)" chosen has nothing to save and counts as saved.
                 Select Case True
 
                     'Add new record
@@ -74,6 +73,8 @@ Partial Friend Class frmEmployeeBF
                         ' The key is cleared after the delete so that a later save treats the row
                         ' as new if a code is chosen again.
                         Me.txtPKEmployeeBFNI(intCounter - 1).Text = ""
+                    Case Else
+                        blnTemp = True
                 End Select
             Else
                 blnTemp = False
@@ -111,7 +112,7 @@ UpdateEmployeeBFNIsError:
 	''' <summary>
 	''' Builds the opening Pay record from the employee and the amounts entered. If that insert
 	''' succeeds, it adds one PayNI row for each NI code that is not "(None)". The result is that of
-	''' the last insert made.
+	''' the Pay insert, and False if any PayNI insert fails.
 	''' </summary>
 	Private Function InsertPayandPayNIDetails(ByVal vlngFKEmployee As Integer, ByRef vobjEmployee As clsEmployee, ByVal vlngTaxWM As Integer) As Boolean
         'this function will insert a pay and paynicodes records
@@ -208,11 +209,12 @@ UpdateEmployeeBFNIsError:
                     intNoWksPay = 12
             End Select
             .NoWksPay = intNoWksPay
+            strPayFrequency = objPayFrequencys.Item(1).PayFrequency
 
             'Hours and rates used when entering BF in weekly, 2-weekly and monthly payroll card
 
             Select Case strPayFrequency
-                Case 2, 3, 4
+                Case "Weekly", "2-weekly", "4-weekly"
                     If vobjEmployee.Salaried Then
                         .BasicHrs = 0
                         .BasicRate = 0
@@ -565,9 +567,10 @@ UpdateEmployeeBFNIsError:
                         End If
                     End With
 
-                    ' Each PayNI result replaces the previous one, so the function returns the
-                    ' outcome of the last insert.
-                    blnReturnFromInserting = gobjVELRERIX.TorteTecInsertEntity("PayNI", mobjPayNI, -1)
+                    ' A failed PayNI insert makes the function return False.
+                    If gobjVELRERIX.TorteTecInsertEntity("PayNI", mobjPayNI, -1) = False Then
+                        blnReturnFromInserting = False
+                    End If
 
                 End If
 
