@@ -122,7 +122,7 @@ Partial Class frmEmployeeChanges
                             If vcolMessages.Count > 0 Then
                                 MessageBox.Show(vcolMessages.Item(0).MessageDescription, vcolMessages.Item(0).MessageTitle)
                             Else
-                                Err.Raise(0, "clsDateTimePicker", "Error populating postponement end date.")
+                                Err.Raise(vbObjectError, "clsDateTimePicker", "Error populating postponement end date.")
                             End If
 
                         End If
@@ -158,6 +158,7 @@ Partial Class frmEmployeeChanges
             clsSchemeDtPickers.DisableControls()
         End If
 
+        PopulatePostponementDate = True
         Exit Function
 
 PROC_ERR:
@@ -176,9 +177,9 @@ PROC_ERR:
     Private Sub PostponementChangeWarning(dtmNewPostponementDate As Date)
 
         Try
-            ' Dates are compared as dd/MM/yyyy text, so time of day is ignored. The warning
+            ' Dates are compared without time of day. The warning
             ' appears only when a saved date exists, meaning it is after the default value.
-            If CDate(PreSavePostponementDate.ToString("dd/MM/yyyy")) > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE And
+            If PreSavePostponementDate.Date > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE And
           PreSavePostponementDate.ToString("dd/MM/yyyy") <> dtmNewPostponementDate.ToString("dd/MM/yyyy") Then
                 modGeneric.DisplayWarningMessage("Postponement date has changed.")
                 PreSavePostponementDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_OLD
