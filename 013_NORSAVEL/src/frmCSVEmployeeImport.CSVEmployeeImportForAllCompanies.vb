@@ -1045,6 +1045,7 @@ Partial Class frmCSVEmployeeImport
                                         Else
                                             objBankAccount = New clsBankAccount
                                             objBankAccount.FKLUBank = intFKLUBank
+                                            objBankAccount.BankAccountNo = strBankAcNo
                                             If Len(strBankAcName) > 0 Then
                                                 objBankAccount.BankAccountName = strBankAcName
                                             End If
@@ -1962,10 +1963,11 @@ Partial Class frmCSVEmployeeImport
                                         objPayHistory.PayRate = dblHoldPayRate
                                     End If
                                     ' Hours are replaced only where the pay history already has
-                                    ' hours above 0. The rate is then recalculated from salary and
+                                    ' hours above 0 and the row gives hours above 0. The rate is
+                                    ' then recalculated from salary and
                                     ' the new hours, overriding any imported rate: a salary of
                                     ' 26000 over 40 hours gives 650.00.
-                                    If objPayHistory.StdHours > 0 Then
+                                    If objPayHistory.StdHours > 0 And dblHoldStdHours > 0 Then
                                         objPayHistory.StdHours = dblHoldStdHours
                                         objPayHistory.PayRate = FormatString(objPayHistory.Salary / objPayHistory.StdHours, "################0.00")
                                     End If
@@ -2126,6 +2128,7 @@ Partial Class frmCSVEmployeeImport
 ' The error is raised again to the caller, with its source renamed when it came from NORSAVEL.
 ' Rows saved before the error are not undone here, and the file is not archived.
 err_Trap:
+        If fileReader IsNot Nothing Then fileReader.Close()
         With Err()
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmCSVEmployeeImport.CSVEmployeeImportForAllCompanies"
