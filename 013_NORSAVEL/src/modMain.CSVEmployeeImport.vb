@@ -3084,6 +3084,7 @@ Partial Module modMain
         Exit Function
 
 ErrorHandler:
+        If lobjReader IsNot Nothing Then lobjReader.Close()
         With Err()
             ' Error 57 is shown as a write-access problem on the file, and the function returns
             ' False without raising again. Other errors are raised again with this function named
