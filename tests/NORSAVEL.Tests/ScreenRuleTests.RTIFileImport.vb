@@ -6,8 +6,9 @@ Imports NORSAVEL
 Imports Xunit
 
 ''' <summary>
-''' The liability spreadsheet the CSV import screen makes from an FPS file: one CSV row per
-''' employee, written next to the file. It needs no SQL Server.
+''' The CSV import screen's RTI files, as far as they go without SQL Server: the liability
+''' spreadsheet it makes from an FPS file (one CSV row per employee, written next to the file) and
+''' an EPS file it refuses.
 ''' </summary>
 Partial Public Class ScreenRuleTests
 
@@ -58,6 +59,24 @@ Partial Public Class ScreenRuleTests
 
         ' Taxable pay is the last column.
         Assert.Equal({"1000.00", "0.00"}, strRows.Select(Function(s) s.Split(","c).Last()))
+    End Sub
+
+    <Fact>
+    Public Sub EPSImport_AFileForAnotherYearIsRefusedAndLeftFree()
+        Dim strName As String = "EPSImport" & Guid.NewGuid().ToString("N") & ".xml"
+        File.WriteAllText(strName, "<?xml version=""1.0""?><GovTalkMessage><Header><MessageDetails><Class>HMRC-PAYE-RTI-EPS</Class></MessageDetails></Header>" &
+            "<Body><IRenvelope><EmployerPaymentSummary><RelatedTaxYear>16-17</RelatedTaxYear></EmployerPaymentSummary></IRenvelope></Body></GovTalkMessage>")
+        Dim frmImport As New frmCSVEmployeeImport
+        Try
+            Assert.False(CBool(Run(frmImport, "ImportEPSFile", strName, New ProgressBar, New Label)))
+
+            ' The user may now move or delete the file: nothing holds it open.
+            Using fsFile As New FileStream(strName, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+        Finally
+            frmImport.Dispose()
+            File.Delete(strName)
+        End Try
     End Sub
 
 End Class
