@@ -105,10 +105,10 @@ Partial Friend Class frmCSVEmployeeImport
                     ' A line is written only when some rate or YTD amount is non-zero.
                     If strEEPerAVCValue <> 0 Or strEEPercent <> 0 Or strERPercent <> 0 Or dblMPEE2 <> 0 Or dblMPER2 <> 0 Or dblEmpAVCValue <> 0 Then
                         strExportData = strExportData & strStaffNo & "," & strStaffName & "," & strShortCode & "," & strNINumber & "," & strSchemeRef & "," & CStr(dblQualifyingEarnings) & "," & strEEPercent & "," & strERPercent & "," & strEEPerAVCValue & "," & CStr(dblEE1ContTotal) & "," & dblPenContTotal & "," & dblERGarnetTotal & "," & dblEmpAVCTotal & "," & CStr(dblPenContTotal + dblERGarnetTotal + dblEmpAVCTotal) & "," & dblMPEE1 & "," & dblMPEE2 & "," & dblMPER2 & "," & dblEmpAVCValue & "," & dblMPEE2 + dblMPER2 + dblEmpAVCValue & ControlChars.CrLf
-                        ' Clearing the flag lets the next employee's last-period pay count once in
-                        ' the grand total.
-                        blnFirstRun = False
                     End If
+                    ' Clearing the flag lets the next employee's last-period pay count once in
+                    ' the grand total.
+                    blnFirstRun = False
                     dblQualifyingEarnings = 0
                     strERPensionGross = ""
                     dblMPEE1 = 0
@@ -211,8 +211,8 @@ Partial Friend Class frmCSVEmployeeImport
             Loop
 
             ' The loop writes a line only when the next employee starts, so the last employee is
-            ' written here. This test looks only at the YTD EE and ER amounts.
-            If dblMPEE2 <> 0 Or dblMPER2 <> 0 Or dblMPEE2 <> 0 Or dblMPER2 <> 0 Then
+            ' written here. This test matches the one used in the loop.
+            If strEEPerAVCValue <> 0 Or strEEPercent <> 0 Or strERPercent <> 0 Or dblMPEE2 <> 0 Or dblMPER2 <> 0 Or dblEmpAVCValue <> 0 Then
                 strExportData = strExportData & strStaffNo & "," & strStaffName & "," & strShortCode & "," & strNINumber & "," & strSchemeRef & "," & CStr(dblQualifyingEarnings) & "," & strEEPercent & "," & strERPercent & "," & strEEPerAVCValue & "," & CStr(dblEE1ContTotal) & "," & dblPenContTotal & "," & dblERGarnetTotal & "," & dblEmpAVCTotal & "," & CStr(dblPenContTotal + dblERGarnetTotal + dblEmpAVCTotal) & "," & dblMPEE1 & "," & dblMPEE2 & "," & dblMPER2 & "," & dblEmpAVCValue & "," & dblMPEE2 + dblMPER2 + dblEmpAVCValue & ControlChars.CrLf
             End If
         End If
