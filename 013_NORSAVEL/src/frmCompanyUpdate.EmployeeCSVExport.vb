@@ -153,6 +153,7 @@ Partial Friend Class frmCompanyUpdate
         End If
 
         'Marital Status
+        strMaritalStatus = ""
         If objrstEmployee!lngMaritalStatus.Value = qgMaritalStatusEnum.qgMaritalStatusDivorced Then
           strMaritalStatus = "Divorced"
         Else
