@@ -667,6 +667,9 @@ InsertCompanyExtension_Error:
                 ' End of added 15/07/2014
 
                 blnOK = gobjVELRERIX.TorteTecInsertEntity("UserCompany", objUserCompany)
+                If Not blnOK Then
+                    Exit For
+                End If
 
             End With
         Next
