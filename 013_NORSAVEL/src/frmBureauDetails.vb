@@ -2223,7 +2223,9 @@ Err_Handler:
         ' is loaded at once, so the preview appears before saving.
         If dlgBrowseOpen.FileName <> "" Then
             txtLogo.Text = dlgBrowseOpen.FileName
+            Dim objOldImage As Image = imgLogo.Image
             imgLogo.Image = Image.FromFile(dlgBrowseOpen.FileName)
+            If objOldImage IsNot Nothing Then objOldImage.Dispose()
         End If
 
 Exit_Handler:
@@ -2401,7 +2403,9 @@ Err_Handler:
         ' the chosen file.
         If dlgBrowseOpen.FileName <> "" Then
             txtInvoiceLogo.Text = dlgBrowseOpen.FileName
+            Dim objOldImage As Image = imgInvoiceLogo.Image
             imgInvoiceLogo.Image = Image.FromFile(dlgBrowseOpen.FileName)
+            If objOldImage IsNot Nothing Then objOldImage.Dispose()
         End If
 
 Exit_Handler:
