@@ -769,6 +769,8 @@ ErrSection:
             Loop
             If Not ctlActive Is Nothing Then
                 If Occurances(ctlActive.Text, ".") = 1 Then ValidDigit = 0
+                ' A point typed over selected text that holds the point replaces it.
+                If TypeOf ctlActive Is TextBoxBase AndAlso CType(ctlActive, TextBoxBase).SelectedText.IndexOf(".") >= 0 Then ValidDigit = vintKeyAscii
             End If
         End If
 
