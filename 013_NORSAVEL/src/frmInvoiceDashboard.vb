@@ -599,8 +599,13 @@ Public Class frmInvoiceDashboard
 
             ' mintPageNumber is kept between calls and is not reset by a new search or a reload.
             objFilters.intPageNumber = mintPageNumber
-            ' Rows per page come from the combo's text, as set at load.
-            objFilters.intRowsPerPage = cboPageSize.Text
+            ' Rows per page come from the combo's text, as set at load, or the value above when the text is not a number.
+            Dim intTextPageSize As Integer
+            If Integer.TryParse(cboPageSize.Text, intTextPageSize) Then
+                objFilters.intRowsPerPage = intTextPageSize
+            Else
+                objFilters.intRowsPerPage = intPageSize
+            End If
 
 
             objDGV.PageDataGridView(objDGV, mdtInvoiceDashboardFiltered, objFilters, pnlPaging)
@@ -803,6 +808,8 @@ Public Class frmInvoiceDashboard
             PopulateDGV()
         Catch ex As Exception
             Call gobjMessage.DisplayExceptionError(ex)
+        Finally
+            objNewForm.Dispose()
         End Try
     End Sub
 
