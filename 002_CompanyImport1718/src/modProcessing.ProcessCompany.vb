@@ -297,12 +297,11 @@ Partial Module modProcessing
         .FKCompany = lintNewCompanyPK
       End With
 
-      ' Both the pay date and the period end of the first two-weekly period come from
-      ' FirstTwoWeeklyPayslipDate, and that date is passed twice to GenerateTaxTwoWeeks.
+      ' The first two-weekly period takes its pay date and period end from the default company.
       lobjCompanyTwoWeeks(1).PayDate = objDefaultCompany.FirstTwoWeeklyPayslipDate
-      lobjCompanyTwoWeeks(1).WeekEndDate = objDefaultCompany.FirstTwoWeeklyPayslipDate
+      lobjCompanyTwoWeeks(1).WeekEndDate = objDefaultCompany.FirstTwoWeeklyPayPeriodEndDate
       lobjCompanyTwoWeeks(1).FKCompany = lintNewCompanyPK
-      Call GenerateTaxTwoWeeks(CStr(objDefaultCompany.FirstTwoWeeklyPayslipDate), CStr(objDefaultCompany.FirstTwoWeeklyPayslipDate), lobjCompanyTwoWeeks)
+      Call GenerateTaxTwoWeeks(CStr(objDefaultCompany.FirstTwoWeeklyPayslipDate), CStr(objDefaultCompany.FirstTwoWeeklyPayPeriodEndDate), lobjCompanyTwoWeeks)
 
       ' Build the four weekly periods.
       lobjCompanyFourWeeks.Clear()
@@ -335,8 +334,8 @@ Partial Module modProcessing
       End With
 
       lobjCompanyFourWeeks(1).PayDate = objDefaultCompany.FirstFourWeeklyPayslipDate
-      lobjCompanyFourWeeks(1).WeekEndDate = objDefaultCompany.FirstFourWeeklyPayslipDate
-      Call GenerateTaxFourWeeks(CStr(objDefaultCompany.FirstFourWeeklyPayslipDate), CStr(objDefaultCompany.FirstFourWeeklyPayslipDate), lobjCompanyFourWeeks)
+      lobjCompanyFourWeeks(1).WeekEndDate = objDefaultCompany.FirstFourWeeklyPayPeriodEndDate
+      Call GenerateTaxFourWeeks(CStr(objDefaultCompany.FirstFourWeeklyPayslipDate), CStr(objDefaultCompany.FirstFourWeeklyPayPeriodEndDate), lobjCompanyFourWeeks)
 
       ' Build the monthly periods for the tax year.
       lintPKLUTaxYear = gobjGlobalData.PKLUTaxYear
