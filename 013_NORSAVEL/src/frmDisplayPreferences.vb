@@ -783,6 +783,9 @@ ErrorTrap:
                 UpdateData = True
                 If UpdateUser() Then
                     UpdateData = True
+                Else
+                    UpdateData = False
+                    strMessage = "User options could not be updated"
                 End If
             Else
                 UpdateData = False
@@ -1563,6 +1566,7 @@ ErrorTrap:
         SetAllCompaniesRTIOptions()
         ' This returns the form to its default state after the bulk write. It does not save the
         ' other settings on the form.
+        ReleaseCompanyLock()
         Dirty = False
         Exit Sub
 
@@ -1584,7 +1588,7 @@ ErrorTrap:
         Dim objRecordset As ADODB.Recordset
         Dim objOptionsRecordset As New ADODB.Recordset
         Dim strSql As String
-        Dim objProgressForm As New frmProgress
+        Dim objProgressForm As frmProgress = Nothing
 
         On Error GoTo ErrorTrap
   
@@ -1614,6 +1618,7 @@ ErrorTrap:
                     ' Both values in the filter are numeric: the current user's key and the
                     ' company key from the outer recordset.
                     strSql = "Select * from tblUserCompany where lngFKUser = " & gobjGlobalData.CurrentUser.PKUser & " and lngFKCompany  = " & CLng(objRecordset.Fields("lngPKCompany").Value)
+                    If objOptionsRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then objOptionsRecordset.Close()
                     objOptionsRecordset = New ADODB.Recordset
                     objOptionsRecordset.LockType = ADODB.LockTypeEnum.adLockPessimistic
                     If gobjVELRERIX.TorteTecSelectRecordset(strSql, objOptionsRecordset, ADODB.LockTypeEnum.adLockOptimistic) Then
@@ -1662,10 +1667,10 @@ ErrorTrap:
 
             End If
             objRecordset.Close()
-            objOptionsRecordset.Close()
+            If objOptionsRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then objOptionsRecordset.Close()
         End If
         'Kill the progress bar
-        objProgressForm.Close()
+        If Not objProgressForm Is Nothing Then objProgressForm.Close()
         objProgressForm = Nothing
 
         objRecordset = Nothing
@@ -1677,6 +1682,7 @@ ErrorTrap:
         If UCase(Err.Source) = "NORSAVEL" Then
             Err.Source = "frmDisplayPreferences.SetAllCompaniesRTIOptions"
         End If
+        If Not objProgressForm Is Nothing Then objProgressForm.Close()
 
         Err.Raise(Err.Number, Err.Source, Err.Description)
     End Function
@@ -1694,6 +1700,7 @@ ErrorTrap:
 
         objCompanies = New clsCompanys
         If gobjVELRERIX.TorteTecSelectEntities("Company", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionTypeSpecified, objCompanies, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgSortAscending) Then
+            SetAllCompaniesTreeViewOptions = True
             For Each objCompany In objCompanies.CollectionObj
                 With objCompany
                     If cboLevel1.SelectedIndex = qgLevelContentsOrderEnum.qgLevelDivision Then
@@ -1762,11 +1769,17 @@ ErrorTrap:
                         .TreeViewDisplayOrder = 0
                     End If
                 End With
-                SetAllCompaniesTreeViewOptions = gobjVELRERIX.TorteTecUpdateEntity("Company", objCompany)
+                If Not gobjVELRERIX.TorteTecUpdateEntity("Company", objCompany) Then
+                    SetAllCompaniesTreeViewOptions = False
+                End If
             Next
 
         End If
-        DisplayInformationMessage("All companies Tree View options have been set.")
+        If SetAllCompaniesTreeViewOptions Then
+            DisplayInformationMessage("All companies Tree View options have been set.")
+        Else
+            DisplayInformationMessage("Not all companies Tree View options could be set.")
+        End If
 
         Exit Function
 
@@ -1783,6 +1796,7 @@ ErrorTrap:
         On Error GoTo ErrorTrap
 
         SetAllCompaniesTreeViewOptions()
+        ReleaseCompanyLock()
         Dirty = False
         Exit Sub
 
@@ -1792,6 +1806,32 @@ ErrorTrap:
         End If
 
         Call DisplayErrorMessage(Err)
+    End Sub
+
+    Private Sub ReleaseCompanyLock()
+        Dim rdtmLockDate As Date
+        Dim rstrUserName As String
+        Dim oDataItem As DataItem
+        Dim varPK As Integer
+
+        If Me.Dirty And Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
+            rstrUserName = gobjGlobalData.CurrentUser.UserName
+            If (Me.cboCompany.SelectedIndex >= 0) Then
+                oDataItem = cboCompany.Items(cboCompany.SelectedIndex)
+                varPK = oDataItem.ID
+            Else
+                varPK = 0
+            End If
+            If Me.LockUnlockCompany(varPK, clsQTACBL.TorteTecRecLockEnum.qgRecLockRelease, rstrUserName, rdtmLockDate) Then
+                With mobjCompany
+                    .Locked = False
+                    .LockedBy = ""
+                    .LockedDate = DateNotDefined()
+                End With
+            Else
+                DisplayWarningMessage("Company record was locked by " & rstrUserName & " at " & CStr(rdtmLockDate) & ".")
+            End If
+        End If
     End Sub
     Private Sub optRTIP32TakeNoAction_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optRTIP32TakeNoAction.CheckedChanged
         Dirty = True
