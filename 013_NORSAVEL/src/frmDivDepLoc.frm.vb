@@ -714,6 +714,9 @@ Err_Renamed:
             objError.Source = "frmDivDepLoc.UpdateDivisionLogo"
         End If
         
+        If Not objStream Is Nothing Then objStream.Close()
+        If Not objRec Is Nothing AndAlso objRec.State = ADODB.ObjectStateEnum.adStateOpen Then objRec.Close()
+        
         objError.Raise(Err.Number, objError.Source, Err.Description)
         objError = Nothing
     End Function
