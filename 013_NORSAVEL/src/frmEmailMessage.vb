@@ -589,6 +589,7 @@ ModificationDelete_VErr:
                     Case qgModificationModeEnum.qgModificationModeUpdate
                         'Update existing record
 
+                        blnSuccessful = False
                         If Me.cboMessage.SelectedIndex >= 0 Then
 
                             oDataItem = CType(cboMessage.Items.Item(cboMessage.SelectedIndex), DataItem)
