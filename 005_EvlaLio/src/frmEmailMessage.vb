@@ -671,6 +671,7 @@ ErrorHandler:
 
                         ' With nothing selected, update mode has already been switched to insert
                         ' above, so a message is always selected here.
+                        blnOK = False
                         If cboMessage.SelectedIndex >= 0 Then
                             objDataItem = CType(cboMessage.Items(cboMessage.SelectedIndex), DataItem)
                             intMessageID = CInt(objDataItem.ID)
