@@ -72,9 +72,8 @@ Partial Friend Class frmEmployeeChanges
         Const conDateStart As String = "06/04/2017"
 
         ' Lower bound of the window: listed dates must fall strictly after this, apart from the
-        ' aligned four-weekly and monthly cases. The round trip through a dd/MM/yyyy string keeps
-        ' only the date part.
-        dtWk1WkEnd = CDate(gobjGlobalData.CurrentCompany.DutyStart.ToString("dd/MM/yyyy"))
+        ' aligned four-weekly and monthly cases. Only the date part is kept.
+        dtWk1WkEnd = gobjGlobalData.CurrentCompany.DutyStart.Date
 
         ' A new employee who joins after the duty start date has the window measured from the join
         ' date instead.
@@ -596,9 +595,8 @@ Partial Friend Class frmEmployeeChanges
                                     blnIsMonthEnd = False
                                 End If
                                 Call ReturnStartandEndTaxWeek(objCoMonths(1).MonthNumber, dtWkBefWkEnd, dtWkEnding, "Monthly")    'first week of company out of however number of weeks company is initialized with
-                                ' The round trip through a dd/MM/yyyy string keeps only the date
-                                ' part.
-                                dtMthBefMthEnd = CDate(DateAdd(DateInterval.Month, -1, dtWkEnding).ToString("dd/MM/yyyy")) 'used to make weekend 1 dbyysday prior to first taxweek end
+                                ' Only the date part is kept.
+                                dtMthBefMthEnd = DateAdd(DateInterval.Month, -1, dtWkEnding).Date 'used to make weekend 1 dbyysday prior to first taxweek end
                                 dtPayDate = dtMthBefMthEnd
                                 dtMthBefMthEnd = DateAdd(DateInterval.Day, 1, dtPayDate)
                             Else
@@ -608,14 +606,14 @@ Partial Friend Class frmEmployeeChanges
                                 Else
                                     blnIsMonthEnd = False
                                 End If
-                                dtPayDate = CDate(DateAdd(DateInterval.Month, -1, objCoMonths(1).PayDate).ToString("dd/MM/yyyy"))   '1 represents month number.
+                                dtPayDate = DateAdd(DateInterval.Month, -1, objCoMonths(1).PayDate).Date   '1 represents month number.
                                 dtMthBefMthEnd = dtPayDate
                             End If
                             ' Steps back whole months until on or before the duty start. Like the
                             ' other forward walks, this one only lists dates inside the window and
                             ' before conDateStart.
                             Do While dtMthBefMthEnd > gobjGlobalData.CurrentCompany.DutyStart     'go to start of company or tax-year
-                                dtMthBefMthEnd = CDate(DateAdd(DateInterval.Month, -1, dtMthBefMthEnd).ToString("dd/MM/yyyy"))
+                                dtMthBefMthEnd = DateAdd(DateInterval.Month, -1, dtMthBefMthEnd).Date
                             Loop
                             Do While CDate2Julian(dtMthBefMthEnd) <= CDate2Julian(CDate(conDateStart))
                                 dtMthBefMthEnd = DateAdd(DateInterval.Month, 1, dtMthBefMthEnd)
