@@ -392,12 +392,12 @@ Error_Trap:
         End With
 
         mcolCompanyTwoWeeks.Item(1).PayDate = lobjDefaultCompany.FirstTwoWeeklyPayslipDate
-        mcolCompanyTwoWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstTwoWeeklyPayslipDate
+        mcolCompanyTwoWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate
 
         ' Set FKCompany to the newly inserted Company ID
         mcolCompanyTwoWeeks.Item(1).FKCompany = CInt(vlngPKCompany)
 
-        GenerateTaxTwoWeeks(lobjDefaultCompany.FirstTwoWeeklyPayslipDate, lobjDefaultCompany.FirstTwoWeeklyPayslipDate, mcolCompanyTwoWeeks)
+        GenerateTaxTwoWeeks(lobjDefaultCompany.FirstTwoWeeklyPayslipDate, lobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate, mcolCompanyTwoWeeks)
 
         ' Four Weeks
         mcolCompanyFourWeeks.Clear()
@@ -426,9 +426,9 @@ Error_Trap:
         End With
 
         mcolCompanyFourWeeks.Item(1).PayDate = lobjDefaultCompany.FirstFourWeeklyPayslipDate
-        mcolCompanyFourWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstFourWeeklyPayslipDate
+        mcolCompanyFourWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate
 
-        GenerateTaxFourWeeks(lobjDefaultCompany.FirstFourWeeklyPayslipDate, lobjDefaultCompany.FirstFourWeeklyPayslipDate, mcolCompanyFourWeeks)
+        GenerateTaxFourWeeks(lobjDefaultCompany.FirstFourWeeklyPayslipDate, lobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate, mcolCompanyFourWeeks)
 
 
         ' Get the Month information for the Current Tax Year.
