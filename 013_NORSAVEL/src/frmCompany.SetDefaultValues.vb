@@ -450,13 +450,11 @@ Partial Friend Class frmCompany
 
         End With
 
-        ' For the first two-week period, FirstTwoWeeklyPayslipDate is used as both the pay date
-        ' and the end date, and it is passed for both arguments below. Weekly periods use a
-        ' separate period end date instead.
+        ' The first two-week period takes the default's first payslip and period end dates.
         Me.mcolCompanyTwoWeeks(1).PayDate = larsObj.FirstTwoWeeklyPayslipDate
-        Me.mcolCompanyTwoWeeks(1).WeekEndDate = larsObj.FirstTwoWeeklyPayslipDate
+        Me.mcolCompanyTwoWeeks(1).WeekEndDate = larsObj.FirstTwoWeeklyPayPeriodEndDate
 
-        Call GenerateTaxTwoWeeks(larsObj.FirstTwoWeeklyPayslipDate, larsObj.FirstTwoWeeklyPayslipDate)
+        Call GenerateTaxTwoWeeks(larsObj.FirstTwoWeeklyPayslipDate, larsObj.FirstTwoWeeklyPayPeriodEndDate)
 
         ' PopulateCurrentCompanyFourWeekDetails
         Call Me.mcolCompanyFourWeeks.Clear()
@@ -491,9 +489,9 @@ Partial Friend Class frmCompany
         End With
 
         Me.mcolCompanyFourWeeks(1).PayDate = larsObj.FirstFourWeeklyPayslipDate
-        Me.mcolCompanyFourWeeks(1).WeekEndDate = larsObj.FirstFourWeeklyPayslipDate
+        Me.mcolCompanyFourWeeks(1).WeekEndDate = larsObj.FirstFourWeeklyPayPeriodEndDate
 
-        Call GenerateTaxFourWeeks(larsObj.FirstFourWeeklyPayslipDate, larsObj.FirstFourWeeklyPayslipDate)
+        Call GenerateTaxFourWeeks(larsObj.FirstFourWeeklyPayslipDate, larsObj.FirstFourWeeklyPayPeriodEndDate)
 
         'PopulateCompanyMonthDetails:
         llngTaxYear = gobjGlobalData.PKLUTaxYear
