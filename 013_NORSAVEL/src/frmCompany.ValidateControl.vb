@@ -530,10 +530,10 @@ Partial Friend Class frmCompany
                                 Then
                             '20040602 Fault 9208 - Allow for April Tax Months
                             'Previously Dates were entered as the first of each month.
-                            If Month(datPayslipDate) = 4 And DatePart(DateInterval.Day, datPayslipDate) < 6 And intCount > 0 Then
+                            If Month(datPayslipDate) = 4 And DatePart(DateInterval.Day, datPayslipDate) < 6 And intCount > 0 AndAlso IsDateWithinTaxYear(strTaxYear, mcolCompanyMonths.Item(intCount).PayDate) Then
                                 ' The field is overwritten with the stored pay date, which the
-                                ' step above may already have moved forward a month. The result is
-                                ' left True and no message is shown.
+                                ' step above has moved forward a month into the tax year. The
+                                ' result is left True and no message is shown.
                                 mecMonthPayslipDate.Text _
                                         = FormatString(mcolCompanyMonths.Item(intCount).PayDate, "dd/MM/yyyy")
                             Else
