@@ -12,7 +12,7 @@ Partial Public Class ScreenRuleTests
     <Fact>
     Public Sub Company_ALetterSavedForOneFundIsStillStagedAfterAnotherFundsLetterIsSaved()
         Dim frmCo As New frmCompany
-        GetType(frmCompany).GetField("mobjCompany", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmCo, New VELRERIX.clsCompany)
+        SetField(frmCo, "mobjCompany", New VELRERIX.clsCompany)
         frmCo.ModificationModeAELetter = VELRERIX.modEnums.qgModificationModeEnum.qgModificationModeInsert
         frmCo.cboAELetterPension.Items.AddRange({New DataItem("0", "(None)"), New DataItem("11", "Fund A"), New DataItem("12", "Fund B")})
         For Each cboContact As ComboBox In {frmCo.cboGeneralAEQueries, frmCo.cboSignatoryAELetters, frmCo.cboEmpOptOut, frmCo.cboEmpOptIn}

@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports NORSAVEL
 Imports Xunit
@@ -9,10 +8,6 @@ Imports Xunit
 ''' the DEO export, as far as they work without SQL Server.
 ''' </summary>
 Partial Public Class ScreenRuleTests
-
-    Private Shared Sub SetField(ByVal vobjOwner As Object, ByVal vstrField As String, ByVal vobjValue As Object)
-        vobjOwner.GetType().GetField(vstrField, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(vobjOwner, vobjValue)
-    End Sub
 
     <Fact>
     Public Sub DefaultCompanyTemplate_AFourWeekPeriodEndEnteredBeforeItsPayslipDateIsTaken()

@@ -32,8 +32,8 @@ Partial Public Class ScreenRuleTests
         objCompany.GLCodeEventLength = 6
         Dim objGeneralLedger As New VELRERIX.clsGeneralLedger
         objGeneralLedger.Modifiable = False
-        GetType(frmDivDepLoc).GetField("mobjCompany", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmDivDepLoc, objCompany)
-        GetType(frmDivDepLoc).GetField("mobjGeneralLedger", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmDivDepLoc, objGeneralLedger)
+        SetField(frmDivDepLoc, "mobjCompany", objCompany)
+        SetField(frmDivDepLoc, "mobjGeneralLedger", objGeneralLedger)
         frmDivDepLoc.ModificationMode = VELRERIX.qgModificationModeEnum.qgModificationModeUpdate
 
         Dim mthEnableRecord As MethodInfo = GetType(frmDivDepLoc).GetMethod("EnableRecord", BindingFlags.NonPublic Or BindingFlags.Instance)

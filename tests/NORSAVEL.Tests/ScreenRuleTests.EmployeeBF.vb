@@ -35,8 +35,8 @@ Partial Public Class ScreenRuleTests
             .NIEeRebate = 30.0
             .NIErRebate = 50.0
         End With
-        GetType(frmEmployeeBF).GetField("mobjEmployeeBF", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmBF, New VELRERIX.clsEmployeeBF)
-        GetType(frmEmployeeBF).GetField("mcolEmployeeBFNIs", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmBF, colBFNIs)
+        SetField(frmBF, "mobjEmployeeBF", New VELRERIX.clsEmployeeBF)
+        SetField(frmBF, "mcolEmployeeBFNIs", colBFNIs)
 
         Assert.True(CBool(Run(frmBF, "PopulateBFFigures")))
 

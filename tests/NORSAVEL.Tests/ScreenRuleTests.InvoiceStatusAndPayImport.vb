@@ -16,9 +16,9 @@ Partial Public Class ScreenRuleTests
             drowCompany(dtStatus.lngPKCompanyColumn.ColumnName) = intPK
             dtStatus.Rows.Add(drowCompany)
         Next
+        SetField(frmStatus, "mdtInvoiceStatus", dtStatus)
+        SetField(frmStatus, "mintPageNumber", 2)
         With GetType(frmCompanyInvoiceStatus)
-            .GetField("mdtInvoiceStatus", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmStatus, dtStatus)
-            .GetField("mintPageNumber", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmStatus, 2)
             CType(.GetField("mobjPagingFilters", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmStatus), DORVAVO.clsDALFilters).intRowsPerPage = 2
         End With
         With frmStatus.dgvCompanies

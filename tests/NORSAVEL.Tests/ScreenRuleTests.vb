@@ -38,6 +38,11 @@ Public Class ScreenRuleTests
         Return vfrmForm.GetType().GetMethod(vstrRoutine, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vfrmForm, vobjArgs)
     End Function
 
+    ''' <summary>Sets one of the form's own (private) fields, as its load does.</summary>
+    Private Shared Sub SetField(ByVal vobjOwner As Object, ByVal vstrField As String, ByVal vobjValue As Object)
+        vobjOwner.GetType().GetField(vstrField, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(vobjOwner, vobjValue)
+    End Sub
+
     ''' <summary>The absence types, in the order the screen lists them.</summary>
     Private Shared Function NewAbsenceScreen() As frmAbsenceRecording
         Dim frmAbsence As New frmAbsenceRecording
@@ -90,7 +95,7 @@ Public Class ScreenRuleTests
         Dim txtBoxes() As TextBox = {frmBFNI._txtBFNI_0, frmBFNI._txtBFNI_1, frmBFNI._txtBFNI_2, frmBFNI._txtBFNI_3,
             frmBFNI._txtBFNI_4, frmBFNI._txtBFNI_5, frmBFNI._txtBFNI_6, frmBFNI._txtBFNI_7, frmBFNI._txtBFNI_8,
             frmBFNI._txtBFNI_9, frmBFNI._txtBFNI_10, frmBFNI._txtBFNI_11}
-        GetType(frmBFNI).GetField("mobjPayNI", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmBFNI, New VELRERIX.clsPayNI)
+        SetField(frmBFNI, "mobjPayNI", New VELRERIX.clsPayNI)
 
         For intBox As Integer = 0 To 11
             txtBoxes(intBox).Text = vstrBoxes(intBox)
@@ -150,7 +155,7 @@ Public Class ScreenRuleTests
         ' A 10% company discount; an item of 100.00 that takes no discount, then one of 100.00 that
         ' does. (The grid as the load fills it, with the two columns the sums read.)
         Dim frmInvoice As New frmBuildCompanyInvoice
-        GetType(frmBuildCompanyInvoice).GetField("mdblDiscountPerc", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frmInvoice, 10.0)
+        SetField(frmInvoice, "mdblDiscountPerc", 10.0)
         With frmInvoice.dgvInvoiceItems
             .Columns.Add("dblSubTotal", "Sub total")
             .Columns.Add("blnDiscountable", "Discountable")
