@@ -67,6 +67,7 @@ Partial Friend Class frmCSVEmployeeImport
                 End With
                 lblnResult = gobjVELRERIX.TorteTecInsertEntity("Section", lobjSection, llngPKSection)
             End If
+            lrecW4CompanyData.Close()
             robjCompany.FKSection = llngPKSection
         End If
 
@@ -391,12 +392,12 @@ Error_Trap:
         End With
 
         mcolCompanyTwoWeeks.Item(1).PayDate = lobjDefaultCompany.FirstTwoWeeklyPayslipDate
-        mcolCompanyTwoWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstTwoWeeklyPayslipDate
+        mcolCompanyTwoWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate
 
         ' Set FKCompany to the newly inserted Company ID
         mcolCompanyTwoWeeks.Item(1).FKCompany = CInt(vlngPKCompany)
 
-        GenerateTaxTwoWeeks(lobjDefaultCompany.FirstTwoWeeklyPayslipDate, lobjDefaultCompany.FirstTwoWeeklyPayslipDate, mcolCompanyTwoWeeks)
+        GenerateTaxTwoWeeks(lobjDefaultCompany.FirstTwoWeeklyPayslipDate, lobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate, mcolCompanyTwoWeeks)
 
         ' Four Weeks
         mcolCompanyFourWeeks.Clear()
@@ -425,9 +426,9 @@ Error_Trap:
         End With
 
         mcolCompanyFourWeeks.Item(1).PayDate = lobjDefaultCompany.FirstFourWeeklyPayslipDate
-        mcolCompanyFourWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstFourWeeklyPayslipDate
+        mcolCompanyFourWeeks.Item(1).WeekEndDate = lobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate
 
-        GenerateTaxFourWeeks(lobjDefaultCompany.FirstFourWeeklyPayslipDate, lobjDefaultCompany.FirstFourWeeklyPayslipDate, mcolCompanyFourWeeks)
+        GenerateTaxFourWeeks(lobjDefaultCompany.FirstFourWeeklyPayslipDate, lobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate, mcolCompanyFourWeeks)
 
 
         ' Get the Month information for the Current Tax Year.
@@ -593,7 +594,7 @@ Error_Trap:
                 lobjPeriodMonth.MonthEndDate = CDate(lstrDate2)
             Else
                 'print at end of month
-                lstrDate2 = RightString("00" & (llngYear - 1), 2) & Mid(lstrDate, 3)
+                lstrDate2 = RightString("00" & (lintEndDayNumber - 1), 2) & Mid(lstrDate, 3)
                 lobjPeriodMonth.MonthEndDate = CDate(lstrDate2)
             End If
 
