@@ -1964,8 +1964,8 @@ Partial Class frmCSVEmployeeImport
                                     End If
                                     ' Hours are replaced only where the pay history already has
                                     ' hours above 0 and the row gives hours above 0. The rate is
-                                    ' then recalculated from salary and
-                                    ' the new hours, overriding any imported rate: a salary of
+                                    ' then recalculated from salary and the new hours, overriding
+                                    ' any imported rate: a salary of
                                     ' 26000 over 40 hours gives 650.00.
                                     If objPayHistory.StdHours > 0 And dblHoldStdHours > 0 Then
                                         objPayHistory.StdHours = dblHoldStdHours

@@ -289,7 +289,6 @@ ErrLabel:
         Dim strPeriodsCovered As String
         Dim strPaymentDate As String
         Dim strTaxYear As String
-        Dim strHalf As String
         Dim strStartDate As String
         Dim strStartDec As String
         Dim strSurname As String = ""
@@ -480,7 +479,6 @@ ErrLabel:
                     ' count 3 writes that employee's row. 3 Mod 2 is 1, while an even count such
                     ' as 4 gives 0.
                     If intEmployeeDetailsCount > 2 Then
-                        strHalf = CStr(intEmployeeDetailsCount / 2)
                         If intEmployeeDetailsCount Mod 2 = 1 Then
                             ' The column order here must stay identical to the final append after
                             ' the loop, or the last row will not line up with the others. Fields

@@ -75,7 +75,7 @@ Partial Friend Class frmCompanyUpdate
                 ' An empty client number falls back to the company name, so the first column is
                 ' filled whenever a company name is held.
                 If strClientRef.Length = 0 Then strClientRef = CStr(rrstEmployee![strCompanyName].Value)
-                If strClientRef.IndexOf(","c) >= 0 Then strClientRef = """" & strClientRef.Replace("""", """""") & """"
+                strClientRef = QuoteCSVField(strClientRef)
 
                 strPayHistory = strPayHistory & strClientRef & "," _
                 & rrstEmployee!strStaffNo.Value & "," _

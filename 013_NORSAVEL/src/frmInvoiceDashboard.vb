@@ -599,7 +599,8 @@ Public Class frmInvoiceDashboard
 
             ' mintPageNumber is kept between calls and is not reset by a new search or a reload.
             objFilters.intPageNumber = mintPageNumber
-            ' Rows per page come from the combo's text, as set at load, or the value above when the text is not a number.
+            ' Rows per page come from the combo's text, as set at load, or the value above when
+            ' the text is not a number.
             Dim intTextPageSize As Integer
             If Integer.TryParse(cboPageSize.Text, intTextPageSize) Then
                 objFilters.intRowsPerPage = intTextPageSize
