@@ -406,9 +406,9 @@ Partial Friend Class frmEmployeeChanges
                 txtAccountName.Text = Trim(.BankAccountName)
                 txtBSocRoleNumber.Text = Trim(.BSocRollNo)
                 txtAutopayNumber.Text = Trim(.BOBSAutopayNo)
+                cboBankSortCode.SelectedIndex = GetListIndexFromItemDataCbo(cboBankSortCode, mobjBankAccount.FKLUBank)
             End With
         End If
-        cboBankSortCode.SelectedIndex = GetListIndexFromItemDataCbo(cboBankSortCode, mobjBankAccount.FKLUBank)
 
         With mobjEmployee
             If .PaymentType = 1 Then
