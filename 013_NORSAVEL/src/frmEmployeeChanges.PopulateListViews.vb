@@ -83,6 +83,7 @@ Partial Friend Class frmEmployeeChanges
                 objListItem.Tag = CStr(mcolPayHistorys.Item(lngIndex).PKPayHistory)
                 '-----------------------------------------------------
                 'Payfrequency
+                strPayFrequency = ""
                 For Each objPayFreq In colSysPayFreqs.CollectionObj
                     If (objPayFreq.PKLUPayFrequency = mcolPayHistorys.Item(lngIndex).FKPayFrequency) Then
                         strPayFrequency = objPayFreq.PayFrequency
@@ -323,6 +324,7 @@ ErrLabel:
             chkNoPayUntilApril.CheckState = System.Windows.Forms.CheckState.Unchecked
             txtPrevPAYERef.Text = ""
             cboWeeklyMonthly.SelectedIndex = 0
+            txtP11Tax.Text = FormatString("0.00", mstr_CURRENCY_FORMAT)
             txtP45TaxPaid.Text = FormatString("0.00", mstr_CURRENCY_FORMAT)
             cboLastPayPeriod.Text = 1
             cboTaxDistrict.SelectedIndex = 0
@@ -468,7 +470,13 @@ ErrLabel:
             ' Each addition's definition is read by its FKAdditionDeduction key.
             PopulateAdditionListView = gobjVELRERIX.TorteTecSelectEntity(
               "AdditionDeduction", mcolEmployeeAdditions.Item(lngIndex).FKAdditionDeduction, objAdditionDeductTemp)
-            ' A row is inserted only when the definition is found.
+            ' A definition that is not found still gets its row, blank up to the amount, so each
+            ' row stays at its record's place in the collection.
+            If objAdditionDeductTemp.Count = 0 Then
+                objListItem = lvw.Items.Insert(lngIndex - 1, "")
+                objListItem.SubItems.AddRange({"", "", "", "", "", "", "", "0.0000", "0.0000"})
+                objListItem.SubItems(1).Tag = CStr(mcolEmployeeAdditions.Item(lngIndex).PKEmployeeAdditionDeduction)
+            End If
             If objAdditionDeductTemp.Count > 0 Then
                 objListItem = lvw.Items.Insert(lngIndex - 1, Trim(objAdditionDeductTemp.Item(1).Description))
                 objListItem.Tag = CStr(objAdditionDeductTemp.Item(1).PKAdditionDeduction)
@@ -615,7 +623,7 @@ ErrLabel:
             End If
             '---------------------------
             objSubItem = objListItem.SubItems.Add("")
-            If objAdditionDeductTemp.Item(1).Var Then
+            If objAdditionDeductTemp.Count > 0 AndAlso objAdditionDeductTemp.Item(1).Var Then
                 objSubItem.Text = "Y"
             End If
 
@@ -674,9 +682,16 @@ ErrLabel:
         lvw.FullRowSelect = True
         lvw.Items.Clear()
         For lngIndex = 1 To mcolEmployeeDeductions.Count Step 1
+            bBACSDeduction = False
             objAdditionDeductTemp = New VELRERIX.clsAdditionDeductions
             PopulateDeductionListView = gobjVELRERIX.TorteTecSelectEntity(
               "AdditionDeduction", mcolEmployeeDeductions.Item(lngIndex).FKAdditionDeduction, objAdditionDeductTemp)
+            ' As for additions, a definition that is not found still gets a blank row.
+            If objAdditionDeductTemp.Count = 0 Then
+                objListItem = lvw.Items.Insert(lngIndex - 1, "")
+                objListItem.SubItems.AddRange({"", "", "", "", ""})
+                objListItem.SubItems(1).Tag = CStr(mcolEmployeeDeductions.Item(lngIndex).PKEmployeeAdditionDeduction)
+            End If
             If objAdditionDeductTemp.Count > 0 Then
                 objListItem = lvw.Items.Insert(lngIndex - 1, Trim(objAdditionDeductTemp.Item(1).Description))
                 objListItem.Tag = CStr(objAdditionDeductTemp.Item(1).PKAdditionDeduction)
