@@ -159,6 +159,8 @@ ErrLabel:
                     ' Row Tag holds the AEO lookup key, while the first subitem's Tag holds the
                     ' employee AEO key. The row therefore identifies both records.
                     laddListVwItem.Tag = CStr(lcolLUAEOs.Item(1).PKLUAEO)
+                Else
+                    laddListVwItem = .Items.Insert(lintRow - 1, "")
                 End If
 
                 ltcell = laddListVwItem.SubItems.Add("")
@@ -281,6 +283,8 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        lvwAEO.Visible = True
+        System.Windows.Forms.Cursor.Current = loldcur
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmEmployeeChanges.PopulateAEOListView"
@@ -513,6 +517,7 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        Populated = lboolPopulated
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmEmployeeChanges.PopulateCurrentAddition"
@@ -690,6 +695,7 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        Populated = lboolPopulated
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmEmployeeChanges.PopulateCurrentDeduction"
