@@ -481,7 +481,7 @@ ErrLabel:
 		End If
 		
 		'Update the employee on the GALRALIA system
-		If gobjGlobalData.CurrentCompany.GALRALIACompanyDatabaseID > 0 Then
+		If gobjGlobalData.CurrentCompany.GALRALIACompanyDatabaseID > 0 And Not mobjEmployee Is Nothing Then
 			' A GALRALIA employee is matched by staff number, so the update is skipped when none has
 			' been entered.
 			If mobjEmployee.StaffNo = "" Then
