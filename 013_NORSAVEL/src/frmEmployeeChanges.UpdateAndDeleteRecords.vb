@@ -19,7 +19,7 @@ Partial Friend Class frmEmployeeChanges
                     Case 1
                         ' The single match is kept in mobjEmployeeBF for later use.
                         lclsBF = lclsEmployeeBFs(1)
-                        UpdateEmployeeBF = False
+                        UpdateEmployeeBF = True
                         mobjEmployeeBF = lclsBF
                         lclsBF = Nothing
                         lclsErrors = Nothing
@@ -175,7 +175,7 @@ ErrHandler:
                     .FKEmployee = vlngFKEmployee
                     lblnOK = gobjVELRERIX.TorteTecInsertEntity("PayHistory", lclsPayHistory)
                     'Write record to audit table
-                    Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, lclsPayHistory, "INSERT")
+                    If lblnOK Then Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, lclsPayHistory, "INSERT")
                 Else
 
                     lblnOK = gobjVELRERIX.TorteTecUpdateEntity("PayHistory", lclsPayHistory)
