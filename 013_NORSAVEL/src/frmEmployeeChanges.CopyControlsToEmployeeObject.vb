@@ -450,8 +450,8 @@ Partial Friend Class frmEmployeeChanges
             'Merge From 4 Nov 2011
             'OC00003962(9.0.14) if changing from IR35 to non ir35 the previous emp record must be updated
             If gobjVELRERIX.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", CInt(gobjGlobalData.CurrentEmployee.PKEmployee), objPreviousEmployment, "") Then
-                objPreviousEmployment(1).P45GP = CDbl(txtP45GrossPay.Text)
-                objPreviousEmployment(1).P45Tax = CDbl(txtP45TaxPaid.Text)
+                objPreviousEmployment(1).P45GP = If(txtP45GrossPay.Text = "", CDbl("0.00"), CDbl(txtP45GrossPay.Text))
+                objPreviousEmployment(1).P45Tax = If(txtP45TaxPaid.Text = "", CDbl("0.00"), CDbl(txtP45TaxPaid.Text))
                 blnJobHolderOptOutProcessed = gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployment(1))
             End If
 
@@ -1019,11 +1019,10 @@ Partial Friend Class frmEmployeeChanges
             End If
 
 
-            ' This tests the Subcontractor flag on gobjGlobalData.CurrentEmployee, not the value
-            ' copied from chkSubcontractor above. It runs after every AE assignment, so it
-            ' overrides them all. It also removes AE pension funds and empties the postponement
-            ' combo.
-            If gobjGlobalData.CurrentEmployee.Subcontractor = True Then
+            ' This tests the Subcontractor value copied from chkSubcontractor above. It runs
+            ' after every AE assignment, so it overrides them all. It also removes AE pension
+            ' funds and empties the postponement combo.
+            If .Subcontractor = True Then
                 .EmpPostponementEndDate = DateNotDefined()
                 .WorkerPostponeDate = DateNotDefined()
                 .DateEmpLastOptedOut = DateNotDefined()
@@ -1062,8 +1061,8 @@ Partial Friend Class frmEmployeeChanges
 
             'Does the nu of days to be paid effect the NI Code
             'Pay period end date should not be less than Join date
-            If (CType(gobjGlobalData.CurrentEmployee.JoinDate, Date) > dtmNextPayPeriodEnds) Then
-                dtmNextPayPeriodEnds = CType(gobjGlobalData.CurrentEmployee.JoinDate, Date)
+            If (CType(.JoinDate, Date) > dtmNextPayPeriodEnds) Then
+                dtmNextPayPeriodEnds = CType(.JoinDate, Date)
             End If
 
 
