@@ -580,9 +580,9 @@ ErrLabel:
 		Dim blnPopulated As Boolean
 		
 		Select Case vlngPensionFundType
-			Case qgPensionFundType.qgPensionMain, qgPensionFundType.qgPensionAdditional
+			Case qgPensionFundType.qgPensionMain
 				lngStartIndex = 0
-			Case qgPensionFundType.qgAEPension
+			Case qgPensionFundType.qgPensionAdditional, qgPensionFundType.qgAEPension
 				lngStartIndex = 1
 		End Select
 		
@@ -628,6 +628,7 @@ ErrLabel:
 
 			'UPGRADE_WARNING: Couldn't resolve default property of object mecDateEmpCeasedContribs.Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			mecDateEmpCeasedContribs.Mask = ""
+			mecDateEmpCeasedContribs.Text = ""
 			mecDateEmpCeasedContribs.Mask = DateMask()
 			
 		Else
