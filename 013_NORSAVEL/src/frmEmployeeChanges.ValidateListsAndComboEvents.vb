@@ -432,6 +432,7 @@ ErrLabel:
                         frmBankMaint.ShowDialog()
 
                         sNewSortCode = frmBankMaint.NewSortCode
+                        frmBankMaint.Dispose()
                         frmBankMaint = Nothing
 
                         ' The bank list is reloaded before the new sort code is written back, so
