@@ -303,7 +303,9 @@ ERROR_SUB:
         Dim Cancel As Boolean = eventArgs.Cancel
         'UPGRADE_WARNING: Couldn't resolve default property of object chkQualifyingDays(). Click for more: 'ms-help://MS.VSCC.v90/dw_lang/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         Dim Index As Short = chkQualifyingDays.GetIndex(eventSender)
-        Call ValidateControl("chkQualifyingDays")
+        If Not ValidateControl("chkQualifyingDays") Then
+            Cancel = True
+        End If
         eventArgs.Cancel = Cancel
     End Sub
     ''' <summary>
