@@ -30,8 +30,8 @@ Partial Friend Class frmEmployeeChanges
             Call DisplayValidationMessage("You can not delete the current pay history.")
         Else
             ' A row carrying an image is the current pay history. The image is read from the
-            ' focused row, not the selected one.
-            If lvwPayHistory.FocusedItem.ImageKey <> "" Then
+            ' selected row.
+            If lvwPayHistory.SelectedItems.Count > 0 AndAlso lvwPayHistory.SelectedItems.Item(0).ImageKey <> "" Then
                 Call DisplayValidationMessage("You can not delete the current pay history.")
             Else
                 If lvwPayHistory.SelectedItems.Count = 0 Then
@@ -439,7 +439,7 @@ PROC_ERR:
                     .LoanDeduction = CDbl(Me.txtAEOAmount.Text) 'this month deduction
 
                     'BFLoanDeduction
-                    If (txtAEOBalance.Text <> " ") And ((cboOrderType.Text <> "DEO 1993 or 2003 - Deduction from Earnings Order") And (cboOrderType.Text <> "DEO 2012 - Child Maintenance Payments")) Then
+                    If (Trim(txtAEOBalance.Text) <> "") And ((cboOrderType.Text <> "DEO 1993 or 2003 - Deduction from Earnings Order") And (cboOrderType.Text <> "DEO 2012 - Child Maintenance Payments")) Then
                         .BFLoanDeduction = (CDbl(txtAEOStartingAmount.Text) - CDbl(txtAEOBalance.Text))
                         .BFLoanAmount = CDbl(Me.txtAEOBalance.Text)
 
