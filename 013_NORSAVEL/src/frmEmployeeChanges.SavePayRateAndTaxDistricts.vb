@@ -352,6 +352,7 @@ L0:
             strTaxRef = .TaxRef
         End With
 
+        frmTaxDistrictEnter.Dispose()
         frmTaxDistrictEnter = Nothing
 
         ' The list is reloaded before the new reference is selected by text, so that a district
@@ -402,7 +403,7 @@ L0:
         blnOK = True
 
         If EffectiveDateCbo Then
-            If cboEffectiveDate.Items.Count > 0 Then
+            If cboEffectiveDate.Items.Count > 0 AndAlso cboEffectiveDate.SelectedIndex <> -1 Then
                 dteEffectiveDate = cboEffectiveDate.Text
             Else
                 strMsg = "An Effective date must be entered."
