@@ -154,6 +154,7 @@ Partial Friend Class frmEmployeeChanges
                     Me.P45CheckPassed = True
                 End If
 
+                .Dispose()
             End With
         End If
 
@@ -489,6 +490,8 @@ lpzAddNew:
         End If
 
         Cursor.Current = cswOldCursor
+
+        PopulateDepartments = blnPopulateSucceeded
 
         Exit Function
 
