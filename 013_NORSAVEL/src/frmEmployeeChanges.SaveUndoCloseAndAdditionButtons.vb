@@ -304,6 +304,8 @@ Partial Friend Class frmEmployeeChanges
                     txtIRPRNumber.Text = GenerateRandomString(8, True)
                 End If
             End If
+        Else
+            blnValidate = False
         End If
 
         ' The payment method is checked only after everything else has passed.
@@ -340,10 +342,12 @@ Partial Friend Class frmEmployeeChanges
                     If gobjGlobalData.CurrentCompany.RTIEnabled Then
                         Dim frm As New frmP45Print
                         frm.ShowDialog()
+                        frm.Dispose()
                         frm = Nothing
                     Else
                         Dim frm As New frmEFile
                         frm.ShowDialog()
+                        frm.Dispose()
                         frm = Nothing
                     End If
 
