@@ -266,11 +266,11 @@ ErrHandler:
 											
 											'check periods are not the same - if they are, don't clear
 											tempRefParam2 = CDate2Julian(.PayDate)
-											' If the director date falls after the last pay date,
-											' or is #1/1/1800#, it is replaced by the day after
+											' If the director date falls on or before the last pay
+											' date, or is #1/1/1800#, it is replaced by the day after
 											' that pay. For example, a pay dated 31/05 gives a
 											' director date of 01/06.
-											If (lngValue > tempRefParam2) Or gobjGlobalData.CurrentEmployee.DirectorDate = #1/1/1800# Then
+											If (lngValue <= tempRefParam2) Or gobjGlobalData.CurrentEmployee.DirectorDate = #1/1/1800# Then
 												DisplayInformationMessage("Employee has already been paid up to " & objPays.Item(objPays.Count).PayDate)
 												gobjGlobalData.CurrentEmployee.DirectorDate = DateAdd(DateInterval.Day, 1, CDate(objPays.Item(objPays.Count).PayDate))
                                                 ' The text box is set to the same date given to
