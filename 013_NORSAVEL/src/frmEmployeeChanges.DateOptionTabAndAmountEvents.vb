@@ -457,7 +457,7 @@ Partial Friend Class frmEmployeeChanges
         End Select
 
         'Make sure there's a default value for PayHistory when tab is clicked.
-        If tabEmployee.SelectedIndex = 4 And mcolPayHistorys.Count = 0 Then mecEffectiveDate.Text = ReturnStartDate()
+        If tabEmployee.SelectedIndex = 4 And mcolPayHistorys.Count = 0 And mecEffectiveDate.Text = DateEmpty() Then mecEffectiveDate.Text = ReturnStartDate()
 
         If tabEmployee.SelectedIndex = 5 Or tabEmployee.SelectedIndex = 6 Or tabEmployee.SelectedIndex = 7 Or tabEmployee.SelectedIndex = 8 Or tabEmployee.SelectedIndex = 9 Then
             ' Status 1 appears twice in this list, so the accepted values are 1, 2, 5, 6 and 7.
@@ -573,11 +573,12 @@ Err_Description:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        ' These checks read the text already in the box, not the key being pressed, so a misplaced
-        ' sign is reported on the next keystroke. One leading sign at position 0 is allowed.
-        ' LastIndexOf catches a second sign after a leading one: "-5-" has IndexOf 0 but
+        ' The minus check reads the key being pressed, so a minus typed after position 0 is
+        ' rejected at once. The plus check reads the text already in the box, so a misplaced
+        ' plus is reported on the next keystroke. One leading sign at position 0 is allowed.
+        ' LastIndexOf catches a second plus after a leading one: "+5+" has IndexOf 0 but
         ' LastIndexOf 2.
-        If txtAdditionAmount.Text.IndexOf("-") > 0 Or txtAdditionAmount.Text.LastIndexOf("-") > 0 Then
+        If eventArgs.KeyChar = "-" And txtAdditionAmount.SelectionStart > 0 Then
             strMessage = "Invalid minus sign."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
