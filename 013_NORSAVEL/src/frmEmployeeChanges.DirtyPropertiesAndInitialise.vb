@@ -90,7 +90,7 @@ Partial Friend Class frmEmployeeChanges
 
                             ' The warning below shows whatever strLockedBy and dtDateOfChange_
                             ' hold after this call.
-                            If LockUnlockEmployee(lngPKLockBy, VELRERIX.clsQTACBL.TorteTecRecLockEnum.qgRecLockUnlock, strLockedBy, dtDateOfChange_) = True Then
+                            If LockUnlockEmployee(lngPKLockBy, VELRERIX.clsQTACBL.TorteTecRecLockEnum.qgRecLockLock, strLockedBy, dtDateOfChange_) = True Then
 
                                 With mobjEmployee
                                     .Locked = True
