@@ -31,7 +31,7 @@ Partial Friend Class frmEmployeeChanges
         End If
 
         If txtAEOStartingAmount.Text = "" Then
-            txtAEOAmount.Text = "0.00"
+            txtAEOStartingAmount.Text = "0.00"
         End If
 
 
@@ -158,10 +158,10 @@ EventExitSub:
         End If
 
 
-        ' IndexOf and LastIndexOf greater than zero reject a sign anywhere but the first position.
-        ' "-5" passes, "5-" and "-5-" are refused. The check runs on the text before the current
-        ' key is added.
-        If txtDeductionAmount.Text.IndexOf("-") > 0 Or txtDeductionAmount.Text.LastIndexOf("-") > 0 Then
+        ' The minus check reads the key being pressed, so a minus typed after position 0 is
+        ' refused at once. The plus check reads the text before the current key is added:
+        ' IndexOf and LastIndexOf greater than zero reject a plus anywhere but the first position.
+        If eventArgs.KeyChar = "-" And txtDeductionAmount.SelectionStart > 0 Then
             strMessage = "Invalid minus sign."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
