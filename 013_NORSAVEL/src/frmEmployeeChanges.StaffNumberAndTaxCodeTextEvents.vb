@@ -81,7 +81,7 @@ Partial Friend Class frmEmployeeChanges
         ' uppercase form. '#', both quote marks and '|' are not in the list, so they are refused.
         If InStr(1, "ABCDEFGHIJKLMNOQPRSTUVWXYZabcdefghijklmnopqrstuvwxyz1234567890~!@$%&()*+,-./:;<=>?[\]^_{}", UCase(VB.Chr(KeyAscii))) = 0 And KeyAscii > 26 Then
             If KeyAscii = 32 Then
-                If Trim(txtSurname.Text) = "" Then
+                If Trim(txtStaffNumber.Text) = "" Then
                     KeyAscii = 0
                 End If
             Else
@@ -143,7 +143,7 @@ txtStaffNumber_KeyPress_EXIT:
         End If
         ' Handled suppresses the second point even though KeyAscii stays non-zero. The exit block
         ' only ever sets Handled and never clears it.
-        If txtStandardHours.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtStandardHours.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Msg = "Only one decimal place may be entered."
             DisplayValidationMessage(Msg)
             eventArgs.Handled = True
@@ -160,7 +160,7 @@ txtStaffNumber_KeyPress_EXIT:
                 DecimalPosition = txtStandardHours.Text.IndexOf(".")
                 ' Only a caret to the right of the point is checked. With no point,
                 ' DecimalPosition is -1, so this test always passes and the check below relies on
-                ' DecimalPosition > 0 instead. Example "12.50": the point is at index 2 and the
+                ' DecimalPosition >= 0 instead. Example "12.50": the point is at index 2 and the
                 ' length is 5 = 2 + 3, so a digit typed with the caret at 5 is refused, while a
                 ' caret at 1 can still add a whole-number digit.
                 If txtStandardHours.SelectionStart > DecimalPosition Then
@@ -170,7 +170,7 @@ txtStaffNumber_KeyPress_EXIT:
                         '2 decimal places exists and keypress was not in highlighted text
                         'Cannot enter further digits unless part of highlighted text
                         'Unless 0.00 was entered in which case disregard
-                        If DecimalPosition > 0 And _
+                        If DecimalPosition >= 0 And _
                         txtStandardHours.Text.ToString.Trim.Length = DecimalPosition + 3 And _
                         txtStandardHours.Text <> "0.00" Then
                             Msg = "Only 2 decimal places may be entered."
@@ -351,6 +351,8 @@ txtTaxCode_KeyUp_Error:
             ' Codes starting "CT" or "LTD" set the NI letter to exempt and disable the combo so it
             ' cannot be changed by hand.
             If LeftString(txtTaxCode.Text, 2) = "CT" Or LeftString(txtTaxCode.Text, 3) = "LTD" Then
+                Dim PrevNICodeLetter As String = cboNICodeLetter.Text
+                Dim PrevNICodeLetterEnabled As Boolean = cboNICodeLetter.Enabled
                 cboNICodeLetter.Text = "X - Exempt from National Insurance"
                 cboNICodeLetter.Enabled = False
                 ' Confirmation is asked only for these codes, and only when the code differs from
@@ -361,6 +363,8 @@ txtTaxCode_KeyUp_Error:
                     MsgResult = MsgBox("Are you sure you want to change the tax code from " & gobjGlobalData.CurrentEmployee.CurTaxCode & " to " & txtTaxCode.Text, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, gobjGlobalData.CurrentVariant.ApplicationTitle)
                     If MsgResult = MsgBoxResult.No Then
                         txtTaxCode.Text = gobjGlobalData.CurrentEmployee.CurTaxCode
+                        cboNICodeLetter.Text = PrevNICodeLetter
+                        cboNICodeLetter.Enabled = PrevNICodeLetterEnabled
                     End If
                 End If
             End If
