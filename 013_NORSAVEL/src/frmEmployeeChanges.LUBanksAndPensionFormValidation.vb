@@ -104,7 +104,7 @@ ErrHandler:
 
         ' The list is pipe-separated and is searched as one string. This is a substring test, not
         ' an exact match against a single name.
-        If InStr(1, strCurrentRelevantPayMethods, strCurrentPayMethod) > 0 And Trim(txtAutopayNumber.Text) = "" Then
+        If strCurrentPayMethod <> "" And InStr(1, strCurrentRelevantPayMethods, strCurrentPayMethod) > 0 And Trim(txtAutopayNumber.Text) = "" Then
             'Payment method has a reference number but none has been entered
             PaymentMethodHasRefNo = False
 
@@ -162,14 +162,16 @@ ErrHandler:
 
             End If
 
-            cboBankSortCode.SelectedIndex = GetListIndexFromItemDataCbo(cboBankSortCode, mobjBankAccount.FKLUBank)
+            If Not mobjBankAccount Is Nothing Then
+                cboBankSortCode.SelectedIndex = GetListIndexFromItemDataCbo(cboBankSortCode, mobjBankAccount.FKLUBank)
 
-            ' GetListIndexFromItemDataCbo gives -1 when the sort code is not in the list. In that
-            ' case the name and branch labels are left unchanged.
-            If cboBankSortCode.SelectedIndex <> -1 Then
+                ' GetListIndexFromItemDataCbo gives -1 when the sort code is not in the list. In that
+                ' case the name and branch labels are left unchanged.
+                If cboBankSortCode.SelectedIndex <> -1 Then
 
-                Call PopulateLabelsforLUBank(cboBankSortCode, lblBankName, lblBankBranch, mcolLUBanks)
+                    Call PopulateLabelsforLUBank(cboBankSortCode, lblBankName, lblBankBranch, mcolLUBanks)
 
+                End If
             End If
 
         End If
@@ -477,8 +479,8 @@ ErrHandler:
             End If
         Next
 
-        ' Each date check below assigns boolResult directly rather than combining it with the
-        ' result of earlier checks.
+        ' Each date check below combines its result with boolResult, so an earlier failure is
+        ' kept.
         If mecOptInReceived.Text <> DateEmpty() Then
             Dim strOptIn As String = mecOptInReceived.Text
             strOptIn = RightString(strOptIn, 4) & DateSeparator() & Mid(strOptIn, 4, 2) & DateSeparator() & LeftString(strOptIn, 2)
@@ -487,7 +489,7 @@ ErrHandler:
                 Call SelectMaskedEditText(mecOptInReceived, 0)
                 boolResult = False
             Else
-                boolResult = IsOptInBeforeLastOptOutOrEnd(strOptIn)
+                boolResult = IsOptInBeforeLastOptOutOrEnd(strOptIn) And boolResult
             End If
         End If
 
@@ -499,7 +501,7 @@ ErrHandler:
                 Call SelectMaskedEditText(mecPensionEndDate, 0)
                 boolResult = False
             Else
-                boolResult = IsDateBeforeLastEnrolment(strEndDate, "Pension End date ")
+                boolResult = IsDateBeforeLastEnrolment(strEndDate, "Pension End date ") And boolResult
             End If
         End If
 
@@ -511,7 +513,7 @@ ErrHandler:
                 Call SelectMaskedEditText(mecOptOut, 0)
                 boolResult = False
             Else
-                boolResult = IsDateBeforeLastEnrolment(strOptOut, "Opt Out date ")
+                boolResult = IsDateBeforeLastEnrolment(strOptOut, "Opt Out date ") And boolResult
             End If
 
         End If
@@ -523,7 +525,7 @@ ErrHandler:
             If ValidatePensionControls(False, boolExistingAERecood, True) = True Then
 
                 If boolExistingAERecood = False Then
-                    ModificationModePension = qgModificationModeEnum.qgModificationModeInsert
+                    ModificationModeAEPension = qgModificationModeEnum.qgModificationModeInsert
                     mcolEmployeePensionFunds.Add("")
                     If PopulatePensionFundCollection(False, mcolEmployeePensionFunds.Item(mcolEmployeePensionFunds.Count), True) = True Then
                         mblnAEPensionPopulated = True
