@@ -37,7 +37,7 @@ Partial Friend Class frmEmployeeChanges
                 txtSchemeReference(vintIndex).Text = "" And
                 (cboSchemeType(vintIndex).Text = "(None)" Or cboSchemeType(vintIndex).Text = "") And
                 chkEmployeePercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
-                chkEmployeePercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
+                chkEmployerPercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
                 CDbl(txtEmployeeValue(vintIndex).Text) = 0 And
                 CDbl(txtEmployerValue(vintIndex).Text) = 0) Then
 
@@ -56,7 +56,7 @@ Partial Friend Class frmEmployeeChanges
                     txtSchemeReference(vintIndex).Text = "" And
                     (cboSchemeType(vintIndex).Text = "(None)" Or cboSchemeType(vintIndex).Text = "") And
                     chkEmployeePercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
-                    chkEmployeePercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
+                    chkEmployerPercentage(vintIndex).CheckState = System.Windows.Forms.CheckState.Unchecked And
                     CDbl(txtEmployeeValue(vintIndex).Text) = 0 And
                     CDbl(txtEmployerValue(vintIndex).Text) = 0) Then
 
@@ -186,6 +186,7 @@ ErrLabel:
                 ' Remove from running past the end of the collection.
                 If vblnRemove And vintIndex <= rcolEmployeePensionFunds.Count Then
                     rcolEmployeePensionFunds.Remove(vintIndex)
+                    vintIndex = vintIndex - 1
                     ' Records with key -1 are only dropped from the collection. Any other key is
                     ' queued so DeletePensions can delete and audit it.
                     If vclsEmployeePensionFund.PKEmployeePensionFund <> -1 Then
