@@ -432,7 +432,7 @@ EventExitSub:
 
 
         ' Pays are visited from the highest index downward, and pays with PayStatus 3 are skipped.
-        For intCount = objPays.Count To 0 Step -1
+        For intCount = objPays.Count To 1 Step -1
             'Originally commented out because PayNumbers may be deleted
             'but still remain as the highest, even though lower PayNumbers
             'appear after. The negative BFPayNumbers were impossible to handle
@@ -464,9 +464,10 @@ EventExitSub:
                         ' The update runs whether or not the entry matched the given
                         ' addition/deduction.
                         blnOK = gobjVELRERIX.TorteTecUpdateEntity("PayAdditionDeduction", objPayAdditionDeductions.Item(intCount2))
-                        Return blnOK
                     Next intCount2
 
+                    ' Only the highest processed pay that has entries is updated.
+                    If objPayAdditionDeductions.Count > 0 Then Return blnOK
                     objPayAdditionDeductions = Nothing
                 End If
             End If
@@ -504,7 +505,7 @@ ErrorTrap:
         ' The prompt is only offered when both hours and pay rate are positive. Blank boxes count
         ' as zero, so they never prompt.
         If ((dblStandardHours > 0) And (dblPayRate > 0)) Then
-            If dblPayRate <> CDbl(txtRatePerHour.Text) Then
+            If Len(Trim(txtRatePerHour.Text)) = 0 OrElse dblPayRate <> CDbl(txtRatePerHour.Text) Then
                 strMessage = "Do you wish to recalculate Pay rate?"
 
                 intAnswer = MsgBox(strMessage, MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.CurrentVariant.ApplicationTitle)
