@@ -250,7 +250,7 @@ Partial Friend Class frmEmployeeChanges
                     If gobjGlobalData.CurrentCompany.PRPalignedToTaxperiod Then
                         lngLeadDate = dtWkEnding
                     Else
-                        If CDate(lngLeadDate) < #1/1/1901# And
+                        If CDate(lngLeadDate) < #1/1/1901# AndAlso objCoWeek IsNot Nothing AndAlso
                             CDate2Julian(objCoWeek.PayDate) <= CDate2Julian(dtLeadDate) Then
                             lngLeadDate = objCoWeek.PayDate
                         End If
@@ -258,7 +258,7 @@ Partial Friend Class frmEmployeeChanges
                     ' An unset last date is still DateTime's default, which is before 1800, so the
                     ' first item is selected and no padding happens.
                     If Not IsDate(lngLeadDate) Or CDate(lngLeadDate) < #1/1/1800# Then
-                        rcboDate.SelectedIndex = 0
+                        If rcboDate.Items.Count > 0 Then rcboDate.SelectedIndex = 0
                     Else
 
                         ' Pads the list one period at a time past the last date until the cap is
@@ -392,7 +392,7 @@ Partial Friend Class frmEmployeeChanges
                         End If
 
                         If Not IsDate(lngLeadDate) Or CDate(lngLeadDate) < #1/1/1800# Then
-                            rcboDate.SelectedIndex = 0
+                            If rcboDate.Items.Count > 0 Then rcboDate.SelectedIndex = 0
                         Else
                             If intPayCount < lngPostponement And
                                 CDate2Julian(dtWkEnding) <= CDate2Julian(dtLeadDate) Then
@@ -469,10 +469,10 @@ Partial Friend Class frmEmployeeChanges
                                     And CDate2Julian(dtMthBefMthEnd) > CDate2Julian(dtWk1WkEnd) _
                                     And intPayCount < lngPostponement _
                                     And CDate2Julian(dtMthBefMthEnd) < CDate2Julian(CDate(conDateStart)) Then
-                                    ' The extra day stays in dtMthBefMthEnd, so every later 28-day
-                                    ' step starts from the shifted date.
-                                    dtMthBefMthEnd = DateAdd(DateInterval.Day, +1, dtMthBefMthEnd)
-                                    rcboDate.Items.Add(FormatString(dtMthBefMthEnd, DateFormat()))
+                                    ' The extra day applies to the listed date only, so every later
+                                    ' 28-day step keeps to the schedule.
+                                    dtPayDate = DateAdd(DateInterval.Day, +1, dtMthBefMthEnd)
+                                    rcboDate.Items.Add(FormatString(dtPayDate, DateFormat()))
                                     intPayCount = intPayCount + 1
                                 End If
                             Loop
@@ -521,12 +521,12 @@ Partial Friend Class frmEmployeeChanges
                             End If
                         End If
                         If Not IsDate(lngLeadDate) Or CDate(lngLeadDate) < #1/1/1800# Then
-                            ' An unset or earlier date is replaced by the marker. After this, the
-                            ' next test only catches a value IsDate rejects.
+                            ' An unset or earlier date is replaced by the marker, which the
+                            ' next test then treats as unset.
                             lngLeadDate = #1/1/1800#  'cater for all types of users in global tax scenario including those users with no employees
                         End If
-                        If Not IsDate(lngLeadDate) Or CDate(lngLeadDate) < #1/1/1800# Then
-                            rcboDate.SelectedIndex = 0
+                        If Not IsDate(lngLeadDate) Or CDate(lngLeadDate) <= #1/1/1800# Then
+                            If rcboDate.Items.Count > 0 Then rcboDate.SelectedIndex = 0
                         Else
                             If intPayCount < lngPostponement And
                                 CDate2Julian(dtWkEnding) <= CDate2Julian(dtLeadDate) Then
@@ -588,7 +588,7 @@ Partial Friend Class frmEmployeeChanges
                             If gobjGlobalData.CurrentCompany.PRPalignedToTaxperiod Then
                                 ' A first pay date on the last day of its month makes every
                                 ' earlier-year date below land on a month end as well.
-                                intLastDayOfMonth = LastDayOfMonth(Format(Month(objCoMonths(1).PayDate), "MMM"), IsLeapYear(Year(objCoMonths(1).PayDate)))
+                                intLastDayOfMonth = LastDayOfMonth(Month(objCoMonths(1).PayDate).ToString(), IsLeapYear(Year(objCoMonths(1).PayDate)))
                                 If intLastDayOfMonth = DateAndTime.Day(objCoMonths(1).PayDate) Then
                                     blnIsMonthEnd = True
                                 Else
