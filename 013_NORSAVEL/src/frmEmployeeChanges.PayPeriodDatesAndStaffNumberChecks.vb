@@ -612,6 +612,7 @@ ErrLabel:
                     Next counter
                     ' After Exit For, counter is the index of the match. Without a match, counter
                     ' ends one past the last item.
+                    If counter = cboEmployee.Items.Count Then counter = -1
                     cboEmployee.SelectedIndex = counter
 
                     ' set the staff number combo to highlight the staff number
@@ -625,6 +626,7 @@ ErrLabel:
                         End If
 
                     Next counter
+                    If counter = cboStaffNumber.Items.Count Then counter = -1
                     cboStaffNumber.SelectedIndex = counter
 
                 End If
