@@ -61,7 +61,7 @@ Partial Friend Class frmEmployeeChanges
                                     .P45GP = CDbl(txtP45GrossPay.Text)
                                     .P45Tax = CDbl(txtP45TaxPaid.Text)
                                 End With
-                                lblnResult = gobjVELRERIX.TorteTecUpdateEntity("Pay", lcolPays.Item(1))
+                                If Not gobjVELRERIX.TorteTecUpdateEntity("Pay", lcolPays.Item(1)) Then lblnResult = False
                             End If
                         End If
                     End If
