@@ -144,6 +144,7 @@ PROC_ERR:
 
         End If
 
+        mobjP46Selection.Dispose()
         mobjP46Selection = Nothing
 
         Exit Function
