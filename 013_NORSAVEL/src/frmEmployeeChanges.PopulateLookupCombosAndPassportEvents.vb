@@ -162,7 +162,7 @@ Partial Friend Class frmEmployeeChanges
                                 vstrNICode = LeftString(lobjNICode.NICode, 1)
                                 If Val(LeftString(frmMDI.cboTaxYear.Text, 4)) >= "2016" And InStr("A|B|C|H|J|M|X|Z", vstrNICode) > 0 Then
                                     lblnOK2 = True
-                                Else
+                                ElseIf Val(LeftString(frmMDI.cboTaxYear.Text, 4)) >= "2016" Then
                                     lblnOK2 = False
                                 End If
                             End If
