@@ -108,6 +108,7 @@ Partial Friend Class frmEmployeeChanges
 
             mfrmP46Form = New frmP46Selection
             mfrmP46Form.ShowDialog()
+            mfrmP46Form.Dispose()
             mfrmP46Form = Nothing
 
             If gobjGlobalData.CurrentCompany.RTIEnabled Then
