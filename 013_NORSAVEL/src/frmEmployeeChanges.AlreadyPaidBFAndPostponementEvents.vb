@@ -550,7 +550,7 @@ ErrLabel:
     Private Sub mecBFAlreadyPayingIntoQualifyingScheme_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mecBFAlreadyPayingIntoQualifyingScheme.Validating
         Dim blnCancel As Boolean = e.Cancel
 
-        If ValidateControl("mecBFAlreadyPayingIntoAEScheme") = False Then
+        If ValidateControl("mecBFAlreadyPayingIntoQualifyingScheme") = False Then
             blnCancel = True
         End If
         e.Cancel = blnCancel
@@ -740,7 +740,7 @@ ErrLabel:
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddBenefitInKind.Click
 
         Dim frmBenefitInKind As New frmBenefitInKindType
-        Dim blnSuppressEmployeeErrorMessages As Boolean
+        Dim blnSuppressEmployeeErrorMessages As Boolean = gobjGlobalData.SuppressEmployeeErrorMessages
 
         frmBenefitInKind.PKEmployee = gobjGlobalData.CurrentEmployee.PKEmployee
 
