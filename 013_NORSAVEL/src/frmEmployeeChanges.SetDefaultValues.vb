@@ -394,7 +394,8 @@ Partial Friend Class frmEmployeeChanges
         ' This repeats the salaried rule for the checkbox only, and it runs whether or not a
         ' company object is set.
         If gobjGlobalData.CurrentCompany.Salaried And _
-          gobjGlobalData.CurrentConfiguration.HourlyNetCalculations = False Then
+          gobjGlobalData.CurrentConfiguration.HourlyNetCalculations = False And _
+          cboCalculationType.Text <> "Umbrella" Then
             chkSalaried.CheckState = System.Windows.Forms.CheckState.Checked
         Else
             chkSalaried.CheckState = System.Windows.Forms.CheckState.Unchecked
