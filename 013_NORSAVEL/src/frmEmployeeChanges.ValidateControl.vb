@@ -228,7 +228,7 @@ Partial Friend Class frmEmployeeChanges
                 Case "mecTUPE"
                     If mecTUPE.Text <> DateEmpty() Then
                         If IsDate(mecTUPE.Text) Then
-                            gobjGlobalData.CurrentEmployee.JoinDate = CDate(mecTUPE.Text)
+                            gobjGlobalData.CurrentEmployee.TUPE = CDate(mecTUPE.Text)
                             strDateToWorkWith = mecTUPE.Text
                             strDateToWorkWith = RightString(strDateToWorkWith, 4) & gobjGlobalData.DateSeparator & Mid(strDateToWorkWith, 4, 2) & gobjGlobalData.DateSeparator & LeftString(strDateToWorkWith, 2)
                             If Not IsDate(strDateToWorkWith) Then
@@ -281,7 +281,7 @@ Partial Friend Class frmEmployeeChanges
                 Case "cboPostponementDate"
                     ' mstr_NO_POSTPONEMENT is a valid choice and is not parsed as a date.
                     If cboPostponementDate.Text <> mstr_NO_POSTPONEMENT Then
-                        If cboPostponementDate.Text <> DateEmpty() Or cboPostponementDate.Text <> "" Then
+                        If cboPostponementDate.Text <> DateEmpty() And cboPostponementDate.Text <> "" Then
                             strDateToWorkWith = cboPostponementDate.Text
                             strDateToWorkWith = RightString(strDateToWorkWith, 4) & DateSeparator() & Mid(strDateToWorkWith, 4, 2) & DateSeparator() & LeftString(strDateToWorkWith, 2)
                             If Not IsDate(strDateToWorkWith) Then
@@ -376,14 +376,15 @@ Partial Friend Class frmEmployeeChanges
                     'UTC-10181 - Do Full Gap Check
                     If mecPrevLeaveDate.Text <> DateEmpty() Then
 
-                        ' This evaluates to "06/04/2011". Previous leave dates before it are
+                        ' This is the start of the tax year six years before the current one, for
+                        ' 2017 "06/04/2011". Previous leave dates before it are
                         ' rejected below.
-                        Dim strSixYearsPrior As String = "06/04/" & CDbl("2016") - 5
+                        Dim strSixYearsPrior As String = "06/04/" & CDbl(mstrCurrentTaxYear) - 6
                         strDateToWorkWith = mecPrevLeaveDate.Text
                         strDateToWorkWith = RightString(strDateToWorkWith, 4) & gobjGlobalData.DateSeparator & Mid(strDateToWorkWith, 4, 2) & gobjGlobalData.DateSeparator & LeftString(strDateToWorkWith, 2)
                         If Not IsDate(strDateToWorkWith) Then
                             DisplayValidationMessage("Invalid Date")
-                            SelectMaskedEditText(mecDirectorStartDate, 0)
+                            SelectMaskedEditText(mecPrevLeaveDate, 0)
                             ValidateControl = False
                         Else
 
@@ -544,7 +545,7 @@ Partial Friend Class frmEmployeeChanges
                             If ValidateControl Then
                                 If DateAndTime.Year(CDate(strDateToWorkWith)) < 1900 Then
                                     DisplayValidationMessage("Join date is before 1900.")
-                                    SelectMaskedEditText(mecDOB, 0)
+                                    SelectMaskedEditText(mecDateJoined, 0)
                                     ValidateControl = False
                                 End If
 
@@ -602,9 +603,10 @@ Partial Friend Class frmEmployeeChanges
                                 SelectMaskedEditText(mecDateLeft, 0)
                                 ValidateControl = False
                             Else
-                                ' The cutoff is six years before 06/04/2017, i.e. 06/04/2011.
+                                ' The cutoff is six years before the current tax year starts, for
+                                ' 2017 06/04/2011.
                                 ' Earlier leave dates are rejected whatever the payroll status.
-                                If CDate(strDateToWorkWith) < DateAdd(Microsoft.VisualBasic.DateInterval.Year, -6, CDate("06/04/2017")) Then
+                                If CDate(strDateToWorkWith) < DateAdd(Microsoft.VisualBasic.DateInterval.Year, -6, CDate("06/04/" & gobjGlobalData.TaxYear.Substring(0, 4))) Then
                                     DisplayValidationMessage("Date Left is more than 6 years ago.")
                                     SelectMaskedEditText(mecDateLeft, 0)
                                     ValidateControl = False
@@ -819,7 +821,7 @@ Partial Friend Class frmEmployeeChanges
 
                                 If Not IsDate(strDateToWorkWith) Then
                                     DisplayValidationMessage("Invalid Date")
-                                    SelectMaskedEditText(mecStartDate, 0)
+                                    SelectAEODateText(strControlName)
                                     Return False
                                 End If
 
@@ -828,7 +830,7 @@ Partial Friend Class frmEmployeeChanges
                                 (DateAndTime.Year(CDate(strDateToWorkWith)) > DateAndTime.Year(Now) + 5) Then
 
                                     DisplayValidationMessage("Invalid Date")
-                                    SelectMaskedEditText(mecStartDate, 0)
+                                    SelectAEODateText(strControlName)
                                     ValidateControl = False
 
                                 End If
@@ -894,14 +896,14 @@ Partial Friend Class frmEmployeeChanges
                                         strDateToWorkWith = RightString(strDateToWorkWith, 4) & gobjGlobalData.DateSeparator & Mid(strDateToWorkWith, 4, 2) & gobjGlobalData.DateSeparator & LeftString(strDateToWorkWith, 2)
                                         If Not IsDate(strDateToWorkWith) Then
                                             DisplayValidationMessage("Invalid Date")
-                                            SelectMaskedEditText(mecStartDate, 0)
+                                            SelectMaskedEditText(mecFinishDate, 0)
                                             Return False
                                         Else
                                             ' Finish years may be up to 20 either side of the
                                             ' current year, e.g. 2004 to 2044 in 2024.
                                             If (DateAndTime.Year(CDate(strDateToWorkWith)) < DateAndTime.Year(Now) - 20) Or (DateAndTime.Year(CDate(strDateToWorkWith)) > DateAndTime.Year(Now) + 20) Then
                                                 DisplayValidationMessage("Invalid Date")
-                                                SelectMaskedEditText(mecStartDate, 0)
+                                                SelectMaskedEditText(mecFinishDate, 0)
                                                 ValidateControl = False
                                             End If
                                         End If
@@ -996,7 +998,7 @@ Partial Friend Class frmEmployeeChanges
                                         End If
 
                                     End If
-                                    If strTaxCode = "0T" Then Exit While
+                                    If LeftString(strTaxCode, 2) = "0T" Then Exit While
 
                                 End While
 
@@ -1563,5 +1565,18 @@ ErrorHandler:
             Err.Raise(Err.Number, Err.Source, Err.Description)
 
     End Function
+
+    Private Sub SelectAEODateText(ByVal vstrControlName As String)
+        Select Case vstrControlName
+            Case "mecDateofIssue"
+                SelectMaskedEditText(mecDateofIssue, 0)
+            Case "mecAEOStartDate"
+                SelectMaskedEditText(mecAEOStartDate, 0)
+            Case "mecAEODateReceived"
+                SelectMaskedEditText(mecAEODateReceived, 0)
+            Case Else
+                SelectMaskedEditText(mecStartDate, 0)
+        End Select
+    End Sub
 
 End Class
