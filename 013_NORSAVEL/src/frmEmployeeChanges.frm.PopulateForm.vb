@@ -433,7 +433,7 @@ Partial Friend Class frmEmployeeChanges
                     lngPK = xDataItem.ID
                     If lngPK = StartPKEmployee Then Exit For
                 Next fNo
-                Me.cboEmployee.SelectedIndex = fNo
+                If fNo < cboEmployee.Items.Count Then Me.cboEmployee.SelectedIndex = fNo Else Me.cboEmployee.SelectedIndex = -1
 
 
                 For fNo = 0 To cboStaffNumber.Items.Count - 1
@@ -444,7 +444,7 @@ Partial Friend Class frmEmployeeChanges
 
                 ' On an empty list the loop never runs and fNo stays 0. Setting SelectedIndex to 0
                 ' on an empty combo would raise, so -1 is used instead.
-                If cboStaffNumber.Items.Count = 0 Then
+                If fNo >= cboStaffNumber.Items.Count Then
                     cboStaffNumber.SelectedIndex = -1
                 Else
                     cboStaffNumber.SelectedIndex = fNo
