@@ -5,7 +5,7 @@ Partial Friend Class frmEmployeeChanges
 		
 		On Error GoTo ErrLabel
 		
-		Call InsertAEHistoryfromBF(vlngFKEmployee)
+		UpdateAEHistoryfromBF = InsertAEHistoryfromBF(vlngFKEmployee)
 		Exit Function
 		
 ErrLabel: 
@@ -411,6 +411,8 @@ ErrLabel:
 						' A join date before 1901 is treated as no join date. The fallback is 31
 						' days before 06/04/2017, which in a UK date culture gives 6 March 2017.
 						datStartPayMonth = FormatString(CStr(DateAdd(Microsoft.VisualBasic.DateInterval.Day, -31, CDate("06/04/2017"))), DateFormat())
+					Else
+						blnSuccess = ReturnPayPeriodStartAndEnd(lngTaxMonth, gobjGlobalData.CurrentEmployee.PKEmployee, datStartPayMonth, objPayMonth, gobjGlobalData.CurrentCompany.FKLUPayFrequency)
 					End If
 				Else
 					datStartPayMonth = FormatString(mecDateJoined.Text, DateFormat())
@@ -471,7 +473,9 @@ ErrLabel:
 			With objPayHistory
 				.FKEmployee = vlngFKEmployee
 				blnSuccess = gobjVELRERIX.TorteTecInsertEntity("PayHistory", objPayHistory, -1)
-				Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, objPayHistory, "INSERT")
+				If blnSuccess Then
+					Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, objPayHistory, "INSERT")
+				End If
 			End With
 		End While
 		
@@ -503,7 +507,7 @@ ErrLabel:
 				End Select
 			End With
 			blnSuccess = gobjVELRERIX.TorteTecInsertEntity("PayHistory", objPayHistory, -1)
-			Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, objPayHistory, "INSERT")
+			If blnSuccess Then Call WriteAuditPayHistory(gobjGlobalData.CurrentCompany, mobjEmployee, objPayHistory, "INSERT")
 		End If
 		
 ExitProc: 
@@ -533,8 +537,8 @@ ErrLabel:
 		Dim objEmployeeAddition As VELRERIX.clsEmployeeAdditionDeduction
 		Dim enumAdditions As IEnumerator
 		
-		' An empty collection leaves blnSuccess False, so the function returns False even though
-		' nothing failed.
+		' An empty collection leaves blnSuccess True, since nothing failed.
+		blnSuccess = True
 		enumAdditions = mcolEmployeeAdditions.CollectionObj.GetEnumerator()
 		
 		While enumAdditions.MoveNext
