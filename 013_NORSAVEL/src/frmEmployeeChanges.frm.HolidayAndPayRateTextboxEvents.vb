@@ -168,9 +168,9 @@ Err_Renamed:
             DirtyPayParam = True
 
             ' The length test keeps CDbl away from an empty box, which would raise. Text that is
-            ' not a number still raises and goes to the handler below. Only a value above zero
+            ' not a number, such as a lone decimal point, is skipped as well. Only a value above zero
             ' inserts entries, so clearing the box or entering 0 leaves existing entries alone.
-            If Len(txtHolidayGPPer.Text) > 0 Then
+            If Len(txtHolidayGPPer.Text) > 0 AndAlso IsNumeric(txtHolidayGPPer.Text) Then
                 If CDbl(txtHolidayGPPer.Text) > 0 Then
                     If chkSubcontractor.CheckState = CheckState.Checked Then 'This is an issue as the cal routine adjusts holiday pay erroneously
                         ' For subcontractors the holiday addition, flagged True, is inserted only
@@ -519,7 +519,7 @@ Exit_Renamed:
 
         ' SetRatePerHour only runs when this limit test passes. A value above the limit cancels
         ' and keeps focus in the box.
-        If CDbl(txtRatePerHour.Text) > 999999999999.0# Then
+        If CDbl(txtPayRate.Text) > 999999999999.0# Then
             strMessage = "999999999999 is the maximum pay rate."
             DisplayValidationMessage(strMessage)
             Cancel = True
