@@ -249,6 +249,8 @@ Partial Friend Class frmEmployeeChanges
         ' Handle errors
 cboAEFundName_Click_Error:
 
+        If Not Populated Then Populated = blnCurrentState
+
         ' Source is only rewritten while it still holds the project name, so an error already
         ' tagged by a deeper routine keeps its origin when raised again.
         With Err()
