@@ -206,7 +206,7 @@ Partial Friend Class frmEmployeeChanges
 			
 			If lvwBenefitInKind.SelectedItems.Count > 0 Then
 				intEmployeeBenefitInKind = CInt(lvwBenefitInKind.SelectedItems(0).Tag)
-			Else
+			ElseIf lvwBenefitInKind.Items.Count > 0 Then
 				intEmployeeBenefitInKind = CInt(lvwBenefitInKind.Items(0).Tag)
 			End If
 			
