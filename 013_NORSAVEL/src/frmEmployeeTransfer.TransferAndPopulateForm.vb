@@ -190,6 +190,7 @@ PROC_ERR:
 						' blnTransferFlag as they stand after this call, so this call must stay
 						' first in the loop.
 						blnOK = TransferEmployee(lngEmployeeID, lngNewEmployeeID, lngCopiedCompanyID, dtmWEF, blnTransferFlag)
+						If Not blnOK Then Exit For
 						objItem = lstEmployees.Items(lngCount)
 
 						blnOK = TransferEmployeeAdditionsDeductions(objItem.ID, lngNewEmployeeID)
@@ -224,11 +225,11 @@ PROC_ERR:
 
 						End If
 
-						ProgressBar1.Value = lngEmployeeCount
+						ProgressBar1.Value = ProgressBar1.Maximum / 2 + lngEmployeeCount * 2
 					End If
 				Next lngCount
 
-				blnOK = True
+				blnOK = (lngCount = lstEmployees.Items.Count)
 
 				ProgressBar1.Value = ProgressBar1.Maximum
 			Else
