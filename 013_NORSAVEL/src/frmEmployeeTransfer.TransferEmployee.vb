@@ -162,6 +162,7 @@ ErrLabel:
                         ' same object is then reused as the template for the new employee, so the
                         ' order of these steps matters.
                         TransferEmployee = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
+                        If Not TransferEmployee Then Exit Function
 
                         'Now get the Active Payroll Status.
                         If SelectLUPayrollStatusRecords(lobjLUPayrollStatuss) Then
@@ -194,7 +195,7 @@ ErrLabel:
                             .TUPE = dtmOriginalJoinDate
                         End If
 
-                        .JoinDate = DateNotDefined()
+                        If .JoinDate = Nothing Then .JoinDate = DateNotDefined()
                         .DirectorDate = DateNotDefined()
                         ' The company is only switched after the old record has been saved, so the
                         ' leaver row keeps its original company.
@@ -205,12 +206,13 @@ ErrLabel:
                             For lintCount = 1 To mcolDepartments.Count
                                 ' Each entry is "oldKey:newKey". For "12:47", InStr gives 3, the
                                 ' left 2 characters give 12 and the right 5 - 3 = 2 characters
-                                ' give 47. The loop does not stop at a match, so a later entry
-                                ' keyed on the new value remaps it again.
+                                ' give 47. The loop stops at the first match, so a later entry
+                                ' keyed on the new value does not remap it again.
                                 sValue = mcolDepartments(lintCount)
                                 lintPos = InStr(1, sValue, ":")
                                 If CInt(LeftString(sValue, lintPos - 1)) = .FKDepartment Then
                                     .FKDepartment = CInt(RightString(sValue, Len(sValue) - lintPos))
+                                    Exit For
                                 End If
                             Next lintCount
                         End If
@@ -220,6 +222,7 @@ ErrLabel:
                                 lintPos = InStr(1, sValue, ":")
                                 If CInt(LeftString(sValue, lintPos - 1)) = .FKDivision Then
                                     .FKDivision = CInt(RightString(sValue, Len(sValue) - lintPos))
+                                    Exit For
                                 End If
                             Next lintCount
                         End If
@@ -229,6 +232,7 @@ ErrLabel:
                                 lintPos = InStr(1, sValue, ":")
                                 If CInt(LeftString(sValue, lintPos - 1)) = .FKLocation Then
                                     .FKLocation = CInt(RightString(sValue, Len(sValue) - lintPos))
+                                    Exit For
                                 End If
                             Next lintCount
                         End If
