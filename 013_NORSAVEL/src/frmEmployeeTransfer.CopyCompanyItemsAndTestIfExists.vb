@@ -135,12 +135,14 @@ Err_Handler:
 
                     mcolDepartments.Add(objDeptFrom.PKDepartment & ":" _
                             & objDeptsTo(1).PKDepartment)
+                    objDeptsTo = New clsDepartments
+                    blnOK = gobjVELRERIX.TorteTecSelectDepartmentsForCompany(vlngFKCompanyTo, _
+                                    objDeptsTo)
                 Else
-                    ' A mapping is added for every target department with exactly the same name.
-                    ' The existence test ignores case, so a name that differs only in case adds no
-                    ' entry, and a repeated target name adds more than one.
+                    ' A mapping is added for every target department with the same name, ignoring
+                    ' case as the existence test does, so a repeated target name adds more than one.
                     For Each objDeptTo In objDeptsTo.CollectionObj
-                        If objDeptTo.DepartmentName = objDeptFrom.DepartmentName Then
+                        If UCase(objDeptTo.DepartmentName) = UCase(objDeptFrom.DepartmentName) Then
                             mcolDepartments.Add(objDeptFrom.PKDepartment & ":" _
                                     & objDeptTo.PKDepartment)
                         End If
@@ -206,10 +208,13 @@ Err_Handler:
 
                     mcolDivisions.Add(objDivFrom.PKDivision & ":" _
                             & objDivsTo(1).PKDivision)
+                    objDivsTo = New clsDivisions
+                    blnOK = gobjVELRERIX.TorteTecSelectDivisionsForCompany(vlngFKCompanyTo, _
+                                    objDivsTo)
 
                 Else
                     For Each objDivTo In objDivsTo.CollectionObj
-                        If objDivTo.DivisionName = objDivFrom.DivisionName Then
+                        If UCase(objDivTo.DivisionName) = UCase(objDivFrom.DivisionName) Then
                             mcolDivisions.Add(objDivFrom.PKDivision & ":" _
                                     & objDivTo.PKDivision)
                         End If
@@ -274,10 +279,13 @@ Err_Handler:
 
                     mcolLocations.Add(objLocFrom.PKLocation & ":" _
                             & objLocsTo(1).PKLocation)
+                    objLocsTo = New clsLocations
+                    blnOK = gobjVELRERIX.TorteTecSelectLocationsForCompany(vlngFKCompanyTo, _
+                                    objLocsTo)
 
                 Else
                     For Each objLocTo In objLocsTo.CollectionObj
-                        If objLocTo.LocationName = objLocFrom.LocationName Then
+                        If UCase(objLocTo.LocationName) = UCase(objLocFrom.LocationName) Then
                             mcolLocations.Add(objLocFrom.PKLocation & ":" _
                                     & objLocTo.PKLocation)
                         End If
