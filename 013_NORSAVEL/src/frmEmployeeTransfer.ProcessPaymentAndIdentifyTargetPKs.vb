@@ -27,16 +27,16 @@ Partial Friend Class frmEmployeeTransfer
         Select Case strControlName
             Case txtWeeklyStart.Name
                 With txtWeeklyStart
-                    ' CInt on empty or non-numeric text raises an error, which goes to ErrLabel
-                    ' and is raised to the caller rather than shown as a validation message.
-                    If CInt(.Text) < 1 Or CInt(.Text) > 53 Then
+                    ' Empty or non-numeric text is shown as a validation message rather than
+                    ' converted.
+                    If Not IsNumeric(.Text) OrElse (CDbl(.Text) < 1 Or CDbl(.Text) > 53) Then
                         DisplayValidationMessage("The start week must be between 1 and 53")
                         blnValid = False
                     End If
                 End With
             Case txt2WeeklyStart.Name
                 With txt2WeeklyStart
-                    If CInt(.Text) < 1 Or CInt(.Text) > 54 Then
+                    If Not IsNumeric(.Text) OrElse (CDbl(.Text) < 1 Or CDbl(.Text) > 54) Then
                         DisplayValidationMessage("The start week must be between 2 and 54")
                         blnValid = False
                     ElseIf CInt(.Text) / 2 <> Int(CInt(.Text) / 2) Then
@@ -46,7 +46,7 @@ Partial Friend Class frmEmployeeTransfer
                 End With
             Case txt4WeeklyStart.Name
                 With txt4WeeklyStart
-                    If CInt(.Text) < 1 Or CInt(.Text) > 54 Then
+                    If Not IsNumeric(.Text) OrElse (CDbl(.Text) < 1 Or CDbl(.Text) > 54) Then
                         DisplayValidationMessage("The start week must be between 4 and 54")
                         blnValid = False
                     ElseIf CInt(.Text) / 4 <> Int(CInt(.Text) / 4) Then
@@ -54,9 +54,9 @@ Partial Friend Class frmEmployeeTransfer
                         blnValid = False
                     End If
                 End With
-            Case ""
+            Case txtMonthlyStart.Name
                 With txtMonthlyStart
-                    If CInt(.Text) < 1 Or CInt(.Text) > 12 Then
+                    If Not IsNumeric(.Text) OrElse (CDbl(.Text) < 1 Or CDbl(.Text) > 12) Then
                         DisplayValidationMessage("The start month must be between 1 and 12")
                         blnValid = False
                     End If
@@ -171,6 +171,7 @@ ErrLabel:
         Dim lintTargetLocationSCC As Integer
         Dim lobjTargetDepartmentSCC As clsDepartment
         Dim lintOldPayID As Integer
+        Dim lblnMapped As Boolean
 
         On Error GoTo ErrLabel
 
@@ -191,14 +192,19 @@ ErrLabel:
             SelectTargetCompanyDepartments(lngTargetPKCompany)
             ' These lookups read the source FK values, so they must run before the second With
             ' block overwrites them.
-            IdentifyTargetDepartmentPK(.FKDepartment, gobjGlobalData.SourceDepartments, gobjGlobalData.TargetDepartments, lintTargetEmployeeSCC)
+            lblnMapped = IdentifyTargetDepartmentPK(.FKDepartment, gobjGlobalData.SourceDepartments, gobjGlobalData.TargetDepartments, lintTargetEmployeeSCC)
             SelectSourceCompanyDivisions(gobjGlobalData.CurrentCompany.PKCompany)
             SelectTargetCompanyDivisions(lngTargetPKCompany)
-            IdentifyTargetDivisionPK(.FKDivision, gobjGlobalData.SourceDivisions, gobjGlobalData.TargetDivisions, lintTargetDivisionSCC)
+            lblnMapped = IdentifyTargetDivisionPK(.FKDivision, gobjGlobalData.SourceDivisions, gobjGlobalData.TargetDivisions, lintTargetDivisionSCC) And lblnMapped
             SelectSourceCompanyLocations(gobjGlobalData.CurrentCompany.PKCompany)
             SelectTargetCompanyLocations(lngTargetPKCompany)
-            IdentifyTargetLocationPK(.FKLocation, gobjGlobalData.SourceLocations, gobjGlobalData.TargetLocations, lintTargetLocationSCC)
+            lblnMapped = IdentifyTargetLocationPK(.FKLocation, gobjGlobalData.SourceLocations, gobjGlobalData.TargetLocations, lintTargetLocationSCC) And lblnMapped
         End With
+
+        If Not lblnMapped OrElse lintTargetEmployeeSCC = -1 OrElse lintTargetDivisionSCC = -1 OrElse lintTargetLocationSCC = -1 Then
+            ProcessPayment = False
+            Exit Function
+        End If
 
         With vobjPay
             .FKEmployee = vlngTargetPKEmployee
@@ -208,27 +214,27 @@ ErrLabel:
         End With
 
         Dim llngTargetInsertedPKPay As Long
-        ' The child records are copied only when the pay insert returns True. Their own results
-        ' are not checked.
+        Dim lblnOK As Boolean
+        ' The child records are copied only when the pay insert returns True. Every child type is
+        ' copied, and any failure makes the result False.
         If gobjVELRERIX.TorteTecInsertEntity("Pay", vobjPay, llngTargetInsertedPKPay) = True Then
-            Dim lblnOK As Boolean
             lobjTargetDepartmentSCC = Nothing
             lblnOK = ProcessPayNIs(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayAddDed(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayPension(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayAEO(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayTaxCredit(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayHoliday(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPayAbsence(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPaySAP(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPaySick(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPaySMP(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPaySPP(lintOldPayID, llngTargetInsertedPKPay)
-            lblnOK = ProcessPaySharedPL(lintOldPayID, llngTargetInsertedPKPay)
+            lblnOK = ProcessPayAddDed(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPayPension(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPayAEO(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPayTaxCredit(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPayHoliday(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPayAbsence(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPaySAP(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPaySick(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPaySMP(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPaySPP(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
+            lblnOK = ProcessPaySharedPL(lintOldPayID, llngTargetInsertedPKPay) And lblnOK
         End If
 
-        ' Returns True whenever no error is raised, whatever the insert returned.
-        ProcessPayment = True
+        ' Returns False when the insert or any child copy returned False.
+        ProcessPayment = lblnOK
 
         Exit Function
 ErrLabel:
@@ -657,8 +663,10 @@ ErrLabel:
             blnOK = True
         Else
 
+            Dim lobjTargetItem As DataItem = cboCompanys.Items(cboCompanys.SelectedIndex)
             lobjDivision = New clsDivision
             With lobjDivision
+                .FKCompany = lobjTargetItem.ID
                 .DivisionName = strDivisionName
                 .ShortCode = strShortCode
                 .DivisionGLCode = strDivisionGLCode
@@ -666,8 +674,18 @@ ErrLabel:
 
             End With
 
-            ' On this path the ByRef result stays -1; only the insert result is returned.
+            ' The target list is reloaded after the insert so the new division's key is found by name.
             blnOK = InsertDivisionRecord(lobjDivision)
+            If blnOK Then
+                SelectTargetCompanyDivisions(lobjTargetItem.ID)
+                For Each lobjDivision In gobjGlobalData.TargetDivisions
+                    If UCase$(lobjDivision.DivisionName) = UCase$(strDivisionName) Then
+                        lintTargetPKDivision = CInt(lobjDivision.PKDivision)
+                        Exit For
+                    End If
+                Next
+                blnOK = (lintTargetPKDivision <> -1)
+            End If
 
         End If
         lobjDivision = Nothing
