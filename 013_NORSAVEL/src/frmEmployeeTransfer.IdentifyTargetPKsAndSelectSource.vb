@@ -130,18 +130,30 @@ The_Error:
 
             ' The new location copies name, short code, GL code and Modifiable from the source, so
             ' the target ends up with an equivalent record.
+            Dim lobjTargetItem As DataItem = cboCompanys.Items(cboCompanys.SelectedIndex)
             objLocation = New VELRERIX.clsLocation
 
             With objLocation
+                .FKCompany = lobjTargetItem.ID
                 .LocationName = strSourceLocationName
                 .ShortCode = strSourceShortcode
                 .LocationGLCode = strSourceLocationGLCode
                 .Modifiable = blnSourceModifiable
             End With
 
-            ' When a location has to be created, the function's result comes from the insert
-            ' rather than from the match.
+            ' When a location has to be created, the target list is reloaded after the insert so
+            ' the new location's key is found by name.
             blnOK = InsertLocationRecord(objLocation)
+            If blnOK Then
+                SelectTargetCompanyLocations(lobjTargetItem.ID)
+                For Each objLocation In gobjGlobalData.TargetLocations.CollectionObj
+                    If UCase(objLocation.LocationName) = UCase(strSourceLocationName) Then
+                        lngTargetPKLocation = objLocation.PKLocation
+                        Exit For
+                    End If
+                Next
+                blnOK = (lngTargetPKLocation <> -1)
+            End If
         End If
 
         objLocation = Nothing
@@ -402,9 +414,9 @@ The_Error:
                         ' Only rows with a positive carried-forward deficit or PER amount are
                         ' carried. Rows where both are zero or negative are skipped.
                         If .CFDeficitAmount > 0 Or .CFPERAmount > 0 Then
-                            ' The arguments are the same on every pass, so every row written in
-                            ' one call gets the same target AEO key.
-                            IdentifyTargetEmployeeAEOPK(vlngSourcePKEmployee, mcolEmployeeAEOs, mintTargetPKEmployeeAEO, gobjGlobalData.SourceEmployeeAEOs)
+                            ' Each row is matched through its own source AEO key, so every row
+                            ' gets the target key of its own AEO.
+                            If IdentifyTargetEmployeeAEOPK(.FKEmployeeAEO, mcolEmployeeAEOs, mintTargetPKEmployeeAEO, gobjGlobalData.SourceEmployeeAEOs) Then
                             objEndOfYearPayAEO = New VELRERIX.clsEndOfYearPayAEO
                             With objEndOfYearPayAEO
                                 ' The brought-forward loan fields and carried-forward amounts are
@@ -416,6 +428,7 @@ The_Error:
                                 .CFPERAmount = objPayAEO.CFPERAmount
                             End With
                             InsertEndOfYearPayAEORecord(objEndOfYearPayAEO)
+                            End If
                         End If
                     End With
                 Next objPayAEO
@@ -461,10 +474,9 @@ The_Error:
 
         For Each objEmployeeAEO In vcolSourceEmployeeAEOs.CollectionObj
             With objEmployeeAEO
-                ' The parameter is compared with FKEmployee, so the first AEO belonging to that
-                ' employee is used. If there is none, the match below runs against the default
-                ' date and zero amounts.
-                If .FKEmployee = vlngSourcePKEmployeeAEO Then
+                ' The parameter is compared with the AEO key. If there is none, the match below
+                ' runs against the default date and zero amounts.
+                If .PKEmployeeAEO = vlngSourcePKEmployeeAEO Then
                     mdtmSource = .RBStartDate
                     mdblSourceLoanDeduction = .LoanDeduction
                     mdblSourceLoanAmount = .LoanAmount
@@ -525,7 +537,9 @@ The_Error:
 
         blnOK = gobjVELRERIX.TorteTecInsertEntity("EndOfYearPayAEO", robjEndOfYearPayAEO, lngPKEndOfYearPayAEO)
 
-        If blnOK Then
+        If blnOK AndAlso lngPKEndOfYearPayAEO <> -1 Then
+            robjEndOfYearPayAEO.PKEndOfYearPayAEO = lngPKEndOfYearPayAEO
+        ElseIf blnOK Then
             objEndOfYearPayAEOs = New VELRERIX.clsEndOfYearPayAEOs
             ' The new key is read back as the latest EndOfYearPayAEO row. This relies on no other
             ' row being inserted between the insert and this select.
