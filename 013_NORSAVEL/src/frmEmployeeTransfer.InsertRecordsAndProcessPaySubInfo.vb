@@ -452,10 +452,9 @@ ErrLabel:
                 ' CInt, or the error is raised to the caller.
                 pintIndex = InStr(1, strPayAddDed, ":")
                 intPayAddDed = CInt(LeftString(strPayAddDed, pintIndex - 1))
-                ' The inner loop does not stop after a match, and the key has already been
-                ' replaced. A later entry whose source equals the new target id (for example
-                ' "12:45" followed by "45:60") matches again and inserts a second row. A repeated
-                ' "12:..." entry no longer matches.
+                ' The inner loop stops after the first match, so a later entry whose source equals
+                ' the new target id (for example "12:45" followed by "45:60") is not applied and no
+                ' second row is inserted.
                 If intPayAddDed = objTargetPayAddDed.FKAdditionDeduction Then
                     objTargetPayAddDed.FKAdditionDeduction = CInt(RightString(strPayAddDed, Len(strPayAddDed) - pintIndex))
                     objTargetPayAddDed.FKPay = CInt(vlngPKPayTarget)
@@ -471,6 +470,7 @@ ErrLabel:
                         ' the last insert. When no row matches, it keeps the result of the select.
                         ProcessPayAddDed = .TorteTecInsertEntity("PayAdditionDeduction", objPayAddDed, plngPK)
                     End With
+                    Exit For
                 End If
             Next lngLoop
             objTargetPayAddDed = Nothing
