@@ -163,6 +163,7 @@ ErrorHandler:
 						.FKAdditionDeduction = CInt(RightString(strAdditionDeduction, Len(strAdditionDeduction) - intPosition))
 						lngPKEmployeeAdditionDeduction = -1
 						TransferEmployeeAdditionsDeductions = gobjVELRERIX.TorteTecInsertEntity("EmployeeAdditionDeduction", objEmployeeAdditionDeduction, lngPKEmployeeAdditionDeduction)
+						Exit For
 					End If
 				Next
 			End With
@@ -186,6 +187,7 @@ ErrorHandler:
 						.FKAdditionDeduction = CInt(RightString(strAdditionDeduction, Len(strAdditionDeduction) - intPosition))
 						lngPKEmployeeAdditionDeduction = -1
 						TransferEmployeeAdditionsDeductions = gobjVELRERIX.TorteTecInsertEntity("EmployeeAdditionDeduction", objEmployeeDeduction, lngPKEmployeeAdditionDeduction)
+						Exit For
 					End If
 				Next
 			End With
@@ -361,7 +363,7 @@ ErrorHandler:
 						If gobjVELRERIX.TorteTecSelectEntity("PensionFund", .FKPensionFund, objPensionFund) Then
 
 							'Transfer the Auto Enrolment Pension Fund
-							If vblnTransferAEPension = True And .AEPension = True Then
+							If .AEPension = False Or vblnTransferAEPension = True Then
 
 								lngPKEmployeePensionFund = -1
 								TransferEmployeePensionFunds = gobjVELRERIX.TorteTecInsertEntity("EmployeePensionFund", objEmployeePensionFund, lngPKEmployeePensionFund)
@@ -369,6 +371,7 @@ ErrorHandler:
 							End If
 
 						End If
+						Exit For
 
 					End If
 				Next
@@ -429,7 +432,6 @@ ErrorHandler:
 				CopyCompany = gobjVELRERIX.TorteTecInsertEntity("Company", objCompany, rlngPKCompany)
 				If CopyCompany = True Then
 					If CopyCompany = True Then
-						rlngPKCompany = colCompanys.Item(1).PKCompany
 						objCompany.PKCompany = rlngPKCompany
 						'AuditLog
 						WriteAuditCompany(objCompany, "INSERT")
