@@ -86,7 +86,7 @@ Imports TelreNia1718
 	' Name		: frmEmployeeTransfer
 	' Created	: 26/04/06.1718
 	'**************** Declarations *********************************************
-	Private Const mstr_MODULE_NAME As String = "frmCompany"
+	Private Const mstr_MODULE_NAME As String = "frmEmployeeTransfer"
 	'Constants used with lstEmployees listbox
 
 	Private Const mlng_TRANSFER_ALL As Integer = 0 'Transfer All Employees
