@@ -95,8 +95,8 @@ Public Class frmExportInvoices
             ' plsMessages are shown as the errors.
             If GalneRen.Generic.clsIO.CheckAndCreateDirectory(lblExportPath.Text, plsMessages) Then
                 ' Only these two exact display texts run an export. Any other text, including an
-                ' empty or typed value, matches no case, so lblnValid stays True and the success
-                ' notice shows although nothing was exported.
+                ' empty or typed value, falls to Case Else, so lblnValid becomes False and the error
+                ' notice shows.
                 Select Case cboSelectExport.Text
                     Case "Microsoft Dynamics CRM (CSV)"
                         If Not pobjInvoices.ExportToMSCRMUsingDGV(mlsInvoicePKs, lblExportPath.Text, chkMarkAsTransferred.Checked, gobjGlobalData.CurrentUser.PKUser, plsMessages) Then
@@ -108,6 +108,8 @@ Public Class frmExportInvoices
                             lobjBLMan.ConvertSharedMessageToBLLMessage(plsMessages, lobjBLMansg)
                             lblnValid = False
                         End If
+                    Case Else
+                        lblnValid = False
                 End Select
             Else
                 lobjBLMan.ConvertSharedMessageToBLLMessage(plsMessages, lobjBLMansg)
