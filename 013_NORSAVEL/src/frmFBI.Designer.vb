@@ -457,6 +457,7 @@ Partial Class frmFBI
         Me.txtPassword.Location = New System.Drawing.Point(88, 40)
         Me.txtPassword.MaxLength = 12
         Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtPassword.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtPassword.Size = New System.Drawing.Size(129, 20)
         Me.txtPassword.TabIndex = 28
