@@ -1238,7 +1238,7 @@ ErrorHandler:
                     End If
                 End If
 
-            Case "txtAgentId"
+            Case "txtAgentID"
                 If Len(txtAgentID.Text) = 0 Then
                     DisplayWarningMessage("You must enter an Agent ID")
                     ValidateControl = False
@@ -1504,10 +1504,11 @@ ErrorHandler:
 
         End Select
 
-        ' These two lines run whether or not the save succeeded, so the global flag is True and
-        ' the menu is refreshed even after a failed insert or update.
-        gobjGlobalData.FBIRegistered = True
-        My.Forms.frmMDI.EnableMenu()
+        ' The global flag is set and the menu refreshed only after a successful insert or update.
+        If lblnError = True Then
+            gobjGlobalData.FBIRegistered = True
+            My.Forms.frmMDI.EnableMenu()
+        End If
         ModificationSave = lblnError
 	End Function
 	
@@ -1528,6 +1529,11 @@ ErrorHandler:
         Dim objCompanys As clsCompanys
         Dim objCompany As clsCompany
         Dim lstrmsg As String
+        Dim lblnInTransaction As Boolean
+        Dim lblnCompanyCopied As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
 
         lblnError = False
 
@@ -1537,6 +1543,7 @@ ErrorHandler:
         lblnError = gobjVELRERIX.TorteTecBeginTransaction()
 
         If lblnError = True Then
+            lblnInTransaction = True
 
             objFBIRegistration = New clsFBIRegistration
 
@@ -1580,20 +1587,14 @@ ErrorHandler:
                             objCompany.SenderId = objFBIRegistration.SenderId
                             objCompany.AuthenicationValue = objFBIRegistration.AuthenicationValue
 
-                            ' The in-memory current company is kept in step with the new
-                            ' credentials. Only that object's status is changed here, and only
-                            ' when it is 1.
-                            gobjGlobalData.CurrentCompany.SenderId = objCompany.SenderId
-                            gobjGlobalData.CurrentCompany.AuthenicationValue = objCompany.AuthenicationValue
-                            If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
-                                gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
-                            End If
+                            lblnCompanyCopied = True
 
                             If gobjVELRERIX.TorteTecUpdateEntity("Company", objCompany) = True Then
                                 lblnError = True
                             Else
                                 lblnError = False
                                 lstrmsg = "Company FBI UserName and Password could not be updated for company " & objCompany.CompanyName
+                                Exit For
                             End If
                         Next
                     End If
@@ -1602,11 +1603,21 @@ ErrorHandler:
             End If
 
             'Check for errors and whether committing to the database is required
+            lblnInTransaction = False
             If lblnError = True Then
                 ' A failed commit turns the result into a failure, with its own message.
                 If gobjVELRERIX.TorteTecCommitTransaction() = False Then
                     lstrmsg = "Failed to commit transaction"
                     lblnError = False
+                ElseIf lblnCompanyCopied = True Then
+                    ' The in-memory current company is kept in step with the committed
+                    ' credentials. Only that object's status is changed here, and only
+                    ' when it is 1.
+                    gobjGlobalData.CurrentCompany.SenderId = objFBIRegistration.SenderId
+                    gobjGlobalData.CurrentCompany.AuthenicationValue = objFBIRegistration.AuthenicationValue
+                    If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
+                        gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
+                    End If
                 End If
             Else
                 If gobjVELRERIX.TorteTecRollbackTransaction = False Then
@@ -1632,6 +1643,14 @@ ErrorHandler:
         With Err
             If UCase$(.Source) = "NORSAVEL" Then
                 .Source = "frmFBI.InsertData"
+            End If
+
+            If lblnInTransaction = True Then
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                gobjVELRERIX.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription)
             End If
 
             .Raise(Err.Number, .Source, Err.Description)
@@ -1773,6 +1792,10 @@ ErrorHandler:
         Dim lobjFBIRegistration As clsFBIRegistration
         Dim lobjFBIRegistration2 As clsFBIRegistration
         Dim lobjContact As clsContact
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
 
 
         lblnError = True
@@ -1781,6 +1804,7 @@ ErrorHandler:
         lblnError = gobjVELRERIX.TorteTecBeginTransaction()
 
         If lblnError = True Then
+            lblnInTransaction = True
 
             ' Copy form contents to existing FBIRegistration object
 
@@ -1829,6 +1853,7 @@ ErrorHandler:
 
             lobjFBIRegistration = Nothing
 
+            lblnInTransaction = False
             If lblnError = True Then
                 If gobjVELRERIX.TorteTecCommitTransaction = False Then
                     lstrmsg = "Failed to commit transaction"
@@ -1838,7 +1863,7 @@ ErrorHandler:
                 If gobjVELRERIX.TorteTecRollbackTransaction = False Then
                     lstrmsg = "Failed to rollback the transaction"
                     lblnError = False
-                Else
+                ElseIf lstrmsg = "" Then
                     lstrmsg = "Failed to commit transaction"
                 End If
             End If
@@ -1861,6 +1886,14 @@ ErrorHandler:
         With Err
             If UCase$(.Source) = "NORSAVEL" Then
                 .Source = "frmFBI.UpdateData"
+            End If
+
+            If lblnInTransaction = True Then
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                gobjVELRERIX.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription)
             End If
 
             .Raise(Err.Number, .Source, Err.Description)
@@ -1888,12 +1921,13 @@ ErrorHandler:
 		txtCompany.Text = ""
 		txtCurrency.Text = "GBP"
 		txtEmail.Text = ""
-		txtSenderID.Text = ""
-		txtEmail.Text = ""
+		txtPassword.Text = ""
+		txtSenderEmail.Text = ""
 		chkEmailPreferred.CheckState = System.Windows.Forms.CheckState.Unchecked
 		chkEmailWork.CheckState = System.Windows.Forms.CheckState.Unchecked
 		chkFaxMobile.CheckState = System.Windows.Forms.CheckState.Unchecked
 		txtFax.Text = ""
+		txtFaxExtension.Text = ""
 		chkFaxPreferred.CheckState = System.Windows.Forms.CheckState.Unchecked
 		chkFaxWork.CheckState = System.Windows.Forms.CheckState.Unchecked
 		' Index 0 is the first title loaded, which needs at least one title in the combo.
@@ -1980,7 +2014,7 @@ ErrorHandler:
     ''' Copies the form's sender ID and password to every company in the database. Returns False
     ''' with a message in rstrMsg if an update fails.
     ''' </summary>
-    Private Function UpdateFBIPassword(ByRef rstrMsg As String) As Boolean
+    Private Function UpdateFBIPassword(ByRef rstrMsg As String, ByRef rblnCopied As Boolean) As Boolean
         ' Updates all company records with FBI passwords
         ' Returns False if a db error occurred/form control can be enabled
 
@@ -2011,17 +2045,14 @@ ErrorHandler:
                     If objCompany.SenderId <> txtSenderID.Text Or objCompany.AuthenicationValue <> txtPassword.Text Then
 						objCompany.SenderId = Trim(txtSenderID.Text)
 						objCompany.AuthenicationValue = Trim(txtPassword.Text)
-						gobjGlobalData.CurrentCompany.SenderId = objCompany.SenderId
-						gobjGlobalData.CurrentCompany.AuthenicationValue = objCompany.AuthenicationValue
-                        If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
-                            gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
-                        End If
+						rblnCopied = True
 
                         If gobjVELRERIX.TorteTecUpdateEntity("Company", objCompany) = True Then
                             lblnDBOK = True
                         Else
                             lblnDBOK = False
                             rstrMsg = "Company FBI UserName and Password could not be updated for company " & objCompany.CompanyName
+                            Exit For
                         End If
                     End If
                 Next
@@ -2054,15 +2085,21 @@ ErrorHandler:
         Dim lobjFBIRegistration As clsFBIRegistration
         Dim lobjFBIRegistrations As clsFBIRegistrations
         Dim lstrMsg As String
+        Dim lblnCopied As Boolean
 
         lblnOK = True
         lstrMsg = ""
+
+        If mobjFBIRegistration Is Nothing Then
+            DisplayInformationMessage("FBIRegistration details could not be updated")
+            Exit Sub
+        End If
 
         ' This transaction covers both the company updates and the registration update, so they
         ' commit or roll back together.
         lblnOK = gobjVELRERIX.TorteTecBeginTransaction()
 
-        If UpdateFBIPassword(lstrMsg) = False Then
+        If UpdateFBIPassword(lstrMsg, lblnCopied) = False Then
             lblnOK = False
         Else
             lblnOK = True
@@ -2087,12 +2124,19 @@ ErrorHandler:
             If gobjVELRERIX.TorteTecCommitTransaction = False Then
                 lstrMsg = "Failed to commit transaction"
                 lblnOK = False
+            ElseIf lblnCopied = True Then
+                ' The in-memory current company is kept in step with the committed credentials.
+                gobjGlobalData.CurrentCompany.SenderId = Trim(txtSenderID.Text)
+                gobjGlobalData.CurrentCompany.AuthenicationValue = Trim(txtPassword.Text)
+                If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
+                    gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
+                End If
             End If
         Else
             If gobjVELRERIX.TorteTecRollbackTransaction = False Then
                 lstrMsg = "Failed to rollback the transaction"
                 lblnOK = False
-            Else
+            ElseIf lstrMsg = "" Then
                 lstrMsg = "Failed to commit transaction"
             End If
         End If
