@@ -583,8 +583,8 @@ ErrorHandler:
                             strMessage = "An EYU will be created for each employee containing their YTD figures - OK?"
                             ' 4 + 32 is Yes/No buttons with a question icon.
                             If MsgBox(strMessage, 4 + 32) = MsgBoxResult.Yes Then
-                                ' Gives "2016-2017": Val("2016") is 2016, plus 1 is 2017.
-                                gobjGlobalData.EYUTaxYear = "2016-" & (Val("2016") + 1).ToString
+                                ' Built from the current tax year, e.g. "2016-" plus Val("2016") + 1 gives "2016-2017".
+                                gobjGlobalData.EYUTaxYear = gobjGlobalData.TaxYear.Substring(0, 5) & (Val(gobjGlobalData.TaxYear.Substring(0, 4)) + 1).ToString
                                 If SubmitRTIDocument(4, gobjGlobalData.CurrentCompany, gobjGlobalData.CurrentCompany.FKLUPayFrequency, 12, 12, False, False, lobjEmployees, llngMessageID, True, False, False, True, -1) Then
                                     strMessage = "An EPS will now be created for each employee with EOY declarations."
                                     DisplayInformationMessage(strMessage)
