@@ -398,7 +398,7 @@ Partial Friend Class frmFBIMain
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Control
-		Me.CancelButton = Me.cmdViewXML
+		Me.CancelButton = Me.cmdCancel
 		Me.ClientSize = New System.Drawing.Size(431, 498)
 		Me.Controls.Add(Me.cmdViewXML)
 		Me.Controls.Add(Me.cmdCopyXML)
