@@ -381,6 +381,7 @@ ErrHandler:
         ' directly instead of using this pane.
         txtXMLSource.Text = "The source XML '" & My.Application.Info.DirectoryPath & "\XML\EOY " & Me.CompanyName_Renamed & ".xml' could not be displayed: " & Err.Description
         stbStatus.Text = ""
+        If iTmpHandle <> 0 Then FileClose(iTmpHandle)
 
     End Sub
 
@@ -413,7 +414,9 @@ ErrHandler:
             udtXMLDoc.resolveExternals = False
             udtXMLDoc.preserveWhiteSpace = True
 
-            udtXMLDoc.load(My.Application.Info.DirectoryPath & "\XML\EOY " & Me.CompanyName_Renamed & ".xml")
+            If Not udtXMLDoc.load(My.Application.Info.DirectoryPath & "\XML\EOY " & Me.CompanyName_Renamed & ".xml") Then
+                Err.Raise(udtXMLDoc.parseError.errorCode, , udtXMLDoc.parseError.reason)
+            End If
 
             strXML = udtXMLDoc.xml
 
