@@ -282,6 +282,7 @@ ErrLabel:
 
         Dim boErr As Boolean = False
         Dim retval As Boolean
+        Dim boLockHeld As Boolean = False
 
         Dim qgEmployees As VELRERIX.clsEmployees = Nothing
         Dim qgEmployee As VELRERIX.clsEmployee = Nothing
@@ -372,6 +373,10 @@ ErrLabel:
                         If gobjVELRERIX.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.gfsComplete, qgConfigurations) Then
                             qgConfiguration = qgConfigurations.Item(1)
                             If Not qgConfiguration.SubmissionInProgress Then
+                                qgConfiguration.SubmissionInProgress = True
+                                qgConfiguration.FKUserOfSubmitter = gobjGlobalData.CurrentUser.PKUser
+                                retval = gobjVELRERIX.TorteTecUpdateEntity("Configuration", qgConfiguration)
+                                boLockHeld = True
                                 objResponse = mobjProcessor.Begin(strXML, GovTalkData.AuthValue, GovTalkData.AuthSenderId, strGatewayURL, boErr)
                                 boSuccess = True
                                 Exit For
@@ -395,6 +400,7 @@ ErrLabel:
                         .FKUserOfSubmitter = gobjGlobalData.CurrentUser.PKUser
                     End With
                     retval = gobjVELRERIX.TorteTecUpdateEntity("Configuration", qgConfiguration)
+                    boLockHeld = True
                     'SEND THE MESSAGE
                     objResponse = mobjProcessor.Begin(strXML, GovTalkData.AuthValue, GovTalkData.AuthSenderId, strGatewayURL, boErr)
                 End If
@@ -404,13 +410,14 @@ ErrLabel:
             qgConfigurations = New clsConfigurations
             ' The lock is released after Begin returns. If the Configuration read fails,
             ' objResponse stays Nothing, which is checked below.
-            If gobjVELRERIX.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.gfsComplete, qgConfigurations) Then
+            If boLockHeld AndAlso gobjVELRERIX.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.gfsComplete, qgConfigurations) Then
                 qgConfiguration = qgConfigurations.Item(1)
                 With qgConfiguration
                     qgConfiguration.SubmissionInProgress = False
                     .FKUserOfSubmitter = 0
                 End With
                 retval = gobjVELRERIX.TorteTecUpdateEntity("Configuration", qgConfiguration)
+                boLockHeld = False
             End If
             qgConfiguration = Nothing
             qgConfigurations = Nothing
@@ -471,6 +478,16 @@ ErrLabel:
             .Description = .Description & ", Line: " & Erl()
             DisplayErrorMessage(Err)
         End With
+        If boLockHeld Then
+            On Error Resume Next
+            qgConfigurations = New clsConfigurations
+            If gobjVELRERIX.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.gfsComplete, qgConfigurations) Then
+                qgConfigurations.Item(1).SubmissionInProgress = False
+                qgConfigurations.Item(1).FKUserOfSubmitter = 0
+                retval = gobjVELRERIX.TorteTecUpdateEntity("Configuration", qgConfigurations.Item(1))
+            End If
+            boLockHeld = False
+        End If
     End Function
 
     Private Sub tmrQueryStatus_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrQueryStatus.Tick
@@ -525,7 +542,7 @@ ErrLabel:
                             .EOYError = strErr
                         Case modEnums.qgFBIType.qgFBI_EOY_Part1
                             .EOYP14PartStatus = strAccepted
-                            .EOYP14PartError = .EOYP35PartError & " " & gobjGlobalData.UniqueID & " " & strErr
+                            .EOYP14PartError = strErr
                         Case modEnums.qgFBIType.qgFBI_EOY_Part2
                             .EOYP35PartStatus = strAccepted
                             .EOYP35PartError = strErr
