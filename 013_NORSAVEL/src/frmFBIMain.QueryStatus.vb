@@ -404,6 +404,7 @@ ErrHand:
     End With
 
     DisplayErrorMessage(Err)
+    Me.Close()
 Exit Function
 End Function
 
