@@ -202,7 +202,7 @@ Partial Friend Class frmFBIMain
                                 ElseIf objCompany.EOYP14PartStatus = "S" Then
                                     DisplayInformationMessage("This submission has already been successfully submitted.")
                                     vblnSubmitSubcontractor = False
-                                ElseIf objCompany.EOYStatus = "F" Then
+                                ElseIf objCompany.EOYP14PartStatus = "F" Then
                                     objCompany.EOYP14PartStatus = ""
                                     objCompany.EOYP14PartCorreleationID = ""
                                     objCompany.EOYP14PartError = ""
@@ -215,7 +215,7 @@ Partial Friend Class frmFBIMain
                                 ElseIf objCompany.EOYP35PartStatus = "S" Then
                                     DisplayInformationMessage("This submission has already been successfully submitted.")
                                     vblnSubmitSubcontractor = False
-                                ElseIf objCompany.EOYStatus = "F" Then
+                                ElseIf objCompany.EOYP35PartStatus = "F" Then
                                     objCompany.EOYP35PartStatus = ""
                                     objCompany.EOYP35PartCorreleationID = ""
                                     objCompany.EOYP35PartError = ""
@@ -249,14 +249,14 @@ Partial Friend Class frmFBIMain
                                     vintReturnValue = MsgBox(strMsg, MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.CurrentVariant.ApplicationTitle)
                                     If vintReturnValue = MsgBoxResult.Yes Then
                                         vblnSubmitSubcontractor = True
+                                        'need to reset the correl id, so the emp can be submitted again
+                                        gobjGlobalData.CurrentEmployee.CISStatus = ""
+                                        gobjGlobalData.CurrentEmployee.CISError = ""
+                                        gobjGlobalData.CurrentEmployee.CISCorrelationID = ""
+                                        If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = True Then
+                                        End If
                                     Else
                                         vblnSubmitSubcontractor = False
-                                    End If
-                                    'need to reset the correl id, so the emp can be submitted again
-                                    gobjGlobalData.CurrentEmployee.CISStatus = ""
-                                    gobjGlobalData.CurrentEmployee.CISError = ""
-                                    gobjGlobalData.CurrentEmployee.CISCorrelationID = ""
-                                    If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = True Then
                                     End If
                                 End If
 
@@ -267,19 +267,21 @@ Partial Friend Class frmFBIMain
                                     intMonthEnd = gobjGlobalData.TaxPeriodEnd
 
                                     For intIndex = 1 To 12
-                                        ' Only the first EOY total row is examined, and only when
+                                        ' Each EOY total row is examined, and acted on only when
                                         ' its month matches the tax period end.
-                                        If objEOYTotals(1).MonthNumber = intMonthEnd Then
-                                            If objEOYTotals(1).CISMRStatus = "S" Then
+                                        If objEOYTotals(intIndex).MonthNumber = intMonthEnd Then
+                                            If objEOYTotals(intIndex).CISMRStatus = "S" Then
                                                 DisplayInformationMessage("This submission has already been successfully submitted.")
                                                 vblnSubmitSubcontractor = False
-                                            ElseIf objEOYTotals(1).CISMRStatus = "P" Then
+                                            ElseIf objEOYTotals(intIndex).CISMRStatus = "P" Then
                                                 DisplayInformationMessage("This submission has already been made, but the response from HMRC has not yet been received. Run Query Submissions Status to receive the response from HMRC'.")
                                                 vblnSubmitSubcontractor = False
-                                            ElseIf objEOYTotals(1).CISMRStatus = "F" Then
-                                                objEOYTotals(1).CISMRStatus = ""
-                                                objEOYTotals(1).CISMRCorrelationID = ""
-                                                objEOYTotals(1).CISMRError = ""
+                                            ElseIf objEOYTotals(intIndex).CISMRStatus = "F" Then
+                                                objEOYTotals(intIndex).CISMRStatus = ""
+                                                objEOYTotals(intIndex).CISMRCorrelationID = ""
+                                                objEOYTotals(intIndex).CISMRError = ""
+                                                If gobjVELRERIX.TorteTecUpdateEntity("EOYTotal", objEOYTotals(intIndex)) = True Then
+                                                End If
                                             End If
                                         End If
                                     Next
@@ -493,9 +495,8 @@ PROC_ERR:
                         End If
 
                         objEmployee = Nothing
-                        ' Each update overwrites blnReturnValue, so the result reflects only the
-                        ' last employee saved.
-                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1))
+                        ' blnReturnValue stays False once any update has failed.
+                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1)) And blnReturnValue
                     End If
                 End If
 
@@ -514,6 +515,7 @@ PROC_ERR:
             .Source = "frmFBIMain.UpdateWNUStatus"
             Err.Description = Err.Description & ", Line: " & Err.Erl
             DisplayErrorMessage(Err)
+            If lngFile <> 0 Then FileClose(lngFile)
             Return UpdateWNUStatus
         End With
         'end function UpdateWNUStatus
@@ -522,7 +524,7 @@ PROC_ERR:
 
     ''' <summary>
     ''' Writes the reply for the P45 part 3 submission to the previous-employment rows of the listed
-    ''' employees. Returns "True" or "False" as text, for the last row saved.
+    ''' employees. Returns "True" or "False" as text, False if any row failed to save.
     ''' </summary>
     Private Function UpdateP453Status(ByVal vstrCorrId As String, ByVal vstrStatus As String, ByVal vstrErrMsg As String, ByVal vstrCompany As String) As String
         'purpose:    after succesful submission of the p45 part 3, find the list of associated employee temp ids and update their previous employment P453 correlation ID and status
@@ -561,7 +563,7 @@ PROC_ERR:
                         objPreviousEmployments(1).P453CorrelationID = vstrCorrId
                         objPreviousEmployments(1).P453Status = vstrStatus
                         objPreviousEmployments(1).EOYP45Part3Error = vstrErrMsg
-                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments(1))
+                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("PreviousEmployment", objPreviousEmployments(1)) And blnReturnValue
                     End If
                 End If
 
@@ -579,6 +581,7 @@ PROC_ERR:
             .Source = "frmFBIMain.UpdateP453Status"
             Err.Description = Err.Description & ", Line: " & Err.Erl
             DisplayErrorMessage(Err)
+            If lngFile <> 0 Then FileClose(lngFile)
             Return UpdateP453Status
         End With
         '------------------------------------------------------------------------------------
@@ -586,7 +589,7 @@ PROC_ERR:
 
     ''' <summary>
     ''' Writes the reply for the P46 pension submission to each listed employee. Returns "True" or
-    ''' "False" as text, for the last employee saved.
+    ''' "False" as text, False if any employee failed to save.
     ''' </summary>
     Private Function UpdateP46PensionStatus(ByVal vstrCorrId As String, ByVal vstrStatus As String, ByVal vstrErrMsg As String, ByVal vstrCompany As String) As String
         'purpose:    after succesful submission of the p46 pen, find the list of associated employee temp ids and update their correlID and status
@@ -622,8 +625,8 @@ PROC_ERR:
                         objEmployees(1).P46PenCorrId = vstrCorrId
                         objEmployees(1).P46PenStatus = vstrStatus
                         objEmployees(1).P46PenError = vstrErrMsg
-                        ' As above, only the result of the last save is returned.
-                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1))
+                        ' As above, a failed save is not overwritten by a later one.
+                        blnReturnValue = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1)) And blnReturnValue
                     End If
                 End If
 
@@ -641,6 +644,7 @@ PROC_ERR:
             .Source = "frmFBIMain.UpdateP46ExPatStatus"
             Err.Description = Err.Description & ", Line: " & Err.Erl
             DisplayErrorMessage(Err)
+            If lngFile <> 0 Then FileClose(lngFile)
             Return UpdateP46PensionStatus
         End With
         '------------------------------------------------------------------------------------
