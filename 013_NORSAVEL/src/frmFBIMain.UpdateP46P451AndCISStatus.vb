@@ -47,8 +47,8 @@ Partial Friend Class frmFBIMain
                         objP46ExPatDeclarations(1).P46ExPatCorrelationID = vstrCorrId
                         objP46ExPatDeclarations(1).P46ExPatStatus = vstrStatus
                         objP46ExPatDeclarations(1).P46ExPatError = vstrErrMsg
-                        ' blnSuccess holds the outcome of the most recent update only.
-                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("P46ExPatDeclaration", objP46ExPatDeclarations(1))
+                        ' blnSuccess stays False once any update has failed.
+                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("P46ExPatDeclaration", objP46ExPatDeclarations(1)) And blnSuccess
                     End If
                 End If
             Loop
@@ -66,6 +66,7 @@ L0:
             .Description = .Description & ", Line: " & Erl()
         End With
         DisplayErrorMessage(Err)
+        If i <> 0 Then FileClose(i)
 
     End Function
 
@@ -95,7 +96,7 @@ L0:
                         objP46Declarations(1).P46CorrelationID = vstrCorrId
                         objP46Declarations(1).P46Status = vstrStatus
                         objP46Declarations(1).P46Error = vstrErrMsg
-                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("P46Declaration", objP46Declarations(1))
+                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("P46Declaration", objP46Declarations(1)) And blnSuccess
                     End If
                 End If
             Loop
@@ -112,6 +113,7 @@ L0:
             .Description = .Description & ", Line: " & Erl()
         End With
         DisplayErrorMessage(Err)
+        If i <> 0 Then FileClose(i)
 
     End Function
 
@@ -143,7 +145,7 @@ L0:
                         objEmployees(1).P451CorrelationID = vstrCorrId
                         objEmployees(1).P451Status = vstrStatus
                         objEmployees(1).P451Error = vstrErrMsg
-                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1))
+                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1)) And blnSuccess
                     End If
                 End If
             Loop
@@ -162,6 +164,7 @@ L0:
             .Description = .Description & ", Line: " & Erl()
         End With
         DisplayErrorMessage(Err)
+        If i <> 0 Then FileClose(i)
 
     End Function
 
@@ -202,7 +205,7 @@ L0:
                             objEmployees(1).CISStatus = "F" ' The record is good but the system could not update the tax treatment
                             objEmployees(1).CISError = "Tax treatment not updated"
                         End If
-                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1))
+                        blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployees(1)) And blnSuccess
                     End If
                 End If
             Loop
@@ -224,6 +227,7 @@ L0:
             .Description = .Description & ", Line: " & Erl()
         End With
         DisplayErrorMessage(Err)
+        If i <> 0 Then FileClose(i)
 
     End Function
 
@@ -251,7 +255,7 @@ L0:
                     objEOYTotals(i).CISMRCorrelationID = vstrCorrId
                     objEOYTotals(i).CISMRStatus = vstrStatus
                     objEOYTotals(i).CISMRError = vstrErrMsg
-                    blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("EOYTotal", objEOYTotals(i))
+                    blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("EOYTotal", objEOYTotals(i)) And blnSuccess
                 End If
             Next
         End If
