@@ -9,6 +9,8 @@ Imports NORSAVEL.modEnums.qgDisplayLevelsEnum
 Partial Friend Class frmFBIP35
     Inherits System.Windows.Forms.Form
 
+    Private mblnSchedulingInProgress As Boolean
+
 #Region "Events"
 
     Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
@@ -42,6 +44,9 @@ cmdSave_Click_Error:
         Dim lngCompany As Long
         Dim lngCount As Long
         Dim strCompanies As String = ""
+
+        If mblnSchedulingInProgress Then Exit Sub
+        mblnSchedulingInProgress = True
 
         On Error GoTo cmdScheduleSubmission_Click_Error
 
@@ -83,10 +88,12 @@ cmdSave_Click_Error:
         End If
 
 LeaveNicely:
+        mblnSchedulingInProgress = False
         Exit Sub
 
 cmdScheduleSubmission_Click_Error:
 
+        mblnSchedulingInProgress = False
         With Err()
             If UCase(.Source) = "NORSAVEL" Then .Source = "frmFBI.cmdScheduleSubmission_Click"
             DisplayErrorMessage(Err)
@@ -126,6 +133,7 @@ cmdTPVS_Click_Error:
         Dim objCompanys As clsCompanys
         xdocGovTalk = Nothing
         objGovTalkData = Nothing
+        If mblnSchedulingInProgress Then Exit Sub
         On Error GoTo cmdTransmit_Click_Error
         strWarningMessage = ""
         ' This marks a live run. TransmitTest sets the same flag to True, and both paths share the
