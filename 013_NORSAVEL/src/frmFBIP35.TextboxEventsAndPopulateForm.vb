@@ -218,6 +218,7 @@ Partial Friend Class frmFBIP35
 		Else
 			FormatNumber_Renamed(txtOSPPRecovered, 2)
 		End If
+        PopulateTotals()
 		eventArgs.Cancel = Cancel
 	End Sub
 	
@@ -394,7 +395,7 @@ Partial Friend Class frmFBIP35
 		eventArgs.Cancel = Cancel
 	End Sub
 	
-	Private Sub txtTotalPaid_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalPaid.Enter
+	Private Sub txtTotalPaid_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalPaid.TextChanged
 		Dirty = True
 		
 	End Sub
