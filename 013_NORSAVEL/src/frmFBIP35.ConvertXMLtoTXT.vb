@@ -27,6 +27,7 @@ Partial Friend Class frmFBIP35
         Loop
 
         RemoveIllegalFileNameCharacters(mstrCompany)
+        strPayeRef = mstrCompany
 
 
         Dim objFile As IO.StreamWriter
