@@ -519,7 +519,7 @@ Partial Friend Class frmFBIP35
                 rstrCurrentField = ""
                 Exit Function
             Else
-                If Mid(vstrField, 2, 15) = "TotalRemainingToPay" Then
+                If Mid(vstrField, 2, 19) = "TotalRemainingToPay" Then
                     rstrTxtString = rstrTxtString & "Total Remaining To Pay : "
                     rstrCurrentField = "TotalRemainingToPay"
                     Exit Function
@@ -544,7 +544,7 @@ Partial Friend Class frmFBIP35
                 rstrCurrentField = ""
                 Exit Function
             Else
-                If Mid(vstrField, 2, 15) = "TotalAfterCISdeductions" Then
+                If Mid(vstrField, 2, 23) = "TotalAfterCISdeductions" Then
                     rstrTxtString = rstrTxtString & "Total After CIS Deductions : "
                     rstrCurrentField = "TotalAfterCISdeductions"
                     Exit Function
