@@ -620,17 +620,17 @@ AbortCheck_Error:
 
 		End With
 		
-		' The exist flag is set whatever the insert returns, so every later save goes through the
-		' update.
+		' The exist flag is set only when the insert succeeds, so later saves go through the
+		' update once the record is stored.
 		If Not mblnP35DetailExist Then
 			SaveP35Details = gobjVELRERIX.TorteTecInsertEntity("P35Detail", mcolP35Details.Item(1), -1)
-			mblnP35DetailExist = True
+			mblnP35DetailExist = SaveP35Details
         Else
             SaveP35Details = gobjVELRERIX.TorteTecUpdateEntity("P35Detail", mcolP35Details.Item(1))
         End If
 
-        ' Dirty is cleared even when the insert or update returns False.
-        Dirty = False
+        ' Dirty is cleared only when the insert or update succeeds.
+        If SaveP35Details Then Dirty = False
 		
 		Exit Function
 		
