@@ -2806,10 +2806,10 @@ Partial Class frmFBIP35
         Me.chkMultiSelect.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkMultiSelect.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkMultiSelect.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkMultiSelect.Location = New System.Drawing.Point(191, 414)
+        Me.chkMultiSelect.Location = New System.Drawing.Point(8, 428)
         Me.chkMultiSelect.Name = "chkMultiSelect"
         Me.chkMultiSelect.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkMultiSelect.Size = New System.Drawing.Size(132, 33)
+        Me.chkMultiSelect.Size = New System.Drawing.Size(240, 24)
         Me.chkMultiSelect.TabIndex = 157
         Me.chkMultiSelect.Text = "Enable Multi-Company Selection"
         Me.chkMultiSelect.UseVisualStyleBackColor = False
