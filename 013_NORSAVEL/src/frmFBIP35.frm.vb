@@ -101,7 +101,7 @@ PopulateLookupCombos_Error:
                             DisplayWarningMessage("Email address is not valid")
                             ValidateControl = False
                         Else
-                            If InStr(1, ctlThis.Text, ".") < intPosition Then
+                            If InStr(intPosition, ctlThis.Text, ".") < intPosition Then
                                 DisplayWarningMessage("Email address is not valid")
                                 ValidateControl = False
                             End If
@@ -525,6 +525,7 @@ FormValidation_Error:
         c = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
+        If lstCompany.SelectedIndex < 0 Then GoTo lstCompany_Click_Exit
         lobjListItem = lstCompany.Items(lstCompany.SelectedIndex)
         mlngCurrentCompany = CInt(lobjListItem.ID)
         mstrCompany = lstCompany.Text
