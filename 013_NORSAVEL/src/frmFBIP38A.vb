@@ -488,7 +488,7 @@ PROC_ERR:
         If UCase(Err.Source) = "NORSAVEL" Then
             Err.Source = "frmFBIP38A.Form_Unload"
         End If
-        Err.Raise(Err.Number, Err.Source, Err.Description)
+        DisplayErrorMessage(Err)
         Resume PROC_EXIT
     End Sub
 End Class
