@@ -412,6 +412,7 @@ ErrLabel:
 				Else
 					' its got some characters that can't be a date
 					Call DisplayValidationMessage("Invalid Timestamp.")
+					Exit Sub
 				End If
 			End If
 
@@ -764,7 +765,7 @@ ErrLabel:
 
 		blnOK = gobjVELRERIX.TorteTecSelectEntityByFK("P46Declaration", "Employee", gobjGlobalData.CurrentEmployee.PKEmployee, objP46Declarations, "")
 
-		' An existing row is updated in place. Its key, error and correlation ID are carried onto
+		' An existing row is updated in place. Its key, error, correlation ID and status are carried onto
 		' the new object so the update targets that row and keeps them.
 		If objP46Declarations.Count > 0 Then
 			blnInsert = False
@@ -778,6 +779,7 @@ ErrLabel:
 			mobjP46Declaration.PKP46Declaration = objP46Declarations.Item(1).PKP46Declaration
 			mobjP46Declaration.P46Error = objP46Declarations.Item(1).P46Error
 			mobjP46Declaration.P46CorrelationID = objP46Declarations.Item(1).P46CorrelationID
+			mobjP46Declaration.P46Status = objP46Declarations.Item(1).P46Status
 
 			blnOK = gobjVELRERIX.TorteTecUpdateEntity("P46Declaration", mobjP46Declaration)
 		End If
