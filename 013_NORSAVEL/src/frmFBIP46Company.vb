@@ -130,10 +130,10 @@ Validate_ERR:
         'start by initializing structure
         gObjReportValues = New clsReportValues
         ' gObjReportValues is replaced on every click, so each build uses only the dates currently
-        ' entered.
+        ' entered. A blank date sets no bound on its side of the join date range.
         With gObjReportValues
-            .JoinDateFrom = CDate(mecFromDate.Text)
-            .JoinDateTo = CDate(mecToDate.Text)
+            If mecFromDate.Text <> DateEmpty() Then .JoinDateFrom = CDate(RightString(mecFromDate.Text, 4) & DateSeparator() & Mid(mecFromDate.Text, 4, 2) & DateSeparator() & LeftString(mecFromDate.Text, 2)) Else .JoinDateFrom = DateNotDefined()
+            If mecToDate.Text <> DateEmpty() Then .JoinDateTo = CDate(RightString(mecToDate.Text, 4) & DateSeparator() & Mid(mecToDate.Text, 4, 2) & DateSeparator() & LeftString(mecToDate.Text, 2)) Else .JoinDateTo = Date.MaxValue
         End With
 
         For intcount = 0 To lstCompany.Items.Count - 1
