@@ -744,7 +744,7 @@ PopulateStartEndPeriods_Error:
             gobjGlobalData.TimeStamp = CStr(Today)
 
             ' \ set up datetime stamp...
-            If mecTimeStamp.Visible = True Then
+            If mecTimeStamp.Visible = True AndAlso IsDate(mecTimeStamp.Text) Then
                 gobjGlobalData.TimeStamp = CStr(CDate(mecTimeStamp.Text))
             End If
 
@@ -792,12 +792,12 @@ PopulateStartEndPeriods_Error:
 
             ' \ Submit the document to HMRC...
             If SubmitRTIDocument(qgRTISubmissionTypeEnum.qgRTISubmissionTypeFPS, gobjGlobalData.CurrentCompany, lngPayFrequency, CInt(cboStart.Text), CInt(cboEnd.Text), False, EmployeeFPS, objEmployees, lngRTISubmission, vblnCreateAndSubmitXML, False, False) Then
-                ' Runs only when the FPS call returned True. The EAS call always passes True for
-                ' create-and-submit, even when Build XML called this with False. It always passes
+                ' Runs only when the FPS call returned True. The EAS call passes the same
+                ' create-and-submit flag as the FPS call. It always passes
                 ' False for the employee flag, so the EAS is filed for the company.
                 If gobjGlobalData.CurrentCompany.EmploymentAllowance = 1 Or gobjGlobalData.CurrentCompany.EmploymentAllowance = 1 Then
                     ' \ Submit employment allowance...
-                    Call SubmitRTIDocument(qgRTISubmissionTypeEnum.qgRTISubmissionTypeEAS, gobjGlobalData.CurrentCompany, lngPayFrequency, CInt(cboStart.Text), CInt(cboEnd.Text), False, False, objEmployees, lngRTISubmission, True, False, False)
+                    Call SubmitRTIDocument(qgRTISubmissionTypeEnum.qgRTISubmissionTypeEAS, gobjGlobalData.CurrentCompany, lngPayFrequency, CInt(cboStart.Text), CInt(cboEnd.Text), False, False, objEmployees, lngRTISubmission, vblnCreateAndSubmitXML, False, False)
                 End If
             End If
 
@@ -852,7 +852,7 @@ PopulateStartEndPeriods_Error:
 
         Dim blnFinalSubmission As Boolean = False
         Dim blnNoFinalSubmission As Boolean = False
-        Dim objSQL As ADODB.Recordset
+        Dim objSQL As ADODB.Recordset = Nothing
         Dim blnAllAtLastPayPeriod As Boolean = True
 
         Try
@@ -906,6 +906,10 @@ PopulateStartEndPeriods_Error:
                 Call DisplayErrorMessage(Err)
             End With
         Finally
+            If Not objSQL Is Nothing Then
+                If objSQL.State = ADODB.ObjectStateEnum.adStateOpen Then objSQL.Close()
+                objSQL = Nothing
+            End If
             CheckForFinalSubmission = True
         End Try
     End Function
