@@ -388,7 +388,7 @@ TidyUpOnError:
         '==========================================================================================================
 
         '-- Initialise Defaults
-        blnOK = True
+        blnOK = False
         strMsg = ""
 
         '-- Begin The Transaction
@@ -437,9 +437,14 @@ TidyUpOnError:
         Return blnOK
 
 TidyUpOnError:
+        Dim lngErrNumber As Integer = Err.Number
+        Dim strErrSource As String = Err.Source
+        Dim strErrDescription As String = Err.Description
+        ' Roll back the open transaction before passing the error on.
+        If blnOK Then blnOK = gobjVELRERIX.TorteTecRollbackTransaction
         With Err
-            If UCase(.Source) = "NORSAVEL" Then .Source = "frmFinalPayment.UpdateData"
-            .Raise(Err.Number, .Source, Err.Description)
+            If UCase(strErrSource) = "NORSAVEL" Then strErrSource = "frmFinalPayment.UpdateData"
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
     End Function
 
@@ -655,11 +660,9 @@ TidyUpOnError:
                     ' leave date.
                     objCurEmployee.FKLUNICode = intWeeklyNI
 
-                    ' The date is built as text from "06/04/" and the first four characters of
-                    ' TaxYear. CDate parses it with the current culture, so it is read as 6 April
-                    ' only under a day-first culture. The comparison is therefore culture
-                    ' dependent.
-                    If objCurEmployee.LeaveDate < CDate("06/04/" & (LeftString(gobjGlobalData.TaxYear, 4))) Then
+                    ' The date is built as 6 April of the year in the first four characters of
+                    ' TaxYear, independent of the current culture.
+                    If objCurEmployee.LeaveDate < DateSerial(CInt(LeftString(gobjGlobalData.TaxYear, 4)), 4, 6) Then
                         objCurEmployee.CumulativeTaxBasis = False
                         ' Check for NT status and base Tax Code accordingly
                         If gobjGlobalData.CurrentEmployee.CurTaxCode = "NT" Then
