@@ -247,6 +247,7 @@ eh:
             Initialise()
         Catch ex As Exception
         Finally
+            Populated = True
         End Try
     End Sub
 
@@ -257,6 +258,8 @@ eh:
     Private Function Initialise() As Boolean
 
         'Initialises member variables and puts fields into an initial state.
+
+        Dim blnCloseEnabled As Boolean
 
         On Error GoTo eh
 
@@ -270,9 +273,11 @@ eh:
 
         Populated = True
 
-        ' This runs after PopulateForm, so Close ends up enabled even when PopulateForm disabled
-        ' it.
+        ' This runs after PopulateForm, so the Close state set by PopulateForm is kept and
+        ' restored.
+        blnCloseEnabled = cmdClose.Enabled
         EnableControls(qgFormStateEnum.qgFormStateDefault)
+        cmdClose.Enabled = blnCloseEnabled
 
         Exit Function
 
@@ -372,23 +377,28 @@ eh:
 #End Region
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        Dim lngSystemDatabaseID As Integer
+        Dim lngCompanyDatabaseID As Integer
         Try
+            ' If either CInt throws, no setting is assigned in memory,
+            ' nothing is written, and Dirty stays True.
+            lngSystemDatabaseID = CInt(txtSystemDatabaseID.Text)
+            lngCompanyDatabaseID = CInt(txtCompanyDatabaseID.Text)
             gobjGlobalData.CurrentConfiguration.GALRALIAIniLocation = txtINILocation.Text
             gobjGlobalData.CurrentConfiguration.GALRALIAServerName = txtServerName.Text
             gobjGlobalData.CurrentConfiguration.GALRALIAInstanceName = txtInstanceName.Text
-            ' If either CInt throws, the three settings above are already assigned in memory,
-            ' nothing is written, and Dirty stays True.
-            gobjGlobalData.CurrentConfiguration.GALRALIASystemDatabaseID = CInt(txtSystemDatabaseID.Text)
-            gobjGlobalData.CurrentCompany.GALRALIACompanyDatabaseID = CInt(txtCompanyDatabaseID.Text)
+            gobjGlobalData.CurrentConfiguration.GALRALIASystemDatabaseID = lngSystemDatabaseID
+            gobjGlobalData.CurrentCompany.GALRALIACompanyDatabaseID = lngCompanyDatabaseID
 
             If Not gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration) Then
                 MsgBox("The Configuration table could not be updated.")
+            ElseIf Not gobjVELRERIX.TorteTecUpdateEntity("company", gobjGlobalData.CurrentCompany) Then
+                MsgBox("The Company table could not be updated.")
             Else
                 cmdClose.Enabled = True
+                ' Dirty is cleared only when the updates succeeded.
+                Me.Dirty = False
             End If
-
-            ' Dirty is cleared whether or not the update succeeded.
-            Me.Dirty = False
 
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
