@@ -23,12 +23,12 @@ Public Class frmGALRALIAJournalExport
         End If
     End Sub
     Private Sub frmGALRALIAJournalExport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any failure in Initialise is swallowed, so the form still opens with whatever was filled
-        ' in.
+        ' Any failure in Initialise is shown to the user, and the form still opens with whatever was
+        ' filled in.
         Try
             Call Initialise()
         Catch ex As Exception
-
+            Call DisplayWarningMessage(ex.Message)
         Finally
 
         End Try
@@ -159,22 +159,26 @@ ErrLabel:
             End If
             blnOK1 = gobjVELRERIX.TorteTecSelectRecordset(pstrSQL, pobjRecordset, 1)
 
-            ' Only the first matching row is read, even when From and To span several months. With
-            ' no rows the amounts stay 0, so the sum check below reports nothing to post.
+            ' The amounts of every matching row are added up, so From and To may span several
+            ' months. With no rows the amounts stay 0, so the sum check below reports nothing to post.
             If Not (pobjRecordset.BOF And pobjRecordset.EOF) Then
                 pobjRecordset.MoveFirst()
-                SSPRecovery = pobjRecordset.Fields("dblSSPRecovery").Value
-                SMPNIComp = pobjRecordset.Fields("dblSMPRecovery").Value
-                SMPRecovery = pobjRecordset.Fields("dblSMPNIComp").Value
-                SPPNIComp = pobjRecordset.Fields("dblSPPRecovery").Value
-                SPPRecovery = pobjRecordset.Fields("dblSPPNIComp").Value
-                SAPRecovery = pobjRecordset.Fields("dblSAPRecovery").Value
-                SAPNIComp = pobjRecordset.Fields("dblSAPNIComp").Value
+                Dim dblCalculatedIRReturns As Double = pobjRecordset.Fields("dblCalculatedIRReturns").Value
+                Do While Not pobjRecordset.EOF
+                    SSPRecovery += pobjRecordset.Fields("dblSSPRecovery").Value
+                    SMPNIComp += pobjRecordset.Fields("dblSMPRecovery").Value
+                    SMPRecovery += pobjRecordset.Fields("dblSMPNIComp").Value
+                    SPPNIComp += pobjRecordset.Fields("dblSPPRecovery").Value
+                    SPPRecovery += pobjRecordset.Fields("dblSPPNIComp").Value
+                    SAPRecovery += pobjRecordset.Fields("dblSAPRecovery").Value
+                    SAPNIComp += pobjRecordset.Fields("dblSAPNIComp").Value
+                    pobjRecordset.MoveNext()
+                Loop
 
                 ' A non-positive calculated total is taken to mean the P32 report has not run.
                 ' Answering Yes runs it and goes on with the amounts already read above. Answering
                 ' No stops the export.
-                If pobjRecordset.Fields("dblCalculatedIRReturns").Value <= 0 Then
+                If dblCalculatedIRReturns <= 0 Then
                     If MsgBox("The P32 Report needs to be run before the export of Journals can take place. Do you wish to continue ?", vbQuestion + vbYesNo, "Export Journals") = vbYes Then
                         objFunctional.mnuReportsPayperiodRemittanceadvicePrintSub()
                         Application.DoEvents()
@@ -183,6 +187,7 @@ ErrLabel:
                     End If
                 End If
             End If
+            If pobjRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then pobjRecordset.Close()
 
             If blnOK = True Then
                 ' The seven amounts are summed, so they can offset each other: 50 and -50 total 0
