@@ -30,15 +30,15 @@ Public Class frmGenderPayGapResults
         'default to true
         Initialise = True
 
-        ' The tax year end passed to Populate is fixed, so this window always shows that one year
-        ' for the current company.
+        ' The tax year end passed to Populate is 5 April at the end of the program's tax year, so
+        ' this window shows that year for the current company.
         Try
 
             'set form icon
             DisplayFormIcon(Me)
 
             'Calculate and populate the results.
-            Populate(CInt(gobjGlobalData.CurrentCompany.PKCompany), "05/04/2018")
+            Populate(CInt(gobjGlobalData.CurrentCompany.PKCompany), New Date(CInt(LeftString(gobjGlobalData.TaxYear, 4)) + 1, 4, 5))
 
         Catch objException As Exception
 
