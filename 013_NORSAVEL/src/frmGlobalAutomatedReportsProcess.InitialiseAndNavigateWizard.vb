@@ -114,8 +114,10 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
             ' Only the start combo is positioned here. The end combo keeps what
             ' PopulatePayPeriodsByFrequency gave it.
-            lobjComboBox.cboControl = cboStart
-            lobjComboBox.SetPopularPayPeriod(lobjComboBox, lobjSelection)
+            If SelectionActivity Is Nothing Then
+                lobjComboBox.cboControl = cboStart
+                lobjComboBox.SetPopularPayPeriod(lobjComboBox, lobjSelection)
+            End If
 
         Catch lobjException As Exception
             SetDefaultValues = False
@@ -142,7 +144,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             If SelectionActivity Is Nothing Then
                 lobjPayFrequency.GetPayFrequencyEnumFromControls(lobjPayFrequency, lenmPayFrequency)
             Else
-                lobjPayFrequency.GetPayFrequencyEnumFromControls(lobjPayFrequency, SelectionActivity.enmPayFrequency)
+                lenmPayFrequency = SelectionActivity.enmPayFrequency
             End If
 
             ' One combo helper serves both lists by swapping cboControl, so start and end get the
@@ -150,9 +152,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             lobjComboBox.cboControl = cboStart
             lobjComboBox.PopulatePayPeriods(lobjComboBox, lenmPayFrequency, Nothing)
             lobjComboBox.cboControl = cboEnd
-            ' cboControl still points at cboEnd after this line, so the popular period or the
-            ' saved start period set below goes into the end combo. The start combo keeps its own
-            ' default from SetDefaultValues.
+            ' cboControl still points at cboEnd after this line, so the popular period set below
+            ' goes into the end combo. The saved start period goes into the start combo; otherwise
+            ' the start combo keeps its own default from SetDefaultValues.
             lobjComboBox.PopulatePayPeriods(lobjComboBox, lenmPayFrequency, Nothing)
 
             lobjSelection.intFKCompany = gobjGlobalData.CurrentCompany.PKCompany
@@ -164,6 +166,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             Else
                 ' SelectionActivity must be a clsSelection here, or the cast throws and the error
                 ' is shown and caught below.
+                lobjComboBox.cboControl = cboStart
                 lobjComboBox.cboControl.Text = CType(SelectionActivity, GalneRen.Payroll.clsSelection).intStartPayPeriod
             End If
 
