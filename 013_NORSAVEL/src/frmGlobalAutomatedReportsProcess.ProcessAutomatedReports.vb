@@ -72,7 +72,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     CheckForCompanyChange(intLastCompany, dgvR, lstMessages)
 
                     ' A value of 0 means the company has no delivery method. The row is then
-                    ' neither attached, sent nor counted.
+                    ' neither attached nor sent, but it is still counted.
                     If lngenmEmailDeliveryMethod = 0 Then
 
                         UpdateDGVRStatus(dgvR, "No delivery method configured")
@@ -118,34 +118,35 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                                 UpdateDGVRStatus(dgvR, "Successfully Sent")
                             End If
                         End If
+                    End If
 
-                        ' The company is recorded after processing so the next row's change check
-                        ' compares against it.
-                        intProcessedRowCount += 1
-                        intLastCompany = dgvR.Cells("lngFKCompany").Value
+                    ' The company is recorded after processing so the next row's change check
+                    ' compares against it.
+                    intProcessedRowCount += 1
+                    intLastCompany = dgvR.Cells("lngFKCompany").Value
 
-                        ' Queued company attachments are flushed only when the running counter
-                        ' equals the grid's row count. Print, Export and Portal rows also add to
-                        ' that counter.
-                        If intProcessedRowCount = (dgvAutomatedReports.Rows.Count) And mlsCompanyAttachmentLocations.Count > 0 Then
-                            If EmailCompanyReports(dgvR, intLastCompany, lstMessages) = False Then
-                                UpdateDGVRStatus(dgvR, lstMessages(0).MessageDescription)
-                                blnSuccess = False
-                            End If
+                    ' Queued company attachments are flushed only when the running counter
+                    ' equals the grid's row count. Print, Export and Portal rows also add to
+                    ' that counter.
+                    If intProcessedRowCount = (dgvAutomatedReports.Rows.Count) And mlsCompanyAttachmentLocations.Count > 0 Then
+                        If EmailCompanyReports(dgvR, intLastCompany, lstMessages) = False Then
+                            UpdateDGVRStatus(dgvR, lstMessages(lstMessages.Count - 1).MessageDescription)
+                            blnSuccess = False
                         End If
                     End If
 
                 ElseIf dgvR.Cells("lngEnumAction").Value = GalneRen.Reports.Enums.ReportAction.Print Then
+                    intProcessedRowCount += 1
                     Try
                         UpdateDGVRStatus(dgvR, "Printing Report")
 
 
                         ' Attachments queued by earlier Email rows are sent before printing, to
-                        ' this row's company. If sending fails, the list is kept and the same
+                        ' the company they were queued for. If sending fails, the list is kept and the same
                         ' files go out at the next flush.
                         If mlsCompanyAttachmentLocations.Count > 0 Then
-                            If EmailCompanyReports(dgvR, dgvR.Cells("lngFKCompany").Value, lstMessages) = False Then
-                                UpdateDGVRStatus(dgvR, lstMessages(0).MessageDescription)
+                            If EmailCompanyReports(dgvR, intLastCompany, lstMessages) = False Then
+                                UpdateDGVRStatus(dgvR, lstMessages(lstMessages.Count - 1).MessageDescription)
                             Else
                                 mlsCompanyAttachmentLocations = New List(Of String)
                             End If
@@ -154,7 +155,6 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                         ' run report
                         If ProcessReport(intGenericCount, False, False, dgvR.Cells("lngFKCompany").Value, 0, intReportEngine, "") Then
                             UpdateDGVRStatus(dgvR, "Successfully Printed")
-                            intProcessedRowCount += 1
 
                         Else
                             UpdateDGVRStatus(dgvR, "No Data Available")
@@ -172,10 +172,10 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     intProcessedRowCount += 1
 
                     ' The row is counted before any work runs, whatever the outcome. Print rows
-                    ' are counted only when the report succeeds.
+                    ' are counted the same way.
                     If mlsCompanyAttachmentLocations.Count > 0 Then
-                        If EmailCompanyReports(dgvR, dgvR.Cells("lngFKCompany").Value, lstMessages) = False Then
-                            UpdateDGVRStatus(dgvR, lstMessages(0).MessageDescription)
+                        If EmailCompanyReports(dgvR, intLastCompany, lstMessages) = False Then
+                            UpdateDGVRStatus(dgvR, lstMessages(lstMessages.Count - 1).MessageDescription)
                         Else
                             mlsCompanyAttachmentLocations.Clear()
                         End If
@@ -213,6 +213,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                             UpdateDGVRStatus(dgvR, "Successfully Exported")
                         End If
 
+                        ' The company report was queued for this row's company, so the next flush goes there.
+                        intLastCompany = dgvR.Cells("lngFKCompany").Value
+
                     ElseIf dgvR.Cells("lngenmRecipient").Value = GalneRen.Reports.Enums.ReportType.Employee Then
                         If SendEmployeeReport(intLastCompany, dgvR, strCoEmailBody, lstMessages, True) = False Then
                             UpdateErrors(dgvR, lstMessages)
@@ -228,8 +231,8 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                         ' Pending company attachments are flushed first, as in the Print and
                         ' Export branches.
                         If mlsCompanyAttachmentLocations.Count > 0 Then
-                            If EmailCompanyReports(dgvR, dgvR.Cells("lngFKCompany").Value, lstMessages) = False Then
-                                UpdateDGVRStatus(dgvR, lstMessages(0).MessageDescription)
+                            If EmailCompanyReports(dgvR, intLastCompany, lstMessages) = False Then
+                                UpdateDGVRStatus(dgvR, lstMessages(lstMessages.Count - 1).MessageDescription)
                             Else
                                 mlsCompanyAttachmentLocations = New List(Of String)
                             End If
@@ -271,19 +274,18 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                             End If
                         End If
 
-                        ' Only Email and Portal rows move the last-company marker. Print and
-                        ' Export rows leave it, so the next Email row is compared with the last
-                        ' Email or Portal company.
+                        ' Only Email, Portal and Export-to-All rows move the last-company marker.
+                        ' Print and other Export rows leave it, so the next Email row is compared
+                        ' with the company whose attachments are queued.
                         intLastCompany = dgvR.Cells("lngFKCompany").Value
 
-                        intProcessedRowCount += 1
                     Catch ex As Exception
                         gobjMessage.DisplayExceptionError(ex)
                     End Try
                 End If
             Next
 
-            ' lstMessages can hold messages from several rows. Only the first entry is used for
+            ' lstMessages can hold messages from several rows. Only the latest entry is used for
             ' row status in the flush branches above.
             If blnSuccess = False Then
                 'selects the footer panel from the form.
@@ -310,7 +312,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
     ''' <summary>
     ''' Sends every queued attachment in one email to the company's stored address. It returns False
     ''' when the subject or body is blank or the address is empty. If the company row cannot be
-    ''' loaded, nothing is sent and True is returned. The queue is not emptied here; callers do
+    ''' loaded, nothing is sent and False is returned. The queue is not emptied here; callers do
     ''' that.
     ''' </summary>
     Private Function EmailCompanyReports(ByVal vdgvR As DataGridViewRow, ByVal intFKCompany As Integer, ByRef rlsBLL As List(Of clsBLLMessage)) As Boolean
@@ -352,8 +354,13 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     blnSuccess = False
                 End If
 
+            Else
+                blnSuccess = False
+                rlsBLL.Add(New clsBLLMessage("Company not found", BRASAVEL.clsEnum.enmMessageType.Error))
             End If
         Catch ex As Exception
+            blnSuccess = False
+            rlsBLL.Add(New clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
             gobjMessage.DisplayExceptionError(ex)
         End Try
         Return blnSuccess
@@ -454,7 +461,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
         Try
             ' This throws away the previous company's queued attachments without sending them
-            ' whenever its email address fails validation, and returns False. The loop ignores
+            ' whenever its email address or email subject/body fails validation, and returns False. The loop ignores
             ' that return value, so the failure shows only through the message added to
             ' rlsBLLError.
             If vdgvR.Cells("lngFKCompany").Value <> vintLastCoPK Then
@@ -483,6 +490,11 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                             mlsCompanyAttachmentLocations = New List(Of String)
                         End If
 
+                    Else
+                        ' Set those attachments not sent to empty
+                        mlsCompanyAttachmentLocations = New List(Of String)
+
+                        blnSuccess = False
                     End If
                 Else
                     ' Invalid/No Email Address Assigned
@@ -507,7 +519,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
     ''' <summary>
     ''' Runs the company report once, protects the output file in place, and queues its path. The
     ''' path is added only when ProcessReport returns True. This uses the row's own engine, not the
-    ''' Payslip override applied in the loop. An exception is shown to the user and True is still
+    ''' Payslip override applied in the loop. An exception is shown to the user and False is
     ''' returned.
     ''' </summary>
     Private Function AttachCompanyReport(ByVal vintLastCoPK As Integer, ByVal vdgvR As DataGridViewRow,
@@ -542,6 +554,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             End If
 
         Catch ex As Exception
+            blnSuccess = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
         Return blnSuccess
