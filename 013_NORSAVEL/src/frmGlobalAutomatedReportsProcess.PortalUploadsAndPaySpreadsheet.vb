@@ -129,6 +129,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             End If
 
         Catch ex As Exception
+            blnResult = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -139,7 +140,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
     ''' <summary>
     ''' Runs an employee-level report for each selected employee. Report 163 goes to the P45 upload
-    ''' for leavers, report 172 goes to the P60 upload, and everything else becomes a PDF upload. It
+    ''' for leavers only, report 172 goes to the P60 upload, and other reports become a PDF upload. It
     ''' always returns True; outcomes show in the row status and rlsBLLError.
     ''' </summary>
     Private Function PortalEmployeeReport(ByVal vintLastCoPK As Integer, ByVal vdgvR As DataGridViewRow, _
@@ -190,9 +191,11 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 For Each drEmployee In dtEmployee.Rows
 
                     ' Only run P45 for leavers.
-                    If IsP45PlainPaperReport(intReportNumber) And objBLLEmployee.IsEmployeeLeaver(drEmployee) Then
+                    If IsP45PlainPaperReport(intReportNumber) Then
 
-                        Call UploadP45ToPortal(vdgvR, drEmployee, rlsBLLError)
+                        If objBLLEmployee.IsEmployeeLeaver(drEmployee) Then
+                            Call UploadP45ToPortal(vdgvR, drEmployee, rlsBLLError)
+                        End If
 
                     Else
 
@@ -325,11 +328,16 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
                 lstP45Data = New List(Of Integer)
                 lstP45Data.Add(drEmployee.lngWPKEmployee)
+                Dim intMessageCount As Integer = If(rlsMessage Is Nothing, 0, rlsMessage.Count)
 
                 If objBLL.CreateP45Report(lstP45Data, gobjGlobalData.CurrentUser.PKUser, rlsMessage) Then
                     Call UpdateDGVRStatus(vdgvR, "Successfully Sent")
                 Else
-                    Call UpdateDGVRStatus(vdgvR, rlsMessage(0).MessageDescription)
+                    If rlsMessage IsNot Nothing AndAlso rlsMessage.Count > intMessageCount Then
+                        Call UpdateDGVRStatus(vdgvR, rlsMessage(rlsMessage.Count - 1).MessageDescription)
+                    Else
+                        Call UpdateDGVRStatus(vdgvR, "Failed to submit report")
+                    End If
                 End If
 
             Else
@@ -473,8 +481,10 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     lstPortalData.Add(objPortalData)
 
                     ' Link has been successfully created.
-                    If objPortalReport.CreatePortalReport(lstPortalData, gobjGlobalData.CurrentUser.PKUser, objErrors) Then
+                    If objPortalReport.CreatePortalReport(lstPortalData, gobjGlobalData.CurrentUser.PKUser, rlsBLLError) Then
                         Call UpdateDGVRStatus(vdgvR, "Successfully Sent")
+                    Else
+                        Call UpdateDGVRStatus(vdgvR, "Failed to submit report")
                     End If
 
                 Else
@@ -623,10 +633,13 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             End If
 
             ' Population of the rest of the variables are done elsewhere.
+            blnResult = True
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
+
+        PrepareReportValues = blnResult
 
 
     End Function
@@ -720,6 +733,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 End If
 
                 If BuildPayFile(strAddition, strDeduction, strPension, colAdditions, colDeductions, colPensionFunds, lngPKCompany, strCompanyName, strExtension, blnIncludeHoursOnPaySpreadsheet, strFilePath, strFileName) Then
+                    BuildPaySpreadsheet = True
 
                 Else
                     ' Inner Pay File Error Caught
@@ -797,6 +811,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
 
         Catch ex As Exception
+            BuildTitles = False
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
