@@ -66,7 +66,19 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 MsgBox("Before building each employee")
             End If
 
-            BuildStringForEachEmployee(lstrData, rcolAdditions, rcolDeductions, rcolPensionfunds, lstrDeptDivLoc, lblnSecondNiCode, vlngPKCompany, vblnIncludeHoursOnPaySpreadsheet)
+            If Not BuildStringForEachEmployee(lstrData, rcolAdditions, rcolDeductions, rcolPensionfunds, lstrDeptDivLoc, lblnSecondNiCode, vlngPKCompany, vblnIncludeHoursOnPaySpreadsheet) Then
+                Return False
+            End If
+
+            If gobjGlobalData.GlobalSpreadsheet = True Then
+                Dim lstrLines() As String = Split(lstrData, vbNewLine)
+                For lintLine As Integer = 0 To UBound(lstrLines)
+                    If Len(lstrLines(lintLine)) > 0 Then
+                        lstrLines(lintLine) = Replace(vstrCompanyName, ",", "") & "," & lstrLines(lintLine)
+                    End If
+                Next
+                lstrData = Join(lstrLines, vbNewLine)
+            End If
 
             If System.IO.Directory.Exists(My.Application.Info.DirectoryPath + "\TALMEVIK DEV MSG") = True Then
                 MsgBox("After building each employee")
@@ -174,7 +186,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 rstrPayNI = "NI LETTER,NI EE,NI ER,NI REFUND EE,NI REFUND ER,NI EARNINGS,NI GROSS"
                 rblnSecondNiCode = False
             End If
-            ReturnPayNITitle = True
+            lblnOK = True
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
@@ -291,6 +303,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
                     lstrClientNumber = lrstPay.Fields("strClientNumber").Value
                     lstrClientNumber = lstrClientNumber.Replace(",", "")
+                    If gobjGlobalData.GlobalSpreadsheet = True Then
+                        lstrEmployeeLine = lstrClientNumber & "," & lstrEmployeeLine
+                    End If
 
                     ' Lets the form repaint and handle input while a long list of employees is
                     ' processed.
@@ -303,8 +318,13 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 				Loop
 
 			End If
+            BuildStringForEachEmployee = True
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+        Finally
+            If lrstPay.State <> ObjectStateEnum.adStateClosed Then
+                lrstPay.Close()
+            End If
         End Try
 
 
@@ -351,8 +371,12 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             End If
 
             If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod Then
-                ' The pay week or month is added as a further sort key.
-                lstrOrderSQL = lstrOrderSQL & " ,lngPayWM"
+                ' The pay week or month is added as a sort key, after any name or number key.
+                If Len(lstrOrderSQL) > 0 Then
+                    lstrOrderSQL = lstrOrderSQL & " ,lngPayWM"
+                Else
+                    lstrOrderSQL = " ORDER BY lngPayWM"
+                End If
             End If
 
             lstrQuery = lstrQuery & lstrWhereSQL & lstrOrderSQL
