@@ -89,8 +89,8 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
             End If
         Catch ex As Exception
-            ' After an error the string holds whatever was built so far, and the select result is
-            ' still returned.
+            ' After an error the string holds whatever was built so far, and False is returned.
+            mblnRetVal = False
             Call gobjMessage.DisplayExceptionError(ex)
         End Try
         Return mblnRetVal
@@ -371,6 +371,11 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     End If
 
                 Next mobjNICode
+
+                ' Two records but only one counted code: close the first code's gross field.
+                If mintCount = 1 And mcolNICodes.Count = 2 Then
+                    rstrNICode = rstrNICode & ","
+                End If
 
                 ' Five zero fields fill the second code's slot, keeping the row the same width as
                 ' a two-code row.
