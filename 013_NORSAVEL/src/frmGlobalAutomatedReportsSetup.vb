@@ -166,6 +166,9 @@ Friend Class frmGlobalAutomatedReportsSetup
 
             ConnectionString = mstrConnection
 
+            If connection IsNot Nothing Then
+                connection.Dispose()
+            End If
             connection = New SqlClient.SqlConnection(ConnectionString)
 
             ' SelectedIndex must be 0 or more. With no selection, Items(-1) throws and the grid is
@@ -209,6 +212,7 @@ Friend Class frmGlobalAutomatedReportsSetup
             connection.Open()
 
             masterDataAdapter.Fill(data, "tblCompanyAutomatedReport")
+            connection.Close()
 
             ' Old columns are cleared so that binding the new DataSet regenerates them from the
             ' current SELECT.
@@ -341,10 +345,9 @@ Friend Class frmGlobalAutomatedReportsSetup
 
         ' A row must be selected here. EnableControls hides Edit and Delete only when the grid has
         ' no rows.
-        intRowIndex = dgvReports.SelectedRows(0).Index
-
         Try
 
+            intRowIndex = dgvReports.SelectedRows(0).Index
             fdrvData = dgvReports.SelectedRows(0)
 
             objDataItem = CType(Me.cboPayFrequency.Items(Me.cboPayFrequency.SelectedIndex), DataItem)
