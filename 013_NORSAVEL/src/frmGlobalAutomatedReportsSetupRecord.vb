@@ -347,10 +347,10 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                 'Populate the rest of the form based on the report object values.
                 '****************************************************************
-                cboAction.SelectedIndex = GetListIndexFromItemDataCbo(cboAction, CInt(objCompanyAutomatedReport.EnumAction))
                 ' Selecting the report raises cboReport_SelectedIndexChanged, which rebuilds
                 ' cboAction and selects its first item.
                 cboReport.SelectedIndex = GetListIndexFromItemDataCbo(cboReport, CInt(objCompanyAutomatedReport.ReportNumber))
+                cboAction.SelectedIndex = GetListIndexFromItemDataCbo(cboAction, CInt(objCompanyAutomatedReport.EnumAction))
 
                 ' The recipient is set last because the action and report changes above rebuild
                 ' cboRecipient through their change events. For a company-only report the item
@@ -637,7 +637,7 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                     'Pre-select the first item in the combobox
                     '*****************************************
-                    cboReport.SelectedIndex = 0
+                    If cboReport.Items.Count > 0 Then cboReport.SelectedIndex = 0
 
                     ' MoveNext sits outside the skip branches, so skipped rows still advance the
                     ' loop.
@@ -1030,8 +1030,15 @@ ErrorTrap:
             objError.Source = "frmGlobalAutomatedReportsSetupRecord.InsertData"
         End If
 
+        Dim lngErrNumber As Integer = Err.Number
+        Dim strErrSource As String = objError.Source
+        Dim strErrDescription As String = Err.Description
+
+        ' An open transaction is rolled back before the error is passed on
+        If blnResult Then blnResult = gobjVELRERIX.TorteTecRollbackTransaction
+
         'Call Err to populate the err object
-        Err.Raise(Err.Number, objError.Source, Err.Description)
+        Err.Raise(lngErrNumber, strErrSource, strErrDescription)
 
     End Function
 
@@ -1222,9 +1229,9 @@ ErrorTrap:
             DisplayInformationMessage("You must select whether the report is a checking or final report.")
         Else
             Call ModificationActions(qgModificationActionEnum.qgModificationActionSave)
-        End If
 
-        Call Me.Close()
+            If Not Dirty Then Call Me.Close()
+        End If
 
         Exit Sub
 
@@ -1401,8 +1408,7 @@ ErrorTrap:
                     ' Report type 3 fixes the recipient to Employee, type 2 to Company, and type 1
                     ' to Company & Employee with the list left open. Text is matched against the
                     ' item texts added by the recipient fillers. Enabled is set back to True only
-                    ' for type 1 under Email or Portal; every other path leaves it as it was last
-                    ' set.
+                    ' for type 1; every other path leaves it as it was last set.
                     If objReportRow.lngEnumReportType = CType(3, Integer) Then
                         cboRecipient.Text = "Employee"
                         cboRecipient.Enabled = False
@@ -1420,6 +1426,8 @@ ErrorTrap:
                     ElseIf objReportRow.lngEnumReportType = CType(2, Integer) Then
                         cboRecipient.Text = "Company"
                         cboRecipient.Enabled = False
+                    ElseIf objReportRow.lngEnumReportType = CType(1, Integer) Then
+                        cboRecipient.Enabled = True
                     End If
                 End If
             End If
