@@ -710,6 +710,10 @@ PROC_ERR:
                         mecTimeStamp.Text = ""
                     Else
                         DisplayValidationMessage("Invalid Timestamp.")
+                        gobjGlobalData.CurrentUser.HideXMLMsg = vblnHideXmlMsg
+                        gobjGlobalData.GlobalEPSYearEndDeclarations = False
+                        gobjGlobalData.GlobalFPSSubmission = False
+                        gobjGlobalData.GlobalEPSSubmission = False
                         Exit Sub
                     End If
                 End If
@@ -904,6 +908,14 @@ PROC_ERR:
 
         ' The error is shown rather than raised because this is a click handler.
         Call DisplayErrorMessage(Err)
+        If Not objCompany Is Nothing Then gobjGlobalData.CurrentCompany = objCompany
+        gobjGlobalData.PaySelection = False
+        cmdContinue.Enabled = True
+        cmdCancel.Text = "&Close"
+        gobjGlobalData.CurrentUser.HideXMLMsg = vblnHideXmlMsg
+        gobjGlobalData.GlobalEPSYearEndDeclarations = False
+        gobjGlobalData.GlobalFPSSubmission = False
+        gobjGlobalData.GlobalEPSSubmission = False
 
     End Sub
 
@@ -956,6 +968,9 @@ PROC_ERR:
         ' Pay-all mode is cleared on close, so callers must set PayAllCompanies each time before
         ' opening the form.
         gobjGlobalData.PayAllCompanies = False
+        If Not mrstCompanys Is Nothing Then
+            If mrstCompanys.State = ADODB.ObjectStateEnum.adStateOpen Then mrstCompanys.Close()
+        End If
 
     End Sub
 
@@ -1010,6 +1025,9 @@ PROC_ERR:
         MousePointer = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
 
+        If Not mrstCompanys Is Nothing Then
+            If mrstCompanys.State = ADODB.ObjectStateEnum.adStateOpen Then mrstCompanys.Close()
+        End If
         mrstCompanys = New ADODB.Recordset
 
         ' The section "All" lists every company regardless of section.
