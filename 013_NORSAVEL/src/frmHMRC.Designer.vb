@@ -80,7 +80,7 @@ Partial Class frmHMRC
         '
         Me.cmdDeselectAll.BackColor = System.Drawing.SystemColors.Control
         Me.cmdDeselectAll.Cursor = System.Windows.Forms.Cursors.Default
-        Me.cmdDeselectAll.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmdDeselectAll.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmdDeselectAll.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdDeselectAll.ForeColor = System.Drawing.SystemColors.ControlText
         Me.cmdDeselectAll.Location = New System.Drawing.Point(80, 16)
@@ -185,7 +185,7 @@ Partial Class frmHMRC
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
-        Me.CancelButton = Me.cmdDeselectAll
+        Me.CancelButton = Me.cmdClose
         Me.ClientSize = New System.Drawing.Size(308, 390)
         Me.Controls.Add(Me.fraCompany)
         Me.Controls.Add(Me.cmdExport)
