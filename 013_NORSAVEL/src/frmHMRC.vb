@@ -805,6 +805,8 @@ ErrLabel:
             ' on. Every other error is raised to the caller, cmdExport_Click, which shows it.
             If Err.Number = 58 Then Resume Next
 
+            If Not lobjStreamWriter Is Nothing Then lobjStreamWriter.Close()
+
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmDefaultUserManagement.Export"
 
