@@ -354,6 +354,7 @@ ErrLabel:
             Next
             If lblnOK Then
                 prgHoliday.Minimum = 0
+                prgHoliday.Value = 0
                 prgHoliday.Maximum = lobjEmployeesForCompanys.Count
                 For Each lobjEmployeesForCompany In lobjEmployeesForCompanys.CollectionObj
                     ' Value is raised before each employee, so it reaches Maximum on the last one.
@@ -542,6 +543,7 @@ ErrLabel:
 
             With gobjGlobalData.CurrentCompany
                 prgHoliday.Minimum = 0
+                prgHoliday.Value = 0
                 prgHoliday.Maximum = lobjEmployeesForCompanys.Count
                 ' Every employee at the level must have LastPayStatus 3; any other status,
                 ' including 0, blocks the whole run before any change.
@@ -606,7 +608,7 @@ ErrLabel:
                 .Items.Add(New DataItem(CStr(99), "All Pay Frequencies"))
 
                 For Each lobjLUPayFrequency In lobjLUPayFrequencys.CollectionObj
-                    .Items.Add(New DataItem(CStr(99), lobjLUPayFrequency.PayFrequency))
+                    .Items.Add(New DataItem(CStr(lobjLUPayFrequency.PKLUPayFrequency), lobjLUPayFrequency.PayFrequency))
                 Next
             End With
 
