@@ -383,6 +383,11 @@ ErrLabel:
         Dim strSequenceNumber As String = ""
         Dim blnShortCodeAmount As Boolean = False
         Dim blnHolidayPayAdditionFound As Boolean = False
+        Dim blnLockTaken As Boolean
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String = ""
+        Dim strErrDescription As String = ""
+        Dim objHolidayAnomaly As VELRERIX.clsTempBatchInput
         '*****************************************************************************************************
 
         On Error GoTo ErrLabel
@@ -404,7 +409,8 @@ ErrLabel:
         blnLocked = False
         ' blnLocked is used as the general "do not go on" flag. It is also set for a missing or
         ' non-CSV file.
-        If Not LockImportFile() Then blnLocked = True
+        blnLockTaken = LockImportFile()
+        If Not blnLockTaken Then blnLocked = True
 
         If Len(Dir(lblDestination.Text)) = 0 Then
             Cursor.Current = Cursors.Arrow
@@ -419,6 +425,11 @@ ErrLabel:
             strMessage = "File is not a CSV file."
             Call DisplayWarningMessage(strMessage)
             blnLocked = True
+        End If
+
+        If blnLocked And blnLockTaken Then
+            Call UnlockImportFile()
+            blnLockTaken = False
         End If
 
 
@@ -453,6 +464,7 @@ ErrLabel:
                     ImportFile = False
                     Cursor.Current = Cursors.Arrow
                     Call UnlockImportFile()
+                    FileClose(intFileNumber)
                     Exit Function
                 Else
                     ' The bar runs over the file's byte length while 644 adds Len of each line
@@ -539,16 +551,15 @@ ErrLabel:
                             intColumnCount += 1
                         Else
                             intColumnCount += 1
-                            ' In VB, And does not short-circuit, so both Item calls are evaluated.
-                            ' A header row with fewer than four columns therefore raises here on
-                            ' the first data field. When headers 3 and 4 are SHORTCODE and AMOUNT,
-                            ' the file uses the short-code layout. With
+                            ' The header count is checked before any Item call, so a header row
+                            ' with too few columns is read as the wide layout. When headers 3 and
+                            ' 4 are SHORTCODE and AMOUNT, the file uses the short-code layout. With
                             ' SearchAllCompaniesForEmployee, headers 4 and 5 are tried as well.
                             ' Once set, the flag stays True for the rest of the file.
-                            If vcolColumnHeader.Item(3) = "SHORTCODE" And vcolColumnHeader.Item(4) = "AMOUNT" Then
+                            If vcolColumnHeader.Count >= 4 AndAlso vcolColumnHeader.Item(3) = "SHORTCODE" AndAlso vcolColumnHeader.Item(4) = "AMOUNT" Then
                                 blnShortCodeAmount = True
                             ElseIf gobjGlobalData.CurrentConfiguration.SearchAllCompaniesForEmployee Then
-                                If vcolColumnHeader.Item(4) = "SHORTCODE" And vcolColumnHeader.Item(5) = "AMOUNT" Then
+                                If vcolColumnHeader.Count >= 5 AndAlso vcolColumnHeader.Item(4) = "SHORTCODE" AndAlso vcolColumnHeader.Item(5) = "AMOUNT" Then
                                     blnShortCodeAmount = True
                                 End If
                             End If
@@ -632,11 +643,11 @@ NextField:
 
             ' The layout is worked out again after the file is closed, because the holiday check
             ' below applies only to the short-code layout.
-            If vcolColumnHeader.Item(3) = "SHORTCODE" And vcolColumnHeader.Item(4) = "AMOUNT" Then
+            If vcolColumnHeader.Count >= 4 AndAlso vcolColumnHeader.Item(3) = "SHORTCODE" AndAlso vcolColumnHeader.Item(4) = "AMOUNT" Then
                 blnShortCodeAmount = True
 
             ElseIf gobjGlobalData.CurrentConfiguration.SearchAllCompaniesForEmployee Then
-                If vcolColumnHeader.Item(4) = "SHORTCODE" And vcolColumnHeader.Item(5) = "AMOUNT" Then
+                If vcolColumnHeader.Count >= 5 AndAlso vcolColumnHeader.Item(4) = "SHORTCODE" AndAlso vcolColumnHeader.Item(5) = "AMOUNT" Then
                     blnShortCodeAmount = True
 
                 End If
@@ -654,15 +665,15 @@ NextField:
 
                         If lngLastPKEmployee > 0 And lngLastPKEmployee <> objTempBatchInput.FKEmployee Then
                             If Not dblHPAY = dblHolidayPayMultiplierAmount Then
-                                objTempBatchInput = New VELRERIX.clsTempBatchInput
-                                objTempBatchInput.FKEmployee = lngLastPKEmployee
+                                objHolidayAnomaly = New VELRERIX.clsTempBatchInput
+                                objHolidayAnomaly.FKEmployee = lngLastPKEmployee
                                 ' The anomaly belongs to the previous employee, so it reuses that
                                 ' employee's batch code and sequence number saved at 797 and 799.
                                 ' lngLastPKEmployee > 0 guarantees those strings were already
                                 ' filled.
-                                objTempBatchInput.BatchCode = CInt(strBatchCode)
-                                objTempBatchInput.SequenceNumber = CInt(strSequenceNumber)
-                                InsertReportImportAnomaly(objTempBatchInput, "'Allow Holiday Accrual Release from Batch' is ticked in Company Maint. ,so HPAY column is required.   ", "", "")
+                                objHolidayAnomaly.BatchCode = CInt(strBatchCode)
+                                objHolidayAnomaly.SequenceNumber = CInt(strSequenceNumber)
+                                InsertReportImportAnomaly(objHolidayAnomaly, "'Allow Holiday Accrual Release from Batch' is ticked in Company Maint. ,so HPAY column is required.   ", "", "")
                                 blnGoodImport = True
                                 blnImportResult = False
                             End If
@@ -712,6 +723,7 @@ NextField:
             End If
             ' The lock is released before the batch is saved or the report is run.
             Call UnlockImportFile()
+            blnLockTaken = False
 
             With prgBatchProcessed
                 .Value = .Maximum
@@ -734,17 +746,25 @@ NextField:
 
             Else
 
-                ' The return value only decides whether DoEvents runs; the loop goes on to the
-                ' next entry either way.
+                ' A failed insert stops the loop, and the rows already written for this batch
+                ' are removed.
                 For Each objTempBatchInput In objTempBatchInputs.CollectionObj
 
                     If gobjVELRERIX.TorteTecInsertEntity("TempBatchInput", objTempBatchInput) = True Then
                         System.Windows.Forms.Application.DoEvents()
+                    Else
+                        blnImportResult = False
+                        Exit For
                     End If
 
                 Next
 
-                Call DisplayInformationMessage("Successful Import of Batch " & CStr(lngNextBatchNumber))
+                If blnImportResult Then
+                    Call DisplayInformationMessage("Successful Import of Batch " & CStr(lngNextBatchNumber))
+                Else
+                    gobjVELRERIX.TorteTecDeleteEntityBylng("TempBatchInput", "BatchCode", lngNextBatchNumber)
+                    Call DisplayWarningMessage("Import aborted." & vbNewLine & "No data has been transfered.")
+                End If
 
             End If
 
@@ -769,16 +789,27 @@ ProcExit:
         Exit Function
 
 ErrLabel:
+        lngErrNumber = Err.Number
+        strErrSource = Err.Source
+        strErrDescription = Err.Description
+        ' The file, the lock and the company in force are put back before the error is shown.
+        If intFileNumber > 0 Then FileClose(intFileNumber)
+        If blnLockTaken Then Call UnlockImportFile()
+        If gobjGlobalData.CurrentConfiguration.SearchAllCompaniesForEmployee Then
+            If Not (objOriginalCompany Is Nothing) Then
+                gobjGlobalData.CurrentCompany = objOriginalCompany
+            End If
+        End If
         ' Error 75 is reported as the file being open elsewhere and is not raised again, so the
         ' function returns False.
-        If Err.Number = 75 Then
+        If lngErrNumber = 75 Then
             ' can't import employees because imports file is locked
             DisplayWarningMessage("The file " & lblDestination.Text & " is Locked by another user. Close the file and try again.")
             Exit Function
         End If
         With Err
-            If UCase(.Source) = "NORSAVEL" Then .Source = mstrPROCEDURE_NAME
-            .Raise(Err.Number, .Source, Err.Description)
+            If UCase(strErrSource) = "NORSAVEL" Then strErrSource = mstrPROCEDURE_NAME
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
     End Function
 
@@ -875,10 +906,9 @@ ErrLabel:
                     If IsNumericNet(vstrField) Then
                         objEmployees = New VELRERIX.clsEmployees
                         If gobjVELRERIX.TorteTecSelectEntity("Employee", rlngPKEmployee, objEmployees) Then
-                            ' CInt rounds and raises on values outside Integer range. "0.4" counts
-                            ' as zero here, so a salaried employee passes this check while .Hours
-                            ' would keep 0.4.
-                            If objEmployees.Item(1).Salaried And CInt(vstrField) > 0 Then
+                            ' Any value above zero, fractional ones included, is refused for a
+                            ' salaried employee.
+                            If objEmployees.Item(1).Salaried And CDbl(vstrField) > 0 Then
                                 rstrErrorMsg = "You can not set Hours for a salaried employee."
                                 rblnError = True
                             ElseIf objEmployees.Item(1).PayRate > 0.0# Then
@@ -915,6 +945,9 @@ ErrLabel:
                             rcolAdditionDeductions = New VELRERIX.clsAdditionDeductions
                             PopulateBatchInput4Column = gobjVELRERIX.TorteTecSelectEntityByFK("AdditionDeduction", "Company", objCompanys.Item(1).PKCompany, rcolAdditionDeductions)
 
+                        ElseIf Len(vstrField) > 0 Then
+                            rstrErrorMsg = "Company Reference does not exist. "
+                            rblnError = True
                         End If
                     Case mstr_EMPLOYEE_NO
                         .BatchExtraInputType = enumTempBatchInputTypes.EmployeeNumber
@@ -944,9 +977,9 @@ ErrLabel:
                                 ' When UseSystemDate is set, the file value only has to be
                                 ' numeric. It is then replaced by the week/month worked out from
                                 ' today's date and the pay frequency of
-                                ' gobjGlobalData.CurrentEmployee.
+                                ' the employee on this line.
                                 If gobjGlobalData.CurrentConfiguration.UseSystemDate Then
-                                    gobjGlobalData.PayFrequency = ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee)
+                                    gobjGlobalData.PayFrequency = ReturnPayFrequency(rlngPKEmployee)
                                     Call GetPayWMFromPayslipDate(dteAppointment, gobjGlobalData.PayFrequency, lngTaxWM)
                                     .Amount = CDbl(lngTaxWM)
                                 Else
@@ -1163,7 +1196,7 @@ ErrLabel:
                     ElseIf IsNumericNet(vstrField) Then
                         objEmployees = New VELRERIX.clsEmployees
                         If gobjVELRERIX.TorteTecSelectEntity("Employee", rlngPKEmployee, objEmployees) Then
-                            If objEmployees.Item(1).Salaried And CInt(vstrField) > 0 Then
+                            If objEmployees.Item(1).Salaried And CDbl(vstrField) > 0 Then
                                 rstrErrorMsg = "You can not set Hours for a salaried employee."
                                 rblnError = True
                             ElseIf objEmployees.Item(1).PayRate > 0.0# Then
@@ -1298,7 +1331,7 @@ ErrLabel:
                         If IsNumericNet(vstrField) Then
                             If gobjGlobalData.CurrentConfiguration.UseSystemDate Then
 
-                                gobjGlobalData.PayFrequency = ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee)
+                                gobjGlobalData.PayFrequency = ReturnPayFrequency(rlngPKEmployee)
                                 Call GetPayWMFromPayslipDate(dteAppointment, gobjGlobalData.PayFrequency, lngTaxWM)
                                 .Amount = CDbl(lngTaxWM)
                             Else
