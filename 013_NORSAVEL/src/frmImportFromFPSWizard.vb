@@ -292,9 +292,10 @@ Public Class frmImportFromFPSWizard
             Next
 
         Catch ex As Exception
-            ' Exceptions are caught here, so the worker ends normally and bw_Completed decides the
-            ' outcome only from mlsMessage.
+            ' Exceptions are caught here, so the worker ends normally. The exception is passed in
+            ' the result so that bw_Completed reports the import as failed.
             gobjMessage.DisplayExceptionError(ex)
+            e.Result = ex
         End Try
 
     End Sub
@@ -330,8 +331,10 @@ Public Class frmImportFromFPSWizard
             ' Errors are checked before warnings, so one error among many warnings still reports a
             ' failed import. The shared messages are converted only for these two outcomes. The
             ' success path passes an empty list.
-            If CriticalErrorInlsMessage() Then
+            If CriticalErrorInlsMessage() OrElse e.Result IsNot Nothing Then
                 objMessage.ConvertSharedMessageToBLLMessage(mlsMessage, llsMessage)
+                ' The exception is listed too, so the error panel shows it rather than a success tick.
+                If e.Result IsNot Nothing Then llsMessage.Add(New BRASAVEL.clsBLLMessage(DirectCast(e.Result, Exception).Message, BRASAVEL.clsEnum.enmMessageType.Error))
 
                 LoadingPanelImport.processFailed("Import Failed")
                 LoadingPanelImport.ErrorFormTitle = "Import Failed"
