@@ -127,7 +127,7 @@ Public Class frmInvoiceDashboard
 
     ''' <summary>
     ''' Order matters. The combos set cboPageSize.Text, which PageDGV reads as rows per page, and
-    ''' SetKPIs counts from the filtered table that PopulateDGV fills.
+    ''' SetKPIs counts from the KPI table that PopulateDGV fills.
     ''' </summary>
     Private Function Populate() As Object
         Dim blnReturn As Boolean = True
@@ -306,8 +306,8 @@ Public Class frmInvoiceDashboard
                     objFormMessage.ShowDialog()
 
                     'Reset the dates
-                    mobjInvoiceFilters.dtmInvoiceDateFrom = txtSearchFrom.Text
-                    mobjInvoiceFilters.dtmInvoiceDateTo = txtSearchTo.Text
+                    mobjInvoiceFilters.dtmInvoiceDateFrom = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
+                    mobjInvoiceFilters.dtmInvoiceDateTo = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
                 End If
             End If
 
@@ -381,13 +381,13 @@ Public Class frmInvoiceDashboard
         Dim intCountWarning As Integer = 0
         Dim intCountNotPaid As Integer = 0
 
-        ' The counts come from the filtered table, so they follow the current search and KPI
-        ' filter rather than the full load. The outputs map by position: Active to All Invoices,
+        ' The counts come from the KPI table rather than the filtered grid table. The outputs
+        ' map by position: Active to All Invoices,
         ' Waiting to Not Approved, Resolved to Not Sent, Warning to Overdue and NotPaid to Not
         ' Paid.
         Try
             'Get KPI Results
-            Call objKPI.GetInvoiceDashboardKPIs(intCountActive, intCountWaiting, intCountResolved, intCountWarning, intCountNotPaid, mdtInvoiceDashboardFiltered)
+            Call objKPI.GetInvoiceDashboardKPIs(intCountActive, intCountWaiting, intCountResolved, intCountWarning, intCountNotPaid, mdtInvoiceDashboardKPIs)
 
             'Set Labels
             lblKPIAllInvoices.Text = intCountActive.ToString
@@ -1169,6 +1169,7 @@ Public Class frmInvoiceDashboard
         Try
             'Set filters
             mobjInvoiceFilters.intenmStatus = GalneRen.Invoicing.Enums.InvoiceStatus.Sent
+            mobjInvoiceFilters.dtmPaymentDue = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE
 
             'Apply Filters
             Call ApplyFilters()
