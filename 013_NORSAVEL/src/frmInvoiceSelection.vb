@@ -298,9 +298,9 @@ Public Class frmInvoiceSelection
 
 
         Catch ex As Exception
-            ' Exceptions are caught inside the worker, so RunWorkerCompleted sees no e.Error and
-            ' takes the success branch with whatever messages were gathered.
-            Call gobjMessage.DisplayExceptionError(ex)
+            ' Exceptions are passed on to RunWorkerCompleted as e.Error, wrapped so that
+            ' InnerException holds the original, and it takes the failure branch.
+            Throw New Exception(ex.Message, ex)
         End Try
     End Sub
 
