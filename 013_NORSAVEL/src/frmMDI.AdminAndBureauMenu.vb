@@ -316,9 +316,9 @@ err_mnuBureauBatchSelection:
 
         ' A failed select is handled in the same way as an empty result.
         If gobjVELRERIX.TorteTecSelectTempBatchInputByCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), objTempBatchInputs) Then
-            ' More than one record is required. A company with a single imported batch record gets
+            ' At least one record is required. A company with no imported batch records gets
             ' the "no records" message.
-            If objTempBatchInputs.Count > 1 Then
+            If objTempBatchInputs.Count > 0 Then
                 blnEmpDataExists = False
                 For Each objTempBatchInput In objTempBatchInputs.CollectionObj
                     With objTempBatchInput
