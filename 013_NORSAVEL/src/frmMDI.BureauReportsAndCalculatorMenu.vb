@@ -125,7 +125,7 @@ ErrHand:
         Dim strNodeName As String = tvwTemp.SelectedNode.Name
 
         objReportVal.CompanyId = CInt(gobjGlobalData.CurrentCompany.PKCompany)
-        objReportVal.ReportId = 94
+        objReportVal.ReportId = 74
         If strNodeName.Length > 4 Then
             If strNodeName.Substring(0, 5) = "Level" Then
                 Call PopDeptDivLocForRptVal(objReportVal)
