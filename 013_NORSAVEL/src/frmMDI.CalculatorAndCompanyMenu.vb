@@ -309,13 +309,14 @@ PROC_ERR:
                 strFormCaption = "Selection Criteria for Global RTI EPS creation"
                 .AddAllSection = True
             End If
-            ' The flag is set before ShowDialog so it is already True while the dialog runs. This
-            ' routine does not clear it afterwards.
+            ' The flag is set before ShowDialog so it is already True while the dialog runs. It
+            ' is cleared once the dialog returns.
             gobjGlobalData.PayAllCompanies = True
             .FormCaption = strFormCaption
             .ShowDialog()
         End With
         frmRTI = Nothing
+        gobjGlobalData.PayAllCompanies = False
 
         'Need to Populate the tree view when finished to include the changes
         frmMain.PopulateTreeView(gobjGlobalData.CurrentCompany.CompanyName)
