@@ -611,8 +611,8 @@ PROC_ERR:
         Dim Minor As Long = 0
         strVersionMajorMinusTax = EXEMajorMinorVersion(Major, Minor)
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1718.exe ") Then
-            ' VariantType 0, 1 and 2 select the variant name. Any other value leaves strvariant
-            ' empty, so the program launched becomes VersionResponder1718.exe.
+            ' VariantType 0, 1 and 2 select the variant name passed in the arguments. Any other
+            ' value leaves strvariant empty.
             If gobjGlobalData.CurrentVariant.VariantType = 0 Then
                 strvariant = "TALMEVIK"
             ElseIf gobjGlobalData.CurrentVariant.VariantType = 1 Then
@@ -625,7 +625,7 @@ PROC_ERR:
             strCommand = strVersionMajorMinusTax & ",1718," & strvariant & ",BULLETIN," & gobjGlobalData.CurrentUser.PKUser
             ' Shell raises an error into PROC_ERR when the program cannot be started; no return
             ' value is checked here.
-            Shell(My.Application.Info.DirectoryPath & "\VersionResponder" & strvariant & "1718.exe " & strCommand, AppWinStyle.NormalFocus)
+            Shell(My.Application.Info.DirectoryPath & "\VersionResponder1718.exe " & strCommand, AppWinStyle.NormalFocus)
         End If
         Exit Sub
 PROC_ERR:
