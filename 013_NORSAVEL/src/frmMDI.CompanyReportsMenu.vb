@@ -506,6 +506,7 @@ ErrorHandler:
             ' form.
             .ShowDialog()
         End With
+        frmHMRC.Dispose()
         frmHMRC = Nothing
 
         Exit Sub
