@@ -111,6 +111,7 @@ ErrHand:
             End If
             DisplayErrorMessage(Err)
         End With
+        gobjGlobalData.EmpAddDedAnalysis = False
 
     End Sub
     Public Sub mnuReportsEmployeeCalculationaudit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuReportsEmployeeCalculationaudit.Click
