@@ -364,6 +364,7 @@ LocalError:
         With objForm
             .SelectionActivity = objSelection
             .ShowDialog()
+            .Dispose()
         End With
         Return
 LocalError:
@@ -442,7 +443,7 @@ LocalError:
         Dim objTree As New TreeView
         On Error GoTo LocalError
         ' GLCodeNegateDeduction is raised before InitReport so the report built inside it sees
-        ' True, and is lowered only after InitReport returns. No other handler here sets it, so
+        ' True, and is lowered after InitReport returns or an error is handled. No other handler here sets it, so
         ' this is the only place where the report runs with the flag on.
         gobjGlobalData.GLCodeNegateDeduction = True
         Dim objReportValues As New clsReportValues
@@ -460,10 +461,11 @@ LocalError:
         End If
         InitReport(objReportValues, Nothing)
         objReportValues = Nothing
-        ' This reset is reached only on the normal path. A jump to LocalError skips it.
+        ' This reset covers the normal path. LocalError lowers the flag as well.
         gobjGlobalData.GLCodeNegateDeduction = False
         Exit Sub
 LocalError:
+        gobjGlobalData.GLCodeNegateDeduction = False
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmMDI.mnuReportsPayperiodGLReport_Click"
         DisplayErrorMessage(Err)
     End Sub
