@@ -448,6 +448,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        gobjGlobalData.DuplicateP14P60 = False
         If UCase$(Err.Source) = "NORSAVEL" Then
             Err.Source = "frmMDI.mnuReportsYearendP14_Click"
         End If
