@@ -764,6 +764,8 @@ ErrHandler:
 
         Cursor.Current = objCursor
 
+        ClearEOYValidation = True
+
         Exit Function
 
 ErrHandler:
