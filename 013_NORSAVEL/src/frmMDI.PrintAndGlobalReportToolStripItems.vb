@@ -250,6 +250,7 @@ ErrorFailed:
 		Exit Sub
 
 ErrorFailed:
+		gobjGlobalData.DuplicateP14P60 = False
 		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmMDI.DuplicateP14P60CertificatesToolStripMenuItem_Click"
 		Call DisplayErrorMessage(Err)
 
@@ -380,7 +381,8 @@ ErrorFailed:
 
 		If gobjGlobalData.UseTalmevikPrinterForm Then
 			Printerform.ShowDialog()
-			' Only drops this reference to the printer form.
+			' Releases the printer form and drops this reference.
+			Printerform.Dispose()
 			Printerform = Nothing
 		Else
 			' Starts from the default printer's settings each time, then lays the saved printer
@@ -416,12 +418,12 @@ ErrorFailed:
 ErrorOccured:
 
 		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmMDI.mnuFilePrinterSetup_Click"
-		' Error 5 installs fresh default printer settings on PageSetupDialog1, and Resume re-runs
-		' the statement that failed. Any other error is only shown.
+		' Error 5 installs fresh default printer settings on PrintDialog1, and Resume Next carries
+		' on after the statement that failed. Any other error is only shown.
 		If Err.Number = 5 Then
-			PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
-			PageSetupDialog1.ShowNetwork = True
-			Resume
+			PrintDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+			PrintDialog1.ShowNetwork = True
+			Resume Next
 		End If
 
 		Call DisplayErrorMessage(Err)
@@ -660,8 +662,11 @@ ErrorFailed:
 
 		' Same flag pattern as the popup duplicate entry, around the global P14/P60 routine.
 		gobjGlobalData.DuplicateP14P60 = True
-		Call mnuGlobalP14P60Click()
-		gobjGlobalData.DuplicateP14P60 = False
+		Try
+			Call mnuGlobalP14P60Click()
+		Finally
+			gobjGlobalData.DuplicateP14P60 = False
+		End Try
 
 	End Sub
 
@@ -694,6 +699,7 @@ ErrorFailed:
 
 		If gobjGlobalData.UseTalmevikPrinterForm Then
 			Printerform.ShowDialog()
+			Printerform.Dispose()
 			Printerform = Nothing
 		Else
 			' PageSettings come from pDoc. Printer name and duplex are changed after this, on the
@@ -746,12 +752,12 @@ ErrorFailed:
 ErrorOccured:
 
 		If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmMDI.mnuFilePageSetup_Click"
-		' Same recovery as printer setup: fresh default printer settings, then Resume retries the
-		' failing statement.
+		' Same recovery as printer setup: fresh default printer settings, then Resume Next
+		' carries on after the failing statement.
 		If Err.Number = 5 Then
 			PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
 			PageSetupDialog1.ShowNetwork = True
-			Resume
+			Resume Next
 		End If
 
 		Call DisplayErrorMessage(Err)
