@@ -82,6 +82,7 @@ Err_Handler:
 
     Dim lstrLine, lstrMessage As String
     Dim lblnError As Boolean
+    Dim lobjFileReader As StreamReader = Nothing
 
     If Len(Dir(vstrFilePath)) = 0 Then
       System.Windows.Forms.Cursor.Current = Cursors.Arrow
@@ -105,7 +106,6 @@ Err_Handler:
       ' when the file turns out to be invalid.
       Dlb_Flag = gobjVELRERIX.TorteTecDeleteEntityBylng("ReportPayAnomaly", "FKUser", gobjGlobalData.CurrentUser.PKUser)
 
-      Dim lobjFileReader As StreamReader
       lobjFileReader = File.OpenText(vstrFilePath)
 
       Dim lblnHeader, lblnSL1, lblnSL2, lblnNOT, lblnNVR, lblnP9, lblnP6 As Boolean
@@ -200,6 +200,11 @@ Err_Handler:
 
     ' Errors 75 (path/file access) and 57 (device I/O) are both reported as a locked file and not
     ' raised again.
+    If lobjFileReader IsNot Nothing Then
+      lobjFileReader.Dispose()
+      lobjFileReader = Nothing
+    End If
+
     If Err.Number = 75 Then
       Call DisplayWarningMessage("The file " & vstrFilePath & " is Locked by another user. Close the file and try again.")
       Exit Function
