@@ -94,6 +94,7 @@ Partial Friend Class frmMDI
         Dim Pos As Integer
         Dim i As Integer
         Dim objProgress As frmProgress
+        Dim blnReadAhead As Boolean
 
         strCompanyName = ""
         strTaxDistrictRef = ""
@@ -163,10 +164,14 @@ Partial Friend Class frmMDI
                 Next objTaxDistrict
             End If
         End If
-        Do Until sr.EndOfStream
+        Do Until sr.EndOfStream And Not blnReadAhead
             ' On the first pass this line is discarded, and the second line is checked as the
             ' header.
-            strBuf = sr.ReadLine
+            If blnReadAhead Then
+                blnReadAhead = False
+            Else
+                strBuf = sr.ReadLine
+            End If
 
             'loop through the file 
             If firstLine Then
@@ -200,6 +205,7 @@ Partial Friend Class frmMDI
 
             If strBuf.Length = 0 Then
                 strBuf = sr.ReadLine
+                If strBuf Is Nothing Then Exit Do
                 If strBuf.IndexOf("Tax code") = -1 And strBuf.IndexOf("Effective date") = -1 Then
                     Call modGeneric.DisplayValidationMessage("Invalid file format")
                     Exit Do
@@ -210,6 +216,7 @@ Partial Friend Class frmMDI
             Else
                 If strFixedLine.Length = 0 Then
                     strBuf = sr.ReadLine
+                    If strBuf Is Nothing Then Exit Do
                     If strBuf.IndexOf("Tax code") = -1 And strBuf.IndexOf("Effective date") = -1 Then
                         Call modGeneric.DisplayValidationMessage("Invalid file format")
                         Exit Do
@@ -263,12 +270,13 @@ Partial Friend Class frmMDI
                         ' the remaining field numbers are skipped.
                         If strBuf = """" Then
                             strBuf = sr.ReadLine
+                            blnReadAhead = Not strBuf Is Nothing
                             Exit For
                         Else
                             If strBuf.Substring(0, 2) = ",," Then
                                 strProvider = modGeneric.GetNextStr(strBuf, ",")
                             Else
-                                If strBuf.Substring(0, 2) = ",''" Then
+                                If strBuf.StartsWith(",''") Then
                                     strProvider = modGeneric.GetNextStr(strBuf, ",")
                                 Else
                                     strProvider = modGeneric.GetNextStr(strBuf, """,""")
@@ -347,7 +355,11 @@ Partial Friend Class frmMDI
                                         ' one PAYE reference can cover several payrolls.
                                         If colCompanies.Count > 1 Then
                                             For Each objEmployeeCompany In colCompanies.CollectionObj
-                                                If strTaxDistrictRef.ToUpper = strRef & "/" & objEmployeeCompany.TaxRef.ToUpper And strCompanyReportName.Contains(objEmployeeCompany.PKCompany) = False Then
+                                                strRef = ""
+                                                If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objEmployeeCompany.FKTaxDistrict, objTaxDistrictUpdate) Then
+                                                    strRef = objTaxDistrictUpdate(1).TaxDistrict
+                                                End If
+                                                If strTaxDistrictRef.ToUpper = strRef & "/" & objEmployeeCompany.TaxRef.ToUpper And ("," & strCompanyReportName).Contains("," & objEmployeeCompany.PKCompany & ",") = False Then
                                                     strCompanyReportName = strCompanyReportName & objEmployeeCompany.PKCompany & ","
                                                 End If
                                             Next
@@ -368,16 +380,17 @@ Partial Friend Class frmMDI
                                 If gobjVELRERIX.TorteTecSelectCompanyByTaxRef(strRef, colCompanies) Then
                                 End If
 
-                                For Each objCompany In colCompanies.CollectionObj
+                                For Each objCand As VELRERIX.clsCompany In colCompanies.CollectionObj
                                     strRef = ""
-                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCompany.FKTaxDistrict, objTaxDistrictUpdate) Then
+                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCand.FKTaxDistrict, objTaxDistrictUpdate) Then
                                         strRef = objTaxDistrictUpdate(1).TaxDistrict
                                     End If
-                                    If strTaxDistrictRef.ToUpper = strRef & "/" & objCompany.TaxRef.ToUpper Then
+                                    If strTaxDistrictRef.ToUpper = strRef & "/" & objCand.TaxRef.ToUpper Then
                                         blnWrongEmployer = True
-                                        strCompanyName = objCompany.CompanyName
+                                        objCompany = objCand
+                                        strCompanyName = objCand.CompanyName
                                         objProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & strCompanyName
-                                        strCompanyReportName = strCompanyReportName & objCompany.PKCompany & ","
+                                        strCompanyReportName = strCompanyReportName & objCand.PKCompany & ","
                                     End If
                                 Next
 
@@ -595,7 +608,7 @@ Partial Friend Class frmMDI
                     ' Reaching here means a company matched and field 9 found an employee, since
                     ' the other paths set blnAnomaly or blnEmployeeDataError. P9 always sets a
                     ' cumulative basis and is written only when a tax code was supplied.
-                    If strFormType = "P9" Then
+                    If strFormType.ToUpper = "P9" Then
                         'If What we have in the import is not the same as in the database then process
                         If strNewPeriodNo.Length > 0 Then
                             strOldCode = objEmployee.CurTaxCode
@@ -613,7 +626,7 @@ Partial Friend Class frmMDI
 
                         End If
                     Else
-                        If strFormType = "P6" Or strFormType = "P6B" Then
+                        If strFormType.ToUpper = "P6" Or strFormType.ToUpper = "P6B" Then
 
                             strOldCode = ""
                             ' Without a new code the current NewTaxCode stays, but the effective
@@ -724,8 +737,8 @@ Partial Friend Class frmMDI
                                 If gobjVELRERIX.TorteTecInsertEntity("PreviousEmployment", objPreviousEmploymentInsert, -1) Then
                                     lngP9Updated = lngP9Updated + 1
                                     InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Previous Employment value added", "", strNewTaxBasis, gobjGlobalData.CurrentUser.UserName, False)
-                                    blnTaxBasis = False
                                 End If
+                                blnTaxBasis = False
                             End If
 
                             ' For P6 and P6B the employee is always written, even when only the
@@ -777,6 +790,12 @@ Partial Friend Class frmMDI
         Exit Function
 
 ErrorHandler:
+        If Not sr Is Nothing Then
+            sr.Close()
+        End If
+        If Not objProgress Is Nothing Then
+            objProgress.Dispose()
+        End If
         With Err()
             ' Errors raised with source NORSAVEL are relabelled with this method's name before
             ' being raised again to the caller.
