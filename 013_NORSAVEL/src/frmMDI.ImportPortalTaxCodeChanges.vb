@@ -77,6 +77,7 @@ Partial Friend Class frmMDI
         Dim objMatchingCompany As clsCompany
         Dim objCurrentCompany As clsCompany
         Dim objEmployee As clsEmployee
+        Dim blnReadAhead As Boolean
 
         strCompany = ""
         strTaxDistrictRef = ""
@@ -146,8 +147,12 @@ Partial Friend Class frmMDI
             End If
         End If
 
-        Do Until FileStreamReader.EndOfStream = True
-            strData = FileStreamReader.ReadLine
+        Do Until FileStreamReader.EndOfStream = True And Not blnReadAhead
+            If blnReadAhead Then
+                blnReadAhead = False
+            Else
+                strData = FileStreamReader.ReadLine
+            End If
             ' Get the headers
             If blnFirstLine = True Then
                 blnFirstLine = False
@@ -158,12 +163,14 @@ Partial Friend Class frmMDI
                         DisplayValidationMessage("Invalid file format")
                         Exit Do
                     End If
+                    strData = FileStreamReader.ReadLine
                 End If
             End If
 
 
             ' If the line is empty then the next line is meant to be a page header.
             If strData.Length = 0 Then
+                If FileStreamReader.EndOfStream Then Exit Do
                 strData = FileStreamReader.ReadLine
                 If Not strData.Contains("Tax code") And Not strData.Contains("Effective date") Then
                     DisplayValidationMessage("Invalid file format")
@@ -214,11 +221,12 @@ Partial Friend Class frmMDI
                         frmProgress.prgProgress.Maximum = lngEmployees + 10
                     ElseIf strData = """" Then
                         strData = FileStreamReader.ReadLine
+                        blnReadAhead = Not strData Is Nothing
                         Exit For
                     Else
-                        If strData.Substring(0, 2) = ",," Then
+                        If strData.Length > 1 AndAlso strData.Substring(0, 2) = ",," Then
                             strEmployeeFullName = GetNextStr(strData, ",")
-                        ElseIf strData.Substring(0, 2) = ",''" Then
+                        ElseIf strData.Length > 1 AndAlso strData.Substring(0, 2) = ",''" Then
                             strEmployeeFullName = GetNextStr(strData, ",")
                         Else
                             ' Quotes are turned into spaces and trimmed, so "Smith" becomes Smith.
@@ -227,11 +235,10 @@ Partial Friend Class frmMDI
                         End If
                     End If
                 Else
-                    ' When the current line is used up, the next physical line is read for the
-                    ' remaining columns.
+                    ' On an empty remainder this column is blank.
                     If lngCurrentColumn = 16 Then
                     End If
-                    strData = FileStreamReader.ReadLine
+                    strEmployeeFullName = ""
                 End If
 
                 Select Case lngCurrentColumn
@@ -293,7 +300,11 @@ Partial Friend Class frmMDI
                                         ' "12,15,".
                                         If objCompanys.Count > 1 Then
                                             For Each objCurrentCompany In objCompanys.CollectionObj
-                                                If strTaxDistrictRef.ToUpper = strTaxRef & "/" & objCurrentCompany.TaxRef.ToUpper And Not strTaxDistricts.Contains(objCurrentCompany.PKCompany) Then
+                                                strTaxRef = ""
+                                                If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCurrentCompany.FKTaxDistrict, objTaxDistrict) Then
+                                                    strTaxRef = objTaxDistrict.Item(1).TaxDistrict
+                                                End If
+                                                If strTaxDistrictRef.ToUpper = strTaxRef & "/" & objCurrentCompany.TaxRef.ToUpper And Not ("," & strTaxDistricts).Contains("," & objCurrentCompany.PKCompany & ",") Then
                                                     strTaxDistricts = strTaxDistricts & objCurrentCompany.PKCompany & ","
                                                 End If
 
@@ -315,16 +326,17 @@ Partial Friend Class frmMDI
                                 End If
 
                                 ' Loop around all companies found
-                                For Each objMatchingCompany In objCompanys.CollectionObj
+                                For Each objCand As clsCompany In objCompanys.CollectionObj
                                     strTaxRef = ""
-                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objMatchingCompany.FKTaxDistrict, objTaxDistrict) Then
+                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCand.FKTaxDistrict, objTaxDistrict) Then
                                         strTaxRef = objTaxDistrict.Item(1).TaxDistrict
                                     End If
-                                    If strTaxDistrictRef.ToUpper = strTaxRef & "/" & objMatchingCompany.TaxRef.ToUpper Then
+                                    If strTaxDistrictRef.ToUpper = strTaxRef & "/" & objCand.TaxRef.ToUpper Then
                                         blnValid = True
-                                        strCompany = objMatchingCompany.CompanyName
+                                        objMatchingCompany = objCand
+                                        strCompany = objCand.CompanyName
                                         frmProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & strCompany
-                                        strTaxDistricts = strTaxDistricts & objMatchingCompany.PKCompany & ","
+                                        strTaxDistricts = strTaxDistricts & objCand.PKCompany & ","
                                     End If
                                 Next
                             End If
@@ -443,7 +455,7 @@ Partial Friend Class frmMDI
                     Case 10
                         strFormType = strEmployeeFullName
                         ' Only P6, P6B and P9 are accepted at this point, and case is ignored. The
-                        ' update branches below compare the form type exactly.
+                        ' update branches below ignore case as well.
                         If Not strFormType.ToUpper = "P6" And Not strFormType.ToUpper = "P6B" And Not strFormType.ToUpper = "P9" Then
                             blnLeaver = True
                             strLeaverInfo = "Form type in invalid format."
@@ -537,7 +549,7 @@ Partial Friend Class frmMDI
 
 
                     ' Update the tax code
-                    If strFormType = "P9" Then
+                    If strFormType.ToUpper = "P9" Then
                         If strNewPortalTaxCode.Length > 0 Then
                             strWorkerTaxCode = objEmployee.CurTaxCode
                             objEmployee.NewTaxCode = strNewPortalTaxCode
@@ -550,7 +562,7 @@ Partial Friend Class frmMDI
                                 blnReleasedAudit = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:New Tax Code added", strWorkerTaxCode, strNewPortalTaxCode & " " & datTaxCodeEffectiveDate, gobjGlobalData.CurrentUser.UserName, False)
                             End If
                         End If
-                    ElseIf strFormType = "P6" Or strFormType = "P6B" Then
+                    ElseIf strFormType.ToUpper = "P6" Or strFormType.ToUpper = "P6B" Then
                         strWorkerTaxCode = ""
                         If strNewPortalTaxCode.Length > 0 Then
                             strWorkerTaxCode = objEmployee.CurTaxCode
@@ -634,7 +646,7 @@ Partial Friend Class frmMDI
 
                         End If
 
-                        ' The flag is cleared only after a successful insert.
+                        ' The flag is cleared once the insert has been tried.
                         If blnNewPreviousEmployment = True Then
                             strWorkerTaxCode = ""
                             strAuditPreviousEmploymentText = ""
@@ -660,8 +672,8 @@ Partial Friend Class frmMDI
                             If gobjVELRERIX.TorteTecInsertEntity("PreviousEmployment", objPreviousEmployment, -1) = True Then
                                 lngEmployeesUpdated = lngEmployeesUpdated + 1
                                 blnReleasedAudit = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Previous Employment value added", "", strAuditPreviousEmploymentText, gobjGlobalData.CurrentUser.UserName, False)
-                                blnNewPreviousEmployment = False
                             End If
+                            blnNewPreviousEmployment = False
 
                         End If
                         ' One row can add up to two to lngEmployeesUpdated: one for the previous
@@ -712,6 +724,13 @@ ExitProc:
         Exit Function
 
 ErrHandler:
+
+        If Not FileStreamReader Is Nothing Then
+            FileStreamReader.Close()
+        End If
+        If Not frmProgress Is Nothing Then
+            frmProgress.Dispose()
+        End If
 
         With Err()
 
