@@ -58,6 +58,7 @@ Partial Friend Class frmMDI
     Dim strTaxDistrict As String
     Dim strAuditDetail As String
     Dim strErrors As String
+    Dim objReader As IO.StreamReader = Nothing
 
     ' initialise variables
     strEmployer = ""
@@ -90,7 +91,8 @@ Partial Friend Class frmMDI
     strAuditDetail = ""
 
     On Error GoTo NotNVRcommand_ClickError
-    With IO.File.OpenText(vstrFilePath)
+    objReader = IO.File.OpenText(vstrFilePath)
+    With objReader
 
       blnRecordsOK = True
       colCompanys2 = New clsCompanys
@@ -137,6 +139,7 @@ Partial Friend Class frmMDI
         strFld1 = strFld.Replace(",", "")
 
         If strFld.Length = 0 Then
+          If .EndOfStream Then Exit Do
           strFld = .ReadLine
 
           If strFld.IndexOf("Submission ID") = -1 Then
@@ -147,6 +150,7 @@ Partial Friend Class frmMDI
 
         Else
           If strFld1.Length = 0 Then
+            If .EndOfStream Then Exit Do
             strFld = .ReadLine
 
             If strFld.IndexOf("Submission ID") = -1 Then
@@ -172,6 +176,7 @@ Partial Friend Class frmMDI
 
         'Read the file line by line until end of file
         strPayErrorsString = ""
+        strPayErrorsCoName = ""
         strValidationErrors = ""
         strPayErrorsRef = ""
         objEmp = Nothing
@@ -250,8 +255,8 @@ Partial Friend Class frmMDI
                 blnRecordOK = True
                 strPayErrorsRef = "PAYE reference is blank."
               Else
-                ' The company found for the previous row is reused if it is still open and its
-                ' district and reference match, which saves a lookup per row.
+                ' The company found for the previous row is checked first if it is still open,
+                ' but the full lookup below always runs as well.
                 If Not objCo Is Nothing Then ' check if we can use the same record as last
                   If Not objCo.TaxRef Is Nothing And Not objCo.Closed Then
                     strTaxDistrict = ""
@@ -271,6 +276,10 @@ Partial Friend Class frmMDI
                   End If
                 End If
 
+                ' Several companies can share one PAYE scheme, so all of them are
+                ' always searched, the cached company included.
+                strCompCriStr = ""
+                blnRefFound = False
                 If Not blnRefFound Then
                   ' Only the text after the first "/" is used to find candidate companies, e.g.
                   ' "123/AB456" gives "AB456". With no "/", IndexOf returns -1 and the whole
@@ -283,19 +292,20 @@ Partial Friend Class frmMDI
 
                   ' Every candidate whose district and reference match is added, so strCompCriStr
                   ' can list several company keys, e.g. "12,40,".
-                  For Each objCo In colCompanys2.CollectionObj
+                  For Each objCand As VELRERIX.clsCompany In colCompanys2.CollectionObj
                     strTaxDistrict = ""
 
-                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCo.FKTaxDistrict, colDistricts) Then
+                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCand.FKTaxDistrict, colDistricts) Then
                       strTaxDistrict = colDistricts.Item(1).TaxDistrict
                     End If
 
 
-                    If strStudentLoanRef.ToUpper = strTaxDistrict & "/" & objCo.TaxRef.ToUpper Then
+                    If strStudentLoanRef.ToUpper = strTaxDistrict & "/" & objCand.TaxRef.ToUpper Then
                       blnRefFound = True
-                      strEmployer = objCo.CompanyName
+                      objCo = objCand
+                      strEmployer = objCand.CompanyName
                       frmP.lblInfo.Text = "NOT update " & strEmployer
-                      strCompCriStr = strCompCriStr & objCo.PKCompany & ","
+                      strCompCriStr = strCompCriStr & objCand.PKCompany & ","
                     End If
                   Next
                 End If
@@ -467,7 +477,7 @@ Partial Friend Class frmMDI
           Else
             ' NOT replaces the NI number with field 9, and only when field 9 is not empty. The
             ' audit entry says "added" if the old number was blank and "changed" otherwise.
-            If strNOTNVR = "NOT" Then
+            If strNOTNVR.ToUpper = "NOT" Then
               If strNINumber1 <> "" Then
                 objEmp.NINumber = strNINumber1
 
@@ -484,7 +494,7 @@ Partial Friend Class frmMDI
                 End If
               End If
             Else
-              If strNOTNVR = "NVR" Then
+              If strNOTNVR.ToUpper = "NVR" Then
                 ' NVR sets status A only for employees that already have an NVRCorrID.
                 If objEmp.NVRCorrID.Length > 0 Then
                   objEmp.NVRStatus = "A"
@@ -537,6 +547,8 @@ Partial Friend Class frmMDI
     Exit Function
 
 NotNVRcommand_ClickError:
+    If Not objReader Is Nothing Then objReader.Close()
+    If Not frmP Is Nothing Then frmP.Dispose()
     With Err
       ' Only errors raised with this project's own source are renamed to this method; other
       ' sources are kept. Raise passes the error on to the caller.
