@@ -66,6 +66,7 @@ Partial Friend Class frmMDI
         Dim lngPDVEmployeeCount As Long
         Dim lngResult As Long
         Dim dtaSLStartDate As Date
+        Dim dtaSLStopDate As Date
         Dim dtaTempSLDate As Date
         Dim sngAllowance1 As Double
         Dim sngAllowance2 As Double
@@ -198,10 +199,10 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                         strLine = objStream.ReadLine
                         strParameterValue = GetNextStr(strLine, """,""")
                     Else
-                        If strLine.Substring(0, 2) = ",," Then
+                        If strLine.StartsWith(",,") Then
                             strParameterValue = GetNextStr(strLine, ",")
                         Else
-                            If strLine.Substring(0, 2) = ",''" Then
+                            If strLine.StartsWith(",''") Then
                                 strParameterValue = GetNextStr(strLine, ",")
                             Else
                                 strParameterValue = GetNextStr(strLine, ",")
@@ -213,9 +214,8 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                     End If
 
                 Else
-                    ' On an empty remainder the next physical line is read, but this field keeps
-                    ' the previous field's value.
-                    strLine = objStream.ReadLine
+                    ' On an empty remainder this field is blank.
+                    strParameterValue = ""
                 End If
 
                 Select Case j
@@ -278,6 +278,10 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                                 End If
                             End If
 
+                            ' Several companies can share one PAYE scheme, so all of them are
+                            ' always searched, the cached company included.
+                            strCompanysSLAdded = ""
+                            blnFound = False
                             'not first time around loop, get next one from collections
                             If blnFound = False Then
                                 'this returned from PDV file is the taxref field for the company table
@@ -292,17 +296,18 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                                 ' Every company with a matching reference is added to the list,
                                 ' since several companies can share one PAYE scheme; each is
                                 ' searched for the employee.
-                                For Each busCompany In busAllCompanys.CollectionObj
+                                For Each busCand As VELRERIX.clsCompany In busAllCompanys.CollectionObj
                                     strTaxDistrict = ""
-                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", busCompany.FKTaxDistrict, busTaxDistricts) Then
+                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", busCand.FKTaxDistrict, busTaxDistricts) Then
                                         strTaxDistrict = busTaxDistricts(1).TaxDistrict
                                     End If
-                                    If strPAYERef.ToUpper = strTaxDistrict & "/" & busCompany.TaxRef.ToUpper Then
+                                    If strPAYERef.ToUpper = strTaxDistrict & "/" & busCand.TaxRef.ToUpper Then
                                         blnFound = True
-                                        strCompanyName = busCompany.CompanyName
+                                        busCompany = busCand
+                                        strCompanyName = busCand.CompanyName
                                         'update progress
                                         frmProgressDialog.lblInfo.Text = "Tax Code update " & strOrganisationalName & " " & strCompanyName
-                                        strCompanysSLAdded = strCompanysSLAdded & busCompany.PKCompany & ","
+                                        strCompanysSLAdded = strCompanysSLAdded & busCand.PKCompany & ","
                                     End If
                                 Next
 
@@ -433,9 +438,13 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                         End If
 
                     Case 11
-                        ' CDate raises on a blank or non-date value, which jumps to ErrHand and
-                        ' ends the whole import, not just this row.
-                        dtaTempSLDate = CDate(strParameterValue)
+                        ' A blank or non-date value gives the "no date" value, so the row is not
+                        ' applied.
+                        If IsDate(strParameterValue) Then
+                            dtaTempSLDate = CDate(strParameterValue)
+                        Else
+                            dtaTempSLDate = CDate("01/01/1800")
+                        End If
 
                     Case 12
                         ' Plan type arrives as spreadsheet text such as ="02", which after the
@@ -522,7 +531,7 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                                 lngResult = lngResult + 1
                                 'file could be rerun over several days. date in audit only and PD is description as could have processed before and file rerun several days later
                                 'cannot add from version A from PD as date portal information issued will be of file creation
-                                blnReturnValue = InsertAuditRecord(busEmployee.FKCompany, busEmployee.PKEmployee, "PDV:Student Loan start date added from PDV", dtaSLStartDate, dtaTempSLDate, gobjGlobalData.CurrentUser.UserName, False)
+                                blnReturnValue = InsertAuditRecord(busEmployee.FKCompany, busEmployee.PKEmployee, "PDV:Student Loan start date added from PDV", dtaSLStartDate, busEmployee.StudentLoanStartDate, gobjGlobalData.CurrentUser.UserName, False)
                             End If
                         End If
                     Else
@@ -532,12 +541,13 @@ Ensure your export files have been created using version 2.4.2 or later of the P
                                 ' otherwise an anomaly is logged. That anomaly does not add to
                                 ' lngPDVEmployeeCount, so on its own it does not open the report.
                                 If busEmployee.StudentLoan Then
+                                    dtaSLStopDate = busEmployee.SLoanStopDate
                                     busEmployee.SLoanStopDate = dtaTempSLDate
                                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", busEmployee) Then
                                         lngResult = lngResult + 1
                                         'file could be rerun over several days. date in audit only and PD is description as could have processed before and file rerun several days later
                                         'cannot add from version A from PD as date portal information issued will be of file creation
-                                        blnReturnValue = InsertAuditRecord(busEmployee.FKCompany, busEmployee.PKEmployee, "PDV:Student Loan stop date added", dtaSLStartDate, dtaTempSLDate, gobjGlobalData.CurrentUser.UserName, False)
+                                        blnReturnValue = InsertAuditRecord(busEmployee.FKCompany, busEmployee.PKEmployee, "PDV:Student Loan stop date added", dtaSLStopDate, dtaTempSLDate, gobjGlobalData.CurrentUser.UserName, False)
                                     End If
                                 Else
 
@@ -594,6 +604,8 @@ ErrHand:
         If UCase(lErrRecord.Source) = "NORSAVEL" Then 'the source is a compiled module from a different application , otherwise we get 3 numbers appended to our source name
             lErrRecord.Source = "frmMDI.ImportPortalSLChanges"
         End If
+        If Not objStream Is Nothing Then objStream.Close()
+        If Not frmProgressDialog Is Nothing Then frmProgressDialog.Dispose()
         lErrRecord.Raise(Err.Number, lErrRecord.Source, Err.Description) 'propagate error 
         lErrRecord = Nothing
 
