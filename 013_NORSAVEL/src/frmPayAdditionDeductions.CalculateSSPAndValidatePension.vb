@@ -267,12 +267,11 @@ PopulatePensionCbos_Error:
 		On Error GoTo ClearPensionFund_Error
 
 		Select Case vlngPensionFundType
-			' Main and Additional both start at the first row. Main stops after that row, while
-			' Additional carries on to the last row of the arrays. Additional2 starts at the
-			' Additional row.
-			Case qgPensionFundType.qgPensionMain, qgPensionFundType.qgPensionAdditional
+			' Main starts at the first row and stops after it. Additional and Additional2 start at
+			' the Additional row and carry on to the last row of the arrays.
+			Case qgPensionFundType.qgPensionMain
 				lngStart = modEnums.qgPensionFundType.qgPensionMain
-			Case qgPensionFundType.qgPensionAdditional2
+			Case qgPensionFundType.qgPensionAdditional, qgPensionFundType.qgPensionAdditional2
 				lngStart = modEnums.qgPensionFundType.qgPensionAdditional
 			Case qgPensionFundType.qgPensionAE
 				blnAEPension = True
