@@ -513,6 +513,7 @@ ErrLabel:
                         End If
 
                         rcolPayPensionFunds.Remove(intCounter)
+                        intCounter = intCounter - 1
                         lblnReturn = True
                     End If
                 End With
