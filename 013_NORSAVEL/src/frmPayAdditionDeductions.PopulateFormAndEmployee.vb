@@ -406,6 +406,8 @@ PopulateForm_ERR:
 
 		System.Windows.Forms.Cursor.Current = lobjOldCursor
 
+		PopulateDepartments = lblnOK
+
 		Exit Function
 
 PopulateDepartments_ERR:
