@@ -459,6 +459,7 @@ ErrorHandler:
         End If
 
         System.Windows.Forms.Cursor.Current = MyCursor
+        PopulateDepartments = blnOK
         Exit Function
 ErrHandler:
         With Err
