@@ -20,6 +20,7 @@ Partial Friend Class frmEmployeeChanges
 		
         ' Each item is stamped with this employee and the global bank account and payment method
         ' before the insert, replacing whatever it held.
+        blnOk = True
         For Each objEmpAddDeduction In mcolEmployeeDeductions.CollectionObj
             With objEmpAddDeduction
                 .FKEmployee = vlngFKEmployee
@@ -36,7 +37,7 @@ Partial Friend Class frmEmployeeChanges
 
             ' The loop stops at the first failed insert, and items already inserted stay. The
             ' audit above is written before blnOk is checked, so a failed insert is still audited.
-            ' An empty collection leaves blnOk False.
+            ' An empty collection returns True, since nothing failed.
             If blnOk = False Then
                 Exit For
             End If
