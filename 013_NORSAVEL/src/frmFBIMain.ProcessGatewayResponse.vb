@@ -293,11 +293,7 @@ Partial Friend Class frmFBIMain
                                     .EOYError = LeftString(strErrorReturn, 250)
                                 Case modEnums.qgFBIType.qgFBI_EOY_Part1
                                     .EOYP14PartStatus = "F"
-                                    ' The Part 1 error is built from the existing EOYP35PartError,
-                                    ' the unique ID and the new message, then cut to 250
-                                    ' characters. This differs from the other cases, which store
-                                    ' only the new message.
-                                    .EOYP14PartError = LeftString(.EOYP35PartError & " " & gobjGlobalData.UniqueID & " " & strErrorReturn, 250)
+                                    .EOYP14PartError = LeftString(strErrorReturn, 250)
                                 Case modEnums.qgFBIType.qgFBI_EOY_Part2
                                     .EOYP35PartStatus = "F"
                                     .EOYP35PartError = LeftString(strErrorReturn, 250)
@@ -434,7 +430,7 @@ Partial Friend Class frmFBIMain
                                     .EOYError = LeftString(strErrorReturn, 250)
                                 Case modEnums.qgFBIType.qgFBI_EOY_Part1
                                     .EOYP14PartStatus = "F"
-                                    .EOYP14PartError = LeftString(.EOYP35PartError & " " & gobjGlobalData.UniqueID & " " & strErrorReturn, 250)
+                                    .EOYP14PartError = LeftString(strErrorReturn, 250)
                                 Case modEnums.qgFBIType.qgFBI_EOY_Part2
                                     .EOYP35PartStatus = "F"
                                     .EOYP35PartError = LeftString(strErrorReturn, 250)
