@@ -145,6 +145,7 @@ ErrLabel:
                 gobjGlobalData.TimeStamp = mecTimeStamp.Text
             ElseIf mecTimeStamp.Text <> "  /  /" Then
                 DisplayValidationMessage("Invalid Timestamp.")
+                Exit Sub
             End If
 
             ' The global copies are trimmed, but UpdateFBIDetails receives the raw box text.
