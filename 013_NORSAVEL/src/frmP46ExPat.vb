@@ -318,6 +318,7 @@ ErrLabel:
 			ElseIf mecTimeStamp.Text = "  /  /" Then
 			Else
 				Call DisplayValidationMessage("Invalid Timestamp.")
+				Exit Sub
 			End If
 			gobjGlobalData.SenderID = Trim(txtSenderID.Text)
 			gobjGlobalData.Password = Trim(txtPassword.Text)
