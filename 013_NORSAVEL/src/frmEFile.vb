@@ -102,6 +102,7 @@ ErrLabel:
                 'DO NOTHING
             Else
                 DisplayValidationMessage("Invalid Timestamp.")
+                Exit Sub
             End If
         End If
 
