@@ -275,8 +275,12 @@ PROC_ERR:
 
         If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod Then
             ' lngPayWM is added as a secondary key after the name or staff-number order chosen
-            ' above.
-            strOrderBySQL = strOrderBySQL & " ,lngPayWM"
+            ' above, or as the only key when neither is chosen.
+            If Len(strOrderBySQL) > 0 Then
+                strOrderBySQL = strOrderBySQL & " ,lngPayWM"
+            Else
+                strOrderBySQL = " ORDER BY lngPayWM"
+            End If
         End If
 
         ' The WHERE clauses must come before ORDER BY.
