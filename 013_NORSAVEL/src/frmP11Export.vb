@@ -560,7 +560,11 @@ BuildStringForEachEmployee_Err:
             End If
         End If
         If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod Then
-            strOrderBy = strOrderBy & " ,lngPayWM ASC"
+            If Len(strOrderBy) > 0 Then
+                strOrderBy = strOrderBy & " ,lngPayWM ASC"
+            Else
+                strOrderBy = " ORDER BY lngPayWM ASC"
+            End If
         End If
 
 
