@@ -300,6 +300,10 @@ Err_Routine:
                     End If
                 End If
             Next objPayNI
+            ' Two records but only one counted code: close the first code's gross field.
+            If lngCount = 1 And (objPayNIs.Count = 2) Then
+                rstrNICode = rstrNICode & ","
+            End If
             ' A single record on a company with second NI codes is padded with five zero columns,
             ' so the row lines up with the SECOND NI titles from ReturnPayNITitle.
             If lngCount = 1 And vblnSecondNiCode Then
