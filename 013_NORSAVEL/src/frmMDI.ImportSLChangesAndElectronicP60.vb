@@ -238,11 +238,11 @@ Partial Friend Class frmMDI
 
                     Else
 
-                        If strLine.Substring(0, 2) = ",," Then
+                        If strLine.StartsWith(",,") Then
 
                             strString = GetNextStr(strLine, ",")
 
-                        ElseIf strLine.Substring(0, 2) = ",''" Then
+                        ElseIf strLine.StartsWith(",''") Then
 
                             strString = GetNextStr(strLine, ",")
 
@@ -346,6 +346,10 @@ Partial Friend Class frmMDI
 
                             End If
 
+                            ' Several companies can share one PAYE scheme, so all of them are
+                            ' always searched, the cached company included.
+                            strCompanyIds = ""
+                            blnUpdate = False
                             If blnUpdate = False Then
 
                                 ' Only the part after "/" is used to find candidate companies, and
@@ -538,9 +542,13 @@ Partial Friend Class frmMDI
 
                     Case 10
 
-                        ' A blank or non-date value here raises an error, which ends the whole
-                        ' import.
-                        dtmNewDate = CDate(strString)
+                        ' A blank or non-date value gives the "no date" value, so the row is not
+                        ' applied.
+                        If IsDate(strString) Then
+                            dtmNewDate = CDate(strString)
+                        Else
+                            dtmNewDate = CDate("01/01/1800")
+                        End If
 
                     Case 11
 
@@ -709,7 +717,7 @@ Partial Friend Class frmMDI
                                 blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee,
                                                        "PDV:" & "Student Loan start date added from PDV",
                                                        dtmOldDate,
-                                                       dtmNewDate,
+                                                       objEmployee.StudentLoanStartDate,
                                                        gobjGlobalData.CurrentUser.UserName, False)
 
                             End If
@@ -723,6 +731,7 @@ Partial Friend Class frmMDI
                                 ' A stop notice for an employee without a student loan is reported
                                 ' rather than applied.
                                 If objEmployee.StudentLoan = True Then
+                                    dtmOldDate = objEmployee.SLoanStopDate
                                     objEmployee.SLoanStopDate = dtmNewDate
 
                                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployee) Then
@@ -790,6 +799,9 @@ Partial Friend Class frmMDI
         Exit Function
 
 ErrorHandler:
+
+        If Not objSourceStream Is Nothing Then objSourceStream.Close()
+        If Not objFrmProgress Is Nothing Then objFrmProgress.Dispose()
 
         With Err()
 
