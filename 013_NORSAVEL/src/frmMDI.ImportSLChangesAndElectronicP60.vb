@@ -165,6 +165,7 @@ Partial Friend Class frmMDI
             ' and the line after that is the data row.
             If strLine.Length = 0 Then
 
+                If objSourceStream.EndOfStream Then Exit Do
                 strLine = objSourceStream.ReadLine
 
                 If strLine.IndexOf("Start/Stop date") = -1 Then
@@ -180,6 +181,7 @@ Partial Friend Class frmMDI
 
                 If strRefChanged.Length = 0 Then
 
+                    If objSourceStream.EndOfStream Then Exit Do
                     strLine = objSourceStream.ReadLine
 
                     If strLine.IndexOf("Start/Stop date") = -1 Then
@@ -369,19 +371,20 @@ Partial Friend Class frmMDI
                                 ' Every company sharing the reference is added, so one reference
                                 ' can yield several companies. Closed ones are skipped later under
                                 ' field 9.
-                                For Each objCompanyL In colCompanys.CollectionObj
+                                For Each objCand As clsCompany In colCompanys.CollectionObj
 
                                     strTaxDistrictRef = ""
 
-                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCompanyL.FKTaxDistrict, objTaxDistricts) Then
+                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCand.FKTaxDistrict, objTaxDistricts) Then
                                         strTaxDistrictRef = objTaxDistricts(1).TaxDistrict
                                     End If
 
-                                    If strPayeref.ToUpper = strTaxDistrictRef & "/" & objCompanyL.TaxRef.ToUpper Then
+                                    If strPayeref.ToUpper = strTaxDistrictRef & "/" & objCand.TaxRef.ToUpper Then
                                         blnUpdate = True
-                                        strCompanyName = objCompanyL.CompanyName
+                                        objCompanyL = objCand
+                                        strCompanyName = objCand.CompanyName
                                         objFrmProgress.lblInfo.Text = "Tax Code update" & " " & strFormType & " " & strCompanyName
-                                        strCompanyIds = strCompanyIds & objCompanyL.PKCompany & ","
+                                        strCompanyIds = strCompanyIds & objCand.PKCompany & ","
                                     End If
 
                                 Next
@@ -691,9 +694,8 @@ Partial Friend Class frmMDI
 
                 Else
 
-                    ' Only the exact upper-case "SL1" and "SL2" lead to an update. A lower-case
-                    ' form type passes the checks above but changes nothing here.
-                    If strFormType = "SL1" Then
+                    ' "SL1" and "SL2" lead to an update in any case, as the checks above accept.
+                    If strFormType.ToUpper = "SL1" Then
 
                         If dtmNewDate <> CDate("01/01/1800") Then
 
@@ -725,7 +727,7 @@ Partial Friend Class frmMDI
 
                     Else
 
-                        If strFormType = "SL2" Then
+                        If strFormType.ToUpper = "SL2" Then
 
                             If dtmNewDate <> CDate("01/01/1800") Then
                                 ' A stop notice for an employee without a student loan is reported
