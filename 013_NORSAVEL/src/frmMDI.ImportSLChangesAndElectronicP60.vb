@@ -165,6 +165,7 @@ Partial Friend Class frmMDI
             ' and the line after that is the data row.
             If strLine.Length = 0 Then
 
+                If objSourceStream.EndOfStream Then Exit Do
                 strLine = objSourceStream.ReadLine
 
                 If strLine.IndexOf("Start/Stop date") = -1 Then
@@ -180,6 +181,7 @@ Partial Friend Class frmMDI
 
                 If strRefChanged.Length = 0 Then
 
+                    If objSourceStream.EndOfStream Then Exit Do
                     strLine = objSourceStream.ReadLine
 
                     If strLine.IndexOf("Start/Stop date") = -1 Then
@@ -238,11 +240,11 @@ Partial Friend Class frmMDI
 
                     Else
 
-                        If strLine.Substring(0, 2) = ",," Then
+                        If strLine.StartsWith(",,") Then
 
                             strString = GetNextStr(strLine, ",")
 
-                        ElseIf strLine.Substring(0, 2) = ",''" Then
+                        ElseIf strLine.StartsWith(",''") Then
 
                             strString = GetNextStr(strLine, ",")
 
@@ -346,6 +348,10 @@ Partial Friend Class frmMDI
 
                             End If
 
+                            ' Several companies can share one PAYE scheme, so all of them are
+                            ' always searched, the cached company included.
+                            strCompanyIds = ""
+                            blnUpdate = False
                             If blnUpdate = False Then
 
                                 ' Only the part after "/" is used to find candidate companies, and
@@ -365,19 +371,20 @@ Partial Friend Class frmMDI
                                 ' Every company sharing the reference is added, so one reference
                                 ' can yield several companies. Closed ones are skipped later under
                                 ' field 9.
-                                For Each objCompanyL In colCompanys.CollectionObj
+                                For Each objCand As clsCompany In colCompanys.CollectionObj
 
                                     strTaxDistrictRef = ""
 
-                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCompanyL.FKTaxDistrict, objTaxDistricts) Then
+                                    If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", objCand.FKTaxDistrict, objTaxDistricts) Then
                                         strTaxDistrictRef = objTaxDistricts(1).TaxDistrict
                                     End If
 
-                                    If strPayeref.ToUpper = strTaxDistrictRef & "/" & objCompanyL.TaxRef.ToUpper Then
+                                    If strPayeref.ToUpper = strTaxDistrictRef & "/" & objCand.TaxRef.ToUpper Then
                                         blnUpdate = True
-                                        strCompanyName = objCompanyL.CompanyName
+                                        objCompanyL = objCand
+                                        strCompanyName = objCand.CompanyName
                                         objFrmProgress.lblInfo.Text = "Tax Code update" & " " & strFormType & " " & strCompanyName
-                                        strCompanyIds = strCompanyIds & objCompanyL.PKCompany & ","
+                                        strCompanyIds = strCompanyIds & objCand.PKCompany & ","
                                     End If
 
                                 Next
@@ -538,9 +545,13 @@ Partial Friend Class frmMDI
 
                     Case 10
 
-                        ' A blank or non-date value here raises an error, which ends the whole
-                        ' import.
-                        dtmNewDate = CDate(strString)
+                        ' A blank or non-date value gives the "no date" value, so the row is not
+                        ' applied.
+                        If IsDate(strString) Then
+                            dtmNewDate = CDate(strString)
+                        Else
+                            dtmNewDate = CDate("01/01/1800")
+                        End If
 
                     Case 11
 
@@ -683,9 +694,8 @@ Partial Friend Class frmMDI
 
                 Else
 
-                    ' Only the exact upper-case "SL1" and "SL2" lead to an update. A lower-case
-                    ' form type passes the checks above but changes nothing here.
-                    If strFormType = "SL1" Then
+                    ' "SL1" and "SL2" lead to an update in any case, as the checks above accept.
+                    If strFormType.ToUpper = "SL1" Then
 
                         If dtmNewDate <> CDate("01/01/1800") Then
 
@@ -709,7 +719,7 @@ Partial Friend Class frmMDI
                                 blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee,
                                                        "PDV:" & "Student Loan start date added from PDV",
                                                        dtmOldDate,
-                                                       dtmNewDate,
+                                                       objEmployee.StudentLoanStartDate,
                                                        gobjGlobalData.CurrentUser.UserName, False)
 
                             End If
@@ -717,12 +727,13 @@ Partial Friend Class frmMDI
 
                     Else
 
-                        If strFormType = "SL2" Then
+                        If strFormType.ToUpper = "SL2" Then
 
                             If dtmNewDate <> CDate("01/01/1800") Then
                                 ' A stop notice for an employee without a student loan is reported
                                 ' rather than applied.
                                 If objEmployee.StudentLoan = True Then
+                                    dtmOldDate = objEmployee.SLoanStopDate
                                     objEmployee.SLoanStopDate = dtmNewDate
 
                                     If gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployee) Then
@@ -790,6 +801,9 @@ Partial Friend Class frmMDI
         Exit Function
 
 ErrorHandler:
+
+        If Not objSourceStream Is Nothing Then objSourceStream.Close()
+        If Not objFrmProgress Is Nothing Then objFrmProgress.Dispose()
 
         With Err()
 
