@@ -461,6 +461,7 @@ err_Renamed:
         Dim blnReturn As Boolean
         Dim objEmployees As New clsEmployees
         Dim objEmployee As clsEmployee
+        Dim blnAllUpdated As Boolean = True
 
         If gobjVELRERIX.TorteTecSelectEntityByFK("Employee", "Company", gobjGlobalData.CurrentCompany.PKCompany, objEmployees) Then
 
@@ -470,7 +471,14 @@ err_Renamed:
                 objEmployee.OldPayrollIDUnknown = True
                 objEmployee.OldIRPRNo = "NewToTALMEVIK"
                 blnReturn = gobjVELRERIX.TorteTecUpdateEntity("Employee", objEmployee)
+                If Not blnReturn Then
+                    blnAllUpdated = False
+                End If
             Next
+        End If
+        If Not blnAllUpdated Then
+            DisplayWarningMessage("Payroll ID flags could not be set for every employee in the company.")
+            Return False
         End If
         ' This message is shown even when the employee selection returned nothing.
         DisplayInformationMessage("All Payroll ID flags have been set for every employee in the company.")
