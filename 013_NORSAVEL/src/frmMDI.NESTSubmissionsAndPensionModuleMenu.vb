@@ -378,6 +378,7 @@ PROC_ERR:
         End If
         objCompanys = Nothing
 PROC_EXIT:
+        If rsFill.State = ADODB.ObjectStateEnum.adStateOpen Then rsFill.Close()
         Exit Sub
 PROC_ERR:
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmMDI.mnuCompanyPensions"
@@ -422,7 +423,7 @@ PROC_ERR:
 
         Dim frmDB As New frmCreatePensionSyncAccount
         Try
-            With frmCreatePensionSyncAccount
+            With frmDB
                 .ShowDialog()
                 .Dispose()
             End With
@@ -455,7 +456,7 @@ PROC_ERR:
     Private Sub mnuAELegalAndGeneralNewMembers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAELegalAndGeneralNewMembers.Click
         Dim frmDB As New frmSubmitPensionSyncMembersAndConts
         Try
-            With frmSubmitPensionSyncMembersAndConts
+            With frmDB
                 ' The provider, file type and submission type are set together before ShowDialog.
                 ' The Legal and General new members, Legal and General contributions and People's
                 ' Pension monthly handlers differ only in these three values.
@@ -472,7 +473,7 @@ PROC_ERR:
     Private Sub mnuAELegalAndGeneralContributions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAELegalAndGeneralContributions.Click
         Dim frmDB As New frmSubmitPensionSyncMembersAndConts
         Try
-            With frmSubmitPensionSyncMembersAndConts
+            With frmDB
                 .PensionProvider = PensionSyncDestination.LegalAndGeneral
                 .PensionFileType = PensionFileSubmissionType.PayPeriodContributions
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.Contribution
@@ -487,7 +488,7 @@ PROC_ERR:
 
         Dim frmDB As New frmRetrievePensionSyncUpdates
         Try
-            With frmRetrievePensionSyncUpdates
+            With frmDB
                 ' The destination must be set before ShowDialog. Only the destination differs
                 ' between the Legal and General and People's Pension retrieval handlers.
                 .PensionSyncDestination = PensionSyncDestination.LegalAndGeneral
@@ -502,7 +503,7 @@ PROC_ERR:
     Private Sub mnuAEPeoplesPensionRetrieveDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmDB As New frmRetrievePensionSyncUpdates
         Try
-            With frmRetrievePensionSyncUpdates
+            With frmDB
                 .PensionSyncDestination = PensionSyncDestination.PeoplesPension
                 .ShowDialog()
                 .Dispose()
@@ -515,7 +516,7 @@ PROC_ERR:
     Private Sub mnuAEPeoplesPensionMemAndConts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAEPeoplesPensionMemAndConts.Click
         Dim frmDB As New frmSubmitPensionSyncMembersAndConts
         Try
-            With frmSubmitPensionSyncMembersAndConts
+            With frmDB
                 .PensionProvider = PensionSyncDestination.PeoplesPension
                 .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
@@ -531,7 +532,7 @@ PROC_ERR:
 
         Dim frmDB As New frmRetrievePensionSyncUpdates
         Try
-            With frmRetrievePensionSyncUpdates
+            With frmDB
                 .PensionSyncDestination = PensionSyncDestination.PeoplesPension
                 .ShowDialog()
                 .Dispose()
