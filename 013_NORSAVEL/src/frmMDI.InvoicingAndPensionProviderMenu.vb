@@ -40,6 +40,7 @@ Partial Friend Class frmMDI
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
         objForm = Nothing
 
@@ -96,17 +97,13 @@ ErrorHandler:
         Dim objForm As New frmSubmitPensionSyncMembersAndConts
         Try
 
-            ' The With block names the form type, not objForm, so it works on the form's default
-            ' instance. The properties and ShowDialog apply to that shared instance, and objForm
-            ' is never shown.
-            With frmSubmitPensionSyncMembersAndConts
+            With objForm
                 .PensionProvider = PensionSyncDestination.NOW
                 .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
                 .ShowDialog()
-                ' Disposing the default instance means the next access to
-                ' frmSubmitPensionSyncMembersAndConts builds a new one. Values set by another menu
-                ' item therefore do not carry over.
+                ' Each click builds a new form, so values set by another menu item do not carry
+                ' over.
                 .Dispose()
             End With
         Catch ex As Exception
@@ -118,9 +115,8 @@ ErrorHandler:
     Private Sub RetrieveWorkerChangesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RetrieveWorkerChangesToolStripMenuItem.Click
         Dim objForm As New frmRetrievePensionSyncUpdates
         Try
-            ' This uses the default instance of frmRetrievePensionSyncUpdates, not objForm.
-            ' PensionSyncDestination must be set on that same instance before ShowDialog.
-            With frmRetrievePensionSyncUpdates
+            ' PensionSyncDestination must be set before ShowDialog.
+            With objForm
                 .PensionSyncDestination = PensionSyncDestination.NOW
                 .ShowDialog()
                 .Dispose()
@@ -490,6 +486,7 @@ ErrorHandler:
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -501,6 +498,7 @@ ErrorHandler:
             ' it opens.
             .FKCompany = gobjGlobalData.CurrentCompany.PKCompany
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -509,6 +507,7 @@ ErrorHandler:
         Dim objform As New frmManagePriceListBands
         With objform
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -522,10 +521,9 @@ ErrorHandler:
         Dim objForm As New frmSubmitPensionSyncMembersAndConts
         Try
 
-            ' This uses the default instance, as the NowPensions item does. Here the provider is
-            ' Scottish Widows, but the file type and submission type are the same values used
-            ' there.
-            With frmSubmitPensionSyncMembersAndConts
+            ' As the NowPensions item does, but the provider is Scottish Widows. The file type and
+            ' submission type are the same values used there.
+            With objForm
                 .PensionProvider = PensionSyncDestination.Scottish_Widows
                 .PensionFileType = PensionFileSubmissionType.PayPeriodMembershipAndContributions
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.MembershipAndContributions
@@ -540,9 +538,9 @@ ErrorHandler:
     Private Sub RetrieveWorkerChangesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RetrieveWorkerChangesToolStripMenuItem1.Click
         Dim objForm As New frmRetrievePensionSyncUpdates
         Try
-            ' This uses the default instance. The destination differs from the NowPensions item
-            ' only in its PensionSyncDestination value.
-            With frmRetrievePensionSyncUpdates
+            ' The destination differs from the NowPensions item only in its
+            ' PensionSyncDestination value.
+            With objForm
                 .PensionSyncDestination = PensionSyncDestination.Scottish_Widows
                 .ShowDialog()
                 .Dispose()
@@ -557,10 +555,9 @@ ErrorHandler:
     Private Sub mnuCompanyBroughtForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCompanyBroughtForward.Click
         Dim objForm As New frmCompanyBroughtForward
         Try
-            ' This uses the default instance of frmCompanyBroughtForward, not objForm. The flags
-            ' below are only ever set to True here, and it is the Dispose at the end that returns
-            ' them to the form's own defaults for the next opening.
-            With frmCompanyBroughtForward
+            ' The flags below are only ever set to True here. Each opening builds a new form, so
+            ' they start from the form's own defaults.
+            With objForm
                 If gobjGlobalData.CurrentCompany.EmploymentAllowance = qgEmploymentAllowance.qgSet Then
                     .EnableEmploymentAllowance = True
                 End If
@@ -638,9 +635,9 @@ ErrorHandler:
         Dim objForm As New frmSubmitPensionSyncMembersAndConts
         Try
 
-            ' This uses the default instance. Aviva uses separate file and submission types for
-            ' new members and for contributions, so each menu item sets all three values.
-            With frmSubmitPensionSyncMembersAndConts
+            ' Aviva uses separate file and submission types for new members and for
+            ' contributions, so each menu item sets all three values.
+            With objForm
                 .PensionProvider = PensionSyncDestination.Aviva
                 .PensionFileType = PensionFileSubmissionType.PayPeriodMemberShip
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.Membership
@@ -656,9 +653,8 @@ ErrorHandler:
         Dim objForm As New frmSubmitPensionSyncMembersAndConts
         Try
 
-            ' This uses the default instance, with Aviva's contributions file and submission
-            ' types.
-            With frmSubmitPensionSyncMembersAndConts
+            ' Aviva's contributions file and submission types.
+            With objForm
                 .PensionProvider = PensionSyncDestination.Aviva
                 .PensionFileType = PensionFileSubmissionType.PayPeriodContributions
                 .PensionSyncSubmissionType = PensionSyncSubmissionType.Contribution
@@ -673,8 +669,8 @@ ErrorHandler:
     Private Sub mnuAvivaRetrieveWorkerChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAvivaRetrieveWorkerChanges.Click
         Dim objForm As New frmRetrievePensionSyncUpdates
         Try
-            ' This uses the default instance, with Aviva as the destination.
-            With frmRetrievePensionSyncUpdates
+            ' Aviva is the destination.
+            With objForm
                 .PensionSyncDestination = PensionSyncDestination.Aviva
                 .ShowDialog()
                 .Dispose()
@@ -694,7 +690,7 @@ ErrorHandler:
                 .Dispose()
             End With
         Catch ex As Exception
-
+            gobjMessage.DisplayExceptionError(ex)
         End Try
     End Sub
 
@@ -706,7 +702,7 @@ ErrorHandler:
                 .Dispose()
             End With
         Catch ex As Exception
-
+            gobjMessage.DisplayExceptionError(ex)
         End Try
 
     End Sub
