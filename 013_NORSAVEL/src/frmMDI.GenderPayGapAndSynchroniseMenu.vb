@@ -167,7 +167,7 @@ Partial Friend Class frmMDI
             ' Only the Portal feature set opens the download form. With any other feature set, the
             ' click does nothing and shows no message.
             If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal Then
-                With frmPortalDownloadNewRecords
+                With objDownloadRecordsForm
                     .ShowDialog()
                     .Dispose()
                 End With
@@ -187,7 +187,7 @@ Partial Friend Class frmMDI
             ' Only the Portal feature set opens the updates form. With any other feature set, the
             ' click does nothing and shows no message.
             If gobjGlobalData.CurrentConfiguration.EnumFeatureSet = GalneRen.Generic.Enums.FeatureSet.Portal Then
-                With frmProcessUpdatesFromPortal
+                With objProcessUpdatesForm
                     .ShowDialog()
                     .Dispose()
                 End With
@@ -215,6 +215,7 @@ Partial Friend Class frmMDI
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
@@ -224,6 +225,7 @@ Partial Friend Class frmMDI
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -232,6 +234,7 @@ Partial Friend Class frmMDI
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -240,6 +243,7 @@ Partial Friend Class frmMDI
 
         With objForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -252,6 +256,7 @@ Partial Friend Class frmMDI
 
             With objForm
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             MessageBox.Show("This company has not been configured to allow synchronisation with the portal. This can be enabled in Company Maintenance.", "Synchronisation not allowed for this company!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation, Windows.Forms.MessageBoxDefaultButton.Button1)
