@@ -166,7 +166,7 @@ Partial Friend Class frmMDI
         If gobjGlobalData.CurrentUser.QPayMode = True Then
             optQPay.Checked = True
         Else
-            optCyneTec.Checked = False
+            optCyneTec.Checked = True
         End If
 
 
