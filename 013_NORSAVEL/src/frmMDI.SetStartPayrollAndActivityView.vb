@@ -62,6 +62,7 @@ Partial Friend Class frmMDI
                 .mnuCompanyMenu.Visible = False
                 .mnuEmployee.Visible = False
                 .mnuAutoEnrolmentMain.Visible = False
+                .mnuAutoEnrolmentReports.Visible = False
                 .mnuReports.Visible = False
                 .mnuAdminFBI.Visible = False
                 .mnuCalculator.Visible = False
@@ -188,7 +189,7 @@ Partial Friend Class frmMDI
                 .mnuBureau.Visible = True
                 .mnuCompanyMenu.Visible = True
                 .mnuEmployee.Visible = True
-                ' mnuAutoEnrolmentReports is shown here, but SetStartView never hides it.
+                ' mnuAutoEnrolmentReports is shown here, and SetStartView hides it again.
                 .mnuAutoEnrolmentReports.Visible = True
                 .mnuReports.Visible = True
                 .mnuAdminFBI.Visible = True
@@ -327,8 +328,8 @@ Partial Friend Class frmMDI
 
 
     ''' <summary>
-    ''' Enables the menu and toolbar only for the payroll view. Whatever view is passed, the form
-    ''' docked below is My.Forms.frmMain.
+    ''' Enables the menu and toolbar only for the payroll view. The form docked below is the
+    ''' default instance of the form for the view passed.
     ''' </summary>
     Public Function SetView(ByVal venmPLView As Enums.PLView)
 
@@ -356,7 +357,7 @@ Partial Friend Class frmMDI
                     tbrMain.Enabled = False
             End Select
 
-            With My.Forms.frmMain
+            With If(venmPLView = Enums.PLView.Start, CType(My.Forms.frmMainModern, Form), If(venmPLView = Enums.PLView.Activity, CType(My.Forms.frmUserActivity, Form), CType(My.Forms.frmMain, Form)))
                 .MdiParent = Me
                 .Dock = DockStyle.Fill
                 .Show()
