@@ -304,7 +304,7 @@ ErrLabel:
             Next
 
             If cmbPayFrequency.Items.Count > 0 Then
-                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyNone Then
+                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyNone OrElse gobjGlobalData.PayFrequency - 1 >= cmbPayFrequency.Items.Count Then
                     cmbPayFrequency.SelectedIndex = 0
                 Else
                     ' This assumes the enum value minus one is the item's position in the list.
@@ -714,8 +714,10 @@ ErrLabel:
 
                 .ShowDialog()
 
-                ' The tree is rebuilt whatever the dialog did. This needs a current company.
-                frmMain.PopulateTreeView(gobjGlobalData.CurrentCompany.CompanyName)
+                ' The tree is rebuilt whatever the dialog did, when there is a current company.
+                If Not gobjGlobalData.CurrentCompany Is Nothing Then
+                    frmMain.PopulateTreeView(gobjGlobalData.CurrentCompany.CompanyName)
+                End If
 
             End With
             frmBackProcess = Nothing
