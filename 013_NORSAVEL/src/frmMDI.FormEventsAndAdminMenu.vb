@@ -526,6 +526,7 @@ ErrLabel:
         Dim frmNew As New frmBankMaintenance
         With frmNew
             .ShowDialog()
+            .Dispose()
         End With
         frmNew = Nothing
 
@@ -886,6 +887,7 @@ ErrLabel:
 
         With frmThis
             .ShowDialog()
+            .Dispose()
         End With
         frmThis = Nothing
 
