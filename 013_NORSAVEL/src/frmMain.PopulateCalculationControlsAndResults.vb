@@ -69,7 +69,7 @@ Partial Class frmMain
 				End If
 
 			Case 3 'Check a P45 to calculate REFUND
-				If UCase(frmMDI.cboPayFrequency.Text) <> "MONTHLY" Or UCase(frmMDI.cboPayFrequency.Text) <> "WEEKLY" Then
+				If UCase(frmMDI.cboPayFrequency.Text) <> "MONTHLY" And UCase(frmMDI.cboPayFrequency.Text) <> "WEEKLY" Then
 					frmMDI.cboPayFrequency.SelectedIndex = 0
 				End If
 
