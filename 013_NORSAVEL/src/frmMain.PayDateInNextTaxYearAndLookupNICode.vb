@@ -100,9 +100,10 @@ Partial Friend Class frmMain
         ' and the gap at 0, so there is no warning.
         If mDtePayDateSix <> DateAdd(DateInterval.Day, mIntDiff, mDtePayDateSixMinOne) Then
 
-            ' Builds "06/04/2018". CDate parses this with the current culture, so the day/month
-            ' order depends on regional settings.
-            mDTPayDate = CDate("06/04/" & "2018-04-05".Substring(0, 4))
+            ' Builds "06/04/" followed by the year the next tax year starts in (2018 for 2017-2018).
+            ' CDate parses this with the current culture, so the day/month order depends on regional
+            ' settings.
+            mDTPayDate = CDate("06/04/" & (CInt(gobjGlobalData.TaxYear.Substring(0, 4)) + 1))
             mStrMsg = "If your normal payslip date is not before " & _
                 mDTPayDate & ", " & vbCrLf & _
                 "then you should not pay an employee in week 53, 54 or 56," & vbCrLf & _
