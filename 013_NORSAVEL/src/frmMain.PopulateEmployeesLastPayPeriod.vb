@@ -166,13 +166,9 @@ Partial Friend Class frmMain
 
         ' Added 28 Feb 2011
         mcolEmployeeDeductions = New VELRERIX.clsEmployeeAdditionDeductions
-        ' Employee deductions are loaded before mObjPay is replaced, so the date filter that
-        ' follows uses the pay held before this call.
+        ' Employee deductions are loaded here and filtered by date once mObjPay holds the latest
+        ' pay.
         blnOK = gobjVELRERIX.TorteTecSelectEmployeeDeductions(gobjGlobalData.CurrentEmployee.PKEmployee, mcolEmployeeDeductions)
-
-        ' ADDED 23/3/2014
-        ' remove employee eds where start date is greater than pay start date
-        RemoveDeductionsBeforeStartDate(mcolEmployeeDeductions, mObjPay.PayDate)
 
         ' fill pays colection
         ' use the select latest entity here rather than the get last selfing method
@@ -181,6 +177,10 @@ Partial Friend Class frmMain
 
         ' get latest in collection
         mObjPay = GetLatestPayPeriodObject(objPays)
+
+        ' ADDED 23/3/2014
+        ' remove employee eds where start date is greater than pay start date
+        RemoveDeductionsBeforeStartDate(mcolEmployeeDeductions, mObjPay.PayDate)
 
         ' SecondPayment is checked straight after mObjPay is replaced. -1 is the same not-set key
         ' value used on the new rows below.
@@ -243,6 +243,7 @@ Partial Friend Class frmMain
                 ' ED does not have a value
                 ' check if the current employee has a rate for this AD
                 If objAdditionDeductions.Item(1).OptionalRate = 0 And .Hours = True Then
+                    blnFlag = False
                     objEmployeeADs = New VELRERIX.clsEmployeeAdditionDeductions
                     blnOK = gobjVELRERIX.TorteTecSelectEmployeeAdditions(gobjGlobalData.CurrentEmployee.PKEmployee, objEmployeeADs)
                     For Each objEmployeeAEDAdd In objEmployeeADs.CollectionObj
@@ -553,6 +554,7 @@ Partial Friend Class frmMain
                 If objPayPension.SalaryExchange = True And objPayPension.AEPension = True Then
                     objPensionFunds = New VELRERIX.clsPensionFunds
                     gobjVELRERIX.TorteTecSelectEntity("PensionFund", objPayPension.FKPensionFund, objPensionFunds)
+                    dblSalaryExchangeAmount = 0
                     For Each objPayAdditionDeduction In objPays1.CollectionObj
                         If objPayAdditionDeduction.SalaryExchange = True Then
                             objAdditionDeductions = New VELRERIX.clsAdditionDeductions
