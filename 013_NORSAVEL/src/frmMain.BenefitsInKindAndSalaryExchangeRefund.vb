@@ -91,6 +91,8 @@ Partial Friend Class frmMain
                 .dblCashEquivalent = 0
                 .lngFKEmployeeBenefitInKind = rrowEmployeeBenefitInKind.lngPKEmployeeBenefitInKind
                 If rrowEmployeeBenefitInKind.lngenmBenefitInKindType = GalneRen.Payroll.Enums.BenefitsInKindType.F_CarsAndCarFuel Then
+                    dblCashEquivalent = 0
+                    rdtEmployeeCarBenefitInKind.Clear()
                     objEmployeeCarBenefitInKind.GetRowsByFKEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, rdtEmployeeCarBenefitInKind)
 
                     For Each rrowEmployeeCarBenefitInKind In rdtEmployeeCarBenefitInKind.Rows
@@ -137,8 +139,8 @@ Partial Friend Class frmMain
                                 .dblListPrice = rrowEmployeeCarBenefitInKind.dblListPrice
                                 .dblAccessoriesPrice = rrowEmployeeCarBenefitInKind.dblAccessoriesPrice
                                 .dblCapitalContributions = rrowEmployeeCarBenefitInKind.dblCapitalContributions
-                                .dblAmountPaidForPrivateUse = rrowEmployeeCarBenefitInKind.lngFKEmployee
-                                .lngenmFreeFuelStatus = rrowEmployeeCarBenefitInKind.lngFKEmployee
+                                .dblAmountPaidForPrivateUse = rrowEmployeeCarBenefitInKind.dblAmountPaidForPrivateUse
+                                .lngenmFreeFuelStatus = rrowEmployeeCarBenefitInKind.lngenmFreeFuelStatus
                                 .dtmDateFreeFuelProvided = rrowEmployeeCarBenefitInKind.dtmDateFreeFuelProvided
                                 .dtmDateFreeFuelWithdrawn = rrowEmployeeCarBenefitInKind.dtmDateFreeFuelWithdrawn
                                 .strCheckSum = rrowEmployeeCarBenefitInKind.strCheckSum
@@ -171,6 +173,7 @@ Partial Friend Class frmMain
                             End With
                             mdtPayCarBenefitInKind.Rows.Add(rrowPayCarBenefitInKind)
                             rrowEmployeeCarBenefitInKind.blnRTIFieldsUpdated = False
+                            objEmployeeCarBenefitInKind.SaveRow(rrowEmployeeCarBenefitInKind, vintReturnValue, rBLLMessages)
                             ' The car and fuel amounts here are already per period, so the sum is
                             ' used as the taxable benefit directly.
                             dblCashEquivalent = dblCashEquivalent + rrowPayCarBenefitInKind.dblCashEquivalent + rrowPayCarBenefitInKind.dblFuelCashEquivalent
@@ -180,7 +183,6 @@ Partial Friend Class frmMain
                         End If
                     Next
                     rrowPayBenefitInKind.dblTaxableBenefit = dblCashEquivalent
-                    objEmployeeCarBenefitInKind.SaveRow(rrowEmployeeCarBenefitInKind, vintReturnValue, rBLLMessages)
                 Else
                 End If
 
