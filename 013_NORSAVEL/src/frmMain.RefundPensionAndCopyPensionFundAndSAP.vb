@@ -342,6 +342,7 @@ ErrLabel:
                                 .SearchDate = dtmInitialStartDate
                                 .ShowDialog()
                                 AverageWeeklyEarningsSAP = .AverageWeeklyEarnings
+                                .Dispose()
                             End With
                         Else
                             If AverageWeeklyEarningsSAP <> -1 Then AverageWeeklyEarningsSAP = dblPayAmount
