@@ -236,6 +236,7 @@ Partial Friend Class frmMain
 								Call frmWork.ShowDialog()
 
 								Me.AverageWeeklyEarningsSPP = frmWork.AverageWeeklyEarnings
+								frmWork.Dispose()
 
 							Else
 								If AverageWeeklyEarningsSPP <> -1 Then
@@ -322,10 +323,10 @@ Partial Friend Class frmMain
 							Else
 
 								If vobjEmployeeSPP.ExpectedDate <> DateNotDefined Then
-									' Adoption with an expected date uses a 55-day window from the
+									' Adoption with an expected date uses a 56-day window from the
 									' actual and expected dates. Without one, the 56-day window
 									' from the expected date below applies.
-									If DateAdd(Microsoft.VisualBasic.DateInterval.Day, 55, vobjEmployeeSPP.ActualDate) < mdtmEndOfWeek And DateAdd(Microsoft.VisualBasic.DateInterval.Day, 55, vobjEmployeeSPP.ExpectedDate) < mdtmEndOfWeek Then
+									If DateAdd(Microsoft.VisualBasic.DateInterval.Day, 56, vobjEmployeeSPP.ActualDate) < mdtmEndOfWeek And DateAdd(Microsoft.VisualBasic.DateInterval.Day, 56, vobjEmployeeSPP.ExpectedDate) < mdtmEndOfWeek Then
 										'UPGRADE_WARNING: Couldn't resolve default property of object mcolPaySPPs.Item().SPPNotDue. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 										.Item(.Count).SPPNotDue = True
 										'UPGRADE_WARNING: Couldn't resolve default property of object mcolPaySPPs.Item().SPPNotDueReason. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
