@@ -206,6 +206,7 @@ Partial Friend Class frmMain
                                 objFrmAverageWeeklyEarnings.SearchDate = DateAdd(DateInterval.Day, 6, dtWCC)
                                 objFrmAverageWeeklyEarnings.ShowDialog()
                                 Me.AverageWeeklyEarningsSharedPL = objFrmAverageWeeklyEarnings.AverageWeeklyEarnings
+                                objFrmAverageWeeklyEarnings.Dispose()
                             Else
                                 If Me.AverageWeeklyEarningsSharedPL <> -1 Then
                                     Me.AverageWeeklyEarningsSharedPL = dblAdjustedGross
@@ -358,6 +359,8 @@ Partial Friend Class frmMain
         ' Writes the figure back so a later run can reuse it, because values above 0 skip the
         ' calculation.
         vobjEmployeeSharedPL.AverageWeeklyEarnings = Me.AverageWeeklyEarningsSharedPL
+
+        CopyEmpSharedPLToPaySharedPL = blnreturn
 
 
         Exit Function
