@@ -183,6 +183,7 @@ Partial Friend Class frmMain
                             AverageWeeklyEarningsSMP = mfrmAverageWeeklyEarnings.AverageWeeklyEarnings
 
                             Call frmAbsenceRecording.PopulateAverageWeeklyEarnings(mfrmAverageWeeklyEarnings, mblnAbsence)
+                            mfrmAverageWeeklyEarnings.Dispose()
                         Else
                             If AverageWeeklyEarningsSMP <> -1 Then
                                 AverageWeeklyEarningsSMP = xldAverageWeeklyEarnings
@@ -229,14 +230,14 @@ Partial Friend Class frmMain
 
                     ' A week ending after the SMP stop is removed, whether due or not, and is not
                     ' added to the pay's SMP total.
+                    If .Count > 0 Then
+                        .Item(.Count).WeekNo = xlngLoopCtr + 1
+                    End If
+
                     If vobjEmployeeSMP.SMPStop <> modGeneric.DateNotDefined() And vobjEmployeeSMP.SMPStop < xldEndDate Then
                         .Remove(.Count)
                     Else
                         mObjPay.SMP = mObjPay.SMP + .Item(.Count).SMPAmount
-                    End If
-
-                    If .Count > 0 Then
-                        .Item(.Count).WeekNo = xlngLoopCtr + 1
                     End If
                 End If
                 ' Both dates advance every iteration, whether or not the week fell in this pay
