@@ -735,6 +735,7 @@ Partial Friend Class frmMain
         Calculated = False
         Dirty = False
         mblnTaxRebateDue = False
+        Initialise = True
         Exit Function
 ErrorHandler:
         With Err()
