@@ -231,6 +231,10 @@ ErrLabel:
             End If
         Next rlngSearchCollectionIndex
 
+        If rlngSearchCollectionIndex > mcolSearchEmployeesForCompanys.Count Then
+            Exit Sub
+        End If
+
         ' CurrentCompany and the tree must be switched before the node lookup below, because the
         ' employee's node only exists in the tree built for its own company.
         If mcolSearchEmployeesForCompanys.Item(rlngSearchCollectionIndex).FKCompany <> gobjGlobalData.CurrentCompany.PKCompany Then
@@ -452,6 +456,7 @@ ErrLabel:
             If colPays(colPays.Count).PayStatus = 4 Then
                 'Employee has left
                 LoadEmployee = True
+                mObjPay = GetLatestPayPeriodObject(colPays)
 
                 Call frmMDI.EmployeeMaintenance(qgModificationModeEnum.qgModificationModeUpdate)
             Else
@@ -498,7 +503,7 @@ ErrLabel:
         mlngOriginalNoPayWksAdd = Pay.NoWksPay
         mlngOriginalNoPayWksDed = Pay.NoWksPay
 
-        If blnFound = False Then
+        If colPays.Count = 0 Then
             'Employee has not yet been paid in pay period
             DisplayInformationMessage("Employee has not yet been paid in pay period." & vbNewLine & "Use Open & Pay to calculate the first pay period.")
         Else
