@@ -614,6 +614,7 @@ Partial Friend Class frmMain
                             blnOpenAndPay = Not (.CancelForm)
                             BonusArrears = .BonusArrears
                             FinalWage = .FinalWage
+                            .Dispose()
 
                         End With
 
@@ -997,7 +998,7 @@ Partial Friend Class frmMain
                                         mdblNICode2STtoUAP = .NICode2SecTtoUAP
                                         mdblNICode2LELtoPT = .NICode2LELtoPT
                                         mdblNICode2PTtoST = .NICode2PriTtoSecT
-                                        mdblNICode1STtoUEL = .NICode2SecTtoUEL
+                                        mdblNICode2STtoUEL = .NICode2SecTtoUEL
 
                                     End With
 
