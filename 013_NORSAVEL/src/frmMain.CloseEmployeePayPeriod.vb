@@ -194,7 +194,7 @@ Partial Friend Class frmMain
                                     objEmployeeAEO1 = objEmployeeAEO
                                     dblCFDeficitAmount = 0.0
                                     colPayAEOs = New clsPayAEOs
-                                    If gobjVELRERIX.TorteTecSelectEntityByFK("PayAEO", "EmployeeAEO", objEmployeeAEO.PKEmployeeAEO, colPayAEOs) Then
+                                    If gobjVELRERIX.TorteTecSelectEntityByFK("PayAEO", "EmployeeAEO", objEmployeeAEO.PKEmployeeAEO, colPayAEOs) AndAlso colPayAEOs.Count > 0 Then
                                         ' Only the last PayAEO, read by its 1-based Count index,
                                         ' supplies the carried-forward deficit. When the select
                                         ' fails, the deficit stays 0.
