@@ -200,7 +200,7 @@ PROC_ERR:
 
         If vdblBasicRate < vdblNatMinWage And vdblBasicRate > 0 And Not gobjGlobalData.CurrentEmployee.Salaried Then
             ' Rates that give the same two-decimal text are not flagged.
-            If CStr(FormatString(vdblBasicRate, mstr_CURRENCY_FORMAT)) < CStr(FormatString(vdblNatMinWage, mstr_CURRENCY_FORMAT)) Then
+            If Math.Round(vdblBasicRate, 2, MidpointRounding.AwayFromZero) < Math.Round(vdblNatMinWage, 2, MidpointRounding.AwayFromZero) Then
                 ' A zero stored pay rate means the rates have not been saved, so neither the
                 ' message nor the flag return is given.
                 If gobjGlobalData.CurrentEmployee.PayRate > 0 Then 'not saved the rates.
@@ -303,7 +303,7 @@ PROC_ERR:
                 End If
                 'Update the pay value if the text value has been entered on Calc click
                 If IsNumericNet(Me.txtBasicHours.Text) Then
-                    If CInt(txtBasicHours.Text) > 0 Then
+                    If CDbl(txtBasicHours.Text) > 0 Then
                         Call txtBasicHours_Validating(txtBasicHours, New System.ComponentModel.CancelEventArgs(False))
                     End If
                 End If
