@@ -163,8 +163,8 @@ Partial Friend Class frmMain
             .BFNIErRefund = .BFNIErRefund + .NIErRefund
 
             'Net of refunds
-            .BFNIEE = .BFNIEE + .NIEE - .BFNIEeRefund
-            .BFNIER = .BFNIER + .NIER - .BFNIErRefund
+            .BFNIEE = .BFNIEE + .NIEE - .NIEeRefund
+            .BFNIER = .BFNIER + .NIER - .NIErRefund
 
             .BFCOutEarn = .BFCOutEarn + .COutEarn
             .BFCOutContributions = .BFCOutContributions + .COutContributions
@@ -266,6 +266,7 @@ Partial Friend Class frmMain
                                 intMatchingIndex = L_intCounter
                             End If
                         Next
+                        If intMatchingIndex = 0 Then intMatchingIndex = 1
                         'Now move the Bf values from each NI back to the code
                         'assigned to the employee, clearing the original NI
                         For L_intCounter As Integer = 1 To mcolPayNIs.Count
@@ -469,9 +470,8 @@ Partial Friend Class frmMain
                 dblTotalAmount = objAddition.Amount
             End If
             If blnPension = True Then
-                ' CShort rounds to a whole number, so 92.59275 adds 93. A value outside the Short
-                ' range raises an overflow error, which the handler re-raises.
-                dblCurrentPensionableAmount = dblCurrentPensionableAmount + CShort(dblTotalAmount)
+                ' The amount is added unrounded, so 92.59275 adds 92.59275.
+                dblCurrentPensionableAmount = dblCurrentPensionableAmount + dblTotalAmount
             End If
 
         Next objAddition
@@ -491,7 +491,7 @@ Partial Friend Class frmMain
 
             dblTotalAmount = objDeductions.Amount
             If blnPension = True Then
-                dblCurrentDeductableAmount = dblCurrentDeductableAmount + CShort(dblTotalAmount)
+                dblCurrentDeductableAmount = dblCurrentDeductableAmount + dblTotalAmount
             End If
 
         Next objDeductions
@@ -503,7 +503,7 @@ Partial Friend Class frmMain
         objAddition = Nothing
         objAdditionDeduction = Nothing
 
-        ' Pensionable pay = rounded pension additions + basic pay + SSP + SMP - rounded pension
+        ' Pensionable pay = pension additions + basic pay + SSP + SMP - pension
         ' deductions. Example: 93 + 2000 + 100 + 0 - 50 = 2143.
         CalculatePensionablePay = dblPensionRise
 PROC_EXIT:
