@@ -96,7 +96,8 @@ Partial Friend Class frmMain
         '** Determine if you are in the middle of a long-term sickness period
         If CDate2Julian(gobjGlobalData.CurrentEmployee.LongTermSicknessenddate) < CDate2Julian(ldatSicknessEndDate) Then
             ldatSicknessEndDate = gobjGlobalData.CurrentEmployee.LongTermSicknessenddate
-            lblnEndOfPeriod = True
+            ' A sickness that ended before this pay period adds nothing to it.
+            lblnEndOfPeriod = CDate2Julian(ldatSicknessEndDate) < CDate2Julian(ldatPayDateStartDate)
         End If
 
         '** Collect earnings information on a weekly basis
@@ -382,7 +383,7 @@ AddLongTermSicknesss_Error:
             If gobjVELRERIX.TorteTecSelectEntity("PensionFund", mcolPayPensionFunds.Item(1).FKPensionFund, lobjPensionFunds) Then
                 IsAPP = lobjPensionFunds.Item(1).IRAPP
             End If
-            If mcolPayPensionFunds.Count = 2 Then
+            If mcolPayPensionFunds.Count >= 2 Then
                 If IsAPP = False Then
                     lobjPensionFunds = New clsPensionFunds
                     If gobjVELRERIX.TorteTecSelectEntity("PensionFund", mcolPayPensionFunds.Item(2).FKPensionFund, lobjPensionFunds) Then
