@@ -25,7 +25,7 @@ Partial Friend Class frmMain
 		' left unchanged.
 		If LeftString(p_strKey, 3&) = "Emp" Then
 			' VB And does not short-circuit, so IsEmployeeLeft is always called.
-			If IsEmployeeLeft(gobjGlobalData.CurrentEmployee.PKEmployee) And gobjGlobalData.CurrentEmployee.Subcontractor Then
+			If IsEmployeeLeft(gobjGlobalData.CurrentEmployee.PKEmployee) And Not gobjGlobalData.CurrentEmployee.Subcontractor Then
 				frmMDI.mnuReportsEmployeeP45.Enabled = True
 			Else
 				frmMDI.mnuReportsEmployeeP45.Enabled = False
