@@ -37,10 +37,10 @@ Partial Friend Class frmMain
                     ' Here the 22nd-birthday window is bounded by the two dates left by the call
                     ' above, inclusive at both ends, rather than by the pay reference period.
                     If CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(ldtmReturnDateThisPeriod) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(ldtemReturnDateNextPeriod) Then
-                        ' Moves the birthday into the start date's year, e.g. DOB 15/03/2002 with
-                        ' a period starting 01/03/2024 gives 15/03/2024. DateAdd turns a 29
+                        ' Takes the 22nd birthday itself, e.g. DOB 15/03/2002 gives 15/03/2024.
+                        ' DateAdd turns a 29
                         ' February birthday into 28 February in a non-leap year.
-                        ldtmJob22Birthday = DateAdd(DateInterval.Year, vdtmPayReferenceStartDate.Year - gobjGlobalData.CurrentEmployee.DOB.Year, gobjGlobalData.CurrentEmployee.DOB.Date)
+                        ldtmJob22Birthday = DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB.Date)
                         SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22, mObjPay.PKPay, ldtmAssesmentDate)
                     Else
                         ' ldtmAssesmentDate is never reassigned, so every Date22 and Assessment
@@ -54,7 +54,7 @@ Partial Friend Class frmMain
                     ' In this branch the window is the pay reference period itself, inclusive at
                     ' both ends.
                     If CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(vdtmPayReferenceEndDate) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(vdtmPayReferenceStartDate) Then
-                        ldtmJob22Birthday = DateAdd(DateInterval.Year, vdtmPayReferenceStartDate.Year - gobjGlobalData.CurrentEmployee.DOB.Year, gobjGlobalData.CurrentEmployee.DOB.Date)
+                        ldtmJob22Birthday = DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB.Date)
                         SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22, mObjPay.PKPay, ldtmAssesmentDate)
                         lblnDone = True
                     Else
@@ -230,7 +230,7 @@ ErrHandler:
         For Each lobjPensionFund In mcolEmployeePensionFunds.CollectionObj
             lobjPensionFunds = New clsPensionFunds
             ' A failed lookup skips the fund without clearing the commit flag.
-            If gobjVELRERIX.TorteTecSelectEntity("PensionFund", mcolEmployeePensionFunds.Item(1).FKPensionFund, lobjPensionFunds) Then
+            If gobjVELRERIX.TorteTecSelectEntity("PensionFund", lobjPensionFund.FKPensionFund, lobjPensionFunds) Then
                 ' Only funds flagged DefaultAEPension produce an EmployeePensionFund insert.
                 If lobjPensionFunds.Item(1).DefaultAEPension Then
                     'insert employee pension fund
