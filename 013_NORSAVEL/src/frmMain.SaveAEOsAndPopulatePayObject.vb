@@ -167,6 +167,7 @@ Partial Friend Class frmMain
                                     ' one has been set, any further match replaces it with "12
                                     ' Multiple reasons", so the order of these checks decides
                                     ' which single code is kept.
+                                    blnCalced = False
                                     If colLUPayrollStatuss.Item(1).PayrollStatus = "Left" Then
                                         If blnCalced Then
                                             objPayAEO.Reason = "12 Multiple reasons"
@@ -760,6 +761,8 @@ PROC_ERR:
             End If
 
         End With   'mobjPay
+
+        PopulatePayObject = True
 
 PROC_EXIT:
 
