@@ -106,13 +106,13 @@ PROC_ERR:
                 ' whole months back from the month end date.
                 rdatPayPeriodStart = objCompanyMonths.Item(mObjPay.TaxWM).MonthStartDate
             Case "Quarterly"
-                ' For example, an end of 5 July gives a start of 5 April, with no extra day added
+                ' For example, an end of 5 July gives a start of 6 April, with one day added
                 ' as in the weekly version.
-                rdatPayPeriodStart = DateAdd(DateInterval.Month, -3, rdatPayPeriodEnd)
+                rdatPayPeriodStart = DateAdd(DateInterval.Day, 1, DateAdd(DateInterval.Month, -3, rdatPayPeriodEnd))
             Case "Half-Yearly"
-                rdatPayPeriodStart = DateAdd(DateInterval.Month, -6, rdatPayPeriodEnd)
+                rdatPayPeriodStart = DateAdd(DateInterval.Day, 1, DateAdd(DateInterval.Month, -6, rdatPayPeriodEnd))
             Case "Annual"
-                rdatPayPeriodStart = DateAdd(DateInterval.Month, -12, rdatPayPeriodEnd)
+                rdatPayPeriodStart = DateAdd(DateInterval.Day, 1, DateAdd(DateInterval.Month, -12, rdatPayPeriodEnd))
         End Select
 
         Exit Function
@@ -167,6 +167,8 @@ PROC_ERR:
                     If Len(.txtPayWeeks.Text) > 0 Then
                         If CInt(.txtPayWeeks.Text) > 1 Then
                             intDays = -7 * Pay.NoWksPay
+                        Else
+                            intDays = -14
                         End If
                     Else
                         intDays = -14
@@ -186,6 +188,8 @@ PROC_ERR:
                     If Len(.txtPayWeeks.Text) > 0 Then
                         If CInt(.txtPayWeeks.Text) > 1 Then
                             intDays = -7 * Pay.NoWksPay
+                        Else
+                            intDays = -28
                         End If
                     Else
                         intDays = -28
