@@ -64,7 +64,7 @@ Partial Friend Class frmMain
         Else
             mObjPay.BasicRate = CDbl(txtBasicRate.Text)
         End If
-        If txtBasicRate.Text = "" Then
+        If mecPayslipDate.Text = "" Or mecPayslipDate.Text = DateEmpty() Then
             mObjPay.PayDate = #1/1/1800#
         Else
             mObjPay.PayDate = CDate(mecPayslipDate.Text)
