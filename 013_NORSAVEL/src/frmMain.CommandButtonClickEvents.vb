@@ -495,10 +495,6 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        ' Cleared before anything else, so a later Cancel no longer treats this employee's pay
-        ' rows as the result of a multi-period run and won't delete them.
-        gobjGlobalData.MultiPeriodCalcCompleted = False
-
         Dim lblnTellAssistantSaving As Boolean
         Dim ldtToday As Date
         Dim lintResponse As Integer
@@ -530,6 +526,10 @@ ErrorHandler:
                 Exit Sub
             End If
         End If
+
+        ' Cleared once the save goes ahead, so a later Cancel no longer treats this employee's pay
+        ' rows as the result of a multi-period run and won't delete them.
+        gobjGlobalData.MultiPeriodCalcCompleted = False
 
         ldtToday = Today()
         ' Reset on every save, so a reason from an earlier save of this pay does not carry over.
@@ -669,6 +669,7 @@ ErrorHandler:
                                 lnodLast = Nothing
                             Else
                                 lnodCurrent = lnodCurrent.NextNode
+                                lnodLast = lnodCurrent
                             End If
                         End If
                     Else
@@ -695,6 +696,8 @@ ErrorHandler:
                     If lblnSearch = False Then
                         If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod = True Then
                             lblnContinue = False
+                            lblnSkip = False
+                            lblnFoundInLastParent = False
                             ' Searches up to four levels of the tree for the node whose Tag
                             ' matches. The flags break out of each enclosing loop once it is
                             ' found.
