@@ -362,9 +362,8 @@ LocalErr:
             If KeyAscii = 0 Then
                 .Handled = True
             End If
-            ' A second decimal point is refused with a message once the text already holds one
-            ' past its first character.
-            If txtBasicHours.Text.IndexOf(".") > 0 And .KeyChar = "." Then
+            ' A second decimal point is refused with a message once the text already holds one.
+            If txtBasicHours.Text.IndexOf(".") >= 0 And .KeyChar = "." Then
                 Dim S As String
                 S = "Only one decimal place may be entered."
                 Call DisplayValidationMessage(S)
@@ -430,9 +429,8 @@ LocalErr:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmMain.txtBasicHours_Validate"
             End If
-            ' This handler re-raises instead of showing a message, so on error eventArgs.Cancel is
-            ' never written back.
-            .Raise(Err.Number, .Source, Err.Description)
+            ' On error a message is shown and eventArgs.Cancel is still written back.
+            Call DisplayErrorMessage(Err)
         End With
 EventExitSub:
         eventArgs.Cancel = Cancel
@@ -499,7 +497,7 @@ LocalErr:
             End If
 
             ToolTip1.SetToolTip(Me.txtBasicPay, Text)
-            If txtBasicPay.Text.IndexOf(".") > 0 And .KeyChar = "." Then
+            If txtBasicPay.Text.IndexOf(".") >= 0 And .KeyChar = "." Then
                 S = "Only one decimal place may be entered."
                 Call DisplayValidationMessage(S)
                 .Handled = True
@@ -607,7 +605,7 @@ EventExitSub:
             If KeyAscii = 0 Then
                 .Handled = True
             End If
-            If txtBasicRate.Text.IndexOf(".") > 0 And .KeyChar = "." Then
+            If txtBasicRate.Text.IndexOf(".") >= 0 And .KeyChar = "." Then
                 S = "Only one decimal place may be entered."
                 Call DisplayValidationMessage(S)
                 .Handled = True
@@ -658,8 +656,8 @@ LocalErr:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmMain.txtBasicRate_Validate"
             End If
-            ' As with hours, an error is re-raised and Cancel is not written back.
-            .Raise(Err.Number, .Source, Err.Description)
+            ' As with hours, a message is shown and Cancel is still written back.
+            Call DisplayErrorMessage(Err)
         End With
 EventExitSub:
         eventArgs.Cancel = Cancel
