@@ -488,7 +488,7 @@ Partial Class frmMain
 
                 If gobjVELRERIX.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, objPayCollection) Then
 
-                    For intPayRunIndex = 1 To objPayCollection.Count - 1
+                    For intPayRunIndex = 1 To objPayCollection.Count
                         objPayRun = objPayCollection.Item(intPayRunIndex)
                         If objPayRun.PayStatus = 4 Then
                             cmdNIRefund.Enabled = False
