@@ -440,6 +440,8 @@ EventExitSub:
         Dim lngNext As Integer
         Dim strAPIMsg As String
         Dim strDLLName As String
+        Dim blnCurrentUseSystemDate As Boolean
+        Dim blnSystemDateForced As Boolean
 
         dtePayDate = Today
         cmdCalculate.Select()
@@ -477,11 +479,11 @@ EventExitSub:
         If gobjGlobalData.CurrentUser.QPayMode Then
 
             'get current date
-            Dim blnCurrentUseSystemDate As Boolean
             ' The user's date setting is saved here, so it can be put back after the period
             ' lookup, which runs with the system date forced on.
             blnCurrentUseSystemDate = gobjGlobalData.CurrentConfiguration.UseSystemDate
             gobjGlobalData.CurrentConfiguration.UseSystemDate = True
+            blnSystemDateForced = True
 
             If GetPayWMFromPayslipDate(dtePayDate, gobjGlobalData.PayFrequency(), lngReturnedPayWM) = True Then
 
@@ -530,6 +532,7 @@ EventExitSub:
 
             'restore user date setting
             gobjGlobalData.CurrentConfiguration.UseSystemDate = blnCurrentUseSystemDate
+            blnSystemDateForced = False
 
         End If
 
@@ -612,8 +615,8 @@ EventExitSub:
 ErrHandler:
         ' Error 429 means the COM component could not be created. The handler re-registers the DLL
         ' and Resume retries the failing statement; lngNext counts attempts, and after more than 5
-        ' the error is shown and End closes the application. On Vista/Server 2008 this case does
-        ' nothing, so the click ends with no message.
+        ' the error is shown and End closes the application. On Vista/Server 2008 the error is
+        ' shown without re-registering.
         Select Case Err.Number
             'PAYE1718 DLL missing or not registered, so register it again
             Case 429
@@ -641,17 +644,25 @@ ErrHandler:
                         End
                     Else
                         ' The DLL is unregistered before it is registered again.
-                        Call Shell(GetSystemDir() & "\regsvr32.exe /u /s """ & strAPIMsg & "PAYE1718.DLL""", AppWinStyle.MinimizedFocus)
-                        Call Shell(GetSystemDir() & "\regsvr32.exe /s """ & strAPIMsg & "PAYE1718.DLL""", AppWinStyle.MinimizedFocus)
+                        Call Shell(GetSystemDir() & "\regsvr32.exe /u /s """ & strAPIMsg & "PAYE1718.DLL""", AppWinStyle.MinimizedFocus, True)
+                        Call Shell(GetSystemDir() & "\regsvr32.exe /s """ & strAPIMsg & "PAYE1718.DLL""", AppWinStyle.MinimizedFocus, True)
                         Resume
                     End If
 
 
+                Else
+                    If UCase$(Err.Source) = "NORSAVEL" Then
+                        Err.Source = "frmMain.cmdCalculate_Click"
+                    End If
+                    Call DisplayErrorMessage(Err)
                 End If
 
                 'Do not resume as code has been executed by the BL DLL, not PAYE1718 DLL.
 
             Case Else
+                If blnSystemDateForced Then
+                    gobjGlobalData.CurrentConfiguration.UseSystemDate = blnCurrentUseSystemDate
+                End If
                 If UCase$(Err.Source) = "NORSAVEL" Then
                     Err.Source = "frmMain.cmdCalculate_Click"
                 End If
