@@ -34,10 +34,10 @@ Partial Friend Class frmMain
 			
 			Select Case objLUAEOs(1).Description
 				Case "PAEO -Priority AEO", "CPAEO - Consolidated Priority AEO", "DEO 2012 - Child Maintenance Payments", "DEO 1993 or 2003 - Deduction from Earnings Order", "CCAEO - Community Charge AEO", "CTAEO - Council Tax AEO", "FAEO - Magistrates Courts Fines"
-					If IsDate(CDate2Julian(objEmployeeAEOs.Item(1).AEODateOfIssue)) Then
+					If IsDate(objEmployeeAEOs.Item(1).AEODateOfIssue) Then
 						varDate(0) = CDate2Julian(objEmployeeAEOs.Item(1).AEODateOfIssue)
 					End If
-					If IsDate(CDate2Julian(objEmployeeAEOs.Item(1).AEODateReceived)) = True Then
+					If IsDate(objEmployeeAEOs.Item(1).AEODateReceived) = True Then
 						varDate(0) = varDate(0) & CDate2Julian(objEmployeeAEOs.Item(1).AEODateReceived)
 					End If
 					varDate(1) = objEmployeeAEOs.Item(1).PKEmployeeAEO
