@@ -78,7 +78,7 @@ Partial Friend Class frmMain
             vobjPAYEX.NIC()
             ' The format rounds to pence, and the string is converted back to Double on
             ' assignment.
-            dblAttachmentEarnings = CStr(VB.Format(vobjPAYEX.BasicPay - vobjPAYEX.NIEE - vobjPAYEX.NIEeRebate - vobjPAYEX.TaxTP - _
+            dblAttachmentEarnings = CStr(VB.Format(vobjPAYEX.BasicPay - (vobjPAYEX.NIEE - vobjPAYEX.NIEeRebate) - vobjPAYEX.TaxTP - _
                 vobjPAYEX.EePens1 - vobjPAYEX.EePens2 - vobjPAYEX.EePens3 - vobjPAYEX.EePens4, mstr_CURRENCY_FORMAT))
         Else
             dblAttachmentEarnings = CStr(VB.Format(vobjPay.BasicPay + vobjPay.SSP + dblNonTSAdditions - dblTSDeductions - dblAEONIEE -
@@ -177,7 +177,7 @@ Partial Friend Class frmMain
                     CallAEOFromTable(robjPayAEO, robjEmployeeAEO, vobjPay.PayDate, vobjPay.FKLUPayFrequency, rdblDeductionTaken,
                                     vobjLUAEO, dblAttachmentEarnings, lngAEOType)
                     'If there is a CAO ER add this deduction to rdblTotalAEODeductions for subsequent CMA calculation
-                    rdblTotalAEODeductions = CStr(FormatString(rdblTotalAEODeductions + rdblDeductionTaken, mstr_CURRENCY_FORMAT))
+                    If robjEmployeeAEO.LoanDeduction > 0 Then rdblTotalAEODeductions = CStr(FormatString(rdblTotalAEODeductions + rdblDeductionTaken, mstr_CURRENCY_FORMAT))
                 End If
                 If robjEmployeeAEO.LoanDeduction > 0 Then
                     'There is also a CMA
@@ -196,6 +196,7 @@ Partial Friend Class frmMain
                     Or vobjLUAEO.Description = "CPAEO - Consolidated Priority AEO" _
                     Or vobjLUAEO.Description = "NPAEO - Non-Priority AEO" _
                     Or vobjLUAEO.Description = "CNPAEO - Consolidated non-priority AEO" _
+                    Or vobjLUAEO.Description = "AE on AOS - Attachment of Earnings on an Admin Order" _
                     Or vobjLUAEO.Description = "DEA - Fixed Value" Then
                 ' Fixed-value orders scale by NoWksPay / multiplier. For example, 10 with NoWksPay
                 ' 4 and multiplier 4 stays 10.
