@@ -112,7 +112,7 @@ Partial Friend Class frmMain
                     ' separator. Only a third decimal digit of 6 to 9 goes to FormatString to be
                     ' rounded; a digit of 5 or less is cut off, so 9.5019 becomes 9.50 and 9.505
                     ' becomes 9.50.
-                    If Len(dbl_deduction_calculated) > lng_pos + 2 Then
+                    If lng_pos > 0 AndAlso Len(dbl_deduction_calculated) > lng_pos + 2 Then
                         If Mid(dbl_deduction_calculated, lng_pos + 3, 1) > 5 Then
                             dbl_deduction_calculated = FormatString(dbl_deduction_calculated, mstr_CURRENCY_FORMAT)
                         Else
@@ -125,7 +125,7 @@ Partial Friend Class frmMain
                         'Calculate deduction  amount for this period (no lower wages for percentage deductions)
                         dbl_deduction_calculated = vdblAttachmentEarnings * (objAEODeductions.Item(1).DeductionPercentage / 100)
                         lng_pos2 = InStr(1, dbl_deduction_calculated, ".", CompareMethod.Text)
-                        If Len(dbl_deduction_calculated) > lng_pos2 + 2 Then
+                        If lng_pos2 > 0 AndAlso Len(dbl_deduction_calculated) > lng_pos2 + 2 Then
                             If Mid(dbl_deduction_calculated, lng_pos2 + 3, 1) > 5 Then
                                 dbl_deduction_calculated = FormatString(dbl_deduction_calculated, mstr_CURRENCY_FORMAT)
                             Else
@@ -138,7 +138,7 @@ Partial Friend Class frmMain
                             'Calculate deduction  amount for this period (no lower wages for percentage deductions)
                             dbl_deduction_calculated = vdblAttachmentEarnings * (objAEODeductions.Item(1).DeductionPercentage / 100)
                             lng_pos3 = InStr(1, dbl_deduction_calculated, ".", CompareMethod.Text)
-                            If Len(dbl_deduction_calculated) > lng_pos3 + 2 Then
+                            If lng_pos3 > 0 AndAlso Len(dbl_deduction_calculated) > lng_pos3 + 2 Then
                                 If Mid(dbl_deduction_calculated, lng_pos3 + 3, 1) > 5 Then
                                     dbl_deduction_calculated = FormatString(dbl_deduction_calculated, mstr_CURRENCY_FORMAT)
                                 Else
