@@ -40,9 +40,9 @@ Partial Friend Class frmMain
 
         'SEE IF PAYADDDEDADDITION IS ALREADY APPLIED
         For Each lobjPayAdd In mcolPayAdditions.CollectionObj
-            ' The test uses whatever lobjAdditionDeduction holds after the search. A pay addition
+            ' The test uses the company addition that matched the pension name. A pay addition
             ' that is already applied has its amount replaced, not added to.
-            If lobjPayAdd.SalaryExchange And lobjPayAdd.FKAdditionDeduction = lobjAdditionDeduction.PKAdditionDeduction Then
+            If lblnFound And lobjPayAdd.SalaryExchange And lobjPayAdd.FKAdditionDeduction = llngPKSalaryExchange Then
                 lblnAddition = True
                 lobjPayAdd.Amount = vdblSalaryExchangePen
                 lobjPayAdd.GrossedUpAmount = lobjPayAdd.Amount
@@ -133,10 +133,9 @@ ErrLabel:
 
             If gobjVELRERIX.TorteTecSelectEntity("AdditionDeduction", lobjPayAddition.FKAdditionDeduction, lcolAdditionDeductions) Then
                 ' Only the first matching addition or deduction record is checked. Holiday pay
-                ' takes the amount of the last addition flagged as holiday pay, while holiday
-                ' credits are summed.
+                ' and holiday credits are both summed.
                 If lcolAdditionDeductions.Item(1).HolidayPay Then
-                    rdblHolidayPay = lobjPayAddition.Amount
+                    rdblHolidayPay = rdblHolidayPay + lobjPayAddition.Amount
                 End If
                 If lcolAdditionDeductions.Item(1).HolidayCredits Then
                     rdblHolidayAdditions = rdblHolidayAdditions + lobjPayAddition.Amount
