@@ -155,7 +155,7 @@ EmployeeDataChanged_Error:
 
             Case "Half-Yearly"
                 If gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
-                    llngPayInterval = llngPayInterval + 1
+                    llngPayInterval = llngPayInterval + 6
                 Else
                     If llngPayInterval = 0 Then llngPayInterval = 6
                 End If
@@ -478,7 +478,7 @@ PopulateFromPayHistory_Error:
                     If Not (mcolClientCodeCompanies.Item(llngIndex).Closed) Then
                         Exit For
                     End If
-                    mlngClientCodeCount = llngIndex
+                    mlngClientCodeCount = llngIndex + 1
                 Next llngIndex
 
                 'Set the first active company to be the current company
@@ -588,7 +588,7 @@ CompanySearch_Error:
                     If Not mcolClientCodeCompanies.Item(llngIndex).Closed Then
                         Exit For
                     End If
-                    mlngClientCodeCount = llngIndex
+                    mlngClientCodeCount = llngIndex + 1
                 Next llngIndex
 
                 'Set the first active company to be the current company
