@@ -19,7 +19,7 @@ Partial Friend Class frmMain
 
         gobjGlobalData.CurrentUser.FKCurrentSection = mcolClientCodeCompanies.Item(vlngCompanyIndex).FKSection
 
-        If Len(mcolClientCodeCompanies.Item(1).ClientNumber) > 0 And gobjGlobalData.CurrentConfiguration.ClientCodeSet Then
+        If Len(mcolClientCodeCompanies.Item(vlngCompanyIndex).ClientNumber) > 0 And gobjGlobalData.CurrentConfiguration.ClientCodeSet Then
             txtCompany.Text = mcolClientCodeCompanies.Item(vlngCompanyIndex).ClientNumber
         Else
             If gobjGlobalData.Bureau = True Or gobjGlobalData.Specialist Then
