@@ -403,6 +403,7 @@ Partial Friend Class frmMain
                 SecondPayment = .SecondPaymentValue
                 LoadEmployee()
             End If
+            .Dispose()
         End With
 
         Exit Function
