@@ -683,11 +683,11 @@ ERROR_HANDLER:
                     dblNationalMinimumWage = CDbl(.NMWAgeApprentice)             ' Applies to Under 19 OR 19 or Over who are less than a year into an apprenticeship
 
                     ' DateDiff with Year counts calendar-year boundaries crossed, not full years.
-                    ' Joining in December with a pay end in the following January already gives 1,
-                    ' so that is not a first year. JoinDate comes from the current employee, not
+                    ' The first year is therefore judged against one full year from the join date.
+                    ' JoinDate comes from the current employee, not
                     ' from a parameter.
                     lngApprenticeshipYear = DateDiff(Microsoft.VisualBasic.DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate)
-                    If lngApprenticeshipYear < 1 Then
+                    If vdtmPayEndDate < DateAdd(Microsoft.VisualBasic.DateInterval.Year, 1, gobjGlobalData.CurrentEmployee.JoinDate) Then
                         blnIsFirstYearApprenticeship = True
                     Else
                         blnIsFirstYearApprenticeship = False
@@ -740,7 +740,7 @@ ERROR_HANDLER:
 
                         lngApprenticeshipYear = DateDiff(Microsoft.VisualBasic.DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate)
 
-                        If lngApprenticeshipYear < 1 Then
+                        If vdtmPayEndDate < DateAdd(Microsoft.VisualBasic.DateInterval.Year, 1, gobjGlobalData.CurrentEmployee.JoinDate) Then
                             blnIsFirstYearApprenticeship = True
                         Else
                             blnIsFirstYearApprenticeship = False
@@ -785,7 +785,7 @@ ERROR_HANDLER:
 
                         lngApprenticeshipYear = DateDiff(Microsoft.VisualBasic.DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate)
 
-                        If lngApprenticeshipYear < 1 Then
+                        If vdtmPayEndDate < DateAdd(Microsoft.VisualBasic.DateInterval.Year, 1, gobjGlobalData.CurrentEmployee.JoinDate) Then
                             blnIsFirstYearApprenticeship = True
                         Else
                             blnIsFirstYearApprenticeship = False
