@@ -65,6 +65,7 @@ Partial Friend Class frmMain
         Dim lintAdd As Double
         Dim lintEarningsLimit, lintUEL As Double
         Dim ldblUpperQualifyingEarnings, ldblLowerQualifyingEarnings As Double
+        Dim ldblQualifyingPeriods As Double
         Dim ldblHolidayCreditEarnings As Double
 
         Dim lenmPensionCalculationOperation As GalneRen.AutoEnrolment.Enums.PensionCalculationOperation
@@ -486,8 +487,9 @@ Partial Friend Class frmMain
                             ldblUpperQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnUETMonthly
                             ldblLowerQualifyingEarnings = robjPAYEX.WorkplacePensionQualEarnLETMonthly
                     End Select
+                    ldblQualifyingPeriods = If(robjPAYEX.PayWks = 0, 1, robjPAYEX.PayWks)
 
-                    If lintBasicAndHolidayEarnings + lintUmbrellaSurplusIncome > ldblUpperQualifyingEarnings * robjPAYEX.PayWks Then
+                    If lintBasicAndHolidayEarnings + lintUmbrellaSurplusIncome > ldblUpperQualifyingEarnings * ldblQualifyingPeriods Then
                         If lblnAutoEnrolled Then
                             lintERContributionNew = 0
                         Else
@@ -495,18 +497,18 @@ Partial Friend Class frmMain
                             ' already taken on the minimum earnings. Example: upper 800, lower
                             ' 100, PayWks 1, rate 2% gives 700 * 2 / 100 = 14.00; with lintMPER1
                             ' at 3.00, the result is 11.00.
-                            lintERContributionNew = (ldblUpperQualifyingEarnings * robjPAYEX.PayWks - ldblLowerQualifyingEarnings * robjPAYEX.PayWks) * lintBasicPlusHolidayEarningsAdditionLimit / 100 - lintMPER1
+                            lintERContributionNew = (ldblUpperQualifyingEarnings * ldblQualifyingPeriods - ldblLowerQualifyingEarnings * ldblQualifyingPeriods) * lintBasicPlusHolidayEarningsAdditionLimit / 100 - lintMPER1
                         End If
                         ' Gross-up for the employee's share of the surplus: x + x * rate / 100 =
                         ' surplus - ER, so x = (surplus - ER) * 100 / (100 + rate). The +0.005
                         ' makes the rounding go up. Example: surplus 1000.00, rate 10, ER 0 gives
                         ' 909.0909 + 0.005, which rounds to 909.10; NI at 10% is 90.91.
-                        lintSurplusEmp = Math.Round((lintUmbrellaSurplusIncome - lintERContributionNew) * 100 / (100 + lintBasicNICatLEL) + 0.005 - lintERContributionNew, 2) ' max employee contribution
+                        lintSurplusEmp = Math.Round((lintUmbrellaSurplusIncome - lintERContributionNew) * 100 / (100 + lintBasicNICatLEL) + 0.005, 2) ' max employee contribution
                         lintAdjustmentToEmployeesNIContributions = Math.Round(lintSurplusEmp * lintBasicNICatLEL / 100, 2)
                         lintUmbrellaMPER = Math.Round(lintMPER1 + lintERContributionNew, 2)
                         lintTotalEmployersNIC = Math.Round(lintNIER + lintAdjustmentToEmployeesNIContributions, 2)
 
-                        If lintBasicAndHolidayEarnings + lintSurplusEmp >= ldblUpperQualifyingEarnings * robjPAYEX.PayWks Then
+                        If lintBasicAndHolidayEarnings + lintSurplusEmp >= ldblUpperQualifyingEarnings * ldblQualifyingPeriods Then
                             ' When pay reaches the upper threshold, the employer pension
                             ' contribution from additions is taken off.
                             lintBasicPay = Math.Round(lintBasicAndHolidayEarnings + lintSurplusEmp, 2) - lintEmployersPensionContribution
@@ -546,7 +548,7 @@ Partial Friend Class frmMain
                             MsgBox("End Umbrella loop")
                         End If
 
-                        If lintBasicPay < ldblUpperQualifyingEarnings * robjPAYEX.PayWks Then
+                        If lintBasicPay < ldblUpperQualifyingEarnings * ldblQualifyingPeriods Then
                             ' The divisor here also holds the pension percentage, so the surplus
                             ' pays the pay, the employer NI and the employer pension together.
                             ' Example: surplus 1000.00, NI rate 10, pension 3 gives 1000 * 100 /
@@ -583,8 +585,8 @@ Partial Friend Class frmMain
                             End If
                             lintSurplusEmp = lintUmbrellaSurplusIncome - lintAdjustmentToEmployeesNIContributions - lintERContributionNew
                             lintUmbrellaMPER = Math.Round(lintMPER1 + lintERContributionNew, 2)
-                            lintTotalEmployersNIC = Math.Round(mObjPay.BasicPay + lintTotalAllowances - (lintBasicAndHolidayEarnings + lintSurplusEmp + lintUmbrellaMPER) - (lintEmployersPensionContribution + lintAdditionToBasicPasSupplementary) + mObjPay.SSP - (lintContributionsToMakePoundForPoundER + lintEEContributionOnLimitStatPays), 2)
-                            lintBasicPay = mObjPay.BasicPay + lintTotalAllowances + mObjPay.SSP - (lintAdditionToBasicPasSupplementary + lintTotalEmployersNIC + lintUmbrellaMPER) - lintEmployersPensionContribution - (lintContributionsToMakePoundForPoundER + lintEEContributionOnLimitStatPays)
+                            lintTotalEmployersNIC = Math.Round(mObjPay.BasicPay + lintTotalAllowances - (lintBasicAndHolidayEarnings + lintSurplusEmp + lintUmbrellaMPER) - (lintEmployersPensionContribution + lintAdditionToBasicPasSupplementary) + mObjPay.SSP - (lintContributionsToMakePoundForPoundEE + lintEEContributionOnLimitStatPays), 2)
+                            lintBasicPay = mObjPay.BasicPay + lintTotalAllowances + mObjPay.SSP - (lintAdditionToBasicPasSupplementary + lintTotalEmployersNIC + lintUmbrellaMPER) - lintEmployersPensionContribution - (lintContributionsToMakePoundForPoundEE + lintEEContributionOnLimitStatPays)
                         End If
                     Else
                         ' Enrolled workers take no extra pension out of the surplus, so only the
