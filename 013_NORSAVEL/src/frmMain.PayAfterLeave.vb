@@ -36,6 +36,7 @@ Partial Friend Class frmMain
 			' whichever way it was closed.
 			BonusArrears = .BonusArrears
 			FinalWage = .FinalWage
+			.Dispose()
 		End With 'frmFinalPayment1
 		'Find out staff tax code
         Select Case gobjGlobalData.CurrentEmployee.CurTaxCode
