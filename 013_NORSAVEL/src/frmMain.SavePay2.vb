@@ -30,6 +30,10 @@ Partial Friend Class frmMain
         Dim vblnPayNeedsUpdating As Boolean
         Dim mblnOK As Boolean
         Dim vblnOK3 As Boolean
+        Dim vblnTransactionBegun As Boolean
+        Dim vlngErrNumber As Integer
+        Dim vstrErrSource As String
+        Dim vstrErrDescription As String
         Dim vobjCoyExt As VELRERIX.clsCompanyExtensions
 
         Dim vobjColEmployee As VELRERIX.clsEmployees
@@ -47,7 +51,7 @@ Partial Friend Class frmMain
         Dim vobjPayAdditionDeduction As VELRERIX.clsPayAdditionDeduction
         Dim vobjPayASPP As VELRERIX.clsPayASPP
         Dim vobjPayHoliday As VELRERIX.clsPayHoliday
-        Dim vobjPayNI As VELRERIX.clsPayNI = New VELRERIX.clsPayNI
+        Dim vobjPayNI As VELRERIX.clsPayNI
         Dim vobjPayPensionFund As VELRERIX.clsPayPensionFund
         Dim vobjPaySAP As VELRERIX.clsPaySAP
         Dim vobjPaySick As VELRERIX.clsPaySick
@@ -74,6 +78,7 @@ Partial Friend Class frmMain
 
         'Begin processing logic
         vblnOK3 = gobjVELRERIX.TorteTecBeginTransaction()
+        vblnTransactionBegun = vblnOK3
 
         ' vblnSaveOK gathers every failure without stopping. Whether to commit or roll back is
         ' decided once, after all steps have run.
@@ -197,6 +202,7 @@ Partial Friend Class frmMain
             vblnOK3 = gobjVELRERIX.TorteTecDeleteEntityByFK("PayASPP", "Pay", mObjPay.PKPay)
             vblnOK3 = gobjVELRERIX.TorteTecDeleteEntityByFK("PaySharedPL", "Pay", mObjPay.PKPay)
             vblnOK3 = gobjVELRERIX.TorteTecDeleteEntityByFK("PaySick", "Pay", mObjPay.PKPay)
+            vblnOK3 = gobjVELRERIX.TorteTecDeleteEntityByFK("PayAbsence", "Pay", mObjPay.PKPay)
         Else
 
 
@@ -212,7 +218,7 @@ Partial Friend Class frmMain
                 mblnOK = True
 
                 'keep primary key to locate correct pay when coming back here
-                If vblnOK3 = True Then mObjPay.PKPay = vlngPKPay
+                mObjPay.PKPay = vlngPKPay
             End If
         End If
 
@@ -392,19 +398,6 @@ Partial Friend Class frmMain
 
             'Save deductions
             SaveDeductions(mcolPayDeductions, mcolEmployeeDeductions, mObjPay.PKPay, vblnSaveOK)
-
-            'save pay pension items
-            If mcolPayPensionFunds.Count > 0 Then
-
-                For Each vobjPayPensionFund In mcolPayPensionFunds.CollectionObj
-                    vobjPayPensionFund.FKPay = mObjPay.PKPay
-                    'Save PayPensionFund object
-                    If gobjVELRERIX.TorteTecInsertEntity("PayPensionFund", vobjPayPensionFund) = False Then
-                        vblnSaveOK = False
-                    End If
-
-                Next vobjPayPensionFund
-            End If
 
             ' Supplies the credits taken and the gross holiday pay used to adjust the accrual
             ' base below.
@@ -639,7 +632,7 @@ Partial Friend Class frmMain
             gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
-        vblnOK3 = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
+        If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = False Then vblnSaveOK = False
 
         If vblnSaveOK = True Then
 
@@ -697,7 +690,11 @@ LocalErr:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmMain.SavePay2"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            vlngErrNumber = .Number
+            vstrErrSource = .Source
+            vstrErrDescription = .Description
+            If vblnTransactionBegun Then vblnOK3 = gobjVELRERIX.TorteTecRollbackTransaction()
+            .Raise(vlngErrNumber, vstrErrSource, vstrErrDescription)
         End With
 
         Exit Function
