@@ -394,7 +394,7 @@ EnableRunP32ReportOrSubmitEPSorPeriodOfInactivity_Err:
             For Each lobjAEPensionFund In mcolPayPensionFunds.CollectionObj
                 If lobjAEPensionFund.MainPension = False And lobjAEPensionFund.AEPension = True Then
                     lobjPensionFunds = New VELRERIX.clsPensionFunds()
-                    If gobjVELRERIX.TorteTecSelectEntity("PensionFund", mcolPayPensionFunds.Item(1).FKPensionFund, lobjPensionFunds) Then
+                    If gobjVELRERIX.TorteTecSelectEntity("PensionFund", lobjAEPensionFund.FKPensionFund, lobjPensionFunds) Then
                         lblnNetPayAgreementPen3 = lobjPensionFunds(1).NetPayArrangement
                     End If
                 End If
@@ -415,9 +415,11 @@ EnableRunP32ReportOrSubmitEPSorPeriodOfInactivity_Err:
                         End If
                     End If
                 End With
-                ' This Exit For is unconditional, so only the first pay pension fund is ever
-                ' examined. That is why the lookup above can use Item(1).
-                Exit For
+                ' The loop stops after the first AE pay pension fund, so only that fund is
+                ' processed.
+                If lobjAEPensionFund.MainPension = False And lobjAEPensionFund.AEPension = True Then
+                    Exit For
+                End If
             Next
         End If
 
@@ -483,7 +485,7 @@ CalculateReliefAtSource_Err:
         End If
 
 
-        If lblnFound = True Then
+        If lblnFound = True AndAlso Not mcolEmployeePensionFunds Is Nothing Then
             For Each lobjEmployeePensionFundQE In Me.mcolEmployeePensionFunds.CollectionObj
                 If lobjEmployeePensionFundQE.AEPension = True Then
                     rblnAEPensionfound = True
