@@ -108,9 +108,9 @@ Partial Friend Class frmMain
                     Next
                     If objPayPensionFund.MainPension = True Or (objPayPensionFund.MainPension = False And objPayPensionFund.AEPension = True) Then
                         objPensionFunds = New clsPensionFunds
-                        ' The APP flag and calculation operation are read from the first pay fund
-                        ' in the collection, not from objPayPensionFund.
-                        If gobjVELRERIX.TorteTecSelectEntity("PensionFund", CInt(mcolPayPensionFunds.Item(1).FKPensionFund), objPensionFunds) Then
+                        ' The APP flag and calculation operation are read from the current pay
+                        ' fund, objPayPensionFund.
+                        If gobjVELRERIX.TorteTecSelectEntity("PensionFund", CInt(objPayPensionFund.FKPensionFund), objPensionFunds) Then
                             blnIRAPP = objPensionFunds.Item(1).IRAPP
                             objPensionCalculationOperation = modMain.ReturnPensionCalculationOperation(objPensionFunds.Item(1))
                         End If
@@ -425,9 +425,9 @@ Partial Friend Class frmMain
             If .Pens1EePerc <> 0 Then .EePens1 = .Pens1EeCont
             If .Pens1ErPerc <> 0 Then .ErPens1 = .Pens1ErCont
             If .Pens2EePerc <> 0 Then .EePens2 = .Pens2EeCont
-            If .Pens2EePerc <> 0 Then .ErPens2 = .Pens2ErCont
+            If .Pens2ErPerc <> 0 Then .ErPens2 = .Pens2ErCont
             If .Pens3EePerc <> 0 Then .EePens3 = .Pens3EeCont
-            If .Pens3EePerc <> 0 Then .ErPens3 = .Pens3ErCont
+            If .Pens3ErPerc <> 0 Then .ErPens3 = .Pens3ErCont
             If .Pens4EePerc <> 0 Then .EePens4 = .Pens4EeCont
 
             ' Both sides start from the gross pensionable pay. Slot 4 (AVC) uses the
@@ -478,7 +478,7 @@ Partial Friend Class frmMain
                     For Each objPayPensionFund In mcolPayPensionFunds.CollectionObj
                         If objPayPensionFund.MainPension = False And objPayPensionFund.AEPension = True Then
                             objPensionFunds = New clsPensionFunds
-                            If gobjVELRERIX.TorteTecSelectEntity("PensionFund", CInt(mcolPayPensionFunds.Item(1).FKPensionFund), objPensionFunds) Then
+                            If gobjVELRERIX.TorteTecSelectEntity("PensionFund", CInt(objPayPensionFund.FKPensionFund), objPensionFunds) Then
                                 objPensionCalculationOperation = modMain.ReturnPensionCalculationOperation(objPensionFunds.Item(1))
                             End If
 
@@ -497,9 +497,9 @@ Partial Friend Class frmMain
                             rblnRefund = True          'SS-1526 To tidy up the R/F Charge value
 
                         End If
-                        ' The loop always stops after the first pay fund, so only that fund is
+                        ' The loop stops after the auto-enrolment pay fund, so only that fund is
                         ' checked for a refund.
-                        Exit For
+                        If objPayPensionFund.AEPension = True Then Exit For
                     Next
                 End If
                 blnReturn = True
