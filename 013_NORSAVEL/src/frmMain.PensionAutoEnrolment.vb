@@ -288,8 +288,8 @@ Partial Friend Class frmMain
         For Each lrecPayPensionFund In mcolPayPensionFunds.CollectionObj
             lclsPensionFunds = New VELRERIX.clsPensionFunds
 
+            lintPayPeriod = lintPayPeriod + 1
             If gobjVELRERIX.TorteTecSelectEntity("PensionFund", lrecPayPensionFund.FKPensionFund, lclsPensionFunds) Then
-                lintPayPeriod = lintPayPeriod + 1
                 ' A pension fund belonging to another company stops the whole assessment. Nothing
                 ' after this point runs and the employee is not saved by this method.
                 If lclsPensionFunds.Item(1).FKCompany <> gobjGlobalData.CurrentCompany.PKCompany Then
@@ -665,6 +665,7 @@ Partial Friend Class frmMain
                     For Each lclsPensionFund In lclsPensionFunds.CollectionObj
                         If lclsPensionFund.QualifyingScheme = True Then
                             lrecPensionFund2 = lclsPensionFund
+                            llngPensionFundAE = lclsPensionFund.PKPensionFund
                             lblnAutoEnrolEmployee = True
                             Exit For
                         End If
@@ -757,11 +758,13 @@ Partial Friend Class frmMain
                 ReturnPreviousPayReferencePeriod(ldtmLastPayRefPeriodStart, ldtmAENotPostPayDate, ldtmPRPStartDate, ldtmPRPEndDate, mObjPay.FKLUPayFrequency)
                 ' Keeps the end date of the last other fund ending after 1901. It is used to spot
                 ' a qualifying scheme that ceased in the previous PRP.
+                If Not (mcolEmployeePensionFunds Is Nothing) Then
                 For Each lrecEmployeePensionFund In mcolEmployeePensionFunds.CollectionObj
                     If lrecEmployeePensionFund.PKEmployeePensionFund <> lclsEmployeePensionFund.PKEmployeePensionFund And CDate2Julian(lrecEmployeePensionFund.PensionEndDate) > CDate2Julian(#1/1/1901#) Then
                         ldtmOtherPensionEndDate = lrecEmployeePensionFund.PensionEndDate
                     End If
                 Next
+                End If
                 'This checks that a default AE Pension has been set up
                 If lclsEmployeePensionFund Is Nothing Then
                     DisplayWarningMessage("You must set up a default AE Pension in Company Maintenance for Auto Enrolment.")
@@ -946,8 +949,8 @@ Partial Friend Class frmMain
                             llngPensionFund = lclsEmployeePensionFund.FKPensionFund
 
                             For Each lrecPayPensionFund In mcolPayPensionFunds.CollectionObj
+                                lintPensionCount = lintPensionCount + 1
                                 If lrecPayPensionFund.FKPensionFund = llngPensionFund Then
-                                    lintPensionCount = lintPensionCount + 1
                                     If lrecPayPensionFund.FKPensionFund = llngPensionFund Then
                                         mcolPayPensionFunds.Remove(lintPensionCount)
                                     End If
