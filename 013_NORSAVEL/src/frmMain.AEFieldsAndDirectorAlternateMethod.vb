@@ -83,9 +83,9 @@ Err_ClearEmployeeForm:
 		
 		Dim objPayPensionFund As Object
 		
-		For	Each objPayPensionFund In mcolPayPensionFunds.CollectionObj
+		For intCounter = mcolPayPensionFunds.CollectionObj.Count To 1 Step -1
+			objPayPensionFund = mcolPayPensionFunds.CollectionObj.Item(intCounter)
 			If objPayPensionFund.AEPension = True Then
-				intCounter = intCounter + 1
 				mcolPayPensionFunds.Remove(intCounter)
 			End If
 		Next 
@@ -496,6 +496,8 @@ Err_FinalPaymentBonusCalculation:
 			End If
 		End If
 		
+		If rsMain.State = ADODB.ObjectStateEnum.adStateOpen Then rsMain.Close()
+		
 		'   Get current NI codes.
 		objLUNICode = New clsLUNICodes
 		SelectLUNICodeRecords(objLUNICode)
@@ -562,7 +564,7 @@ Err_FinalPaymentBonusCalculation:
             robjPAYE2.NICode = strPrimaryNICode
             robjPAYE2.PayonOtherNICodeForDirector = 0
 			robjPAYE2.PayonOtherNICodeForDirectorYTD = 0
-            robjPAYE2.BasicPay = dblSecondaryEarnings
+            robjPAYE2.BasicPay = dblPrimaryEarnings
             robjPAYE2.NIC()
 
             Debug.Print(robjPAYE2.UP2LELEarn)
@@ -578,7 +580,7 @@ Err_FinalPaymentBonusCalculation:
             'Pay on the other NI code
             robjPAYE1.PayonOtherNICodeForDirector = dblPrimaryEarnings
 			robjPAYE1.PayonOtherNICodeForDirectorYTD = dblPrimaryEarnings
-            robjPAYE1.BasicPay = dblPrimaryEarnings
+            robjPAYE1.BasicPay = dblSecondaryEarnings
             robjPAYE1.NIC()
 			Debug.Print(robjPAYE1.UP2LELEarn)
 			Debug.Print(robjPAYE1.LEL2PriTEarn)
@@ -598,6 +600,9 @@ Err_CalcDirectorOnAlternateMethodForLastPayPeriod:
 			End If
 			DisplayErrorMessage(Err)
 		End With
+		If Not rsMain Is Nothing Then
+			If rsMain.State = ADODB.ObjectStateEnum.adStateOpen Then rsMain.Close()
+		End If
 	End Function
 	
 	Private Function ClearAEPensionCancelFields() As Boolean
