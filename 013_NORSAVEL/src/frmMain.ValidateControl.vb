@@ -168,7 +168,7 @@ Partial Friend Class frmMain
                                     DisplayValidationMessage("The Pay week must be between 1 and 54")
                                     ValidateControl = False
                                 Else
-                                    If txtTaxAtWM.Text < txtPayAtWM.Text Then
+                                    If Val(txtTaxAtWM.Text) < lngPayWM Then
                                         txtTaxAtWM.Text = txtPayAtWM.Text
                                     End If
                                     'Ensure that the tax week is an even week
@@ -185,7 +185,7 @@ Partial Friend Class frmMain
                                     DisplayValidationMessage("The Pay week must be between 4 and 56")
                                     ValidateControl = False
                                 Else
-                                    If txtTaxAtWM.Text < txtPayAtWM.Text Then
+                                    If Val(txtTaxAtWM.Text) < lngPayWM Then
                                         txtTaxAtWM.Text = txtPayAtWM.Text
                                     End If
                                     'Ensure that the tax week is a multiple of 4
@@ -240,7 +240,7 @@ Partial Friend Class frmMain
                 End If
                 If ValidateControl = False Then
                     SelectText(txtPayAtWM)
-                Else
+                ElseIf txtPayAtWM.Text <> "" Then
                     ' An entered period at or below the last paid period is handled in three
                     ' ways. A last pay status of 0 is accepted and changed to 8 on the current
                     ' employee. The same period is accepted again unless its status is 3.
@@ -316,7 +316,7 @@ Partial Friend Class frmMain
 
                         End If
 
-                        If mObjPay.NoWksPay <> lngNoWksPay Then
+                        If IsNumeric(txtPayWeeks.Text) AndAlso mObjPay.NoWksPay <> CInt(txtPayWeeks.Text) Then
                             Me.Pay.NoWksPay = CInt(txtPayWeeks.Text)
                         End If
                         ' The pay AEOs are rebuilt only when the payslip date parses. Clearing
@@ -342,7 +342,7 @@ Partial Friend Class frmMain
                 End If
                 ' This code only ever disables the multi-period button, once the tax week
                 ' passes 51. It never enables it again.
-                If CDbl(txtTaxAtWM.Text) > 51 Then
+                If txtTaxAtWM.Text <> "" AndAlso CDbl(txtTaxAtWM.Text) > 51 Then
                     cmdMultiPeriod.Enabled = False
                 End If
 
