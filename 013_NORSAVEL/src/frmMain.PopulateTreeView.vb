@@ -402,6 +402,8 @@ Err_Handler:
         Resume Next
     End If
 
+    tvwCompany.EndUpdate()
+    System.Windows.Forms.Cursor.Current = objCurrentCursor
     With Err
         ' The comparison ignores case. Only errors sourced from this project are relabelled with
         ' this method before being raised again.
