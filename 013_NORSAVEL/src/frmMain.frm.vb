@@ -252,7 +252,7 @@ ExitHere:
         Else
             KeyAscii = ValidDigit(KeyAscii, False, True)
         End If
-        ToolTip1.SetToolTip(txtBasicPay, strArithBreakdown)
+        ToolTip1.SetToolTip(txtThisEmpTaxableGross, strArithBreakdown)
 
         e.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -263,8 +263,8 @@ ExitHere:
         If KeyAscii = 0 Then
             e.Handled = True
         End If
-        ' A second point is refused when the text already holds one after its first character.
-        If txtThisEmpTaxableGross.Text.IndexOf(".") > 0 And e.KeyChar = "." Then
+        ' A second point is refused when the text already holds one.
+        If txtThisEmpTaxableGross.Text.IndexOf(".") >= 0 And e.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             e.Handled = True
@@ -303,7 +303,7 @@ ExitHere:
             bolCorrectDecimalPlaces = ArithmeticCalculation(txtThisEmpTaxableGross, strArithBreakdown)
         End If
 
-        ToolTip1.SetToolTip(txtBasicPay, strArithBreakdown)
+        ToolTip1.SetToolTip(txtThisEmpTaxableGross, strArithBreakdown)
 
         FormatNumber_Renamed(txtThisEmpTaxableGross, 2)
 
@@ -334,7 +334,7 @@ ExitHere:
         If KeyAscii = 0 Then
             e.Handled = True
         End If
-        If txtThisEmpTaxPaid.Text.IndexOf(".") > 0 And e.KeyChar = "." Then
+        If txtThisEmpTaxPaid.Text.IndexOf(".") >= 0 And e.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             e.Handled = True
@@ -385,7 +385,7 @@ ExitHere:
             For i = 1 To rcolEmployeeAdditionDeductions.Count
                 With rcolEmployeeAdditionDeductions(i)
                     If .LoanAmount > 0 And .BFLoanDeduction >= .LoanAmount Then
-                        pstrAdditiondeductionstoremove = i & ","
+                        pstrAdditiondeductionstoremove = i & "," & pstrAdditiondeductionstoremove
                     End If
                 End With
 
@@ -533,6 +533,7 @@ ErrHand:
         ' carried forward gives 120.00.
         rdblProtectedEarnings = FormatString(vdblProtectedEarn + rcolEndOfYearPayAEOs(rcolEndOfYearPayAEOs.Count).CFPERAmount, mstr_CURRENCY_FORMAT)
         rdblDeduction = FormatString(vdblLoanDeduction + rcolEndOfYearPayAEOs(rcolEndOfYearPayAEOs.Count).CFDeficitAmount, mstr_CURRENCY_FORMAT)
+        blnSuccess = True
 
         Return blnSuccess
 
