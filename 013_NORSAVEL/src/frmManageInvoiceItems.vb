@@ -236,9 +236,9 @@ Public Class frmManageInvoiceItems
         Dim ldtbRegularCharge As New dstLURegularCharge.tblLURegularChargeDataTable
         Dim intSelectedRow As Integer
 
-        intSelectedRow = Me.dgvManageRegularCharges.SelectedRows(0).Index
-
         Try
+
+            intSelectedRow = Me.dgvManageRegularCharges.SelectedRows(0).Index
 
             'Edit Item
             With objForm
@@ -301,6 +301,7 @@ Public Class frmManageInvoiceItems
                     ' After a delete the first remaining row is selected. With no rows left,
                     ' nothing is selected.
                     Me.dgvManageRegularCharges.Rows(0).Selected = True
+                    EnableActionButtons(Me.dgvManageRegularCharges.Rows(0))
 
                 End If
 
