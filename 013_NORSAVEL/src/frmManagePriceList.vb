@@ -160,6 +160,9 @@ Public Class frmManagePriceList
         ' is reused.
         If mlngPKPriceList = 0 Then
             mdrPriceList = CType(mdtPriceList.NewRow, Datasets.Standard.dstPriceList.tblPriceListRow)
+        ElseIf mdrPriceList Is Nothing Then
+            objNotification.Show("The price list could not be loaded", lcolBLLMessages)
+            Exit Sub
         End If
 
         ' If validation fails, nothing is written and the dialog stays open.
