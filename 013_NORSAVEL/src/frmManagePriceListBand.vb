@@ -195,6 +195,9 @@ Public Class frmManagePriceListBand
         ' PopulatePriceListBand is updated in place.
         If mlngFKPriceListBand = 0 Then
             mdrPriceListBand = mdtPriceListBand.NewRow
+        ElseIf mdrPriceListBand Is Nothing Then
+            clsNotificationPanel.Show("The price list band could not be loaded", oMessages)
+            Exit Sub
         End If
 
         ' Values are copied into the row only when ValidateControl accepts pnlMain. Otherwise the
@@ -262,7 +265,7 @@ Public Class frmManagePriceListBand
     End Sub
 
     Private Sub txtFrom_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFrom.KeyPress
-        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.KeyChar = ChrW(0)
         End If
         If txtFrom.Text.Contains(".") And e.KeyChar = "." Then
@@ -271,7 +274,7 @@ Public Class frmManagePriceListBand
     End Sub
 
     Private Sub txtTo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtTo.KeyPress
-        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.KeyChar = ChrW(0)
         End If
         If txtTo.Text.Contains(".") And e.KeyChar = "." Then
