@@ -198,9 +198,10 @@ Public Class frmManagePriceListBands
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
+        objConfirmDelete.Dispose()
         ' Runs after the Try, so the combo is refreshed whether the delete was confirmed,
         ' cancelled or failed.
-        PopulatePriceLists()
+        PopulatePriceLists(CInt(cboPriceList.SelectedValue))
     End Sub
 
     Private Sub btnAddPriceList_Click(sender As System.Object, e As System.EventArgs) Handles btnAddPriceList.Click
@@ -264,6 +265,7 @@ Public Class frmManagePriceListBands
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
+        objConfirmDelete.Dispose()
         ' Runs after the Try, so the combo is refreshed on cancel or failure too.
         PopulatePriceLists()
     End Sub
