@@ -4,7 +4,7 @@ Public Class frmManageRegularCharges
 
     ''' <summary>
     ''' Set only around RemoveAt, so the RowEnter raised while the grid moves off the removed row is
-    ''' ignored. The delete button keeps its state until the user enters another row.
+    ''' ignored. The delete button is then set from the row the grid has moved to.
     ''' </summary>
     Private mblnDeleting As Boolean = False
 
@@ -158,7 +158,7 @@ Public Class frmManageRegularCharges
         Dim ofrm As New frmManageRegularCharge
         ' MultiSelect is off and selection is full-row, so SelectedRows holds at most one row. The
         ' index is taken before the dialog, because the grid is refilled afterwards.
-        Dim intSelectedItem As Integer = Me.dgvManageRegularCharges.SelectedRows(0).Index
+        Dim intSelectedItem As Integer = If(Me.dgvManageRegularCharges.SelectedRows.Count > 0, Me.dgvManageRegularCharges.SelectedRows(0).Index, 0)
 
         Try
             With ofrm
@@ -183,7 +183,7 @@ Public Class frmManageRegularCharges
 
         Dim ofrm As New frmManageRegularCharge
         Dim objTable As New dstLURegularCharge.tblLURegularChargeDataTable
-        Dim intSelectedItem As Integer = Me.dgvManageRegularCharges.SelectedRows(0).Index
+        Dim intSelectedItem As Integer = If(Me.dgvManageRegularCharges.SelectedRows.Count > 0, Me.dgvManageRegularCharges.SelectedRows(0).Index, 0)
 
         Try
             With ofrm
@@ -223,6 +223,7 @@ Public Class frmManageRegularCharges
                 mblnDeleting = True
                 dgvManageRegularCharges.Rows.RemoveAt(dgvManageRegularCharges.SelectedRows(0).Index)
                 mblnDeleting = False
+                If dgvManageRegularCharges.CurrentRow IsNot Nothing Then EnableActionButtons(dgvManageRegularCharges.CurrentRow)
 
             End If
 
