@@ -248,8 +248,8 @@ ErrLabel:
 
 		Call ShowControlColourTextBox(_txtBFNI_13, qgControlTypeEnum.qgControlTypedisplay)
 
-		' Only carried-forward boxes 0 to 8 are styled in the loop, and box 13 on its own.
-		For j = 0 To 8
+		' Carried-forward boxes 0 to 12 are styled in the loop, and box 13 on its own.
+		For j = 0 To 12
 			Call ShowControlColourTextBox(txtCFNI(j), qgControlTypeEnum.qgControlTypedisplay)
 		Next
 
