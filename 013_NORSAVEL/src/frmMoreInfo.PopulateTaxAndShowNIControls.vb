@@ -253,6 +253,10 @@ ErrHandler:
                 lblNicFormLabel(8).Text = "SMP Paid (1g)"
                 lblNicFormLabel(9).Text = "SPP Paid (1h)"
                 lblNicFormLabel(10).Text = "SAP Paid (1i)"
+                lblNicFormLabel(11).Visible = False
+                txtBFNI(11).Visible = False
+                txtThisPeriod(11).Visible = False
+                txtCFNI(11).Visible = False
                 lblNicFormLabel(12).Visible = False
                 txtBFNI(12).Visible = False
                 txtThisPeriod(12).Visible = False
