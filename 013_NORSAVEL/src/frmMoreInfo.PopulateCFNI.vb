@@ -724,7 +724,7 @@ Partial Friend Class frmMoreInfo
 							txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(.LELtoSecTEarnings + .SecTtoPriTEarnings + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
 						End If
 					Else
-						If ((.LELToETEarnings + AdditionalPayNI.LEL2ETEarn) = 0) Then
+						If ((.LELtoSecTEarnings + .SecTtoPriTEarnings + AdditionalPayNI.LELtoSecTEarn + AdditionalPayNI.SecTToPriTEarn) = 0) Then
 							txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(0 + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
 						Else
 							txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(.LELtoSecTEarnings + .SecTtoPriTEarnings + AdditionalPayNI.LELtoSecTEarn + AdditionalPayNI.SecTToPriTEarn + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
@@ -909,7 +909,7 @@ Partial Friend Class frmMoreInfo
 								txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(.LELtoSecTEarnings + .SecTtoPriTEarnings + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
 							End If
 						Else
-							If ((.LELToETEarnings + AdditionalPayNI.LEL2ETEarn) = 0) Then
+							If ((.LELtoSecTEarnings + .SecTtoPriTEarnings + AdditionalPayNI.LELtoSecTEarn + AdditionalPayNI.SecTToPriTEarn) = 0) Then
 								txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(0 + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
 							Else
 								txtCFNI(MoreDetRecord.MDUpper2).Text = FormatString$(CStr(.LELtoSecTEarnings + .SecTtoPriTEarnings + AdditionalPayNI.LELtoSecTEarn + AdditionalPayNI.SecTToPriTEarn + txtBFNI(MoreDetRecord.MDUpper2).Text), mstr_CURRENCY_FORMAT)
