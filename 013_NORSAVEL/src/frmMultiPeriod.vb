@@ -273,6 +273,7 @@ ErrLabel:
                         If PayFrequencyChangeinPayHistory(CInt(.Pay.PayWM), CInt(.Pay.FKEmployee)) Then
                             blnCalculate = False
                             DisplayValidationMessage("Pay frequency change in pay period " & .Pay.PayWM & vbNewLine & "Employee must be calculated manually.")
+                            gobjGlobalData.MultiPeriodInprogress = False
                             Exit Function
                         End If
                     End With
@@ -490,10 +491,6 @@ ErrLabel:
                 ' pass.
                 If ChangeAgeRelatedNICodes(strNICode, intNewNICodeID, gobjGlobalData.CurrentEmployee.DOB, qgNICodeAgeCheckOperation.qgOpenAndPay, strWarning, strMsg, frmMain.Pay.PayDate, gobjGlobalData.CurrentEmployee.Apprentice, gobjGlobalData.CurrentEmployee.ApprenticeshipEndDate) = True Then Call SetNICodeMessage(intNewNICodeID, strWarning, strNICode, blnNICodeChanged, frmMain, strMsg)
 
-                ' The end period is calculated but not saved here. It is marked populated and not
-                ' dirty, so frmMain treats it as freshly loaded.
-                frmMain.Calculate()
-
                 If blnRetiree = False Then
                     objLUNICode = New VELRERIX.clsLUNICodes
                     objItem = CType(frmMain.cboNICCode.Items.Item(frmMain.cboNICCode.SelectedIndex), DataItem)
@@ -522,6 +519,10 @@ ErrLabel:
 
                 End If
 
+                ' The end period is calculated but not saved here. It is marked populated and not
+                ' dirty, so frmMain treats it as freshly loaded.
+                If blnCalculate = True Then frmMain.Calculate()
+
 
                 ' The progress bar is hidden and reset so the form can be reused.
                 Me.prgPayPeriodsProcessed.Visible = False
@@ -541,7 +542,7 @@ ErrLabel:
 
         Calculate = True
 
-        ' This flag is cleared only on this normal exit path.
+        ' This flag is cleared here and on the pay frequency change exit above.
         gobjGlobalData.MultiPeriodInprogress = False
 
         frmMain = Nothing
@@ -575,7 +576,8 @@ ErrLabel:
 
         If rstrMsg.Length > 0 Then rstrMsg = rstrMsg & vbNewLine
 
-        rstrMsg = "NI code letter has changed from " & vstrNICode & " to " & vstrNICodeNew & " in pay period " & objfrmMain.Pay.PayWM
+        strAuditDesc = "NI code letter has changed from " & vstrNICode & " to " & vstrNICodeNew & " in pay period " & objfrmMain.Pay.PayWM
+        rstrMsg = rstrMsg & strAuditDesc
 
         blnSuccess = (InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, gobjGlobalData.CurrentEmployee.PKEmployee, strAuditDesc, "", "", gobjGlobalData.CurrentUser.UserName, False))
         rblnNICodeChanged = True
