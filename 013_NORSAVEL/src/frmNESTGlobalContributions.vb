@@ -293,6 +293,8 @@ Public Class frmNESTGlobalContributions
             If bw.IsBusy <> True Then
                 LoadingPanel.Visible = True
                 LoadingPanel.MessagePanelVisible = True
+                mblnSuccess = True
+                mlsBLLMessage = New List(Of BRASAVEL.clsBLLMessage)
 
                 ' Copied on the UI thread so the worker never touches the ListBox; the worker
                 ' reads column 0 as the company PK and column 1 as its name, and OfType skips any
@@ -437,6 +439,7 @@ Public Class frmNESTGlobalContributions
                             intProgress += 1
                             mstrCurrentProcess = "Retrieving " & intProgress.ToString() & " of " & dtbNestTransaction.Rows.Count.ToString
                             bw.ReportProgress(100)
+                            dtbAccount = New DORVAVO.Datasets.Extended.dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyDataTable
                             If objAccount.GetRowsByAccountTypeForCompany(drNESTTransaction.lngFKCompany, GalneRen.Payroll.Enums.AccountType.Nest, dtbAccount) Then
                                 drAccount = DirectCast(dtbAccount.Rows(0), DORVAVO.Datasets.Extended.dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyRow)
                                 strAuthentication = GalneRen.Generic.clsEncryption.EncodeUsernamePassword(drAccount.strUsername, drAccount.strPassword)
@@ -448,6 +451,7 @@ Public Class frmNESTGlobalContributions
                             Else
 
                                 ' get company
+                                dtbCompany = New DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable
                                 If objCompany.GetCompanyRow(drNESTTransaction.lngFKCompany, dtbCompany) Then
                                     ' The company row is only used for its name in the message;
                                     ' when it cannot be read, the PK is shown instead.
@@ -471,9 +475,10 @@ Public Class frmNESTGlobalContributions
                 End If
 
             Catch ex As Exception
-                ' Exceptions are caught here, so they never reach bw_Completed as e.Error, and
-                ' DisplayExceptionError is called on the worker thread.
-                gobjMessage.DisplayExceptionError(ex)
+                ' Exceptions are caught here, so they never reach bw_Completed as e.Error; they are
+                ' recorded in the message list and the success flag is cleared instead.
+                mblnSuccess = False
+                mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
             End Try
         End If
 
