@@ -291,6 +291,9 @@ Public Class frmNESTGlobalEnrolWorkers
                 Me.LoadingPanel.Visible = True
                 Me.LoadingPanel.MessagePanelVisible = True
 
+                mblnSuccess = True
+                mlsBLLMessage = New List(Of clsBLLMessage)
+
                 ' The selection is copied on the UI thread because the worker must not read
                 ' controls. Items that are not DataRowView are dropped. With nothing selected, the
                 ' submit loop is skipped but the poll still runs.
@@ -405,6 +408,7 @@ Public Class frmNESTGlobalEnrolWorkers
                         mstrCurrentProcess = "Retrieving " & counter.ToString & " of " & dstNestTransaction.Rows.Count.ToString
                         bw.ReportProgress(100)
 
+                        dstAccount = New DORVAVO.Datasets.Extended.dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyDataTable
                         If objAccount.GetRowsByAccountTypeForCompany(drNestTransaction.lngFKCompany, CType(GalneRen.Payroll.Enums.AccountType.NEST, GalneRen.Payroll.Enums.AccountType), dstAccount) = True Then
 
                             drAccount = dstAccount.Rows(0)
@@ -420,6 +424,7 @@ Public Class frmNESTGlobalEnrolWorkers
                         Else
                             ' The company name is looked up only for the error text. If it can't
                             ' be found, the message falls back to the company key.
+                            dstCompany = New DORVAVO.Datasets.Standard.dstCompany.tblCompanyDataTable
                             If objCompany.GetCompanyRow(drNestTransaction.lngFKCompany, dstCompany) = True Then
                                 drCompany = CType(dstCompany.Rows(0), DORVAVO.Datasets.Standard.dstCompany.tblCompanyRow)
                                 mblnSuccess = False
@@ -437,7 +442,8 @@ Public Class frmNESTGlobalEnrolWorkers
 
             Catch ex As Exception
                 ' Exceptions are caught here, so they don't reach bw_Completed as e.Error.
-                gobjMessage.DisplayExceptionError(ex)
+                mblnSuccess = False
+                mlsBLLMessage.Add(New clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
 
             End Try
 
