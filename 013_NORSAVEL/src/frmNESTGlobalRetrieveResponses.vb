@@ -117,6 +117,7 @@ Public Class frmNESTGlobalRetrieveResponses
 
 
         Catch ex As Exception
+            blnReturn = False
             gobjMessage.DisplayExceptionError(ex)
         Finally
 
@@ -161,6 +162,7 @@ Public Class frmNESTGlobalRetrieveResponses
             ' "lngAcknowledgementId") throws. The outer Catch then ends the loop, leaving the
             ' current row at Processing and later rows untouched.
             For Each objGridRow In dgvNestResults.Rows
+                objList.Clear()
                 'set the message base in the grid
                 objGridRow.Cells("Submission Status").Value = "Processing"
 
