@@ -635,11 +635,17 @@ Partial Public Class frmNESTNewEmployer
                             ' The form data is copied out of the controls here, on the UI thread,
                             ' before the worker starts, so the worker gets a snapshot and never
                             ' needs to touch the controls itself.
-                            Call BuildObject(objNESTNewEmployer)
+                            If BuildObject(objNESTNewEmployer) Then
 
-                            'setup the parameters - note different types so bundle as object
-                            objParameters = New Object() {objNESTNewEmployer, encoded}
-                            bw.RunWorkerAsync(objParameters)
+                                'setup the parameters - note different types so bundle as object
+                                objParameters = New Object() {objNESTNewEmployer, encoded}
+                                bw.RunWorkerAsync(objParameters)
+                            Else
+                                Me.LoadingPanel.Visible = False
+                                pnlStep6.Visible = True
+                                btnNext.Visible = True
+                                btnBack.Visible = True
+                            End If
                         End If
 
                     End If
@@ -900,6 +906,7 @@ Partial Public Class frmNESTNewEmployer
 
         Catch xe As Exception
 
+            blnResult = False
             Call gobjMessage.DisplayExceptionError(xe)
 
         End Try
