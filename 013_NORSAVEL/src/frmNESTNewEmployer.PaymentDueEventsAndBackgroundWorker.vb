@@ -326,9 +326,9 @@ Partial Public Class frmNESTNewEmployer
                     e.Cancel = True
                 End If
             Catch ex As Exception
-                ' Exceptions are caught here and never reach e.Error, so bw_Completed takes its
-                ' normal branch after them.
-                gobjMessage.DisplayExceptionError(ex)
+                ' Exceptions are passed on to e.Error, so bw_Completed reports them as a failed
+                ' submission.
+                Throw
             End Try
         End If
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class frmNESTNewEmployer
     Private Sub txtTelephone_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTelephone.KeyPress
         ' KeyPress can be fired with a KeyDown event, meaning backspace can fire a KeyPress.
         'Now set when this event will be executed.
-        If mblnTelephoneKeyPressNotNumber Or Me.txtTelephone.TextLength > 20 Then
+        If mblnTelephoneKeyPressNotNumber Or (Me.txtTelephone.TextLength > 20 AndAlso e.KeyChar <> ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
