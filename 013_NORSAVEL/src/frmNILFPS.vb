@@ -115,7 +115,7 @@ Public Class frmNILFPS
             Exit Sub
         End If
 
-        modRTI.CreateNILFPS(Me.txtImportFile.Text, Me.chkVSIPS.Checked)
+        modRTI.CreateNILFPS(strImportFilePath, Me.chkVSIPS.Checked)
 
     End Sub
 
