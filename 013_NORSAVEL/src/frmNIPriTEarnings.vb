@@ -84,10 +84,15 @@ ErrLabel:
 	End Function
 
 	Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
+		On Error GoTo ErrLabel
 
 		' The Update button splits PT to UEL earnings. The other Calc routines are not reached
 		' from this button.
 		CalcPTtoUEL()
+
+		Exit Sub
+ErrLabel:
+		modGeneric.DisplayErrorMessage(Err())
 
 	End Sub
 
@@ -279,7 +284,7 @@ ErrLabel:
 		'if the PT to ST and ST to UAP is less than the PT then
 		'1. Make the ST to UEL = 0
 		'2. Map the entire earnings to the PT to ST
-		If vdblPTtoUAPEarnings <= udtPayLimitsW Then
+		If vdblPTtoUAPEarnings <= (udtPayLimitsW * vlngTaxWM) Then
 			rdblPTtoSTEarnings = vdblPTtoUAPEarnings
 
 			rdblSTtoUAPEarnings = 0
@@ -609,7 +614,7 @@ ErrLabel:
 		'if the PT to ST and ST to UEL is less than the PT then
 		'1. Make the ST to UEL = 0
 		'2. Map the entire earnings to the PT to ST
-		If vdblPTtoUELEarnings <= udtPayLimitsW Then
+		If vdblPTtoUELEarnings <= (udtPayLimitsW * vlngTaxWM) Then
 			rdblPTtoSTEarnings = vdblPTtoUELEarnings
 
 			rdblSTtoUELEarnings = 0
