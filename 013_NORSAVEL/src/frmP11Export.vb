@@ -2,7 +2,7 @@ Imports VELRERIX
 
 ''' <summary>
 ''' Exports year-to-date pay and NI figures for the selected companies to CSV. The export is either
-''' one combined file or one file named after a company.
+''' one combined file or one file per company, each named after its company.
 ''' </summary>
 Friend Class frmP11Export
 	Inherits System.Windows.Forms.Form
@@ -184,7 +184,7 @@ ErrLabel:
         cmdCancel.Enabled = True
 
         mcnnTorteTec = Nothing
-        Cursor.Current = System.Windows.Forms.Cursors.No
+        Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Exit Sub
 ErrLabel:
@@ -194,6 +194,8 @@ ErrLabel:
             End If
             Call DisplayErrorMessage(Err)
         End With
+        cmdCancel.Enabled = True
+        Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
 
@@ -484,9 +486,10 @@ BuildPayFile_Err:
                     dblNIC = "0.00"
                     dblErsNIC = "0.00"
                 End If
+                If rstPayNI.State = ADODB.ObjectStateEnum.adStateOpen Then rstPayNI.Close()
 
-                strPayString = rrstPay.Fields("strCompanyName").Value & "," & rrstPay.Fields("strClientNumber").Value & "," & rrstPay.Fields("strStaffNo").Value & "," &
-                    rrstPay.Fields("strSurname").Value & "," & rrstPay.Fields("strForenames").Value & "," & strDOB & "," & strJoinDate & "," & strLeaveDate & "," & strPayFrequency & "," & rrstPay.Fields("lngPayWM").Value & "," & rrstPay.Fields("strNINumber").Value & "," &
+                strPayString = CsvField(rrstPay.Fields("strCompanyName").Value) & "," & rrstPay.Fields("strClientNumber").Value & "," & rrstPay.Fields("strStaffNo").Value & "," &
+                    CsvField(rrstPay.Fields("strSurname").Value) & "," & CsvField(rrstPay.Fields("strForenames").Value) & "," & strDOB & "," & strJoinDate & "," & strLeaveDate & "," & strPayFrequency & "," & rrstPay.Fields("lngPayWM").Value & "," & rrstPay.Fields("strNINumber").Value & "," &
                     rrstPay.Fields("strNICode").Value & "," & rrstPay.Fields("strCurTaxCode").Value & "," & strCumulativeTaxBasis & "," &
                     CDbl(FormatString(dblTaxablePay, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblLELToPriTEarn, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblPriTToSecTEarn, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblSecT2UEL, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblAboveUELEarn, "################0.00")) & "," &
                     CDbl(FormatString(dblNI, "################0.00")) & "," & FormatString(rrstPay.Fields("dblTaxGrs").Value, "################0.00") & "," & FormatString(rrstPay.Fields("dblGrossPay").Value, "################0.00") & "," & FormatString(rrstPay.Fields("dblTax").Value, "################0.00") & "," &
@@ -506,6 +509,7 @@ BuildPayFile_Err:
             Loop
 
         End If
+        If rrstPay.State = ADODB.ObjectStateEnum.adStateOpen Then rrstPay.Close()
         Return True
 
 BuildStringForEachEmployee_Err:
@@ -517,6 +521,17 @@ BuildStringForEachEmployee_Err:
         End With
 
 
+    End Function
+
+    ''' <summary>
+    ''' Wraps a text value in double quotes when it holds a comma, doubling any quotes inside it.
+    ''' </summary>
+    Private Function CsvField(ByVal vobjValue As Object) As String
+        Dim strValue As String = vobjValue & ""
+        If InStr(strValue, ",") > 0 Then
+            Return """" & Replace(strValue, """", """""") & """"
+        End If
+        Return strValue
     End Function
 
     Public Function BuildrstPay(ByRef rrstPay As ADODB.Recordset, ByVal vstrPKCompany As String, ByVal vblnIncLeavers As Boolean) As Boolean
@@ -719,6 +734,7 @@ CreateFile_Err:
         Dim lngCounter As Integer
         Dim lngIndex As Integer
         Dim mblnOKtoProceed As Boolean
+        Dim blnFailed As Boolean
         Dim varName As String = ""
         Dim strListClientNumbers As String = ""
 
@@ -748,6 +764,7 @@ CreateFile_Err:
                             ' In per-company mode the buffer is reset to the title row, so a file
                             ' never carries rows from an earlier company.
                             rstrOneSpreadsheetToPrint = strToPrint
+                            If BuildPayFile(CStr(objCompanys(1).PKCompany), varName, rstrOneSpreadsheetToPrint) Then mblnOKtoProceed = True Else blnFailed = True
                         End If
                         If strListClientNumbers.Length > 0 Then
                             strListClientNumbers = strListClientNumbers & "," & objCompanys(1).PKCompany
@@ -759,17 +776,16 @@ CreateFile_Err:
 
                 End If
             Next
-            ' BuildPayFile runs once, after the loop, with every selected company's key joined by
-            ' commas. varName holds the client number, or the name, of the last selected company
-            ' that was found. In per-company mode that value names the single file written.
-            If BuildPayFile(strListClientNumbers, varName, rstrOneSpreadsheetToPrint) Then
+            ' In combined mode BuildPayFile runs once, after the loop, with every selected company's
+            ' key joined by commas. In per-company mode it ran above, once per company.
+            If OneSpreadsheet AndAlso BuildPayFile(strListClientNumbers, varName, rstrOneSpreadsheetToPrint) Then
                 mblnOKtoProceed = True
             End If
         End If
 
-        ' Callers get True whenever no error is raised. The BuildPayFile result is not passed
-        ' back, so cmdCreateFile_Click treats any run that does not raise as a success.
-        Return True
+        ' Callers get True only when every BuildPayFile call succeeded, so cmdCreateFile_Click
+        ' reports a failure when any file was not written.
+        Return mblnOKtoProceed And Not blnFailed
 
 BuildPaySpreadsheet_Err:
         With Err
