@@ -11,6 +11,7 @@ Friend Class frmP45Check
 	Private mblnDirty As Boolean
 	Private mblnPopulated As Boolean
 	Private mblnP45CheckPassed As Boolean
+	Private mblnActivated As Boolean
 #End Region
 
 
@@ -214,11 +215,14 @@ ErrLabel:
 		On Error GoTo ErrLabel
 		
 		' Activated fires each time the form regains focus, not only when it is first shown, so
-		' the check reruns every time the form is reactivated.
-		Call RunP45Check()
-		' The button stays disabled until a Pay WM edit or click sets Dirty, which lets
-		' EnableControls turn it back on.
-		Me.cmdP45Check.Enabled = False
+		' the check runs only on the first activation.
+		If Not mblnActivated Then
+			mblnActivated = True
+			Call RunP45Check()
+			' The button stays disabled until a Pay WM edit or click sets Dirty, which lets
+			' EnableControls turn it back on.
+			Me.cmdP45Check.Enabled = False
+		End If
 		Exit Sub
 		
 ErrLabel: 
