@@ -307,9 +307,11 @@ ErrLabel:
 		On Error GoTo ErrLabel
 		Dim blnSuccess As Boolean = True
 		Dim strFailureMessage As String = ""
+		Dim blnInTransaction As Boolean = False
 
 		'Start Transaction
 		blnSuccess = gobjVELRERIX.TorteTecBeginTransaction
+		blnInTransaction = blnSuccess
 
 		If blnSuccess Then
 			If Me.UpdatePersonalRep Then
@@ -328,11 +330,13 @@ ErrLabel:
 			Else
 				' After a successful rollback, blnSuccess stays False and the update failure
 				' message is kept. The message is replaced only when the rollback itself fails.
+				blnInTransaction = False
 				If Not gobjVELRERIX.TorteTecRollbackTransaction Then
 					strFailureMessage = "Failed to rollback the transaction"
 					blnSuccess = False
 				End If
 			End If
+			blnInTransaction = False
 		Else
 			' blnSuccess is already False here, so the caller sees the failure and the form stays
 			' dirty.
@@ -347,6 +351,16 @@ ErrLabel:
 
 		Exit Function
 ErrLabel:
+		If blnInTransaction Then
+			Dim lngErrNumber As Integer = Err.Number
+			Dim strErrSource As String = Err.Source
+			Dim strErrDescription As String = Err.Description
+			blnInTransaction = False
+			Call gobjVELRERIX.TorteTecRollbackTransaction()
+			Err.Number = lngErrNumber
+			Err.Source = strErrSource
+			Err.Description = strErrDescription
+		End If
 		With Err
 			If (UCase(.Source) = "NORSAVEL") Then
 				.Source = "frmP45ForDeceased.UpdateData"
