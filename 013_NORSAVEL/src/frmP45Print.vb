@@ -178,6 +178,7 @@ ErrorHandler:
         objFrmMain = Nothing
         Exit Sub
 ErrorHandler:
+        gObjReportValues = Nothing
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmP45Print.cmdPrintPlainPaperP45_Click"
         Call DisplayErrorMessage(Err)
     End Sub
