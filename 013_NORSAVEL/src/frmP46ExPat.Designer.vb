@@ -713,12 +713,12 @@ Partial Class frmP46ExPat
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(669, 597)
+        Me.Controls.Add(Me.fraAuthenication)
         Me.Controls.Add(Me.grpSLoanPlanType)
         Me.Controls.Add(Me.Label17)
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.Label16)
         Me.Controls.Add(Me.Label13)
-        Me.Controls.Add(Me.fraAuthenication)
         Me.Controls.Add(Me.Label12)
         Me.Controls.Add(Me.Label11)
         Me.Controls.Add(Me.chkTestWebsite)
