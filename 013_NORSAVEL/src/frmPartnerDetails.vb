@@ -211,7 +211,7 @@ ErrLabel:
         End If
 
         ' Dates earlier than DateNotDefined() are shown as an empty mask instead of a date.
-        If objPartnerDetails.DateOfDeath < DateNotDefined() Then
+        If objPartnerDetails.DateOfDeath <= DateNotDefined() Then
             mecDeathDate.Text = DateEmpty()
         Else
             mecDeathDate.Text = objPartnerDetails.DateOfDeath
@@ -304,6 +304,13 @@ ErrLabel:
     End Sub
 
     Private Sub mecDeathDate_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles mecDeathDate.MaskInputRejected
+        'Set dirty flag
+        If Populated() = True Then
+            Dirty = True
+        End If
+    End Sub
+
+    Private Sub mecDeathDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mecDeathDate.TextChanged
         'Set dirty flag
         If Populated() = True Then
             Dirty = True
