@@ -119,7 +119,7 @@ Err_cmdCancel_Click:
 		
 		Call ModificationActions(qgModificationActionEnum.qgModificationActionSave)
 		
-		Me.Close()
+		If Not Me.Dirty Then Me.Close()
 		
 		Exit Sub
 		
@@ -240,7 +240,7 @@ Err_ModificationActions:
 
 		Select Case Me.ModificationMode
 			Case qgModificationModeEnum.qgModificationModeUpdate
-				Call UpdateUser()
+				ModificationSave = UpdateUser()
 		End Select
 
 
@@ -259,7 +259,7 @@ Err_ModificationActions:
 
 		UpdateUser = gobjVELRERIX.TorteTecUpdateEntity("User", mobjUser)
 
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.No
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 		Exit Function
 
