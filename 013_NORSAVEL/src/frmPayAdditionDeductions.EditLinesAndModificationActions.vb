@@ -125,6 +125,9 @@ Partial Friend Class frmPayAdditionDeductions
                     Else
                         DisplayValidationMessage("Addition could not be added because pay rate needs to be specified.")
                         ClearEditLineAddition()
+                        Populated = blnSaved
+                        PopulateEditLineForCompanyAddition = False
+                        Exit Function
                     End If
                 End If
             Else : txtAdditionRateHours.Text = FormatString(objAdditionDeduction.OptionalRate, "###################0.0000")
@@ -403,6 +406,8 @@ PopulateCurrentAEO_Error:
                 ReturnBlankFKBankAccount(lintBankDetailsID)
                 gobjGlobalData.FKBankAccount = lintBankDetailsID
                 chkDeductionPension.CheckState = System.Windows.Forms.CheckState.Unchecked
+                BACSDeduction = False
+                chkDeductionBACS.CheckState = System.Windows.Forms.CheckState.Unchecked
             End If
         End With
 
