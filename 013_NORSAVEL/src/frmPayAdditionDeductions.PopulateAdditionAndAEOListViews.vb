@@ -48,7 +48,7 @@ Partial Friend Class frmPayAdditionDeductions
                 PopulateAdditionListView = gobjVELRERIX.TorteTecSelectEntity("AdditionDeduction", mcolPayAdditions(lngCount).FKAdditionDeduction, objAdditionDeduction)
                 objItemx = Nothing
                 If objAdditionDeduction.Count > 0 Then
-                    objItemx = .Items.Insert(lngCount - 1, Trim(objAdditionDeduction.Item(1).Description))
+                    objItemx = .Items.Insert(.Items.Count, Trim(objAdditionDeduction.Item(1).Description))
                     objItemx.Tag = CStr(objAdditionDeduction.Item(1).PKAdditionDeduction)
 
                     ObjSubItemX = objItemx.SubItems.Add("")
@@ -130,6 +130,21 @@ Partial Friend Class frmPayAdditionDeductions
                     Else
                         ObjSubItemX.Text = FormatString(objAdditionDeduction.Item(1).Multiplier, "#0.0000")
                     End If
+                Else
+                    ' No addition record: a blank row keeps each row at its collection index - 1.
+                    objItemx = .Items.Insert(.Items.Count, "")
+                    objItemx.Tag = CStr(mcolPayAdditions.Item(lngCount).FKAdditionDeduction)
+                    ObjSubItemX = objItemx.SubItems.Add("")
+                    ObjSubItemX.Tag = CStr(mcolPayAdditions.Item(lngCount).PKPayAdditionDeduction)
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add("")
+                    objItemx.SubItems.Add(" ")
+                    objItemx.SubItems.Add(" ")
                 End If
                 ObjSubItemX = objItemx.SubItems.Add("")
 				If mcolPayAdditions.Item(lngCount).Hours = True Then
@@ -196,6 +211,8 @@ Partial Friend Class frmPayAdditionDeductions
         Exit Function
 
 PopulateAdditionListView_Error:
+        Me.lvwAddition.Visible = True
+        Cursor.Current = objOldCursor
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmPayAdditionDeduction.PopulateAdditionListView"
@@ -274,9 +291,10 @@ PopulateCurrentGLCode_Error:
 				PopulateAEOListView = gobjVELRERIX.TorteTecSelectEntity("LUAEO", mcolPayAEOs(lngCount).FKLUAEO, objLUAEO)
                 objItemx = Nothing
                 If objLUAEO.Count > 0 Then
-                    objItemx = .Items.Insert(lngCount - 1, Trim(objLUAEO.Item(1).Description))
+                    objItemx = .Items.Insert(.Items.Count, Trim(objLUAEO.Item(1).Description))
                     objItemx.Tag = CStr(objLUAEO.Item(1).PKLUAEO)
                 End If
+                If objItemx Is Nothing Then Continue For
 
                 ObjSubItemX = objItemx.SubItems.Add("")
                 If mcolPayAEOs.Item(lngCount).Amount = 0 Then
@@ -322,6 +340,8 @@ PopulateCurrentGLCode_Error:
         Exit Function
 
 PopulateAEOListView_Error:
+        Me.lvwAEO.Visible = True
+        Cursor.Current = objOldCursor
         With Err
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmPayAdditionDeduction.PopulateAEOListView"
