@@ -97,8 +97,9 @@ Partial Friend Class frmPayAdditionDeductions
                     objLsvitem.Text = mstr_ABSENCE_UNAUTHORISED
                 End If
 
-                ' The item Tag is the row's 1-based position within its own group, so the same Tag
-                ' repeats across groups. The record key is in the Tag of the start-date sub item.
+                ' The item Tag is the 1-based position of the row's entry within its own group's
+                ' collection, so the same Tag repeats across groups. The record key is in the Tag
+                ' of the start-date sub item.
                 objLsvitem.Tag = CStr(lngCount)
 
                 objSubItem = objLsvitem.SubItems.Add("")
@@ -404,13 +405,13 @@ Partial Friend Class frmPayAdditionDeductions
 
             'UPGRADE_WARNING: Couldn't resolve default property of object mcolPayHolidays. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             For Each objPayHoliday In mcolPayHolidays.CollectionObj
+                lngCount = lngCount + 1
 
                 'UPGRADE_WARNING: Couldn't resolve default property of object objPayHoliday. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If objPayHoliday.HolidayTaken > 0 Or Not (objPayHoliday.HolidayCreditsAdjustment = 0) Or Not (objPayHoliday.HolidayPayCreditsTaken = 0) Or objPayHoliday.ReleaseHolCreds Then
 
                     ' Only holidays with days taken, a non-zero credit adjustment, credits taken
                     ' or released credits get a row.
-                    lngCount = lngCount + 1
 
                     'UPGRADE_WARNING: Couldn't resolve default property of object objLsvitem. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     objLsvitem = .Items.Insert(intAddPos, mstr_ABSENCE_HOLIDAY)
@@ -624,6 +625,18 @@ ErrLabel:
 
                     'UPGRADE_WARNING: Couldn't resolve default property of object objAdditionsDeductions.BACSDeduction. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     blnBACSDeduction = objAdditionsDeductions(1).BACSDeduction
+
+                Else
+
+                    lsvItem = .Items.Insert(n - 1, "")
+                    lsvItem.Tag = CStr(mcolPayDeductions(n).FKAdditionDeduction)
+                    objSubItem = lsvItem.SubItems.Add("")
+                    objSubItem.Tag = CStr(mcolPayDeductions(n).PKPayAdditionDeduction)
+                    lsvItem.SubItems.Add("")
+                    lsvItem.SubItems.Add("")
+                    lsvItem.SubItems.Add("")
+                    lsvItem.SubItems.Add("")
+                    blnBACSDeduction = False
 
                 End If
 
