@@ -292,6 +292,7 @@ ErrLabel:
 
         With frmBankDetails
             Call .ShowDialog()
+            Call .Dispose()
         End With
         frmBankDetails = Nothing
 
@@ -308,6 +309,8 @@ ErrLabel:
     End Sub
 
     Private Sub cmdCalculateSSPFromDays_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCalculateSSPFromDays.Click
+        On Error GoTo ErrLabel
+
         Dim payBL As New BELDAVO.PAYEX
 
         With payBL
@@ -347,6 +350,14 @@ ErrLabel:
                 txtSSPTotal.Text = "0.00"
             End If
         End If
+        Exit Sub
+ErrLabel:
+        With Err()
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = "frmPayAdditionDeduction.cmdCalculateSSPFromDays_Click"
+            End If
+            Call DisplayErrorMessage(Err())
+        End With
     End Sub
 
     Private Sub cmdCreateAddition_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCreateAddition.Click
@@ -368,6 +379,7 @@ ErrLabel:
                 .StartTab = 0
                 .SetListviewFocus = False
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             Call DisplayInformationMessage("No Companies have been defined" _
@@ -407,6 +419,7 @@ ErrLabel:
                 .StartTab = 1
                 .SetListviewFocus = False
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             Call DisplayInformationMessage("No Companies have been defined" _
