@@ -56,6 +56,7 @@ Partial Class frmPayAdditionDeductions
 		Dim lstrMessage As String
 		Dim lstrLinkedMessage As String
 		Dim lstrEndDateMessage As String = ""
+		Dim lblnSplitDaysChanged As Boolean
 		PAYE = New BELDAVO.PAYEX
 
 		' Subcontractors are always saved as holiday, whatever the combo shows, and keep no start
@@ -303,6 +304,7 @@ Partial Class frmPayAdditionDeductions
 																	lobjSSP1.SearchDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 6, ldtmSMPSearchDate)
 																	lobjSSP1.ShowDialog()
 																	mdblAverageWeeklyEarningsSMP = lobjSSP1.AverageWeeklyEarnings
+																	lobjSSP1.Dispose()
 
 																Else
 
@@ -929,11 +931,12 @@ Partial Class frmPayAdditionDeductions
 								.SharedPLNotDueReason = "Shared Parental Leave only paid for whole weeks"
 								.SharedPLThisPeriodAmount = 0
 							End If
+							lblnSplitDaysChanged = (.SplitDaysTakenThisPeriod <> txtThisPeriodSplitDays.Text)
 							.BFSplitDaysTaken = txtBFSplitDays.Text
 							.SplitDaysTakenThisPeriod = txtThisPeriodSplitDays.Text
 						End With
 
-						If mcolPaySharedPLs.Item(lintIndex).SplitDaysTakenThisPeriod <> txtThisPeriodSplitDays.Text Then
+						If lblnSplitDaysChanged Then
 							RecalcBFSplitDays(lintIndex, FormatString(CDbl(txtAverageWeeklySharedPL.Text), "0.0000"), ldblAverageWeeklySSP)
 						End If
 
