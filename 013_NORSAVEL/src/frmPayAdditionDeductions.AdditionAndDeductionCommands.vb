@@ -182,7 +182,11 @@ cmdAddNewAddition_Click_Error:
         If lvwAddition.Items.Count > 0 Then
             ' List view rows map to the 1-based collection by index + 1, so the third row (index
             ' 2) is collection item 3.
-            lngPosition = lvwAddition.FocusedItem.Index + 1
+            If lvwAddition.FocusedItem Is Nothing Then
+                lngPosition = 1
+            Else
+                lngPosition = lvwAddition.FocusedItem.Index + 1
+            End If
             ' The holiday record is deleted while the item can still be reached by its position,
             ' before Remove shifts the later items down.
             Call DeletePayHoliday(mcolPayAdditions.Item(lngPosition))
@@ -289,7 +293,7 @@ cmdUndoAddition_Click_Error:
                                 End If
                             End If
 
-                            If chkAdditionGrossUp.CheckState = True Then
+                            If chkAdditionGrossUp.CheckState = System.Windows.Forms.CheckState.Checked Then
                             Else
                                 ' Without gross-up, the grossed-up amount is the plain amount.
                                 .GrossedUpAmount = .Amount
@@ -385,7 +389,7 @@ cmdUndoAddition_Click_Error:
                         objPayAdditionDeduction1.Rate = 0
                     End If
 
-                    If chkAdditionGrossUp.CheckState = True Then
+                    If chkAdditionGrossUp.CheckState = System.Windows.Forms.CheckState.Checked Then
                     Else
                         ' Without gross-up, the grossed-up amount is the plain amount.
                         objPayAdditionDeduction1.GrossedUpAmount = objPayAdditionDeduction1.Amount
