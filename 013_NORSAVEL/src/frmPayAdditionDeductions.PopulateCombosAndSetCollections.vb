@@ -568,7 +568,7 @@ LocalErr:
 
     End Function
 
-    Private Function ReturnPayPeriodmonthStartAndEnd(ByVal rdatPayPeriodStart As Date, ByVal rdatPayPeriodEnd As Date) As Boolean
+    Private Function ReturnPayPeriodmonthStartAndEnd(ByRef rdatPayPeriodStart As Date, ByRef rdatPayPeriodEnd As Date) As Boolean
 
         On Error GoTo LocalErr
 
@@ -612,7 +612,7 @@ LocalErr:
         'First of all we have to identify the right days to include between the tax credit start and expiry date and the
         'pay period start and end date
         'This next works out which of these dates are the most appropriate to use for the days paid
-        If vdatTaxCreditStartDate < vdatPayPeriodStart And vdatTaxCreditEndDate > vdatPayPeriodEnd Then
+        If vdatTaxCreditStartDate <= vdatPayPeriodEnd And vdatTaxCreditEndDate >= vdatPayPeriodStart Then
             ReturnStartandEndCalcPeriod(vdatTaxCreditStartDate, vdatTaxCreditEndDate, vdatPayPeriodStart, vdatPayPeriodEnd, datStartNumberDaysPaid, datEndNumberDaysPaid)
 
             'We now have the correct start and end date for this pay period so we calculate the number of days to be paid
