@@ -71,7 +71,7 @@ Partial Friend Class frmPayAdditionDeductions
 
 		' A second decimal point is refused with a message. The filtered character is still
 		' written back below.
-		If txtHolidayTaken.Text.IndexOf(".") > 0 And CStr(eventArgs.KeyChar) = "." Then
+		If txtHolidayTaken.Text.IndexOf(".") >= 0 And CStr(eventArgs.KeyChar) = "." Then
 			strMessage = "Only one decimal place may be entered."
 			modGeneric.DisplayValidationMessage(strMessage)
 			eventArgs.Handled = True
@@ -153,10 +153,10 @@ EventExitSub:
 			dblWklySSPRate = FormatString(PAYEX.SSPWklyRate, "##0.00")
 			PAYEX = Nothing
 
-			' Xor is true only when exactly one of the two boxes is empty; both filled, or both
-			' empty, fall through to the calculation.
-			If (txtSSPValue.Text = "") Xor (txtQualifyingDays.Text = "") Then
-				' Not both of the text boxes are empty but one of them is so clear the
+			' Or is true when either of the two boxes is empty; only when both are filled does
+			' the code fall through to the calculation.
+			If (txtSSPValue.Text = "") Or (txtQualifyingDays.Text = "") Then
+				' One or both of the text boxes are empty so clear the
 				' text in the SSP Paid text box.
 				txtSSPPaid.Text = "0.00"
 			Else
@@ -447,7 +447,7 @@ MainValidatePensionControls_Error:
 		End If
 
 		'Check if employer and employee amounts are entered
-		If txtEmployeeValue(idx).Text = "(None)" And txtEmployerValue(idx).Text = "(None)" Then
+		If txtEmployeeValue(idx).Text = 0.0# And txtEmployerValue(idx).Text = 0.0# Then
 			'You must enter an amount
 			strMsg = "You must enter an Employer " & "or Employee amount"
 
