@@ -46,6 +46,7 @@ Partial Friend Class frmPayAdditionDeductions
                 If chkEeAVCPercentage.CheckState = CheckState.Checked Then
                     vAEValue = vAEValue + IIf(Me.txtEmployeeAVCValue.Text = "", 0, Me.txtEmployeeAVCValue.Text)
                 End If
+                vAEValue = vAEValue + IIf(Me.txtAEEmployeeValue.Text = "", 0, Me.txtAEEmployeeValue.Text)
 
 
                 ' Exactly 100 passes. For example, 50 + 30 + 20 is allowed, but 100.01 is
