@@ -574,6 +574,8 @@ ErrLabel:
                 If gobjGlobalData.CurrentUser.QPayMode = True Then
 
                     dblNewBasicPay = FormatString(CDbl(mObjPay.BasicPay), mstr_CURRENCY_FORMAT)
+                    txtNewBasic.Text = FormatString(dblNewBasicPay, mstr_CURRENCY_FORMAT)
+                    txtBasicPay.Text = FormatString(dblNewBasicPay, mstr_CURRENCY_FORMAT)
 
                 Else
                     'Use Previous Amount
