@@ -115,7 +115,7 @@ Partial Friend Class frmPayAdditionDeductions
                 lblHolidayGPPer.Enabled = False
                 ShowControlColourTextBox(txtHolidayGPPer, qgControlTypeEnum.qgControlTypedisplay)
 
-                lblHolPayCreditTaken.Enabled = True
+                lblHolPayCreditTaken.Enabled = False
                 ShowControlColourTextBox(txtHolCreditsAdjustment, qgControlTypeEnum.qgControlTypedisplay)
                 ShowControlColourTextBox(txtHolPayCreditsBalance, qgControlTypeEnum.qgControlTypedisplay)
                 lblHolPayCreditsRemaining.Enabled = False
@@ -326,6 +326,8 @@ ErrLabel:
             If cboAdditionDescription.SelectedIndex < 0 Then
                 DisplayValidationMessage("An Addition must be selected")
                 blnOK = False
+                ValidateAdditionsandDeductions = False
+                Exit Function
             End If
 
             If blnOK Then
@@ -449,7 +451,7 @@ ErrLabel:
             ShowControlColourTextBox(txtSSPTotal, qgControlTypeEnum.qgControlTypeEdit)
             ShowControlColourTextBox(txtSSPDays, qgControlTypeEnum.qgControlTypeEdit)
             cmdCalculateSSPFromDays.Enabled = True
-            fraBasicAdjustment.Enabled = True
+            fraBasicPayAdjustmment.Enabled = True
         Else
             ShowControlColourTextBox(txtSAPTotal, qgControlTypeEnum.qgControlTypedisplay)
             ShowControlColourTextBox(txtSMPTotal, qgControlTypeEnum.qgControlTypedisplay)
