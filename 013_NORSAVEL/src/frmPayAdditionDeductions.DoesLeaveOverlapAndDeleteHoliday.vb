@@ -65,10 +65,12 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySMP
 
                 ' A period counts as overlapping when the entered start or end date falls inside
-                ' an existing period, both ends inclusive. For example, a new absence that ends on
-                ' the day an existing one starts is reported.
+                ' an existing period, both ends inclusive, or when the entered period covers an
+                ' existing one. For example, a new absence that ends on the day an existing one
+                ' starts is reported.
                 If (CDate(mecStartDate.Text) >= .SMPStartDate And CDate(mecStartDate.Text) <= .SMPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SMPStartDate And CDate(mecEndDate.Text) <= .SMPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SMPStartDate And CDate(mecEndDate.Text) <= .SMPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SMPStartDate And CDate(mecEndDate.Text) >= .SMPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -82,7 +84,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySAP
 
                 If (CDate(mecStartDate.Text) >= .SAPStartDate And CDate(mecStartDate.Text) <= .SAPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SAPStartDate And CDate(mecEndDate.Text) <= .SAPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SAPStartDate And CDate(mecEndDate.Text) <= .SAPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SAPStartDate And CDate(mecEndDate.Text) >= .SAPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -96,7 +99,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySPP
 
                 If (CDate(mecStartDate.Text) >= .SPPStartDate And CDate(mecStartDate.Text) <= .SPPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SPPStartDate And CDate(mecEndDate.Text) <= .SPPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SPPStartDate And CDate(mecEndDate.Text) <= .SPPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SPPStartDate And CDate(mecEndDate.Text) >= .SPPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -112,7 +116,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySharedPL
 
                 If ((CDate(mecStartDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecStartDate.Text) <= .SharedPLThisPeriodEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) <= .SharedPLThisPeriodEndDate)) Then
+                    (CDate(mecEndDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) <= .SharedPLThisPeriodEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) >= .SharedPLThisPeriodEndDate)) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -126,7 +131,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPayAbsence
 
                 If (CDate(mecStartDate.Text) >= .AbsenceStartDate And CDate(mecStartDate.Text) <= .AbsenceEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .AbsenceStartDate And CDate(mecEndDate.Text) <= .AbsenceEndDate) Then
+                    (CDate(mecEndDate.Text) >= .AbsenceStartDate And CDate(mecEndDate.Text) <= .AbsenceEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .AbsenceStartDate And CDate(mecEndDate.Text) >= .AbsenceEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -140,7 +146,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySick
 
                 If (CDate(mecStartDate.Text) >= .SickStartDate And CDate(mecStartDate.Text) <= .SickEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SickStartDate And CDate(mecEndDate.Text) <= .SickEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SickStartDate And CDate(mecEndDate.Text) <= .SickEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SickStartDate And CDate(mecEndDate.Text) >= .SickEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -156,7 +163,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySMP
 
                 If (CDate(mecStartDate.Text) >= .SMPStartDate And CDate(mecStartDate.Text) <= .SMPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SMPStartDate And CDate(mecEndDate.Text) <= .SMPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SMPStartDate And CDate(mecEndDate.Text) <= .SMPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SMPStartDate And CDate(mecEndDate.Text) >= .SMPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -170,7 +178,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySAP
 
                 If (CDate(mecStartDate.Text) >= .SAPStartDate And CDate(mecStartDate.Text) <= .SAPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SAPStartDate And CDate(mecEndDate.Text) <= .SAPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SAPStartDate And CDate(mecEndDate.Text) <= .SAPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SAPStartDate And CDate(mecEndDate.Text) >= .SAPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -184,7 +193,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySPP
 
                 If (CDate(mecStartDate.Text) >= .SPPStartDate And CDate(mecStartDate.Text) <= .SPPEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SPPStartDate And CDate(mecEndDate.Text) <= .SPPEndDate) Then
+                    (CDate(mecEndDate.Text) >= .SPPStartDate And CDate(mecEndDate.Text) <= .SPPEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SPPStartDate And CDate(mecEndDate.Text) >= .SPPEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -198,7 +208,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySharedPL
 
                 If ((CDate(mecStartDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecStartDate.Text) <= .SharedPLThisPeriodEndDate) Or _
-                    (CDate(mecEndDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) <= .SharedPLThisPeriodEndDate)) Then
+                    (CDate(mecEndDate.Text) >= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) <= .SharedPLThisPeriodEndDate) Or _
+                    (CDate(mecStartDate.Text) <= .SharedPLThisPeriodStartDate And CDate(mecEndDate.Text) >= .SharedPLThisPeriodEndDate)) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -212,7 +223,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPayAbsence
 
                 If (CDate(mecStartDate.Text) >= .AbsenceStartDate And CDate(mecStartDate.Text) <= .AbsenceEndDate) Or _
-                (CDate(mecEndDate.Text) >= .AbsenceStartDate And CDate(mecEndDate.Text) <= .AbsenceEndDate) Then
+                (CDate(mecEndDate.Text) >= .AbsenceStartDate And CDate(mecEndDate.Text) <= .AbsenceEndDate) Or _
+                (CDate(mecStartDate.Text) <= .AbsenceStartDate And CDate(mecEndDate.Text) >= .AbsenceEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -226,7 +238,8 @@ Partial Friend Class frmPayAdditionDeductions
             With objPaySick
 
                 If (CDate(mecStartDate.Text) >= .SickStartDate And CDate(mecStartDate.Text) <= .SickEndDate) Or _
-                (CDate(mecEndDate.Text) >= .SickStartDate And CDate(mecEndDate.Text) <= .SickEndDate) Then
+                (CDate(mecEndDate.Text) >= .SickStartDate And CDate(mecEndDate.Text) <= .SickEndDate) Or _
+                (CDate(mecStartDate.Text) <= .SickStartDate And CDate(mecEndDate.Text) >= .SickEndDate) Then
 
                     DoesLeaveOverlap = True
                 End If
@@ -357,11 +370,13 @@ ErrorHandler:
 
                 Next objPayHoliday
 
-                mcolPayHolidays.Remove(intHolidayPosition)
+                If intHolidayPosition > 0 Then
+                    mcolPayHolidays.Remove(intHolidayPosition)
 
-                ClearEditLineAbsence()
-                PopulateAbsenceListView()
-                DirtyAbsence = blnDirtyAbsence
+                    ClearEditLineAbsence()
+                    PopulateAbsenceListView()
+                    DirtyAbsence = blnDirtyAbsence
+                End If
             End If
         End If
 
