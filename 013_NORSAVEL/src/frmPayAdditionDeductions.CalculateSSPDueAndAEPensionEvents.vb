@@ -406,9 +406,11 @@ Err_Handler:
                 lngNoSickDays = 0
             End If
 
-            ' This count is reduced by the waiting days whether or not they are ignored, and it
+            ' This count is reduced by the waiting days unless they are ignored, and it
             ' can fall below zero. Only the spanning branch clamps it at zero.
-            lngNoSickDaysinThisTaxWeek = lngNoSickDaysinThisTaxWeek - rlngWaitingDaysThisWeek
+            If vblnIgnoreWaitingDays = False Then
+                lngNoSickDaysinThisTaxWeek = lngNoSickDaysinThisTaxWeek - rlngWaitingDaysThisWeek
+            End If
             rlngNoSickDays = lngNoSickDays
 
             ' CDate parses "06/04/yyyy" with the current culture, so it means 6 April only under a
