@@ -416,7 +416,7 @@ ErrorHandler:
         Else
           EnableAEPensionControls(qgFormStateEnum.qgFormStateDefault)
 
-          ModificationModePension = qgModificationModeEnum.qgModificationModeUpdate
+          ModificationModeAEPension = qgModificationModeEnum.qgModificationModeUpdate
           DisableTabs = False
         End If
 
