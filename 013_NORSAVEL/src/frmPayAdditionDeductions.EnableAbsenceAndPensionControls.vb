@@ -39,7 +39,7 @@ Partial Friend Class frmPayAdditionDeductions
             End If
             If strAbsenceType <> mstr_ABSENCE_SICK_LEAVE Then
                 txtAbsenceAmount.Enabled = True
-                Call ShowControlColourTextBox(txtEmployee, qgControlTypeEnum.qgControlTypeEdit)
+                Call ShowControlColourTextBox(txtAbsenceAmount, qgControlTypeEnum.qgControlTypeEdit)
             End If
             Select Case strAbsenceType
                 Case mstr_ABSENCE_HOLIDAY
@@ -126,6 +126,7 @@ Partial Friend Class frmPayAdditionDeductions
                     fraHolidays.Visible = False
 
                     fraKITDays.Visible = True
+                    fraKITDays.Text = "KIT days"
                     fraASPPDetails.Visible = False
                     cmdPartnersInfo.Visible = False
 
@@ -329,7 +330,7 @@ Partial Friend Class frmPayAdditionDeductions
             chkEnterTotalsManually.CheckState = System.Windows.Forms.CheckState.Checked
         End If
 
-        ' Blank totals are set to "0.00" first, because CInt on an empty string raises an error
+        ' Blank totals are set to "0.00" first, because CDbl on an empty string raises an error
         ' and the test below would then jump to the error handler.
         If Len(txtSAPTotal.Text) = 0 Then txtSAPTotal.Text = "0.00"
         If Len(txtSMPTotal.Text) = 0 Then txtSMPTotal.Text = "0.00"
@@ -339,13 +340,14 @@ Partial Friend Class frmPayAdditionDeductions
 
         If Len(txtShPPTotal.Text) = 0 Then txtShPPTotal.Text = "0.00"
 
-        ' CInt rounds to a whole number, so a total of "0.40" counts as 0 here and does not force
-        ' manual entry, while "1.20" counts as 1. Text that is not numeric raises an error. The
-        ' ShPP total is defaulted above but is not part of this test.
-        If CInt(txtSAPTotal.Text) > 0 Or _
-            CInt(txtSMPTotal.Text) > 0 Or _
-            CInt(txtSPPTotal.Text) > 0 Or _
-            CInt(txtSSPTotal.Text) > 0 Then
+        ' CDbl keeps the decimal part, so a total of "0.40" counts as above zero and forces
+        ' manual entry. Text that is not numeric raises an error. The ShPP total is part of this
+        ' test.
+        If CDbl(txtSAPTotal.Text) > 0 Or _
+            CDbl(txtSMPTotal.Text) > 0 Or _
+            CDbl(txtSPPTotal.Text) > 0 Or _
+            CDbl(txtSSPTotal.Text) > 0 Or _
+            CDbl(txtShPPTotal.Text) > 0 Then
 
             ' frmMain is looked up by name in Application.OpenForms, so it must be open when any
             ' statutory total is above zero. Otherwise the lookup gives Nothing and this line
