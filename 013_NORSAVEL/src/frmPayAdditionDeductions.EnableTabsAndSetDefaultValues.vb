@@ -530,10 +530,10 @@ ErrorHandler:
         'bring the kits forward values on change of absence type combo
         Select Case cboAbsences.Text
             Case mstr_ABSENCE_ADOPTION, mstr_ABSENCE_MATERNITY
-                ' If either the adoption list or the maternity list is empty, KIT days reset to 0
-                ' for both absence types. Otherwise the most recent row (the last item) supplies
+                ' If the list for the chosen absence type (adoption or maternity) is empty, KIT
+                ' days reset to 0. Otherwise the most recent row (the last item) supplies
                 ' the brought-forward value.
-                If mcolPaySAPs.Count = 0 Or mcolPaySMPs.Count = 0 Then
+                If (cboAbsences.Text = mstr_ABSENCE_ADOPTION And mcolPaySAPs.Count = 0) Or (cboAbsences.Text <> mstr_ABSENCE_ADOPTION And mcolPaySMPs.Count = 0) Then
                     txtBFKITDays.Text = "0"
                 Else
                     If cboAbsences.Text = mstr_ABSENCE_ADOPTION Then
