@@ -167,7 +167,7 @@ ErrLabel:
                             ' 3 days back lands on that Sunday. Start and end must therefore fall
                             ' in the same Sunday-to-Saturday week. This branch replaces the
                             ' pay-period, start/end order and leaving-date checks below.
-                            If CDate(mecStartDate.Text) < DateTime.FromOADate(CDate(mecEndDate.Text).ToOADate - Weekday(CDate(mecEndDate.Text), FirstDayOfWeek.Sunday) + 1) Then
+                            If mecStartDate.Text <> DateEmpty() AndAlso mecEndDate.Text <> DateEmpty() AndAlso CDate(mecStartDate.Text) < DateTime.FromOADate(CDate(mecEndDate.Text).ToOADate - Weekday(CDate(mecEndDate.Text), FirstDayOfWeek.Sunday) + 1) Then
                                 DisplayValidationMessage("Start and End dates for SSP must be in each week")
                                 ValidateAbsenceControl = False
                             End If
@@ -403,7 +403,8 @@ ErrLabel:
             ' message at the end.
             Case "cmdSaveAbsence"
                 If (cboAbsences.SelectedIndex < 0 And chkEnterTotalsManually.CheckState = 0) And (mecStartDate.Text <> DateEmpty() Or mecEndDate.Text <> DateEmpty()) Then
-                    DisplayValidationMessage("An absence must be selected")
+                    strFirstLine &= " - An absence must be selected" & vbNewLine
+                    ValidateAbsenceControl = False
                 End If
                 ' Start and end dates are required only when an absence type text is present.
                 If mecStartDate.Text = DateEmpty And (cboAbsences.Text <> "") Then
