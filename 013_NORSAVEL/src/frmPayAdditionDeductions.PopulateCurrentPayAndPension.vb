@@ -214,7 +214,7 @@ PopulateCurrentPension_Error:
 			Else
 				Me.txtSSPPaid.Text = FormatString(CStr(objPay_Renamed.SSP), mstr_CURRENCY_FORMAT)
 			End If
-			If Me.Populated Then
+			If blnOrigPopulated Then
 				If gobjGlobalData.CurrentUser.QPayMode Then
 					If gobjGlobalData.CurrentEmployee.Salaried Then
 						Me.txtNewBasic.Text = FormatString((gobjGlobalData.CurrentEmployee.Salary / 12 - Me.txtSSPPaid.Text), mstr_CURRENCY_FORMAT)
@@ -272,7 +272,7 @@ PopulateCurrentPension_Error:
 			Me.chkDays.CheckState = CheckState.Unchecked
 			Me.txtSSPValue.Text = "0.00"
 			Me.txtSSPPaid.Text = "0.00"
-			If Me.Populated Then
+			If blnOrigPopulated Then
 				If gobjGlobalData.CurrentUser.QPayMode Then
 					If gobjGlobalData.CurrentEmployee.Salaried Then
 						Me.txtNewBasic.Text = FormatString((gobjGlobalData.CurrentEmployee.PayRate / 12 - Me.txtSSPPaid.Text), mstr_CURRENCY_FORMAT)
@@ -350,13 +350,12 @@ PopulateCurrentPay_Error:
 					FormatNumber_Renamed(txtHolidayGPPer, 2)
 				End If
 
-				If objPayHoliday.BFHolidayPayCreditsAccrued = 0 Then
+				If objPayHoliday.BFHolidayPayCreditsAccrued + objPayHoliday.HolidayPayCreditsAccruedThisPeriod - objPayHoliday.BFHolidayPayCreditsTaken - objPayHoliday.HolidayPayCreditsTaken = 0 Then
 					Me.txtHolPayCreditsBalance.Text = "0.00"
 				Else
 					' The balance is brought-forward accrued plus accrued this period, minus
 					' brought-forward taken and taken this period. For example, 10 + 2 - 3 - 1.5 =
-					' 7.5. It is only worked out when brought-forward accrued is non-zero;
-					' otherwise 0.00 is shown whatever the other terms hold.
+					' 7.5. A zero balance is shown as 0.00.
 					Me.txtHolPayCreditsBalance.Text = CStr(objPayHoliday.BFHolidayPayCreditsAccrued + objPayHoliday.HolidayPayCreditsAccruedThisPeriod - objPayHoliday.BFHolidayPayCreditsTaken - objPayHoliday.HolidayPayCreditsTaken)
 					FormatNumber_Renamed(txtHolPayCreditsBalance, 2)
 				End If
