@@ -165,10 +165,10 @@ Partial Class frmPayAdditionDeductions
                         ' When SSP is marked not due, the amount cannot be edited.
                         If objPaySick.SSPNotDue Then
                             txtAbsenceAmount.Enabled = False
-                            ShowControlColourTextBox(txtEmployee, qgControlTypeEnum.qgControlTypedisplay)
+                            ShowControlColourTextBox(txtAbsenceAmount, qgControlTypeEnum.qgControlTypedisplay)
                         Else
                             txtAbsenceAmount.Enabled = True
-                            ShowControlColourTextBox(txtEmployee, qgControlTypeEnum.qgControlTypeEdit)
+                            ShowControlColourTextBox(txtAbsenceAmount, qgControlTypeEnum.qgControlTypeEdit)
                         End If
 
                     Case mstr_ABSENCE_ADOPTION
