@@ -278,7 +278,7 @@ EventExitSub:
                 End If
                 ' The average is shown only when the calculation returns True. Otherwise the field
                 ' keeps its previous value.
-                If modAbsenceRecording.CalculateAverageWeeklyEarnings(ldblAverageWeeklyEarnings, CDate(Me.mecStartDate.Text), mObjPay.FKEmployee, CInt(mObjPay.TaxWM), llngNumberWeeksConsidered, blnIsSickLeave) = True Then
+                If modAbsenceRecording.CalculateAverageWeeklyEarnings(ldblAverageWeeklyEarnings, CDate(strDate), mObjPay.FKEmployee, CInt(mObjPay.TaxWM), llngNumberWeeksConsidered, blnIsSickLeave) = True Then
                     Me.txtAverageWeeklySSP.Text = FormatString(ldblAverageWeeklyEarnings, "0.0000")
                 End If
             End If
