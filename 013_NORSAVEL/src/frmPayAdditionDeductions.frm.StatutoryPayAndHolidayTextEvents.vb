@@ -143,9 +143,9 @@ EventExitSub:
 		If txtEmployerValue(Index).Text = "" Then txtEmployerValue(Index).Text = CStr(0)
 		If IsNumericNet(txtEmployerValue(Index).Text) Then
 			FormatNumber_Renamed(txtEmployerValue(Index), 2)
-			' Unlike the employee handler, this passes 1 to ValidateEeErValue for every row. The
-			' saved field below still depends on Index.
-			If Not ValidateEeErValue(1) Then
+			' As in the employee handler, this passes Index to ValidateEeErValue. The saved field
+			' below also depends on Index.
+			If Not ValidateEeErValue(Index) Then
 				Cancel = True
 			Else
 				If Index = 0 Then
@@ -193,9 +193,9 @@ EventExitSub:
 		' This box always passes True, True to ValidDigit, whatever the percentage boxes hold.
 		KeyAscii = ValidDigit(KeyAscii, True, True)
 		
-		' Refuses a further decimal point when the text already has one after its first character,
-		' and shows a message. The test reads the text before this key is inserted.
-		If txtHolCreditsAdjustment.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+		' Refuses a further decimal point when the text already has one, and shows a message.
+		' The test reads the text before this key is inserted.
+		If txtHolCreditsAdjustment.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
 			DisplayValidationMessage("Only one decimal place may be entered.")
 			eventArgs.Handled = True
 		End If
@@ -296,7 +296,7 @@ EventExitSub:
 		KeyAscii = ValidDigit(KeyAscii, False, True)
 		KeyAscii = ValidDigit(KeyAscii, True, True)
 		
-		If txtHolPayCreditsBalance.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+		If txtHolPayCreditsBalance.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
 			DisplayValidationMessage("Only one decimal place may be entered.")
 			eventArgs.Handled = True
 		End If
@@ -346,7 +346,7 @@ EventExitSub:
 		
 		KeyAscii = ValidDigit(KeyAscii, True, True)
 		
-		If txtHolPayCreditTaken.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+		If txtHolPayCreditTaken.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
 			DisplayValidationMessage("Only one decimal place may be entered.")
 			eventArgs.Handled = True
 		End If
