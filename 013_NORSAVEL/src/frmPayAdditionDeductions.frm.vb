@@ -244,7 +244,7 @@ ErrLabel:
             If Trim(txtHolPayCreditsBalance.Text) = 0 Then
                 lobjHoliday(1).BFHolidayPayCreditsAccrued = "0.00"
             Else
-                lobjHoliday(1).BFHolidayPayCreditsAccrued = FormatString(CDbl(lobjHoliday(1).BFHolidayPayCreditsTaken), mstr_CURRENCY_FORMAT)
+                lobjHoliday(1).BFHolidayPayCreditsAccrued = FormatString(txtHolPayCreditsBalance.Text, mstr_CURRENCY_FORMAT)
             End If
 
             'To avoid unnecessary exceptions, remove the object so its properties don't change
@@ -684,11 +684,11 @@ ErrLabel:
         txtBasicPay.Text = FormatString(mObjPay.BasicPay, mstr_CURRENCY_FORMAT)
 
 
+        ' This runs before PopulateCurrentPay so the SSP field starts at 0.00 and then shows
+        ' whatever the populate writes.
+        txtSSPValue.Text = "0.00"
         PopulateCurrentPay()
         PopulateCurrentHoliday()
-        ' This runs after PopulateCurrentPay so the SSP field always ends at 0.00, whatever the
-        ' populate wrote.
-        txtSSPValue.Text = "0.00"
 
         DirtyPay = False
         Exit Sub
