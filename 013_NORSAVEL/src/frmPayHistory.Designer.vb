@@ -50,7 +50,7 @@
         Me.cmdDelete.BackColor = System.Drawing.SystemColors.Control
         Me.cmdDelete.CausesValidation = False
         Me.cmdDelete.Cursor = System.Windows.Forms.Cursors.Default
-        Me.cmdDelete.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmdDelete.DialogResult = System.Windows.Forms.DialogResult.None
         Me.cmdDelete.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdDelete.ForeColor = System.Drawing.SystemColors.ControlText
         Me.cmdDelete.Location = New System.Drawing.Point(376, 224)
@@ -183,7 +183,7 @@
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
-        Me.CancelButton = Me.cmdDelete
+        Me.CancelButton = Me.cmdClose
         Me.ClientSize = New System.Drawing.Size(518, 265)
         Me.Controls.Add(Me.cmdDelete)
         Me.Controls.Add(Me.cmdClose)
