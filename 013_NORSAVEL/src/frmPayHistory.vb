@@ -18,7 +18,21 @@ Friend Class frmPayHistory
 
     Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
 
+        On Error GoTo ErrLabel
+
         Call ModificationDeleteData()
+
+        Exit Sub
+
+ErrLabel:
+
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = "frmPayHistory.cmdDelete_Click"
+            End If
+
+            Call modGeneric.DisplayErrorMessage(Err)
+        End With
 
     End Sub
 
@@ -205,6 +219,7 @@ ErrLabel:
                         objListItem.Tag = CStr(lngLoop)
 
                         'Use lookup by PayFequency
+                        strPayFrequency = ""
                         For Each objLUPayFrequency In colLUPayFrequencys.CollectionObj
                             If objLUPayFrequency.PKLUPayFrequency = mcolPayHistorys.Item(lngLoop).FKPayFrequency Then
                                 strPayFrequency = objLUPayFrequency.PayFrequency
@@ -298,6 +313,8 @@ ErrLabel:
         Dim lngIndex As Integer
         Dim strMessageText As String
         Dim colLUPayFrequencys As clsLUPayFrequencys
+        Dim objLUPayFrequency As clsLUPayFrequency
+        Dim strPayFrequency As String = ""
 
         ' Does nothing when there are no pay history records.
         If mcolPayHistorys.Count > 0 Then
@@ -321,6 +338,12 @@ ErrLabel:
                     ' Looks up the frequency name of the deleted record so it can go into the
                     ' audit text.
                     blnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", mcolPayHistorys.Item(lngIndex).FKPayFrequency, colLUPayFrequencys)
+                    If blnOK Then
+                        For Each objLUPayFrequency In colLUPayFrequencys.CollectionObj
+                            strPayFrequency = objLUPayFrequency.PayFrequency
+                            Exit For
+                        Next objLUPayFrequency
+                    End If
 
                     ' Builds the audit text from the record in memory, so this must happen before
                     ' the Remove below.
@@ -328,7 +351,7 @@ ErrLabel:
                         "Pay History record Deleted. " & _
                         "Salary : " & mcolPayHistorys.Item(lngIndex).Salary & " " & _
                         "Std Hours : " & mcolPayHistorys.Item(lngIndex).StdHours & " " & _
-                        "Pay Frequency : " & colLUPayFrequencys.Item(1).PayFrequency & " " & _
+                        "Pay Frequency : " & strPayFrequency & " " & _
                         "Start Date : " & mcolPayHistorys.Item(lngIndex).StartDate, _
                         "", "", gobjGlobalData.CurrentUser.UserName, False)
 
