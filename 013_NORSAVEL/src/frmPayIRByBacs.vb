@@ -375,7 +375,7 @@ Err_Handler:
                         'populate objects
                         objBankAccounts = New VELRERIX.clsBankAccounts
 
-                        gobjVELRERIX.TorteTecSelectEntity("BankAccount", mcolCompanys.Item(lngCounter).FKBankAccount, objBankAccounts)
+                        blnLoop = gobjVELRERIX.TorteTecSelectEntity("BankAccount", mcolCompanys.Item(lngCounter).FKBankAccount, objBankAccounts)
 
                         'Loads of different conditions: not already sent (unless included), a bank account that is not blank,
                         'an amount due, a BACS file format, a 13 character account office reference and a bank that is not blank
@@ -384,7 +384,8 @@ Err_Handler:
                             objEoytotals.Item(1).CalculatedIRReturns > 0 And _
                             mcolCompanys.Item(lngCounter).FKLUBACSFileFormat <> intLUBACSFormatsFK And _
                             Len(mcolCompanys.Item(lngCounter).AccountOfficeRef) = 13 And _
-                            mcolCompanys.Item(lngCounter).FKLUBACSFileFormat <> intLUBACSFormatsFK And _
+                            mcolCompanys.Item(lngCounter).FKLUBACSFileFormat <> intLUBACSFormatsFK AndAlso _
+                            blnLoop AndAlso _
                             intBankBlank <> objBankAccounts.Item(1).FKLUBank Then
 
                             lngPopulatedCount = lngPopulatedCount + 1
