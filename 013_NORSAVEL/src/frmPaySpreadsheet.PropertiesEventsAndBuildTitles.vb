@@ -395,6 +395,8 @@ ErrLabel:
         Exit Sub
 
 ErrLabel:
+        cmdCancel.Enabled = True
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         If VB.Err.Number = 57 Then  'Another programme is using file...
             Call DisplayWarningMessage("You must close the open file to continue.")
         Else
