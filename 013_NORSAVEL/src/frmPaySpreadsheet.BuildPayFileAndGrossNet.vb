@@ -60,7 +60,7 @@ Partial Friend Class frmPaySpreadsheet
             strAnnualWeeklyMonthly = strAnnualWeeklyMonthly & gObjReportValues.TaxPeriodStart & " - " & gObjReportValues.TaxPeriodEnd
         End If
 
-        If RightString(vstrFileName, 19) <> "Pay SpreadSheet.csv" And (EmployeeOnly = False) Then
+        If LCase(RightString(vstrFileName, 19)) <> "pay spreadsheet.csv" And (EmployeeOnly = False) Then
 
             ' The last four characters are taken to be the extension and are dropped before the
             ' period label is added.
