@@ -213,6 +213,7 @@ Err_Routine:
             rstrDeptDivLoc = rstrDeptDivLoc & ","
         End If
 
+        ReturnDeptDivLocTitle = True
         Exit Function
 
 Err_Routine:
@@ -426,7 +427,7 @@ Err_Routine:
             End If
             ' The first section is selected by default and replaced only if an item's ID equals
             ' vlngCurrentSection.
-            cboSection.SelectedIndex = 0
+            If cboSection.Items.Count > 0 Then cboSection.SelectedIndex = 0
 
             For intIndex = 0 To cboSection.Items.Count - 1
                 objDataItem = CType(cboSection.Items(intIndex), DataItem)
@@ -736,6 +737,8 @@ Err_Routine:
                 DisplayInformationMessage("File was not Created.")
             End If
         End If
+
+        If rstGrossNet.State <> ADODB.ObjectStateEnum.adStateClosed Then rstGrossNet.Close()
 
         ' Returns True whenever no error is raised, even when the recordset was not built or the
         ' file was not written.
