@@ -183,7 +183,6 @@ ErrHand:
 									rstrFilterName = rstrFilterName & " " & objDivisions.Item(1).DivisionName
 								End If
 								
-								rstrFilterName = ""
 								
 							End If
 							
@@ -194,7 +193,6 @@ ErrHand:
 									rstrFilterName = rstrFilterName & " " & objLocations.Item(1).LocationName
 								End If
 								
-								rstrFilterName = ""
 							End If
 							
 							rstrFileName = rstrCompanyName & " " & mstrPayFrequency & " " & rstrFilterName & " " & cboStart.Text & " - " & cboEnd.Text & " Pay SpreadSheet.csv"
@@ -230,6 +228,7 @@ ErrHand:
 		End Select
 		
 		gobjGlobalData.FileName = rstrFileName
+		ReturnFileName = True
 
 		Exit Function
 ErrHand: 
@@ -389,6 +388,7 @@ ErrHand:
                 BuildStringCompareGrossNet = True
                 rrstPenSubExport.MoveNext()
             End While
+            If rrstPenSubExport.State = ADODB.ObjectStateEnum.adStateOpen Then rrstPenSubExport.Close()
         End If
         ' rblnFirstTimeThrough is False here only if at least one row was read, so this writes the
         ' last employee's totals, which the loop never flushes.
@@ -465,6 +465,7 @@ ErrHand:
                 BuildStringPenSubExport = True
                 rrstPenSubExport.MoveNext()
             End While
+            If rrstPenSubExport.State = ADODB.ObjectStateEnum.adStateOpen Then rrstPenSubExport.Close()
         End If
         ' Writes the final employee's totals, which the loop leaves unflushed; this is skipped
         ' when the recordset had no rows.
