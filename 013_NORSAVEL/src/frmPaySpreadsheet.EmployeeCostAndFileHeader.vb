@@ -591,6 +591,7 @@ ErrorHandler:
 
         End If
 
+        lrecAdditionDeduction.Close()
         Return lblnOK
 
 ErrorHandler:
