@@ -72,6 +72,7 @@ Partial Friend Class frmPaySpreadsheet
 			
 		End If 
 		
+		objData.Close()
 		Exit Function
 		
 procError: 
@@ -203,6 +204,7 @@ procError:
 		'declarations
         Dim intCounter As Integer
 		Dim intSelectedCompanyIndex As Integer
+		Dim intSelectedListIndex As Integer
         Dim objData As DataItem
         Dim blnBureau As Boolean
         Dim blnSpecialist As Boolean
@@ -245,23 +247,24 @@ procError:
                 ' closed companies counted. A value of 0 means the current company was not found.
                 If mobjCompany.PKCompany = gobjGlobalData.CurrentCompany.PKCompany Then
                     intSelectedCompanyIndex = intCounter + 1
+                    If Not mobjCompany.Closed Then intSelectedListIndex = .Items.Count
                 End If
                 intCounter = intCounter + 1
             Next mobjCompany
             If .Items.Count > 0 Then
                 ' If the current company was not found, the first listed company is selected.
-                If intSelectedCompanyIndex = -1 Or intSelectedCompanyIndex = 0 Then
+                If intSelectedListIndex = -1 Or intSelectedListIndex = 0 Then
                     .SelectedIndex = 0
                 Else
                     If .Items.Count = 1 Then
                         .SelectedIndex = 0
                     Else
-                        .SelectedIndex = intSelectedCompanyIndex - 1
+                        .SelectedIndex = intSelectedListIndex - 1
                     End If
                 End If
             End If
         End With
-        If mcolCompanys.Count > 0 Then
+        If mcolCompanys.Count > 0 AndAlso intSelectedCompanyIndex > 0 Then
             mobjCompany = mcolCompanys.Item(intSelectedCompanyIndex)
         End If
         System.Windows.Forms.Cursor.Current = saveCursor
@@ -373,9 +376,9 @@ Private Sub lstCompany_SelectedIndexChanged(ByVal eventSender As System.Object, 
             Call SetFileDestination()
         End If
 		
-        ' The create button is enabled on every selection change, whether or not anything remains
-        ' selected.
-        cmdCreateFile.Enabled = True
+        ' Whether the create button is enabled is worked out again from the list on every
+        ' selection change.
+        Call EnableCompanyList()
 
 		Exit Sub
 		
