@@ -155,12 +155,15 @@ Public Class frmPaymentSource
             If Me.Populated Then
 
                 ' Add mode is forced only on the first change from clean to dirty, and only when
-                ' the list is empty, since there is no existing row to update.
+                ' the list is empty, since there is no existing row to update. Otherwise, with no
+                ' mode yet chosen, the edit is to the selected row and Update mode is set.
                 If Not mblnDirty Then
 
                     If Value Then
                         If lst.Items.Count = 0 Then
                             Me.ModificationMode = qgModificationModeEnum.qgModificationModeAdd
+                        ElseIf Me.ModificationMode = qgModificationModeEnum.qgModificationModeNone Then
+                            Me.ModificationMode = qgModificationModeEnum.qgModificationModeUpdate
                         End If
                     End If
                 End If
@@ -556,6 +559,9 @@ ErrLabel:
     Private Function InsertData() As Boolean
         Dim vblnSuccess As Boolean
         Dim vstrMessage As String
+        Dim vlngErrNumber As Integer
+        Dim vstrErrSource As String
+        Dim vstrErrDescription As String
 
         vstrMessage = ""
         On Error GoTo ErrLabel
@@ -598,8 +604,15 @@ ErrLabel:
             If UCase$(.Source) = "NORSAVEL" Then
                 .Source = "frmPaymentSource.InsertData"
             End If
-            Call .Raise(.Number, .Source, .Description)
+            vlngErrNumber = .Number
+            vstrErrSource = .Source
+            vstrErrDescription = .Description
         End With
+        ' vblnSuccess is True here only while the transaction begun above is still open.
+        If vblnSuccess Then
+            Call gobjVELRERIX.TorteTecRollbackTransaction()
+        End If
+        Call Err.Raise(vlngErrNumber, vstrErrSource, vstrErrDescription)
     End Function
 
     Private Function InsertPaymentSource() As Boolean
@@ -640,11 +653,14 @@ ErrLabel:
     Private Function UpdateData() As Boolean
         Dim vblnSuccess As Boolean
         Dim vstrMessage As String
+        Dim vlngErrNumber As Integer
+        Dim vstrErrSource As String
+        Dim vstrErrDescription As String
 
         vstrMessage = ""
         On Error GoTo ErrLabel
 
-        vblnSuccess = True
+        vblnSuccess = False
 
         vblnSuccess = gobjVELRERIX.TorteTecBeginTransaction
 
@@ -694,8 +710,15 @@ ErrLabel:
             If UCase$(.Source) = "NORSAVEL" Then
                 .Source = "frmPaymentSource.UpdateData"
             End If
-            Call .Raise(.Number, .Source, .Description)
+            vlngErrNumber = .Number
+            vstrErrSource = .Source
+            vstrErrDescription = .Description
         End With
+        ' vblnSuccess is True here only while the transaction begun above is still open.
+        If vblnSuccess Then
+            Call gobjVELRERIX.TorteTecRollbackTransaction()
+        End If
+        Call Err.Raise(vlngErrNumber, vstrErrSource, vstrErrDescription)
     End Function
 
     Private Function CopyControlsToPaymentSourceObject(ByRef robjPaymentSource As clsPaymentSource) As Boolean
@@ -886,9 +909,11 @@ ErrLabel:
 ErrLabel:
         With Err
 
-            ' Any error raised during the save, not only a duplicate, is reported with this
-            ' message, because Err is not inspected.
-            Call DisplayInformationMessage("This Payment Source has already been entered")
+            ' Any error raised during the save is reported as it was raised.
+            If UCase$(.Source) = "NORSAVEL" Then
+                .Source = "frmPaymentSource.cmdSave_Click"
+            End If
+            Call DisplayErrorMessage(Err)
         End With
 
     End Sub
