@@ -55,6 +55,7 @@ Friend Class frmPayslip
         Dim lngDefaultPayslip As Integer
         Dim lngIndex As Integer
         Dim lngPayslip As Integer
+        Dim blnDefaultRead As Boolean
         Dim objReportValue As clsReportValues
         Dim strNodeKey As String
         Dim tvMain As TreeView
@@ -66,6 +67,7 @@ Friend Class frmPayslip
 
         '---change the default payslip of the company---
         lngDefaultPayslip = CType(gobjGlobalData.CurrentCompany.FKPayslipReport, Integer)
+        blnDefaultRead = True
 
         ' If no button in the array is checked, the loop leaves i at UBound + 1, which is 17. The
         ' checks below may then override it; if none of them applies, Case 17 runs report 167.
@@ -155,7 +157,10 @@ Friend Class frmPayslip
                 Case 0
                     gobjGlobalData.CurrentCompany.EmployeePayAdvice = False
                     .ReportId = 15
+                    lngPayslip = CType(gobjGlobalData.CurrentCompany.FKPayslipReport, Integer)
+                    gobjGlobalData.CurrentCompany.FKPayslipReport = lngDefaultPayslip
                     Call gobjVELRERIX.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
+                    gobjGlobalData.CurrentCompany.FKPayslipReport = lngPayslip
 
                 Case 1
                     .ReportId = 38
@@ -189,7 +194,10 @@ Friend Class frmPayslip
                 Case 7
                     gobjGlobalData.CurrentCompany.EmployeePayAdvice = True
                     .ReportId = 15
+                    lngPayslip = CType(gobjGlobalData.CurrentCompany.FKPayslipReport, Integer)
+                    gobjGlobalData.CurrentCompany.FKPayslipReport = lngDefaultPayslip
                     Call gobjVELRERIX.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
+                    gobjGlobalData.CurrentCompany.FKPayslipReport = lngPayslip
                 Case 8
                     .ReportId = 107
                 Case 12
@@ -254,6 +262,9 @@ PROC_ERR:
             Err.Source = mstr_MODULE_NAME & ".cmdOK_Click"
         End If
         Call DisplayErrorMessage(Err)
+        If blnDefaultRead Then
+            gobjGlobalData.CurrentCompany.FKPayslipReport = lngDefaultPayslip
+        End If
 
     End Sub
 
