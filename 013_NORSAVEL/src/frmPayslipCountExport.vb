@@ -176,6 +176,7 @@ ErrLabel:
 
         Dim intCompanyCounter As Integer
         Dim lngIndex As Integer
+        Dim intListIndex As Integer
         Dim objItem As DataItem
         Dim mblnOK As Boolean
         ' ****************************************************************
@@ -223,19 +224,20 @@ ErrLabel:
                 ' the first list item is selected and mobjCompany is not reset.
                 If mobjCompany.PKCompany = gobjGlobalData.CurrentCompany.PKCompany Then
                     lngIndex = intCompanyCounter + 1
+                    If mobjCompany.Closed = False Then intListIndex = .Items.Count
                 End If
                 intCompanyCounter = intCompanyCounter + 1
             Next
 
             If .Items.Count > 0 Then
-                If lngIndex = -1 Or lngIndex = 0 Then
+                If intListIndex = -1 Or intListIndex = 0 Then
                     ' get the selected itm in the combo
                     .SelectedIndex = 0
                 Else
                     If .Items.Count = 1 Then
                         .SelectedIndex = 0
                     Else
-                        .SelectedIndex = lngIndex - 1
+                        .SelectedIndex = intListIndex - 1
                     End If
                 End If
             End If
@@ -575,6 +577,7 @@ ErrLabel:
         Dim mintCounter As Integer
         mblnOK = False
 
+        Me.Enabled = False
         For lngCounter = 0 To lstCompany.Items.Count - 1
 
             If lstCompany.GetSelected(CInt(lngCounter)) = True Then
@@ -731,6 +734,7 @@ ErrLabel:
             mintCounter = mintCounter + 1
             prgPay.Value = mintCounter
         Next lngCounter
+        Me.Enabled = True
 
         ' strLine is empty only when no company was selected. Then no file is written, the
         ' function returns False and the "not Created" message is shown.
@@ -740,7 +744,7 @@ ErrLabel:
             ' The file goes in the datafiles folder under the application directory. Its name
             ' carries the section text and the current date and time, for example "Main Payslip
             ' Count Export 05032024 at 021530.csv".
-            PayslipCountExport = PrintVPRecord(strtitle, My.Application.Info.DirectoryPath & "\datafiles\" & cboSection.Text & " Payslip Count Export " & Format(Now, "ddMMyyyy") & " at " & Format(Now, "hhmmss") & ".csv")
+            PayslipCountExport = PrintVPRecord(strtitle, My.Application.Info.DirectoryPath & "\datafiles\" & cboSection.Text & " Payslip Count Export " & Format(Now, "ddMMyyyy") & " at " & Format(Now, "HHmmss") & ".csv")
 
         End If
 
@@ -754,6 +758,7 @@ ErrLabel:
         Exit Function
 
 ErrLabel:
+        Me.Enabled = True
         With Err
             If .Source = My.Application.Info.AssemblyName Then .Source = "frmPayslipCountExport.PayslipCountExport"
             .Raise(Err.Number, .Source, Err.Description)
