@@ -533,9 +533,9 @@ ErrLabel:
             Case "txtSCONCOMPNumber"
                 lstrNumber9 = Trim(Me.txtSCONCOMPNumber.Text)
                 If lstrNumber9 <> "" Then
-                    ' CInt raises on text that is not a whole number. The error goes to the
-                    ' handler and is raised again, not shown as a validation message.
-                    lintNumber9 = CInt(lstrNumber9)
+                    ' Text that is not a whole number in range is treated as 0, so the range
+                    ' message below is shown for it.
+                    If Not Integer.TryParse(lstrNumber9, lintNumber9) Then lintNumber9 = 0
                     ' The range is checked on the number, so leading zeros pass. For example
                     ' "0000001" gives 1 and is accepted, but "0" gives 0 and is rejected.
                     If lintNumber9 < 1 Or lintNumber9 > 9999999 Then
@@ -554,7 +554,7 @@ ErrLabel:
             Case "txtSCONCOSRNumber"
                 lstrNumber3 = Trim(Me.txtSCONCOSRNumber.Text)
                 If lstrNumber3 <> "" Then
-                    lintNumber3 = CInt(lstrNumber3)
+                    If Not Integer.TryParse(lstrNumber3, lintNumber3) Then lintNumber3 = 0
                     If lintNumber3 < 1 Or lintNumber3 > 9999999 Then
                         Call DisplayValidationMessage("SCON (COSR) Number must be between 0000001 and 9999999")
                         SelectText(Me.txtSCONCOSRNumber, 0)
@@ -584,8 +584,8 @@ ErrLabel:
                         ValidateControl = False
                     Else
                         ' Only reached when the trimmed text is exactly 3 characters. Non-numeric
-                        ' text such as "abc" makes CInt raise.
-                        If CInt(lstrNumber) < 101 Or CInt(lstrNumber) > 105 Then
+                        ' text such as "abc" fails the parse and gets the message below.
+                        If Not Integer.TryParse(lstrNumber, lintNumber3) Or lintNumber3 < 101 Or lintNumber3 > 105 Then
                             lstrMessage = "Scheme code must be 101,102,103,104 or 105" & vbNewLine & vbNewLine
                             lstrMessage = lstrMessage & "101 = AE Minimum Scheme" & vbNewLine
                             lstrMessage = lstrMessage & "102 = 5:4 Scheme" & vbNewLine
