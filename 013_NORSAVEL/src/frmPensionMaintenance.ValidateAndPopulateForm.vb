@@ -38,10 +38,9 @@ Partial Friend Class frmPensionMaintenance
       If strSCONCOSRNumber = "" Then
         blnResponse = True
       Else
-        ' CInt ignores leading zeros, so "0000001" gives 1 and passes, while "10000000" fails the
-        ' range. Text that is not a whole number raises here and goes to ErrLabel, so the caller
-        ' gets an error rather than False.
-        lngSCONCOSRNumber = CInt(strSCONCOSRNumber)
+        ' Leading zeros are ignored, so "0000001" gives 1 and passes, while "10000000" fails the
+        ' range. Text that is not a whole number is treated as 0 and fails the range too.
+        If Not Integer.TryParse(strSCONCOSRNumber, lngSCONCOSRNumber) Then lngSCONCOSRNumber = 0
         If lngSCONCOSRNumber < 1 Or lngSCONCOSRNumber > 9999999 Then blnResponse = True
       End If
       If blnResponse = True Then
@@ -54,8 +53,8 @@ Partial Friend Class frmPensionMaintenance
     'If Max Contrib ticked, then the amount must be greater than zero
     If chkMaxContrib.Checked Then
       ' CLng rounds to a whole number before the zero test, so "0.4" counts as zero. An empty box
-      ' raises here and goes to ErrLabel.
-      If CLng(txtMaxContribution.Text) = 0 Then
+      ' counts as zero too.
+      If txtMaxContribution.Text = "" OrElse CLng(txtMaxContribution.Text) <= 0 Then
         DisplayValidationMessage("Maximum contribution must be greater than zero.")
         SelectText(Me.txtMaxContribution, 0)
         blnOK = False
@@ -518,6 +517,7 @@ ErrLabel:
 
     Dim objPensionFund As clsPensionFund
     Dim blnOK As Boolean
+    Dim lngIndex As Integer
     Dim objLstBox As ListBox
     Dim objCursor As Cursor
 
@@ -540,6 +540,11 @@ ErrLabel:
           objLstBox.Items.Add(New DataItem(objPensionFund.PKPensionFund, objPensionFund.PensionFundName))
         End If
       Next objPensionFund
+      ' They leave the collection too, so list row n stays collection item n + 1, which every
+      ' lookup by the list index relies on.
+      For lngIndex = mcolPensionFunds.Count To 1 Step -1
+        If mcolPensionFunds.Item(lngIndex).enmPensionSchemeStatus = 1 Then mcolPensionFunds.Remove(lngIndex)
+      Next lngIndex
 
       If objLstBox.Items.Count > 0 Then
         ' After a save, the earlier selection index is restored once and then the flag is reset.
