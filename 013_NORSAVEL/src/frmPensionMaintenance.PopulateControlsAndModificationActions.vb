@@ -507,6 +507,7 @@ ModificationAddNew_Error:
             blnSuccess = gobjVELRERIX.TorteTecDeleteEntityByFK("CompanyAELetters", "PensionFund", pensionFund.PKPensionFund)
           Else
             DisplayInformationMessage("Pension deletion cancelled by user request")
+            LockUnlockCompany(lngPKCompany, clsQTACBL.TorteTecRecLockEnum.qgUnLockCompany, strUserName, dteTemp)
             ModificationDeleteData = False
             Exit Function
           End If
