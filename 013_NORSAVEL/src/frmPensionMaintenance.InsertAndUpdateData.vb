@@ -357,8 +357,16 @@ ErrLabel:
       objPensionFund.enmEmployeeReferenceTypeForComms = -1
     End If
     'Max Contribution
-    objPensionFund.MaximumContribution = CDbl(txtMaxContribution.Text)
-    objPensionFund.ErNICReinvestment = CDbl(txtNICReinvestment.Text)
+    If txtMaxContribution.Text = "" Then
+      objPensionFund.MaximumContribution = 0.0
+    Else
+      objPensionFund.MaximumContribution = CDbl(txtMaxContribution.Text)
+    End If
+    If txtNICReinvestment.Text = "" Then
+      objPensionFund.ErNICReinvestment = 0.0
+    Else
+      objPensionFund.ErNICReinvestment = CDbl(txtNICReinvestment.Text)
+    End If
     objPensionFund.NOWERCode = txtNOWEmployerCode.Text
     objPensionFund.NOWPayCode = txtNOWPayrollCode.Text
     objPensionFund.NOWSchemeCode = txtNOWSchemeCode.Text
