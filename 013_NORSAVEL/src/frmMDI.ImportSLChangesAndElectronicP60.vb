@@ -154,6 +154,8 @@ Partial Friend Class frmMDI
 
                     strLine = objSourceStream.ReadLine
 
+                    If strLine Is Nothing Then Exit Do
+
                 End If
 
             End If
@@ -213,6 +215,7 @@ Partial Friend Class frmMDI
             ' Per-row values are reset here. objCompanyL is not reset, so the company matched on
             ' the previous row is tried first for this one.
             strpayrollnumber = ""
+            strFormType = ""
             strError = ""
             strDescription = ""
             objEmployee = Nothing
@@ -299,7 +302,7 @@ Partial Friend Class frmMDI
 
                         ' A reference whose first three characters are not digits is reported, but
                         ' matching still goes ahead.
-                        If IsNumeric(strPayeref.Substring(0, 3)) = False Then
+                        If strPayeref.Length > 0 AndAlso (strPayeref.Length < 3 OrElse IsNumeric(strPayeref.Substring(0, 3)) = False) Then
                             'Invalid format set failed flag
 
                             blnDataValid = True
