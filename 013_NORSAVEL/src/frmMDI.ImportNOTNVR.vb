@@ -201,7 +201,7 @@ Partial Friend Class frmMDI
               If strFld.Substring(0, 2) = ",," Then
                 strSubmissionId = GetNextStr(strFld, ",")
               Else
-                If strFld.Substring(0, 2) = ",''" Then
+                If strFld.StartsWith(",''") Then
                   strSubmissionId = GetNextStr(strFld, ",")
                 Else
                   strSubmissionId = GetNextStr(strFld, """,""")
