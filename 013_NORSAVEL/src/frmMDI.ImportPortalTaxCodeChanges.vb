@@ -226,7 +226,7 @@ Partial Friend Class frmMDI
                     Else
                         If strData.Length > 1 AndAlso strData.Substring(0, 2) = ",," Then
                             strEmployeeFullName = GetNextStr(strData, ",")
-                        ElseIf strData.Length > 1 AndAlso strData.Substring(0, 2) = ",''" Then
+                        ElseIf strData.StartsWith(",''") Then
                             strEmployeeFullName = GetNextStr(strData, ",")
                         Else
                             ' Quotes are turned into spaces and trimmed, so "Smith" becomes Smith.
