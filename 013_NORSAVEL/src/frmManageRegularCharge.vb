@@ -181,6 +181,9 @@ Public Class frmManageRegularCharge
             ' or not validation then passes.
             mdrRegularCharge = mdtRegularCharge.NewRow
             mdrRegularCharge.blnDeletable = True 'New regular charges set to true. Flagged false manually within database.
+        ElseIf mdrRegularCharge Is Nothing Then
+            objNotificationPanel.Show("The regular charge could not be loaded", colBusinessMessages)
+            Exit Sub
         End If
 
         If objValidation.ValidateControl(pnlMain) Then
