@@ -251,6 +251,8 @@ Public Class frmNESTGlobalApproveForPayment
                 ' Start the asynchronous operation.
                 Me.LoadingPanel.Visible = True
                 Me.LoadingPanel.MessagePanelVisible = True
+                mblnSuccess = True
+                mlsBLLMessage = New List(Of clsBLLMessage)
 
                 'Convert List to List of Data Row Views so it can be passed back 
                 lstDataRowList = Me.lstCompanies.SelectedItems.OfType(Of DataRowView)().ToList()
@@ -352,6 +354,7 @@ Public Class frmNESTGlobalApproveForPayment
                         lngCounter += 1
                         mstrCurrentProcess = "Retrieving " & lngCounter.ToString & " of " & dtNESTTransactions.Rows.Count.ToString
                         bw.ReportProgress(100)
+                        objdtAccessLoginByAccountTypeForCompany = New dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyDataTable
                         blnReturn = objAccount.GetRowsByAccountTypeForCompany(drNestTransaction.lngFKCompany, GalneRen.Payroll.Enums.AccountType.NEST, objdtAccessLoginByAccountTypeForCompany)
                         If blnReturn = True Then
                             objdrAccessLoginByAccountTypeForCompany = CType(objdtAccessLoginByAccountTypeForCompany.Rows(0), dstxAccountLoginByAccountTypeForCompany.spxSelectAccountLoginByAccountTypeForCompanyRow)
@@ -364,6 +367,7 @@ Public Class frmNESTGlobalApproveForPayment
                         Else
                             ' With no login found, the company name is looked up only to word the
                             ' error; if that lookup also fails, the key is reported instead.
+                            dtCompany = New dstCompany.tblCompanyDataTable
                             blnReturn = objCompany.GetCompanyRow(drNestTransaction.lngFKCompany, dtCompany)
                             If blnReturn = True Then
                                 objdrCompany = CType(dtCompany.Rows(0), dstCompany.tblCompanyRow)
@@ -377,9 +381,10 @@ Public Class frmNESTGlobalApproveForPayment
                     Next
                 End If
             Catch ex As Exception
-                ' Exceptions are handled here, so they never reach RunWorkerCompleted as e.Error
-                ' and mblnSuccess keeps whatever value it had.
-                gobjMessage.DisplayExceptionError(ex)
+                ' Exceptions are handled here, so they never reach RunWorkerCompleted as e.Error;
+                ' they are recorded in the message list and the success flag is cleared instead.
+                mblnSuccess = False
+                mlsBLLMessage.Add(New clsBLLMessage(ex.Message, enmMessageType.Error))
             End Try
         End If
     End Sub
