@@ -272,11 +272,13 @@ ErrLabel:
 	Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
 		On Error GoTo ErrLabel
 
-		Call SaveP46ExPat()
-
-		cmdPrint.Enabled = True
-		' Setting Dirty back to False disables Save through EnableControls.
-		Dirty = False
+		If SaveP46ExPat() Then
+			cmdPrint.Enabled = True
+			' Setting Dirty back to False disables Save through EnableControls.
+			Dirty = False
+		Else
+			Call DisplayWarningMessage("The declaration could not be saved.")
+		End If
 StartHere: 
 		Exit Sub
 
@@ -451,6 +453,7 @@ ErrLabel:
 						' this form close.
 						.ShowDialog()
 					End With
+					frmFBIMain.Dispose()
 					frmFBIMain = Nothing
 
 					'When the Submit window closes, close this form
