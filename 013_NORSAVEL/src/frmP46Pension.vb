@@ -91,10 +91,10 @@ PropertyLetError:
 
         If Me.SaveP46Pension() Then
             cmdSave.Enabled = False
-        End If
 
-        ' Dirty is cleared even when the save returns False.
-        Me.Dirty = False
+            ' Dirty is cleared only when the save returns True.
+            Me.Dirty = False
+        End If
 
 CleanUp:
 
@@ -259,6 +259,7 @@ ErrLabel:
                             .ShowDialog()
 
                         End With
+                        frmFBIMain1.Dispose()
                         frmFBIMain1 = Nothing
 
                         Me.Close()
