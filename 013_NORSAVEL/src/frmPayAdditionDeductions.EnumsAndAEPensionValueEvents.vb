@@ -517,6 +517,7 @@ PROC_ERR:
         With ofrmPartnerDetails
             ' Shown modally, so this handler waits until the dialog closes.
             .ShowDialog()
+            .Dispose()
         End With
 
 PROC_EXIT:
