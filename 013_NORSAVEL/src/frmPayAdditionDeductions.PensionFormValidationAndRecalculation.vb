@@ -218,11 +218,11 @@ ErrLabel:
             ' "Basic Rate" in the rate box means the employee's mdblPayRate times the factor is
             ' used in place of .Rate.
             If (txtAdditionRateHours.Text = mstr_BASIC_PAY_RATE) Then
-                .Amount = FormatString(CDbl(txtAdditionAmount.Text) * FormatString(mdblPayRate * CDbl(txtAdditionRateFactor.Text), "###################0.0000"), mstr_CURRENCY_FORMAT)
+                .Amount = FormatString(CDbl(IIf(txtAdditionAmount.Text = vbNullString, "0", txtAdditionAmount.Text)) * FormatString(mdblPayRate * CDbl(txtAdditionRateFactor.Text), "###################0.0000"), mstr_CURRENCY_FORMAT)
             ElseIf Not (txtAdditionRateHours.Text = vbNullString) Then
                 ' Example: 7.5 hours at rate 10.25 with factor 1.5 gives a rate of 15.3750 and an
                 ' amount of 115.3125, which is rounded to 115.31 below.
-                .Amount = FormatString(CDbl(txtAdditionAmount.Text) * .Rate, mstr_CURRENCY_FORMAT)
+                .Amount = FormatString(CDbl(IIf(txtAdditionAmount.Text = vbNullString, "0", txtAdditionAmount.Text)) * .Rate, mstr_CURRENCY_FORMAT)
             Else
 
                 .Amount = CDbl("0.00")
@@ -345,7 +345,7 @@ ErrLabel:
                 ' entry, since the collection is indexed from 1.
                 mcolPayPensionFunds.Add("")
                 If PopulatePensionFundCollection(True, mcolPayPensionFunds.Item(mcolPayPensionFunds.Count), False) Then
-                    mblnAdditionalPensionPopulated = True
+                    mblnMainPensionPopulated = True
                 End If
 
             Else
