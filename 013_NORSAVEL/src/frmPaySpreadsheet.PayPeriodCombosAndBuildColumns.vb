@@ -573,6 +573,8 @@ PROC_ERR:
 
         End If
 
+        rrstPay.Close()
+
 PROC_EXIT:
 
         Exit Function
