@@ -1115,9 +1115,11 @@ ErrLabel:
         Exit Sub
 
 ErrLabel:
-        ' Any error raised by validation or saving reaches this handler, and this same message is
-        ' shown for all of them.
-        DisplayInformationMessage("This Tax District has already been entered")
+        ' Any error raised by validation or saving is reported as it was raised.
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then .Source = "frmTaxDistrict.cmdSave_Click"
+            DisplayErrorMessage(Err)
+        End With
     End Sub
 
     ''' <summary>
