@@ -40,6 +40,10 @@ Partial Friend Class frmMain
         Dim blnVar As Boolean
         Dim blnInsert As Boolean
         Dim bblnTransaction As Boolean
+        Dim lblnTransactionBegun As Boolean
+        Dim llngErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
         Dim objAdditions As VELRERIX.clsAdditionDeductions
         Dim objCompanyExtension As VELRERIX.clsCompanyExtensions
         Dim objDepartments As VELRERIX.clsDepartments
@@ -57,7 +61,7 @@ Partial Friend Class frmMain
         Dim objPayAspp As VELRERIX.clsPayASPP
         Dim objPay As BRASAVEL.clsPay
         Dim objclsPayHoliday As VELRERIX.clsPayHoliday
-        Dim mObjPayNi As New VELRERIX.clsPayNI
+        Dim mObjPayNi As VELRERIX.clsPayNI
         Dim mcolLUPayFrequencys As New VELRERIX.clsLUPayFrequencys
         Dim pension As VELRERIX.clsPayPensionFund
         Dim mObjPay1 As VELRERIX.clsPay
@@ -164,6 +168,7 @@ Partial Friend Class frmMain
         ' transaction. bblnTransaction is overwritten by many later calls, so its value at any
         ' point reflects only the most recent call.
         bblnTransaction = gobjVELRERIX.TorteTecBeginTransaction
+        lblnTransactionBegun = bblnTransaction
         ' lblnSavePay gathers failures from every step. A failed step does not stop the later
         ' steps. One False anywhere turns the final commit into a rollback.
         lblnSavePay = True
@@ -272,6 +277,7 @@ Partial Friend Class frmMain
             bblnTransaction = gobjVELRERIX.TorteTecDeleteEntityByFK("PaySharedPL", "Pay", mObjPay.PKPay)
             bblnTransaction = gobjVELRERIX.TorteTecDeleteEntityByFK("PayBenefitInKind", "Pay", mObjPay.PKPay)
             bblnTransaction = gobjVELRERIX.TorteTecDeleteEntityByFK("PayCarBenefitInKind", "Pay", mObjPay.PKPay)
+            bblnTransaction = gobjVELRERIX.TorteTecDeleteEntityByFK("PayAbsence", "Pay", mObjPay.PKPay)
         Else
             'BUG 3948
             mObjPay.BACSReference = ""
@@ -288,9 +294,7 @@ Partial Friend Class frmMain
 
                 'Without the new key you get a query mismatch because the values in mObjPay
                 'have no record that matches a Where clause looking for specific PKPay values!
-                If bblnTransaction Then
-                    mObjPay.PKPay = lngPKPay
-                End If
+                mObjPay.PKPay = lngPKPay
 
             End If
         End If
@@ -1169,6 +1173,7 @@ Partial Friend Class frmMain
                 bblnTransaction = False
             End If
         End If
+        lblnTransactionBegun = False
 
         ' These steps run only after a commit and after the transaction has ended. Their results
         ' replace the return value.
@@ -1216,15 +1221,19 @@ Partial Friend Class frmMain
         ' rollback it is False. After a commit it is the result of the last step that ran in the
         ' post-commit block.
         Return bblnTransaction
-' An error with source NORSAVEL is renamed to this method and raised again to the caller. Return
-' stops normal flow before this label.
+' An error with source NORSAVEL is renamed to this method and raised again to the caller, after
+' any transaction still open is rolled back. Return stops normal flow before this label.
 err_Handler:
         With Err()
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmMain.SavePay"
             End If
+            llngErrNumber = .Number
+            lstrErrSource = .Source
+            lstrErrDescription = .Description
+            If lblnTransactionBegun Then bblnTransaction = gobjVELRERIX.TorteTecRollbackTransaction
             'Raise error if error has occured
-            .Raise(Err.Number, .Source, Err.Description)
+            .Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
         End With
     End Function
 
