@@ -99,7 +99,7 @@ Partial Friend Class frmEmployeeChanges
                 strWarnType = "You must select " & strWarning & " Pension Fund and Scheme"
                 DisplayWarningMessage(strWarnType)
                 Return False
-            ElseIf txtEmployeeValue(vintIndex).Text = "(None)" And txtEmployerValue(vintIndex).Text = "(None)" Then
+            ElseIf CDbl(txtEmployeeValue(vintIndex).Text) = 0 And CDbl(txtEmployerValue(vintIndex).Text) = 0 Then
                 strWarnType = "You must enter an Employer or Employee amount"
                 DisplayWarningMessage(strWarnType)
                 Return False
