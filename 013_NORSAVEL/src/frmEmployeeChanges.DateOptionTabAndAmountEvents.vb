@@ -588,8 +588,8 @@ Err_Description:
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
         End If
-        ' Only a point after the first character is counted here.
-        If txtAdditionAmount.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        ' Any point already in the text is counted here.
+        If txtAdditionAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -688,7 +688,7 @@ Err_Description:
             eventArgs.Handled = True
         End If
 
-        If txtAEOAmount.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtAEOAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -794,7 +794,7 @@ Err_Description:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtAEOStartingAmount.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtAEOStartingAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
