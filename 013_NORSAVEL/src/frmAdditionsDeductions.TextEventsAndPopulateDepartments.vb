@@ -253,8 +253,8 @@ EventExitSub:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        ' A second point is refused when the text already holds one after the first character.
-        If txtRateFactor.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        ' A second point is refused when the text already holds one.
+        If txtRateFactor.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -319,7 +319,7 @@ EventExitSub:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtRateHours.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtRateHours.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
