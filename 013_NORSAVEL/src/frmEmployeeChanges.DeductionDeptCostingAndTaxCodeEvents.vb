@@ -149,9 +149,9 @@ EventExitSub:
             eventArgs.Handled = True
         End If
 
-        ' A second point is refused when the text already holds one after its first character. The
+        ' A second point is refused when the text already holds one. The
         ' key is swallowed along with the message.
-        If txtDeductionAmount.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeductionAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -359,7 +359,7 @@ EventExitSub:
             eventArgs.Handled = True
         End If
 
-        If txtDeptCosting1.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeptCosting1.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -409,7 +409,7 @@ EventExitSub:
         End If
 
 
-        If txtDeptCosting2.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeptCosting2.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -457,7 +457,7 @@ EventExitSub:
         End If
 
 
-        If txtDeptCosting3.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeptCosting3.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -505,7 +505,7 @@ EventExitSub:
         End If
 
 
-        If txtDeptCosting4.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeptCosting4.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -554,7 +554,7 @@ EventExitSub:
             eventArgs.Handled = True
         End If
 
-        If txtDeptCosting5.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtDeptCosting5.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -745,7 +745,7 @@ EventExitSub:
             eventArgs.Handled = True
         End If
 
-        If txtP11Tax.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtP11Tax.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
