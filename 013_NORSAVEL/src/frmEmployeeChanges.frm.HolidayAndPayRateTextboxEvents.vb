@@ -143,9 +143,9 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        ' This runs after the digit filter. While a point is already present after the first
-        ' character, a second one is refused with a message.
-        If txtHolidayAllowance.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        ' This runs after the digit filter. While a point is already present, a second one is
+        ' refused with a message.
+        If txtHolidayAllowance.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -219,7 +219,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtHolidayGPPer.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtHolidayGPPer.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -243,7 +243,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtHolidayTaken.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtHolidayTaken.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -273,7 +273,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtHolPayCredits.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtHolPayCredits.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -304,7 +304,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtHolPayCreditsTD.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtHolPayCreditsTD.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -395,7 +395,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtP45GrossPay.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtP45GrossPay.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -415,7 +415,7 @@ Err_Renamed:
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
-        If txtP45TaxPaid.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtP45TaxPaid.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -456,7 +456,7 @@ Err_Renamed:
             KeyAscii = ValidDigit(KeyAscii, False, True)
         End If
 
-        If txtPayRate.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtPayRate.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
@@ -607,7 +607,7 @@ Exit_Renamed:
             eventArgs.Handled = True
         End If
 
-        If txtRatePerHour.Text.IndexOf(".") > 0 And eventArgs.KeyChar = "." Then
+        If txtRatePerHour.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
             eventArgs.Handled = True
