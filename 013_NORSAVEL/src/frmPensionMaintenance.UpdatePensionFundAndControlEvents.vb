@@ -822,7 +822,7 @@ LocalErr:
 		End If
 		
 		' A second decimal point is refused with a message instead of being typed.
-		If (txtEePercentage.Text.IndexOf(".") > 0) And eventArgs.KeyChar = "." Then
+		If (txtEePercentage.Text.IndexOf(".") >= 0) And eventArgs.KeyChar = "." Then
 			
 			lstrMessage = "Only one decimal place may be entered."
 			
@@ -882,7 +882,7 @@ LocalErr:
 			
 		End If
 		
-		If (txtErPercentage.Text.IndexOf(".") > 0) And eventArgs.KeyChar = "." Then
+		If (txtErPercentage.Text.IndexOf(".") >= 0) And eventArgs.KeyChar = "." Then
 			
 			lstrMessage = "Only one decimal place may be entered."
 			
