@@ -214,8 +214,8 @@ ErrHandler:
                         vdblNewGrossPay = vdblGrossPay - rrstCompareGrossNet.Fields("dblGrossPay").Value
                         vdblNewNetPay = vdblNetPay - rrstCompareGrossNet.Fields("dblNetPay").Value
 
-                        vstrValues = rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
-                                     rrstCompareGrossNet.Fields("strForenames").Value & "," & _
+                        vstrValues = CsvField(rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
+                                     rrstCompareGrossNet.Fields("strForenames").Value) & "," & _
                                      vdblGrossPay & "," & _
                                      rrstCompareGrossNet.Fields("dblGrossPay").Value & "," & _
                                      vdblNewGrossPay & " " & "," & _
