@@ -60,7 +60,7 @@ Partial Friend Class frmPaySpreadsheet
             strAnnualWeeklyMonthly = strAnnualWeeklyMonthly & gObjReportValues.TaxPeriodStart & " - " & gObjReportValues.TaxPeriodEnd
         End If
 
-        If RightString(vstrFileName, 19) <> "Pay SpreadSheet.csv" And (EmployeeOnly = False) Then
+        If LCase(RightString(vstrFileName, 19)) <> "pay spreadsheet.csv" And (EmployeeOnly = False) Then
 
             ' The last four characters are taken to be the extension and are dropped before the
             ' period label is added.
@@ -214,8 +214,8 @@ ErrHandler:
                         vdblNewGrossPay = vdblGrossPay - rrstCompareGrossNet.Fields("dblGrossPay").Value
                         vdblNewNetPay = vdblNetPay - rrstCompareGrossNet.Fields("dblNetPay").Value
 
-                        vstrValues = rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
-                                     rrstCompareGrossNet.Fields("strForenames").Value & "," & _
+                        vstrValues = CsvField(rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
+                                     rrstCompareGrossNet.Fields("strForenames").Value) & "," & _
                                      vdblGrossPay & "," & _
                                      rrstCompareGrossNet.Fields("dblGrossPay").Value & "," & _
                                      vdblNewGrossPay & " " & "," & _
