@@ -752,13 +752,4 @@ ErrLabel:
 
     End Function
 
-    Private Function QuoteCSVField(ByVal vobjValue As Object) As String
-        Dim strValue As String = ""
-        If vobjValue IsNot Nothing AndAlso Not IsDBNull(vobjValue) Then strValue = CStr(vobjValue)
-        If strValue.IndexOf(","c) >= 0 Then
-            strValue = """" & strValue.Replace("""", """""") & """"
-        End If
-        Return strValue
-    End Function
-
 End Class

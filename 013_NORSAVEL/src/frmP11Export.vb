@@ -488,8 +488,8 @@ BuildPayFile_Err:
                 End If
                 If rstPayNI.State = ADODB.ObjectStateEnum.adStateOpen Then rstPayNI.Close()
 
-                strPayString = CsvField(rrstPay.Fields("strCompanyName").Value) & "," & rrstPay.Fields("strClientNumber").Value & "," & rrstPay.Fields("strStaffNo").Value & "," &
-                    CsvField(rrstPay.Fields("strSurname").Value) & "," & CsvField(rrstPay.Fields("strForenames").Value) & "," & strDOB & "," & strJoinDate & "," & strLeaveDate & "," & strPayFrequency & "," & rrstPay.Fields("lngPayWM").Value & "," & rrstPay.Fields("strNINumber").Value & "," &
+                strPayString = QuoteCSVField(rrstPay.Fields("strCompanyName").Value) & "," & rrstPay.Fields("strClientNumber").Value & "," & rrstPay.Fields("strStaffNo").Value & "," &
+                    QuoteCSVField(rrstPay.Fields("strSurname").Value) & "," & QuoteCSVField(rrstPay.Fields("strForenames").Value) & "," & strDOB & "," & strJoinDate & "," & strLeaveDate & "," & strPayFrequency & "," & rrstPay.Fields("lngPayWM").Value & "," & rrstPay.Fields("strNINumber").Value & "," &
                     rrstPay.Fields("strNICode").Value & "," & rrstPay.Fields("strCurTaxCode").Value & "," & strCumulativeTaxBasis & "," &
                     CDbl(FormatString(dblTaxablePay, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblLELToPriTEarn, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblPriTToSecTEarn, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblSecT2UEL, "################0.00")) & "," & CDbl(FormatString(dblSUMOFdblAboveUELEarn, "################0.00")) & "," &
                     CDbl(FormatString(dblNI, "################0.00")) & "," & FormatString(rrstPay.Fields("dblTaxGrs").Value, "################0.00") & "," & FormatString(rrstPay.Fields("dblGrossPay").Value, "################0.00") & "," & FormatString(rrstPay.Fields("dblTax").Value, "################0.00") & "," &
@@ -521,17 +521,6 @@ BuildStringForEachEmployee_Err:
         End With
 
 
-    End Function
-
-    ''' <summary>
-    ''' Wraps a text value in double quotes when it holds a comma, doubling any quotes inside it.
-    ''' </summary>
-    Private Function CsvField(ByVal vobjValue As Object) As String
-        Dim strValue As String = vobjValue & ""
-        If InStr(strValue, ",") > 0 Then
-            Return """" & Replace(strValue, """", """""") & """"
-        End If
-        Return strValue
     End Function
 
     Public Function BuildrstPay(ByRef rrstPay As ADODB.Recordset, ByVal vstrPKCompany As String, ByVal vblnIncLeavers As Boolean) As Boolean

@@ -214,7 +214,7 @@ ErrHandler:
                         vdblNewGrossPay = vdblGrossPay - rrstCompareGrossNet.Fields("dblGrossPay").Value
                         vdblNewNetPay = vdblNetPay - rrstCompareGrossNet.Fields("dblNetPay").Value
 
-                        vstrValues = CsvField(rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
+                        vstrValues = QuoteCSVField(rrstCompareGrossNet.Fields("strStaffNo").Value & " " & rrstCompareGrossNet.Fields("strSurname").Value & " " & _
                                      rrstCompareGrossNet.Fields("strForenames").Value) & "," & _
                                      vdblGrossPay & "," & _
                                      rrstCompareGrossNet.Fields("dblGrossPay").Value & "," & _

@@ -172,7 +172,7 @@ Partial Friend Class frmPaySpreadsheet
                     ' per-item additions, deductions and pensions. No comma is added around
                     ' rstrPaystringNI, so that string must carry its own separators. Totals are
                     ' fixed to two decimals, so 1234.5 is written as 1234.50.
-                    rstrPaystringCompanyDetail = rrecPay.Fields("strStaffNo").Value & "," & CsvField(rrecPay.Fields("strSurname").Value) & "," & CsvField(rrecPay.Fields("strForenames").Value) & rstrDeptCostLoc & "," & rrecPay.Fields("lngPayWM").Value & "," & rrecPay.Fields("strPayFrequency").Value & "," & rrecPay.Fields("strTaxCode").Value & rstrTC & rstrPaystringNI & rrecPay.Fields("strNINumber").Value & "," & rrecPay.Fields("strIRPRNumber").Value & "," & rrecPay.Fields("dblBasicPay").Value & "," & rrecPay.Fields("dblSSP").Value & "," & rrecPay.Fields("dblSMP").Value & "," & rrecPay.Fields("dblSMPReclaim").Value & "," & rrecPay.Fields("dblSPP").Value & "," & rrecPay.Fields("dblSPPReclaim").Value & "," & rrecPay.Fields("dblSAP").Value & "," & rrecPay.Fields("dblSAPReclaim").Value & "," & rrecPay.Fields("dblBFRound").Value & "," & FormatString(rdblAdditionsAmount, "################0.00") & "," & rrecPay.Fields("dblTax").Value & "," & FormatString(rdblDeductionsAmount, "################0.00") & "," & rrecPay.Fields("dblCFRound").Value & "," & FormatString(rdblEmployeePensionRelief, "################0.00") & "," & FormatString(rdblEmployerPensionRef, "################0.00") & "," & FormatString(rdblEmployerPensionRelief, "################0.00") & "," & rstrPaystringAEOs & "," & rrecPay.Fields("dblSLoanDedn").Value & "," & FormatString(rrecPay.Fields("dblTaxCredits").Value, "0.00") & "," & rrecPay.Fields("dblNetPay").Value & "," & rstrPaystringHoliday & "," & rrecPay.Fields("strPaymentMethod").Value & "," & rrecPay.Fields("strBACSReference").Value
+                    rstrPaystringCompanyDetail = rrecPay.Fields("strStaffNo").Value & "," & QuoteCSVField(rrecPay.Fields("strSurname").Value) & "," & QuoteCSVField(rrecPay.Fields("strForenames").Value) & rstrDeptCostLoc & "," & rrecPay.Fields("lngPayWM").Value & "," & rrecPay.Fields("strPayFrequency").Value & "," & rrecPay.Fields("strTaxCode").Value & rstrTC & rstrPaystringNI & rrecPay.Fields("strNINumber").Value & "," & rrecPay.Fields("strIRPRNumber").Value & "," & rrecPay.Fields("dblBasicPay").Value & "," & rrecPay.Fields("dblSSP").Value & "," & rrecPay.Fields("dblSMP").Value & "," & rrecPay.Fields("dblSMPReclaim").Value & "," & rrecPay.Fields("dblSPP").Value & "," & rrecPay.Fields("dblSPPReclaim").Value & "," & rrecPay.Fields("dblSAP").Value & "," & rrecPay.Fields("dblSAPReclaim").Value & "," & rrecPay.Fields("dblBFRound").Value & "," & FormatString(rdblAdditionsAmount, "################0.00") & "," & rrecPay.Fields("dblTax").Value & "," & FormatString(rdblDeductionsAmount, "################0.00") & "," & rrecPay.Fields("dblCFRound").Value & "," & FormatString(rdblEmployeePensionRelief, "################0.00") & "," & FormatString(rdblEmployerPensionRef, "################0.00") & "," & FormatString(rdblEmployerPensionRelief, "################0.00") & "," & rstrPaystringAEOs & "," & rrecPay.Fields("dblSLoanDedn").Value & "," & FormatString(rrecPay.Fields("dblTaxCredits").Value, "0.00") & "," & rrecPay.Fields("dblNetPay").Value & "," & rstrPaystringHoliday & "," & rrecPay.Fields("strPaymentMethod").Value & "," & rrecPay.Fields("strBACSReference").Value
 
                 Else
 
@@ -180,7 +180,7 @@ Partial Friend Class frmPaySpreadsheet
                     ' rstrPaystringAdditions, rstrPaystringDeductions and rstrPaystringPensions
                     ' are joined with no separator, so each must supply its own leading commas. If
                     ' one is empty, its columns simply drop out of the row.
-                    rstrPaystringCompanyDetail = rrecPay.Fields("strStaffNo").Value & "," & CsvField(rrecPay.Fields("strSurname").Value) & "," & CsvField(rrecPay.Fields("strForenames").Value) & rstrDeptCostLoc & "," & rrecPay.Fields("lngPayWM").Value & "," & rrecPay.Fields("strPayFrequency").Value & "," & rrecPay.Fields("strTaxCode").Value & rstrTC & rstrPaystringNI & rrecPay.Fields("strNINumber").Value & "," & rrecPay.Fields("strIRPRNumber").Value & "," & rrecPay.Fields("dblBasicPay").Value & "," & rrecPay.Fields("dblSSP").Value & "," & rrecPay.Fields("dblSMP").Value & "," & rrecPay.Fields("dblSMPReclaim").Value & "," & rrecPay.Fields("dblSPP").Value & "," & rrecPay.Fields("dblSPPReclaim").Value & "," & rrecPay.Fields("dblSAP").Value & "," & rrecPay.Fields("dblSAPReclaim").Value & "," & rrecPay.Fields("dblBFRound").Value & rstrPaystringAdditions & "," & rrecPay.Fields("dblTax").Value & rstrPaystringDeductions & "," & rrecPay.Fields("dblCFRound").Value & rstrPaystringPensions & "," & rstrPaystringAEOs & "," & rrecPay.Fields("dblSLoanDedn").Value & "," & FormatString(rrecPay.Fields("dblTaxCredits").Value, "0.00") & "," & rrecPay.Fields("dblNetPay").Value & "," & rstrPaystringHoliday & "," & rrecPay.Fields("strPaymentMethod").Value & "," & rrecPay.Fields("strBACSReference").Value
+                    rstrPaystringCompanyDetail = rrecPay.Fields("strStaffNo").Value & "," & QuoteCSVField(rrecPay.Fields("strSurname").Value) & "," & QuoteCSVField(rrecPay.Fields("strForenames").Value) & rstrDeptCostLoc & "," & rrecPay.Fields("lngPayWM").Value & "," & rrecPay.Fields("strPayFrequency").Value & "," & rrecPay.Fields("strTaxCode").Value & rstrTC & rstrPaystringNI & rrecPay.Fields("strNINumber").Value & "," & rrecPay.Fields("strIRPRNumber").Value & "," & rrecPay.Fields("dblBasicPay").Value & "," & rrecPay.Fields("dblSSP").Value & "," & rrecPay.Fields("dblSMP").Value & "," & rrecPay.Fields("dblSMPReclaim").Value & "," & rrecPay.Fields("dblSPP").Value & "," & rrecPay.Fields("dblSPPReclaim").Value & "," & rrecPay.Fields("dblSAP").Value & "," & rrecPay.Fields("dblSAPReclaim").Value & "," & rrecPay.Fields("dblBFRound").Value & rstrPaystringAdditions & "," & rrecPay.Fields("dblTax").Value & rstrPaystringDeductions & "," & rrecPay.Fields("dblCFRound").Value & rstrPaystringPensions & "," & rstrPaystringAEOs & "," & rrecPay.Fields("dblSLoanDedn").Value & "," & FormatString(rrecPay.Fields("dblTaxCredits").Value, "0.00") & "," & rrecPay.Fields("dblNetPay").Value & "," & rstrPaystringHoliday & "," & rrecPay.Fields("strPaymentMethod").Value & "," & rrecPay.Fields("strBACSReference").Value
 
                 End If
 
@@ -195,12 +195,12 @@ Partial Friend Class frmPaySpreadsheet
                 If gobjGlobalData.GlobalSpreadsheet = True And OneSpreadsheet = True Then
 
 
-                    rstrPaystringCompanyDetail = CsvField(rrecPay.Fields("strCompanyName").Value) & "," & rstrClientNumber & "," & rstrPaystringCompanyDetail & "," & rrecPay.Fields("strTaxDistrict").Value & "/" & rrecPay.Fields("strTaxRef").Value
+                    rstrPaystringCompanyDetail = QuoteCSVField(rrecPay.Fields("strCompanyName").Value) & "," & rstrClientNumber & "," & rstrPaystringCompanyDetail & "," & rrecPay.Fields("strTaxDistrict").Value & "/" & rrecPay.Fields("strTaxRef").Value
 
 
                 ElseIf gobjGlobalData.GlobalSpreadsheet = True And OneSpreadsheet = False Then
 
-                    rstrPaystringCompanyDetail = CsvField(rrecPay.Fields("strCompanyName").Value) & "," & rstrClientNumber & "," & rstrPaystringCompanyDetail
+                    rstrPaystringCompanyDetail = QuoteCSVField(rrecPay.Fields("strCompanyName").Value) & "," & rstrClientNumber & "," & rstrPaystringCompanyDetail
 
                 Else
 
@@ -240,17 +240,6 @@ ErrLabel:
 
         End With
 
-    End Function
-
-    ''' <summary>
-    ''' Wraps a text value in double quotes when it holds a comma, doubling any quotes inside it.
-    ''' </summary>
-    Private Function CsvField(ByVal vobjValue As Object) As String
-        Dim strValue As String = vobjValue & ""
-        If InStr(strValue, ",") > 0 Then
-            Return """" & Replace(strValue, """", """""") & """"
-        End If
-        Return strValue
     End Function
 
     Private Sub mecSelectionDate_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mecSelectionDate.Enter

@@ -821,6 +821,19 @@ ErrSection:
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Wraps a CSV field in double quotes when it holds a comma, doubling any quotes inside it, so
+    ''' the field stays in its column. A null value gives an empty field.
+    ''' </summary>
+    Public Function QuoteCSVField(ByVal vobjValue As Object) As String
+        Dim strValue As String = ""
+        If vobjValue IsNot Nothing AndAlso Not IsDBNull(vobjValue) Then strValue = CStr(vobjValue)
+        If strValue.IndexOf(","c) >= 0 Then
+            strValue = """" & strValue.Replace("""", """""") & """"
+        End If
+        Return strValue
+    End Function
 #End Region
 
 End Module
