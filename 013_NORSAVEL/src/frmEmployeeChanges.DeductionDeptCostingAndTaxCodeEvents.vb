@@ -149,8 +149,8 @@ EventExitSub:
             eventArgs.Handled = True
         End If
 
-        ' A second point is refused when the text already holds one. The
-        ' key is swallowed along with the message.
+        ' A second point is refused when the text already holds one. The key is swallowed
+        ' along with the message.
         If txtDeductionAmount.Text.IndexOf(".") >= 0 And eventArgs.KeyChar = "." Then
             strMessage = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)

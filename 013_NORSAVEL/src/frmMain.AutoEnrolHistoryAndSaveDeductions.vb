@@ -37,9 +37,8 @@ Partial Friend Class frmMain
                     ' Here the 22nd-birthday window is bounded by the two dates left by the call
                     ' above, inclusive at both ends, rather than by the pay reference period.
                     If CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(ldtmReturnDateThisPeriod) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(ldtemReturnDateNextPeriod) Then
-                        ' Takes the 22nd birthday itself, e.g. DOB 15/03/2002 gives 15/03/2024.
-                        ' DateAdd turns a 29
-                        ' February birthday into 28 February in a non-leap year.
+                        ' Takes the 22nd birthday itself, e.g. DOB 15/03/2002 gives 15/03/2024. DateAdd
+                        ' turns a 29 February birthday into 28 February in a non-leap year.
                         ldtmJob22Birthday = DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB.Date)
                         SetAutoEnrolHistory(rblnCommitTransaction, ldtmJob22Birthday, GalneRen.AutoEnrolment.Enums.Activities.EmployeeAutoEnrolledAge22, mObjPay.PKPay, ldtmAssesmentDate)
                     Else

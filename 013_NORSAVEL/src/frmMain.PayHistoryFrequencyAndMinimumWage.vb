@@ -684,8 +684,7 @@ ERROR_HANDLER:
 
                     ' DateDiff with Year counts calendar-year boundaries crossed, not full years.
                     ' The first year is therefore judged against one full year from the join date.
-                    ' JoinDate comes from the current employee, not
-                    ' from a parameter.
+                    ' JoinDate comes from the current employee, not from a parameter.
                     lngApprenticeshipYear = DateDiff(Microsoft.VisualBasic.DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate)
                     If vdtmPayEndDate < DateAdd(Microsoft.VisualBasic.DateInterval.Year, 1, gobjGlobalData.CurrentEmployee.JoinDate) Then
                         blnIsFirstYearApprenticeship = True

@@ -71,9 +71,9 @@ Partial Friend Class frmMain
 		
 		If Not mblnDDI Then
 			If (InStr(1, gobjGlobalData.CurrentEmployee.CurTaxCode, "CT") = 0) And (gobjGlobalData.CurrentEmployee.CurTaxCode <> "LTD") And (gobjGlobalData.CurrentEmployee.DOB <> #1/1/1800#) And (Not gobjGlobalData.CurrentEmployee.CasualWorker) And (gobjGlobalData.CurrentCompany.SchemeType <> "2") Then
-				' The sixteenth birthday is DOB plus 16 calendar years. This reads mecPayslipDate before ValidateControl checks
-				' it at the end, so a non-date raises an error here. The warning does not fail
-				' validation.
+				' The sixteenth birthday is DOB plus 16 calendar years. This reads mecPayslipDate
+				' before ValidateControl checks it at the end, so a non-date raises an error here. The
+				' warning does not fail validation.
 				If cboNICCode.Text = "X" And DateAdd(DateInterval.Year, 16, gobjGlobalData.CurrentEmployee.DOB) <= CDate(mecPayslipDate.Text) And Not IsEmployeeARetiree(gobjGlobalData.CurrentEmployee, CDate(mecPayslipDate.Text)) Then
 					DisplayWarningMessage("This employee is now 16 and should be paying National Insurance")
 					ValidateAll = True
