@@ -203,7 +203,6 @@ PROC_ERR:
     Private Sub PopulateCompanyList()
         Dim blnCompanyCanView As Boolean
         Dim blnHasTriviallyPayableEmployees As Boolean
-        Dim blnBureauFacility As Boolean
         Dim lngSelectedItemIndex As Long
         Dim objEmployeesForCompany As clsEmployeesForCompanys
 
@@ -222,9 +221,6 @@ PROC_ERR:
         'Get and display the records
         blnCompanyCanView = modMain.ReturnCompaniesUserCanView(objCompanys)
 
-        gobjGlobalData.Bureau = blnBureauFacility
-        gobjGlobalData.Specialist = blnBureauFacility
-
         'add the companies and pks to the company and list
         With lstCompany
             .Items.Clear()
@@ -233,10 +229,11 @@ PROC_ERR:
             For Each objCompany In objCompanys.CollectionObj
 
                 ' For report 114, a company is listed only when it has at most 2 employees. For
-                ' example, 2 employees are listed and 3 are not. If the lookup fails, the flag
-                ' keeps its value from the previous company, or False for the first one.
+                ' example, 2 employees are listed and 3 are not. If the lookup fails, the company
+                ' is not listed.
                 If gObjReportValues.ReportId = 114 Then
                     objEmployeesForCompany = New clsEmployeesForCompanys
+                    blnHasTriviallyPayableEmployees = False
                     If gobjVELRERIX.TorteTecSelectEmployeesForCompany(objCompany.PKCompany, True, objEmployeesForCompany) Then
 
                         If objEmployeesForCompany.Count > 2 Then
@@ -370,6 +367,7 @@ PROC_ERR:
                 lngBenTypeFK = rstTemp.Fields("lngPKBeneficiaryType").Value
             End If
         End If
+        If rstTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rstTemp.Close()
 
         ' Every selected company goes through its own authenticate, generate, upload and
         ' fetch-result sequence, and the steps must run in that order.
@@ -387,13 +385,26 @@ PROC_ERR:
             responseUpload = transaction.submitPapdisXml(responseAuthentiaction, papsisDocument)
             lblSending_hmega.Text = "Retrieving response..."
             ' The result is fetched with the access token from this company's own authentication.
-            ' validationErrors is overwritten on each pass.
-            validationErrors = transaction.getValidationErrors(responseUpload, responseAuthentiaction.strAccessToken)
+            ' The reply is JSON; each company's listed errors are added to validationErrors.
+            Dim strCompanyErrors As String = transaction.getValidationErrors(responseUpload, responseAuthentiaction.strAccessToken)
+            Dim objCompanyErrors As NORSAVEL.GenLifePension.GenLifeValidationErrorsResponse = Nothing
+            If Len(strCompanyErrors) > 0 Then objCompanyErrors = New System.Web.Script.Serialization.JavaScriptSerializer().Deserialize(Of NORSAVEL.GenLifePension.GenLifeValidationErrorsResponse)(strCompanyErrors)
+            If objCompanyErrors IsNot Nothing AndAlso objCompanyErrors.errors IsNot Nothing Then
+                For Each objError As NORSAVEL.GenLifePension.GenLifeValidationError In objCompanyErrors.errors
+                    validationErrors = validationErrors & objError.employer & " " & objError.employee & " " & objError.field & ": " & objError.message & vbCrLf
+                Next
+            End If
 
         Next
         ' This runs once every selected company has gone through the loop.
-        imgAnimate.Image = My.Resources.SuccessTickPurple_50x50
-        lblSending_hmega.Text = "All companies sucessfully submitted."
+        If Len(validationErrors) > 0 Then
+            imgAnimate.Visible = False
+            lblSending_hmega.Text = "Some companies returned validation errors."
+            DisplayWarningMessage(validationErrors)
+        Else
+            imgAnimate.Image = My.Resources.SuccessTickPurple_50x50
+            lblSending_hmega.Text = "All companies sucessfully submitted."
+        End If
 
     End Sub
 End Class
