@@ -178,7 +178,7 @@ Public Class frmPortalDownloadNewRecords
             If _dtTempNewRecordSummary.Rows.Count = 0 Then
 
                 Dim objOverdues As New CyteFen.Complex.clsDownloadNewRecords
-                objOverdues.RetrieveNewRecordsFromPortal(gobjGlobalData.CurrentUser.PKUser, bll)
+                objOverdues.RetrieveNewRecordsFromPortal(gobjGlobalData.CurrentUser.PKUser, mlsBLLMessage)
 
             End If
 
@@ -435,7 +435,12 @@ Public Class frmPortalDownloadNewRecords
 
                 Call ShowDatagrid()
 
-
+            Else
+                dgvTempNewRecord.Visible = False
+                pnlNoDatagridRows.Visible = True
+                pnlNoDatagridRows.BringToFront()
+                DisableControls()
+                LoadingPanel1.Visible = False
             End If
 
             Me.Populated = True
@@ -599,12 +604,12 @@ Public Class frmPortalDownloadNewRecords
 
     ''' <summary>
     ''' The dialog only opens when the number of selected rows equals the page size, for example 25
-    ''' of 25. Otherwise _lngenmSyncSelection keeps its earlier value.
+    ''' of 25. Otherwise _lngenmSyncSelection is set to SelectedRows.
     ''' </summary>
     Private Sub OpenSelectionForm()
         Dim intTotalRowsSelected As Integer
         Dim objDatagridView As New NORMEVEX.clsDataGridView
-        Dim objSelect As New frmProcessUpdatesSelection
+        Dim objSelect As frmProcessUpdatesSelection = Nothing
         Dim intTotal As Integer
 
         Try
@@ -623,10 +628,14 @@ Public Class frmPortalDownloadNewRecords
 
                     Me._lngenmSyncSelection = .SyncSelection
                 End With
+            Else
+                Me._lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRows
             End If
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+        Finally
+            If objSelect IsNot Nothing Then objSelect.Dispose()
         End Try
     End Sub
 
@@ -661,6 +670,7 @@ Public Class frmPortalDownloadNewRecords
             pnlPaging.Visible = True
 
             ' Run processing thread
+            mlsBLLMessage = New List(Of clsBLLMessage)
             bwProcess.RunWorkerAsync(objArgs)
 
 
