@@ -164,10 +164,11 @@ Friend Class frmPortalSettings
 
     Private Sub btnSubAction_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubAction.Click
         Try
-            Dim frm As New frmPortalSettingsActivateLink
-            With frm
-                .ShowDialog()
-            End With
+            Using frm As New frmPortalSettingsActivateLink
+                With frm
+                    .ShowDialog()
+                End With
+            End Using
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
