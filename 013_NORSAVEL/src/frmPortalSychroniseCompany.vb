@@ -155,12 +155,12 @@ Public Class frmPortalSychroniseCompany
 
             If bwUpdates.IsBusy Then
                 bwUpdates.CancelAsync()
-                bwNewRecords.Dispose()
+                bwUpdates.Dispose()
             End If
 
             If bwLocalChanges.IsBusy Then
                 bwLocalChanges.CancelAsync()
-                bwNewRecords.Dispose()
+                bwLocalChanges.Dispose()
             End If
 
             Me.Close()
@@ -199,6 +199,7 @@ Public Class frmPortalSychroniseCompany
             bwNewRecords.ReportProgress(100)
 
         Catch ex As Exception
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -245,7 +246,7 @@ Public Class frmPortalSychroniseCompany
             End If
 
             ' run next worker
-            bwUpdates.RunWorkerAsync()
+            If Not Me.IsDisposed Then bwUpdates.RunWorkerAsync()
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -279,6 +280,7 @@ Public Class frmPortalSychroniseCompany
             bwUpdates.ReportProgress(100)
 
         Catch ex As Exception
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
         End Try
     End Sub
@@ -340,13 +342,14 @@ Public Class frmPortalSychroniseCompany
                 imgLocalChangesSuccess.Visible = True
                 lblLocalChangesResult.Text = _strLocalChangesResult
                 hlLocalChangesError.Text = "View errors"
+                btnResync.Enabled = True
 
             Else
                 ' Local changes are uploaded only when the updates step did not fail and no state
                 ' 0 update rows remain. Otherwise the upload waits until the user processes the
                 ' updates through hlUpdates.
                 If _blnTempUpdatesSuccess = True And _dtUpdates.Rows.Count = 0 Then
-                    bwLocalChanges.RunWorkerAsync()
+                    If Not Me.IsDisposed Then bwLocalChanges.RunWorkerAsync()
 
                 Else
                     imgLocalChanges.Visible = False
@@ -575,9 +578,8 @@ Public Class frmPortalSychroniseCompany
         ' update label if successful
         Dim clsTmpUpdate As New BRASAVEL.clsTempUpdate
         _dtUpdates.Clear()
-        ' This query passes only the process state. Every other pending updates query in this form
-        ' also passes WPKCompany.
-        clsTmpUpdate.GetTempUpdateRowsByenmProcessState(0, _dtUpdates)
+        ' Like every other pending updates query in this form, this one also passes WPKCompany.
+        clsTmpUpdate.GetTempUpdateRowsByenmProcessStateAndWFKCompany(CInt(gobjGlobalData.CurrentCompany.WPKCompany), 0, _dtUpdates, New List(Of clsBLLMessage))
         If _dtUpdates.Rows.Count = 0 Then
             lblUpdatesResult.Text = lblUpdatesResult.Text.Replace("downloaded from portal", "downloaded and processed successfully")
             hlUpdates.Text = ""
