@@ -126,7 +126,8 @@ Friend Class frmPortalUploadPendingChanges
             End If
 
         Catch exError As Exception
-            gobjMessage.DisplayExceptionError(exError)
+            mlsBLLMessage.Add(New clsBLLMessage(exError.Message, enmMessageType.Critical))
+            e.Cancel = True
         End Try
 
     End Sub
@@ -177,6 +178,10 @@ Friend Class frmPortalUploadPendingChanges
     End Sub
 
     Private Sub bgWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
+        If Me.IsDisposed Then
+            Exit Sub
+        End If
+
         ' Shows every message collected during DoWork, including those added by clsSync.
         LoadingPanel.ErrorList = mlsBLLMessage
 
