@@ -182,22 +182,25 @@ PopulateForm_Error:
                     End If
                 End If
 
-                If .PaperSize IsNot Nothing Then
-                    If .PaperSize.Length > 0 Then
-                        lngPaperRawKind = .PaperSizeName
+                If .PaperBin IsNot Nothing Then
+                    If .PaperBin.Length > 0 Then
+                        lngPaperBin = CInt(.PaperBin)
                     End If
                 End If
+
+                lngPaperRawKind = .PaperSizeName
             End With
 
         Else
 
 
             objReports = New clsReports
-            If gobjVELRERIX.TorteTecSelectEntityBylng("Report", "ReportNumber", gObjReportValues.ReportId, objReports) Then
+            If gobjVELRERIX.TorteTecSelectEntityBylng("Report", "ReportNumber", gObjReportValues.ReportId, objReports) AndAlso objReports.Count > 0 Then
                 mobjReport = objReports.Item(1)
+                ' The report's duplex stays when the user has no saved values.
+                lngDuplex = mobjReport.Duplex
+                Call ReturnSavedPrinterValues(gobjGlobalData.CurrentUser.PKUser, objReports.Item(1).PKReport, strPrinter, lngDuplex, lngPaperBin, lngPaperRawKind)
             End If
-
-            Call ReturnSavedPrinterValues(gobjGlobalData.CurrentUser.PKUser, objReports.Item(1).PKReport, strPrinter, lngDuplex, lngPaperBin, lngPaperRawKind)
         End If
 
         cboPrinter.Items.Clear()
@@ -243,11 +246,11 @@ PopulateForm_Error:
             End If
         Else
 
-            ' The report's -1 means Default, which sits at index 0.
-            If mobjReport.Duplex = -1 Then
+            ' A -1 means Default, which sits at index 0.
+            If lngDuplex = -1 Then
                 cboDuplex.SelectedIndex = 0
             Else
-                cboDuplex.SelectedIndex = mobjReport.Duplex
+                cboDuplex.SelectedIndex = lngDuplex
             End If
         End If
         'Populate Paper Size and Bin combo box
@@ -316,9 +319,9 @@ cmdClose_Click_Error:
         ' even when they are also saved per report.
         With gobjGlobalData
             .CrystalPrinter = cboPrinter.Text
-            ' Only a selection past the first entry is written. At index 0 the previous global
+            ' Only a selected entry is written. With no selection the previous global
             ' value is kept, and lngPaperBin and lngPaperSize stay 0 in the per-report save below.
-            If cboPaperBin.SelectedIndex > 0 Then
+            If cboPaperBin.SelectedIndex >= 0 Then
                 objDataItem = cboPaperBin.Items(cboPaperBin.SelectedIndex)
                 .PaperBin = objDataItem.ID
             End If
@@ -335,7 +338,7 @@ cmdClose_Click_Error:
                 Case "Horizontal {3}"
                     .Duplex = CStr(3)
             End Select
-            If cboPapersize.SelectedIndex > 0 Then
+            If cboPapersize.SelectedIndex >= 0 Then
                 objDataItem = cboPapersize.Items(cboPapersize.SelectedIndex)
                 .PaperSizeName = objDataItem.ID
             End If
@@ -350,7 +353,7 @@ cmdClose_Click_Error:
 
             If gobjVELRERIX.TorteTecSelectEntityBylng("Report", "ReportNumber", gObjReportValues.ReportId, objReports) Then
 
-                If cboPaperBin.SelectedIndex > 0 Then
+                If cboPaperBin.SelectedIndex >= 0 Then
                     objDataItem = cboPaperBin.Items(cboPaperBin.SelectedIndex)
                     lngPaperBin = objDataItem.ID
                 End If
@@ -367,7 +370,7 @@ cmdClose_Click_Error:
                         lngDuplex = 3
                 End Select
 
-                If cboPapersize.SelectedIndex > 0 Then
+                If cboPapersize.SelectedIndex >= 0 Then
                     objDataItem = cboPapersize.Items(cboPapersize.SelectedIndex)
                     lngPaperSize = objDataItem.ID
                 End If
@@ -453,7 +456,7 @@ cmdSave_Click_ERR:
 
         Next intCounter
 
-        If objDocToPrint.PrinterSettings.PaperSources.Count > 0 Then
+        If objDocToPrint.PrinterSettings.PaperSizes.Count > 0 Then
             cboPapersize.Enabled = (True)
 
             If lngSelectedPaperSize = 9999 Then
