@@ -277,9 +277,12 @@ ErrLabel:
         ' Passing "" validates only the focused control, so the days check runs here only when the
         ' text box has focus.
         If ValidateControl("") Then
-            Call UpdateEmployee()
             ' Clearing Dirty after a save disables Save until the next change.
-            Dirty = False
+            If UpdateEmployee() Then
+                Dirty = False
+            Else
+                DisplayWarningMessage("Failed to save pro rata values.")
+            End If
         End If
 
         Exit Sub
