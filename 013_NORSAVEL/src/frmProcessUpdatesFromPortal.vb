@@ -130,12 +130,15 @@ Public Class frmProcessUpdatesFromPortal
                 LoadingPanel1.Visible = True
                 lblDownloading.Visible = True
 
+                mlsSharedMessage.Clear()
+                mlsBLLMessage.Clear()
+
                 ' Complete rows are pushed to the portal before anything else. If that reports
                 ' messages, no download starts.
                 If CleanUpProcessedRecords() Then
 
                     ' Rows already held in _dtTempUpdate are shown again without a new download.
-                    If _dtTempUpdate.Rows.Count > 0 Then
+                    If _dtTempUpdate IsNot Nothing AndAlso _dtTempUpdate.Rows.Count > 0 Then
                         PopulateDGV()
                         pnlDownloading.Visible = False
                     Else
@@ -170,7 +173,9 @@ Public Class frmProcessUpdatesFromPortal
 
         Catch ex As Exception
 
-            gobjMessage.DisplayExceptionError(ex)
+            lsMessage.Clear()
+            lsMessage.Add(New BRASAVEL.clsBLLMessage(ex.Message, BRASAVEL.clsEnum.enmMessageType.Error))
+            objBLLMessage.ConvertBLLMessageToSharedMessage(mlsSharedMessage, lsMessage)
 
         End Try
 
@@ -184,7 +189,7 @@ Public Class frmProcessUpdatesFromPortal
         Try
 
             ' Any message, not only errors, is treated as a failed download, and lblMessage1 shows
-            ' the last one. Messages added by earlier runs on this form are still in the list.
+            ' the last one. The list is emptied when each run starts.
             If mlsSharedMessage.Count > 0 Then
 
                 LoadingPanel1.processFailed("An error has occured during the download process")
@@ -286,6 +291,14 @@ Public Class frmProcessUpdatesFromPortal
                 DisableControls()
 
             Else
+                ' Rows processed above have left the None state, so only the shown rows still
+                ' pending stay in the grid.
+                Dim objTempUpdate As New BRASAVEL.clsTempUpdate
+                Dim dtPending As New DORVAVO.Datasets.Standard.dstTempUpdate.tblTempUpdateDataTable()
+                objTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.None, dtPending)
+                For Each drTempUpdate As DORVAVO.Datasets.Standard.dstTempUpdate.tblTempUpdateRow In _dtTempUpdate.Select()
+                    If dtPending.Select("lngPKTempUpdate = " & drTempUpdate.lngPKTempUpdate).Length = 0 Then _dtTempUpdate.Rows.Remove(drTempUpdate)
+                Next
                 PopulateDGV()
             End If
 
@@ -393,13 +406,15 @@ Public Class frmProcessUpdatesFromPortal
 
             mobjDataGridView = New NORMEVEX.clsDataGridView(GalneRen.PL.DataGridView.Enums.DataGridViewType.TempUpdate, dgvTempUpdate, pnlPaging, 1)
 
-            ' With an empty table the grid is left unfilled, and ShowDatagrid shows the no-rows
-            ' panel instead.
+            ' With an empty table the grid is emptied, and ShowDatagrid shows the no-rows panel
+            ' instead.
             If _dtTempUpdate.Rows.Count > 0 Then
                 mobjDataGridView.dgvControl = dgvTempUpdate
                 mobjDataGridView.PopulateTempUpdateDataGrid(mobjDataGridView, _dtTempUpdate)
                 PageDGV()
                 mobjDataGridView.ResizeDatagridHeight(mobjDataGridView)
+            Else
+                dgvTempUpdate.DataSource = Nothing
             End If
 
             ShowDatagrid()
@@ -564,7 +579,7 @@ Public Class frmProcessUpdatesFromPortal
 
             ' The dialog opens only when the ticked count equals the page size text. For example,
             ' with page size 25 and 25 rows ticked, the user picks between these rows and all
-            ' pages. Otherwise _lngenmSyncSelection keeps its previous value.
+            ' pages. Otherwise only the ticked rows are processed.
             If intNumberOfSelectedRows = cboPageSize.Text Then
                 objfrmProcessUpdatesSelection = New frmProcessUpdatesSelection
                 With objfrmProcessUpdatesSelection
@@ -573,6 +588,9 @@ Public Class frmProcessUpdatesFromPortal
                     .ShowDialog()
                     _lngenmSyncSelection = .SyncSelection()
                 End With
+                objfrmProcessUpdatesSelection.Dispose()
+            Else
+                _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRows
             End If
 
         Catch ex As Exception
@@ -609,6 +627,8 @@ Public Class frmProcessUpdatesFromPortal
             pnlPaging.Visible = True
             ' Throws InvalidOperationException if bwProcess is still running; the catch below
             ' displays it.
+            mlsSharedMessage.Clear()
+            mlsBLLMessage.Clear()
             bwProcess.RunWorkerAsync(oArgument)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
