@@ -176,10 +176,18 @@ ErrLabel:
 					End If
 					
 					vntSplit = txtIPAddress.Text.Split(".")
+					If UBound(vntSplit) <> 3 Then
+						DisplayValidationMessage("Invalid IP Address")
+						blnValid = False
+						Exit Function
+					End If
 					For lngIndex = 0 To UBound(vntSplit)
 						' The loop does not stop at the first bad part, so each non-numeric part
 						' shows its own message.
 						If Not IsNumeric(vntSplit(lngIndex)) Then
+							DisplayValidationMessage("Invalid IP Address")
+							blnValid = False
+						ElseIf CDbl(vntSplit(lngIndex)) > 255 Then
 							DisplayValidationMessage("Invalid IP Address")
 							blnValid = False
 						End If
@@ -380,16 +388,24 @@ ErrLabel:
         Dim blnOK As Boolean
 		
         Dim strError As String
+        Dim vntSaved() As Object
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         blnOK = False
 		strError = ""
+
+        With gobjGlobalData.CurrentConfiguration
+            vntSaved = New Object() {.UserName, .Password, .Domain, .IPAddress, .Server, .PortNumber}
+        End With
 
         blnOK = gobjVELRERIX.TorteTecBeginTransaction()
 		
 		If blnOK = True Then
 			
 			' CurrentConfiguration is edited in place before the write, so after a failed update
-			' or a rollback it still holds the edited values.
+			' or a rollback the values held before the save are put back.
 			If CopyControlsToConfigObject() Then
 				
                 If gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration) Then
@@ -422,6 +438,7 @@ ErrLabel:
 		If blnOK = False Then
 			' Every failure path above sets a message, so a False result always shows one.
 			If strError <> "" Then DisplayInformationMessage((strError))
+			RestoreConfiguration(vntSaved)
 		End If
 		
 		UpdateData = blnOK
@@ -432,12 +449,31 @@ ErrLabel:
 		
 		With Err
 			If UCase(.Source) = "NORSAVEL" Then .Source = "frmBureauDetails.UpdateData"
+			lngErrNumber = .Number
+			strErrSource = .Source
+			strErrDescription = .Description
+			If blnOK Then gobjVELRERIX.TorteTecRollbackTransaction()
+			If Not vntSaved Is Nothing Then RestoreConfiguration(vntSaved)
+			.Number = lngErrNumber
+			.Source = strErrSource
+			.Description = strErrDescription
 			
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
 		
 	End Function
 	
+    Private Sub RestoreConfiguration(ByVal vntSaved() As Object)
+        With gobjGlobalData.CurrentConfiguration
+            .UserName = vntSaved(0)
+            .Password = vntSaved(1)
+            .Domain = vntSaved(2)
+            .IPAddress = vntSaved(3)
+            .Server = vntSaved(4)
+            .PortNumber = vntSaved(5)
+        End With
+    End Sub
+
     Function CopyControlsToConfigObject() As Boolean
         On Error GoTo ErrLabel
 
