@@ -12,6 +12,9 @@ Friend Class frmQuerySubStatus
     Private mcolCompanys As clsCompanys
     Private mobjCompany As clsCompany
     Private mcolCompanyCollection As Collection
+    Private mblnTestApplied As Boolean
+    Private mstrSavedWebsite As String
+    Private mblnSavedFBITest As Boolean
 
     ''' <summary>
     ''' Must be set before the form loads. PopulateCompanyList reads it as a 1-based Collection of
@@ -187,6 +190,24 @@ ErrLabel:
         End With
     End Sub
 
+    Private Sub chkP46Expat_CheckStateChanged(eventSender As Object, eventArgs As EventArgs) Handles chkP46Expat.CheckStateChanged
+        On Error GoTo ErrLabel
+
+        EnableQueryStatus()
+
+        Exit Sub
+
+ErrLabel:
+        With Err
+            If UCase(.Source) = "NORSAVEL" Then
+                .Source = "frmQuerySubStatus.chkP46Expat_Click"
+            End If
+
+            Call DisplayErrorMessage(Err)
+
+        End With
+    End Sub
+
     Private Sub chkVerification_CheckStateChanged(eventSender As Object, eventArgs As EventArgs) Handles chkVerification.CheckStateChanged
         On Error GoTo ErrLabel
 
@@ -245,10 +266,19 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         If chkTestWebsite.CheckState = CheckState.Checked Then
-            ' Only switches the globals to test values; nothing here clears them when the box is
-            ' unchecked. Whatever gobjGlobalData already holds stays for later calls.
+            ' Switches the globals to test values, keeping the earlier values so they are put back
+            ' when a later query runs with the box unchecked.
+            If Not mblnTestApplied Then
+                mstrSavedWebsite = gobjGlobalData.TestWebsite
+                mblnSavedFBITest = gobjGlobalData.FBITest
+                mblnTestApplied = True
+            End If
             gobjGlobalData.TestWebsite = "https://test-transaction-engine.tax.service.gov.uk/submission"
             gobjGlobalData.FBITest = True
+        ElseIf mblnTestApplied Then
+            gobjGlobalData.TestWebsite = mstrSavedWebsite
+            gobjGlobalData.FBITest = mblnSavedFBITest
+            mblnTestApplied = False
         End If
 
         Dim objCompanys As New clsCompanys
@@ -1018,7 +1048,8 @@ ErrLabel:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "frmQuerySubStatus.lstCompany_Click"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+
+            Call DisplayErrorMessage(Err)
 
         End With
     End Sub
@@ -1026,8 +1057,8 @@ ErrLabel:
     Private Function EnableQueryStatus() As Boolean
         On Error GoTo ErrLabel
 
-        ' The query button is enabled only while at least one of these ten boxes is ticked.
-        If chkP451.CheckState = CheckState.Checked Or chkP453.CheckState = CheckState.Checked Or chkP46.CheckState = CheckState.Checked Or chkWNU.CheckState = CheckState.Checked _
+        ' The query button is enabled only while at least one of these eleven boxes is ticked.
+        If chkP451.CheckState = CheckState.Checked Or chkP453.CheckState = CheckState.Checked Or chkP46.CheckState = CheckState.Checked Or chkP46Expat.CheckState = CheckState.Checked Or chkWNU.CheckState = CheckState.Checked _
         Or chkMonthlyReturn.CheckState = CheckState.Checked Or chkVerification.CheckState = CheckState.Checked _
         Or chkFullComplete.CheckState = CheckState.Checked Or chkP38A.CheckState = CheckState.Checked Or chkP35Part.CheckState = CheckState.Checked Or chkP14Part.CheckState = CheckState.Checked Then
             cmdQueryStatus.Enabled = True
