@@ -210,7 +210,7 @@ Public Class frmRTIPeriodOfInactivity
                     GetEPSMonth = 10
                 Case CDate("06/02/" & (CInt(strTaxYear) + 1).ToString()) To CDate("05/03/" & (CInt(strTaxYear) + 1).ToString())
                     GetEPSMonth = 11
-                Case CDate("06/03/" & (CInt(strTaxYear) + 1).ToString()) To CDate("05/05/" & (CInt(strTaxYear) + 1).ToString())
+                Case CDate("06/03/" & (CInt(strTaxYear) + 1).ToString()) To CDate("05/04/" & (CInt(strTaxYear) + 1).ToString())
                     GetEPSMonth = 12
             End Select
 
@@ -285,7 +285,7 @@ PROC_ERR:
 
     ''' <summary>
     ''' Lists calendar months starting from the month after today, not after Timestamp. It keeps
-    ''' those dated from 6 April 2017 to 5 April 2018 and stops at the first later one. Item IDs are
+    ''' those dated from 6 April to 5 April of TaxYear and stops at the first later one. Item IDs are
     ''' the offset in months from today, and the text is "Mon yyyy". Example: on 15 Jun 2017 the
     ''' first item has ID 1 and the text "Jul 2017".
     ''' </summary>
@@ -321,10 +321,10 @@ PROC_ERR:
                 Year = Microsoft.VisualBasic.Year(newdate)
                 Month = ShortMonth & " " & Year
 
-                If newdate >= CDate("06/04/2017") And newdate <= CDate("2018-04-05") Then
+                If newdate >= CDate(gobjGlobalData.TaxYear.Substring(0, 4) & "-04-06") And newdate <= CDate(Microsoft.VisualBasic.Right(gobjGlobalData.TaxYear, 4) & "-04-05") Then
                     cboFutureFrom.Items.Add(New DataItem(index.ToString.Trim, Month))
                     cboFutureTo.Items.Add(New DataItem(index.ToString.Trim, Month))
-                ElseIf newdate > CDate("2018-04-05") Then
+                ElseIf newdate > CDate(Microsoft.VisualBasic.Right(gobjGlobalData.TaxYear, 4) & "-04-05") Then
                     Exit For
                 End If
             Next index
@@ -444,14 +444,14 @@ PROC_ERR:
 
             'Set teh month and year 
             If Me.cboFromEarlierMonth.Items.Count > 0 Then
-                tmpMonth = Today.ToString("MMMM")
+                tmpMonth = Today.ToString("MMMM").Substring(0, 3)
                 ' Index 0 is selected first, so the list has a selection before Text tries to move
                 ' it to the current month.
                 Me.cboFromEarlierMonth.SelectedIndex = 0
                 Me.cboFromEarlierMonth.Text = tmpMonth
             End If
             If Me.cboToEarlierMonth.Items.Count > 0 Then
-                tmpMonth = Today.ToString("MMMM")
+                tmpMonth = Today.ToString("MMMM").Substring(0, 3)
                 Me.cboToEarlierMonth.SelectedIndex = 0
                 Me.cboToEarlierMonth.Text = tmpMonth
             End If
@@ -662,9 +662,8 @@ PROC_ERR:
             End If
 
 
-            ' Only the blank mask "  /  /" is replaced by today. An empty Timestamp reaches CDate,
-            ' which throws, and the error is displayed without submitting.
-            If Timestamp = "  /  /" Then
+            ' An empty Timestamp or the blank mask "  /  /" is replaced by today.
+            If Timestamp = "" Or Timestamp = "  /  /" Then
                 Timestamp = Today
             End If
             ' Stores the parsed date back as text, so later reads of Timestamp see a date string
