@@ -104,7 +104,7 @@ ErrLabel:
         ViewReport = True
       End With
     Else
-      If ((Not robjCrystalReport Is Nothing) And (Not rrstReport Is Nothing)) Or (Not gObjReportValues.NoFields) Then
+      If (Not robjCrystalReport Is Nothing) And ((Not rrstReport Is Nothing) Or IO.Directory.Exists("C:\Datset TALMEVIK Reports")) Then
         ' The folder's presence alone decides the data source. When it exists, the recordset
         ' passed in is ignored.
         If (IO.Directory.Exists("C:\Datset TALMEVIK Reports")) Then
