@@ -494,7 +494,7 @@ ERROR_Renamed:
             End With
         End If
 
-        UpdateHolidayforEmployee = lblnOK
+        UpdateHolidayforEmployee = lblnRespOK
 
         Exit Function
 
