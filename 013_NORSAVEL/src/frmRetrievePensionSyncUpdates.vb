@@ -187,14 +187,17 @@ Public Class frmRetrievePensionSyncUpdates
                         mlsBLLMessage.Add(New clsBLLMessage("Could not find Pension Sync destination.", BRASAVEL.clsEnum.enmMessageType.Error))
                         e.Cancel = True
                     End If
+                Else
+                    mlsBLLMessage.Add(New clsBLLMessage("Could not find Pension Sync intermediary ID.", BRASAVEL.clsEnum.enmMessageType.Error))
+                    e.Cancel = True
                 End If
             End If
 
 
         Catch ex As Exception
-            ' An exception caught here never reaches e.Error, so completion sees neither Cancelled
-            ' nor Error.
-            gobjMessage.DisplayExceptionError(ex)
+            ' An exception caught here is rethrown so that it reaches e.Error and completion
+            ' reports it on the UI thread.
+            Throw
         End Try
 
     End Sub
@@ -222,7 +225,7 @@ Public Class frmRetrievePensionSyncUpdates
             vpnlLoading.ErrorList = mlsBLLMessage
             vpnlLoading.processMessages("Retrieve Suspended")
         ElseIf Not e.Error Is Nothing Then
-            rlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, BRASAVEL.clsEnum.enmMessageType.Error))
+            rlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException Is Nothing, "", " - " & e.Error.InnerException.ToString), BRASAVEL.clsEnum.enmMessageType.Error))
             vpnlLoading.ErrorList = mlsBLLMessage
             vpnlLoading.processFailed("Retrieve Failed")
         Else
