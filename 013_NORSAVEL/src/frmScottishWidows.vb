@@ -7,8 +7,8 @@ Public Class frmScottishWidows
     ''' </summary>
     Dim mblnPopulated As Boolean = False
     ''' <summary>
-    ''' Kept for the life of the form. Messages added here by one export are still shown with the
-    ''' results of later exports.
+    ''' Kept for the life of the form. It is cleared at the start of each export, so only that
+    ''' export's messages are shown with its results.
     ''' </summary>
     Dim mlsBLLMessage As New List(Of BRASAVEL.clsBLLMessage)
     ''' <summary>
@@ -231,6 +231,8 @@ Public Class frmScottishWidows
         Dim lobjBLLPensionExport As New BRASAVEL.clsPensionExport
 
         Try
+            mlsBLLMessage.Clear()
+
             ' Built before any branch so the DirectoryNotFoundException handler can report through
             ' it.
             lobjNotificationPanel = New NORMEVEX.clsNotificationPanel(pnlNotification, lblNotificationDescription, lnkNotificationDetails, lnkNotificationClose, Me)
