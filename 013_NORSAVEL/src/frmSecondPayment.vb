@@ -334,7 +334,7 @@ ErrLabel:
 
         ' The check reads the text as it was before this key is inserted. It compares against
         ' KeyChar after ValidDigit has replaced it, so it sees the filtered character.
-        If (CInt(Me.txtSecondPayment.Text.IndexOf(".")) > 0) And eventArgs.KeyChar = "." Then
+        If (CInt(Me.txtSecondPayment.Text.IndexOf(".")) >= 0) And eventArgs.KeyChar = "." Then
             'Error - only 1 decimal place
             Dim strMessage As String = "Only one decimal place may be entered."
             DisplayValidationMessage(strMessage)
