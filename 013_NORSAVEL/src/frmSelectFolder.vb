@@ -451,8 +451,8 @@ ErrLabel:
 
         If SetFileName() = True Then
 
-            ' Only checks that the name is not empty. A name made only of spaces passes.
-            If Len(txtFileName.Text) < 1 Then
+            ' Only checks that the name is not empty or made only of spaces.
+            If Len(Trim(txtFileName.Text)) < 1 Then
                 strMessage = "Invalid File Name"
                 DisplayWarningMessage(strMessage)
                 ValidateControl = False
@@ -707,8 +707,8 @@ ErrLabel1:
         Dim i As Long
         Dim bDir As String = ""
         Dim s As String
-        ' GetTempFileName creates an empty file on disk, so every call leaves one temp file
-        ' behind.
+        ' GetTempFileName creates an empty file on disk, which is deleted once its folder has
+        ' been read.
         Dim tFile As String = My.Computer.FileSystem.GetTempFileName
         Try
             b = My.Computer.FileSystem.GetParentPath(tFile)
@@ -723,6 +723,7 @@ ErrLabel1:
                     bDir = bDir & s
                 End If
             Next
+            IO.File.Delete(tFile)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         Finally
@@ -733,7 +734,8 @@ ErrLabel1:
     End Function
 
     ''' <summary>
-    ''' Tests whether the folder can be written to by creating temp.txt there and writing one line.
+    ''' Tests whether the folder can be written to by creating a new, uniquely named file there,
+    ''' writing one line and removing it when closed.
     ''' Any failure shows the error text and returns False. The marker-folder checks only add
     ''' step-by-step message boxes.
     ''' </summary>
@@ -755,7 +757,8 @@ ErrLabel1:
             MsgBox("Dim objWriter As New IO.StreamWriter(File.Create(vstrFile, IO.FileMode.Open))")
             MsgBox("vstrFile = " & vstrFile)
         End If
-        Dim objWriter As New IO.StreamWriter(IO.File.Create(vstrFile, IO.FileMode.Open))
+        Dim strTestFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(vstrFile), IO.Path.GetRandomFileName())
+        Dim objWriter As New IO.StreamWriter(New IO.FileStream(strTestFile, IO.FileMode.CreateNew, IO.FileAccess.Write, IO.FileShare.None, 4096, IO.FileOptions.DeleteOnClose))
         If IO.Directory.Exists("C:\UAC MSG") Then
             MsgBox("objWriter.WriteLine('Test')")
         End If
