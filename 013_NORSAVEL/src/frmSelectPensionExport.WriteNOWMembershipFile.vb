@@ -195,7 +195,7 @@ Partial Public Class frmSelectPensionExport
 
         Try
             ' This constructor replaces any existing file at the path rather than appending to it.
-            Dim oFS As New IO.StreamWriter(vstrFile)
+            Using oFS As New IO.StreamWriter(vstrFile)
 
             strRecType = "H"
             strSendingMethod = "ME"
@@ -281,7 +281,7 @@ Partial Public Class frmSelectPensionExport
                     strNINo = objEmployee.NINumber
                     ' The record type is decided in order. Type 0 makes a new entrant, dated by
                     ' its join date. Any other type starts as an amendment, and becomes a leaver
-                    ' if a leave date is set or the title is "Deceased". Only a record still
+                    ' if a leave date is set or the payroll status is "Deceased". Only a record still
                     ' marked as an amendment can then become an opt-out.
                     If objEmployee.NOWPensionRecordType = 0 Then
                         enmNOWRecType = modEnums.qgPensionNOWRecordType.qgPensionNOWRecordTypeNewEntrant
@@ -300,11 +300,11 @@ Partial Public Class frmSelectPensionExport
                             strMemberLeaveDate = dtmDate.ToString("dd/MM/yyyy")
                         End If
                         blnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayrollStatus", _
-                                                                    CInt(objEmployee.FKLUTitle), objLUTitles)
+                                                                    CInt(objEmployee.FKLUPayrollStatus), objLUPayrollStatuss)
                         If blnOK Then
-                            ' A "Deceased" title makes the record a leaver, dated by LeaveDate. If
+                            ' A "Deceased" payroll status makes the record a leaver, dated by LeaveDate. If
                             ' that date is unset, the effective date is blanked later.
-                            If objLUTitles.Item(1).Title = "Deceased" Then
+                            If objLUPayrollStatuss.Item(1).PayrollStatus = "Deceased" Then
                                 enmNOWRecType = modEnums.qgPensionNOWRecordType.qgPensionNOWRecordTypeLeaver
                                 dtmDate = objEmployee.LeaveDate
                                 strMemberLeaveDate = dtmDate.ToString("dd/MM/yyyy")
@@ -392,6 +392,8 @@ Partial Public Class frmSelectPensionExport
 
                     dtmDate = objEmployee.DOB
                     strDOBData = dtmDate.ToString("dd/MM/yyyy")
+                    strSex = ""
+                    strMaritalStatus = ""
                     If objEmployee.Gender = 0 Then
                         strSex = "M"
                     ElseIf objEmployee.Gender = 1 Then
@@ -556,10 +558,6 @@ Partial Public Class frmSelectPensionExport
                                                                     intStartPRP, _
                                                                     objPays) Then
                         objPay = objPays.Item(1)
-                        sngBasic = sngBasic + objPay.BasicPay
-                        sngQualEarnings = sngQualEarnings + objPay.QualifyingEarnings
-
-                        sngPensionable = sngPensionable + objPay.PensionablePay
                         strBasicPay = objPay.BasicPay
                         strQualEarnings = objPay.QualifyingEarnings
                         strPredictedEarnings = ""
@@ -709,11 +707,15 @@ Partial Public Class frmSelectPensionExport
                     strData = strData & strSchemeOptionOption
                     ' Only employees whose AE pension beneficiary has type "NOW" get a row, and
                     ' only they are counted for the trailer. The basic, qualifying and pensionable
-                    ' totals are added earlier, for every employee with a pay record, whether the
-                    ' row is written or not.
+                    ' totals are added here, only for written rows that have a pay record.
                     If booNEs Then
                         oFS.WriteLine(strData)
                         intCount = intCount + 1
+                        If strBasicPay <> "" Then
+                            sngBasic = sngBasic + objPay.BasicPay
+                            sngQualEarnings = sngQualEarnings + objPay.QualifyingEarnings
+                            sngPensionable = sngPensionable + objPay.PensionablePay
+                        End If
                     End If
                 Next
 
@@ -737,8 +739,10 @@ Partial Public Class frmSelectPensionExport
             oFS.WriteLine(strTotalToppedUp)
 
             oFS.Close()
+            End Using
 
             DisplayInformationMessage("File has been exported.")
+            booReturn = True
 
         Catch Ex As Exception
             ' This relabels errors raised in this assembly with the form and method name before
