@@ -167,6 +167,7 @@ ErrLabel:
 
                 If readerHeader.HasRows Then
                     While readerHeader.Read
+                        strFieldString = ""
                         For lintCounter = 0 To readerHeader.FieldCount - 1
                             ' Header values are written as read, without the delimiter removal
                             ' done for detail and trailer values.
@@ -406,6 +407,7 @@ ErrLabel:
 
                 If readerTrailer.HasRows Then
                     While readerTrailer.Read
+                        strKeyString = ""
                         For lintCounter = 0 To readerTrailer.FieldCount - 1
                             strFieldValue = readerTrailer.GetValue(lintCounter).ToString.Trim
                             ' #RowCount# becomes lngRowCount as last set: rows read, written or
@@ -426,10 +428,15 @@ ErrLabel:
             End If
 
             sw.Close()
+            vblnOK = True
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         Finally
-            Call DisplayInformationMessage("The file: " & vstrFile & " has been successfully created.")
+            sw.Close()
+            If ConnHeader IsNot Nothing Then ConnHeader.Close()
+            If ConnDetail IsNot Nothing Then ConnDetail.Close()
+            If ConnTrailer IsNot Nothing Then ConnTrailer.Close()
+            If vblnOK Then Call DisplayInformationMessage("The file: " & vstrFile & " has been successfully created.")
         End Try
         Return vblnOK
 
