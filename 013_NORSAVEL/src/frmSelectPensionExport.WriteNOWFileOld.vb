@@ -179,8 +179,9 @@ Partial Public Class frmSelectPensionExport
         blnMemberRow = False
         strSubstring = ""
 
+        Dim objStreamWriter1 As StreamWriter = Nothing
         Try
-            Dim objStreamWriter1 As StreamWriter = New StreamWriter(vstrFile)
+            objStreamWriter1 = New StreamWriter(vstrFile)
 
             strLine = "H"
             strPensionerReference = "ME"
@@ -290,6 +291,12 @@ Partial Public Class frmSelectPensionExport
                                     End If
 
                                     objPayPensionFunds = New clsPayPensionFunds
+                                    strEeRate = ""
+                                    strErRate = ""
+                                    strAvcRate = ""
+                                    strAePercent = ""
+                                    strAvcFlag = ""
+                                    strPensionableEarnings = ""
 
                                     If gobjVELRERIX.TorteTecSelectEntityByFK("PayPensionFund", "Pay", objPay.PKPay, objPayPensionFunds, "") = True Then
 
@@ -355,7 +362,7 @@ Partial Public Class frmSelectPensionExport
                                     End If
 
                                     If strForename2.Trim.Length > 32 Then
-                                        strForename2 = strForename2.Substring(0, 25)
+                                        strForename2 = strForename2.Substring(0, 32)
                                     End If
 
                                     strLastName = objEmployee.Surname
@@ -376,8 +383,9 @@ Partial Public Class frmSelectPensionExport
 
                                     strDateOfBirth = objEmployee.DOB.ToString("dd/MM/yyyy")
 
-                                    ' Only 0 and 1 are mapped. Any other value leaves strGender as
-                                    ' it was.
+                                    ' Only 0 and 1 are mapped. Any other value leaves strGender
+                                    ' empty.
+                                    strGender = ""
                                     If objEmployee.Gender = 0 Then
                                         strGender = "M"
                                     ElseIf objEmployee.Gender = 1 Then
@@ -386,6 +394,7 @@ Partial Public Class frmSelectPensionExport
 
                                     strPayrollId = objEmployee.IRPRNumber
 
+                                    strStartDate = ""
                                     objAutoEnrolHistorys = New clsAutoEnrolHistorys
                                     If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", objEmployee.PKEmployee, objAutoEnrolHistorys, "") = True Then
 
@@ -514,10 +523,6 @@ Partial Public Class frmSelectPensionExport
                                     strOptInDate = objEmployee.OptInEnrolment.ToString("dd/MM/yyyy")
                                     strOptOutDate = objEmployee.JobholderOptOut.ToString("dd/MM/yyyy")
                                     strLeaveDate = objEmployee.LeaveDate.ToString("dd/MM/yyyy")
-
-                                    If blnRowOK = True Then
-                                        objStreamWriter1.WriteLine(strFileContents)
-                                    End If
                                 End If
 
                             Next
@@ -635,12 +640,15 @@ Partial Public Class frmSelectPensionExport
 
             objStreamWriter1.Close()
             DisplayInformationMessage("File has been exported.")
+            WriteNOWFileOld = True
 
         Catch ex As System.Exception
             ' Only errors raised from NORSAVEL are renamed, so the message names this method as
             ' their source.
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmSelectPensionExport." & System.Reflection.MethodInfo.GetCurrentMethod().Name
             DisplayErrorMessage(Err)
+        Finally
+            If objStreamWriter1 IsNot Nothing Then objStreamWriter1.Dispose()
         End Try
 
     End Function
