@@ -109,10 +109,11 @@ Partial Public Class frmSelectPensionExport
         ' on this key.
         intPayFrequency = modMain.ReturnPayFrequencyFKForDescription(vstrPayFrequency)
 
+        Dim objWriteFile As IO.StreamWriter = Nothing
         Try
             ' The file is created, or overwritten if it already exists, before any checks are
             ' made. Any failed check later deletes it.
-            Dim objWriteFile As IO.StreamWriter = New IO.StreamWriter(vstrFile)
+            objWriteFile = New IO.StreamWriter(vstrFile)
 
             'Create the header record
 
@@ -186,7 +187,7 @@ Partial Public Class frmSelectPensionExport
             ' dtmJoinDate only holds this from-date while the end-period lookup overwrites
             ' dtmClaimPeriodFrom.
             dtmJoinDate = dtmClaimPeriodFrom
-            If strTaxPeriodYear = "1800-01-01" Then
+            If strTaxPeriodYear = "01/01/1800" Then
                 strTaxPeriodYear = ""
             End If
 
@@ -199,7 +200,7 @@ Partial Public Class frmSelectPensionExport
             ' last period's end. The starter/leaver and postponement tests below use that combined
             ' range.
             dtmClaimPeriodFrom = dtmJoinDate
-            If strTaxPeriodQuarter = "1800-01-01" Then
+            If strTaxPeriodQuarter = "01/01/1800" Then
                 strTaxPeriodQuarter = ""
             End If
 
@@ -228,6 +229,7 @@ Partial Public Class frmSelectPensionExport
                 End With
                 For Each objEmployee In objEmployees.CollectionObj
                     blnAnEmployeeFound = False
+                    blnFound = False
                     intRecordCount = intRecordCount + 1
                     Me.ProgressBar1.Value = intRecordCount
                     If objEmployee.FKLUPayFrequency = intPayFrequency Then
@@ -287,6 +289,7 @@ Partial Public Class frmSelectPensionExport
                     End If
 
                     'Gender
+                    strGender = ""
                     If objEmployee.Gender = 0 Then
                         strGender = "Male"
                     ElseIf objEmployee.Gender = 1 Then
@@ -423,10 +426,10 @@ Partial Public Class frmSelectPensionExport
 
                     'AE Number
                     ''Employee's AE Group
-                    If gobjVELRERIX.TorteTecSelectEntity("AEGroup", objEmployeePensionFund.FKAEGroup, objAEGroups) Then
+                    If blnFound AndAlso gobjVELRERIX.TorteTecSelectEntity("AEGroup", objEmployeePensionFund.FKAEGroup, objAEGroups) Then
                         strAENumber = objAEGroups.Item(1).AEGroup.ToString
                     End If
-                    If strAENumber = "(None)" Then
+                    If blnFound AndAlso strAENumber = "(None)" Then
                         blnAEGroupsObjectFail = True
                         ' This leaves the whole employee loop, not just this employee, so no later
                         ' employees are written. The trailer is still written, and the file is
@@ -462,6 +465,7 @@ Partial Public Class frmSelectPensionExport
 
                     'AE Date
                     If strAECategory = "Eligible" Then
+                        strEmployeeAEDate = ""
                         objAutoEnrolHistorys = New clsAutoEnrolHistorys
                         If gobjVELRERIX.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", objEmployee.PKEmployee, objAutoEnrolHistorys) Then
                             For Each objAutoEnrolHistory In objAutoEnrolHistorys.CollectionObj
@@ -487,9 +491,9 @@ Partial Public Class frmSelectPensionExport
                     End If
 
                     'Opt Out Date
-                    strEmployeeOptOutDate = objEmployee.JobholderOptOut
+                    strEmployeeOptOutDate = objEmployee.JobholderOptOut.ToString("dd/MM/yyyy")
 
-                    If strEmployeeOptOutDate < #1/1/1901#.ToString("dd/MM/yyyy") Then
+                    If objEmployee.JobholderOptOut < #1/1/1901# Then
                         strEmployeeOptOutDate = ""
                     End If
 
@@ -534,6 +538,7 @@ Partial Public Class frmSelectPensionExport
                                 ' Defaults for pays that have no AE pension row.
                                 strEmployerPensionContribution = "0.00"
                                 strEmployeePensionContribution = "0.00"
+                                strMissingPartialPayrollCode = ""
                                 If gobjVELRERIX.TorteTecSelectEntityByFK("PayPensionFund", "Pay", objEmployeePay.PKPay, objPayPensionFunds) Then
                                     For Each objPayPensionFund In objPayPensionFunds.CollectionObj
                                         ' If a pay has more than one AE pension row, the last one
@@ -648,6 +653,7 @@ Partial Public Class frmSelectPensionExport
                 IO.File.Delete(vstrFile)
             Else
                 modGeneric.DisplayInformationMessage("File has been exported.")
+                WritePeoplesFullFile = True
             End If
 
         Catch exError As Exception
@@ -655,6 +661,8 @@ Partial Public Class frmSelectPensionExport
             ' before they are shown.
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "frmSelectPensionExport." & System.Reflection.MethodBase.GetCurrentMethod.Name
             DisplayErrorMessage(Err)
+        Finally
+            If objWriteFile IsNot Nothing Then objWriteFile.Close()
         End Try
     End Function
 
