@@ -100,11 +100,12 @@ Partial Public Class frmSelectPensionExport
         Dim lclsCompany As BRASAVEL.clsCompany = New BRASAVEL.clsCompany
         Dim blnHasOpenPay As Boolean = False
         Dim intPayfrequency_int As Integer = ReturnPayFrequencyFKForDescription(vstrPayFrequency)
+        Dim objStreamWriter As StreamWriter = Nothing
 
         Try
             ' The file is opened before any data is read, so it is created or overwritten even
             ' when the export later deletes it.
-            Dim objStreamWriter As New StreamWriter(vstrFile)
+            objStreamWriter = New StreamWriter(vstrFile)
             strRecType = "H"
 
             objEmps = New VELRERIX.clsEmployees
@@ -171,7 +172,7 @@ Partial Public Class frmSelectPensionExport
           vintStartPeriod, gobjGlobalData.CurrentEmployee.PKEmployee, lenmPRPDefinition, gobjGlobalData.CurrentCompany.PKCompany)
             strPayReference = dtmFromPayRefPeriod.ToString("dd/MM/yyyy")
             dtmPayReferenceDate = dtmFromPayRefPeriod
-            If strPayReference = "1800-01-01" Then
+            If dtmPayReferenceDate.Date = #1/1/1800# Then
                 strPayReference = ""
             End If
             dtmPayDateByPeriod = GetPayDate(vintEndPeriod)
@@ -184,7 +185,7 @@ Partial Public Class frmSelectPensionExport
             ' makes the range used by every row below run from the start of the first period to
             ' the end of the last one.
             dtmFromPayRefPeriod = dtmPayReferenceDate
-            If strNIWM = "1800-01-01" Then
+            If dtmToPayRefPeriod.Date = #1/1/1800# Then
                 strNIWM = ""
             End If
 
@@ -214,14 +215,18 @@ Partial Public Class frmSelectPensionExport
                 End With
                 For Each objEmp In objEmps.CollectionObj
                     blnHasOpenPay = False
+                    objEmpPenFund = Nothing
+                    strAEWorkerGroup = ""
+                    strAEStatus = ""
+                    strAEDate = ""
                     intCounter = intCounter + 1
                     ProgressBar1.Value = intCounter
 
                     If objEmp.FKLUPayFrequency = intPayfrequency_int Then
                         objEmpPenFunds = New VELRERIX.clsEmployeePensionFunds
                         If gobjVELRERIX.TorteTecSelectEmployeePensionFunds(objEmp.PKEmployee, objEmpPenFunds) Then
-                            ' After this loop, objEmpPenFund holds the last fund enumerated by
-                            ' whichever fund loop ran most recently. The AE group lookup further
+                            ' After this loop, objEmpPenFund holds this employee's last fund
+                            ' enumerated, or Nothing if none was. The AE group lookup further
                             ' down uses it.
                             For Each objEmpPenFund In objEmpPenFunds.CollectionObj
                                 If objEmpPenFund.AEPension Then
@@ -251,6 +256,7 @@ Partial Public Class frmSelectPensionExport
                         End If
                     End If
 
+                    strGender = ""
                     If objEmp.Gender = 0 Then
                         strGender = "Male"
                     ElseIf objEmp.Gender = 1 Then
@@ -369,7 +375,7 @@ Partial Public Class frmSelectPensionExport
                         strEmpEnded = ""
                     End If
 
-                    If gobjVELRERIX.TorteTecSelectEntity("AEGroup", objEmpPenFund.FKAEGroup, objAEGroups) Then
+                    If objEmpPenFund IsNot Nothing AndAlso gobjVELRERIX.TorteTecSelectEntity("AEGroup", objEmpPenFund.FKAEGroup, objAEGroups) Then
                         strAEWorkerGroup = objAEGroups(1).AEGroup.ToString
                     End If
 
@@ -429,7 +435,7 @@ Partial Public Class frmSelectPensionExport
                     Else
                         strSchemeJoinDate = ""
                     End If
-                    strOptOutDate = objEmp.JobholderOptOut
+                    strOptOutDate = CDate(objEmp.JobholderOptOut).ToString("dd/MM/yyyy")
                     strDateOptOutFrom = strOptOutDate
                     dtmTemp1 = #1/1/1901#
                     If strDateOptOutFrom < dtmTemp1.ToString("dd/MM/yyyy") Then
@@ -495,7 +501,7 @@ Partial Public Class frmSelectPensionExport
                     ' below. 1/1/1901 lies before any normal pay range, so an empty AE date cannot
                     ' qualify the row by itself.
                     If strAEDate = "" Then
-                        strAEDate = #1/1/1901#
+                        strAEDate = Format(#1/1/1901#, "dd/MM/yyyy")
                     End If
 
                     If blnHasOpenPay = True Then
@@ -508,7 +514,7 @@ Partial Public Class frmSelectPensionExport
                              objEmp.LeaveDate >= dtmFromPayRefPeriod And objEmp.LeaveDate <= dtmToPayRefPeriod Or _
                              objEmp.JobholderOptOut >= dtmFromPayRefPeriod And objEmp.JobholderOptOut <= dtmToPayRefPeriod Or _
                              objEmp.OptInEnrolment >= dtmFromPayRefPeriod And objEmp.OptInEnrolment <= dtmToPayRefPeriod Or _
-                             CDate2Julian(CDate(strAEDate)) >= CDate2Julian(dtmFromPayRefPeriod) And CDate2Julian(CDate(strAEDate)) <= CDate2Julian(dtmToPayRefPeriod) Then
+                             CDate2Julian(Date.ParseExact(strAEDate, "dd/MM/yyyy", Nothing)) >= CDate2Julian(dtmFromPayRefPeriod) And CDate2Julian(Date.ParseExact(strAEDate, "dd/MM/yyyy", Nothing)) <= CDate2Julian(dtmToPayRefPeriod) Then
                             objStreamWriter.WriteLine(strDetails)
                             ' Only detail rows written are counted. The header and column-title
                             ' rows are not included.
@@ -548,6 +554,7 @@ Partial Public Class frmSelectPensionExport
                 File.Delete(vstrFile)
             Else
                 DisplayInformationMessage("File has been exported.")
+                fblnReturn = True
             End If
 
         Catch ex As Exception
@@ -560,6 +567,7 @@ Partial Public Class frmSelectPensionExport
                 DisplayErrorMessage(Err)
             End With
         Finally
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Dispose()
             WritePeoplesMaintenance = fblnReturn
         End Try
 
