@@ -116,7 +116,7 @@ Partial Public Class frmSelectPensionExport
                 strForenames1 = strForenames1.Substring(0, 32)
             End If
             If strForenames2.Trim.Length > 32 Then
-                strForenames2 = strForenames2.Substring(0, 25)
+                strForenames2 = strForenames2.Substring(0, 32)
             End If
             strSurname = vobjEmployee.Surname
             If strSurname.Trim.Length > 32 Then
