@@ -23,7 +23,7 @@ Partial Public Class frmSelectPensionExport
                                   ByVal vintEndPeriod As Integer, _
                                   ByVal vstrPayFrequency As String) As Boolean
 
-        Dim srdWriter As StreamWriter    ' writer object
+        Dim srdWriter As StreamWriter = Nothing    ' writer object
 
         Dim strHeader As String = ""
         Dim blnError As Boolean
@@ -264,6 +264,7 @@ Partial Public Class frmSelectPensionExport
 
 
                                         colPayPensionFunds = New clsPayPensionFunds
+                                        objPayPensionFund = Nothing
                                         ' initialise pension fund variables
                                         strEePercent = "0.00"
                                         strEmployeesAVC = "0.00"
@@ -327,9 +328,8 @@ Partial Public Class frmSelectPensionExport
                                             Else
                                                 ' This tests objPayPensionFund, which is the last
                                                 ' fund row visited by the loop above, whether or not
-                                                ' that row was flagged AEPension. It is Nothing only
-                                                ' while no fund row has been read yet in this
-                                                ' export.
+                                                ' that row was flagged AEPension. It is Nothing when
+                                                ' this pay has no fund rows.
                                                 If Not objPayPensionFund Is Nothing Then
                                                     If objPayPensionFund.MPEE > 0 Or objPayPensionFund.MPER > 0 Then
                                                         WriteNOWRow(srdWriter, objEmployee, colLUTitles, strPostponementdate, strPayrollNumber, strPayFrequencyI, strMPEE,
@@ -430,7 +430,7 @@ Partial Public Class frmSelectPensionExport
                                                                     datHigherPayPeriodEnd,
                                                                     objLUPayFrequency.PKLUPayFrequency,
                                                                     cboStart.Text,
-                                                                    gobjGlobalData.CurrentEmployee.PKEmployee,
+                                                                    objEmployee.PKEmployee,
                                                                     enmPRPDefinitionFromPRPalignedToTaxperiod,
                                                                     gobjGlobalData.CurrentCompany.PKCompany)
 
@@ -484,20 +484,23 @@ Partial Public Class frmSelectPensionExport
             srdWriter.Close()
 
             DisplayInformationMessage("File has been exported.")
+            WriteNOWFile = True
 
             ' catch errors
         Catch exp As Exception
 
             ' Only errors whose source is "NORSAVEL" are re-tagged with this form and method name.
-            ' Errors are shown to the user, not passed to the caller.
+            ' Errors are shown to the user and the function returns False.
             If UCase(Err.Source) = "NORSAVEL" Then
                 Err.Source = "frmSelectPensionExport." & _
                                         System.Reflection.MethodBase.GetCurrentMethod.Name
             End If
             DisplayErrorMessage(Err)
+            WriteNOWFile = False
 
         Finally
 
+            If srdWriter IsNot Nothing Then srdWriter.Close()
 
         End Try
 
