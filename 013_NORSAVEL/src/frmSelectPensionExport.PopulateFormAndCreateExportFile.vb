@@ -691,7 +691,7 @@ Partial Public Class frmSelectPensionExport
                                         lstrSQLBase = .SQL & .SQLFrom & lstrNewWhereClause & .SQLOrderBy
 
                                         If .SQLTrailer.Trim.Length > 0 Then
-                                            lstrTrailer = .SQLTrailer & .SQLFrom & .SQLWhere
+                                            lstrTrailer = .SQLTrailer & .SQLFrom & lstrNewWhereClause
                                         End If
 
                                     End If
