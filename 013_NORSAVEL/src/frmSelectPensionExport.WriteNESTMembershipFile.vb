@@ -76,8 +76,9 @@ Partial Public Class frmSelectPensionExport
         objPayPensionFund = New clsPayPensionFund
         lngPayFrequency = 0
 
+        Dim objWriter As StreamWriter = Nothing ' File to write Auto Enrol Information to.
+
         Try
-            Dim objWriter As StreamWriter ' File to write Auto Enrol Information to.
             ' The file at vstrFile is overwritten if it already exists.
             objWriter = New StreamWriter(vstrFile)
 
@@ -412,6 +413,7 @@ Partial Public Class frmSelectPensionExport
                     objWriter.WriteLine(strRecord)
 
                     Call DisplayInformationMessage("File has been exported.")
+                    blnReturn = True
 
                 Else
                     Call DisplayInformationMessage("There are no records to export.")
@@ -434,6 +436,7 @@ Partial Public Class frmSelectPensionExport
             End With
 
         Finally
+            If objWriter IsNot Nothing Then objWriter.Close()
             WriteNESTMembershipFile = blnReturn
         End Try
 
