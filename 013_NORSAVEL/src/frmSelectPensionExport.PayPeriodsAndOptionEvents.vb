@@ -276,6 +276,7 @@ ErrLabel:
             ' The selected folder is copied whether or not the user confirmed the dialog.
             txtExportFolder.Text = .SelectedFolder
             .Close()
+            .Dispose()
         End With
         objNOWExportFolder = Nothing
 
