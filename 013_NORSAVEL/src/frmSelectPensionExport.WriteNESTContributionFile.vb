@@ -90,9 +90,10 @@ Partial Public Class frmSelectPensionExport
         Dim objPaySPP As clsPaySPP
         Dim objPayBL As New BRASAVEL.clsPay
         Dim objCompanyBL As New BRASAVEL.clsCompany
+        Dim sw As StreamWriter = Nothing
 
         Try
-            Dim sw As New StreamWriter(vstrFile)
+            sw = New StreamWriter(vstrFile)
 
             strHeader = "H"
             objPension = New clsPensionFund
@@ -265,9 +266,10 @@ Partial Public Class frmSelectPensionExport
                             strNINumber = ""
                             strIRNumber = objEmployee.IRPRNumber
                         End If
-                        ' These fields are cleared once per employee, not per pay. Within the pay
-                        ' loop a field keeps the previous pay's value unless the current pay
-                        ' overwrites it. blnIsAEPensionEmployee likewise stays True once set.
+                        ' These fields are cleared once per employee. Within the pay loop the
+                        ' reason code and date keep the previous pay's value unless the current pay
+                        ' overwrites them. blnIsAEPensionEmployee, the gross pay and the
+                        ' contributions are cleared again for each pay.
                         strGrossPay = ""
                         strEmployerCont = ""
                         strEmployeeCont = ""
@@ -295,6 +297,10 @@ Partial Public Class frmSelectPensionExport
                                     End If
 
                                     objPayPensionFunds = New clsPayPensionFunds
+                                    blnIsAEPensionEmployee = False
+                                    strGrossPay = ""
+                                    strEmployerCont = ""
+                                    strEmployeeCont = ""
                                     If gobjVELRERIX.TorteTecSelectEntityByFK("PayPensionFund", "Pay", objPay.PKPay, objPayPensionFunds, "") Then
                                         For Each objPayPensionFund In objPayPensionFunds.CollectionObj
                                             If objPayPensionFund.AEPension Then
@@ -423,6 +429,7 @@ Partial Public Class frmSelectPensionExport
             sw.WriteLine(strFooter)
 
             sw.Close()
+            blnReturn = True
 
             DisplayInformationMessage("File has been exported.")
         Catch ex As Exception
@@ -433,6 +440,7 @@ Partial Public Class frmSelectPensionExport
                 DisplayErrorMessage(Err)
             End With
         Finally
+            If sw IsNot Nothing Then sw.Close()
             WriteNESTContributionFile = blnReturn
         End Try
     End Function
