@@ -69,8 +69,8 @@ Partial Public Class frmSelectPensionExport
         Dim oPayBLL As New BRASAVEL.clsPay
         Dim oCompany As New BRASAVEL.clsCompany
 
+        Dim oStreamWriter As System.IO.StreamWriter = Nothing
         Try
-            Dim oStreamWriter As System.IO.StreamWriter
             ' Opens the file for writing, replacing any existing file.
             oStreamWriter = New System.IO.StreamWriter(vstrFile)
             strTranType = "H"
@@ -398,7 +398,9 @@ Partial Public Class frmSelectPensionExport
             oStreamWriter.WriteLine(strTrailerRecord)
             oStreamWriter.Close()
             DisplayInformationMessage("File has been exported.")
+            WriteNESTContributionFileGroupedByEmployee = True
         Catch ex As System.Exception
+            If oStreamWriter IsNot Nothing Then oStreamWriter.Close()
             ' Errors raised with source NORSAVEL are relabelled with this form and method name
             ' before display.
             With Err()
