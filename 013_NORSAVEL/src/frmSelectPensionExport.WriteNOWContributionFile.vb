@@ -56,10 +56,12 @@ Partial Public Class frmSelectPensionExport
         lblnEE = True ' we are sending employee deductions
         bPreContAmt = False ' we only want post contributions for now
 
+        Dim lswMyFile As System.IO.StreamWriter = Nothing
+
         Try
 
             ' This constructor overwrites any existing file at the path and writes UTF-8.
-            Dim lswMyFile As New System.IO.StreamWriter(vstrFile)
+            lswMyFile = New System.IO.StreamWriter(vstrFile)
             'write the header record
 
 
@@ -122,6 +124,9 @@ Partial Public Class frmSelectPensionExport
                                 ' with no separator.
                                 lstrPeriod = lobjPay.PayDate.ToString("yyyyMM")
                                 lstrContDate = lobjPay.PayDate.ToString("dd/MM/yyyy")
+                                bNOW = False
+                                dblEEContAmt = 0
+                                dblERContAmt = 0
 
                                 lobjPayPensionFunds = New clsPayPensionFunds
 
@@ -271,6 +276,7 @@ Partial Public Class frmSelectPensionExport
             lswMyFile.Close()
 
             DisplayInformationMessage("File has been exported.")
+            WriteNOWContributionFile = True
 
         Catch lexException As Exception
 
@@ -284,6 +290,10 @@ Partial Public Class frmSelectPensionExport
                 DisplayErrorMessage(Err)
             End With
 
+        Finally
+            If lswMyFile IsNot Nothing Then
+                lswMyFile.Close()
+            End If
         End Try
 
     End Function
