@@ -265,15 +265,15 @@ Public Class frmSelectRegularCharge
     End Function
 
     Private Sub txtRate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRate.KeyPress
-        ' Only digits and control keys such as Backspace are accepted. Any other character is
-        ' replaced before it reaches the box.
-        If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsNumber(e.KeyChar) Then
+        ' Only digits, the decimal separator and control keys such as Backspace are accepted. Any
+        ' other character is replaced before it reaches the box.
+        If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar.ToString() <> System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then
             e.KeyChar = ""
         End If
     End Sub
 
     Private Sub txtAmount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAmount.KeyPress
-        If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsNumber(e.KeyChar) Then
+        If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar.ToString() <> System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then
             e.KeyChar = ""
         End If
     End Sub
