@@ -23,6 +23,7 @@ Public Class frmSelectRegularItem
     ''' </summary>
     Private mblnPopulated As Boolean = False
     Private mintItemQuantity As Integer
+    Private mblnRateMoved As Boolean = False
 
     Private mdtCompanyRegularCharge As New dstCompanyRegularCharge.tblCompanyRegularChargeDataTable
     Private mdrCompanyRegularCharge As dstCompanyRegularCharge.tblCompanyRegularChargeRow
@@ -163,9 +164,17 @@ Public Class frmSelectRegularItem
 
             ' Type 1 is a fixed amount, so only Amount shows. Type 3 uses only the rate and moves
             ' Rate up 28 pixels. Any other type shows both boxes.
+            If mdrLURegularCharge.lngenmAmountType <> 3 AndAlso mblnRateMoved Then
+                txtRate.Top = txtRate.Top + 28
+                lblRate.Top = lblRate.Top + 28
+                mblnRateMoved = False
+            End If
+
             If mdrLURegularCharge.lngenmAmountType = 1 Then
                 txtRate.Visible = False
                 lblRate.Visible = False
+                txtAmount.Visible = True
+                lblAmount.Visible = True
             Else
                 If mdrLURegularCharge.lngenmAmountType = 3 Then
                     txtRate.Visible = True
@@ -174,11 +183,16 @@ Public Class frmSelectRegularItem
                     txtAmount.Visible = False
                     lblAmount.Visible = False
 
-                    txtRate.Top = txtRate.Top - 28
-                    lblRate.Top = lblRate.Top - 28
+                    If Not mblnRateMoved Then
+                        txtRate.Top = txtRate.Top - 28
+                        lblRate.Top = lblRate.Top - 28
+                        mblnRateMoved = True
+                    End If
                 Else
                     txtRate.Visible = True
                     lblRate.Visible = True
+                    txtAmount.Visible = True
+                    lblAmount.Visible = True
                 End If
             End If
         Catch ex As Exception
