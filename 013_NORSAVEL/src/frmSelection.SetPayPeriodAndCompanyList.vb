@@ -81,6 +81,7 @@ Err_Handler:
             EnableControlsByCode(strControlCode, blnOK)
         End While
 
+        EnableControlsForReport = blnOK
         Exit Function
 Err_Handler:
         With Err()
@@ -149,6 +150,7 @@ EventExit:
         Dim mobjCompanyFourWeek As clsCompanyFourWeek
         Dim mobjCompanyWeek As clsCompanyWeek
         Dim strFolderLabel() As String
+        Dim blnSystemDateForced As Boolean
 
         Dim tvw As New TreeView
         On Error GoTo Err_Handler
@@ -182,6 +184,7 @@ EventExit:
                 ' week tables are read, and the value saved in blnCurrentEntity is put back once
                 ' the loop ends.
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = True
+                blnSystemDateForced = True
                 For Each objLUPayFrequency As clsLUPayFrequency In lPayFrequency.CollectionObj
                     If objLUPayFrequency.PayFrequency = vstrPayFrequency Then
                         Select Case objLUPayFrequency.PayFrequency
@@ -254,6 +257,7 @@ EventExit:
                 Next objLUPayFrequency
                 'Changed MMOD5282
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = blnCurrentEntity
+                blnSystemDateForced = False
             End If
 
         End If
@@ -302,6 +306,7 @@ EventExit:
 
 Err_Handler:
 
+        If blnSystemDateForced Then gobjGlobalData.CurrentConfiguration.UseSystemDate = blnCurrentEntity
         With Err()
             'This cope with error on maintenance control version whilst maintenance control not open
             If .Source = My.Application.Info.AssemblyName Then .Source = "frmSelection.SetPayPeriod"
@@ -512,10 +517,10 @@ Err_Handler:
                             End If
                         End If
 
-                        If rstAllCompanysForUser.Fields("lngPKCompany").Value = gobjGlobalData.CurrentCompany.PKCompany Then
+                        If rstAllCompanysForUser.Fields("lngPKCompany").Value = gobjGlobalData.CurrentCompany.PKCompany And lngCompanyIndex < .Items.Count Then
                             lngCompanyIndexSelected = lngCompanyIndex
                         End If
-                        lngCompanyIndex = lngCompanyIndex + 1
+                        lngCompanyIndex = .Items.Count
                     End If
                     rstAllCompanysForUser.MoveNext()
                 End While
