@@ -178,13 +178,13 @@ PROC_ERR:
             End If
 
         End If
-        If CDbl(rstrStartPeriod) < 10 Then
+        If rstrStartPeriod.Length < 2 Then
             rstrStartPeriod = "0" & rstrStartPeriod
         Else
             rstrStartPeriod = (rstrStartPeriod)
         End If
 
-        If CDbl(rstrEndPeriod) < 10 Then
+        If rstrEndPeriod.Length < 2 Then
             rstrEndPeriod = "0" & rstrEndPeriod
         Else
             rstrEndPeriod = (rstrEndPeriod)
