@@ -109,7 +109,7 @@ Partial Friend Class frmSelection
             End If
             
             cboStart.Text = CType(gObjReportValues.SelectionActivityObject, clsSelection).intStartPayPeriod
-            cboEnd.Text = CType(gObjReportValues.SelectionActivityObject, clsSelection).intStartPayPeriod
+            cboEnd.Text = CType(gObjReportValues.SelectionActivityObject, clsSelection).intEndPayPeriod
             
         Else
             
