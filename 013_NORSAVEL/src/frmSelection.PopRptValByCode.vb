@@ -423,15 +423,15 @@ Partial Friend Class frmSelection
                 End Select
             Case "153" '* RTI Action Create XML FPS After Global Payslip Report
                 If chkCreateRTIFPSGlobalPayslip.Checked Then
-                    gObjReportValues.RTIActionAfterP32Report = 1
-                Else
-                    gObjReportValues.RTIActionAfterP32Report = 0
-                End If
-            Case "155" '* RTI Action Create XML EPS After P32
-                If chkCreateRTIEPSAfterP32Report.Checked Then
                     gObjReportValues.RTIActionAfterPayslip = 1
                 Else
                     gObjReportValues.RTIActionAfterPayslip = 0
+                End If
+            Case "155" '* RTI Action Create XML EPS After P32
+                If chkCreateRTIEPSAfterP32Report.Checked Then
+                    gObjReportValues.RTIActionAfterP32Report = 1
+                Else
+                    gObjReportValues.RTIActionAfterP32Report = 0
                 End If
             Case "151" '* RTI due date
                 If IsDate(mecDueDate.Text) Then
