@@ -58,6 +58,7 @@ Err_Renamed:
 		If mlngTimer > lngTimerTarget Then
 			objFrmAutoClose = New frmAutoClose
 			objFrmAutoClose.ShowDialog()
+			objFrmAutoClose.Dispose()
 			tmrLogon.Enabled = False
 			objFrmAutoClose = Nothing
 		Else
@@ -105,8 +106,13 @@ Err_Renamed:
 					blnLogin = True
 					'UPGRADE_WARNING: Couldn't resolve default property of object gobjGlobalData.RegistrationDetails.RegistrationPINGroup3. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 				ElseIf (gobjGlobalData.RegistrationDetails.RegistrationPINGroup3 = 8802 Or gobjGlobalData.RegistrationDetails.RegistrationPINGroup3 = 8803) And gobjGlobalData.MaxUsers = 99 Then 
-					SetUserToLoggedIn(objTempUser)
-					blnLogin = True
+					If objTempUser.Locked Then
+						strMessage = "WARNING - User " & objTempUser.UserName & " is locked out. Please see your supervisor for assistance."
+						DisplayWarningMessage((strMessage))
+					Else
+						SetUserToLoggedIn(objTempUser)
+						blnLogin = True
+					End If
 				Else
 					strMessage = "WARNING - The Maximum number of users are already logged on."
 					DisplayWarningMessage((strMessage))
@@ -397,8 +403,10 @@ EventExitSub:
 						rObjUser = objTempUser
 					End If
 				Next objTempUser
-				rlngNumUsers = rlngNumUsers + 1
-				ValidLogin = True
+				If rObjUser.Supervisor Then
+					rlngNumUsers = rlngNumUsers + 1
+					ValidLogin = True
+				End If
 			End If
 			
 		End If
