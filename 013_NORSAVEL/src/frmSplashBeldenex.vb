@@ -2,7 +2,7 @@ Friend Class frmSplashBeldenex
 
 	Private Const mstr_MODULE_NAME As String = "frmSplashBeldenex"
 
-    Private Sub frmSplashBeldenex_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmSplashBeldenex_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo ErrHandler
 
         lblProductName.Text = gobjGlobalData.CurrentVariant.ApplicationTitle
