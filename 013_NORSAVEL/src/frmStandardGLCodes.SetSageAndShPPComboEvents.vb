@@ -87,7 +87,7 @@ Friend Partial Class frmStandardGLCodes
         End With
 
         ' A VB Collection is indexed from 1, so item 1 here is 2210 Tax Deducted.
-        For lModCounter = 1 To 12
+        For lModCounter = 1 To lstrGLCode.Count()
             lobj_GL = New clsGeneralLedger
             With lobj_GL
                 .FKCompany = llngCompanyPK
@@ -97,7 +97,7 @@ Friend Partial Class frmStandardGLCodes
             lrecGLCode = New Recordset
             ' The existence check matches on strGLCode only, so the description has no effect on
             ' whether a row is inserted.
-            lstrSQL = "select * from tblGeneralLedger where lngFKCompany = " & gobjGlobalData.CurrentCompany.PKCompany & " and strGLCode = '" & lstrGLCode(lModCounter) & "'"
+            lstrSQL = "select * from tblGeneralLedger where lngFKCompany = " & llngCompanyPK & " and strGLCode = '" & lstrGLCode(lModCounter) & "'"
             lblnOk = gobjVELRERIX.TorteTecSelectRecordset(lstrSQL, lrecGLCode, CursorLocationEnum.adUseClient)
 
             ' BOF and EOF both being true means the query returned no rows. Only then is the row
@@ -107,6 +107,7 @@ Friend Partial Class frmStandardGLCodes
                 lblnOk = gobjVELRERIX.TorteTecInsertEntity("GeneralLedger", lobj_GL, -1)
 
             End If
+            If lrecGLCode.State = ObjectStateEnum.adStateOpen Then lrecGLCode.Close()
 
         Next
         ' The default codes are set after both of these calls, so they overwrite whatever these
@@ -169,6 +170,10 @@ ErrHandler:
             DisplayErrorMessage(Err)
 
         End With
+
+        If Not lrecGLCode Is Nothing Then
+            If lrecGLCode.State = ObjectStateEnum.adStateOpen Then lrecGLCode.Close()
+        End If
 
     End Sub
     ''' <summary>
