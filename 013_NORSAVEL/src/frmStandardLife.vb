@@ -195,6 +195,7 @@ Public Class frmStandardLife
                 btnAction.Text = "Export"
             ElseIf pnlSelectExport.Visible = True Then
 
+                mlsBLLMessage.Clear()
                 Dim objNotificationPanel = New NORMEVEX.clsNotificationPanel(pnlNotification, lblNotificationDescription, lnkNotificationDetails, lnkNotificationClose, Me)
                 objPanelMessage = objNotificationPanel
                 objPanelMessage.ctrlParent = Me
@@ -285,6 +286,9 @@ Public Class frmStandardLife
         Catch objException As IO.DirectoryNotFoundException
             mlsBLLMessage.Add(New BRASAVEL.clsBLLMessage("Invalid export path provided.", BRASAVEL.clsEnum.enmMessageType.Information))
             mblnSuccess = False
+            Me.pnlNotification.Visible = True
+            pnlNotification.BringToFront()
+            objPanelMessage.Show("An error has occured during the export process.", mlsBLLMessage)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
