@@ -2,6 +2,7 @@ Imports VB = Microsoft.VisualBasic
 Imports MSXML2
 Imports GovGateway
 Imports System.Xml
+Imports System.Linq
 Imports System.IO
 Imports System.Security.Cryptography
 Imports ADODB
@@ -567,6 +568,10 @@ ErrLabel:
     Private Sub lvwSubmissions_ItemClick(ByVal item As System.Windows.Forms.ListViewItem)
         Call PopulateCurrentSubmission()
     End Sub
+
+    Private Sub lvwSubmissions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwSubmissions.Click
+        lvwSubmissions_ItemClick(Me.lvwSubmissions.FocusedItem)
+    End Sub
     '*****************************************************************************************************************
     '*****************************************************************************************************************
     Private Sub mecEditDate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mecEditDate.TextChanged
@@ -730,6 +735,7 @@ ErrLabel:
                             ' DeleteSubmission keeps a Pending copy of the file when no Sent copy
                             ' exists.
                             DeleteSubmission(objSubmission.PKSubmission)
+                            tmrSchedule.Enabled = True
                         End If
 
                     Else
@@ -1045,7 +1051,7 @@ ErrLabel:
                     ' A complete hh:mm entry is five characters, colon included.
                     If Len(Me.mecScheduledTime.Text) = 5 Then
                         'BUG164 - Check if the date is in the future.
-                        If FormatString(Me.mecScheduledDate.Text & " " & Me.mecScheduledTime.Text, mstr_DATE_TIME_FORMAT) > FormatString(Now, mstr_DATE_TIME_FORMAT) Then
+                        If CDate(FormatString(Me.mecScheduledDate.Text & " " & Me.mecScheduledTime.Text, mstr_DATE_TIME_FORMAT)) > CDate(FormatString(Now, mstr_DATE_TIME_FORMAT)) Then
                             If LeftString(Me.mecScheduledTime.Text, 2) < 24 And RightString(Me.mecScheduledTime.Text, 2) < 60 Then
                                 objSubmission = New clsSubmission
                                 For vintLoop = 0 To Me.filSelection.Items.Count - 1
@@ -1057,19 +1063,16 @@ ErrLabel:
                                             Call modGeneric.DisplayValidationMessage("File is already scheduled to be sent.")
                                             blnErrorRaised = False
 
-                                        ElseIf mlngPKCompany = -1 Then
-                                            ' mlngPKCompany is -1 when the selected file name had
+                                        ElseIf ReturnPKCompanyFromXML(strFile) = -1 Then
+                                            ' The company id is -1 when the file name has
                                             ' no numeric company id.
                                             Call modGeneric.DisplayValidationMessage("Company Id in XMl filename is not valid.")
                                             blnErrorRaised = False
                                         Else
                                             With objSubmission
-                                                ' FKCompany comes from mlngPKCompany, not from
-                                                ' strFile. It was read from the item at
-                                                ' filSelection.SelectedIndex when the selection last
-                                                ' changed, so every file saved in this pass gets
-                                                ' that one company id.
-                                                .FKCompany = mlngPKCompany
+                                                ' FKCompany is read from strFile, so every file
+                                                ' saved in this pass gets its own company id.
+                                                .FKCompany = ReturnPKCompanyFromXML(strFile)
                                                 .EOYFileName = "Scheduled " & strFile
                                                 .FBIScheduleDateTime = CDate(FormatString(Me.mecScheduledDate.Text & " " & Me.mecScheduledTime.Text, mstr_DATE_TIME_FORMAT))
                                             End With
@@ -1261,7 +1264,7 @@ ErrLabel:
                     ' A date that IsDate can't read under the current locale leaves the date
                     ' column blank, and PopulateCurrentSubmission treats a blank as no date.
                     If IsDate(CStr(DatePart(DateInterval.Day, objSubmissions.Item(lngCount).FBIScheduleDateTime) & "/" & Month(objSubmissions.Item(lngCount).FBIScheduleDateTime) & "/" & Year(objSubmissions.Item(lngCount).FBIScheduleDateTime))) Then
-                        If FormatString(CStr(DatePart(DateInterval.Day, objSubmissions.Item(lngCount).FBIScheduleDateTime) & "/" & Month(objSubmissions.Item(lngCount).FBIScheduleDateTime) & "/" & Year(objSubmissions.Item(lngCount).FBIScheduleDateTime)), ("dd/MM/yyyy")) < FormatString(dtToday, ("dd/MM/yyyy")) Then
+                        If CDate(objSubmissions.Item(lngCount).FBIScheduleDateTime).Date < dtToday Then
                             vobjListViewSubItem.Text = FormatString(CStr(DatePart(DateInterval.Day, dtToday, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)), "00") & "/" & FormatString(CStr(Month(dtToday)), "00") & "/" & Year(dtToday)
                         Else
                             vobjListViewSubItem.Text = FormatString(CStr(DatePart(DateInterval.Day, objSubmissions.Item(lngCount).FBIScheduleDateTime, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)), "00") & "/" & FormatString(CStr(Month(objSubmissions.Item(lngCount).FBIScheduleDateTime)), "00") & "/" & Year(objSubmissions.Item(lngCount).FBIScheduleDateTime)
@@ -1485,7 +1488,7 @@ ErrLabel:
         lblInfo.Visible = False
         prgSubmission.Visible = False
         Dim frm As Form
-        For Each frm In Application.OpenForms
+        For Each frm In Application.OpenForms.Cast(Of Form)().ToList()
             If frm.Name.ToLower = "frmfbimain" Then
                 frm.Dispose()
             End If
