@@ -627,7 +627,7 @@ ErrLabel:
 
         On Error GoTo ErrLabel
 
-        Dim vblnSuccess As Boolean
+        Dim vblnSuccess As Boolean = True
         Dim blnDefault As Boolean
 
         If DirtyP45 = True Then
@@ -638,7 +638,11 @@ ErrLabel:
 
             vblnSuccess = gobjVELRERIX.TorteTecUpdateThreePartP45(Me.chkThreePartP45.CheckState, blnDefault)
 
-            lblInfo.Text = "All Companies Updated "
+            If vblnSuccess Then
+                lblInfo.Text = "All Companies Updated "
+            Else
+                lblInfo.Text = "Companies Not Updated "
+            End If
             Me.lblInfo.Visible = True
 
             Me.picProgress.Visible = False
@@ -650,7 +654,7 @@ ErrLabel:
 
             ' The global configuration object has already been changed in memory by the copy
             ' above, whatever this call returns.
-            vblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration)
+            vblnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Configuration", gobjGlobalData.CurrentConfiguration) And vblnSuccess
 
         End If
 
@@ -881,9 +885,9 @@ ErrLabel:
 
             ' Only .mdb files are offered as the payroll database.
             .DefaultExt = ".mdb"
-            .Filter = "*.mdb"
+            .Filter = "Access Database (*.mdb)|*.mdb"
 
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             Me.txtDatabase.Text = .FileName
 
@@ -1370,7 +1374,7 @@ ErrLabel:
             Dim lpFile As String = "https://support.example/knowledgebase/pdf-file-name-format-for-automated-reports-and-emailing/"
             Dim lpParameters As String = Nothing
             Dim lpDirectory As String = ""
-            Dim nShowCmd As Integer = 0
+            Dim nShowCmd As Integer = 1
             ' The open verb hands the address to the system's default handler, normally the
             ' browser.
             ShellExecute(hwnd, lpOperation, lpFile, lpParameters, lpDirectory, nShowCmd)
