@@ -233,8 +233,8 @@ Public Class frmTaxCheck
                 .Filter = "CSV|*.csv"
                 .DefaultExt = ".csv"
 
-                ' On Cancel this returns "", which btnSelectFile_Click writes into txtExportFile,
-                ' so the next export fails validation.
+                ' On Cancel this returns "", which btnSelectFile_Click ignores, so txtExportFile
+                ' keeps its current path.
                 If .ShowDialog() = DialogResult.OK Then
 
                     folder = .FileName
@@ -243,6 +243,8 @@ Public Class frmTaxCheck
             End With
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
+        Finally
+            ofd.Dispose()
         End Try
 
         Return folder
@@ -292,7 +294,10 @@ Public Class frmTaxCheck
 
     Private Sub btnSelectFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFile.Click
         Try
-            txtExportFile.Text = GetExportFilename()
+            Dim strFile As String = GetExportFilename()
+            If strFile <> "" Then
+                txtExportFile.Text = strFile
+            End If
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
