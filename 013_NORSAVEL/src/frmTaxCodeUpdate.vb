@@ -238,6 +238,7 @@ ErrLabel:
         Dim lngReturnVal As Boolean
         Dim lngPKCompany As Integer
         Dim clngIndex As Integer
+        Dim blnAllSaved As Boolean
         Dim Employees As VELRERIX.clsEmployeesForCompanys
         Dim Employee As VELRERIX.clsEmployeesForCompany
         Dim Company As VELRERIX.clsCompanys
@@ -267,12 +268,14 @@ ErrLabel:
                 ' Get list of Employees for Company to uplift ALL
                 lngReturnVal = gobjVELRERIX.TorteTecSelectEmployeesForCompany(lngPKCompany, True, Employees)
 
+                blnAllSaved = True
+
                 ' Process each Employee
                 'UPGRADE_WARNING: Couldn't resolve default property of object Employees.CollectionObj. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 For Each Employee In Employees.CollectionObj
 
                     ' Uplift Tax Code
-                    UpdateEmployeeTaxCode(Employee.PKEmployee)
+                    If Not UpdateEmployeeTaxCode(Employee.PKEmployee) Then blnAllSaved = False
 
                 Next
 
@@ -283,7 +286,7 @@ ErrLabel:
                 ' The company is marked only after all its employees have been processed. A
                 ' company cut short by an error stays unmarked, so it is listed again the next
                 ' time the form loads.
-                If gobjVELRERIX.TorteTecSelectEntity("Company", lngPKCompany, Company) Then
+                If blnAllSaved AndAlso gobjVELRERIX.TorteTecSelectEntity("Company", lngPKCompany, Company) Then
                     ' Updated the tax code uplift for the company
                     'UPGRADE_WARNING: Couldn't resolve default property of object Company(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     Company.Item(1).TaxCodesUplifted = True
@@ -291,7 +294,7 @@ ErrLabel:
                     lngReturnVal = gobjVELRERIX.TorteTecUpdateEntity("Company", Company.Item(1))
                 End If
 
-                prgUplift.Value = clngIndex
+                prgUplift.Value = clngIndex + 1
 
             Next
 
@@ -320,6 +323,8 @@ ErrLabel:
         Dim strNewEmergencyPortion As String
         Dim Employees As VELRERIX.clsEmployees
         Dim strTaxCodeLetter As String
+
+        blnReturnVal = True
 
         'UPGRADE_WARNING: Couldn't resolve default property of object Employees. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         Employees = New VELRERIX.clsEmployees
@@ -375,7 +380,7 @@ ErrLabel:
                 blnReturnVal = gobjVELRERIX.TorteTecUpdateEntity("Employee", Employees.Item(1))
 
                 ' Update the temp table so that we'll have records of the all changes.
-                Call UpdateTempTaxCodeUpdateForEmployee(Employees.Item(1), strOldTaxCode, strNewTaxCode)
+                If blnReturnVal Then Call UpdateTempTaxCodeUpdateForEmployee(Employees.Item(1), strOldTaxCode, strNewTaxCode)
 
             End If
         End If
