@@ -220,9 +220,12 @@ Public Class frmUpdateEmployeeHours
             ' message.
             If txtStdHours.Text <> "" And txtStdHours.Enabled = True Then
                 ' The value sent is the entered hours times the multiplier, e.g. "37.5" with 52.18
-                ' becomes 1956.75, and with 1 stays 37.5. The text is converted to a number
-                ' implicitly here.
-                If objPayHistory.UpdateStdHoursByCompany(PKCompany, clsLUPayFrequency.GetPKFromEnum(lngenmPayFrequency), txtStdHours.Text * decWeeklyMuliplier, intEmplyeesUpdated) Then
+                ' becomes 1956.75, and with 1 stays 37.5. Text that is not a number is recorded
+                ' as a failure for this frequency.
+                Dim dblStdHours As Double
+                If Not Double.TryParse(txtStdHours.Text, dblStdHours) Then
+                    lsBLLMessage.Add(New clsBLLMessage("Failed to update " + EnumConversion.clsEnumConversion.GetPayFrequencyConstantFromEnum(lngenmPayFrequency) + " Employees.", clsEnum.enmMessageType.Error))
+                ElseIf objPayHistory.UpdateStdHoursByCompany(PKCompany, clsLUPayFrequency.GetPKFromEnum(lngenmPayFrequency), dblStdHours * decWeeklyMuliplier, intEmplyeesUpdated) Then
                     If intEmplyeesUpdated = 1 Then
                         lblUpdateMessage.Text = CStr(intEmplyeesUpdated) + " pay rate updated."
                     Else
