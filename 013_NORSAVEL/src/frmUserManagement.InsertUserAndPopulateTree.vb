@@ -4,6 +4,7 @@ Option Explicit On
 Imports VELRERIX
 Imports NORMEVEX
 Imports NORSAVEL.modMain
+Imports System.Linq
 
 
 Partial Friend Class frmUserManagement
@@ -104,8 +105,8 @@ Partial Friend Class frmUserManagement
         End With
 
 
-        ' This runs after the flags copied from the form, so QPayMode always ends up set here,
-        ' whatever the QPayModeAllowed check chose above. With no registration details it is True.
+        ' This runs after the flags copied from the form. With no registration details QPayMode is
+        ' True, and it is cleared again below when QPayModeAllowed is off.
         If gobjGlobalData.RegistrationDetails Is Nothing Then   'added to check for demo version
             objNewUser.QPayMode = True
         Else
@@ -117,6 +118,7 @@ Partial Friend Class frmUserManagement
                     objNewUser.QPayMode = True
             End Select
         End If
+        If Not objNewUser.QPayModeAllowed Then objNewUser.QPayMode = False
 
 
             ' The user row is written here. UserCompany permissions are not created by this
@@ -237,7 +239,7 @@ ResetCurrentUsertoLatest_Error:
                     .FKUser = vlngLastUserFK
                     .FKCompany = objUserCompanys.Item(lngCount).PKCompany	'will need to repeat for each company
                     'insert values if not default
-                    lblnRtnValue = gobjVELRERIX.TorteTecInsertEntity("UserCompany", objUserCompany)
+                    lblnRtnValue = (lngCount = 1 OrElse lblnRtnValue) And gobjVELRERIX.TorteTecInsertEntity("UserCompany", objUserCompany)
                 End With
             Next
         Else
@@ -248,8 +250,8 @@ ResetCurrentUsertoLatest_Error:
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
-        ' Only the result of the last company's insert is returned, so an earlier failed row does
-        ' not show. If the company select succeeds but finds no companies, the result is False.
+        ' False is returned if any company's insert failed. If the company select succeeds but
+        ' finds no companies, the result is False.
         Return lblnRtnValue
 
 InsertUserCompany_Error:
@@ -699,6 +701,7 @@ lstCompany_Click_Error:
 
 
         Cancel = True
+        eventArgs.CancelEdit = Cancel
 
     End Sub
 
@@ -793,7 +796,7 @@ lstCompany_Click_Error:
                 Next
 
                 'UPGRADE_WARNING: Couldn't resolve default property of object rlngFirstPKUser. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                nodX = .Nodes.Item("User" & CStr(rlngFirstPKUser))
+                nodX = .Nodes.Find("User" & CStr(rlngFirstPKUser), True).FirstOrDefault()
                 'Make the first node in the list the current one
                 tvwUsers_NodeClick(Me.tvwUsers, New System.Windows.Forms.TreeNodeMouseClickEventArgs(nodX, System.Windows.Forms.MouseButtons.None, 0, 0, 0))
                 ' True only when a user collection was present. With no collection the tree keeps
