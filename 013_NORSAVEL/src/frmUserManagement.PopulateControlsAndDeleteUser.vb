@@ -57,6 +57,8 @@ Partial Friend Class frmUserManagement
 			
 		End With
 		
+		objRecordset.Close()
+		
 		
 		For	Each varUser In mcolUsers.CollectionObj
 			
@@ -151,7 +153,7 @@ Err_Handler:
 		
 	End Function
 	
-	Private Sub tvwUsers_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles tvwUsers.KeyDown
+	Private Sub tvwUsers_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles tvwUsers.KeyUp
 		
 		Dim KeyAscii As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
@@ -160,7 +162,7 @@ Err_Handler:
 		
 		With Me
 			nodSelectedNode = Me.tvwUsers.SelectedNode
-			RefreshForm(nodSelectedNode.Name)
+			If nodSelectedNode IsNot Nothing Then RefreshForm(nodSelectedNode.Name)
 		End With
 		
 	End Sub
@@ -354,6 +356,7 @@ Err_Handler:
 		If lngNumUsers <= 1 Then
 			strMessage = "You must have at least one User."
 			DisplayWarningMessage((strMessage))
+			Exit Function
 		ElseIf lngNumUsers = 2 Then 
 			blnOnlyOneLeft = True
 		End If
