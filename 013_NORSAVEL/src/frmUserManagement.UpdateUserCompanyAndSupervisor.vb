@@ -30,6 +30,7 @@ Partial Friend Class frmUserManagement
 
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        lblnOK = True
         ' The total company count is compared with the user's row count below to detect companies
         ' that have no row for this user yet.
         lintNoOfCompanys = gobjVELRERIX.TorteTecCountEntity("Company")
@@ -37,7 +38,7 @@ Partial Friend Class frmUserManagement
 			lobjUserCompanys = New clsUserCompanys
 			If gobjVELRERIX.TorteTecSelectEntityByFK("UserCompany", "user", vlngCurrentPKUser, lobjUserCompanys, "") Then
 				For	Each lobjUserCompany In lobjUserCompanys.CollectionObj
-					UpdateUserCompanyObject(lobjUserCompany)
+					If Not UpdateUserCompanyObject(lobjUserCompany) Then lblnOK = False
 					lintNoOfUserCompanys = lintNoOfUserCompanys + 1
 				Next lobjUserCompany
 			End If
@@ -59,7 +60,7 @@ Partial Friend Class frmUserManagement
 					' are updated; the lookup collection is 1-based, so item 1 is the one match.
 					If lobjCompanys(1).FKSection = gobjGlobalData.CurrentUser.FKCurrentSection Then
 						'UPGRADE_WARNING: Couldn't resolve default property of object lobjUserCompany. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-						UpdateUserCompanyObject(lobjUserCompany)
+						If Not UpdateUserCompanyObject(lobjUserCompany) Then lblnOK = False
 					End If
 				End If
 				' Counted whether or not the row was updated, so the comparison below measures
@@ -72,13 +73,14 @@ Partial Friend Class frmUserManagement
 		ElseIf optApplyonly.Checked = True Then 
 			' A value of -1 means no single row is selected, so nothing is saved.
 			If mlngUserCompanyId <> -1 Then
-				SaveChangesToUserCompany(mlngUserCompanyId)
+				lblnOK = SaveChangesToUserCompany(mlngUserCompanyId)
 			End If
 		End If
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
 TidyUpAndExit: 
+		UpdateUserCompany = lblnOK
 		Exit Function
 TRAP_ERROR: 
 		' Only an error still carrying the project's own source gets this routine's name, so an
