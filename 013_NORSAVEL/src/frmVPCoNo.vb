@@ -235,6 +235,7 @@ ErrHandler:
 		If cboCompany.Text = "" Then
 			strStartConfirm = "You must select a company"
 			DisplayWarningMessage(strStartConfirm)
+			blnOK = False
 		End If
 		ValidateControl = blnOK
 		Exit Function
