@@ -237,7 +237,7 @@
 		'dtpClearLink
 		'
 		Me.dtpClearLink.Location = New System.Drawing.Point(217, 136)
-		Me.dtpClearLink.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+		Me.dtpClearLink.MaxDate = System.Windows.Forms.DateTimePicker.MaximumDateTime
 		Me.dtpClearLink.MinDate = New Date(1950, 1, 1, 0, 0, 0, 0)
 		Me.dtpClearLink.Name = "dtpClearLink"
 		Me.dtpClearLink.Size = New System.Drawing.Size(89, 20)
