@@ -142,8 +142,18 @@ ErrLabel:
 	End Sub
 	
 	Private Sub cmdClearHistory_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClearHistory.Click
+		On Error GoTo ErrLabel
 		
 		Call ClearHistory()
+		
+		Exit Sub
+		
+ErrLabel: 
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+		With VB.Err
+			If VB.UCase(.Source) = "NORSAVEL" Then .Source = "frmVPLink.cmdClearHistory_Click"
+			Call DisplayErrorMessage(VB.Err)
+		End With
 		
 	End Sub
 	
