@@ -486,7 +486,7 @@
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Control
-		Me.CancelButton = Me.cmdPrint
+		Me.CancelButton = Me.cmdCancel
 		Me.ClientSize = New System.Drawing.Size(697, 538)
 		Me.Controls.Add(Me.fraRTI)
 		Me.Controls.Add(Me.lstSelection)
