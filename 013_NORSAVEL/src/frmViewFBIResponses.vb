@@ -406,7 +406,7 @@ ErrLabel:
 
         ReturnResponseFBIPattern(gobjGlobalData.FBIType, strFileName, vstrCompanyName, vlngPKCompany)
 
-        If System.IO.File.Exists(dlbDirectoryList.Path & "\" & strFileName) Then
+        If System.IO.Directory.GetFiles(dlbDirectoryList.Path, strFileName).Length > 0 Then
             INYearFileExists = True
         Else
             INYearFileExists = False
@@ -519,8 +519,12 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         Dim strFileName As String = ""
+        Dim objCompany As clsCompany
 
         lstSelection.Items.Clear()
+        For Each objCompany In mcolCompanys.CollectionObj
+            If objCompany.PKCompany = vlngPKCompany Then vstrCompanyName = objCompany.CompanyName
+        Next
         Call ReturnResponseFBIPattern(gobjGlobalData.FBIType, strFileName, vstrCompanyName, vlngPKCompany)
 
         ' The company-specific pattern replaces the general filter, so a later double-click on the
@@ -710,7 +714,7 @@ ErrLabel:
         Dim xmlNodeReturn As MSXML2.IXMLDOMNode
 
         Const CORRELATION_ID_NODE As String = "/GovTalkMessage/Header/MessageDetails/CorrelationID"
-        Const RESPONSE_CODE_NODE As String = "/GovTalkMessage/Body/SuccessResponse/Message code"
+        Const RESPONSE_CODE_NODE As String = "/GovTalkMessage/Body/SuccessResponse/Message"
         Const ERROR_TEXT_NODE As String = "/GovTalkMessage/GovTalkDetails/GovTalkErrors/Error/Text"
         Const ERROR_NUMBER_NODE As String = "/GovTalkMessage/GovTalkDetails/GovTalkErrors/Error/Number"
         Const ERROR_LOCATION_NODE As String = "/GovTalkMessage/GovTalkDetails/GovTalkErrors/Error/Location"
