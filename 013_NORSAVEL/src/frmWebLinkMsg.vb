@@ -79,11 +79,11 @@ Public Class frmWebLinkMsg
 #End Region
 
     ''' <summary>
-    ''' End stops the whole application at once, not just this dialog. FormClosing handlers and
-    ''' pending Finally blocks elsewhere do not run.
+    ''' Closes only this dialog; the rest of the application keeps running and FormClosing
+    ''' handlers run as usual.
     ''' </summary>
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
-        End
+        Me.Close()
     End Sub
 
 
@@ -97,7 +97,7 @@ Public Class frmWebLinkMsg
     ''' </summary>
     Private Sub txtLinkLabel_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles txtLinkLabel.LinkClicked
         'Paramater string normally a known web address.
-        ShellExecute(Me.Handle.ToInt32, "open", txtLinkLabel.Text, Nothing, "", 0)
+        ShellExecute(Me.Handle.ToInt32, "open", txtLinkLabel.Text, Nothing, "", 1)
 
         'Make the LinkLabel look different
         txtLinkLabel.LinkVisited = True
