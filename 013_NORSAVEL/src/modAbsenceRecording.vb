@@ -2310,10 +2310,9 @@ PROC_ERR:
         gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", rlngPayFrequency, cllPayFrequency)
         Select Case cllPayFrequency.Item(1).PayFrequency
             Case "Weekly", "2-weekly", "4-weekly"
-                ' Days divided by 7 is rounded to the nearest whole number when stored in the
-                ' Integer, not cut down. Worked example: 56 days gives 8, and 60 days gives 9
-                ' (8.57 rounded), where the callers' Int gives 8.
-                rintDivisorNewEE = DateDiff(DateInterval.Day, vdtmPaydayStartRP, vdtmPaydayEndRP) / 7
+                ' Days divided by 7 is cut down to whole weeks by Int, as in the callers.
+                ' Worked example: 56 days gives 8, and 60 days also gives 8.
+                rintDivisorNewEE = Int(DateDiff(DateInterval.Day, vdtmPaydayStartRP, vdtmPaydayEndRP) / 7)
             Case "Monthly", "Quarterly", "Annual", "Half-Yearly"
                 ' A frequency name outside both lists leaves rintDivisorNewEE as passed in.
                 rintDivisorNewEE = intNewEEDivisor
