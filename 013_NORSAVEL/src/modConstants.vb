@@ -981,7 +981,7 @@ Module modConstants
     Public Const gstr_R151_LEAVER_EMPLOYEE_RECORD_CARD As String = "Leaver Employees Record Card"
     
     Public Const gstr_R152_MESSAGE_RECEIPT_UNMATCHED_COMPANY As String = "Message Receipt Anomaly by Company"
-    Public Const gstr_R153_MESSAGE_RECEIPT_UNMATCHED_EMPLOYEE As String = "Message Receipt Anomaly by Company"
+    Public Const gstr_R153_MESSAGE_RECEIPT_UNMATCHED_EMPLOYEE As String = "Message Receipt Anomaly by Employee"
     Public Const gstr_R154_MESSAGE_RECEIPT_P6 As String = "Message Receipt P6"
     Public Const gstr_R155_MESSAGE_RECEIPT_P9 As String = "Message Receipt P9"
     Public Const gstr_R156_MESSAGE_RECEIPT_SL1 As String = "Message Receipt Student Loan 1"
