@@ -62,6 +62,10 @@ Module modDuplicate
         Dim lstrTempSurname As String = ""
 
         Dim strError As String
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String = ""
+        Dim lstrErrDescription As String = ""
 
         On Error GoTo Err_Handler
 
@@ -241,6 +245,7 @@ Module modDuplicate
                     End With
 
                     lblnReturnValue = gobjVELRERIX.TorteTecBeginTransaction()
+                    lblnInTransaction = lblnReturnValue
                     WriteAuditEmployee(gobjGlobalData.CurrentCompany, lobjEmployee, "INSERT", lngInsertedPKLast)
                     ' lintInsertedPK receives the new employee's key, and every child row below is
                     ' re-pointed to it. The audit entry above is written before this insert.
@@ -481,9 +486,9 @@ Module modDuplicate
 
                                 lblnAccountFound = False
 
-                                ' The loop ends only when the newest BankAccount row matches all
-                                ' five fields captured from the copied row. Each miss inserts a
-                                ' copy of that newest row and reads the newest row again. And is
+                                ' The newest BankAccount row is used only when it matches all
+                                ' five fields captured from the copied row. A miss leaves the
+                                ' loop without changing the new employee's bank account. And is
                                 ' used rather than AndAlso, so all five comparisons always run.
                                 Do Until lblnAccountFound = True
 
@@ -507,15 +512,13 @@ Module modDuplicate
 
                                     Else
 
-                                        lobjBankAccounts.Item(1).PKBankAccount = -1
-                                        lblnReturnValue = gobjVELRERIX.TorteTecInsertEntity("BankAccount", lobjBankAccounts.Item(1), -1)
-                                        lblnReturnValue = gobjVELRERIX.TorteTecSelectEntityLatest("BankAccount", 0, lobjBankAccounts)
+                                        Exit Do
 
                                     End If
 
                                 Loop
 
-                                If lblnReturnValue Then
+                                If lblnReturnValue And lblnAccountFound Then
 
                                     'As the existing Employee.FKBankAccount value equates to the FK of the first bank account row and not the actual employee row, reset it with
                                     'the new PK value of the copied row.
@@ -571,6 +574,8 @@ Module modDuplicate
 
                     End If
 
+                    lblnInTransaction = False
+
                     If Not lblnReturnValue Then
 
                         If strError <> "" Then
@@ -620,6 +625,17 @@ Err_Handler:
             Else
 
                 'do nothing
+
+            End If
+
+            If lblnInTransaction Then
+
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                lblnInTransaction = False
+                gobjVELRERIX.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription, Nothing, Nothing)
 
             End If
 
@@ -813,6 +829,8 @@ ErrLabel:
 
         End If
 
+        If lrstEmployeeBF.State = ObjectStateEnum.adStateOpen Then lrstEmployeeBF.Close()
+
         Cursor.Current = Cursors.WaitCursor
 
         Return lblnInsertOK
@@ -913,6 +931,8 @@ ErrLabel:
             Loop
 
         End If
+
+        If lrstEmployeeBFNI.State = ObjectStateEnum.adStateOpen Then lrstEmployeeBFNI.Close()
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -1141,6 +1161,11 @@ Err_Handler:
         Dim lstrTempText As String = ""
         Dim lblnCreateOK As Boolean
         Dim lblnZeroGLFound As Boolean
+        Dim lblnInsertsOK As Boolean
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String = ""
+        Dim lstrErrDescription As String = ""
         Dim lfrmMDI As frmMDI
         Dim AEGroupErr As List(Of BRASAVEL.clsBLLMessage)
         Dim lintPKJustInserted As Integer
@@ -1247,6 +1272,7 @@ Err_Handler:
             'As there is a bank account and contact record therein, update the Company.FKBankAccount and Company.FKContact values
 
             lblnReturnValue = gobjVELRERIX.TorteTecBeginTransaction()
+            lblnInTransaction = lblnReturnValue
 
             'create the bank account and contact records
             lblnReturnValue = gobjVELRERIX.TorteTecInsertEntity("BankAccount", lobjBankAccount, llngFKBankAccount)
@@ -1678,6 +1704,7 @@ Err_Handler:
 
             'get the child data
             lobjCompanyMonths = New VELRERIX.clsCompanyMonths
+            lblnInsertsOK = lblnReturnValue
             ' The pay calendars are read for gobjGlobalData.CurrentCompany, not for rlngPKCompany.
             lblnReturnValue = gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), lobjCompanyMonths)
 
@@ -1749,6 +1776,8 @@ Err_Handler:
 
             End If
 
+            lblnReturnValue = lblnReturnValue And lblnInsertsOK
+
             If lblnReturnValue Then
 
                 If gobjVELRERIX.TorteTecCommitTransaction() = False Then
@@ -1768,6 +1797,8 @@ Err_Handler:
                 End If
 
             End If
+
+            lblnInTransaction = False
 
             If lblnReturnValue = False Then
 
@@ -1802,6 +1833,17 @@ Err_Handler:
             Else
 
                 'do nothing
+
+            End If
+
+            If lblnInTransaction Then
+
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                lblnInTransaction = False
+                gobjVELRERIX.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription, Nothing, Nothing)
 
             End If
 
@@ -2051,7 +2093,7 @@ ErrHandler:
 
                 If lobjSection.Section = "(None)" Then
 
-                    rlngPKSection = lobjSections.Item(1).PKSection
+                    rlngPKSection = lobjSection.PKSection
 
                 End If
 
