@@ -48,12 +48,13 @@ Module modEmailing
             InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, 0, "** Email Payslips ** - Email Employee Payslips - Emailed via Outlook", "", "", gobjGlobalData.CurrentUser.UserName.ToString, False)
         Catch mobjException As Exception
             ' Only a user abort, matched on this exact message text, is written to the audit
-            ' trail and returned as False. Any other error is shown to the user instead.
+            ' trail. Any other error is shown to the user instead. Both are returned as False.
             If mobjException.Message = "Operation aborted (Exception from HRESULT: 0x80004004 (E_ABORT))" Then
                 InsertAuditRecord(gobjGlobalData.CurrentCompany.PKCompany, 0, "** Email Payslips ** - Email Employee Payslips - Email failed due to user aborting", "", "", gobjGlobalData.CurrentUser.UserName.ToString, False)
                 blnSuccess = False
             Else
                 gobjMessage.DisplayExceptionError(mobjException)
+                blnSuccess = False
             End If
         End Try
 
@@ -112,6 +113,10 @@ Module modEmailing
             blnSuccess = False
         Catch mobjException As Exception
             gobjMessage.DisplayExceptionError(mobjException)
+            blnSuccess = False
+        Finally
+            mMailMessage.Dispose()
+            mSmtpClient.Dispose()
         End Try
 
         Return blnSuccess
@@ -145,8 +150,10 @@ Module modEmailing
 
             mFormCollection = System.Windows.Forms.Application.OpenForms
             frmMainForm = CType(mFormCollection.Item("frmMain"), frmMain)
-            mobjTreeView = CType(mFormCollection.Item("frmMain").Controls.Item("fraTreeView").Controls.Item("tvwCompany"), TreeView)
-            mobjTreeNode = mobjTreeView.SelectedNode
+            If frmMainForm IsNot Nothing Then
+                mobjTreeView = CType(mFormCollection.Item("frmMain").Controls.Item("fraTreeView").Controls.Item("tvwCompany"), TreeView)
+                mobjTreeNode = mobjTreeView.SelectedNode
+            End If
 
             If frmMainForm Is Nothing Then  'this case is when called from Hr processing page. have removed treeviewcontrol from hr processing pge.
             Else
@@ -221,6 +228,7 @@ Module modEmailing
 
         Catch mobjException As Exception
             gobjMessage.DisplayExceptionError(mobjException)
+            blnSuccess = False
         End Try
 
         Return blnSuccess
@@ -253,12 +261,13 @@ Module modEmailing
             End With
             ' The protected document overwrites the original file at the same path.
             document.Save(vstrPDFLocation)
+            blnSuccess = True
 
         Catch mobjException As Exception
             gobjMessage.DisplayExceptionError(mobjException)
         End Try
 
-        Return True
+        Return blnSuccess
 
     End Function
 
