@@ -303,6 +303,10 @@ Partial Module modFBI
             End If
         End If
 
+        If Not rs Is Nothing AndAlso (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+            rs.Close()
+        End If
+
         If vlngPKEmployee = 0 Then
             objProgress.Hide()
             objProgress = Nothing
@@ -316,6 +320,15 @@ CatchAllExit:
 
 
 CatchAllError:
+
+        If Not objProgress Is Nothing Then
+            objProgress.Hide()
+            objProgress = Nothing
+        End If
+
+        If Not rs Is Nothing AndAlso (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+            rs.Close()
+        End If
 
         ' The source is renamed only for errors raised inside this assembly; errors from other
         ' components keep their own source.
