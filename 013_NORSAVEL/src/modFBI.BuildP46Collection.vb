@@ -113,7 +113,7 @@ Partial Module modFBI
           If counter < 2 Then
             NORSAVEL.modReports.InsertEOYValidation(lclsEmployees(1), vlngPKCompany, "You must supply 2 address lines.")
             rlngValidationCount = rlngValidationCount + 1
-            lblnValidate = False
+            lblnIsValid = True
           End If
         End If
 
@@ -387,6 +387,10 @@ Partial Module modFBI
       lfrmP46 = Nothing
     End If
 
+    If lrstP46.State = ADODB.ObjectStateEnum.adStateOpen Then
+      lrstP46.Close()
+    End If
+
     BuildP46Collection = lblnValidate
 
     Exit Function
@@ -396,6 +400,11 @@ ErrLabel:
       ' and description are passed on unchanged.
       If .Source = My.Application.Info.AssemblyName Then
         .Source = "modFBI.BuildP46Collection"
+      End If
+
+      If Not lfrmP46 Is Nothing Then
+        lfrmP46.Hide()
+        lfrmP46 = Nothing
       End If
 
       .Raise(Err.Number, .Source, Err.Description)
