@@ -120,9 +120,9 @@ Partial Module modFBI
 
 
             ' Tax year start is 6 April of the year in the first four characters of the tax year
-            ' box, for example "2019/20" gives 06/04/2019. DateSeparator keeps the string
-            ' parseable by CDate in the current culture.
-            Dim dtYearStart As Date = CDate("06" & DateSeparator() & "04" & DateSeparator() & CInt(Left(frmMDI.cboTaxYear.Text, 4)))
+            ' box, for example "2019/20" gives 06/04/2019. The date is built from its parts so it
+            ' does not depend on the current culture.
+            Dim dtYearStart As Date = New Date(CInt(Left(frmMDI.cboTaxYear.Text, 4)), 4, 6)
             Dim dtLeaveDate As Date = CDate(lrsData.Fields("dtmDateLeft").Value)
 
             ' A leave date before the tax year start forces NoPayUntilApril to True. Otherwise the
@@ -196,12 +196,13 @@ Partial Module modFBI
             End If
             .Surname = CStr(lrsData.Fields("strSurname").Value) ' SQL 2012
             Dim strPreviousTaxYear As String
-            ' 2018 - 6 gives "2012". Together with the next test, a leave date is accepted only
-            ' when it is before 06/04/2012. Any later date is logged as an invalid year.
-            strPreviousTaxYear = CLng(Left("2018-04-05", 4)) - 6
+            ' The selected tax year's end year less 6 gives the cut-off year. Together with the next
+            ' test, a leave date is accepted only when it is before 6 April of that year. Any later
+            ' date is logged as an invalid year.
+            strPreviousTaxYear = CLng(Left(frmMDI.cboTaxYear.Text, 4)) + 1 - 6
 
             ' added to cope with year end for Feb FPS
-            If CDate(lrsData.Fields("dtmLeaveDate").Value) < CDate(Left("2018-04-05", 4) & "/04/06") And CDate(lrsData.Fields("dtmLeaveDate").Value) < CDate(Left(strPreviousTaxYear, 4) & "/04/06") Then
+            If CDate(lrsData.Fields("dtmLeaveDate").Value) < CDate((CLng(Left(frmMDI.cboTaxYear.Text, 4)) + 1) & "/04/06") And CDate(lrsData.Fields("dtmLeaveDate").Value) < CDate(Left(strPreviousTaxYear, 4) & "/04/06") Then
               'F0027 Change String(2, pdtmDateLeft)
               'F0027 Change FormatDate
               .LeavingDate = CDate(lrsData.Fields("dtmDateLeft").Value)
@@ -252,8 +253,6 @@ Partial Module modFBI
             If CDbl(.TotalTaxToDate) > 0 Then
               ValidateFieldLength(CDbl(.TotalTaxToDate), "Total Tax Exceeds ",
                                   lclsP453.PKEmployee, rlngValidationCount, 1000000000.0)
-              ValidateFieldLength(CDbl(.TotalTaxToDate), "Total Taxable Pay Exceeds ",
-                                  lclsP453.PKEmployee, rlngValidationCount, 1000000000.0)
 
             End If
 
@@ -270,8 +269,6 @@ Partial Module modFBI
 
             .TotalPayToDate = CStr(lrsData.Fields("dblP45GP").Value)
             If CDbl(.TotalPayToDate) > 0 Then
-              ValidateFieldLength(CDbl(.TotalPayToDate), "Total Pay Exceeds ",
-                                  lclsP453.PKEmployee, rlngValidationCount, 1000000000.0)
               ValidateFieldLength(CDbl(.TotalPayToDate), "Total Pay Exceeds ",
                                   lclsP453.PKEmployee, rlngValidationCount, 1000000000.0)
 
@@ -347,6 +344,11 @@ PROC_EXIT:
     Exit Function
 
 PROC_ERR:
+
+    If lfrmProgress IsNot Nothing Then
+      lfrmProgress.Hide()
+      lfrmProgress = Nothing
+    End If
 
     With Err
       ' create generic error message
