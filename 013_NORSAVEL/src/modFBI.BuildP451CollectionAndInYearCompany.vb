@@ -217,11 +217,11 @@ Partial Module modFBI
 
                         'ENH080302 - Check that the leave date falls in a valid tax year
 
-                        lstrCurTaxYear_Account = CLng(Left("2018-04-05", 4)) - 7
+                        lstrCurTaxYear_Account = CLng(Left(frmMDI.cboTaxYear.Text, 4)) + 1 - 7
 
                         If (CDate(lrsP451.Fields("dtmLeaveDate").Value) < CDate(Left(lstrCurTaxYear_Account, 4) & "/" & "04" & "/" & "05")) Or
-                        (CDate(lrsP451.Fields("dtmLeaveDate").Value) > CDate(Left("2018-04-05", 4) & "/" & "04" & "/" & "06")) Then
-                            llngErrorCount = rlngValidationCount + 1
+                        (CDate(lrsP451.Fields("dtmLeaveDate").Value) > CDate((CLng(Left(frmMDI.cboTaxYear.Text, 4)) + 1) & "/" & "04" & "/" & "06")) Then
+                            llngErrorCount = llngErrorCount + 1
 
                             ' When no employee is loaded, the message is logged against a blank
                             ' clsEmployee.
@@ -283,13 +283,12 @@ Partial Module modFBI
                         Else
                             lcurTaxSum = lrsP451.Fields("SumOfdblTax").Value
                         End If
-                        If lcurTaxSum + CDbl(lrsP451.Fields("dblP45GP").Value) > 0 Then
+                        If lcurTaxSum + CDbl(lrsP451.Fields("dblP45Tax").Value) > 0 Then
                             .TotalTaxToDate = lcurTaxSum + CDbl(lrsP451.Fields("dblP45Tax").Value)
 
                             If CDbl(.TotalTaxToDate) > 0 Then
                                 'As per Doc - FBI-IVEmp-25112013.doc required by HMRC
                                 ValidateFieldLength(.TotalTaxToDate, "Total Tax Exceeds ", .PKEmployee, llngErrorCount, 1000000000)
-                                ValidateFieldLength(.TotalTaxToDate, "Total Taxable Pay Exceeds ", .PKEmployee, llngErrorCount, 1000000000)
                             End If
                         Else
                             .TotalTaxToDate = "0.00"
@@ -310,7 +309,6 @@ Partial Module modFBI
 
                             If CDbl(.TotalPayToDate) > 0 Then
                                 'As per Doc - FBI-IVEmp-25112013.doc required by HMRC
-                                ValidateFieldLength(.TotalPayToDate, "Total Pay Exceeds ", .PKEmployee, llngErrorCount, 1000000000)
                                 ValidateFieldLength(.TotalPayToDate, "Total Pay Exceeds ", .PKEmployee, llngErrorCount, 1000000000)
                             End If
                         Else
@@ -413,7 +411,7 @@ Partial Module modFBI
             End If
         Else
             '27/03/2017
-            rlngValidationCount = llngErrorCount + 1
+            llngErrorCount = llngErrorCount + 1
             Dim lobjEmployee1 As clsEmployee
             lobjEmployee1 = New clsEmployee
             ' No leaver rows were found. One company-level message is logged against a blank
@@ -424,8 +422,10 @@ Partial Module modFBI
 
         rlngValidationCount = llngErrorCount
 
+        If lrsP451.State = ADODB.ObjectStateEnum.adStateOpen Then lrsP451.Close()
+
         If vlngPKEmployee = 0 Then
-            lfrmProgress.Hide()
+            lfrmProgress.Close()
             lfrmProgress = Nothing
         End If
 
@@ -438,6 +438,8 @@ Partial Module modFBI
         Exit Function
 
 L0:
+        If lrsP451 IsNot Nothing AndAlso lrsP451.State = ADODB.ObjectStateEnum.adStateOpen Then lrsP451.Close()
+        If lfrmProgress IsNot Nothing Then lfrmProgress.Close()
         With Err
             ' Errors go back to the caller. When the source is this assembly, it is renamed to
             ' this routine.
@@ -484,16 +486,9 @@ L0:
 
             lstrCompanyName = .CompanyName
 
-            ' The ampersand is replaced first so that the ampersands added by the later
-            ' replacements are not escaped again.
-            lstrCompanyName = Replace(lstrCompanyName, "&", "&amp;")
-            lstrCompanyName = Replace(lstrCompanyName, "''", "&quot;")
-            lstrCompanyName = Replace(lstrCompanyName, "<", "&lt;")
-            lstrCompanyName = Replace(lstrCompanyName, ">", "&gt;")
-
             lxeleEmployerName = rxdocGovTalk.createElement("EmployerName")
-            ' The 35-character limit applies to the escaped text. For example, "A&B" counts as 7
-            ' characters once it becomes "A&amp;B".
+            ' The 35-character limit applies to the company name as stored; the text node
+            ' escapes special characters when the document is written.
             lxtxtEmployerName = rxdocGovTalk.createTextNode(Left(lstrCompanyName, 35))
 
             'append the text node
