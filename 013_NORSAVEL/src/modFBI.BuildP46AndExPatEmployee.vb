@@ -119,7 +119,7 @@ Partial Module modFBI
         strAddress1 = Replace(strAddress1, "<", "&lt;")
         strAddress1 = Replace(strAddress1, ">", "&gt;")
 
-        xtxtP46AddressLine1 = rxdocGovTalk.createTextNode(strAddress1)
+        xtxtP46AddressLine1 = rxdocGovTalk.createTextNode(objP46.EmployeeAddressLine1)
       End If
 
       If Len(objP46.EmployeeAddressLine2) > 0 Then
@@ -129,7 +129,7 @@ Partial Module modFBI
         strAddress2 = Replace(strAddress2, "''", "&quot;")
         strAddress2 = Replace(strAddress2, "<", "&lt;")
         strAddress2 = Replace(strAddress2, ">", "&gt;")
-        xtxtP46AddressLine2 = rxdocGovTalk.createTextNode(strAddress2)
+        xtxtP46AddressLine2 = rxdocGovTalk.createTextNode(objP46.EmployeeAddressLine2)
       End If
 
       If Len(objP46.EmployeeAddressLine3) > 0 Then
@@ -139,7 +139,7 @@ Partial Module modFBI
         strAddress3 = Replace(strAddress3, "''", "&quot;")
         strAddress3 = Replace(strAddress3, "<", "&lt;")
         strAddress3 = Replace(strAddress3, ">", "&gt;")
-        xtxtP46AddressLine3 = rxdocGovTalk.createTextNode(strAddress3)
+        xtxtP46AddressLine3 = rxdocGovTalk.createTextNode(objP46.EmployeeAddressLine3)
       End If
 
       If Len(objP46.EmployeeAddressLine4) > 0 Then
@@ -149,7 +149,7 @@ Partial Module modFBI
         strAddress4 = Replace(strAddress4, "''", "&quot;")
         strAddress4 = Replace(strAddress4, "<", "&lt;")
         strAddress4 = Replace(strAddress4, ">", "&gt;")
-        xtxtP46AddressLine4 = rxdocGovTalk.createTextNode(strAddress4)
+        xtxtP46AddressLine4 = rxdocGovTalk.createTextNode(objP46.EmployeeAddressLine4)
       End If
 
       If Len(objP46.EmployeePostcode) > 0 Then
@@ -388,7 +388,7 @@ ErrorHandler:
         strAddress1 = Replace(strAddress1, "<", "&lt;")
         strAddress1 = Replace(strAddress1, ">", "&gt;")
 
-        xtxtP46ExPatAddressLine1 = rxdocGovTalk.createTextNode(strAddress1)
+        xtxtP46ExPatAddressLine1 = rxdocGovTalk.createTextNode(objP46Expat.EmployeeAddressLine1)
       End If
       If Len(objP46Expat.EmployeeAddressLine2) > 0 Then
         xeleP46ExPatAddressLine2 = rxdocGovTalk.createElement("Line")
@@ -397,7 +397,7 @@ ErrorHandler:
         strAddress2 = Replace(strAddress2, "''", "&quot;")
         strAddress2 = Replace(strAddress2, "<", "&lt;")
         strAddress2 = Replace(strAddress2, ">", "&gt;")
-        xtxtP46ExPatAddressLine2 = rxdocGovTalk.createTextNode(strAddress2)
+        xtxtP46ExPatAddressLine2 = rxdocGovTalk.createTextNode(objP46Expat.EmployeeAddressLine2)
       End If
       If Len(objP46Expat.EmployeeAddressLine3) > 0 Then
         xeleP46ExPatAddressLine3 = rxdocGovTalk.createElement("Line")
@@ -406,7 +406,7 @@ ErrorHandler:
         strAddress3 = Replace(strAddress3, "''", "&quot;")
         strAddress3 = Replace(strAddress3, "<", "&lt;")
         strAddress3 = Replace(strAddress3, ">", "&gt;")
-        xtxtP46ExPatAddressLine3 = rxdocGovTalk.createTextNode(strAddress3)
+        xtxtP46ExPatAddressLine3 = rxdocGovTalk.createTextNode(objP46Expat.EmployeeAddressLine3)
       End If
       If Len(objP46Expat.EmployeeAddressLine4) > 0 Then
         xeleP46ExPatAddressLine4 = rxdocGovTalk.createElement("Line")
@@ -415,7 +415,7 @@ ErrorHandler:
         strAddress4 = Replace(strAddress4, "''", "&quot;")
         strAddress4 = Replace(strAddress4, "<", "&lt;")
         strAddress4 = Replace(strAddress4, ">", "&gt;")
-        xtxtP46ExPatAddressLine4 = rxdocGovTalk.createTextNode(strAddress4)
+        xtxtP46ExPatAddressLine4 = rxdocGovTalk.createTextNode(objP46Expat.EmployeeAddressLine4)
       End If
       If Len(objP46Expat.EmployeePostcode) > 0 Then
         xeleP46ExPatAddressPostCode = rxdocGovTalk.createElement("PostCode")
