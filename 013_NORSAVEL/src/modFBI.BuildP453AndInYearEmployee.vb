@@ -140,7 +140,7 @@ Partial Module modFBI
                 strAddress1 = Replace(strAddress1, "''", "&quot;")
                 strAddress1 = Replace(strAddress1, "<", "&lt;")
                 strAddress1 = Replace(strAddress1, ">", "&gt;")
-                objP453AddressLine1Text = rxdocGovTalk.createTextNode(strAddress1)
+                objP453AddressLine1Text = rxdocGovTalk.createTextNode(objP453.EmployeeAddressLine1)
             End If
 
             If Len(objP453.EmployeeAddressLine2) > 0 Then
@@ -150,7 +150,7 @@ Partial Module modFBI
                 strAddress2 = Replace(strAddress2, "''", "&quot;")
                 strAddress2 = Replace(strAddress2, "<", "&lt;")
                 strAddress2 = Replace(strAddress2, ">", "&gt;")
-                objP453AddressLine2Text = rxdocGovTalk.createTextNode(strAddress2)
+                objP453AddressLine2Text = rxdocGovTalk.createTextNode(objP453.EmployeeAddressLine2)
             End If
 
             If Len(objP453.EmployeeAddressLine3) > 0 Then
@@ -160,7 +160,7 @@ Partial Module modFBI
                 strAddress3 = Replace(strAddress3, "''", "&quot;")
                 strAddress3 = Replace(strAddress3, "<", "&lt;")
                 strAddress3 = Replace(strAddress3, ">", "&gt;")
-                objP453AddressLine3Text = rxdocGovTalk.createTextNode(strAddress3)
+                objP453AddressLine3Text = rxdocGovTalk.createTextNode(objP453.EmployeeAddressLine3)
             End If
 
             If Len(objP453.EmployeeAddressLine4) > 0 Then
@@ -170,7 +170,7 @@ Partial Module modFBI
                 strAddress4 = Replace(strAddress4, "''", "&quot;")
                 strAddress4 = Replace(strAddress4, "<", "&lt;")
                 strAddress4 = Replace(strAddress4, ">", "&gt;")
-                objP453AddressLine4Text = rxdocGovTalk.createTextNode(strAddress4)
+                objP453AddressLine4Text = rxdocGovTalk.createTextNode(objP453.EmployeeAddressLine4)
             End If
 
             If Len(objP453.EmployeePostcode) > 0 Then
@@ -445,7 +445,7 @@ ErrorHandler:
                 strAddress1 = Replace(strAddress1, "''", "&quot;")
                 strAddress1 = Replace(strAddress1, "<", "&lt;")
                 strAddress1 = Replace(strAddress1, ">", "&gt;")
-                objP451AddressLine1Text = rxdocGovTalk.createTextNode(strAddress1)
+                objP451AddressLine1Text = rxdocGovTalk.createTextNode(objP451.EmployeeAddressLine1)
             End If
 
             If Len(objP451.EmployeeAddressLine2) > 0 Then
@@ -455,7 +455,7 @@ ErrorHandler:
                 strAddress2 = Replace(strAddress2, "''", "&quot;")
                 strAddress2 = Replace(strAddress2, "<", "&lt;")
                 strAddress2 = Replace(strAddress2, ">", "&gt;")
-                objP451AddressLine2Text = rxdocGovTalk.createTextNode(strAddress2)
+                objP451AddressLine2Text = rxdocGovTalk.createTextNode(objP451.EmployeeAddressLine2)
             End If
 
             If Len(objP451.EmployeeAddressLine3) > 0 Then
@@ -465,7 +465,7 @@ ErrorHandler:
                 strAddress3 = Replace(strAddress3, "''", "&quot;")
                 strAddress3 = Replace(strAddress3, "<", "&lt;")
                 strAddress3 = Replace(strAddress3, ">", "&gt;")
-                objP451AddressLine3Text = rxdocGovTalk.createTextNode(strAddress3)
+                objP451AddressLine3Text = rxdocGovTalk.createTextNode(objP451.EmployeeAddressLine3)
             End If
 
             If Len(objP451.EmployeeAddressLine4) > 0 Then
@@ -475,7 +475,7 @@ ErrorHandler:
                 strAddress4 = Replace(strAddress4, "''", "&quot;")
                 strAddress4 = Replace(strAddress4, "<", "&lt;")
                 strAddress4 = Replace(strAddress4, ">", "&gt;")
-                objP451AddressLine4Text = rxdocGovTalk.createTextNode(strAddress4)
+                objP451AddressLine4Text = rxdocGovTalk.createTextNode(objP451.EmployeeAddressLine4)
             End If
 
             If Len(objP451.EmployeePostcode) > 0 Then
