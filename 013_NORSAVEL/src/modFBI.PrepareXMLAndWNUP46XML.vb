@@ -34,10 +34,12 @@ Partial Module modFBI
             If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", _
                                                 objCompany.Item(1).FKTaxDistrict, _
                                                 objTaxDistrict) Then
-                ' The flag is raised only when the district record is found and its name is empty.
+                ' The flag is raised when the district record is missing or its name is empty.
                 If objTaxDistrict.Item(1).TaxDistrict = "" Then
                     blnTaxDistrictAndRef = True
                 End If
+            Else
+                blnTaxDistrictAndRef = True
             End If
 
             ' A company fails if it has an empty district name or a zero-length tax reference;
@@ -246,10 +248,12 @@ ErrLabel:
             End If
 
             ' The validation report replaces the preview whenever the collection build logged
-            ' errors for this company. The count starts at zero, so a build that never ran takes
-            ' the success branch.
+            ' errors for this company. A build that wrote no file takes neither the report nor
+            ' the preview.
             If lngErrorRecordCount > 0 Then
                 RunEOYValidationReport(vlngPKCompany)
+                blnOK = False
+            ElseIf rstrFileName = "" Then
                 blnOK = False
             Else
 
@@ -487,6 +491,8 @@ ErrLabel:
             If lngErrorRecordCount > 0 Then
                 RunEOYValidationReport(vlngPKCompany)
                 blnOK = False
+            ElseIf strFileName = "" Then
+                blnOK = False
             Else
 
                 If gobjGlobalData.CurrentUser.HideXMLMsg = False Then
@@ -513,8 +519,8 @@ ErrLabel:
         End If
 
         ' Every path that raises no error reaches this line, including a missing company or a
-        ' failed validation. A True result therefore does not tell the caller a file was written.
-        BuildP46ExPatXML = True
+        ' failed validation. The result is True only when a file was written without errors.
+        BuildP46ExPatXML = blnOK
 
         Exit Function
 ErrLabel:
