@@ -171,7 +171,7 @@ Partial Module modFBI
                     strTemp = Replace(strTemp, "''", "&quot;")
                     strTemp = Replace(strTemp, "<", "&lt;")
                     strTemp = Replace(strTemp, ">", "&gt;")
-                    rxeleFBIPNAddressLine1 = rxdocGovTalk.createTextNode(strTemp)
+                    rxeleFBIPNAddressLine1 = rxdocGovTalk.createTextNode(rclsP46.EmployeeAddressLine1)
                 End If
 
                 If Len(rclsP46.EmployeeAddressLine2) > 0 Then
@@ -182,7 +182,7 @@ Partial Module modFBI
                     strTemp2 = Replace(strTemp2, "''", "&quot;")
                     strTemp2 = Replace(strTemp2, "<", "&lt;")
                     strTemp2 = Replace(strTemp2, ">", "&gt;")
-                    rxeleFBIPNAddressLine2 = rxdocGovTalk.createTextNode(strTemp2)
+                    rxeleFBIPNAddressLine2 = rxdocGovTalk.createTextNode(rclsP46.EmployeeAddressLine2)
                 End If
 
                 If Len(rclsP46.EmployeeAddressLine3) > 0 Then
@@ -193,7 +193,7 @@ Partial Module modFBI
                     strTemp3 = Replace(strTemp3, "''", "&quot;")
                     strTemp3 = Replace(strTemp3, "<", "&lt;")
                     strTemp3 = Replace(strTemp3, ">", "&gt;")
-                    rxeleFBIPNAddressLine3 = rxdocGovTalk.createTextNode(strTemp3)
+                    rxeleFBIPNAddressLine3 = rxdocGovTalk.createTextNode(rclsP46.EmployeeAddressLine3)
 
                 End If
 
@@ -205,7 +205,7 @@ Partial Module modFBI
                     strTemp4 = Replace(strTemp4, "''", "&quot;")
                     strTemp4 = Replace(strTemp4, "<", "&lt;")
                     strTemp4 = Replace(strTemp4, ">", "&gt;")
-                    rxeleFBIPNAddressLine4 = rxdocGovTalk.createTextNode(strTemp4)
+                    rxeleFBIPNAddressLine4 = rxdocGovTalk.createTextNode(rclsP46.EmployeeAddressLine4)
                 End If
 
                 If Len(rclsP46.EmployeePostcode) > 0 Then
