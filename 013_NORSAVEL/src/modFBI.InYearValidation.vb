@@ -241,7 +241,7 @@ Partial Module modFBI
                 ' by the empty tax code check further down. Codes taken down this branch skip the
                 ' K, D, BR, NT and T checks.
                 If Left(objEmployee.CurTaxCode, 1) = "0" And objEmployee.CurTaxCode <> "0T" Then
-                    Do Until Left(objEmployee.CurTaxCode, 1) <> "0" And UCase(objEmployee.CurTaxCode) <> "0T"
+                    Do Until Left(objEmployee.CurTaxCode, 1) <> "0" Or UCase(objEmployee.CurTaxCode) = "0T"
                         objEmployee.CurTaxCode = Right(objEmployee.CurTaxCode, Len(objEmployee.CurTaxCode) - 1)
                         blnEmployeeChanged = True
                     Loop
