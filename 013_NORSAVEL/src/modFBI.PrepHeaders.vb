@@ -12,8 +12,8 @@ Partial Module modFBI
 
         '*** Get Data ***
         If gobjVELRERIX.TorteTecSelectEntity("Company", vlngPKCompany, robjCompanys) Then
-            ' If the company lookup fails, nothing is filled in, but the function still returns
-            ' True.
+            ' If the company lookup fails, nothing is filled in and the function returns
+            ' False.
             With robjGovTalkData
 
                 .EnvelopeVersion = "2.0"
@@ -103,6 +103,8 @@ Partial Module modFBI
                 .ChannelVersion = My.Application.Info.Version.Major
 
             End With
+        Else
+            Return False
         End If
 
         '*** Return ***
@@ -271,6 +273,8 @@ L0:
 
 
             End With
+        Else
+            Return False
         End If
 
         '*** Return ***
