@@ -66,8 +66,11 @@ ErrHandler:
                 ' XML finds no nodes and gives an all-empty result.
                 .loadXML(vstrXML)
                 objIXMLDOMNode = objDOM.selectSingleNode("/GovTalkMessage/Body/ErrorResponse/Error/Number")
-                If Not objIXMLDOMNode Is Nothing Then
+                If objIXMLDOMNode Is Nothing Then
+                    blnFinishLook = True
+                Else
                     vstrErrNum = objIXMLDOMNode.Text
+                End If
 
                     If blnFinishLook = True Then
                         objIXMLDOMNode = objDOM.selectSingleNode("/GovTalkMessage/GovTalkDetails/GovTalkErrors/Error/Text")
@@ -87,7 +90,6 @@ ErrHandler:
 
                     End If
 
-                End If
             End With
 
             ' The result always has two separating spaces, e.g. "3001 /path text". When nothing is
