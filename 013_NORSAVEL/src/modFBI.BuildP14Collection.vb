@@ -561,6 +561,9 @@ Partial Module modFBI
             BuildP14Collection = False
         End If
 
+        If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+        rs = Nothing
+
         frmProgress.Hide()
 
         frmProgress = Nothing
@@ -568,6 +571,11 @@ Partial Module modFBI
         Exit Function
 
 BuildP14Collection_Error:
+
+        If Not rs Is Nothing AndAlso (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+        rs = Nothing
+        If Not frmProgress Is Nothing Then frmProgress.Close()
+        frmProgress = Nothing
 
         With Err
             'v1.4
