@@ -124,7 +124,7 @@ Partial Module modFBI
         If Not (rcolCISXMLs.Count > 100) Then ' no nore than 100 subcontactors per occurence of scheme
             lngMaxNo = rcolCISXMLs.Count
         Else
-            If rcolCISXMLs.Count - vintStartIndex > 100 Then
+            If rcolCISXMLs.Count - vintStartIndex >= 100 Then
                 ' With Count = 250 and start 1, 249 > 100 gives a maximum of 100. Start 101 gives
                 ' 200. Start 201 leaves 49 remaining, so the maximum is 250.
                 lngMaxNo = vintStartIndex + 99
@@ -241,7 +241,7 @@ Partial Module modFBI
                     lstrSubcontractorAddressLine1 = Replace(lstrSubcontractorAddressLine1, "''", "&quot;")
                     lstrSubcontractorAddressLine1 = Replace(lstrSubcontractorAddressLine1, "<", "&lt;")
                     lstrSubcontractorAddressLine1 = Replace(lstrSubcontractorAddressLine1, ">", "&gt;")
-                    lxtxtLine1 = rxdocGovTalk.createTextNode(lstrSubcontractorAddressLine1)
+                    lxtxtLine1 = rxdocGovTalk.createTextNode(lclsCISXML.SubcontractorAddressLine1)
                 End If
                 If Len(lclsCISXML.SubcontractorAddressLine2) > 0 Then
                     lxeleLine2 = rxdocGovTalk.createElement("Line")
@@ -532,7 +532,7 @@ AddIRMark_Error:
         lobjStream.Read(larbytHash, 0, lobjStream.Length)
 
         lclsASCIIEncoding = New ASCIIEncoding
-        lstrNewXML = lclsASCIIEncoding.GetString(larbytHash)
+        lstrNewXML = Encoding.UTF8.GetString(larbytHash)
         ' CRLF is replaced before a lone CR so that each Windows line ending becomes one LF, not
         ' two.
         lstrNewXML = lstrNewXML.Replace("&#xD;", "")
