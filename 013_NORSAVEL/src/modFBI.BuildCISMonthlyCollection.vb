@@ -88,7 +88,7 @@ Partial Module modFBI
 
                             ' Do not create new record, but update totals
                             If rs.Fields("dblSubContractorUTR").Value = 0 Then
-                                If (strForenameTemp = .TradingName) And (strTrader = .Surname) And (lngCurrentRowInXMLs > 0) Then
+                                If (strForenameTemp = IIf(rs.Fields("lngBusinessType").Value = modEnums.qgBusinessType.qgBusinessTypePartnership, rs.Fields("strPartnershipName").Value, rs.Fields("strTradingName").Value)) And (strTrader = rs.Fields("strSurname").Value) And (lngCurrentRowInXMLs > 0) Then
                                     blnSaveIris = True
 
                                     ' A merged row covers more than one employee, so per-employee
@@ -103,7 +103,7 @@ Partial Module modFBI
                                         ' in that order.
                                         strSubContValues = gobjGlobalData.ListviewSubcontractors.Item(CStr(rs.Fields("lngPKEmployee").Value))
 
-                                        rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments) + CDbl(GetNextStr(strSubContValues, ",")))
+                                        rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments) - CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails) + CDbl(GetNextStr(strSubContValues, ",")))
                                         rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails) + CDbl(GetNextStr(strSubContValues, ",")))
 
 
@@ -129,7 +129,7 @@ Partial Module modFBI
                                 If gobjGlobalData.ListviewSubcontractors.Count > 0 Then
                                     strSubContValues = gobjGlobalData.ListviewSubcontractors.Item(CStr(rs.Fields("lngPKEmployee").Value))
 
-                                    rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments) + CDbl(GetNextStr(strSubContValues, ",")))
+                                    rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).TotalPayments) - CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails) + CDbl(GetNextStr(strSubContValues, ",")))
                                     rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails = CStr(CDbl(rcolMonthlyReturnXMLs.Item(lngCurrentRowInXMLs).CostOfMaterails) + CDbl(GetNextStr(strSubContValues, ",")))
 
 
@@ -246,6 +246,7 @@ Partial Module modFBI
                                 BuildCISMonthlyCollection = False
                                 oProgress.Hide()
                                 oProgress = Nothing
+                                rs.Close()
                                 Exit Function
                             End If
 
@@ -401,6 +402,7 @@ Partial Module modFBI
         End If
         oProgress.Hide()
         oProgress = Nothing
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         ' Any counted validation overrides an earlier True result.
         If rlngValidationCount > 0 Then
             BuildCISMonthlyCollection = False
@@ -410,6 +412,8 @@ Partial Module modFBI
         Exit Function
 
 HandleErr:
+        If Not oProgress Is Nothing Then oProgress.Hide()
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         With Err()
             ' The source is renamed only for errors raised in this assembly, so errors from other
             ' components keep their own source when re-raised.
