@@ -265,7 +265,7 @@ Partial Module modFBI
                         End If
 
                         'that work on the basis of picking up the first invalid character
-                        If Len(strMobile) = 1 Then
+                        If Len(strMobile) = 0 Then
                             strMobile = ""
                             Exit Do
                         End If
@@ -310,6 +310,10 @@ Partial Module modFBI
         Exit Function
 
 PROC_ERR:
+        If Not objfrmProgress Is Nothing Then
+            objfrmProgress.Hide()
+            objfrmProgress = Nothing
+        End If
         With Err()
             ' The procedure name replaces the source only for errors raised in this assembly.
             ' Errors from other components keep their own source when re-raised.
