@@ -14,7 +14,7 @@ Partial Module modFBI
 	
 	''' <summary>
 	''' Selects P46 starters for one employee, or for the whole company when vlngPKEmployee is 0.
-	''' Only starters with status '' or 'F' and no P453 correlation ID are included. The caller's
+	''' Only starters with status '', 'F' or none and no P453 correlation ID are included. The caller's
 	''' recordset is filled in place.
 	''' </summary>
 	Public Function BuildP46Recordset(ByRef rrstReportData As ADODB.Recordset, vlngPKCompany As Integer, vlngPKEmployee As Integer, vblnJoinDateWhere As Boolean) As Boolean
@@ -46,7 +46,7 @@ Partial Module modFBI
 		' its ORDER clause has been taken off.
 		If vlngPKEmployee = 0 Then
 			'No PK set get data for whole company
-			mstrWhere = " HAVING tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblP46Declaration.strP46Status = '' or tblP46Declaration.strP46Status = 'F' ) AND " & "(tblPreviousEmployment.strP453CorrelationID = '' or  (tblPreviousEmployment.strP453CorrelationID) is null ) "
+			mstrWhere = " HAVING tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblP46Declaration.strP46Status = '' or tblP46Declaration.strP46Status = 'F' Or ((tblP46Declaration.strP46Status) Is Null And (tblP46Declaration.lngFKEmployee) Is Not Null)) AND " & "(tblPreviousEmployment.strP453CorrelationID = '' or  (tblPreviousEmployment.strP453CorrelationID) is null ) "
 		Else
 			mstrWhere = " HAVING tblP46Declaration.lngFKEmployee = " & vlngPKEmployee & " AND (tblP46Declaration.strP46Status = '' or tblP46Declaration.strP46Status = 'F' Or (tblP46Declaration.strP46Status) Is Null)  AND " & "(tblPreviousEmployment.strP453CorrelationID = '' or (tblPreviousEmployment.strP453CorrelationID) is null ) "
 		End If
@@ -130,12 +130,12 @@ PROC_ERR:
 		If vlngPKEmployee = 0 Then
 			'No PK set get data for whole company
 			If Not vblnPreviousEmploy Then
-				' The join date is concatenated using the default Date to String conversion, so
-				' its text follows the current culture. The comparison is strict, so an employee
+				' The join date is written in the ISO 8601 form, so its text does not depend on
+				' the current culture. The comparison is strict, so an employee
 				' joining on vdatJoinDate itself is left out.
-				mstrWhere = " WHERE tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblEmployee.strP46PenStatus = '' or tblEmployee.strP46PenStatus = 'F' Or (tblEmployee.strP46PenStatus) Is Null) AND tblEmployee.dtmJoinDate > CAST('" & vdatJoinDate & "'AS DATETIME)  Order by tblEmployee.lngPKEmployee"
+				mstrWhere = " WHERE tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblEmployee.strP46PenStatus = '' or tblEmployee.strP46PenStatus = 'F' Or (tblEmployee.strP46PenStatus) Is Null) AND tblEmployee.dtmJoinDate > CAST('" & vdatJoinDate.ToString("yyyy-MM-dd\THH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'AS DATETIME)  Order by tblEmployee.lngPKEmployee"
 			Else
-				mstrWhere = " WHERE tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblEmployee.strP46PenStatus = '' or tblEmployee.strP46PenStatus = 'F' Or (tblEmployee.strP46PenStatus) Is Null) AND tblEmployee.dtmJoinDate > CAST('" & vdatJoinDate & "'AS DATETIME) AND (tblPreviousEmployment.strP453CorrelationID = '' or (tblPreviousEmployment.strP453CorrelationID) is null ) Order by tblEmployee.lngPKEmployee"
+				mstrWhere = " WHERE tblCompany.lngPKCompany = " & vlngPKCompany & " AND (tblEmployee.strP46PenStatus = '' or tblEmployee.strP46PenStatus = 'F' Or (tblEmployee.strP46PenStatus) Is Null) AND tblEmployee.dtmJoinDate > CAST('" & vdatJoinDate.ToString("yyyy-MM-dd\THH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'AS DATETIME) AND (tblPreviousEmployment.strP453CorrelationID = '' or (tblPreviousEmployment.strP453CorrelationID) is null ) Order by tblEmployee.lngPKEmployee"
 			End If
 		Else
 			' A single employee is selected whatever the join date; only the company-wide run
