@@ -103,6 +103,7 @@ Partial Module modFBI
                 ' one employee it becomes 4 at row 5.
                 If larrCurrentLine = 0 Then
                     larrCurrentLine = larrP14Count - 1
+                    lblnTotalAdded = False
                 End If
 
             Else
@@ -770,7 +771,7 @@ HandleException:
         If lintValidationCount > 0 Then
             RunEOYValidationReport(gobjGlobalData.CurrentCompany.PKCompany)
             lblnSuccess = False
-        Else
+        ElseIf lblnSuccess Then
             DisplayInformationMessage("P38A Built for " & gobjGlobalData.CurrentCompany.CompanyName)
             lblnSuccess = True
         End If
