@@ -70,6 +70,8 @@ Partial Module modFBI
 				End If
 				lxeleName = rxdocGovTalk.createElement("Name")
 
+				lstrForename1 = ""
+				lstrForename2 = ""
 				If Len(.Forenames) > 0 And Len(.Surname) > 0 Then
 					'split forename into forename1 and forename2
 					Call GetForenames(.Forenames, lstrForename1, lstrForename2)
@@ -106,43 +108,27 @@ Partial Module modFBI
 					If Len(.Address1) > 0 Then
 						lxeleAddressLine1 = rxdocGovTalk.createElement("Line")
 						lstrTempAddress = .Address1
-						' The ampersand is replaced first. If it came later, the "&lt;" and "&gt;"
-						' made by the later replacements would become "&amp;lt;" and "&amp;gt;".
-						lstrTempAddress = Replace(lstrTempAddress, "&", "&amp;")
-						lstrTempAddress = Replace(lstrTempAddress, "''", "&quot;")
-						lstrTempAddress = Replace(lstrTempAddress, "<", "&lt;")
-						lstrTempAddress = Replace(lstrTempAddress, ">", "&gt;")
+						' The text node escapes "&", "<" and ">" itself when the document is saved.
+						lstrTempAddress = Replace(lstrTempAddress, "''", """")
 						lxtxtAddressLine1 = rxdocGovTalk.createTextNode(lstrTempAddress)
 
 					End If
 					If Len(.Address2) > 0 Then
 						lxeleAddressLine2 = rxdocGovTalk.createElement("Line")
 						lstrTemp2Address = .Address2
-						lstrTemp2Address = Replace(lstrTemp2Address, "&", "&amp;")
-						lstrTemp2Address = Replace(lstrTemp2Address, "''", "&quot;")
-
-						lstrTemp2Address = Replace(lstrTemp2Address, "<", "&lt;")
-						lstrTemp2Address = Replace(lstrTemp2Address, ">", "&gt;")
+						lstrTemp2Address = Replace(lstrTemp2Address, "''", """")
 						lxtxtAddressLine2 = rxdocGovTalk.createTextNode(lstrTemp2Address)
 					End If
 					If Len(.Address3) > 0 Then
 						lxeleAddressLine3 = rxdocGovTalk.createElement("Line")
 						lstrTemp3Address = .Address3
-						lstrTemp3Address = Replace(lstrTemp3Address, "&", "&amp;")
-						lstrTemp3Address = Replace(lstrTemp3Address, "''", "&quot;")
-
-						lstrTemp3Address = Replace(lstrTemp3Address, "<", "&lt;")
-						lstrTemp3Address = Replace(lstrTemp3Address, ">", "&gt;")
+						lstrTemp3Address = Replace(lstrTemp3Address, "''", """")
 						lxtxtAddressLine3 = rxdocGovTalk.createTextNode(lstrTemp3Address)
 					End If
 					If Len(.Address4) > 0 Then
 						lxeleAddressLine4 = rxdocGovTalk.createElement("Line")
 						lstrTemp4Address = .Address4
-						lstrTemp4Address = Replace(lstrTemp4Address, "&", "&amp;")
-						lstrTemp4Address = Replace(lstrTemp4Address, "''", "&quot;")
-
-						lstrTemp4Address = Replace(lstrTemp4Address, "<", "&lt;")
-						lstrTemp4Address = Replace(lstrTemp4Address, ">", "&gt;")
+						lstrTemp4Address = Replace(lstrTemp4Address, "''", """")
 						lxtxtAddressLine4 = rxdocGovTalk.createTextNode(lstrTemp4Address)
 					End If
 					If Len(.Postcode) > 0 Then
@@ -197,8 +183,10 @@ Partial Module modFBI
 					lxeleName.appendChild(lxeleForename2)
 				End If
 
-				lxeleSurname.appendChild(lxtxtSurname)
-				lxeleName.appendChild(lxeleSurname)
+				If Len(.Forenames) > 0 And Len(.Surname) > 0 Then
+					lxeleSurname.appendChild(lxtxtSurname)
+					lxeleName.appendChild(lxeleSurname)
+				End If
 
 				' This must stay the same test as the one that created the Address element above.
 				' Otherwise appendChild is called on an element that was never created for this
@@ -486,7 +474,7 @@ ErrorTrap:
 				Else
 
 					'No Validation Errors, display XML file.
-					If Not gobjGlobalData.CurrentUser.HideXMLMsg Then
+					If BuildP45 AndAlso Not gobjGlobalData.CurrentUser.HideXMLMsg Then
 						lstrMessage = "XML Built for " & vstrCompanyName & "." & vbNewLine & "Do you wish to preview the XML File?"
 						lintMsg = MsgBox(lstrMessage, MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.CurrentVariant.ApplicationTitle)
 						' The file opens with whatever program Windows links to its extension.
