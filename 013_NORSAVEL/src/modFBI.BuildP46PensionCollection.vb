@@ -294,7 +294,6 @@ Partial Module modFBI
                         ' Only positive amounts are checked, against a limit of 1,000,000,000.
                         If .TotalPayToDate > 0 Then
                             Call ValidateFieldLength(.TotalPayToDate, "Total Pay Exceeds ", lobjP46Pension.PKEmployee, rlngValidationCount, 1000000000.0)
-                            Call ValidateFieldLength(.TotalPayToDate, "Total Pay Exceeds ", lobjP46Pension.PKEmployee, rlngValidationCount, 1000000000.0)
                         End If
 
                         If rblnPreviousEmploy = False Then
@@ -308,7 +307,6 @@ Partial Module modFBI
                         End If
                         If .TotalTaxToDate > 0 Then
                             Call ValidateFieldLength(.TotalTaxToDate, "Total Tax Exceeds ", lobjP46Pension.PKEmployee, rlngValidationCount, 1000000000.0)
-                            Call ValidateFieldLength(.TotalTaxToDate, "Total Taxable Pay Exceeds ", lobjP46Pension.PKEmployee, rlngValidationCount, 1000000000.0)
                         End If
 
                         ' The P11 figure is set only when the P45 tax differs from the tax to
@@ -384,6 +382,10 @@ Partial Module modFBI
         BuildP46PensionCollection = lblnValid
         Exit Function
 L0:
+        If vlngPKEmployee = 0 AndAlso lfrmProgress IsNot Nothing Then
+            lfrmProgress.Hide()
+            lfrmProgress = Nothing
+        End If
         With Err()
             ' The source is renamed only for errors raised in this assembly. The number and
             ' description are passed on unchanged, and the error is raised again to the caller.
