@@ -161,6 +161,7 @@ Partial Module modFBI
                 ReturnFBIFileName = My.Application.Info.DirectoryPath & strFBITypePath & "RTIEYU " & vstrUniqueID & " " & vstrCompany & " " & vlngPKCompany & ".xml"
         End Select
 
+        If Len(ReturnFBIFileName) = 0 Then Exit Function
         strPath = GetPathFromFileSpec(ReturnFBIFileName)
         ' The folder is created on demand, so the StreamWriter in BuildXMLFile does not fail on a
         ' first run.
@@ -319,7 +320,7 @@ ErrLabel:
                     lblnOK = BuildP35Collection(lcolP14XMLs, ldblPayrollid, ldblTaxDeducted, ldblNICableEarnings, vlngPKCompany)
                 End If
 
-                If Not lblnBuildP14 Then
+                If Not lblnBuildP14 And lblnOK Then
                     If PrepEOYHeader(gobjGlobalData.EndOfYearHeader, ldblPayrollid, ldblTaxablePay, ldblTaxDeducted, ldblNICableEarnings, rlngP14Count, ldblCISAmountPaid, lintErrorCount) Then
                         lobjGovTalk = New GovGateway.clsGovTalkMessage
                         rxdocGovTalk = New MSXML2.DOMDocument30
@@ -391,7 +392,7 @@ ErrLabel:
                     RunEOYValidationReport(vlngPKCompany)
                     lblnOK = False
                 Else
-                    If Not gobjGlobalData.CurrentUser.HideXMLMsg Then
+                    If Not gobjGlobalData.CurrentUser.HideXMLMsg AndAlso BuildXMLFile Then
                         lstrMessage = "XML Built for " & vstrCompanyName & "." & vbNewLine & "Do you wish to preview the XML File?"
                         lintError = MsgBox(lstrMessage, vbYesNo + vbQuestion, gobjGlobalData.CurrentVariant.ApplicationTitle)
                         If lintError = vbYes Then
