@@ -245,6 +245,7 @@ Module modGalraliaAPI
 
         Catch ex As Exception
             'GALRALIA Update failed
+            lngRecordReference = 0
         Finally
 
             ' Only the local reference is released. The shared connection in
@@ -512,6 +513,9 @@ Module modGalraliaAPI
             lblnConnectToDatabase = modGalraliaAPI.ConnectToGALRALIADatabase(lstrGALRALIAServerName, lstrGALRALIAInstance, lintGALRALIASystemDBID, lintGALRALIACompanyDBID, modDeclarations.gobjGlobalData.GalraliaGBA)
 
             lblnReturn = lblnConnectToDatabase
+            If lblnConnectToDatabase = False Then
+                Return lblnReturn
+            End If
 
             objGBA = modDeclarations.gobjGlobalData.GalraliaGBA
 
@@ -731,6 +735,8 @@ Module modGalraliaAPI
                                 'Need to determine if there is an addition code with the same netcode. if there is carryout the same treatment
                                 'as for the Profit & Loss items. Else carry out the balance sheet treatment.
 
+                                lngGeneralLedger = 0
+                                lblnValue = False
                                 lrstADAccount = New ADODB.Recordset
                                 strSQL = "select * from tblgeneralledger where strGLCode = '" & Replace(strGLCode, "'", "''") & "'"
                                 If modDeclarations.gobjVELRERIX.TorteTecSelectRecordset(strSQL, lrstADAccount, 1) = True Then
