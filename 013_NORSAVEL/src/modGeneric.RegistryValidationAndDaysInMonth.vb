@@ -68,12 +68,12 @@ Partial Module modGeneric
 		' type so this has to be a variant
 
 		lngResult = RegOpenKeyEx(HKEY_LOCAL_MACHINE, vstrRegPath, 0, 63, lngKeyHandle)
-		lngResult = QueryValueEx(lngKeyHandle, vstrKeyName, varType)
+		If lngResult = 0 Then lngResult = QueryValueEx(lngKeyHandle, vstrKeyName, varType)
 		' If the value could not be read, the caller receives the "" default set above, or Nothing
 		' after a failed string read.
 		rvarReturnValue = varType
 		RegCloseKey(lngKeyHandle)
-		QueryRegSetting = True
+		QueryRegSetting = (lngResult = 0)
 
 		Exit Function
 
@@ -258,9 +258,8 @@ QueryValueExError:
 		vstrErrorDescription = GetPAYEDLLErrorDescription(vlngPAYEErrorNumber)
 
 		vstrErrorMessage = vstrErrorMessage & vstrErrorDescription
-		' Only the description is shown. For codes with empty text the box holds just the heading
-		' line.
-		MsgBox("Calculation could not be performed" & vbNewLine & vbNewLine & vstrErrorDescription, MsgBoxStyle.Exclamation, gobjGlobalData.ApplicationTitle)
+		' The error number and its description are shown.
+		MsgBox("Calculation could not be performed" & vbNewLine & vbNewLine & vstrErrorMessage, MsgBoxStyle.Exclamation, gobjGlobalData.ApplicationTitle)
 
 DisplayPAYEDLLErrorMessageExit:
 
@@ -651,14 +650,13 @@ IsValidNINumberError:
 
 		On Error GoTo IsValidEmployersReferenceNumberError
 
-		' Every check below runs even after one fails. Input shorter than 14 characters reaches
-		' Asc on an empty Mid$ result, which raises. The handler then re-raises it instead of
-		' returning False.
+		' Input that is not 14 characters long returns False at once. Otherwise every check
+		' below runs even after one fails.
 		vblnIsValidTaxReferenceNumber = True
 
 		' Check that there are 14 characters - if not then it can never be valid
 
-		If Len(vstrERNumber) <> 14 Then vblnIsValidTaxReferenceNumber = False
+		If Len(vstrERNumber) <> 14 Then IsValidEmployersReferenceNumber = False : Exit Function
 
 		' Check that the first character is a valid character.  To check this compare the first character
 		' in the Tax Ref Number against the list of valid starting characters for a Tax Ref Number
@@ -911,12 +909,12 @@ IsValidEmployersReferenceNumberError:
 					' If the list elements text item matches the data in the collection
 					' then delete the item from the list
 
-					If GetItemStringNET(rlstRemoveItem, vlngListCount) = vstrItemName Then
+					If GetItemStringNET(rlstRemoveItem, vlngListCount) = vstrItemName AndAlso .GetSelected(vlngListCount) Then
 
 						' Exit after the first match is required: RemoveAt shifts the later items
 						' down while the loop bound was fixed at the old count, so carrying on
-						' would index past the end. Matching is by text, so where texts repeat the
-						' earliest such entry is the one removed.
+						' would index past the end. Matching is by text among selected entries, so
+						' where texts repeat the earliest selected such entry is the one removed.
 						.Items.RemoveAt(vlngListCount)
 						Exit For
 
@@ -1184,11 +1182,11 @@ GetTaxMonthFromCalendarMonthError:
 		' Initialise the counters
 
 		vintSum = 0
-		vintLength = Len(Trim(vstrSought))
+		vintLength = Len(vstrSought)
 
 		' Loop while there is data in the string being searched
 
-		Do While Len(vstrSearched) > 0
+		Do While Len(vstrSearched) > 0 And vintLength > 0
 
 			' Look for a occurance of the string
 
@@ -1209,10 +1207,9 @@ GetTaxMonthFromCalendarMonthError:
 				' then the iteration will occur otherwise it will exit
 
 				vintSum = vintSum + 1
-				' Searching resumes one character after the start of each match, so overlapping
-				' matches count: "aaa" holds "aa" twice. An empty search string matches at every
-				' position, so the count equals the length of the searched string.
-				vstrSearched = Mid(vstrSearched, vintPos + 1)
+				' Searching resumes just after the end of each match, so matches do not overlap:
+				' "aaa" holds "aa" once. An empty search string is not looked for and gives zero.
+				vstrSearched = Mid(vstrSearched, vintPos + vintLength)
 
 			Else
 
