@@ -3,8 +3,7 @@ Imports System.Globalization
 Partial Module modGeneric
 #Region "Formatting"
 	''' <summary>
-	''' The digits after the point are read as one whole integer, so the cases compare against that
-	''' number, not against tenths.
+	''' Only the first digit after the point is read, so the cases compare against tenths.
 	''' </summary>
 	Public Function FormatTemperature(intThisTemperature As Double) As Object
 26550:		intThisTemperature = FormatNumber(intThisTemperature, 3)
@@ -12,13 +11,13 @@ Partial Module modGeneric
 26555:		strArray = Split(intThisTemperature, ".")
 26560:		FormatTemperature = FormatNumber(intThisTemperature, 3)
 26570:		If UBound(strArray) > 0 Then
-26575:			Select Case CInt(strArray(1))
+26575:			Select Case CInt(Left$(strArray(1), 1))
 				Case 1, 2
 26580:				FormatTemperature = strArray(0) & ".0"
 				Case 3 To 7
 26585:						FormatTemperature = strArray(0) & ".5"
-				Case Is > 8
-					' Carries into the whole part, so 12 with a fraction above 8 becomes "13.0".
+				Case Is >= 8
+					' Carries into the whole part, so 12 with a fraction of .8 or more becomes "13.0".
 					FormatTemperature = CInt(strArray(0)) + 1 & ".0"
 			End Select
 		End If
@@ -121,10 +120,10 @@ ErrHandler:
 12640:		lngPosition = vlngLenofString
 12645:		If Len(vstrAgentAddressLine) > lngPosition Then
 			For lngPosition = lngPosition To 1 Step -1
-				' InStr searches forward from lngPosition, so the first pass takes the first space
-				' at or after vlngLenofString. Later passes step back only when no space lies
-				' beyond that point.
-				lngNewPos1 = InStr(lngPosition, vstrAgentAddressLine, " ")
+				' InStrRev searches back from lngPosition, so the first pass takes the last space
+				' at or before vlngLenofString. Later passes only repeat that search from an
+				' earlier point.
+				lngNewPos1 = InStrRev(vstrAgentAddressLine, " ", lngPosition)
 				If lngNewPos1 > 0 Then
 					rstrAddressLine1 = Left$(vstrAgentAddressLine, lngNewPos1)
 					Exit For
@@ -136,9 +135,9 @@ ErrHandler:
 		End If
 
 12665:		lngPosition = vlngLenofString + lngNewPos1
-12670:		If Len(vstrAgentAddressLine) > lngNewPos2 Then
-			For lngPosition = lngNewPos2 To vlngLenofString Step -1
-				lngNewPos2 = InStr(lngPosition, vstrAgentAddressLine, " ")
+12670:		If Len(vstrAgentAddressLine) > lngPosition Then
+			For lngPosition = lngPosition To lngNewPos1 + 1 Step -1
+				lngNewPos2 = InStrRev(vstrAgentAddressLine, " ", lngPosition)
 				If lngNewPos2 > lngNewPos1 Then
 12675:					rstrAddressLine2 = Trim$(Mid$(vstrAgentAddressLine, lngNewPos1, lngNewPos2 - lngNewPos1))
 					Exit For
@@ -149,10 +148,10 @@ ErrHandler:
 12690:			GoTo END_FUNC
 		End If
 
-12695:		lngPosition = vlngLenofString + lngNewPos1 + lngNewPos2
-12700:		If Len(vstrAgentAddressLine) > lngNewPos3 Then
-			For lngPosition = lngNewPos3 To lngNewPos2 Step -1
-				lngNewPos3 = InStr(lngPosition, vstrAgentAddressLine, " ")
+12695:		lngPosition = vlngLenofString + lngNewPos2
+12700:		If Len(vstrAgentAddressLine) > lngPosition Then
+			For lngPosition = lngPosition To lngNewPos2 + 1 Step -1
+				lngNewPos3 = InStrRev(vstrAgentAddressLine, " ", lngPosition)
 				If lngNewPos3 > lngNewPos2 Then
 12705:					rstrAddressLine3 = Trim$(Mid$(vstrAgentAddressLine, lngNewPos2, lngNewPos3 - lngNewPos2))
 					Exit For
@@ -163,7 +162,7 @@ ErrHandler:
 12720:			GoTo END_FUNC
 		End If
 
-12725:		rstrAddressLine4 = Trim$(Mid$(vstrAgentAddressLine, 91))
+12725:		rstrAddressLine4 = Trim$(Mid$(vstrAgentAddressLine, lngNewPos3 + 1))
 
 		SplitAddressLine = True
 	END_FUNC:
