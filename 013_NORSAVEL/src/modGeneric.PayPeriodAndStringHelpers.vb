@@ -394,9 +394,9 @@ ErrLabel:
         DriveExists = False
         For Each drv As System.IO.DriveInfo In FileIO.FileSystem.Drives
             ' Drives are matched on the first character of the path only, and the comparison is
-            ' case-sensitive. An empty vstrPath makes Substring fail, and that error is raised to
+            ' case-insensitive. An empty vstrPath makes Substring fail, and that error is raised to
             ' the caller.
-            If drv.Name.Substring(0, 1) = vstrPath.Substring(0, 1) Then
+            If String.Equals(drv.Name.Substring(0, 1), vstrPath.Substring(0, 1), StringComparison.OrdinalIgnoreCase) Then
                 DriveExists = True
             End If
         Next
@@ -431,7 +431,7 @@ ErrLabel:
 
         ' The result is True only when at least one occurrence was replaced. When nothing matched,
         ' it is False and the string is unchanged.
-        rstrModifiedString = Strings.Replace(vstrToModify, vstrToRemove, " ")
+        rstrModifiedString = Strings.Replace(vstrToModify, vstrToRemove, "")
 
         If vstrToModify <> rstrModifiedString Then
             ' Hurray worked, then execute point for succesful exit of function
@@ -469,7 +469,7 @@ ErrLabel:
                 .SetSelected(CInt(vintCount), vblnSelected)
             Next vintCount
             ' View top item in listbox
-            .SelectedIndex = 0
+            .TopIndex = 0
         End With
 
         CheckItemsInListbox = True
