@@ -157,7 +157,7 @@ ErrLabel:
         'It should ONLY be used for WEEKLY pay frequency
         '**************************************************
         On Error GoTo ErrLabel
-        ' Months 3, 6, 9 and 12 take five weeks, making 4-4-5 blocks of 13 weeks. For example,
+        ' Months 3, 6, 8 and 12 take five weeks or more, as in SetNewTaxWM. For example,
         ' week 13 gives month 3 and week 14 gives month 4.
         Select Case vlngTxWeek
             Case 1 To 4
@@ -436,6 +436,7 @@ ErrLabel:
                 End If
             Loop
         Catch EX As Exception
+            blnValid = False
             CharacterSetBacs = False
         Finally
             ' The result is set here from blnValid, after any Catch.
@@ -470,7 +471,7 @@ ErrLabel:
         larrPostcodeStructure(3) = "^(gir)(0aa)$"
         larrPostcodeStructure(4) = "^(bfpo)([0-9]{1,4})$"
         larrPostcodeStructure(5) = "^(bfpo)(c\/o[0-9]{1,3})$"
-        larrPostcodeStructure(6) = "^([A-Z]{4})(1ZZ)$"
+        larrPostcodeStructure(6) = "^([a-z]{4})(1zz)$"
 
         lstrLCPostcode = LCase(vstrPostcode)
         CheckPostcode = False
