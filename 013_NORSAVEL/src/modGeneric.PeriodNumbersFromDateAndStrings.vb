@@ -694,7 +694,7 @@ RaiseError:
 
         ' Because "\" and ":" are in the list, any name with a drive or folder part is rejected.
         ' Chr(34) is the double quote.
-        lstrInvalidChars = "\" & "/" & ":" & "?" & "<" & ">" & "|" & "+" & Chr(34)
+        lstrInvalidChars = "\" & "/" & ":" & "?" & "<" & ">" & "|" & "*" & Chr(34)
 
         ' Nothing is invalid. An empty string passes, because it contains none of the characters.
         If Not (vstrFileName Is Nothing) Then
