@@ -181,7 +181,7 @@ Partial Module modGeneric
             ' or single.
             If vblnMale Or Not vblnMale And (vlngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusDivorced Or vlngMaritalStatus = qgMaritalStatusEnum.qgMaritalStatusSingle) Then
                 DisplayValidationMessage("Gender and/or Marital Status are incompatible with" & vbNewLine & "Married Woman's reduced rate NI Contribution letter.")
-                blnPass = True
+                blnPass = False
             End If
 
         End If
@@ -199,7 +199,7 @@ Partial Module modGeneric
                     NICodeValidation = True
                 Else
                     'If State Retirement
-                    If vblnMale And blnPass = IsRetired(vdtmDOB, dtmAgeComparisonDate, Not vblnMale) Then
+                    If vblnMale And IsRetired(vdtmDOB, dtmAgeComparisonDate, Not vblnMale) Then
                         NICodeValidation = True
                     ElseIf Not vblnMale And IsRetired(vdtmDOB, dtmAgeComparisonDate, vblnMale) Then
                         If InStr(1, "CT", gobjGlobalData.CurrentEmployee.CurTaxCode) = 0 Then
@@ -213,7 +213,7 @@ Partial Module modGeneric
 
                                 Case "A", "B", "D", "E", "F", "G", "J", "L", "S"
                                     DisplayValidationMessage("Employee is over state retirement age and cannot have an " & vbNewLine & "NI code of " & LeftString(vstrNICodeLetter, 1) & ". Please check the NI code and correct it.")
-                                    blnPass = True
+                                    blnPass = False
 
                             End Select
                         End If
@@ -237,12 +237,12 @@ Partial Module modGeneric
 
                     Case "A", "B", "D", "E", "F", "G", "J", "L", "S"
                         DisplayValidationMessage("Employee is over state retirement age and cannot have an " & vbNewLine & "NI code of " & LeftString(vstrNICodeLetter, 1) & ". Please check the NI code and correct it.")
-                        blnPass = True
+                        blnPass = False
                 End Select
             End If
         End If
 
-        ' The result is blnPass, which only the under-16 check sets to False.
+        ' The result is blnPass, which the failing checks above set to False.
         NICodeValidation = blnPass
 
         Exit Function
