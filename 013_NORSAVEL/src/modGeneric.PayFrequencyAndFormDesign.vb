@@ -138,10 +138,10 @@ Partial Module modGeneric
                 rstrValidNICodesForTaxYear = "A|B|C|H|J|M|X|Z"
         End Select
 
-        ' The letter is valid when it appears anywhere in the pipe-separated list for the year.
+        ' The letter is valid when it is one of the entries in the pipe-separated list for the year.
         ' Tax years later than 2015-2016, or any unlisted text, use the last list. The list is
         ' always returned through the ByRef argument, even when the check fails.
-        If rstrValidNICodesForTaxYear.Contains(vstrNICodeLetter) Then
+        If Array.IndexOf(rstrValidNICodesForTaxYear.Split("|"c), vstrNICodeLetter) >= 0 Then
             ValidNICodeForTaxYear = True
         End If
 
@@ -357,6 +357,7 @@ ErrorHandler:
 
         Dim lngCurrentPayPeriod As Integer
         Dim bolUseSystemDate As Boolean
+        Dim bolSystemDateForced As Boolean
 
         Dim objCompanyTwoWeeks As clsCompanyTwoWeeks
         Dim objCompanyFourWeeks As clsCompanyFourWeeks
@@ -405,6 +406,7 @@ ErrorHandler:
                 ' UseSystemDate is forced on only for the lookups below and put back to the
                 ' caller's value afterwards.
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = True
+                bolSystemDateForced = True
 
                 For Each objLUPayFrequency In objLUPayFrequencys.CollectionObj
                     If objLUPayFrequency.PayFrequency = vstrPayFrequency Then
@@ -422,7 +424,7 @@ ErrorHandler:
 
                                         For Each objCompanyWeek In objCompanyWeeks.CollectionObj
                                             If objCompanyWeek.WeekNumber = lngCurrentPayPeriod Then
-                                                Call ReturnMonthFromPayslipDate(CDate(Format$(objCompanyWeek.PayDate.Day, "00") & "/" & Format$(objCompanyWeek.PayDate.Month, "00") & "/" & CStr(objCompanyWeek.PayDate.Year)), lngCurrentPayPeriod)
+                                                Call ReturnMonthFromPayslipDate(New Date(objCompanyWeek.PayDate.Year, objCompanyWeek.PayDate.Month, objCompanyWeek.PayDate.Day), lngCurrentPayPeriod)
                                                 Exit For
                                             End If
                                         Next
@@ -433,7 +435,7 @@ ErrorHandler:
                                     If gobjVELRERIX.TorteTecSelectCompanyTwoWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCompanyTwoWeeks) Then
                                         For Each objCompanyTwoWeek In objCompanyTwoWeeks.CollectionObj
                                             If objCompanyTwoWeek.WeekNumber = lngCurrentPayPeriod Then
-                                                Call ReturnMonthFromPayslipDate(CDate(Format$(objCompanyTwoWeek.PayDate.Day, "00") & "/" & Format$(objCompanyTwoWeek.PayDate.Month, "00") & "/" & CStr(objCompanyTwoWeek.PayDate.Year)), lngCurrentPayPeriod)
+                                                Call ReturnMonthFromPayslipDate(New Date(objCompanyTwoWeek.PayDate.Year, objCompanyTwoWeek.PayDate.Month, objCompanyTwoWeek.PayDate.Day), lngCurrentPayPeriod)
                                                 Exit For
                                             End If
                                         Next
@@ -444,7 +446,7 @@ ErrorHandler:
                                     If gobjVELRERIX.TorteTecSelectCompanyFourWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, objCompanyFourWeeks) Then
                                         For Each objCompanyFourWeek In objCompanyFourWeeks.CollectionObj
                                             If objCompanyFourWeek.WeekNumber = lngCurrentPayPeriod Then
-                                                Call ReturnMonthFromPayslipDate(CDate(Format$(objCompanyFourWeek.PayDate.Day, "00") & "/" & Format$(objCompanyFourWeek.PayDate.Month, "00") & "/" & CStr(objCompanyFourWeek.PayDate.Year)), lngCurrentPayPeriod)
+                                                Call ReturnMonthFromPayslipDate(New Date(objCompanyFourWeek.PayDate.Year, objCompanyFourWeek.PayDate.Month, objCompanyFourWeek.PayDate.Day), lngCurrentPayPeriod)
                                                 Exit For
                                             End If
                                         Next
@@ -459,6 +461,7 @@ ErrorHandler:
                 Next
 
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = bolUseSystemDate
+                bolSystemDateForced = False
 
             End If
 
@@ -503,6 +506,7 @@ ErrorHandler:
         Exit Function
 
 ErrorHandler:
+        If bolSystemDateForced Then gobjGlobalData.CurrentConfiguration.UseSystemDate = bolUseSystemDate
         If Err.Source = My.Application.Info.AssemblyName Then
             Err.Source = "modGeneric.SetPayPeriod"
         End If
