@@ -350,7 +350,7 @@ ErrLabel:
         On Error GoTo ErrLabel
 
         ' convert the amount
-        mstrValue = vdblAmount.ToString
+        mstrValue = Math.Round(vdblAmount, 2, MidpointRounding.AwayFromZero).ToString
 
         ' Get the position of the decimal part in the string.
         lintPozDecimal = InStr(1, mstrValue, ".")
@@ -436,6 +436,10 @@ ErrLabel:
         Catch ex As Exception
 
             gobjMessage.DisplayExceptionError(ex)
+
+        Finally
+
+            objfrmMessage.Dispose()
 
         End Try
 
