@@ -187,6 +187,8 @@ ErrSection:
 
         'Next open the file for input.
 
+        If Not System.IO.File.Exists(vstrFileName) Then Return False
+
         objRead = New System.IO.StreamReader(vstrFileName)
 
         'out parameter rstrReturn will contain the return value. N.B. value must
@@ -350,6 +352,8 @@ ErrSection:
         If vlngDecimalPlaces > 0 Then
             strFormat = strFormat & "0."
             strFormat = strFormat & New String("0", vlngDecimalPlaces)
+        ElseIf strFormat <> "" Then
+            strFormat = strFormat & "0"
         End If
 
         Dim strValue As String = ctlCurrent.Text
