@@ -709,7 +709,7 @@ PROC_ERR:
         Next intCount
 
         If rlngPKLUVPDBName = -1 Then
-            IdentifyLUVPDBNameRecord = True
+            IdentifyLUVPDBNameRecord = False
         End If
 
 PROC_EXIT:
@@ -786,7 +786,7 @@ PROC_ERR:
         Next intCount
 
         If rlngPKCompanyId = -1 Then
-            IdentifyCompanyRecordByVPCompanyRef = True
+            IdentifyCompanyRecordByVPCompanyRef = False
         End If
 		
 PROC_EXIT: 
