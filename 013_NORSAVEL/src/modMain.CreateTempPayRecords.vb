@@ -317,6 +317,7 @@ PROC_ERR:
 
         vfrmMain.Pay.PrintAssistantRecord = True
 
+        blnOK = False
         If gobjVELRERIX.TorteTecInsertEntity("Pay", vfrmMain.Pay) Then
             rclsPays = New clsPays
             ' The new pay key is likewise taken from the latest Pay row by received stamp, and is
