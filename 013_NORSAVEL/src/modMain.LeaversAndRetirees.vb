@@ -240,7 +240,7 @@ PROC_ERR:
 
 		blnIsRetired = False
 
-		blnIsRetired = gobjVELRERIX.TorteTecSelectEntity("LUNICode", gobjGlobalData.CurrentEmployee.FKLUNICode, objLUNICodes)
+		gobjVELRERIX.TorteTecSelectEntity("LUNICode", gobjGlobalData.CurrentEmployee.FKLUNICode, objLUNICodes)
 		strNICode = LeftString(objLUNICodes(1).NICode, 1)
 
 		With vobjEmployee
