@@ -23,7 +23,7 @@ Partial Module modMain
                 ReturnFemaleAndMaleRetirementDate = True
                 ' This flags the date without setting rdtmCheckDate.
                 Exit Function
-            ElseIf vdtmDOB > CDate("06/04/1954") Then
+            ElseIf vdtmDOB > CDate("05/10/1954") Then
                 ' DateAdd by years keeps the day and month. A 29 Feb birth date lands on 28 Feb
                 ' when the target year is not a leap year. For example, a DOB of 10/05/1955 gives
                 ' 10/05/2021. A pension date of 11/05/2021 is flagged, but 10/05/2021 itself is
@@ -166,27 +166,27 @@ Partial Module modMain
             End If
         Else
             ' This branch starts at True. The two fixed-age paths below set False when the pension
-            ' date is after the computed date. So on those paths True means the pension date is on
-            ' or before DOB plus 65 or 66 years.
+            ' date is on or before the computed date. So on those paths True means the pension date
+            ' is after DOB plus 65 or 66 years.
             ReturnFemaleAndMaleRetirementDate = True
             If CDate2Julian(vdtmDOB) < CDate2Julian(CDate("06/12/1953")) Then
                 ' This uses the same DateAdd year arithmetic as the 66-year case, including the 28
                 ' Feb result for 29 Feb births.
                 rdtmCheckDate = DateAdd(DateInterval.Year, 65, vdtmDOB)
-                If vdtmPensionDate > rdtmCheckDate Then ReturnFemaleAndMaleRetirementDate = False
+                If vdtmPensionDate <= rdtmCheckDate Then ReturnFemaleAndMaleRetirementDate = False
                 Exit Function
             ElseIf CDate2Julian(vdtmDOB) > CDate2Julian(CDate("05/04/1968")) Then
                 rdtmCheckDate = DateAdd(DateInterval.Year, 66, vdtmDOB)
-                If vdtmPensionDate > rdtmCheckDate Then ReturnFemaleAndMaleRetirementDate = False
+                If vdtmPensionDate <= rdtmCheckDate Then ReturnFemaleAndMaleRetirementDate = False
                 Exit Function
-                '28th Dec 2007 for men between 6/12/1953 -5/4/1968
+                '28th Dec 2007 for men between 6/12/1953 -5/10/1954
             ElseIf CDate2Julian(vdtmDOB) >= CDate2Julian(CDate("06/12/1953")) And
-                    CDate2Julian(vdtmDOB) < CDate2Julian(CDate("05/04/1968")) Then
+                    CDate2Julian(vdtmDOB) <= CDate2Julian(CDate("05/10/1954")) Then
                 'Flag twice deferred men
                 Select Case True
                     ' These bands and cut-offs repeat the female table from 06/12/1953 onward, so
                     ' a change to one table needs the same change in the other. A DOB after
-                    ' 05/10/1954 matches no case here and returns False whatever the pension date.
+                    ' 05/10/1954 does not reach this table; the final Else applies the 66-year check.
                     Case vdtmDOB >= CDate("06/12/1953") And vdtmDOB <= CDate("05/01/1954") And vdtmPensionDate >= CDate("06/03/2019")
                         rdtmCheckDate = CDate("06/03/2019")
                     Case vdtmDOB >= CDate("06/01/1954") And vdtmDOB <= CDate("05/02/1954") And vdtmPensionDate >= CDate("06/05/2019")
