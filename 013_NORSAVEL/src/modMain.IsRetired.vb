@@ -134,7 +134,7 @@ Partial Module modMain
 
                 ' Check if age is 65 years or more
 
-                If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 65, vdtmDOB)) Then
+                If CDate2Julian(vdtmPensionDate) < CDate2Julian(DateAdd(DateInterval.Year, 65, vdtmDOB)) Then
 
                     ' Pension Date is prior to 65th Birthday so not retired
 
@@ -146,14 +146,14 @@ Partial Module modMain
 
                 ' 6/12/1953 onwards different rules apply
 
-                If CDate2Julian(vdtmDOB) >= CDate2Julian("06/12/1953") And CDate2Julian(vdtmDOB) < CDate2Julian("05/04/1968") Then
+                If CDate2Julian(vdtmDOB) >= CDate2Julian("06/12/1953") And CDate2Julian(vdtmDOB) <= CDate2Julian("05/10/1954") Then
 
                     ' Check for dates testing between 2000 and 2020 only
 
                     Select Case True
 
                         ' Male birth dates from 06/12/1953 use the same month bands as women.
-                        ' Birth dates after 05/10/1954 and before 05/04/1968 match no band.
+                        ' Birth dates after 05/10/1954 take the 66-year check below.
                         Case vdtmDOB >= "06/12/1953" And vdtmDOB <= "05/01/1954" And vdtmPensionDate >= "06/03/2019"
                         Case vdtmDOB >= "06/01/1954" And vdtmDOB <= "05/02/1954" And vdtmPensionDate >= "06/05/2019"
                         Case vdtmDOB >= "06/02/1954" And vdtmDOB <= "05/03/1954" And vdtmPensionDate >= "06/07/2019"
@@ -181,7 +181,7 @@ Partial Module modMain
 
                     ' Check if age is 66 years or more
 
-                    If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 66, vdtmDOB)) Then
+                    If CDate2Julian(vdtmPensionDate) < CDate2Julian(DateAdd(DateInterval.Year, 66, vdtmDOB)) Then
 
                         ' Pension Date is prior to 66th Birthday so not retired
 
