@@ -199,7 +199,8 @@ ErrHandler:
                 objPayNI.FKPay = vlngPKPay
 
                 'insert
-                If gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1) Then
+                If Not gobjVELRERIX.TorteTecInsertEntity("PayNI", objPayNI, -1) Then
+                    Exit Function
                 End If
 
                 objPayNIDetailsTEMP = New clsPayNIs
