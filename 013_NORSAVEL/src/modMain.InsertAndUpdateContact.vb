@@ -26,9 +26,9 @@ Partial Module modMain
     On Error GoTo PROC_ERR
 
     Dim frmForm As FormCollection = Application.OpenForms
-    ' Controls are read from the open form named "frmFBI", not from rfrmFBI. If no form of that
-    ' name is open, the lookup gives Nothing and the first control access jumps to PROC_ERR.
-    frmContactForm = frmForm("frmFBI")
+    ' Controls are read from the passed form rfrmFBI. If it is Nothing, the first control
+    ' access jumps to PROC_ERR.
+    frmContactForm = CType(rfrmFBI, frmFBI)
 
     With robjContact
       .Email = Trim(frmContactForm.txtEmail.Text)
