@@ -158,7 +158,7 @@ Partial Module modMain
                     blnResult = InsertCompanyDetails(NameOf(vobjCompany.GLCodeEventPosition), vobjCompany, objExistingCompany.GLCodeEventPosition)
                 End If
                 If strAuditAction = "INSERT" Or (strAuditAction = "UPDATE" And vobjCompany.VPCompanyRef <> objExistingCompany.VPCompanyRef) Then
-                    blnResult = InsertCompanyDetails(NameOf(vobjCompany.GLCodeEventPosition), vobjCompany, objExistingCompany.GLCodeEventPosition)
+                    blnResult = InsertCompanyDetails(NameOf(vobjCompany.VPCompanyRef), vobjCompany, objExistingCompany.VPCompanyRef)
                 End If
                 If strAuditAction = "INSERT" Or (strAuditAction = "UPDATE" And vobjCompany.CompanyName <> objExistingCompany.CompanyName) Then
                     blnResult = InsertCompanyDetails(NameOf(vobjCompany.CompanyName), vobjCompany, objExistingCompany.CompanyName)
