@@ -626,7 +626,10 @@ Partial Module modMain
 
 
                         'attempt to connect
-                        ConnectToDatabase()
+                        If Not ConnectToDatabase() Then
+                            MsgBox("Could not connect to database")
+                            End
+                        End If
 
                         ' Configuration is re-read because the upgrade may have changed it.
                         objConfigurations = New clsConfigurations
@@ -1065,6 +1068,9 @@ Partial Module modMain
                             End If
                             rsCompanies.MoveNext()
                         Loop
+                    End If
+                    If rsCompanies.State = ObjectStateEnum.adStateOpen Then
+                        rsCompanies.Close()
                     End If
                 End If
             End If
