@@ -14,6 +14,7 @@ Partial Friend Class frmPensionMaintenance
 	Private Function UpdatePensionFund(ByVal vlngPKCompany As Integer) As Boolean
 		
 		Dim lblnWarningCaseAE As Boolean = False
+		Dim lblnMigrationFailed As Boolean
 		
 		Dim lblnRemoved As Boolean
 		Dim lblnOK As Boolean
@@ -53,7 +54,7 @@ Partial Friend Class frmPensionMaintenance
 		If gobjVELRERIX.TorteTecSelectEntity("PensionFundsForCompany", vlngPKCompany, lclsPensionFunds) Then
 			
 			' The result is reassigned at many later steps, and the PensionFund save at the end
-			' sets the final value.
+			' sets the final value unless a migration step failed.
 			UpdatePensionFund = True
 			
 			lintCount = lclsPensionFunds.Count
@@ -212,7 +213,7 @@ Partial Friend Class frmPensionMaintenance
 														
 														'ALSO DELETE OTHER NOT AE PENSION FOR THIS EMPLOYEE
 														
-														gobjVELRERIX.TorteTecDeleteEntity("EmployeePensionFund", lobjEmployeepensionFunds)
+														If Not gobjVELRERIX.TorteTecDeleteEntity("EmployeePensionFund", lobjEmployeepensionFunds) Then lblnMigrationFailed = True
 														
 													Else
 														' The contribution values of an additional record on
@@ -222,7 +223,7 @@ Partial Friend Class frmPensionMaintenance
 														If lobjEmployeePensionFundOther.MainPension = False And lobjEmployeePensionFundOther.FKPensionFund = lclsSelectedPensionFunds(1).PKPensionFund Then
 															sngMPEE = lobjEmployeePensionFundOther.MPEE
 															sngEePercent = lobjEmployeePensionFundOther.EePercent
-															gobjVELRERIX.TorteTecDeleteEntity("EmployeePensionFund", lobjEmployeePensionFundOther)
+															If Not gobjVELRERIX.TorteTecDeleteEntity("EmployeePensionFund", lobjEmployeePensionFundOther) Then lblnMigrationFailed = True
 														End If
 													End If
 													
@@ -266,6 +267,7 @@ Partial Friend Class frmPensionMaintenance
 												SetPaymentSourceForAETransition(lobjEmployeepensionFunds, gobjGlobalData.CurrentCompany.PKCompany, lclsSelectedPensionFunds.Item(1).FKPaymentSource)
 												
 												UpdatePensionFund = gobjVELRERIX.TorteTecUpdateEntity("EmployeePensionFund", lobjEmployeepensionFunds)
+												If Not UpdatePensionFund Then lblnMigrationFailed = True
 												
 												lcolPays = New VELRERIX.clsPays
 												
@@ -427,6 +429,7 @@ Partial Friend Class frmPensionMaintenance
 				
 				'UPGRADE_NOTE: Object lclsPensionFund may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 				lclsPensionFund = Nothing
+				If lblnMigrationFailed Then UpdatePensionFund = False
 				'UPGRADE_NOTE: Object lobjErr may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 				lobjErr = Nothing
 				
