@@ -220,13 +220,13 @@ Public Class frmPortalSychroniseAll
             ' Updates
             If bwUpdates.IsBusy Then
                 bwUpdates.CancelAsync()
-                bwNewRecords.Dispose()
+                bwUpdates.Dispose()
             End If
 
             ' Sync
             If bwLocalChanges.IsBusy Then
                 bwLocalChanges.CancelAsync()
-                bwNewRecords.Dispose()
+                bwLocalChanges.Dispose()
             End If
 
             Me.Close()
@@ -281,6 +281,7 @@ Public Class frmPortalSychroniseAll
             bwNewRecords.ReportProgress(100)
 
         Catch ex As Exception
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -354,7 +355,7 @@ Public Class frmPortalSychroniseAll
             End If
 
             'Once the complete, call next worker 'Updates:
-            bwUpdates.RunWorkerAsync()
+            If Not Me.IsDisposed Then bwUpdates.RunWorkerAsync()
 
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
@@ -398,6 +399,7 @@ Public Class frmPortalSychroniseAll
             bwUpdates.ReportProgress(100)
 
         Catch ex As Exception
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -484,7 +486,7 @@ Public Class frmPortalSychroniseAll
             If _blnTempUpdatesSuccess = True And _dtUpdates.Rows.Count = 0 Then
                 ' Once the complete, call next worker.
                 '  Local Changes, but only if there are no pending updates to process
-                bwLocalChanges.RunWorkerAsync()
+                If Not Me.IsDisposed Then bwLocalChanges.RunWorkerAsync()
             Else
                 ' Otherwise enable the button for the user to resync to the portal once they have completed updates.
                 'Form statuses
