@@ -223,9 +223,9 @@ ErrLabel:
             lngFocussedIndex = lvwSections.FocusedItem.Index
         End If
 
-        ' Reads the focused section by the primary key in the row's Tag. Expects at least one row,
-        ' because index 0 is used when nothing has focus.
-        If gobjVELRERIX.TorteTecSelectEntity("Section", CInt(lvwSections.Items(lngFocussedIndex).Tag), cSection) Then
+        ' Reads the focused section by the primary key in the row's Tag. With no rows nothing is
+        ' read; index 0 is used when nothing has focus.
+        If lvwSections.Items.Count > 0 AndAlso gobjVELRERIX.TorteTecSelectEntity("Section", CInt(lvwSections.Items(lngFocussedIndex).Tag), cSection) Then
             ' A section flagged as not modifiable is locked only while updating. In insert mode
             ' both boxes stay open for the new entry.
             If cSection.Item(1).Modifiable = False And ModificationMode = qgModificationModeEnum.qgModificationModeUpdate Then
@@ -498,7 +498,7 @@ ErrLabel:
             ' Un-hide control:
             .Visible = True
             ' Select first item:
-            If .Items.Count >= 0 Then .FocusedItem = .Items.Item(0)
+            If .Items.Count > 0 Then .FocusedItem = .Items.Item(0)
         End With
 
         'Must populate the fields
@@ -584,7 +584,9 @@ ErrLabel:
         Dim colCompanys As New clsCompanys
 
         'Do not allow deleting of section if companies exist with the particular section
-        If gobjVELRERIX.TorteTecSelectEntityByFK("Company", "Section", CInt(lvwSections.Items(lngFocussedIndex).Tag), colCompanys) Then
+        If lvwSections.Items.Count = 0 Then
+            cmdDelete.Enabled = False
+        ElseIf gobjVELRERIX.TorteTecSelectEntityByFK("Company", "Section", CInt(lvwSections.Items(lngFocussedIndex).Tag), colCompanys) Then
             If colCompanys.Count = 0 Then
                 cmdDelete.Enabled = True
             Else
@@ -596,7 +598,7 @@ ErrLabel:
 
         ' Rows shown as "(None)" have an empty section code and can never be deleted from here,
         ' whatever the company check found.
-        If lvwSections.Items(lngFocussedIndex).Text = "(None)" Then cmdDelete.Enabled = False
+        If lvwSections.Items.Count > 0 AndAlso lvwSections.Items(lngFocussedIndex).Text = "(None)" Then cmdDelete.Enabled = False
 
         Return True
 
@@ -760,6 +762,10 @@ ErrLabel:
 
         Dim blnOK As Boolean
         Dim strMsg As String
+        Dim blnInTransaction As Boolean
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         On Error GoTo ErrLabel
 
@@ -774,6 +780,8 @@ ErrLabel:
         blnOK = gobjVELRERIX.TorteTecBeginTransaction
         If blnOK Then
 
+            blnInTransaction = True
+
             'Insert a new Section
             If InsertSection() Then
 
@@ -786,6 +794,8 @@ ErrLabel:
                 strMsg = ""
 
             End If
+
+            blnInTransaction = False
 
             ' are we OK?
             If blnOK Then
@@ -821,7 +831,11 @@ ErrLabel:
             If UCase(Err.Source) = "NORSAVEL" Then
                 Err.Source = "frmSectionMaintenance.InsertData"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            lngErrNumber = .Number
+            strErrSource = .Source
+            strErrDescription = .Description
+            If blnInTransaction Then blnOK = gobjVELRERIX.TorteTecRollbackTransaction
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
     End Function
 
@@ -865,6 +879,10 @@ ErrLabel:
         Dim blnOK As Boolean
         Dim strMsg As String
         Dim lngFocussedIndex As Integer
+        Dim blnInTransaction As Boolean
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         On Error GoTo ErrLabel
 
@@ -886,6 +904,8 @@ ErrLabel:
                 lngFocussedIndex = lvwSections.FocusedItem.Index
             End If
 
+            blnInTransaction = True
+
             ' The key comes from the focused row's Tag; with no focused row the first row is used.
             If UpdateSections(CInt(lvwSections.Items(lngFocussedIndex).Tag)) Then
                 'Successful
@@ -895,6 +915,8 @@ ErrLabel:
                 blnOK = False
                 strMsg = ""
             End If
+
+            blnInTransaction = False
 
             ' are we OK?
             If blnOK Then
@@ -928,7 +950,11 @@ ErrLabel:
             If UCase(Err.Source) = "NORSAVEL" Then
                 Err.Source = "frmSectionMaintenance.UpdateData"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            lngErrNumber = .Number
+            strErrSource = .Source
+            strErrDescription = .Description
+            If blnInTransaction Then blnOK = gobjVELRERIX.TorteTecRollbackTransaction
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
     End Function
 
@@ -1249,8 +1275,8 @@ ErrLabel:
 
         Dim lngFocussedIndex As Integer
 
-        If lvwSections.Items.Count >= 0 Then
-            lngFocussedIndex = lvwSections.FocusedItem.Index
+        If lvwSections.Items.Count >= 1 AndAlso Not lvwSections.FocusedItem Is Nothing Then
+            lngFocussedIndex = lvwSections.FocusedItem.Index + 1
             If lngFocussedIndex > 0 Then
                 ' Writes only into the in-memory collection. Saving reads the text boxes, not this
                 ' collection.
@@ -1278,9 +1304,9 @@ ErrLabel:
 
         Dim lngFocussedIndex As Integer
 
-        If lvwSections.Items.Count >= 1 Then
+        If lvwSections.Items.Count >= 1 AndAlso Not lvwSections.FocusedItem Is Nothing Then
             ' Get the current index within the collection
-            lngFocussedIndex = lvwSections.FocusedItem.Index
+            lngFocussedIndex = lvwSections.FocusedItem.Index + 1
             If lngFocussedIndex > 0 Then
                 mcolSections.Item(lngFocussedIndex).Section = txtSection.Text
             End If
