@@ -68,8 +68,9 @@ Partial Public Class frmSelectPensionExport
 
         Const mcstrNoFundRef As String = "People's Pension requires a fund reference to be set. Enter your reference within Company > Pension Maintenance."
 
+        Dim mobjOutFile As System.IO.StreamWriter = Nothing
         Try
-            Dim mobjOutFile As New System.IO.StreamWriter(vstrFile)
+            mobjOutFile = New System.IO.StreamWriter(vstrFile)
 
             Dim mobjEmployees As New clsEmployees
             Dim mobjEmployee As clsEmployee
@@ -182,7 +183,7 @@ Partial Public Class frmSelectPensionExport
             mstrPRPStart = mdtmStartOfPPWeek.ToString("dd/MM/yyyy")
             mdtmPRPStart = mdtmStartOfPPWeek
 
-            If mstrPRPStart = "1800-01-01" Then
+            If mstrPRPStart = "01/01/1800" Then
                 mstrPRPStart = ""
             End If
 
@@ -195,7 +196,7 @@ Partial Public Class frmSelectPensionExport
             mstrPayDate = mdtmEndOfPPWeek.ToString("dd/MM/yyyy")
             mdtmStartOfPPWeek = mdtmPRPStart
 
-            If mstrPayDate = "1800-01-01" Then
+            If mstrPayDate = "01/01/1800" Then
                 mstrPayDate = ""
             End If
 
@@ -445,6 +446,7 @@ Partial Public Class frmSelectPensionExport
                 File.Delete(vstrFile)
             Else
                 DisplayInformationMessage("File has been exported.")
+                WritePeoplesContributions = True
             End If
 
             Exit Function
@@ -461,7 +463,7 @@ Partial Public Class frmSelectPensionExport
             End With
 
         Finally
-
+            If mobjOutFile IsNot Nothing Then mobjOutFile.Close()
         End Try
 
     End Function
