@@ -176,12 +176,13 @@ Partial Public Class frmSelectPensionExport
         ' yields no rows.
         lintPayFrequencyFK = ReturnPayFrequencyFKForDescription(vstrPayFrequency)
 
+        Dim fso As StreamWriter = Nothing
+
         Try
 
 
             ' StreamWriter(path) creates the file or overwrites an existing one, so each export
             ' replaces the previous file.
-            Dim fso As StreamWriter
 
             'Set the file based on the passed information.
             fso = New StreamWriter(vstrFile)
@@ -824,6 +825,7 @@ Partial Public Class frmSelectPensionExport
             End If
             DisplayErrorMessage(Err)
         Finally
+            If fso IsNot Nothing Then fso.Close()
 
             ' The Catch block has no Return of its own, so on the error path this assignment
             ' provides the function's result.
