@@ -176,6 +176,7 @@ ErrHandler:
 				End If
 			End If
 		End If
+		lobjPrintDocument.PrinterSettings.PrinterName = PageSetupDialog1.PrinterSettings.PrinterName
 		' Matching is on RawKind, the same value saved below. If the saved size is missing or
 		' matches nothing, the PaperSize from the new PageSettings is kept. If several entries
 		' match, the last one wins.
@@ -222,7 +223,7 @@ ErrHandler:
 			MsgBox("save printer settings to report table", MsgBoxStyle.OkOnly)
 		End If
 		Call SaveUserReportPrinters(gobjGlobalData.CrystalPrinter, lobjReports(1).PKReport, _
-			PrintDialog1.PrinterSettings.Duplex, PageSetupDialog1.PageSettings.PaperSource.RawKind, _
+			PageSetupDialog1.PrinterSettings.Duplex, PageSetupDialog1.PageSettings.PaperSource.RawKind, _
 			PageSetupDialog1.PageSettings.PaperSize.RawKind)
 		
 		lobjReports = Nothing
@@ -404,6 +405,7 @@ ErrHandler:
 			.ShowDialog()
 		End With 
 		
+		lobjPrinterAdjust.Dispose()
 		lobjPrinterAdjust = Nothing
 		
 		Exit Sub
