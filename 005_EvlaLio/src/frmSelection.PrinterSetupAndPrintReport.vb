@@ -148,6 +148,7 @@ ErrorRoutine:
         With New frmPrinterAdjustment
 
             .ShowDialog()
+            .Dispose()
 
         End With
         Exit Sub
