@@ -265,6 +265,7 @@ ProcError:
                 End Select
         End Select
 
+        lblnSuccess = True
         EnableDivDeptLocControls = lblnSuccess
 
     Exit Function
