@@ -946,9 +946,9 @@ PROC_ERR:
 
             ' Check whether the code already exists for the company
             Dim rst As New ADODB.Recordset
-            ' The existence check filters on gobjGlobalData.CurrentCompany. The record inserted
-            ' below carries the company chosen in cboCompany.
-            Dim Setstr As String = "select * from tblGeneralLedger where lngFKCompany = " & gobjGlobalData.CurrentCompany.PKCompany & " and strGLCode = '" & colNominals.Item(i) & "'"
+            ' The existence check filters on the company chosen in cboCompany, the same company
+            ' the record inserted below carries.
+            Dim Setstr As String = "select * from tblGeneralLedger where lngFKCompany = " & lngCompany & " and strGLCode = '" & colNominals.Item(i) & "'"
             blnSuccess = gobjVELRERIX.TorteTecSelectRecordset(Setstr, rst, 1)
 
             ' An empty recordset has both BOF and EOF true. Only in that case is the code
