@@ -393,6 +393,7 @@ PROC_ERR:
         Dim objCompanyWeek As clsCompanyWeek
 
         Dim oTreeView As New TreeView
+        Dim blnSystemDateForced As Boolean
 
         On Error GoTo PROC_ERR
 
@@ -436,6 +437,7 @@ PROC_ERR:
             If gobjVELRERIX.TorteTecSelectEntitiesLookup("LUPayFrequency", VELRERIX.clsQTACBL.TorteTecFieldSelectionEnum.qgFldSelAll, vobjLUPayFrequencys, False, False) Then
                 ' UseSystemDate is held True only while the calendar lookup runs.
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = True
+                blnSystemDateForced = True
                 For Each vobjLUPayFrequency In vobjLUPayFrequencys.CollectionObj
                     If vobjLUPayFrequency.PayFrequency = vstrPayFrequency Then
                         If vobjLUPayFrequency.PayFrequency = "Weekly" Or vobjLUPayFrequency.PayFrequency = "2-weekly" Or vobjLUPayFrequency.PayFrequency = "4-weekly" Then
@@ -476,6 +478,7 @@ PROC_ERR:
                     End If
                 Next
                 gobjGlobalData.CurrentConfiguration.UseSystemDate = False
+                blnSystemDateForced = False
             End If
         End If
 
@@ -512,6 +515,7 @@ PROC_ERR:
         Exit Function
 
 PROC_ERR:
+        If blnSystemDateForced Then gobjGlobalData.CurrentConfiguration.UseSystemDate = False
         If Err.Source = My.Application.Info.AssemblyName Then Err.Source = "frmPaySelection.SetPayPeriod"
 
         Call Err.Raise(Err.Number, Err.Source, Err.Description)
