@@ -397,8 +397,8 @@ ErrLabel:
                     If gobjVELRERIX.TorteTecSelectEntities("taxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, vcolTaxDistrict, Nothing, clsQTACBL.TorteTecSortOrderEnum.TorteTecSortOrderAscending) Then
                         For Each Objcoltaxdistrict In vcolTaxDistrict.CollectionObj
                             ' In update mode the row being edited is skipped by comparing its key
-                            ' with the selected list item's Tag. This needs a selected item.
-                            If Objcoltaxdistrict.TaxDistrict = vstrText And Objcoltaxdistrict.PKTaxDistrict <> lvwTaxDistrict.SelectedItems.Item(0).Tag Then
+                            ' with the key of the current record.
+                            If Objcoltaxdistrict.TaxDistrict = vstrText And Objcoltaxdistrict.PKTaxDistrict <> mobjtaxDistrict.PKTaxDistrict Then
                                 DisplayValidationMessage("Tax District already exists.")
                                 txtTaxDistrict.Focus()
                                 SelectText(txtTaxDistrict, 0)
@@ -1188,7 +1188,7 @@ ErrLabel:
         Dim selection As Integer
 
         If Me.lvwTaxDistrict.Items.Count >= 1 Then
-            selection = Me.lvwTaxDistrict.FocusedItem.Index
+            selection = Me.lvwTaxDistrict.FocusedItem.Index + 1
             If selection = 0 Then selection = 1
             mcolTaxDistricts.Item(selection).Description = txtDescription.Text
         End If
@@ -1216,7 +1216,7 @@ ErrLabel:
         Dim selection As Integer
 
         If Me.lvwTaxDistrict.Items.Count >= 1 Then
-            selection = Me.lvwTaxDistrict.FocusedItem.Index
+            selection = Me.lvwTaxDistrict.FocusedItem.Index + 1
             If selection = 0 Then selection = 1
             mcolTaxDistricts.Item(selection).TaxDistrict = txtTaxDistrict.Text
         End If
