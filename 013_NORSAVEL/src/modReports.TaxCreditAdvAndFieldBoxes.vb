@@ -338,7 +338,7 @@ Partial Module modReports
             Case 152
                 rstrReportName = "Message Receipt Anomaly by Company"
             Case 153
-                rstrReportName = "Message Receipt Anomaly by Company"
+                rstrReportName = "Message Receipt Anomaly by Employee"
             Case 154
                 rstrReportName = "Message Receipt P6"
             Case 155
