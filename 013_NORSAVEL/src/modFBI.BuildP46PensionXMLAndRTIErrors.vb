@@ -316,18 +316,13 @@ End Function
   releEmployer = rxdocGovTalk.createElement("Employer")
   
   rstrOrganisationName = vobjCompany.CompanyName
-       
-  rstrOrganisationName = Replace(rstrOrganisationName, "&", "&amp;")
-  rstrOrganisationName = Replace(rstrOrganisationName, "''", "&quot;")
-  rstrOrganisationName = Replace(rstrOrganisationName, "<", "&lt;")
-  rstrOrganisationName = Replace(rstrOrganisationName, ">", "&gt;")
   
     
   
   releName = rxdocGovTalk.createElement("Name")
     
-  ' The 35-character cap applies to the text after escaping, so each "&" already counts as 5
-  ' characters.
+  ' The 35-character cap applies to the company name as stored; the text node escapes special
+  ' characters when the document is written.
   If rstrOrganisationName.Length > 35 Then
     reletextEmpName = rxdocGovTalk.createTextNode(rstrOrganisationName.Substring(0, 35))
   Else
