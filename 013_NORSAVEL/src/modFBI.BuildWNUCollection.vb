@@ -162,6 +162,10 @@ Partial Module modFBI
             lfrmProgress = Nothing
         End If
 
+        If trst.State = ADODB.ObjectStateEnum.adStateOpen Then
+            trst.Close()
+        End If
+
         BuildWNUCollection = lblnOK
 
 PROC_EXIT:
@@ -170,6 +174,10 @@ PROC_EXIT:
 PROC_ERR:
         ' On any error the function returns its default, False.
         If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modFBI.BuildWNUCollection"
+        If Not lfrmProgress Is Nothing Then
+            lfrmProgress.Hide()
+            lfrmProgress = Nothing
+        End If
         Call DisplayErrorMessage(Err)
         GoTo PROC_EXIT
     End Function
