@@ -367,10 +367,7 @@ End Function
       
       rstrAddressLine1 = vobjCompany.Address1
       
-      rstrAddressLine1 = Replace(rstrAddressLine1, "&", "&amp;")
-      rstrAddressLine1 = Replace(rstrAddressLine1, "''", "&quot;")
-      rstrAddressLine1 = Replace(rstrAddressLine1, "<", "&lt;")
-      rstrAddressLine1 = Replace(rstrAddressLine1, ">", "&gt;")
+      rstrAddressLine1 = Replace(rstrAddressLine1, "''", """")
       
       reletextAddressLine1 = rxdocGovTalk.createTextNode(rstrAddressLine1)
       releLine1.appendChild(reletextAddressLine1)
@@ -381,10 +378,7 @@ End Function
       releLine2 = rxdocGovTalk.createElement("Line")
       rstrAddressLine2 = vobjCompany.Address2
       
-      rstrAddressLine2 = Replace(rstrAddressLine2, "&", "&amp;")
-      rstrAddressLine2 = Replace(rstrAddressLine2, "''", "&quot;")
-      rstrAddressLine2 = Replace(rstrAddressLine2, "<", "&lt;")
-      rstrAddressLine2 = Replace(rstrAddressLine2, ">", "&gt;")
+      rstrAddressLine2 = Replace(rstrAddressLine2, "''", """")
         
       reletextAddressLine2 = rxdocGovTalk.createTextNode(rstrAddressLine2)
       releLine2.appendChild(reletextAddressLine2)
@@ -395,10 +389,7 @@ End Function
       releLine3 = rxdocGovTalk.createElement("Line")
       rstrAddressLine3 = vobjCompany.Address3
       
-      rstrAddressLine3 = Replace(rstrAddressLine3, "&", "&amp;")
-      rstrAddressLine3 = Replace(rstrAddressLine3, "''", "&quot;")
-      rstrAddressLine3 = Replace(rstrAddressLine3, "<", "&lt;")
-      rstrAddressLine3 = Replace(rstrAddressLine3, ">", "&gt;")
+      rstrAddressLine3 = Replace(rstrAddressLine3, "''", """")
       
       reletextAddressLine3 = rxdocGovTalk.createTextNode(rstrAddressLine3)
       releLine3.appendChild(reletextAddressLine3)
@@ -409,10 +400,7 @@ End Function
       releLine4 = rxdocGovTalk.createElement("Line")
       rstrAddressLine4 = vobjCompany.Address4
       
-      rstrAddressLine4 = Replace(rstrAddressLine4, "&", "&amp;")
-      rstrAddressLine4 = Replace(rstrAddressLine4, "''", "&quot;")
-      rstrAddressLine4 = Replace(rstrAddressLine4, "<", "&lt;")
-      rstrAddressLine4 = Replace(rstrAddressLine4, ">", "&gt;")
+      rstrAddressLine4 = Replace(rstrAddressLine4, "''", """")
       
       reletextAddressLine4 = rxdocGovTalk.createTextNode(rstrAddressLine4)
       releLine4.appendChild(reletextAddressLine4)
