@@ -633,9 +633,9 @@ ErrHandler:
             ' hidden.
             robjReport.Section1.ReportObjects.Item("txtDeclaration").ObjectFormat.EnableSuppress = True
         End If
-        ' This runs in both branches, so it replaces any year set above. Addition binds tighter
+        ' This runs only when no year was set above. Addition binds tighter
         ' than &, so the year is added to first: "2017" and 2017 + 1 give '2017-2018'.
-        robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & VB.Right("06/04/2017", 4) & "-" & CLng(VB.Right("06/04/2017", 4)) + 1 & "'"
+        If strTaxYear.Length = 0 Then robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & LeftString(gobjGlobalData.TaxYear, 4) & "-" & CLng(LeftString(gobjGlobalData.TaxYear, 4)) + 1 & "'"
 
         Exit Sub
 
@@ -653,8 +653,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
 
-        ' Same fixed year heading as in P38DeclarInit, giving '2017-2018'.
-        robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & VB.Right("06/04/2017", 4) & "-" & CLng(VB.Right("06/04/2017", 4)) + 1 & "'"
+        ' Same year heading as in P38DeclarInit, from the global tax year, e.g. '2017-2018'.
+        robjReport.DataDefinition.FormulaFields.Item("strTaxYear").Text = "'" & LeftString(gobjGlobalData.TaxYear, 4) & "-" & CLng(LeftString(gobjGlobalData.TaxYear, 4)) + 1 & "'"
 
         ' A Nothing path raises an error here and the handler runs, leaving strAppPath and the
         ' flags below unset. An empty path falls back to a PDF folder under the application
