@@ -43,12 +43,14 @@ Partial Module modMain
                 End If
             Case "FKTaxDistrict"
                 Dim lcolLUTaxDistricts As New clsTaxDistricts
-                InsertCompanyDetails = gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", vobjCompany.FKTaxDistrict, lcolLUTaxDistricts)
-                InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Tax District", vstrOldValue, lcolLUTaxDistricts.Item(1).TaxDistrict & " " & lcolLUTaxDistricts.Item(1).Description, gobjGlobalData.CurrentUser.UserName, False)
+                If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", vobjCompany.FKTaxDistrict, lcolLUTaxDistricts) Then
+                    InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Tax District", vstrOldValue, lcolLUTaxDistricts.Item(1).TaxDistrict & " " & lcolLUTaxDistricts.Item(1).Description, gobjGlobalData.CurrentUser.UserName, False)
+                End If
             Case "FKLUPayFrequency"
                 Dim lcolLUPayFrequency As New clsLUPayFrequencys
-                InsertCompanyDetails = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vobjCompany.FKLUPayFrequency, lcolLUPayFrequency)
-                InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Pay Frequency", vstrOldValue, lcolLUPayFrequency(1).PayFrequency, gobjGlobalData.CurrentUser.UserName, False)
+                If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vobjCompany.FKLUPayFrequency, lcolLUPayFrequency) Then
+                    InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Pay Frequency", vstrOldValue, lcolLUPayFrequency(1).PayFrequency, gobjGlobalData.CurrentUser.UserName, False)
+                End If
             Case "FKLUBACSFileFormat"
                 Dim colLUBACSFileFormats As New clsLUBACSFileFormats
                 ' As with bank and contact, the audit is written only when the lookup succeeds.
