@@ -70,11 +70,11 @@ TrapError:
                     Dim objBankAccount As New clsBankAccounts
 
                     With gobjVELRERIX
-                        mblnOK = .TorteTecSelectEntity("LUBank", vobjBankAccount.FKLUBank, objLUBank)
                         ' The stored account of the current employee supplies the old values. This
                         ' must run before the change is saved, or old and new match and nothing is
                         ' logged.
                         mblnOK = .TorteTecSelectEntity("BankAccount", gobjGlobalData.CurrentEmployee.FKBankAccount, objBankAccount)
+                        mblnOK = .TorteTecSelectEntity("LUBank", objBankAccount.Item(1).FKLUBank, objLUBank)
                     End With
 
                     If objBankAccount.Item(1).BankAccountName <> vobjBankAccount.BankAccountName Then
