@@ -486,6 +486,7 @@ Partial Module modMain
                         Case 5 : STRNEW = "Saved and employee changed"
                         Case 6 : STRNEW = "Saved and employee pay frequency changed"
                         Case 7 : STRNEW = "Saved and employee pay parameters changed"
+                        Case Else : STRNEW = ""
                     End Select
 
                     blnOK = InsertEmployeeDetails("LastPayStatus", vobjCompany, vobjEmployee, STRNEW)
