@@ -300,18 +300,14 @@ Partial Module modMain
                 InsertEmployeeDetails = InsertAuditRecord(vobjCompany.PKCompany, vobjEmployee.PKEmployee, "Pro Rata First Payment", vstrOldValue, vobjEmployee.ProRataFirstPayment, gobjGlobalData.CurrentUser.UserName, False)
 
             Case "ProRataCalculationType"
-                If vobjEmployee.CalculationType = 0 Then
-                    strNewValue = "Gross to Net"
+                If vobjEmployee.ProRataCalculationType = 0 Then
+                    strNewValue = "Annual Salary over 365 days"
                 Else
-                    If vobjEmployee.CalculationType = 1 Then
-                        strNewValue = "Net to Gross"
+                    If vobjEmployee.ProRataCalculationType = 1 Then
+                        strNewValue = "Annual Salary over working days (261)"
                     Else
-                        If vobjEmployee.CalculationType = 3 Then
-                            strNewValue = "P45 Check"
-                        Else
-                            If vobjEmployee.CalculationType = 2 Then
-                                strNewValue = "Umbrella"
-                            End If
+                        If vobjEmployee.ProRataCalculationType = 2 Then
+                            strNewValue = "Working days this month"
                         End If
                     End If
                 End If
