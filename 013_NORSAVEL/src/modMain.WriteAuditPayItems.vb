@@ -49,7 +49,7 @@ ErrLabel:
         Dim strEmpHistory As String
         ' Values are turned into text with the current culture, so dates and decimals appear in
         ' the format of the machine that writes the entry.
-        strEmpHistory = "Pay Rate : " & vobjPayHistory.PayRate & "Salary: " & vobjPayHistory.Salary & "Standard Hours : " & vobjPayHistory.StdHours & "Effective Date : " & vobjPayHistory.StartDate
+        strEmpHistory = "Pay Rate : " & vobjPayHistory.PayRate & " Salary: " & vobjPayHistory.Salary & " Standard Hours : " & vobjPayHistory.StdHours & " Effective Date : " & vobjPayHistory.StartDate
         Select Case vstrAuditAction
             Case "INSERT"
                 blnOK = InsertAuditRecord(vobjCompany.PKCompany, vobjEmployee.PKEmployee, "*** " & vobjCompany.CompanyName & " - Employee: " & vobjEmployee.Forenames & " " & vobjEmployee.Surname & " - PayHistory: " & strEmpHistory & " Added ***", "", "", gobjGlobalData.CurrentUser.UserName, False)
@@ -291,8 +291,8 @@ ErrLabel:
                                         strOldRecord &= " AE AVC % " & vobjEmployeePension.EEPerAVCValue
                                     End If
                                 End With
-                                If Len(strNewRecord) & Len(strOldRecord) > 0 Then
-                                    blnOK = InsertAuditRecord(vobjCompany.PKCompany, vobjEmployee.PKEmployee, "*** Pension changed: ***", strNewRecord, strOldRecord, gobjGlobalData.CurrentUser.UserName, False)
+                                If Len(strNewRecord) + Len(strOldRecord) + Len(strOldRecordPF) + Len(strOldRecordPFRef) > 0 Then
+                                    blnOK = InsertAuditRecord(vobjCompany.PKCompany, vobjEmployee.PKEmployee, "*** Pension changed: " & strOldRecordPF & " " & strOldRecordPFRef & " ***", strNewRecord, strOldRecord, gobjGlobalData.CurrentUser.UserName, False)
                                 End If
                             End If
                         End If
