@@ -40,9 +40,9 @@ Partial Module modMain
                 blnResult = InsertAuditRecord(-1, -1, "*** Restore performed from file: " & vstrFile & " at " & Now() & " ***", "", "", gobjGlobalData.CurrentUser.UserName, True)
         End Select
 
-        ' Returning here keeps successful runs out of the error handler below; the result ignores
-        ' blnResult, and any other action writes no audit record.
-        Return True
+        ' Returning here keeps successful runs out of the error handler below; the result is
+        ' blnResult, and any other action writes no audit record and returns False.
+        Return blnResult
 
 ErrLabel:
         With Err()
