@@ -322,6 +322,7 @@ ReturnDeptDivLocPKErr:
             ' The collection is 1-based, and only the first record is read. If the select fails,
             ' the caller's value is left unchanged.
             rlngBatchNumber = objBatchNumbers(1).BatchNumber
+            ReturnBatchNumber = True
         End If
 
 
@@ -418,6 +419,8 @@ SetNextBatchNumberErr:
         Next
         'qcr7379 restore the cursor
         System.Windows.Forms.Cursor.Current = curCursor
+
+        PopulateAddDed = True
 
         Exit Function
 PopulateAddDedErr:
