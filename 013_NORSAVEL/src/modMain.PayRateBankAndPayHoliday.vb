@@ -69,6 +69,8 @@ Partial Module modMain
 
         End With
 
+        PopulateBatchAddDedCombo = True
+
         Exit Function
 
 ErrLabel:
@@ -188,7 +190,7 @@ ErrLabel:
                                 ' start dates the later item in the collection wins. With a pay
                                 ' date on day 30 and records starting on days 10, 20 and 40, the
                                 ' day 20 record is returned.
-                                If .StartDate >= ldtmLastStartDate And Not strDeletedPKPayHistory.Contains(CStr(vcolPayHistorys.Item(lintCount).PKPayHistory)) Then
+                                If .StartDate >= ldtmLastStartDate And Array.IndexOf(System.Text.RegularExpressions.Regex.Split(strDeletedPKPayHistory, "[^-\d]+"), CStr(vcolPayHistorys.Item(lintCount).PKPayHistory)) < 0 Then
                                     ldtmLastStartDate = .StartDate
                                     llngPayRatePK = vcolPayHistorys.Item(lintCount).PKPayHistory
                                     rlngPKCurrentPayFreq = vcolPayHistorys.Item(lintCount).FKPayFrequency
