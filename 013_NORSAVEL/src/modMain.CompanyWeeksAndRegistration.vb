@@ -15,6 +15,7 @@ Public Function FixCompanyWeeks()
     On Error GoTo ErrorHandler
         
     Dim blnSuccess As Boolean = True
+    Dim formProgress As frmProgress = Nothing
     Dim Log As New BRASAVEL.clsExecutionLog
     
     ' Only the TALMEVIK variant rebuilds the weeks. Every other variant reports success straight away.
@@ -51,7 +52,7 @@ Public Function FixCompanyWeeks()
     If Company.GetCompanyRows(datsComps) = True Then
         lngTotalCount = datsComps.Count
     
-        Dim formProgress As New frmProgress
+        formProgress = New frmProgress
         formProgress.Focus()
         formProgress.StartPosition = Windows.Forms.FormStartPosition.CenterScreen
         formProgress.Width = CInt(formProgress.Width * 1.3)
@@ -87,7 +88,9 @@ Public Function FixCompanyWeeks()
                     ' used for the new weeks.
                     Dim Week As VELRERIX.clsCompanyWeek = objCompanyWeeks.Item(52)
                     
-                    ProcessCompanyWeeks(rowC.lngPKCompany, intPeriodWeeks, Week)
+                    If ProcessCompanyWeeks(rowC.lngPKCompany, intPeriodWeeks, Week) = False Then
+                        blnSuccess = False
+                    End If
                     
                     Week = Nothing
                     objCompanyWeeks = Nothing
@@ -98,8 +101,10 @@ Public Function FixCompanyWeeks()
             
         Next
         
-        ' The run is logged even if some companies were skipped.
-        Log.SaveRow("#FixCompanyWeeks", lngResultID, messages)
+        ' The run is logged even if some companies were skipped, but not if an update failed.
+        If blnSuccess = True Then
+            Log.SaveRow("#FixCompanyWeeks", lngResultID, messages)
+        End If
         
         If messages.Count > 0 Then
             Dim formDisplayErrors As New NORMEVEX.frmDisplayErrors("Setting Execution Log", True, True, GalneRen.Payroll.Enums.VariantType.TALMEVIK, messages)
@@ -123,6 +128,10 @@ ErrorHandler:
         objErr.Source = "modMain.FixCompanyWeeks"
     End If
     DisplayErrorMessage(Err)
+    If formProgress IsNot Nothing Then
+        formProgress.Dispose()
+        formProgress = Nothing
+    End If
     objErr = Nothing
 
 End Function
@@ -263,9 +272,9 @@ Public Function ProcessCompanyWeeks(ByVal vlngPKCompany As Integer, ByVal vcolTa
 
                 End If
 
-                ' Only the result of the last update is returned. An earlier failed update is
-                ' overwritten by later ones.
-                ProcessCompanyWeeks = gobjVELRERIX.TorteTecUpdateEntity("CompanyWeek", objTargetCompanyWeek)
+                ' True is returned only if every update succeeds. An earlier failed update is
+                ' kept even when later ones succeed.
+                ProcessCompanyWeeks = gobjVELRERIX.TorteTecUpdateEntity("CompanyWeek", objTargetCompanyWeek) AndAlso (intCoWeek = 1 OrElse ProcessCompanyWeeks)
 
             End With
 
