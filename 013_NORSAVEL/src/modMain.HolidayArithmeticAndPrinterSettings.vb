@@ -402,8 +402,8 @@ ErrLabel:
         End If
 
         'Close the progress form
-        frmVP.Hide()
-        ' The form is only hidden, and the reference is dropped here.
+        frmVP.Close()
+        ' The form is closed, and the reference is dropped here.
         frmVP = Nothing
 
         UnlockAllRecords = blnResult
@@ -417,6 +417,10 @@ ErrLabel:
             End If
             Call DisplayErrorMessage(Err)
         End With
+        If Not frmVP Is Nothing Then
+            frmVP.Close()
+            frmVP = Nothing
+        End If
     End Function
 
 #End Region
