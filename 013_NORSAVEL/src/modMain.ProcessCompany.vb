@@ -439,6 +439,7 @@ Partial Module modMain
                                                 If NESTCalculationChecks(mdtmPayDate, gobjGlobalData.CurrentEmployee.FKLUPayFrequency, mlngAutomaticSave) Then
                                                     'Abort this Bulk Process and display a message
                                                     mfrmMain.AbortBulkProcess = True
+                                                    mblnAbortProcess = True
                                                     Exit For
                                                 End If
                                                 'The process tax year has arrived. No need to re-check for each pay period and employee.
@@ -579,7 +580,7 @@ Partial Module modMain
                                                                             End If
 
 
-                                                                            If .Pay.NetPay > 0 Or gobjGlobalData.CurrentCompany.PayifNoHours Then
+                                                                            If .Pay.NetPay > 0 Or (.Pay.NetPay = 0 And gobjGlobalData.CurrentCompany.PayifNoHours) Then
 
                                                                                 ' When SavePay returns False, the logged text
                                                                                 ' depends on the mblnDuplicate value it hands back.
