@@ -92,7 +92,7 @@ PROC_ERR:
         Dim pobjEmployeeAdditions As New clsEmployeeAdditionDeductions
         Dim pobjAdditionDeductions As New clsAdditionDeductions
 
-        Call gobjVELRERIX.TorteTecSelectEmployeeAdditions(gobjGlobalData.CurrentEmployee.PKEmployee, pobjEmployeeAdditions)
+        Call gobjVELRERIX.TorteTecSelectEmployeeAdditions(vlngPKEmployee, pobjEmployeeAdditions)
         If pobjEmployeeAdditions.Count > 0 Then
             For Each pobjEmployeeAddition As VELRERIX.clsEmployeeAdditionDeduction In pobjEmployeeAdditions.CollectionObj
 
@@ -672,6 +672,8 @@ PROC_ERR:
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = "modMain.LoadReport"
             End If
+
+            gobjGlobalData.HideReports = False
 
             .Raise(Err.Number, .Source, Err.Description)
 
