@@ -148,8 +148,8 @@ LocalError:
                 ' The refilled combo decides the new current company: the first entry is selected.
                 Call PopulateCompanyComboFaster(.cboCompany, lrecTemp)
 
-                ' If the combo is empty, CurrentCompany keeps its previous value, and
-                ' SetSectionCompany below is still called with that value.
+                ' If the combo is empty, CurrentCompany, the company text and the tree are cleared
+                ' and SetSectionCompany below is not called.
                 If .cboCompany.Items.Count > 0 Then
                     .cboCompany.SelectedIndex = 0
                     lobjCompanys = New VELRERIX.clsCompanys
@@ -168,9 +168,15 @@ LocalError:
                             .txtCompany.Text = lobjCompanys.Item(1).CompanyName
                         End If
                     End If
+                Else
+                    gobjGlobalData.CurrentCompany = Nothing
+                    .txtCompany.Text = ""
+                    .tvwCompany.Nodes.Clear()
                 End If
 
-                Call SetSectionCompany(gobjGlobalData.CurrentCompany)
+                If gobjGlobalData.CurrentCompany IsNot Nothing Then
+                    Call SetSectionCompany(gobjGlobalData.CurrentCompany)
+                End If
 
 
                 ' The caption style follows the registration PIN group. A group in neither list
