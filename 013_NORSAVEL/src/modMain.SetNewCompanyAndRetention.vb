@@ -338,9 +338,10 @@ SetCostings_Error:
                     End If
 
 
-                    ' Lines containing "NOT in (SELECT" are not searched, so a subquery line is
-                    ' not taken as the start of the statement.
-                    If InStr(1, lrstQuery.Fields("Text").Value, "NOT in (SELECT") = 0 Then
+                    ' Only lines before the start are searched, and not those containing
+                    ' "NOT in (SELECT", so a subquery line is not taken as the start of the statement.
+                    lintPos = 0
+                    If Not lblnStartRecording AndAlso InStr(1, lrstQuery.Fields("Text").Value, "NOT in (SELECT") = 0 Then
                         ' Prefer a SELECT that starts with a qry-named column over the first plain
                         ' SELECT.
                         lintPos = InStr(1, lrstQuery.Fields("Text").Value, "SELECT qry")
@@ -355,7 +356,7 @@ SetCostings_Error:
                         ' gives "SELECT qryName, x", cutting away the procedure header.
                         lstrSQLString = lstrSQLString & Mid(lrstQuery.Fields("Text").Value, lintPos)
                     Else
-                        ' Once a SELECT has been seen, lines with no match are appended whole.
+                        ' Once a SELECT has been seen, later lines are appended whole.
                         ' Lines before the first match are skipped.
                         If lblnStartRecording Then
                             lstrSQLString = lstrSQLString & lrstQuery.Fields("Text").Value
