@@ -112,6 +112,9 @@ Partial Module modMain
 						.PertinentDate = dtmAEDate
 					End With
 					blnInsertHistoryRecord = gobjVELRERIX.TorteTecInsertEntity("AutoEnrolHistory", objAutoEnrolHistory, -1)
+					If Not blnInsertHistoryRecord Then
+						blnResult = False
+					End If
 				End If
 
 			End If
@@ -524,11 +527,20 @@ ErrLabel:
 				Else
 					blnResult = False
 				End If
-				rsLogo.Close()
+			Else
+				blnResult = False
 			End If
+		Else
+			blnResult = False
 		End If
 
-		streamPicture.Close()
+		If rsLogo.State = ADODB.ObjectStateEnum.adStateOpen Then
+			rsLogo.Close()
+		End If
+
+		If streamPicture.State = ADODB.ObjectStateEnum.adStateOpen Then
+			streamPicture.Close()
+		End If
 		streamPicture = Nothing
 		rsLogo = Nothing
 
@@ -537,6 +549,13 @@ ErrLabel:
 		Exit Function
 
 ErrLabel:
+
+		If Not rsLogo Is Nothing AndAlso rsLogo.State = ADODB.ObjectStateEnum.adStateOpen Then
+			rsLogo.Close()
+		End If
+		If Not streamPicture Is Nothing AndAlso streamPicture.State = ADODB.ObjectStateEnum.adStateOpen Then
+			streamPicture.Close()
+		End If
 
 		With Err
 			If UCase(.Source) = "NORSAVEL" Then
@@ -623,9 +642,11 @@ ErrLabel:
 
 		ofrmMDI.optCyneTec.Checked = True
 
-		ofrmMain.lblMode.Text = "Calculator Mode"
-		ofrmMain.lblModeDescription.Text = "You are in Calculator Mode where only saved calculations can be accessed. To process employee information select Payroll Mode."
-		ofrmMain.cmdViewNote.Visible = False
+		If booActivated Then
+			ofrmMain.lblMode.Text = "Calculator Mode"
+			ofrmMain.lblModeDescription.Text = "You are in Calculator Mode where only saved calculations can be accessed. To process employee information select Payroll Mode."
+			ofrmMain.cmdViewNote.Visible = False
+		End If
 
 		If Not DoesCompanyExist() Then
 			DisplayInformationMessage("No Companies have been defined" & vbCrLf & vbCrLf & "Please create a company before proceeding")
@@ -695,6 +716,7 @@ ErrLabel:
 
 		Try
 			strIsolatedPath = My.Computer.FileSystem.GetParentPath(tempFile)
+			File.Delete(tempFile)
 			strUserPath = ""
 
 			'Get the whole path to the temp folder

@@ -19,6 +19,12 @@ Public Class Stream
     End Set
   End Property
 
+  Public ReadOnly Property State As ObjectStateEnum
+    Get
+      Return If(mstmData Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+    End Get
+  End Property
+
   Public Sub Open(Optional Source As Object = Nothing, Optional Mode As Integer = 0, Optional Options As Integer = -1, Optional UserName As String = "", Optional Password As String = "")
     mstmData = New MemoryStream
   End Sub
