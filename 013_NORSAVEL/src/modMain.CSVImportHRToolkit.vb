@@ -550,7 +550,11 @@ Partial Module modMain
                                     ' A new female employee whose title is Mr, such as one that
                                     ' defaulted from an empty title field, is given the Mrs key.
                                     If mblnNewEmployee And .Gender = 1 And mobjLUTitle.Item(1).Title = "Mr" Then
-                                        .FKLUTitle = mintFKTitleMrs
+                                        Dim mobjLUTitleMrs As New clsLUTitles
+                                        If gobjVELRERIX.TorteTecSelectEntity("LUTitle", mintFKTitleMrs, mobjLUTitleMrs) Then
+                                            .FKLUTitle = mintFKTitleMrs
+                                            mobjLUTitle = mobjLUTitleMrs
+                                        End If
                                     End If
                                     If .Gender = 1 Then
                                         If mobjLUTitle.Item(1).Title <> "Mrs" And
@@ -709,7 +713,11 @@ Partial Module modMain
                                 mstrOutputField = Trim(mstrOutputField)
                                 ' Codes 0 to 3 are stored as given; any other number leaves the
                                 ' current marital status.
-                                If CDbl(mstrOutputField) = 3 Then
+                                If Not IsNumericNet(mstrOutputField) Then
+                                    If Trim(mstrOutputField) = "" And mblnNewEmployee Then
+                                        .MaritalStatus = 0
+                                    End If
+                                ElseIf CDbl(mstrOutputField) = 3 Then
                                     .MaritalStatus = 3
                                 ElseIf CDbl(mstrOutputField) = 1 Then
                                     .MaritalStatus = 1
@@ -818,7 +826,7 @@ Partial Module modMain
                                         Dim mlngLastPay As Long                           'Cycle through the recordset
 
                                         'Retrieve the date of the last Payment.
-                                        If gobjVELRERIX.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, mobjLastPay) Then
+                                        If gobjVELRERIX.TorteTecSelectPayForEmployee(mobjEmployee.PKEmployee, mobjLastPay) Then
 
                                             'Search back from the last pay for an actual pay
                                             For mlngLastPay = mobjLastPay.Count To 1 Step -1
@@ -1158,7 +1166,6 @@ Partial Module modMain
                         'Insert new employee record
                         If gobjVELRERIX.TorteTecInsertEntity("employee", mobjEmployee) Then
                             mlngRowsCreated = mlngRowsCreated + 1
-                        End If
 
                         'No need to check for an error on retrieval as the record just inserted
                         mobjEmployees = New clsEmployees
@@ -1173,6 +1180,7 @@ Partial Module modMain
                         InsertPayHistory(mdblSalary, mdblPayRate, mdblStdHours, mdtmPayDate,
                          mobjEmployees.Item(mobjEmployees.Count).PKEmployee, mstrSalaried,
                          mobjEmployees.Item(mobjEmployees.Count).CalculationType, mFKLUPayFrequency)
+                        End If
 
                     Else
 
@@ -1365,6 +1373,11 @@ ErrorHandler:
                 Resume Next
             End If
             ' Every other error leaves the function and goes to the caller.
+            If objReader IsNot Nothing Then
+                objReader.Close()
+                objReader.Dispose()
+                objReader = Nothing
+            End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
         Exit Function
