@@ -231,6 +231,7 @@ ErrorHandler:
                 rdtmStartDate = DateAdd(DateInterval.Month, 0 - gobjGlobalData.CurrentCompany.MonthlyPostponement, vdtmPayReferenceStartDate)
                 rdtmEndDate = DateAdd(DateInterval.Month, 0 - gobjGlobalData.CurrentCompany.MonthlyPostponement, rdtmPostponementEndDate)
         End Select
+        ReturnDatesPrePostPonement = True
         GoTo 1
 ErrorHandler:
         With Err
