@@ -109,22 +109,25 @@ Partial Module modMain
                                 rlngFKLUNICodeNew = lngFKLUNICode
                             End If
                         Case "D"
-                            ' D and L move for every age from 16 to 24 with no further test, so
-                            ' the change flag is always set here.
-                            strNICodeLetter = "I"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
-                            rlngFKLUNICodeNew = lngFKLUNICode
-                            blnNIChanged = True
+                            ' D and L move only while the employee is under 21.
+                            If Age(vdtmDOB, vdtmComparisonDate) < 21 Then
+                                strNICodeLetter = "I"
+                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                rlngFKLUNICodeNew = lngFKLUNICode
+                                blnNIChanged = True
+                            End If
                         Case "L"
-                            strNICodeLetter = "K"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
-                            rlngFKLUNICodeNew = lngFKLUNICode
-                            blnNIChanged = True
+                            If Age(vdtmDOB, vdtmComparisonDate) < 21 Then
+                                strNICodeLetter = "K"
+                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                rlngFKLUNICodeNew = lngFKLUNICode
+                                blnNIChanged = True
+                            End If
                     End Select
                     ' The message is built even when no change happened. It is used only when
                     ' blnNIChanged is True below.
                     Select Case vintNICodeAgeCheckOperation
-                        Case qgNICodeAgeCheckOperation.qgEmployee
+                        Case qgNICodeAgeCheckOperation.qgEmployee, qgNICodeAgeCheckOperation.qgOpenAndPay
                             If blnApprenticeshipEndDateSet And vdtmApprenticeshipEndDate > vdtmComparisonDate Then
                                 strNICodeChangeMsg = "Employee is part of a government recognised apprenticeship scheme and under " & 25 & " years of age. " & _
                                     "Their NI Code letter has been changed to " & strNICodeLetter & "."
@@ -197,7 +200,7 @@ Partial Module modMain
                     End Select
 
                     Select Case vintNICodeAgeCheckOperation
-                        Case qgNICodeAgeCheckOperation.qgEmployee
+                        Case qgNICodeAgeCheckOperation.qgEmployee, qgNICodeAgeCheckOperation.qgOpenAndPay
                             strNICodeChangeMsg = "Employee is now over " & strApprentAgeLimit & " years of age. " & _
                                     "Their NI Code letter has been changed to " & strNICodeLetter & "."
                         Case qgNICodeAgeCheckOperation.qgEmployeePayment
@@ -237,7 +240,7 @@ Partial Module modMain
                         blnNIChanged = True
 
                         Select Case vintNICodeAgeCheckOperation
-                            Case qgNICodeAgeCheckOperation.qgEmployee
+                            Case qgNICodeAgeCheckOperation.qgEmployee, qgNICodeAgeCheckOperation.qgOpenAndPay
                                 ' When both hold, passing the age limit takes precedence over the
                                 ' ended apprenticeship in the message.
                                 If blnOvertheApprenticeAge Then
