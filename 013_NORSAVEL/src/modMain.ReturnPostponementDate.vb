@@ -295,11 +295,10 @@ Partial Module modMain
                                 intPostCount = gobjGlobalData.CurrentCompany.WeeklyPostponementEJ
                             End If
 
-                            ' Weekly realignment runs only for staging, and only when the company
-                            ' DutyStart is before the fixed cut-off literal. The two-weekly,
-                            ' four-weekly and monthly cases run it for every type except eligible
-                            ' jobholder.
-                            If (CDate2Julian(gobjGlobalData.CurrentCompany.DutyStart) < CDate2Julian("01/04/2017")) And vlngPostponementType = qgPostponementType.qgStaging Then   'make sure duty start date before 1 April 2017
+                            ' Weekly realignment runs for every type except eligible jobholder,
+                            ' and only when the company DutyStart is before the fixed cut-off
+                            ' literal. The two-weekly, four-weekly and monthly cases do the same.
+                            If (CDate2Julian(gobjGlobalData.CurrentCompany.DutyStart) < CDate2Julian("01/04/2017")) And vlngPostponementType <> qgPostponementType.qgEligibleJobHolder Then   'make sure duty start date before 1 April 2017
 
                                 If vblnPRPalignedToTaxperiod Then
 
