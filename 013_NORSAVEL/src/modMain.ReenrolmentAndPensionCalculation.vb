@@ -125,6 +125,7 @@ Partial Module modMain
                                     End If
                                     ' Processing stops at the first failed filing and the
                                     ' remaining companies keep their allowance flag unchanged.
+                                    blnProcessCompanys = False
                                     Exit For
                                 End If
                             End If
@@ -139,7 +140,7 @@ Partial Module modMain
                     gobjGlobalData.CurrentCompany = objOLLCompanyOLD
                     '
                     ' All eps's built so submit
-                    If colMessages.Count = 0 Then
+                    If colMessages.Count = 0 AndAlso blnProcessCompanys Then
                         strMessage = "Do you want to submit the EPS's now?"
                         If MessageBox.Show(strMessage, "Submit EPS", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                             My.Forms.frmSubmission.ShowDialog()
@@ -149,6 +150,11 @@ Partial Module modMain
             End If
 
         Catch ex As Exception
+            If frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
+                frmProgress = Nothing
+                gobjGlobalData.CurrentCompany = objOLLCompanyOLD
+            End If
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -346,6 +352,7 @@ ERROR_HANDLER:
             End If
         End If
 
+        frmTaxCheck.Dispose()
         Exit Function
 
 ERROR_HANDLER:
