@@ -141,7 +141,7 @@ Partial Module modMain
                 End Select
             End If
 
-            If gobjGlobalData.CurrentEmployee.PKEmployee = -1 Then
+            If gobjGlobalData.CurrentEmployee.PKEmployee <> -1 Then
                 gobjGlobalData.PayFrequency = ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee)
             Else
                 gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyMonthly
@@ -345,9 +345,6 @@ Partial Module modMain
 
                         If intCtr = vbYes Then
                             blnDeleteRecord = True
-                            For Each objTempBatchInput In cTempBatchInputs.CollectionObj
-                                Cretval = gobjVELRERIX.TorteTecDeleteEntity("TempBatchInput", objTempBatchInput)
-                            Next
                         Else
                             DisplayInformationMessage(strText)
                             ' Cancelling returns the default False.
@@ -370,11 +367,17 @@ Partial Module modMain
                             ' Only the first personal representative returned is deleted.
                             Cretval = gobjVELRERIX.TorteTecDeleteEntity("PersonalRep", cPR(1))
                         Else
-                            ' By this point any batch input rows have already been deleted.
-                            ' Answering No here stops the deletion but does not restore them.
+                            ' Batch input rows are deleted only after this prompt, so answering
+                            ' No here stops the deletion and leaves them in place.
                             DisplayInformationMessage(strText)
                             Exit Function
                         End If
+                    End If
+
+                    If blnDeleteRecord Then
+                        For Each objTempBatchInput In cTempBatchInputs.CollectionObj
+                            Cretval = gobjVELRERIX.TorteTecDeleteEntity("TempBatchInput", objTempBatchInput)
+                        Next
                     End If
 
                     'Show the Employee Delete form
