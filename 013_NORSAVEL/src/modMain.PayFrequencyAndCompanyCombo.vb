@@ -63,6 +63,7 @@ Partial Module modMain
     'super stupid function as a datareader should be used in the first place
     'this function is only used once on frmLeavers
     If modLookUps.SelectLUPayFrequencyRecords(clsFrequencies) = True Then
+      ReturnPayFrequencyFKForDescription = -1
       For Each clsFrequency In clsFrequencies.CollectionObj
         With clsFrequency
           If Trim(.PayFrequency) = vstrPayFrequencyDescription Then
@@ -498,6 +499,8 @@ SetUserToLoggedIn_Err:
     Cursor.Current = ocurCurrent
     rfrmMain = Nothing
 
+    PopulateCompanyCombo = blnOK
+
     Exit Function
 
 PopulateCompanyCombo_Err:
@@ -591,6 +594,8 @@ PopulateCompanyCombo_Err:
 
     Cursor.Current = ocurCurrent
     rfrmMain = Nothing
+
+    PopulateCompanyComboFaster = blnOK
 
     Exit Function
 
