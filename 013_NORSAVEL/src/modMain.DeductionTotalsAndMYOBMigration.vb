@@ -27,6 +27,7 @@ Partial Module modMain
         Dim ldblAVCs As Double
         Dim ldblEECs As Double
         Dim ldblERCs As Double
+        Dim ldblSalaryExchange As Double
         Dim ldblAEOs As Double
         Dim ldblNonPensionableDeductions As Double
         Dim lvarFormCollection As System.Windows.Forms.FormCollection = System.Windows.Forms.Application.OpenForms
@@ -95,6 +96,8 @@ Partial Module modMain
 
             'Pension
             lobjPayPensionFund = lvarPayPensionFund
+            ldblAVCs = 0
+            ldblEECs = 0
             ' For a salary-exchange fund the contributions go back through
             ' rdblSalaryExchangeAddition as a negative and are left out of the returned total. For
             ' example, 50.00 employee plus 10.00 AVC gives -60.00. Other funds add both amounts to
@@ -223,7 +226,8 @@ Partial Module modMain
                 'don't deduct from Gross for TAx & NIC Calculations
                 If lobjPayPensionFund.SalaryExchange = True Then
                     ' Place Salary Exchange additions in the correct section of the datagrid
-                    rdblSalaryExchangeAddition = (ldblEECs * -1) + (ldblAVCs * -1)
+                    ldblSalaryExchange = ldblSalaryExchange + (ldblEECs * -1) + (ldblAVCs * -1)
+                    rdblSalaryExchangeAddition = ldblSalaryExchange
                 Else
                     'Deduction Totals - End
                     ldblERCs = ldblERCs + ldblEECs + ldblAVCs
@@ -581,6 +585,7 @@ Err_Handler:
                 .Text = "Select Location of " & gobjGlobalData.AppVariant & "DataMigration" & lstrVersion & ".exe"
                 .ShowDialog()
             End With
+            frmSelFolder.Dispose()
             'UPGRADE_NOTE: Object frmSelFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v80/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
             frmSelFolder = Nothing
             'Check whether the file is here
@@ -607,6 +612,7 @@ Err_Handler:
                 Dim lstrMessage As String = gobjGlobalData.AppVariant & "DataMigration" & lstrVersion & ".exe could not be run"
                 DisplayWarningMessage(lstrMessage)
             End If
+            lProcess.Dispose()
         Else
             Dim lstrMessage As String = gobjGlobalData.AppVariant & "DataMigration" & lstrVersion & ".exe could not be run"
             DisplayWarningMessage(lstrMessage)
@@ -640,6 +646,7 @@ DataConversionMigration_Error:
                 .Text = "Select Location of the MYOBPayrollMigration.exe"
                 .ShowDialog()
             End With
+            frmSelFolder.Dispose()
             'UPGRADE_NOTE: Object frmSelFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v80/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
             frmSelFolder = Nothing
             'Check whether the file is here
@@ -701,6 +708,7 @@ MigrateMYOBPayroll_Error:
                 .Text = "Select Location of the AccountingPlusYearEnd.exe"
                 .ShowDialog()
             End With
+            frmSelFolder.Dispose()
             'UPGRADE_NOTE: Object frmSelFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v80/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
             frmSelFolder = Nothing
             'Check whether the file is here
