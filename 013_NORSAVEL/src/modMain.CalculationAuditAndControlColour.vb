@@ -60,7 +60,7 @@ Partial Module modMain
         If (vblnCreateTempPayRecord = True) And (gobjGlobalData.LoadedAssistant = False) Then
             lblnSuccess = CreateTempPayRecord(llngTempPayId, lngPKEmployee, blnDisplayedRTIMessage)
         End If
-        If (vblnCreateTempPayRecord = True) And (gobjGlobalData.LoadedAssistant = False) Then
+        If (vblnCreateTempPayRecord = True) And (gobjGlobalData.LoadedAssistant = False) And lblnSuccess Then
             ' Each call overwrites lblnSuccess, so only the last assignment made before the check
             ' at 164 decides whether the report is run.
             lblnSuccess = CreateTempAdditionRecord(llngTempPayId, llngAdditionIds)
@@ -81,6 +81,10 @@ Partial Module modMain
                 End If
             End If
 
+        ElseIf gobjGlobalData.CurrentUser.QPayMode Then
+            ' In QPay mode False means this period's pay record already exists; the report reads
+            ' the stored records.
+            lblnSuccess = True
         End If
 
         udtReportValues = New clsReportValues
