@@ -102,6 +102,7 @@ Module modPensions
         modLookUps.ReturnPayFreqFromEnum("", vlngenmPayFrequency, strPayFreq2)
 
         intPayFreq = ReturnPayFrequencyFKForDescription(strPayFreq2)
+        lintPayFreq = vlngenmPayFrequency
 
         Try
             pobjEmployer = New Employer
@@ -110,8 +111,8 @@ Module modPensions
             If blnResult Then
                 For Each lobjEmployee In lobjEmployees.CollectionObj
                     ' Each employee gets new parts so values from the previous employee don't
-                    ' carry over. The payroll period and provider are also renewed here, so the
-                    ' ones attached after the loop are those of the last employee processed.
+                    ' carry over. The provider is also renewed here; the payroll period is
+                    ' shared by all employees of the document.
                     pObjName = New Name
                     pobjIdentity = New Identity
                     pobjContact = New Contact
@@ -120,9 +121,9 @@ Module modPensions
                     pobjAssessment = New Assessment
                     pobjContributions = New Contribution
                     pobjEmployee = New Employee
-                    pobjPayrollPeriod = New PayrollPeriod
                     pobjPensionProvider = New PensionProvider
                     pobjStrExit = New strExit
+                    blnSendToPhaeton = False
                     If lobjEmployee.FKLUPayFrequency = intPayFreq Then
                         lobjEmployeePensionFunds = New clsEmployeePensionFunds
                         blnResult = gobjVELRERIX.TorteTecSelectEmployeePensionFunds(lobjEmployee.PKEmployee, lobjEmployeePensionFunds)
@@ -163,9 +164,11 @@ Module modPensions
                                 End If
                             Next
                         Else
-                            ' A failed fund lookup for one employee leaves the employee loop, so
-                            ' later employees of the company are not processed.
-                            Exit For
+                            ' A failed fund lookup skips this employee only.
+                            Continue For
+                        End If
+                        If blnSendToPhaeton = False Then
+                            Continue For
                         End If
                         lobjPays = New clsPays
                         blnResult = gobjVELRERIX.TorteTecSelectPayForSelectedPeriodandLater(lobjEmployee.PKEmployee, vlngPayPeriodStart, lobjPays)
@@ -316,12 +319,7 @@ Module modPensions
                                         pObjAddress.Address3 = ""
                                     End If
 
-                                    If lobjEmployee.Address4 <> "" Then
-                                        'NOTE THIS CODE COMPLETELY WRONG - see PDtask 6210 (Prod notes 14113)
-                                        'IN 2012 changed Address 4 to town as it should be - but not duplicated code and so address4 was not imported correctly from that point onwards
-
-                                        pObjAddress.Postcode = lobjEmployee.Postcode
-                                    End If
+                                    pObjAddress.Postcode = lobjEmployee.Postcode
                                     ' yyyy-MM-dd strings compare in date order, so this tests for
                                     ' an end date after 1900-01-01. A pension end date gives exit
                                     ' reason "2" and takes priority over payroll status. Otherwise
@@ -440,6 +438,7 @@ Module modPensions
 
                                     'Opt out =================================================
                                     If lobjEmployee.JobholderOptOut.ToString("yyyy-MM-dd") > "1900-01-01" Then
+                                        pobjStrExit.AEOptOutDate = lobjEmployee.JobholderOptOut.ToString("yyyy-MM-dd")
                                         If lobjEmployee.OptoutRef <> "" Then
                                             If lobjEmployee.OptoutRef.Length > 35 Then
 
@@ -517,15 +516,11 @@ Module modPensions
                                         Next
                                     End If
 
-                                    ' This replaces lobjEmployeePensionFund with the employee's
-                                    ' first fund row, which need not be the one matched by
-                                    ' beneficiary type. Later pays of this employee in the same
-                                    ' loop therefore read the pension end date for their exit
-                                    ' details from this first row.
+                                    ' The salary exchange flag comes from the fund row matched
+                                    ' by beneficiary type above.
                                     blnResult = gobjVELRERIX.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", lobjEmployee.PKEmployee, lobjEmployeePensionFunds)
 
                                     If blnResult Then
-                                        lobjEmployeePensionFund = lobjEmployeePensionFunds.Item(1)
 
                                         If lobjEmployeePensionFund.SalaryExchange = True Then
                                             pobjContributions.SalarySacrificeIndicator = True
@@ -536,8 +531,8 @@ Module modPensions
                                     End If
 
                                     ' Parts are attached only when a fund with the requested
-                                    ' beneficiary type was found. Otherwise the added Employee
-                                    ' stays empty.
+                                    ' beneficiary type was found. Other employees are skipped
+                                    ' above.
                                     If blnSendToPhaeton = True Then
                                         pobjContact.PostalAddress = pObjAddress
 
@@ -558,9 +553,10 @@ Module modPensions
 
                     End If
 
-                    ' Every employee of the company is added, even with another pay frequency or
-                    ' no matching fund. Those entries are the new, empty Employee created above.
-                    lcolEmployees.Add(pobjEmployee)
+                    ' Only employees with a fund of the requested beneficiary type are added.
+                    If blnSendToPhaeton = True Then
+                        lcolEmployees.Add(pobjEmployee)
+                    End If
                 Next
 
             End If
