@@ -523,10 +523,10 @@ GetData:
                             rcolTrivComPaymentType.Add("B")
                             rcolTrivialCommutations.Add(fxobjPayAdditionDeduction.Amount)
                         End If
-                        ' A TRIVIAL3 line sets the code C running total, while a TAX FREE TRIVIAL3
-                        ' line adds to it. The result therefore depends on the order of the rows.
+                        ' Each TRIVIAL3 line and each TAX FREE TRIVIAL3 line adds to the code C
+                        ' running total, whatever the order of the rows.
                         If fxobjAdditionDeduction.ShortDesc.ToUpper = "TRIVIAL3" And fxobjAdditionDeduction.Addition = True Then
-                            fdblTrivComCode3 = fxobjPayAdditionDeduction.Amount
+                            fdblTrivComCode3 = fdblTrivComCode3 + fxobjPayAdditionDeduction.Amount
                         End If
                         If fxobjAdditionDeduction.ShortDesc.ToUpper = "TAX FREE TRIVIAL3" And fxobjAdditionDeduction.Addition = True Then
                             fdblTrivComCode3 = fdblTrivComCode3 + fxobjPayAdditionDeduction.Amount
