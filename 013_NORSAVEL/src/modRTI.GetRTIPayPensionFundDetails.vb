@@ -6,8 +6,8 @@ Partial Module modRTI
 
     ''' <summary>
     ''' Totals one employee's pension contributions, net-pay-arrangement ("paid") and other ("not
-    ''' paid"), for pay vlngPKPay and across every pay the query returns. Returns False only when a
-    ''' pay's fund rows cannot be read.
+    ''' paid"), for pay vlngPKPay and across every pay the query returns. Returns False when a
+    ''' pay's fund rows cannot be read or an error occurs while summing.
     ''' </summary>
     Public Function GetRTIPayPensionFundDetails(vobjEmployee As VELRERIX.clsEmployee, ByVal vlngPKPay As Integer, ByRef rdblEmpeePenContribnsPaid As Double,
                                                 ByRef rdblEmpeePenContribnsNotPaid As Double, ByRef rdblEmpeePenContribnsPaidYTD As Double, ByRef rdblEmpeePenContribnsNotPaidYTD As Double) As Boolean
@@ -182,6 +182,8 @@ Partial Module modRTI
             GoTo Exit_Function
 
         Catch ex As Exception
+
+            mblnOK = False
 
             With Err()
                 ' Only errors whose source is this project are relabelled with this method's name.
