@@ -11,8 +11,8 @@ Partial Module modRTI
     ''' <summary>
     ''' Builds one Employment element under rxeleEmployee for one pay. As side effects, P46 and
     ''' expat declarations may be inserted or stamped with vlngPKRTILog, the pay is linked to that
-    ''' log, and the shared RTI totals are added to and saved on the log record. Returns the result
-    ''' of the last database call made.
+    ''' log, and the shared RTI totals are added to and saved on the log record. Returns False if
+    ''' the build or any database call made fails.
     ''' </summary>
     Public Function CreateFPSEmployment(ByRef rxdocGovTalk As DOMDocument30, ByRef rxeleEmployee As IXMLDOMElement, ByVal vobjEmployee As VELRERIX.clsEmployee, _
                                         ByVal vlngPKLUPayFrequency As Long, ByVal vlngPeriodStart As Long, ByVal vlngPeriodEnd As Long, _
@@ -215,9 +215,8 @@ Partial Module modRTI
 
         Try
 
-            ' Starts True, but each later database call overwrites it, so the result is that of
-            ' the last call that ran. When the log record is found in Finally, its update decides
-            ' the result. An exception caught below does not set it to False.
+            ' Starts True. A failed declaration, pay or log update, or an exception caught below,
+            ' sets it to False, and later calls do not set it back.
             CreateFPSEmployment = True
 
             PassingEmployeesNoArray = New Collection
@@ -638,7 +637,7 @@ Partial Module modRTI
                 End If
             End If
 
-            If Not vobjEmployee.CumulativeTaxBasis Then
+            If Not vobjEmployee.CumulativeTaxBasis And Not eleTaxCode Is Nothing Then
                 eleTaxCode.setAttribute("BasisNonCumulative", "yes")
             End If
 
@@ -1016,7 +1015,7 @@ Partial Module modRTI
                 eleEventElement.appendChild(eleTaxCode)
             End If
 
-            If Not vobjEmployee.CumulativeTaxBasis Then
+            If Not vobjEmployee.CumulativeTaxBasis And Not eleTaxCode Is Nothing Then
                 eleTaxCode.setAttribute("BasisNonCumulative", "yes")
             End If
             If strTaxRegime.Trim.Length > 0 Then
@@ -1121,12 +1120,16 @@ Partial Module modRTI
             ' Links the saved pay to this log. With no saved pay, nothing is written.
             If vobjPay.PKPay > 0 Then
                 vobjPay.FKRTILog = vlngPKRTILog
-                CreateFPSEmployment = gobjVELRERIX.TorteTecUpdateEntity("Pay", vobjPay)
+                If Not gobjVELRERIX.TorteTecUpdateEntity("Pay", vobjPay) Then
+                    CreateFPSEmployment = False
+                End If
             End If
 
             objEmployee = Nothing
 
         Catch excError As Exception
+
+            CreateFPSEmployment = False
 
             ' The Source is renamed only when it reads "NORSAVEL" in any case, so the message
             ' names this function. Execution then continues to Finally and the function returns
@@ -1167,7 +1170,9 @@ Partial Module modRTI
                         .FPSTPEeNI = FormatString(gobjGlobalData.RTILogTotals.FPSTPEeNI, "################0.00")
                         .FPSTPLiability = FormatString(gobjGlobalData.RTILogTotals.FPSTPLiability, "################0.00")
                     End With
-                    CreateFPSEmployment = gobjVELRERIX.TorteTecUpdateEntity("RTILog", objRTILog)
+                    If Not gobjVELRERIX.TorteTecUpdateEntity("RTILog", objRTILog) Then
+                        CreateFPSEmployment = False
+                    End If
 
                 End If
             End If
