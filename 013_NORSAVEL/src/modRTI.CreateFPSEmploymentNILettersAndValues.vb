@@ -441,7 +441,7 @@ Partial Module modRTI
                                                     End If
                                                     dblUAPtoUELMd += .Fields("dblUAP2UEL").Value
                                                     dblPTtoUELMd = dblPTtoUELMd + .Fields("dblPriTToSecTEarn").Value + .Fields("dblSecT2UEL").Value
-                                                    dblPayMd = .Fields("dblUP2LELEarn").Value + .Fields("dblLELToPriTEarn").Value + _
+                                                    dblNIGreater = .Fields("dblUP2LELEarn").Value + .Fields("dblLELToPriTEarn").Value + _
                                                                 .Fields("dblPriTToSecTEarn").Value + .Fields("dblSecT2UEL").Value + .Fields("dblAboveUELEarn").Value
                                                     If .Fields("lngTaxWM").Value <> vobjPay.TaxWM Then
                                                         dblNIGreater = 0
@@ -634,6 +634,8 @@ Partial Module modRTI
             End If
 
         Catch ex As Exception
+
+            blnOK = False
 
             With Err
                 ' The error source is renamed only when it is the application's own, so the
