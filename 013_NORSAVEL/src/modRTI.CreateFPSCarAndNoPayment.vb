@@ -137,6 +137,8 @@ Partial Module modRTI
 
           'Get Employee Car details
           dsEmployeeCarBenefitInKind.Clear()
+          dblCarCash = 0
+          dblFuelCash = 0
           ' The car table is cleared per pay row, so Rows(0) always belongs to the current benefit
           ' row.
           Call clsEmployeeCarBenefitInKind.GetEmployeeCarBenefitInKindRow(drPayCarBenefitInKind.lngFKEmployeeCarBenefitInKind, dsEmployeeCarBenefitInKind)
@@ -149,7 +151,7 @@ Partial Module modRTI
             '### Car Cash Equivalent ###
             dblCarCash = drEmployeeCarBenefitInKind.dblCashEquivalentOfCar
             ' Both cash values are read from the employee car row, not the pay row. They are
-            ' declared outside the loop and are only assigned when a car row is found.
+            ' declared outside the loop and reset to zero for each pay row.
             dblFuelCash = drEmployeeCarBenefitInKind.dblCashEquivalentOfFuel
 
           End If
@@ -298,7 +300,7 @@ Partial Module modRTI
               .lngFKPayCarBenefitInKind = drPayCarBenefitInKind.lngPKPayCarBenefitInKind
             End With
             'Save
-            blnReturn = clsRTILogToEmployeeCarBenefitInKind.SaveRow(drRTILogToEmployeeCarBenefitInKind, lngPKRTILogToEmployeeCarBenefitInKind, colMessages)
+            If Not clsRTILogToEmployeeCarBenefitInKind.SaveRow(drRTILogToEmployeeCarBenefitInKind, lngPKRTILogToEmployeeCarBenefitInKind, colMessages) Then blnReturn = False
 
           End If
 
@@ -318,7 +320,7 @@ Partial Module modRTI
       Call DisplayErrorMessage(Err)
 
     Finally
-      ' The result is the outcome of the last SaveRow call only. It stays True when the pay has no
+      ' The result is False if any SaveRow call failed. It stays True when the pay has no
       ' benefit rows, and it stays at its last value if an exception is caught.
       CreateFPSCar = blnReturn
     End Try
