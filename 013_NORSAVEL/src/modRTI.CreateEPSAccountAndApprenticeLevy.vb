@@ -122,12 +122,12 @@ Partial Module modRTI
             'From
             xeleFrom = rxdocGovTalk.createElement("From")
             xtxtDateFrom = rxdocGovTalk.createTextNode(ConvertDateToXMLDateString(vdtmDateFrom))
-            gobjGlobalData.RTILogTotals.InactivityFromDate = vdtmDateFrom
+            If Not gobjGlobalData.RTILogTotals Is Nothing Then gobjGlobalData.RTILogTotals.InactivityFromDate = vdtmDateFrom
 
             'To
             xeleTo = rxdocGovTalk.createElement("To")
             xtxtDateTo = rxdocGovTalk.createTextNode(ConvertDateToXMLDateString(vdtmDateTo))
-            gobjGlobalData.RTILogTotals.InactivityToDate = vdtmDateTo
+            If Not gobjGlobalData.RTILogTotals Is Nothing Then gobjGlobalData.RTILogTotals.InactivityToDate = vdtmDateTo
 
             rxeleEPS.appendChild(xelePeriodOfInactivity)
 
@@ -150,9 +150,10 @@ Partial Module modRTI
         Catch ex As Exception
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
             DisplayErrorMessage(Err)
+            rblnOK = False
 
         Finally
-            ' Always True, since errors are only shown. This routine does not save the RTILog row;
+            ' False after an error, otherwise True. This routine does not save the RTILog row;
             ' the dates are kept only in RTILogTotals.
             CreatePeriodOfInactivity = rblnOK
         End Try
@@ -409,6 +410,7 @@ Partial Module modRTI
                         ' totals keep what was added before it.
                         Dim vlngPKCompany As Integer = CInt(PKsOfCompaniesWithSameTaxRef(cntPK))
                         If vlngPKCompany <> vlngCurrentCompany Then
+                            rdblcurrentApprenticeLevyAllowance = 0
                             If pclsCompany.GetCompanyRow(vlngPKCompany, pdstCompany) Then
                                 rdblcurrentApprenticeLevyAllowance = pdstCompany(0).dblApprenticeLevyAllowance
                             End If
