@@ -135,18 +135,18 @@ Partial Module modRTI
 
             'as Subcontractors don't get NINumber stored, don't validate ni number etc
             ' so return a successful validation here so the subcontractors aren't added in the error report
+            Dim intCountBefore As Integer = rintValidationCount
             blnOK = Validate_RTI_EmployeeDetails(vobjEmployee, rintValidationCount)
             ' For subcontractors, the result and count from Validate_RTI_EmployeeDetails are
             ' overridden, so they pass and add nothing to the caller's count.
             If vobjEmployee.Subcontractor Then
-                rintValidationCount = 0
+                rintValidationCount = intCountBefore
                 blnOK = True
             End If
 
             'subcontractors with tax codes of CT, CT0, CT1 and LTD are not allowed in an FPS
             If vobjEmployee.CurTaxCode = "CT" Or vobjEmployee.CurTaxCode = "CT0" Or vobjEmployee.CurTaxCode = "CT1" Or vobjEmployee.CurTaxCode = "LTD" Then
-                rintValidationCount = 0
-                blnOK = True
+                blnOK = False
                 strErrorMessage = "Subcontractor tax codes of CT, CT0, CT1 and LTD are not allowed in an FPS."
                 rintValidationCount += 1
                 InsertEOYValidation(vobjEmployee, gobjGlobalData.CurrentCompany.PKCompany, strErrorMessage)
@@ -322,6 +322,7 @@ Partial Module modRTI
         Using myFileStream
             Using myOutStream As FileStream = File.Create(myFileStream.Name + ".gz")
                 Using myGZipStream As GZipStream = New GZipStream(myOutStream, CompressionMode.Compress)
+                    myFileStream.CopyTo(myGZipStream)
                 End Using
             End Using
         End Using
