@@ -46,6 +46,7 @@ Partial Module modRTI
 
             '****************************************************************************************************
             GetRTIPayAdditionDeductionDetails(CInt(vobjPay.PKPay), dblPensionableAmount, dblNIPaid, Nothing, Nothing)
+            GetRTIPayPensionFundDetails(vobjEmployee, CInt(vobjPay.PKPay), dblPenContrib, dblPensionableAmountNotPaid, 0, 0)
             '****************************************************************************************************
 
             strErrorMessage = ""
@@ -208,7 +209,7 @@ Partial Module modRTI
                 Select Case vstrFieldName
                     ' Positive values must be 1 to 99999. Zero and negative values that passed the
                     ' whole-number check are accepted.
-                    Case "FiguresToDate - StudentLoansTD", "Payment - StudentLoanRecovered"
+                    Case "FiguresToDate - StudentLoansTD"
                         If vdblValue > 0 Then
                             If vdblValue >= 1 And vdblValue <= 99999 Then
                                 blnOK = True
@@ -220,7 +221,9 @@ Partial Module modRTI
                         End If
 
                     Case "Payment - StudentLoanRecovered"
-                        If vdblValue >= 0 And vdblValue <= 9999 Then
+                        ' A negative value is a refund, which the FPS reports, so only the upper
+                        ' bound is checked.
+                        If vdblValue <= 9999 Then
                             blnOK = True
                         Else
                             blnOK = False
@@ -333,7 +336,7 @@ Partial Module modRTI
             objCompanyBank = New clsBankAccounts
             ' The sort code comes from the bank lookup row of the account. If either lookup fails,
             ' this part stays empty and the hash is still built without it.
-            If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(vlngFKCompanyBankAccount), objCompanyBank) Then
+            If gobjVELRERIX.TorteTecSelectEntity("BankAccount", CInt(vlngFKEmployeeBankAccount), objCompanyBank) Then
                 Dim objLUBank As clsLUBanks
                 objLUBank = New clsLUBanks()
                 Dim lngFKLUBank As Long = objCompanyBank(1).FKLUBank
@@ -350,7 +353,7 @@ Partial Module modRTI
                 objLUBank = New clsLUBanks()
                 Dim lngFKLUBank As Long = objCompanyBank(1).FKLUBank
                 If gobjVELRERIX.TorteTecSelectEntity("LUBank", CInt(lngFKLUBank), objLUBank) Then
-                    strPayeeBankAccountNumber = objLUBank(1).BankSortCode
+                    strPayeeBankAccountNumber = objCompanyBank(1).BankAccountNo
                     strPayeeBankAccountNumber = strPayeeBankAccountNumber.Replace("-", "")
                 End If
             End If
