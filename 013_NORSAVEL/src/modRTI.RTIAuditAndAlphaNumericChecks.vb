@@ -16,10 +16,12 @@ Partial Module modRTI
         Try
 
             Dim vobjPayFreqs As New clsLUPayFrequencys
-            ' The period prefix comes from pay-frequency record 2, whatever the log's own
-            ' FKLUPayFrequency is. If that lookup fails, the prefix stays empty and the periods
-            ' print bare.
-            vblnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", 2, vobjPayFreqs)
+            ' The period prefix comes from the log's own FKLUPayFrequency. If either lookup
+            ' fails, the prefix stays empty and the periods print bare.
+            Dim vobjLogForFreq As New clsRTILogs
+            vblnOK = gobjVELRERIX.TorteTecSelectEntity("RTILog", vlngPKRTILog, vobjLogForFreq)
+            If vblnOK = True Then vblnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vobjLogForFreq(1).FKLUPayFrequency, vobjPayFreqs)
+            vobjLogForFreq = Nothing
             If vblnOK = True Then
 
                 ' Only the first letter of the frequency name is used. "Monthly" with periods 1 to
@@ -622,12 +624,14 @@ ErrLabel:
 
         Try
 
-            ' Any error here is swallowed with no message, and 0 is returned.
+            ' Any error here is shown, and 0 is returned.
             vintReturn = gobjVELRERIX.TorteTecSelectRTILastMonthEPSwasSubmitted(vlngPKCompany)
 
             GetLastMonthEPSWasSubmitted = vintReturn
 
         Catch ex As Exception
+            If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
+            DisplayErrorMessage(Err)
 
         End Try
 
