@@ -339,12 +339,12 @@ Partial Module modRTI
 
                         Dim lstrPayFreq As String = ""
                         Dim lcolLUrs As New clsLUPayFrequencys
-                        ' This lookup always reads the pay frequency row with key 2, whatever
-                        ' vlngPKLUPayFrequency is. Its first letter prefixes the periods in the
+                        ' This lookup reads the pay frequency row for vlngPKLUPayFrequency. Its
+                        ' first letter prefixes the periods in the
                         ' FPS audit header, for example periods 1 and 4 show as "<letter>1 -
                         ' <letter>4". If the description is empty, Substring raises an error that
                         ' goes to ErrorHandler. If the row is missing, the prefix is blank.
-                        If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", 2, lcolLUrs) Then
+                        If gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vlngPKLUPayFrequency, lcolLUrs) Then
                             lstrPayFreq = lcolLUrs(1).PayFrequency.Substring(0, 1)
                         End If
                         lcolLUrs = Nothing
@@ -477,9 +477,7 @@ Partial Module modRTI
                             Case modEnums.qgRTISubmissionTypeEnum.qgRTI_EYU
 
                                 ' Keep these years in step with the EYU schema select at the top,
-                                ' which falls back to 16-17 with Case Else. This select has no
-                                ' Case Else, so an unlisted year adds no EYU body and lblnProceed
-                                ' stays True.
+                                ' which falls back to 16-17 with Case Else, as this select does.
                                 Select Case gobjGlobalData.EYUTaxYear
                                     Case "2012-2013"
                                         If CreateEYU1213(rxdocGovTalk, lxmlGovTalkDetails, vlngPKCompany, vlngPKLUPayFrequency, vintPeriodStart, vintPeriodEnd,
@@ -537,7 +535,7 @@ Partial Module modRTI
                                             lblnProceed = False
                                         End If
 
-                                    Case "2016-2017"
+                                    Case Else
                                         If CreateEYU1617(rxdocGovTalk, lxmlGovTalkDetails, vlngPKCompany, vlngPKLUPayFrequency, vintPeriodStart, vintPeriodEnd,
                                                  lblnFirstEYU, rlngPKRTILog, vblnSubmissionForCurrentEmployee, vcolEmployees, lintRowCounter,
                                                  rcolSentEmployees, vblnGlobalRTI, vblnCalculateEYUYTDFigures, vlngPKEYU) Then
