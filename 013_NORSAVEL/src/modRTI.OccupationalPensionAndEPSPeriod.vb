@@ -213,9 +213,10 @@ ErrLabel:
                 If UCase(.Source) = "NORSAVEL" Then .Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod.Name
                 DisplayErrorMessage(Err)
             End With
+            blnReturn = False
         Finally
             ' Finally assigns the result on both paths, so after a caught error the function
-            ' returns whatever blnReturn held, which starts as True.
+            ' returns False.
             GetEmployeesForCompanyOrDivDepLocCombination = blnReturn
         End Try
     End Function
