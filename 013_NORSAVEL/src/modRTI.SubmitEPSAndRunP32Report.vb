@@ -14,6 +14,7 @@ Partial Module modRTI
         Dim lngCount As Integer
         Dim lngRecordsToProcess As Integer
         Dim objFBIMain As frmFBIMain
+        Dim frmProgress As frmProgress = Nothing
         Dim lngProgWidth As Integer
         Dim rstRTILogs As ADODB.Recordset
         Dim lngRowsProcessed As Integer
@@ -46,7 +47,7 @@ Partial Module modRTI
                     lngRecordsToProcess = rstRTILogs.RecordCount
 
 
-                    Dim frmProgress As New frmProgress
+                    frmProgress = New frmProgress
                     ' The form, label and bar are doubled in width so the long status text fits.
                     frmProgress.Width = frmProgress.Width * 2
                     frmProgress.lblInfo.Width = frmProgress.lblInfo.Width * 2
@@ -122,6 +123,7 @@ Partial Module modRTI
                             .PKCompany = CInt(rstRTILogs("lngFKCompany").Value)
                             .ShowDialog()
                         End With
+                        objFBIMain.Dispose()
                         objFBIMain = Nothing
 
 
@@ -145,6 +147,7 @@ Partial Module modRTI
         Exit Function
 
 LocalErr:
+        If Not frmProgress Is Nothing Then frmProgress.Dispose()
         With Err
             ' Only a Source of the bare project name is replaced by this routine's name, so a more
             ' specific source from deeper calls is kept when re-raised.
