@@ -150,6 +150,7 @@ ErrLabel:
 
 						objCompanyMonths = New clsCompanyMonths
 
+						intMonthNumber = 0
 						If gobjVELRERIX.TorteTecSelectCompanyMonthsForCompany(.FKCompany, objCompanyMonths) Then
 							For Each objCompanyMonth In objCompanyMonths.CollectionObj
 
@@ -398,6 +399,9 @@ ErrLabel:
 			If UCase(.Source) = "NORSAVEL" Then
 				.Source = "modRTI.BuildReportEPSPayrollStatus"
 			End If
+			If Not frmProgress Is Nothing Then
+				frmProgress.Dispose()
+			End If
 			.Raise(.Number, .Source, .Description)
 		End With
 
@@ -443,7 +447,7 @@ ErrLabel:
 		 And intMonthNumber = 0 Then
 
 			intMonthNumber = gobjVELRERIX.TorteTecSelectRTILastMonthEPSwasSubmitted(vlngFKCompany)
-		Else
+		ElseIf intMonthNumber = 0 Then
 			intMonthNumber = 12
 		End If
 
