@@ -32,10 +32,10 @@ Partial Module modRTI
         RTILogForEPS = ""
         On Error GoTo ErrHand
 
-        If gobjVELRERIX.TorteTecSelectEOYTotalsForCompany(vlngFKCompany, vintPreviousCompleteTaxMonth, objeoytotals) Then
-            colRTILogs = New clsRTILogs
-            ' The RTI log checked is the one linked to the first totals row.
-            If gobjVELRERIX.TorteTecSelectEntity("RTILog", objeoytotals(1).FKRTILog, colRTILogs) Then
+        colRTILogs = New clsRTILogs
+        ' The RTI log checked is the one linked to the first totals row.
+        If gobjVELRERIX.TorteTecSelectEOYTotalsForCompany(vlngFKCompany, vintPreviousCompleteTaxMonth, objeoytotals) AndAlso
+            gobjVELRERIX.TorteTecSelectEntity("RTILog", objeoytotals(1).FKRTILog, colRTILogs) Then
                 If colRTILogs(1).Status = "S" Or colRTILogs(1).Status = "P" Then
                     ' A log of status S or P already ending at this month means the EPS is
                     ' covered.
@@ -47,7 +47,7 @@ Partial Module modRTI
                 Else
                     RTILogForEPS = "EPS required for month " & vintPreviousCompleteTaxMonth & " inactivity"
                 End If
-            Else
+        Else
                 ' No totals row: EPS for inactivity only when some employees are unpaid and none
                 ' are paid. Otherwise a P32 is asked for.
                 If objeoytotals.Count < 1 Then
@@ -100,7 +100,6 @@ Partial Module modRTI
                     End If
                 End If
             End If
-        End If
 
         Exit Function
 
@@ -283,11 +282,9 @@ ErrHand:
 
                 If blnSuccess Then
 
-                    ' The subtraction runs before the &, so a TaxYear starting "2017" gives
-                    ' "06/04/2012". The string is turned into a Date using the current culture's
-                    ' day/month order.
+                    ' A TaxYear starting "2017" gives 6 April 2012.
                     ddtChangeDateToJan =
-                    "06/04/" & gobjGlobalData.TaxYear.Substring(0, 4) - 5
+                    New Date(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 5, 4, 6)
 
                     ' Reset so the function reports success only if at least one Employee node was
                     ' written.
@@ -377,6 +374,7 @@ ErrHand:
                                             End If
                                         End If
 
+                                        If rsData.State = ADODB.ObjectStateEnum.adStateOpen Then rsData.Close()
                                         rsData = Nothing
                                     End If
 
@@ -546,6 +544,7 @@ ErrHand:
             Exit Function
 
         Catch ex As Exception
+            blnSuccess = False
             With Err
                 If UCase(.Source) = "NORSAVEL" Then
                     .Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod.Name
@@ -563,6 +562,9 @@ ErrHand:
                                 gobjGlobalData.CurrentCompany.PKCompany,
                                     strError)
                 End If
+            End If
+            If frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
             End If
             CreateEYU1213 = blnSuccess
 
