@@ -33,8 +33,8 @@ Partial Module modRTI
                                                        ByVal vlngPKEYU As Integer) As Boolean
 
         Try
-            ' The result starts as True and is only changed by the save calls. If an exception is
-            ' caught, the function returns whatever value was set before it.
+            ' The result starts as True and is changed by the save calls. If an exception is
+            ' caught, the function returns False.
             CreateEYUEmployment1213 = True
 
             Dim objEYU As New clsEYU
@@ -387,9 +387,10 @@ Partial Module modRTI
                 End If
 
                 ' In year-to-date mode the figure is brought-forward plus current. For example,
-                ' BFTaxGrs 1000 and TaxGrs 250 give 1250. The element is only written when the
-                ' current-period TaxGrs is non-zero, whatever the brought-forward value.
-                If vobjPay.TaxGrs <> 0 Then
+                ' BFTaxGrs 1000 and TaxGrs 250 give 1250. Outside year-to-date mode the element is
+                ' only written when the current-period TaxGrs is non-zero; in year-to-date mode a
+                ' non-zero brought-forward value also writes it.
+                If vobjPay.TaxGrs <> 0 Or (vblnCalculateEYUYTDFigures = True And vobjPay.BFTaxGrs <> 0) Then
                     If vblnCalculateEYUYTDFigures = True Then
                         ldblPayPeriodTaxableGross = vobjPay.BFTaxGrs + vobjPay.TaxGrs
                     Else
@@ -399,7 +400,7 @@ Partial Module modRTI
                     eletxtTaxablePay = rxdocGovTalk.createTextNode(FormatString(ldblPayPeriodTaxableGross, "################0.00"))
                 End If
 
-                If vobjPay.SLoanDedn <> 0 Then
+                If vobjPay.SLoanDedn <> 0 Or (vblnCalculateEYUYTDFigures = True And vobjPay.BFSLoan <> 0) Then
                     If vblnCalculateEYUYTDFigures = True Then
                         ldblStudentLoanPeriod = vobjPay.BFSLoan + vobjPay.SLoanDedn
                     Else
@@ -409,7 +410,7 @@ Partial Module modRTI
                     eletxtStudentLoanRecovered = rxdocGovTalk.createTextNode(FormatString(ldblStudentLoanPeriod, "################0.00"))
                 End If
 
-                If vobjPay.Tax <> 0 Then
+                If vobjPay.Tax <> 0 Or (vblnCalculateEYUYTDFigures = True And vobjPay.BFTax <> 0) Then
                     If vblnCalculateEYUYTDFigures = True Then
                         ldblTaxPeriod = vobjPay.BFTax + vobjPay.Tax
                     Else
@@ -419,8 +420,8 @@ Partial Module modRTI
                     eletxtTax = rxdocGovTalk.createTextNode(FormatString(ldblTaxPeriod, "################0.00"))
                 End If
 
-                ' This test includes the brought-forward amount, unlike TaxablePay,
-                ' StudentLoanRecovered and Tax above, which test only the current figure. With a
+                ' This test includes the brought-forward amount in both modes, unlike TaxablePay,
+                ' StudentLoanRecovered and Tax above, which include it only in year-to-date mode. With a
                 ' zero current SSP and a non-zero brought-forward SSP, the element is still
                 ' written, and its value is 0.00 when year-to-date figures are off. The same holds
                 ' for SMP, OSPP and SAP below.
@@ -651,6 +652,7 @@ Partial Module modRTI
             End If
 
             DisplayErrorMessage(Err)
+            CreateEYUEmployment1213 = False
 
             lerrException = Nothing
 
