@@ -189,8 +189,6 @@ Partial Module modRTI
 
                     Loop
 
-                End If
-
                 ' Append the last NI object to the collection
                 objRTINILettersAndValues = New clsRTINILettersAndValues
                 With objRTINILettersAndValues
@@ -275,10 +273,13 @@ Partial Module modRTI
                     dblEERCs, dblEERCsYTD, vblnCalculateEYUYTDFigures, strSCONDiscontinuation, 0)
                 End If
 
+                End If
+
             End If
 
         Catch ex As Exception
 
+            CreateEYUEmploymentNILettersAndValues = False
             With Err()
                 ' The error source is renamed to the module and method only when it is still the
                 ' project name, so a source set by a deeper call is kept.
@@ -404,6 +405,7 @@ Partial Module modRTI
 
         Catch ex As Exception
 
+            CreateEYUEmploymentNILettersAndValuesFor1Ee = False
             With Err()
                 If UCase(.Source) = "NORSAVEL" Then .Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
                 DisplayErrorMessage(Err())
