@@ -90,7 +90,7 @@ Partial Module modRTI
                 xeleEmployeeContribs = rxdocGovTalk.createElement("EmpeeContribns")
                 ' This zeroing happens before the refund test below, so it also stops the
                 ' year-to-date figure from raising NICRefund.
-                If "XCW".IndexOf(vstrNICodeLetter) > 0 Then
+                If vstrNICodeLetter <> "" AndAlso "XCW".IndexOf(vstrNICodeLetter) >= 0 Then
                     vdblEmpeeContribnsYTD = 0
                 End If
                 xeleEmpeeContributionText = rxdocGovTalk.createTextNode(FormatString(vdblEmpeeContribnsYTD, "################0.00"))
@@ -180,7 +180,7 @@ Partial Module modRTI
                 xeleEmployeeContribs = rxdocGovTalk.createElement("EmpeeContribns")
                 ' Any year-to-date figure zeroed here also no longer counts in the refund test
                 ' below.
-                If "XCW".IndexOf(vstrNICodeLetter) > 0 Then
+                If vstrNICodeLetter <> "" AndAlso "XCW".IndexOf(vstrNICodeLetter) >= 0 Then
                     vdblEmpeeContribnsYTD = 0
                 End If
                 xeleEmpeeContributionText = rxdocGovTalk.createTextNode(FormatString(vdblEmpeeContribnsYTD, "################0.00"))
