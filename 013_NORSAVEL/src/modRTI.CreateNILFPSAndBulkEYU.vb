@@ -116,6 +116,8 @@ Partial Module modRTI
                                             If gobjVELRERIX.TorteTecSelectCompanyByTaxRef(gobjGlobalData.FPSNilReturnTaxRef, mobjTALMEVIKCompanies) Then
                                                 mobjTALMEVIKCompany = mobjTALMEVIKCompanies.Item(1)
                                                 gobjGlobalData.FPSNilReturnAORef = mobjTALMEVIKCompany.AccountOfficeRef
+                                            Else
+                                                mobjTALMEVIKCompany = Nothing
                                             End If
                                         End If
 
@@ -226,8 +228,10 @@ Partial Module modRTI
                 Loop
 
                 ' Sends the last employer's group, which no later column 1 value triggers.
-                If SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeNilFPS, mobjTALMEVIKCompany, gobjGlobalData.FPSNilReturnPKLUPayFrequency, gobjGlobalData.FPSNilReturnPayPeriod, gobjGlobalData.FPSNilReturnPayPeriod, , , mobjTALMEVIKEmployees, mlngAORef) Then
+                If Not mobjTALMEVIKCompany Is Nothing Then
+                    If SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeNilFPS, mobjTALMEVIKCompany, gobjGlobalData.FPSNilReturnPKLUPayFrequency, gobjGlobalData.FPSNilReturnPayPeriod, gobjGlobalData.FPSNilReturnPayPeriod, , , mobjTALMEVIKEmployees, mlngAORef) Then
 
+                    End If
                 End If
 
             End With
@@ -348,7 +352,9 @@ Partial Module modRTI
                                     ' reference is still 0.
                                     If vstrColumnData <> vintCurrentCoRef And vintCurrentCoRef <> 0 Then
 
-                                        SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeBulkEYU, mobjTALMEVIKCompany, mobjTALMEVIKCompany.FKLUPayFrequency, vintCurrentCoLaFm, vintCurrentCoLaFm, , , mobjTALMEVIKEmployees, mlngAORef)
+                                        If Not mobjTALMEVIKCompany Is Nothing Then
+                                            SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeBulkEYU, mobjTALMEVIKCompany, mobjTALMEVIKCompany.FKLUPayFrequency, vintCurrentCoLaFm, vintCurrentCoLaFm, , , mobjTALMEVIKEmployees, mlngAORef)
+                                        End If
 
                                         mobjTALMEVIKCompaniesAll = New VELRERIX.clsCompanys
                                         ' Reloads the company from the last resolved company
@@ -417,10 +423,11 @@ Partial Module modRTI
                                                     Else
                                                         ' The company is then taken from the column 4 tax
                                                         ' reference. The employee is reported as missing
-                                                        ' only when that reference also finds no company.
+                                                        ' either way.
                                                         mobjTALMEVIKCompaniesAll = New VELRERIX.clsCompanys
                                                         If gobjVELRERIX.TorteTecSelectCompanyByTaxRef(mdfr2CoTaxRef, mobjTALMEVIKCompaniesAll) Then
                                                             vintCompanyRef = mobjTALMEVIKCompaniesAll.Item(1).PKCompany
+                                                            mblnMissingEmployee = True
                                                         Else
                                                             mblnMissingEmployee = True
                                                         End If
@@ -509,7 +516,9 @@ Partial Module modRTI
                 Loop
 
                 ' Sends the final company's group, which no later change of reference triggers.
-                SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeBulkEYU, mobjTALMEVIKCompany, mobjTALMEVIKCompany.FKLUPayFrequency, vintCurrentCoLaFm, vintCurrentCoLaFm, False, False, mobjTALMEVIKEmployees, mlngAORef)
+                If Not mobjTALMEVIKCompany Is Nothing Then
+                    SubmitRTIDocument(qgRTISubmissionTypeEnum.qgTALMEVIKTypeBulkEYU, mobjTALMEVIKCompany, mobjTALMEVIKCompany.FKLUPayFrequency, vintCurrentCoLaFm, vintCurrentCoLaFm, False, False, mobjTALMEVIKEmployees, mlngAORef)
+                End If
 
             End With
 
