@@ -70,6 +70,8 @@ Partial Module modRTI
         Dim blnEmployeeOnBoarded As Boolean = False
         Dim clsEmployee As clsEmployee = Nothing
 
+        Dim frmProgress As frmProgress = Nothing
+
         Try
 
             ' blnEmployeeOnBoarded is the opposite of the company flag, and it is the value the
@@ -81,7 +83,6 @@ Partial Module modRTI
             intSubcontractors = 0
 
             Dim lvlprogress As ProgressBar
-            Dim frmProgress As frmProgress = Nothing
 
             ' The progress form exists only when not running as global RTI. frmProgress stays
             ' Nothing otherwise, and every later use is guarded by the same flag.
@@ -139,11 +140,9 @@ Partial Module modRTI
 
                 If blnOK Then
 
-                    ' The minus is evaluated before the &. For example, TaxYear "2019..." gives
-                    ' 2019 - 5 = 2014 and the string "06/04/2014". Option Strict Off then converts
-                    ' that string to a Date using the current culture's date order, so it reads as
-                    ' 6 April only where the day comes first.
-                    dtmTYStart = "06/04/" & gobjGlobalData.TaxYear.Substring(0, 4) - 5
+                    ' The year is the first four characters of TaxYear less five. For example,
+                    ' TaxYear "2019..." gives 6 April 2014, whatever the current culture.
+                    dtmTYStart = DateSerial(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 5, 4, 6)
 
                     ' From here on, blnOK means at least one Employee element was written. If the
                     ' loop writes nothing, the function returns False.
@@ -255,6 +254,7 @@ Partial Module modRTI
                                         End If
                                     End If
 
+                                    If rs2.State = ADODB.ObjectStateEnum.adStateOpen Then rs2.Close()
                                     rs2 = Nothing
 
                                 End If
@@ -374,7 +374,13 @@ Partial Module modRTI
             ' components keep their origin.
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
             Call DisplayErrorMessage(Err)
+            blnOK = False
         Finally
+
+            If Not vblnGlobalRTI AndAlso frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
+                frmProgress = Nothing
+            End If
 
             ' This runs in Finally, after success, failure or a displayed error. clsEmployee is
             ' the last employee the loop reached, or Nothing if the failure came before the loop.
@@ -385,8 +391,8 @@ Partial Module modRTI
                 End If
             End If
 
-            ' Set in Finally so a result is returned even after an exception, using blnOK as it
-            ' stood at that point.
+            ' Set in Finally so a result is returned even after an exception, which sets blnOK to
+            ' False.
             CreateEYU1314 = blnOK
 
         End Try
@@ -447,6 +453,8 @@ Partial Module modRTI
         Dim blnEmployeeOnBoarded As Boolean = False
         Dim clsEmployee As clsEmployee = Nothing
 
+        Dim frmProgress As frmProgress = Nothing
+
         Try
 
             blnEmployeeOnBoarded = Not vblnCompanyOnBoarded
@@ -456,7 +464,6 @@ Partial Module modRTI
             intSubcontractors = 0
 
             Dim lvlprogress As ProgressBar
-            Dim frmProgress As frmProgress = Nothing
 
             If Not vblnGlobalRTI Then
                 frmProgress = New frmProgress
@@ -505,9 +512,9 @@ Partial Module modRTI
 
                 If blnOK Then
 
-                    ' The minus runs before the &, and the resulting string becomes a Date through
-                    ' the current culture's date order.
-                    dtmTYStart = "06/04/" & gobjGlobalData.TaxYear.Substring(0, 4) - 5
+                    ' The year is the first four characters of TaxYear less five, and the date is
+                    ' 6 April of that year whatever the current culture.
+                    dtmTYStart = DateSerial(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 5, 4, 6)
 
                     blnOK = False
 
@@ -593,6 +600,7 @@ Partial Module modRTI
                                         End If
                                     End If
 
+                                    If rs2.State = ADODB.ObjectStateEnum.adStateOpen Then rs2.Close()
                                     rs2 = Nothing
 
                                 End If
@@ -695,7 +703,13 @@ Partial Module modRTI
         Catch ex As Exception
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
             Call DisplayErrorMessage(Err)
+            blnOK = False
         Finally
+
+            If Not vblnGlobalRTI AndAlso frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
+                frmProgress = Nothing
+            End If
 
             If Not blnOK Then
                 If vblnSubmitCurrentEmployeeOnly Then
