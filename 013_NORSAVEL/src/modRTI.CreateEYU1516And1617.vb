@@ -111,9 +111,9 @@ Partial Module modRTI
 
                     ' Start of the tax year for the leaver test. The first four characters of
                     ' TaxYear are read as a year, 5 is subtracted, and 6 April of that year is
-                    ' built. Example: a TaxYear beginning 2020 gives 06/04/2015. CDate parses by
-                    ' the current culture, so this relies on a day-first date format.
-                    mdtCurrentTaxYear = CDate("06/04/" & CStr(CDbl(modDeclarations.gobjGlobalData.TaxYear.Substring(0, 4)) - 5))
+                    ' built. Example: a TaxYear beginning 2020 gives 6 April 2015, whatever the
+                    ' current culture.
+                    mdtCurrentTaxYear = DateSerial(CInt(modDeclarations.gobjGlobalData.TaxYear.Substring(0, 4)) - 5, 4, 6)
 
                     ' From here on, mblnAllOK is True only once an Employee element has been
                     ' written. If no element is written, the function returns False. When only the
@@ -217,6 +217,7 @@ Partial Module modRTI
                                                 mlngPeriodEnd = CLng(mrecTemp.Fields("lngTaxWM").Value)
                                             End If
                                         End If
+                                        If mrecTemp.State = ADODB.ObjectStateEnum.adStateOpen Then mrecTemp.Close()
                                         mrecTemp = Nothing
                                     End If
 
@@ -362,11 +363,17 @@ Partial Module modRTI
 
         Catch excep As Exception
             ' Only a source equal to "NORSAVEL", ignoring case, is replaced with the module and
-            ' method name. The exception is not rethrown, so the function returns whatever
-            ' mblnAllOK holds. That is True if an Employee element was already written.
+            ' method name. The exception is not rethrown, and the function returns False even
+            ' if an Employee element was already written.
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod.Name
             DisplayErrorMessage(Err)
+            mblnAllOK = False
         Finally
+
+            If Not vblnGlobalRTI AndAlso mobjProgress IsNot Nothing Then
+                mobjProgress.Dispose()
+                mobjProgress = Nothing
+            End If
 
             ' On failure when only the current employee is being submitted, one validation row is
             ' logged. mobjEmployee is the last employee looped over, or Nothing if the failure
@@ -487,9 +494,8 @@ Partial Module modRTI
 
                 If mblnAllOK Then
 
-                    ' Same date as in CreateEYU1516: a TaxYear beginning 2020 gives 06/04/2015,
-                    ' parsed day-first by the current culture.
-                    mdtCurrentTaxYear = CDate("06/04/" & CStr(CDbl(modDeclarations.gobjGlobalData.TaxYear.Substring(0, 4)) - 5))
+                    ' Same date as in CreateEYU1516: a TaxYear beginning 2020 gives 6 April 2015.
+                    mdtCurrentTaxYear = DateSerial(CInt(modDeclarations.gobjGlobalData.TaxYear.Substring(0, 4)) - 5, 4, 6)
 
                     mblnAllOK = False
 
@@ -570,6 +576,7 @@ Partial Module modRTI
                                                 mlngPeriodEnd = CLng(mrecTemp.Fields("lngTaxWM").Value)
                                             End If
                                         End If
+                                        If mrecTemp.State = ADODB.ObjectStateEnum.adStateOpen Then mrecTemp.Close()
                                         mrecTemp = Nothing
                                     End If
 
@@ -697,7 +704,12 @@ Partial Module modRTI
         Catch excep As Exception
             If UCase(Err.Source) = "NORSAVEL" Then Err.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod.Name
             DisplayErrorMessage(Err)
+            mblnAllOK = False
         Finally
+            If Not vblnGlobalRTI AndAlso mobjProgress IsNot Nothing Then
+                mobjProgress.Dispose()
+                mobjProgress = Nothing
+            End If
             ' mobjEmployee is the last employee looped over, or Nothing if the failure came before
             ' the loop.
             If Not mblnAllOK Then
