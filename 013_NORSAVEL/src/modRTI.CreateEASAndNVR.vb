@@ -61,6 +61,7 @@ Partial Module modRTI
 
             'Now build Compressed Part XML
             rstrXML = strXMLFront & "<CompressedPart Type='gzip'>" & strCompressedPart & "</CompressedPart>" & strXMLBack
+            CompressEmployees = True
 
         Catch exError As Exception
             Dim errLoc As ErrObject = Err()
@@ -73,9 +74,7 @@ Partial Module modRTI
             errLoc = Nothing
 
         Finally
-            ' This is assigned in Finally, so the function returns True even when an exception was
-            ' caught and rstrXML was not replaced.
-            CompressEmployees = True
+            ' True is assigned only at the end of the Try, so a caught exception returns False.
         End Try
 
     End Function
@@ -99,6 +98,7 @@ Partial Module modRTI
         Dim leleRTIEmployee As IXMLDOMElement
         Dim lxtextNumberOfParts As IXMLDOMText = Nothing
         Dim lxtextUniquePartID As IXMLDOMText = Nothing
+        Dim lfrmProgress As frmProgress = Nothing
 
         Try
 
@@ -143,7 +143,7 @@ Partial Module modRTI
             ' elements but has no Employee elements.
             If gobjVELRERIX.TorteTecSelectEntityByFK("Employee", "Company", vlngPKCompany, lobjEmployees, "") Then
 
-                Dim lfrmProgress = New frmProgress
+                lfrmProgress = New frmProgress
                 With lfrmProgress.prgProgress
                     .Minimum = 0
                     .Maximum = lobjEmployees.Count
@@ -154,12 +154,10 @@ Partial Module modRTI
                 lfrmProgress.Show()
                 Dim lngProgress As Integer
 
-                ' The subtraction binds before the &, so the first four characters of TaxYear are
-                ' read as a year and reduced before concatenation. The resulting string is parsed
-                ' with the current culture's date order. For a TaxYear beginning "2017" this gives
-                ' "06/04/2016" here and "06/04/2011" below.
-                ldtmYearEnding = "06/04/" & gobjGlobalData.TaxYear.Substring(0, 4) - 1
-                ldtmYearStarting = "06/04/" & gobjGlobalData.TaxYear.Substring(0, 4) - 6
+                ' The first four characters of TaxYear are read as a year and reduced. For a
+                ' TaxYear beginning "2017" this gives 6 April 2016 here and 6 April 2011 below.
+                ldtmYearEnding = New Date(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 1, 4, 6)
+                ldtmYearStarting = New Date(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 6, 4, 6)
 
                 For Each lobjEmployee In lobjEmployees.CollectionObj
                     ' LeaveDate #1/1/1800# is accepted explicitly because it falls before
@@ -186,6 +184,8 @@ Partial Module modRTI
 
             End If
 
+            CreateEAS = True
+
         Catch exError As Exception
             Dim errLoc As ErrObject = Err()
             If UCase(errLoc.Source) = "NORSAVEL" Then
@@ -195,7 +195,10 @@ Partial Module modRTI
             errLoc = Nothing
 
         Finally
-
+            If Not lfrmProgress Is Nothing Then
+                lfrmProgress.Dispose()
+                lfrmProgress = Nothing
+            End If
         End Try
 
     End Function
@@ -207,8 +210,7 @@ Partial Module modRTI
     Public Function CreateNVR(ByRef rxdocGovTalk As DOMDocument30, ByRef rxeleIRenvelope As IXMLDOMElement, _
                                   vlngPKCompany As Long, ByVal vlngPKRTILog As Integer) As Boolean
 
-        ' This is set before the Try and never changed, so the result is True even after a caught
-        ' error.
+        ' This is set before the Try and cleared when an error is caught.
         CreateNVR = True
 
         Dim lobjeleRTISubmissionType As IXMLDOMElement
@@ -252,6 +254,7 @@ Partial Module modRTI
             End If
 
         Catch exError As Exception
+            CreateNVR = False
             Dim errLoc As ErrObject = Err()
             If UCase(errLoc.Source) = "NORSAVEL" Then
                 errLoc.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
@@ -428,6 +431,7 @@ Partial Module modRTI
             End If
 
         Catch exError As Exception
+            lblnOK = False
             Dim errLoc As ErrObject = Err()
             If UCase(errLoc.Source) = "NORSAVEL" Then
                 errLoc.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
@@ -438,8 +442,8 @@ Partial Module modRTI
         Finally
             lobjCompanys = Nothing
             lobjTaxDistricts = Nothing
-            ' lblnOK is set to True at the start of the Try, so only a failed company select
-            ' returns False.
+            ' lblnOK is set to True at the start of the Try, so only a failed company select or a
+            ' caught error returns False.
             CreateEmpRefs = lblnOK
         End Try
     End Function
