@@ -502,23 +502,21 @@ Partial Module modRTI
                     'IF THE PAY STRUCT IS ON HOLD OR NOT SET UP CORRECTLY THEN WE WILL
                     'HAVE NO TAX CODE ON THE PAY, SO THE EMPLOYEE'S CURRENT TAX CODE IS USED
 
-                    If Not vobjPay.TaxCode Is Nothing Then
-                        If vobjPay.TaxCode.Length > 0 Then
-                            mL_eleTaxCode = rxdocGovTalk.createElement("TaxCode")
-                            mL_txtTaxCode = rxdocGovTalk.createTextNode(vobjPay.TaxCode)
-                        End If
+                    If Not vobjPay.TaxCode Is Nothing AndAlso vobjPay.TaxCode.Length > 0 Then
+                        mL_eleTaxCode = rxdocGovTalk.createElement("TaxCode")
+                        mL_txtTaxCode = rxdocGovTalk.createTextNode(vobjPay.TaxCode)
                     ElseIf vobjEmployee.CurTaxCode.Length > 0 Then
                         mL_eleTaxCode = rxdocGovTalk.createElement("TaxCode")
                         mL_txtTaxCode = rxdocGovTalk.createTextNode(vobjEmployee.CurTaxCode)
                     End If
 
-                    If vobjEmployee.CumulativeTaxBasis = False Then
+                    If vobjEmployee.CumulativeTaxBasis = False AndAlso Not mL_eleTaxCode Is Nothing Then
                         mL_eleTaxCode.setAttribute("BasisNonCumulative", "yes")
                     End If
 
-                    ' This test uses only this period's taxable gross. With year-to-date figures
-                    ' on, a brought-forward amount alone does not produce TaxablePay.
-                    If Not vobjPay.TaxGrs = 0 Then
+                    ' With year-to-date figures on, a brought-forward amount alone also produces
+                    ' TaxablePay.
+                    If Not vobjPay.TaxGrs = 0 OrElse (vblnCalculateEYUYTDFigures = True AndAlso Not vobjPay.BFTaxGrs + vobjPay.TaxGrs = 0) Then
 
                         If vblnCalculateEYUYTDFigures = True Then
                             ' Year-to-date is brought forward plus this period, e.g. 12000.00 +
@@ -533,7 +531,7 @@ Partial Module modRTI
 
                     End If
 
-                    If Not vobjPay.SLoanDedn = 0 Then
+                    If Not vobjPay.SLoanDedn = 0 OrElse (vblnCalculateEYUYTDFigures = True AndAlso Not vobjPay.BFSLoan + vobjPay.SLoanDedn = 0) Then
 
                         If vblnCalculateEYUYTDFigures = True Then
                             mcurStudentLoanRecovered = vobjPay.BFSLoan + vobjPay.SLoanDedn
@@ -547,7 +545,7 @@ Partial Module modRTI
                     End If
 
                     'Income Tax Paid This Employment
-                    If Not vobjPay.Tax = 0 Then
+                    If Not vobjPay.Tax = 0 OrElse (vblnCalculateEYUYTDFigures = True AndAlso Not vobjPay.BFTax + vobjPay.Tax = 0) Then
 
                         If vblnCalculateEYUYTDFigures = True Then
                             mcurTaxPaid = vobjPay.BFTax + vobjPay.Tax
