@@ -479,13 +479,13 @@ Partial Module modRTI
 					xtxtTaxCode = rxdocGovTalk.createTextNode(vobjEmployee.CurTaxCode)
 				End If
 				'Basis removed
-				If vobjEmployee.CumulativeTaxBasis = False Then xeleTaxCode.setAttribute("BasisNonCumulative", "yes")
+				If vobjEmployee.CumulativeTaxBasis = False AndAlso Not xeleTaxCode Is Nothing Then xeleTaxCode.setAttribute("BasisNonCumulative", "yes")
 
 				' In year-to-date mode the brought-forward figure is added to this period, e.g.
-				' BFTaxGrs 10000 + TaxGrs 2000 gives 12000. The element is written only if this
-				' period's value is non-zero, so a year-to-date total with nothing paid this
-				' period is omitted. Student loan and tax below follow the same rule.
-				If vobjPay.TaxGrs <> 0 Then
+				' BFTaxGrs 10000 + TaxGrs 2000 gives 12000. The element is written if this
+				' period's value is non-zero or, in year-to-date mode, if the brought-forward
+				' value is non-zero. Student loan and tax below follow the same rule.
+				If vobjPay.TaxGrs <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFTaxGrs <> 0) Then
 					If vblnCalculateEYUYTDFigures Then
 						gdblEYUTaxablePay = vobjPay.BFTaxGrs + vobjPay.TaxGrs
 					Else
@@ -496,7 +496,7 @@ Partial Module modRTI
 					xtxtTaxablePay = rxdocGovTalk.createTextNode(FormatString(gdblEYUTaxablePay, "################0.00"))
 				End If
 
-				If vobjPay.SLoanDedn <> 0 Then
+				If vobjPay.SLoanDedn <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFSLoan <> 0) Then
 					If vblnCalculateEYUYTDFigures Then
 						gdblEYUStudentLoanDeductions = vobjPay.BFSLoan + vobjPay.SLoanDedn
 					Else
@@ -506,7 +506,7 @@ Partial Module modRTI
 					xtxtStudentLoanRecovered = rxdocGovTalk.createTextNode(FormatString(gdblEYUStudentLoanDeductions, "################0.00"))
 				End If
 
-				If vobjPay.Tax <> 0 Then
+				If vobjPay.Tax <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFTax <> 0) Then
 					If vblnCalculateEYUYTDFigures Then
 						gdblEYUTaxPaid = vobjPay.BFTax + vobjPay.Tax
 					Else
@@ -741,8 +741,8 @@ Partial Module modRTI
 			Dim errLog As ErrObject = Err()
 
 			' Errors raised under the bare project source are relabelled with this module and
-			' method name before display. The function then returns whatever value was last
-			' assigned to it.
+			' method name before display. The function then returns False.
+			CreateEYUEmployment1617 = False
 			If UCase(errLog.Source) = "NORSAVEL" Then errLog.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod().Name
 			DisplayErrorMessage(Err)
 
