@@ -253,12 +253,12 @@ Partial Module modRTI
                                 lobjPartner = objPartnerDetailss.Item(1)
                                 If Len(lobjPartner.NINumber) > 0 Then
                                     eleNINOPartner = rxdocGovTalk.createElement("NINO")
-                                    ' The padding test uses the trimmed length, but the space is
-                                    ' added to the untrimmed value.
+                                    ' The padding test uses the trimmed length, and the space is
+                                    ' added to the trimmed value.
                                     If lobjPartner.NINumber.Trim.Length = 8 Then
-                                        strReplacementNINO = lobjPartner.NINumber & " "
+                                        strReplacementNINO = lobjPartner.NINumber.Trim & " "
                                     Else
-                                        strReplacementNINO = lobjPartner.NINumber
+                                        strReplacementNINO = lobjPartner.NINumber.Trim
                                     End If
                                     txtNINOPartner = rxdocGovTalk.createTextNode(strReplacementNINO)
                                 End If
@@ -413,6 +413,7 @@ Partial Module modRTI
             End If
             DisplayErrorMessage(Err)
             lerrErrorMessage = Nothing
+            blnOK = False
             Exit Function
 
         Finally
@@ -531,7 +532,7 @@ Partial Module modRTI
             End If
             ' A non-cumulative basis is sent as a BasisNonCumulative="yes" attribute on the
             ' TaxCode element, not as its own element.
-            If objEmployee.CumulativeTaxBasis = False Then
+            If objEmployee.CumulativeTaxBasis = False AndAlso Not eleTaxCode Is Nothing Then
                 eleTaxCode.setAttribute("BasisNonCumulative", "yes")
             End If
 
@@ -590,6 +591,7 @@ Partial Module modRTI
             End If
             DisplayErrorMessage(Err)
             lerrErrorMessage = Nothing
+            ablnOK = False
             Exit Function
         Finally
             CreateEASEmployment = ablnOK
