@@ -40,7 +40,7 @@ Partial Module modRTI
                 lfrmProgress.Show()
 
                 'Get date for leave date comparison
-                Dim ldatLeaveDate As Date = "06/04/" & CStr(CDbl(gobjGlobalData.TaxYear.Substring(0, 4)) - 6)
+                Dim ldatLeaveDate As Date = New Date(CInt(gobjGlobalData.TaxYear.Substring(0, 4)) - 6, 4, 6)
 
                 'Loop through Employees
                 For Each lobjEmployee As clsEmployee In lobjEmployees.CollectionObj
@@ -48,7 +48,7 @@ Partial Module modRTI
                     ' leave date of 1/1/1800 means the employee has not left, so those employees
                     ' are always checked.
                     If (lobjEmployee.LeaveDate >= ldatLeaveDate Or lobjEmployee.LeaveDate = #1/1/1800#) And lobjEmployee.Subcontractor = False Then
-                        lblnDataValid = Validate_RTI_EAS_Employee(lobjEmployee, rintValidationCount)
+                        If Not Validate_RTI_EAS_Employee(lobjEmployee, rintValidationCount) Then lblnDataValid = False
                     End If
 
                     'Increment progress bar value
@@ -102,10 +102,12 @@ Partial Module modRTI
                 If gobjVELRERIX.TorteTecSelectEntity("TaxDistrict", CInt(lobjCompany.FKTaxDistrict), lobjRTI_TaxDistricts) Then
                     lobjTaxDistrict = lobjRTI_TaxDistricts(1)
 
-                    ' If the tax district is not found, lblnDataValid keeps its default of False.
-                    ' The employer references are then marked invalid, but no report entry is
-                    ' written and the count is not raised.
+                    ' If the tax district is not found, the office number is checked as blank.
+                    ' The employer references are then marked invalid, a report entry is
+                    ' written and the count is raised.
                     lblnDataValid = Validate_RTI_Field_EmpRefs_OfficeNo(lobjTaxDistrict.TaxDistrict, "", rintValidationCount, True)
+                Else
+                    lblnDataValid = Validate_RTI_Field_EmpRefs_OfficeNo("", "", rintValidationCount, True)
                 End If
                 If Not lblnDataValid Then
                     lblnDataValid_EmpRefs = False
