@@ -124,10 +124,11 @@ Partial Module modRTI
                         End If
                     End If
 
-                    ' Resetting here means the result reflects only the pension checks below. An
-                    ' ECON failure has already been logged above but does not make the function
-                    ' return False, and its message stays in rstrErrorMessage if the pension
-                    ' checks pass.
+                    ' Resetting here lets the pension checks below log on their own. An ECON
+                    ' failure has already been logged above and is kept in blnHasErrors so the
+                    ' function still returns False, and its message stays in rstrErrorMessage if
+                    ' the pension checks pass.
+                    blnHasErrors = Not blnOK
                     blnOK = True
 
                     objEmployeePensionFunds = New clsEmployeePensionFunds
@@ -173,6 +174,7 @@ Partial Module modRTI
                             InsertEOYValidation(vobjEmployee, gobjGlobalData.CurrentCompany.PKCompany, rstrErrorMessage)
                         End If
                     End If
+                    If blnHasErrors Then blnOK = False
                 End If
 
             End If
