@@ -23,11 +23,10 @@ Partial Module modRTI
         Dim blnLastSubForEmployee As Boolean = False
         Dim strSQL As String = ""
         Dim objEmployee As clsEmployee = Nothing
+        Dim frmProgress As frmProgress = Nothing
 
         Try
             intSubcontractorCount = 0
-
-            Dim frmProgress As frmProgress = Nothing
 
             Dim lngSubmissionCount As Integer
             Dim dtMinPaydate As Date
@@ -44,6 +43,8 @@ Partial Module modRTI
 
             Dim liStart As Long
             Dim liEnd As Long
+            Dim lngFPSPeriodStart As Long
+            Dim lngFPSPeriodEnd As Long
 
             Dim objPay As clsPay
             Dim objPays As clsPays
@@ -173,8 +174,12 @@ Partial Module modRTI
                             .Maximum = vcolEmployees.Count
                         End With
                     End If
+                    lngFPSPeriodStart = vlngPeriodStart
+                    lngFPSPeriodEnd = vlngPeriodEnd
                     For Each objEmployee In vcolEmployees.CollectionObj
 
+                        vlngPeriodStart = lngFPSPeriodStart
+                        vlngPeriodEnd = lngFPSPeriodEnd
                         liStart = vlngPeriodStart
                         liEnd = vlngPeriodEnd
 
@@ -282,8 +287,11 @@ Partial Module modRTI
                                                     liEnd = liStart
                                                 End If
                                             End If
-                                            rsPayWM = Nothing
                                         End If
+                                        If rsPayWM IsNot Nothing AndAlso (rsPayWM.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                                            rsPayWM.Close()
+                                        End If
+                                        rsPayWM = Nothing
                                     End If
 
                                     ' On a first FPS the pay loop runs even if the select fails.
@@ -455,8 +463,8 @@ Partial Module modRTI
             End If
 
         Catch ex As Exception
-            ' The error is shown, not rethrown. The caller gets whatever booValidCreateFPS held
-            ' when the error occurred.
+            ' The error is shown, not rethrown. The caller gets False.
+            booValidCreateFPS = False
             Dim objErr As ErrObject = Err()
             If UCase(objErr.Source) = "NORSAVEL" Then
                 objErr.Source = "modRTI." & System.Reflection.MethodBase.GetCurrentMethod.Name
@@ -488,6 +496,11 @@ Partial Module modRTI
                     objEmployee = New clsEmployee
                     InsertEOYValidation(objEmployee, gobjGlobalData.CurrentCompany.PKCompany, strLateEmployee)
                 End If
+            End If
+
+            If frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
+                frmProgress = Nothing
             End If
 
             ' Assigned in Finally so the result is returned on the error path too.
