@@ -291,6 +291,9 @@ Partial Module modRTI
 
 
         Catch ex As Exception
+            blnContinue = False
+            blnWereEarly = False
+            blnPeriodOfInactivity = False
             With Err()
                 ' Errors raised under the bare project source are relabelled with this method's
                 ' name before they are shown.
@@ -300,7 +303,7 @@ Partial Module modRTI
         Finally
             ' The Finally block runs after an exception too. An early run still counts as success
             ' when an employment allowance or levy indicator was written, and a period of
-            ' inactivity always counts as success.
+            ' inactivity counts as success, unless an exception was raised.
             If blnWereEarly Then
                 If gobjGlobalData.EmpAllIndOnlySet Or gobjGlobalData.ApprenticeLevyOnlySet Then
                     blnContinue = True
@@ -309,6 +312,10 @@ Partial Module modRTI
 
             If blnPeriodOfInactivity Then
                 blnContinue = True
+            End If
+
+            If Not lrstCompanyPayValues Is Nothing Then
+                If lrstCompanyPayValues.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstCompanyPayValues.Close()
             End If
 
             ' The function's result is assigned only here, so every path, including exceptions,
@@ -559,6 +566,9 @@ Partial Module modRTI
                 Call DisplayErrorMessage(Err)
             End With
         Finally
+            If Not lrstCompanyPayValues Is Nothing Then
+                If lrstCompanyPayValues.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstCompanyPayValues.Close()
+            End If
             EPSNeedsSubmitting = blnReturnValue
         End Try
 
