@@ -116,6 +116,8 @@ Partial Module modRTI
                                                       False, _
                                                       -1)
 
+                        Else
+                            blnOK = False
                         End If
 
                     Else
@@ -178,6 +180,7 @@ Partial Module modRTI
         Catch excError As Exception
             ' Exceptions are caught, shown to the user and not rethrown, so callers learn of a
             ' failure only through the return value.
+            blnOK = False
             With Err()
                 ' Only the source "NORSAVEL" (compared case-insensitively) is replaced with the
                 ' module and method name. Errors from other components keep their own source.
@@ -224,7 +227,7 @@ Partial Module modRTI
         Dim frmTemp As frmFBIMain
         Dim frmSubmit As frmSubmission
         Dim objGovTalkData As clsGovTalkData = Nothing
-        Dim rsSubmissions As ADODB.Recordset
+        Dim rsSubmissions As ADODB.Recordset = Nothing
         Dim strConfirmationMessage As String = ""
         Dim strQueryMsg As String = ""
         Dim strRTIDoc As String = "" '119969 - Null Returns on Duplicate Submission
@@ -267,9 +270,14 @@ Partial Module modRTI
 
             If gobjVELRERIX.TALMEVIKSelectPendingSubmissionsForCompany(vobjCompany.PKCompany, "P", rsSubmissions) Then
 
-                ' Only the recordset's current row is compared with strRTIDoc, and the match must
+                ' Each row is compared with strRTIDoc until one matches, and the match must
                 ' be exact, so a pending message of another type does not stop this one.
-                If rsSubmissions.Fields("strRTIMessageType").Value = strRTIDoc Then
+                Do While Not (rsSubmissions.BOF Or rsSubmissions.EOF)
+                    If rsSubmissions.Fields("strRTIMessageType").Value = strRTIDoc Then Exit Do
+                    rsSubmissions.MoveNext()
+                Loop
+
+                If Not (rsSubmissions.BOF Or rsSubmissions.EOF) Then
 
                     If Not (rsSubmissions.BOF And rsSubmissions.EOF) Then
 
@@ -405,6 +413,7 @@ Partial Module modRTI
                                 End If
 
                             End With
+                            frmTemp.Dispose()
 
                         End If
 
@@ -439,13 +448,14 @@ Partial Module modRTI
                                             objEmployee = objEmployees(1)
                                             objEmployee.FPSSubmitted = True
                                             objEmployee.OldIRPRNo = ""
-                                            ' Each update overwrites the result, so after the loop
-                                            ' it reflects only the last employee that was found.
+                                            ' A failed update clears the result, so after the loop
+                                            ' it is True only if every employee found was updated.
                                             ' An employee whose select fails is skipped and leaves
                                             ' the result unchanged.
-                                            SubmitRTIDocument = _
-                                                gobjVELRERIX.TorteTecUpdateEntity("Employee", _
-                                                                                 objEmployee)
+                                            If Not gobjVELRERIX.TorteTecUpdateEntity("Employee", _
+                                                                                 objEmployee) Then
+                                                SubmitRTIDocument = False
+                                            End If
                                         End If
 
                                     Next intEmployee
@@ -472,7 +482,8 @@ Partial Module modRTI
 
         Catch excError As Exception
             ' There is no Finally assignment here. After a caught exception the function returns
-            ' the last result set before it, or False if none was set.
+            ' False.
+            SubmitRTIDocument = False
             With Err()
                 If UCase(.Source) = "NORSAVEL" Then
                     .Source = mstr_MODULE_NAME & "." & System.Reflection.MethodBase.GetCurrentMethod().Name
@@ -480,7 +491,9 @@ Partial Module modRTI
                 Call DisplayErrorMessage(Err)
             End With
         Finally
-
+            If rsSubmissions IsNot Nothing AndAlso rsSubmissions.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                rsSubmissions.Close()
+            End If
         End Try
 
     End Function
