@@ -274,12 +274,16 @@ PROC_ERR:
         ' This runs even when no rows came back, so the arrays are always filled from the current
         ' result.
         PopArraysForIRRem(rstReport, vblnSaveIRRemitanceTable)
+        If rstReport.State = ADODB.ObjectStateEnum.adStateOpen Then rstReport.Close()
         rstReport = Nothing
 PROC_EXIT:
         Exit Function
 
 PROC_ERR:
         If Err.Source = My.Application.Info.AssemblyName Then Err.Source = "modReports.BuildStatPaymentsRS"
+        If Not rstReport Is Nothing Then
+            If rstReport.State = ADODB.ObjectStateEnum.adStateOpen Then rstReport.Close()
+        End If
         Err.Raise(Err.Number, Err.Source, Err.Description)
 
         Resume PROC_EXIT
