@@ -22,6 +22,7 @@ Partial Module modReports
         Dim lngMinor As Long
         Dim lngP60Year As Long
         Dim strEmployeeRTIList As String
+        Dim strAllEmployeeRTIList As String
         Dim strEmployee As String
         Dim strPKEmployee As String
         Dim intNoOfRTIRecords As Integer
@@ -36,6 +37,7 @@ Partial Module modReports
         Dim strPayFrequency As String = ""
         Dim blnP32Final As Boolean
         Dim blnHideErrorMsg As Boolean
+        Dim blnHideReports As Boolean
         Dim oCompany As VELRERIX.clsCompany
         Dim oCompanys As VELRERIX.clsCompanys
         Dim oEmployees As VELRERIX.clsEmployees
@@ -564,6 +566,7 @@ Partial Module modReports
                     (gObjReportValues.RTIActionAfterP32Report = 1 Or _
                     gObjReportValues.RTIActionAfterP32Report = 2)) Then
                         strEmployeeRTIList = ""
+                        strAllEmployeeRTIList = ","
                         objEmployees = New VELRERIX.clsEmployees
                         oEmployees = New VELRERIX.clsEmployees
                         strEmployee = ""
@@ -620,8 +623,9 @@ Partial Module modReports
                                 End If
                                 ' The leading comma anchors the match, so id 12 is not found
                                 ' inside ",112,". Only ids added here count toward the 500 batch.
-                                If Not strEmployeeRTIList.Contains("," & strEmployee) Then
+                                If Not strAllEmployeeRTIList.Contains("," & strEmployee) Then
                                     'don't want to add the same employee again
+                                    strAllEmployeeRTIList = strAllEmployeeRTIList & strEmployee
                                     strEmployeeRTIList = strEmployeeRTIList & strEmployee
                                     intNoOfRTIRecords = intNoOfRTIRecords + 1
                                 End If
@@ -633,6 +637,8 @@ Partial Module modReports
                                     strEmployeeRTIList = strEmployeeRTIList.Substring(0, strEmployeeRTIList.Length - 1)
                                     If gobjVELRERIX.TorteTecSelectEmployeesFromInClause(strEmployeeRTIList, objEmployees) Then
                                         'Success
+                                    Else
+                                        gObjReportValues.RTIActionAfterPayslip = 0
                                     End If
                                     intNoOfRTIRecords = 0
                                     strEmployeeRTIList = ""
@@ -692,7 +698,7 @@ Partial Module modReports
                                                     blnResult = CallSubmitRTIDocument(qgRTISubmissionTypeEnum.qgRTI_FPS, _
                                                     oCompany, _
                                                     lngFKLUPayFrequency, _
-                                                    gObjReportValues.TaxPeriodStart, gObjReportValues.TaxPeriodEnd, False, False, objCompanyEmployees, lngP60Year, False)
+                                                    gObjReportValues.TaxPeriodStart, gObjReportValues.TaxPeriodEnd, False, False, objCompanyEmployees, lngP60Year, True)
                                                     If blnResult Then
                                                         If gobjGlobalData.CurrentCompany.EmploymentAllowance = 1 Or gobjGlobalData.CurrentCompany.EmploymentAllowance = 3 Then
                                                             'Send second one
@@ -923,6 +929,7 @@ Partial Module modReports
                     gObjReportValues.MultipleCompanies = gObjReportValues.MultipleCompanies.Substring(0, gObjReportValues.MultipleCompanies.Length - 1)
                 End If
 
+                blnHideReports = gobjGlobalData.HideReports
                 gobjGlobalData.HideReports = True
                 gObjReportValues.RunSilently = True
                 gObjReportValues.EmpAllowance = True
@@ -972,9 +979,10 @@ Partial Module modReports
                 Next
 
                 gobjGlobalData.HideErrorMsg = blnHideErrorMsg
+                gobjGlobalData.HideReports = blnHideReports
                 gobjGlobalData.YesNo = qgYesNo.qgUnset
 
-                objProgress.Hide()
+                objProgress.Close()
                 objProgress = Nothing
             End If
 
@@ -1072,7 +1080,7 @@ errTrap:
         With Err()
             ' Errors whose text contains this phrase, plus error numbers 5 and 484, resume at the
             ' statement after the failure. Every other error is re-raised.
-            If Err.Description.IndexOf("Specified method is not supported") > 0 Then
+            If Err.Description.IndexOf("Specified method is not supported") >= 0 Then
                 If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\QTAC DEV MSG") Then
                     Call MsgBox("caught error", vbOKOnly)
                 End If
@@ -1090,6 +1098,9 @@ errTrap:
             ' components keep their own source.
             If .Source = My.Application.Info.AssemblyName Then
                 .Source = "modReports.InitReport"
+            End If
+            If Not objProgress Is Nothing Then
+                objProgress.Close()
             End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
