@@ -110,7 +110,7 @@ Partial Module modReports
 
 ErrSection:
 
-		If Err.Description.IndexOf("Specified method is not supported") > 0 Then
+		If Err.Description.IndexOf("Specified method is not supported") >= 0 Then
 			If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
 				MsgBox("caught error")
 			End If
@@ -181,7 +181,7 @@ ErrSection:
 		Exit Function
 ErrSection:
 
-		If Err.Description.IndexOf("Specified method is not supported") > 0 Then
+		If Err.Description.IndexOf("Specified method is not supported") >= 0 Then
 			If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
 				MsgBox("caught error")
 			End If
