@@ -245,6 +245,7 @@ ERR_Section:
                         ' Each text field whose name starts with "txt" is filled from the property
                         ' of the same name on the calculation record. If the record lacks that
                         ' property, error 438 is raised and skipped by the handler below.
+                        vstrMembName = ""
                         vstrMembName = CallByName(vobjCalcAuditRpt, objTextObject.Name, CallType.Get)
                         ' An empty value leaves the text set in the report design.
                         If Len(vstrMembName) > 0 Then
@@ -311,6 +312,9 @@ ERR_Section:
         ' ADO returns -1 when the cursor cannot report a count, which the test below treats the
         ' same as no rows.
         lngRecordCount = vrecsTemp.RecordCount
+        If vrecsTemp.State = ObjectStateEnum.adStateOpen Then
+            vrecsTemp.Close()
+        End If
 
         ' With no rows, rstrSQl is left without a TOP limit.
         If lngRecordCount > 0 Then
