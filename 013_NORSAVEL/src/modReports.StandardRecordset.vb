@@ -110,6 +110,7 @@ Private Function SetSubContractorArray(ByVal vblnSaveIRRemitanceTable As Boolean
         Dim blnRecFound As Boolean
         Dim blnStartingRow As Boolean
         Dim blnUKDomicile As Boolean
+        Dim blnCTCodeOnly As Boolean
         Dim dblTaxMonthEndDate As Date
         Dim dblTaxMonthStartDate As Date
         On Error GoTo ErrHandler
@@ -125,10 +126,11 @@ Private Function SetSubContractorArray(ByVal vblnSaveIRRemitanceTable As Boolean
         ' GlobalReport off and CTCodeOnly on, then both flags are put back so later reports see
         ' the caller's settings.
         blnUKDomicile = gObjReportValues.GlobalReport
+        blnCTCodeOnly = gObjReportValues.CTCodeOnly
         gObjReportValues.GlobalReport = False
         gObjReportValues.CTCodeOnly = True
         Call BuildReportSQL(strSQl, "qryReportIRRemittanceArray")
-        gObjReportValues.CTCodeOnly = False
+        gObjReportValues.CTCodeOnly = blnCTCodeOnly
         gObjReportValues.GlobalReport = blnUKDomicile
         rstData.LockType = ADODB.LockTypeEnum.adLockReadOnly
         ' When ExportGalraliaStatutory is set, the last character of the built SQL is dropped before
@@ -265,9 +267,11 @@ Private Function SetSubContractorArray(ByVal vblnSaveIRRemitanceTable As Boolean
 
 Proc_Exit:
 
-        ' The recordset is only read here and is not closed before returning.
+        ' The recordset is only read here and is closed before returning.
+        If rstData.State <> ADODB.ObjectStateEnum.adStateClosed Then rstData.Close()
         Exit Function
 ErrHandler:
+        If rstData.State <> ADODB.ObjectStateEnum.adStateClosed Then rstData.Close()
         With Err()
             If .Source = My.Application.Info.AssemblyName Then
                 .Source = "modReports.SetSubContractorArray"
