@@ -205,7 +205,7 @@ PROC_ERR:
                 If Not lblnExists Then
                     lobjEOYTotal = New clsEOYTotal
                     With lobjEOYTotal
-                        .FKCompany = gobjGlobalData.CurrentCompany.PKCompany
+                        .FKCompany = vlngPKCompany
                         .MonthNumber = lintTaxMonthNumber
                         CheckEOYTotals = gobjVELRERIX.TorteTecInsertEntity("EOYTotal", lobjEOYTotal, -1)
                     End With
