@@ -106,6 +106,7 @@ Partial Module modReports
                 If mcolWeeklyStudl.Item(ReturnIndexFromTaxWeekDate(.Fields("dtmPayDate").Value)) Is Nothing Then
                     ReturnTaxWeekMonthFromDate(.Fields("dtmPayDate").Value, llngTaxWk, llngTaxMth, lindex)
                     lobjTaxWeekPeriod = New clsTaxWeekPeriod
+                    lobjTaxWeekPeriod = mcolWeeklyStudl.Add(lindex)
                     lobjTaxWeekPeriod.WeekNo = llngTaxWk
                     lobjTaxWeekPeriod.MonthNo = llngTaxMth
                     lobjTaxWeekPeriod.Amount = .Fields("dblSLoanDedn").Value
