@@ -180,7 +180,7 @@ Partial Module modReports
                 End If
 
                 If mcolWeeklySMPSAPSPPCo(CStr(lngJ)) IsNot Nothing Then
-                    vMonthTotals(6) = vMonthTotals(6) + CDbl(Format(mcolWeeklySMPSAPSPPCo(CStr(lngJ)).Amount, "0.00"))
+                    vMonthTotals(7) = vMonthTotals(7) + CDbl(Format(mcolWeeklySMPSAPSPPCo(CStr(lngJ)).Amount, "0.00"))
                 End If
                 If mcolWeeklyNIReb(CStr(lngJ)) IsNot Nothing Then
                     vMonthTotals(8) = vMonthTotals(8) + CDbl(Format(mcolWeeklyNIReb(CStr(lngJ)).Amount, "0.00"))
@@ -192,7 +192,7 @@ Partial Module modReports
                     vMonthTotals(9) = vMonthTotals(9) + CDbl(Format(mcolWeeklyNIDedTotal(CStr(lngJ)).Amount, "0.00"))
                 End If
                 If mcolWeeklySubContractor(CStr(lngJ)) IsNot Nothing Then
-                    vMonthTotals(16) = mdblMonthlySubContractor(lngI) + CDbl(Format(mcolWeeklySubContractor(CStr(lngJ)).Amount, "0.00"))
+                    vMonthTotals(16) = vMonthTotals(16) + CDbl(Format(mcolWeeklySubContractor(CStr(lngJ)).Amount, "0.00"))
                 End If
 
                 ' Will only get here if weekly values exist
@@ -238,9 +238,9 @@ Partial Module modReports
             ' SHPPCo
             vMonthTotals(5) = CalculateSSP(vMonthTotals(4) - vMonthTotals(8), vMonthTotals(5), lngSSPLimit, lngSSPRate)
 
-            ' From here on, index 16 holds the monthly subcontractor figure for this period, and
+            ' From here on, index 16 holds the weekly and monthly subcontractor figure for this period, and
             ' that value drives the subcontractor update further down.
-            vMonthTotals(16) = mdblMonthlySubContractor(lngI)
+            vMonthTotals(16) = vMonthTotals(16) + mdblMonthlySubContractor(lngI)
 
 
             objCompany = New VELRERIX.clsCompanys
@@ -531,7 +531,7 @@ Partial Module modReports
 
             ' Subcontractor tax is stored only when the report is not an HMRC payments export.
             If gobjReportValues.HMRCPaymentsExport = False Then
-                If vMonthTotals(16) <> 0 Then
+                If vMonthTotals(16) <> 0 Or (lngI = gobjReportValues.TaxPeriodEnd And dblSubContractorTotal <> 0) Then
                     If lngI <= gobjReportValues.TaxPeriodEnd And lngI >= gobjReportValues.TaxPeriodStart Then
                         objEOYTotals = New VELRERIX.clsEoytotals
                         ' Runs across the months in range and is saved only in the TaxPeriodEnd
@@ -557,6 +557,7 @@ Partial Module modReports
                                                         & "Do you want to overwrite it with £" & FormatString(dblSubContractorTotal, mstr_CURRENCY_FORMAT) & " ?"
                                         frmYesToAllInst.lblCaption.Text = strCaption
                                         frmYesToAllInst.ShowDialog()
+                                        frmYesToAllInst.Dispose()
                                         frmYesToAllInst = Nothing
                                         ' The dialog's answer is read from gobjGlobalData.YesNo
                                         ' after the dialog closes.
