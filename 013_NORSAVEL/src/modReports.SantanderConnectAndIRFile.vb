@@ -155,7 +155,7 @@ Partial Module modReports
             BuildSantanderConnect = True
 
             'Add detail lines
-            vrstData.MoveFirst()
+            If Not (vrstData.BOF And vrstData.EOF) Then vrstData.MoveFirst()
 
             Do While Not vrstData.EOF
 
@@ -211,7 +211,11 @@ Partial Module modReports
                 ' This column carries the employee sort code.
                 vstrBacsPassword = vstrSortCode
 
-                vstrBankAccountNumber = RTrim(vrstData.Fields("strBankAccountNo").Value)
+                If IsDBNull(vrstData.Fields("strBankAccountNo").Value) Then
+                    vstrBankAccountNumber = ""
+                Else
+                    vstrBankAccountNumber = RTrim(vrstData.Fields("strBankAccountNo").Value)
+                End If
                 vstrBankAccountNumber = Right("00000000" & vstrBankAccountNumber, 8)
 
                 'Do calcs or return existing data
@@ -267,6 +271,7 @@ PROC_EXIT:
         Exit Function
 
 PROC_ERR:
+        FileClose(mlngFreefile)
         With Err
             ' The source is renamed only when it is this assembly's name, so errors raised
             ' elsewhere keep their own source.
@@ -403,16 +408,19 @@ PROC_ERR:
                         strOwnerSortCode = RTrim(vrstReportData.Fields("strBankSortCode").Value)
                     End If
 
-                    strOwnerAccountNumber = RTrim(vrstReportData.Fields("strBankAccountNo").Value)
+                    If IsDBNull(vrstReportData.Fields("strBankAccountNo").Value) Then
+                        strOwnerAccountNumber = ""
+                    Else
+                        strOwnerAccountNumber = RTrim(vrstReportData.Fields("strBankAccountNo").Value)
+                    End If
                     strOwnerAccountNumber = Right("00000000" & strOwnerAccountNumber, 8)
 
                     ' The entered IR payment is used when positive, otherwise the calculated
-                    ' return. Converting back through CDbl drops trailing zeros, so 1234.50
-                    ' becomes "1234.5".
+                    ' return. It keeps two decimals, so 1234.50 stays "1234.50".
                     If .Fields("dblIRPayments").Value > 0 Then
-                        strAddressLine1 = CStr(CDbl(FormatString(RTrim(vrstReportData.Fields("dblIRPayments").Value), mstr_CURRENCY_FORMAT)))
+                        strAddressLine1 = FormatString(RTrim(vrstReportData.Fields("dblIRPayments").Value), mstr_CURRENCY_FORMAT)
                     Else
-                        strAddressLine1 = CStr(CDbl(FormatString(RTrim(vrstReportData.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT)))
+                        strAddressLine1 = FormatString(RTrim(vrstReportData.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT)
                     End If
                     'Overriding the sort code and account number to ship to Cumbernauld
                     strBankSortCode = "083210"
@@ -431,7 +439,7 @@ PROC_ERR:
                     ' two-digit period. A year ending "18" with period 3 appends "1803".
                     strPostCode = RTrim(vrstReportData.Fields("strAccountOfficeRef").Value) & Right(objMdi.cboTaxYear.Text, 2) & Right("00" & strAddressLine2, 2)
                     strAccountsOfficeName = "AO Cumbernauld"
-                    vblnCreateHeader = SetLineofFile(strBankSortCode, strBankAccountNo, strAddressLine1, strPostCode, vlngBacsFormat, strAccountsOfficeName, strOwnerSortCode, strOwnerAccountNumber, strCreateDate, strIRType, strCreateTime, "", "", "")
+                    vblnCreateHeader = SetLineofFile(strBankSortCode, strBankAccountNo, strAddressLine1, strPostCode, vlngBacsFormat, strAccountsOfficeName, strOwnerSortCode, strOwnerAccountNumber, strCreateDate, strIRType, strCreateTime, "", "", "") And vblnCreateHeader
                     'Bacs changes
                     If vlngBacsFormat = qgPT2000 Then
                         mlngFreefile = FreeFile()
@@ -468,8 +476,8 @@ PROC_ERR:
             End With
         End If
 
-        ' vblnCreateHeader is overwritten for every company, so the message and return value
-        ' reflect only the last one. The Apacs 18 branch never changes it, so that path always
+        ' vblnCreateHeader stays True only while every company's line succeeds, so the message and
+        ' return value reflect all of them. The Apacs 18 branch never changes it, so that path always
         ' reports success.
         If vblnCreateHeader Then
             DisplayInformationMessage("Bacs File Created.")
