@@ -93,9 +93,9 @@ Partial Module modReports
 				If .Fields("dblIRPayments").Value > 0 Then
 					' The amount sent is the IR payments less the incentive. When no payments are
 					' recorded, the calculated IR returns less the incentive is used instead.
-					ldblBACSPayments = FormatString(RTrim(.Fields("dblIRPayments").Value), mstr_CURRENCY_FORMAT) - FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT)
+					ldblBACSPayments = FormatString(FormatString(RTrim(.Fields("dblIRPayments").Value), mstr_CURRENCY_FORMAT) - FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT), mstr_CURRENCY_FORMAT)
 				Else
-					ldblBACSPayments = FormatString(RTrim(.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT) - FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT)
+					ldblBACSPayments = FormatString(FormatString(RTrim(.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT) - FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT), mstr_CURRENCY_FORMAT)
 				End If
 				' Turns the amount into pence, zero-padded to 15 digits. For example, 1234.5
 				' becomes "1234.50", then "123450", then "000000000123450". Right keeps only the
@@ -256,7 +256,11 @@ ErrHandler:
 				Else
 					lstrBankSortCodeEmployee = RTrim(.Fields("strBankSortCode").Value)
 				End If
-				lstrBankAccountNoEmployee = Right("00000000" & RTrim(.Fields("strBankAccountNo").Value), 8)
+				If IsDbNull(.Fields("strBankAccountNo").Value) Then
+					lstrBankAccountNoEmployee = ""
+				Else
+					lstrBankAccountNoEmployee = Right("00000000" & RTrim(.Fields("strBankAccountNo").Value), 8)
+				End If
 				' Deduction files pay dblAmount. Net pay files pay dblNetPay.
 				If vblnBACSDeduction = False Then
 					ldblBACSPayments = FormatString(RTrim(.Fields("dblNetPay").Value), mstr_CURRENCY_FORMAT)
