@@ -153,7 +153,7 @@ Partial Module modReports
                     End Select
 
                     'For the beginning of each file we need to create the header lines
-                    Call CreateBACSFileTitle(strCompanyName, lngCompanyPK, strBacsFilename, strTaxWithheldDate, strFormattedTodayDate, strCoSortCode, strCoAccountNo, vlngBacsFileType, strCompanyNo)
+                    Call CreateBACSFileTitle(strCompanyName, lngCompanyPK, strBacsFilename, strTaxWithheldDate, strFormattedTodayDate, strCoSortCode, strCoAccountNo, vlngBacsFileType, strWeekMonth)
 
                     rblnTitleCreated = True
                 Else
@@ -199,6 +199,8 @@ Partial Module modReports
 
                 If Not IsDBNull(.Fields("strBSocRollNo").Value) Then
                     strBSocRollNo = Rtrim(.Fields("strBSocRollNo").Value)
+                Else
+                    strBSocRollNo = ""
                 End If
 
                 If Not IsDBNull(.Fields("strTitle").Value) Then
@@ -223,14 +225,20 @@ Partial Module modReports
 
                 If Not IsDBNull(.Fields("strBOBSAutopayNo").Value) Then
                     strSubReference1 = Rtrim(.Fields("strBOBSAutopayNo").Value)
+                Else
+                    strSubReference1 = ""
                 End If
 
                 If Not IsDBNull(.Fields("strStaffNo").Value) Then
                     strStaffNumber = .Fields("strStaffNo").Value
+                Else
+                    strStaffNumber = ""
                 End If
 
                 If Not IsDBNull(.Fields("strBACSReference").Value) Then
                     strBacsRef = .Fields("strBACSReference").Value
+                Else
+                    strBacsRef = ""
                 End If
 
                 ' For deduction files under RTI, the reference is replaced by four spaces.
@@ -271,7 +279,7 @@ Partial Module modReports
 
                         FileClose(mlngFreefile)
 
-                        File.Delete(gobjGlobalData.FilePath & gobjGlobalData.FileName)
+                        File.Delete(gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""))
 
                         Exit Do
 
@@ -306,7 +314,7 @@ Partial Module modReports
 
                         FileClose(mlngFreefile)
 
-                        File.Delete(gobjGlobalData.FilePath & gobjGlobalData.FileName)
+                        File.Delete(gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""))
 
                         Exit Do
 
@@ -361,14 +369,14 @@ Partial Module modReports
             End If
 
             'Write the end of file record for PT200 BACS
-            If vlngBacsFileType = qgBACSFormatEnum.qgPT2000 Then
+            If vlngBacsFileType = qgBACSFormatEnum.qgPT2000 And blnValid Then
 
                 ' PT2000 needs a closing "ADATAEND" line after the detail rows. The file is
                 ' reopened in Append mode so those rows are kept.
                 mlngFreefile = FreeFile()
-                strBacsFilename = gobjGlobalData.FilePath & gobjGlobalData.FileName
+                strBacsFilename = gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", "")
 
-                FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileOpen(mlngFreefile, strBacsFilename, OpenMode.Append)
 
                 strCoNameAct = "ADATAEND"
 
@@ -555,11 +563,13 @@ ErrLabel:
 
                 Dim dtmToday As Date = gObjReportValues.ProcessingDate
 
-                lngJul = CDate2JulianThisYear(dtmToday)
+                ' Days since 1 January of the processing date's own year, counted as
+                ' CDate2JulianThisYear counts them (1 January gives 0).
+                lngJul = dtmToday.DayOfYear - 1
 
-                ' The year part is the current year minus 2000 and is not padded. The day number
+                ' The year part is the processing date's year minus 2000 and is not padded. The day number
                 ' is padded to 3 digits.
-                strHeader1 = "UHL1 " & Microsoft.VisualBasic.Year(Today) - 2000 & Microsoft.VisualBasic.Right("000" & lngJul.ToString, 3)
+                strHeader1 = "UHL1 " & dtmToday.Year - 2000 & Microsoft.VisualBasic.Right("000" & lngJul.ToString, 3)
 
                 PrintLine(mlngFreefile, strHeader1)
 
@@ -570,8 +580,8 @@ ErrLabel:
 
                 Dim dtmNow As Date = Date.Now
 
-                ' "hh" gives a 12-hour clock, so 15:04:05 is written as "030405".
-                strTemp = dtmNow.ToString("hhmmss")
+                ' "HH" gives a 24-hour clock, so 15:04:05 is written as "150405".
+                strTemp = dtmNow.ToString("HHmmss")
 
                 strHeader1 = "H," & strDateTime & "," & strTemp
                 PrintLine(mlngFreefile, strHeader1)
