@@ -30,7 +30,7 @@ Partial Module modReports
         On Error GoTo ErrorHandler
         ' Append mode creates the file if it is absent and adds to its end, so each call adds one
         ' line after the lines already written.
-        Microsoft.VisualBasic.FileOpen(mlngFreefile, modDeclarations.gobjGlobalData.FilePath & modDeclarations.gobjGlobalData.FileName, OpenMode.Append)
+        Microsoft.VisualBasic.FileOpen(mlngFreefile, modDeclarations.gobjGlobalData.FilePath & modDeclarations.gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
 
         Select Case vlngBacsFileType
             Case qgBACSFormatEnum.qgNone
@@ -77,9 +77,9 @@ Partial Module modReports
             Case qgBACSFormatEnum.qgTALMEVIK
                 vstrAmount = FormatString(vstrAmount, mstr_CURRENCY_FORMAT)
                 If gObjReportValues.GlobalReport Then
-                    strLineToWrite = vstrSortCode & "," & vstrAccountNumber & "," & vstrBankAccountName & "," & vstrAmount & "," & vstrBuildSoc & "," & vstrBACSRef
+                    strLineToWrite = vstrSortCode & "," & vstrAccountNumber & "," & Replace(vstrBankAccountName, ",", " ") & "," & vstrAmount & "," & vstrBuildSoc & "," & vstrBACSRef
                 Else
-                    strLineToWrite = vstrSortCode & "," & vstrAccountNumber & "," & vstrBankAccountName & "," & vstrAmount & "," & vstrBuildSoc & "," & vstrBACSRef
+                    strLineToWrite = vstrSortCode & "," & vstrAccountNumber & "," & Replace(vstrBankAccountName, ",", " ") & "," & vstrAmount & "," & vstrBuildSoc & "," & vstrBACSRef
                 End If
 
                 SetLineofFile = True
@@ -149,9 +149,10 @@ Partial Module modReports
                 End If
                 intLenCounter = Len(vstrBankAccountName)
 
+                vstrBankAccountName = UCase(vstrBankAccountName)
                 If intLenCounter < 18 Then
                     For i = 1 To (18 - intLenCounter)                                        'pads the name and converts it to upper case
-                        vstrBankAccountName = " " & UCase(vstrBankAccountName)
+                        vstrBankAccountName = " " & vstrBankAccountName
                     Next
                 End If
 
@@ -213,7 +214,7 @@ Partial Module modReports
             Case qgBACSFormatEnum.qgCrownLine
                 vstrSortCode = Replace(vstrSortCode, "-", "")
                 ' Semicolon separated, with the amount zero-filled to 12 characters.
-                strLineToWrite = vstrPayFreqPeriod & ".;" & Left(vstrBankAccountName, 18) & ";" & Left(vstrSortCode & Space(6), 6) & ";" & Left(vstrAccountNumber & Space(8), 8) & ";" & Right("000000000000" & vstrAmount, 12) & ";" & Left(vstrBuildSoc & Space(6), 16) & Right("000000000000" & vstrAmount, 12) & ";" & Left(vstrBuildSoc & Space(6), 16)
+                strLineToWrite = vstrPayFreqPeriod & ".;" & Left(vstrBankAccountName, 18) & ";" & Left(vstrSortCode & Space(6), 6) & ";" & Left(vstrAccountNumber & Space(8), 8) & ";" & Right("000000000000" & vstrAmount, 12) & ";" & Left(vstrBuildSoc & Space(16), 16)
                 SetLineofFile = True
             Case qgBACSFormatEnum.qgNatwestBankLineInternet
 
@@ -229,16 +230,16 @@ Partial Module modReports
                 ' The field position matters here, so the number of commas must not change. The
                 ' bulk line writes "07" and the staff number instead of strBacsType.
                 If gObjReportValues.NatwestPaymentType = qgNatwestPaymentType.qgNatwestBulk Then
-                    strLineToWrite = ",,,07,,,," & vstrStaffNo & ",,,,,,,,GBP," & vstrAmount & ",,,,,,,," & vstrSortCode & ",,,,,," & vstrAccountNumber & ",," & vstrBankAccountName & ",,,," & Trim(Left(vstrBuildSoc & Space(18), 18)) & ",,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,"
+                    strLineToWrite = ",,,07,,,," & vstrStaffNo & ",,,,,,,,GBP," & vstrAmount & ",,,,,,,," & vstrSortCode & ",,,,,," & vstrAccountNumber & ",," & Replace(vstrBankAccountName, ",", " ") & ",,,," & Trim(Left(vstrBuildSoc & Space(18), 18)) & ",,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,"
                 Else
-                    strLineToWrite = ",,," & strBacsType & ",,,,,,,,," & vstrSortCodeCo & vstrBankAccountCo & ",,,," & vstrAmount & ",," & FormatString(gObjReportValues.ProcessingDate, "ddmmyyyy") & ",,,,,," & vstrSortCode & ",,,,,," & vstrAccountNumber & ",," & vstrBankAccountName & ",,,," & Trim(Left(vstrBuildSoc & Space(18), 18)) & ",,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,"
+                    strLineToWrite = ",,," & strBacsType & ",,,,,,,,," & vstrSortCodeCo & vstrBankAccountCo & ",,,," & vstrAmount & ",," & FormatString(gObjReportValues.ProcessingDate, "ddmmyyyy") & ",,,,,," & vstrSortCode & ",,,,,," & vstrAccountNumber & ",," & Replace(vstrBankAccountName, ",", " ") & ",,,," & Trim(Left(vstrBuildSoc & Space(18), 18)) & ",,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,"
                 End If
                 SetLineofFile = True
             Case qgBACSFormatEnum.qgNab
                 vstrSortCode = Replace(vstrSortCode, "-", "")
                 ' Converting through CDbl drops trailing zeros, e.g. "1234.50" becomes "1234.5".
                 vstrAmount = CStr(CDbl(FormatString(vstrAmount, mstr_CURRENCY_FORMAT)))
-                vstrBankAccountName = Trim(Left(vstrBankAccountName & Space(18), 18))
+                vstrBankAccountName = Trim(Left(Replace(vstrBankAccountName, ",", " ") & Space(18), 18))
                 ' An empty name is written as a single space so the field is not empty.
                 If vstrBankAccountName.Length = 0 Then vstrBankAccountName = " "
                 strLineToWrite = vstrBankAccountName & "," & Trim(Left(vstrBuildSoc & Space(18), 18)) & "," & vstrSortCode & "," & Right(Space(8) & vstrAccountNumber, 8) & "," & vstrAmount & ",0,99"
@@ -271,7 +272,7 @@ Partial Module modReports
                 End If
                 vstrAmount = FormatString(vstrAmount, mstr_CURRENCY_FORMAT)
                 ' The name is limited to 35 characters and the reference to 18, both trimmed.
-                vstrBankAccountName = Trim(Left(vstrBankAccountName & Space(35), 35))
+                vstrBankAccountName = Trim(Left(Replace(vstrBankAccountName, ",", " ") & Space(35), 35))
                 vstrBuildSoc = Trim(Left(vstrBuildSoc & Space(18), 18))
 
                 strLineToWrite = vstrSortCodeCo & "," & vstrBankAccountCo & "," & vstrBankAccountName & "," & vstrBuildSoc & "," & vstrSortCode & "," & vstrAccountNumber & "," & vstrAmount
@@ -380,7 +381,7 @@ Partial Module modReports
                 ' Truncating to 6 assumes the sort code has no hyphens.
                 If vstrSortCode.Length > 6 Then vstrSortCode = vstrSortCode.Substring(0, 6)
 
-                strLineToWrite = "C," & vstrAmount & "," & vstrBankAccountName & "," & vstrAccountNumber & "," & vstrSortCode
+                strLineToWrite = "C," & vstrAmount & "," & Replace(vstrBankAccountName, ",", " ") & "," & vstrAccountNumber & "," & vstrSortCode
 
                 SetLineofFile = True
         End Select
@@ -388,12 +389,13 @@ Partial Module modReports
         ' PrintLine adds a line terminator, so each call produces exactly one record.
         If SetLineofFile = True Then
             PrintLine(mlngFreefile, strLineToWrite)                                         'records the formatted information in the Bacs file
-            FileClose(mlngFreefile)
         End If
+        FileClose(mlngFreefile)
 
         Exit Function
 
 ErrorHandler:
+        FileClose(mlngFreefile)
         With Err
             ' Only errors raised inside this assembly get this routine's name, so errors from
             ' other sources keep their own.
