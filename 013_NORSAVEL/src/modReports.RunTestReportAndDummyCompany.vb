@@ -454,10 +454,18 @@ ErrorTrap:
         Return True
 
 ErrorTrap:
-        With Err()
-            If .Source = My.Application.Info.AssemblyName Then .Source = "modReports.RunTestReport"
-            .Raise(.Number, .Source, .Description)
+        Dim lngErrNumber As Integer = Err.Number
+        Dim strErrSource As String = Err.Source
+        Dim strErrDescription As String = Err.Description
+        With gObjReportValues
+            .DummyReport = False
+            .SelectionCode = BuildReportSelectionCode()
+            .EmployeeId = lngSavedEmployeeId
+            .CompanyId = lngSavedCompanyId
         End With
+        Call DeleteDummyRecords(lngPKPayNI, lngPKPay, lngPKEmployee, lngPKCompany, lngEmployeeBF, lngPKContact, lngPKEmployeeYTD)
+        If strErrSource = My.Application.Info.AssemblyName Then strErrSource = "modReports.RunTestReport"
+        Err.Raise(lngErrNumber, strErrSource, strErrDescription)
 
     End Function
 
@@ -517,6 +525,7 @@ ErrorTrap:
 
         End With
 
+        blnSuccess = False
         If gobjVELRERIX.TorteTecInsertEntity("Company", objCompany, -1) Then
 
             ' retrieve the latest added company as the PK is required
@@ -526,15 +535,16 @@ ErrorTrap:
             If gobjVELRERIX.TorteTecSelectEntityLatest("Company", clsQTACBL.TorteTecFieldSelectionEnum.qgfsPrimaryKey, colCompanies) Then
 
                 rlngPKCompany = colCompanies.Item(1).PKCompany
+                blnSuccess = True
 
 
             End If
 
         End If
 
-        ' This returns True even when the insert or the read-back fails. In that case
+        ' This returns False when the insert or the read-back fails. In that case
         ' rlngPKCompany keeps the value the caller passed in.
-        Return True
+        Return blnSuccess
 
 ErrorTrap:
         With Err()
