@@ -236,6 +236,12 @@ ErrLabel:
             DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("Pay", objPays(1))
         End If
 
+        'employeebf
+        objEmployeeBFs = New clsEmployeeBFs
+        If gobjVELRERIX.TorteTecSelectEntity("EmployeeBF", vlngPKEmployeeBF, objEmployeeBFs) Then
+            DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("EmployeeBF", objEmployeeBFs(1))
+        End If
+
         'employee
         objEmployees = New clsEmployees
         If gobjVELRERIX.TorteTecSelectEntity("Employee", vlngPKEmployee, objEmployees) Then
@@ -252,12 +258,6 @@ ErrLabel:
         objContacts = New clsContacts
         If gobjVELRERIX.TorteTecSelectEntity("Contact", vlngPKContact, objContacts) Then
             DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("Contact", objContacts(1))
-        End If
-
-        'employeebf
-        objEmployeeBFs = New clsEmployeeBFs
-        If gobjVELRERIX.TorteTecSelectEntity("EmployeeBF", vlngPKEmployeeBF, objEmployeeBFs) Then
-            DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("EmployeeBF", objEmployeeBFs(1))
         End If
 
         ' If no record was found, nothing was assigned and the function returns False.
@@ -564,17 +564,17 @@ ErrLabel:
                 End If
 
             Else
-                ' In this path the offsets are added to the margins passed in. The left offset
-                ' goes onto the top margin, the top offset goes onto the left margin, and the
+                ' In this path the offsets are added to the margins passed in. The top offset
+                ' goes onto the top margin, the left offset goes onto the left margin, and the
                 ' right margin is set to 0.
-                If objMargins.topMargin + dblXOffset * 1000 > 0 Then
-                    objMargins.topMargin = objMargins.topMargin + dblXOffset * 1000
+                If objMargins.topMargin + dblYOffset * 1000 > 0 Then
+                    objMargins.topMargin = objMargins.topMargin + dblYOffset * 1000
                 Else
                     objMargins.topMargin = 0
                 End If
 
-                If objMargins.leftMargin + dblYOffset * 1000 > 0 Then
-                    objMargins.leftMargin = objMargins.leftMargin + dblYOffset * 1000
+                If objMargins.leftMargin + dblXOffset * 1000 > 0 Then
+                    objMargins.leftMargin = objMargins.leftMargin + dblXOffset * 1000
                 Else
                     objMargins.leftMargin = 0
                 End If
