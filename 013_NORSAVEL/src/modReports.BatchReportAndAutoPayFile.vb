@@ -369,7 +369,7 @@ ErrLabel:
                        vstrAutoPayRefEmp & "," & _
                        vstrBankAccountCo & ",00," & _
                        vstrSortCodeCo & "," & _
-                       vstrBankAccountName & "," & _
+                       Replace(vstrBankAccountName, ",", " ") & "," & _
                        vstrAccountNumber & ",00," & _
                        vstrSortCode & "," & _
                        vstrAutoPayRefEmp & "," & _
