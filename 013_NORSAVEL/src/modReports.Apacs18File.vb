@@ -86,7 +86,7 @@ Partial Module modReports
 
                         ' The first date is the two-digit year and three-digit day of the year,
                         ' the second is that day plus three. For day 45 they read "045" and "048".
-                        strTitleLine = strTitleLine & "HDR1A" & VB.Right("000000" & gobjGlobalData.CurrentCompany.APACSBACSNumber, 6) & "S  1" & strBacsNo & UCase(gObjReportValues.SubmissionNo) & VB.Right("0000" & gObjReportValues.SectionNumber, 4) & VB.Right("0000" & gObjReportValues.SequenceNumber, 4) & VB.Space(7) & VB.Right(VB.Year(Now), 2) & VB.Right("000" & CInt(Yearday(Now)), 3) & " " & VB.Right(VB.Year(Now), 2) & VB.Right("000" & Yearday(Now) + 3, 3) & "0000000" & VB.Space(20) & vbNewLine
+                        strTitleLine = strTitleLine & "HDR1A" & VB.Right("000000" & gobjGlobalData.CurrentCompany.APACSBACSNumber, 6) & "S  1" & strBacsNo & UCase(gObjReportValues.SubmissionNo) & VB.Right("0000" & gObjReportValues.SectionNumber, 4) & VB.Right("0000" & gObjReportValues.SequenceNumber, 4) & VB.Space(7) & VB.Right(VB.Year(Now), 2) & VB.Right("000" & CInt(Yearday(Now)), 3) & " " & VB.Right(VB.Year(DateAdd(DateInterval.Day, 3, Now)), 2) & VB.Right("000" & CInt(Yearday(DateAdd(DateInterval.Day, 3, Now))), 3) & "0000000" & VB.Space(20) & vbNewLine
                         strTitleLine = strTitleLine & "HDR2F0040000100" & VB.Space(35) & "00" & VB.Space(28) & vbNewLine
 
                         strTitleLine = strTitleLine & "UHL1 " & VB.Right(VB.Year(gObjReportValues.ProcessingDate), 2) & VB.Right("000" & CInt(Yearday(gObjReportValues.ProcessingDate)), 3) & "999999    000000001 DAILY  004               " & Left(UCase(gObjReportValues.Reference) & Space(25), 25)
@@ -122,9 +122,9 @@ Partial Module modReports
                     End If
 
                     strBankAccountNo = RTrim(.Fields("strBankAccountNo").Value)
-                    ' The employee account is padded with zeros on the right and cut to eight
-                    ' characters: "123456" becomes "12345600".
-                    strBankAccountNo = Left(strBankAccountNo & "00000000", 8)
+                    ' The employee account is cut to eight characters and padded with zeros on
+                    ' the left, as the company account is: "123456" becomes "00123456".
+                    strBankAccountNo = VB.Right("00000000" & Left(strBankAccountNo, 8), 8)
 
                     ' The roll number is always 18 upper-case characters, padded with spaces or
                     ' cut.
@@ -148,7 +148,7 @@ Partial Module modReports
                     strBACSNarrative = UCase(Left(.Fields("strBankAccountName").Value & Space(18), 18))
                     strNarrativeCo = UCase(Left(.Fields("strCompanyName").Value & Space(18), 18))
 
-                    If Not IsDBNull(.Fields("strBACSReference").Value) Then strBACSReference = .Fields("strBACSReference").Value
+                    If Not IsDBNull(.Fields("strBACSReference").Value) Then strBACSReference = .Fields("strBACSReference").Value Else strBACSReference = ""
 
                     ' For RTI companies, deduction lines carry a reference of four spaces in place
                     ' of the stored one.
@@ -338,7 +338,7 @@ MyErrorHandler:
 
                     ' The line amount is the calculated return less the incentive: 1500.00 less
                     ' 20.00 pays 1480.00.
-                    strNetPay = CDbl(FormatString(RTrim(.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT)) - CDbl(FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT))
+                    strNetPay = VB.Right("00000000000" & FormatString(CDbl(FormatString(RTrim(.Fields("dblCalculatedIRReturns").Value), mstr_CURRENCY_FORMAT)) - CDbl(FormatString(RTrim(.Fields("dblIncentive").Value), mstr_CURRENCY_FORMAT)), mstr_CURRENCY_FORMAT), 11)
 
                     strModNetPay = ""
 
@@ -353,7 +353,7 @@ MyErrorHandler:
 
                     SetAPACLineofFile(rstrBankAccountCo, rstrSortCodeCo, strBACSNarrative, strBankAccountNo, strBACSUserCode, strModNetPay, strNarrativeCo, strBACSRoll, strBACSReference)
 
-                    rdblDebitAmountTemp = rdblDebitAmountTemp + .Fields("dblCalculatedIRReturns").Value
+                    rdblDebitAmountTemp = rdblDebitAmountTemp + .Fields("dblCalculatedIRReturns").Value - .Fields("dblIncentive").Value
 
                     rlngNumberOfDebits = rlngNumberOfDebits + 1
 
