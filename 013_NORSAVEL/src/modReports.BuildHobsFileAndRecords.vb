@@ -114,10 +114,10 @@ Partial Module modReports
 
                 'Get the persons bank account no padded to eight characters.
                 rstrBankAccountNo = RTrim(CStr(.Fields("strBankAccountNo").Value))
-                ' The company account is zero-filled on the left, but the payee account is
-                ' zero-filled on the right and cut to its first eight characters. A payee "123456"
-                ' becomes "12345600", where a company "123456" becomes "00123456".
-                rstrBankAccountNo = Left(rstrBankAccountNo & "00000000", 8)
+                ' The payee account is cut to its first eight characters and, like the company
+                ' account, zero-filled on the left. A payee "123456" becomes "00123456", as a
+                ' company "123456" does.
+                rstrBankAccountNo = Right("00000000" & Left(rstrBankAccountNo, 8), 8)
 
                 If vblnBACSDeduction = False Then
                     ' The amount is padded to 11 characters including the point, so 1234.5 gives
@@ -354,11 +354,11 @@ ErrLabel:
 
         ' Both processing dates come from the clock at the time of writing, not from
         ' ProcessingDate. Each is yy followed by a three-digit day of the year, and the second
-        ' date's day number is the first one plus three.
+        ' date is three days after the first, in the next year when it passes the year end.
         rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & Yearday(Now()), 3) & " "
 
         ' Second Processing Date
-        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(Now())), 2) & Right("000" & (Yearday(Now()) + 3), 3)
+        rstrPCSForenote = rstrPCSForenote & Right(CStr(Year(DateAdd(DateInterval.Day, 3, Now()))), 2) & Right("000" & Yearday(DateAdd(DateInterval.Day, 3, Now())), 3)
 
         'Added Settlement Days hardcode to 0.
         rstrPCSForenote = rstrPCSForenote & "0000000"
