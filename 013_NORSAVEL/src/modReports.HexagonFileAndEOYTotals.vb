@@ -68,6 +68,7 @@ Partial Module modReports
 
       End If
 
+      If lrstReportData.BOF And lrstReportData.EOF Then Return lblnReturn
       lrstReportData.MoveFirst()
       Do While lrstReportData.EOF = False
         If lrstReportData.AbsolutePosition = 1 And rblnTitleCreated = False Then
@@ -167,7 +168,8 @@ ErrLabel:
 
       On Error GoTo ErrLabel
 
-      If GetMonthlyTotals(lvarEOYTotals) = True Then
+      lblnOK = GetMonthlyTotals(lvarEOYTotals)
+      If lblnOK = True Then
 
         For lintIndex = 1 To 12
           '-- update
@@ -177,7 +179,7 @@ ErrLabel:
             If lobjEOYTotal.MonthNumber = lintIndex Then
               lblnRecordMatched = True
               Call UpdateEOYTotalFromArray(lobjEOYTotal, lvarEOYTotals, lintIndex)
-              lblnOK = gobjVELRERIX.TorteTecUpdateEntity("eoytotal", lobjEOYTotal)
+              lblnOK = gobjVELRERIX.TorteTecUpdateEntity("eoytotal", lobjEOYTotal) And lblnOK
               ' Only the first entry for a month is updated; any other entry with the same month
               ' is left as it is.
               Exit For
@@ -194,7 +196,7 @@ ErrLabel:
             lobjEOYTotal.MonthNumber = lintIndex
 
             llngInsertID = -1
-            lblnOK = gobjVELRERIX.TorteTecInsertEntity("eoytotal", lobjEOYTotal, llngInsertID)
+            lblnOK = gobjVELRERIX.TorteTecInsertEntity("eoytotal", lobjEOYTotal, llngInsertID) And lblnOK
 
           End If
 
@@ -205,8 +207,8 @@ ErrLabel:
       '-- build up the collection object again.
       Call BuildColEOYTotals(rcolEOYTotals, vlngPKCompany)
 
-      ' True is returned even when GetMonthlyTotals fails or an update or insert reports False.
-      UpdateInsertStatutoryValues = True
+      ' False is returned when GetMonthlyTotals fails or an update or insert reports False.
+      UpdateInsertStatutoryValues = lblnOK
 
       Exit Function
 
