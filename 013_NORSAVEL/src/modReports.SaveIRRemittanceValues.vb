@@ -223,18 +223,22 @@ NextIteration:
 
         Next i
 
-        ' Each pass tries to insert every record in the collection. lngCntr counts successful
-        ' inserts across all passes, and the loop ends only when that count equals the number of
-        ' records.
+        ' Each pass tries to insert every record in the collection not yet inserted. lngCntr counts
+        ' successful inserts across all passes, and the loop ends only when that count equals the
+        ' number of records.
+        Dim blnInserted(objReportIRRemittances.CollectionObj.Count) As Boolean
         While Not (lngCntr = objReportIRRemittances.CollectionObj.Count)
 
             For lngIRRemittRecordNo = 1 To objReportIRRemittances.CollectionObj.Count
-                If gobjVELRERIX.TorteTecInsertEntity("ReportIRRemittance", objReportIRRemittances.Item(lngIRRemittRecordNo), -1) Then
+                If Not blnInserted(CInt(lngIRRemittRecordNo)) AndAlso gobjVELRERIX.TorteTecInsertEntity("ReportIRRemittance", objReportIRRemittances.Item(lngIRRemittRecordNo), -1) Then
+                    blnInserted(CInt(lngIRRemittRecordNo)) = True
                     rblnCommitTransaction = True
                     lngCntr = lngCntr + 1
                 End If
             Next
         End While
+
+        SaveIRRemittanceValues = blnResult
 
 Finish:
         Exit Function
