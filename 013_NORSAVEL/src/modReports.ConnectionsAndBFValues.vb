@@ -59,9 +59,9 @@ Partial Module modReports
             ' Identify the primary key for the current pay frequency.
             rblnCommitTransaction = IdentifyLUPayFrequencyRecord("Monthly", colLUPayFrequency, lngPayFrequencyMonthly)
 
-            ' This replaces the result of the monthly lookup, so rblnCommitTransaction reflects
-            ' only the weekly lookup at this point.
-            rblnCommitTransaction = IdentifyLUPayFrequencyRecord("Weekly", colLUPayFrequency, lngPayFrequencyWeekly)
+            ' This is combined with the result of the monthly lookup, so rblnCommitTransaction
+            ' reflects both lookups at this point.
+            rblnCommitTransaction = IdentifyLUPayFrequencyRecord("Weekly", colLUPayFrequency, lngPayFrequencyWeekly) And rblnCommitTransaction
         End If
 
         ' Identify the first tax month to report on.
@@ -188,13 +188,14 @@ NextintIdx:
 
         ' Write data..
         For Each objIRRemittanceExcludeCT In colIRRemittanceExcludeCT.CollectionObj
-            ' Rows are inserted one by one. A row whose insert returns False leaves
-            ' rblnCommitTransaction as it was, and an error raised during the insert goes to the
+            ' Rows are inserted one by one. A row whose insert returns False sets
+            ' rblnCommitTransaction to False, and an error raised during the insert goes to the
             ' handler.
-            If gobjVELRERIX.TorteTecInsertEntity("IRRemittanceExcludeCT", objIRRemittanceExcludeCT, -1) Then
-                rblnCommitTransaction = True
+            If Not gobjVELRERIX.TorteTecInsertEntity("IRRemittanceExcludeCT", objIRRemittanceExcludeCT, -1) Then
+                rblnCommitTransaction = False
             End If
         Next
+        SaveIRRemittanceExcludeCT = rblnCommitTransaction
         Exit Function
 
 ' The source is relabelled only when it is "NORSAVEL" (in any case). The error is then raised
@@ -363,18 +364,19 @@ ErrHandler:
         ' Set new EmployeeId.
         gObjReportValues.TaxPeriodEnd = vlngTaxWM
         ' The employee and period are swapped into the shared report values just before
-        ' BuildSubReportSQL. They are put back after a successful select.
+        ' BuildSubReportSQL. They are put back as soon as the SQL is built.
         gObjReportValues.EmployeeId = vlngPKEmployee
 
         BuildSubReportSQL(strSQL, "qryReportPressureSealPayslipGP")
+
+        ' Put back the original EmployeeId.
+        gObjReportValues.EmployeeId = lngHoldEmployeeId
+        gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
         rqt.LockType = ADODB.LockTypeEnum.adLockReadOnly
 
         If gobjVELRERIX.TorteTecSelectRecordset(strSQL, rqt, ADODB.LockTypeEnum.adLockReadOnly) Then
             If rqt.RecordCount > 0 Then ReturnBFGP = CDbl((rqt("SumofdblGrossPay").Value))
-
-            ' Put back the original EmployeeId.
-            gObjReportValues.EmployeeId = lngHoldEmployeeId
-            gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
+            rqt.Close()
         End If
         Exit Function
 ErrHandler:
@@ -411,14 +413,15 @@ ErrHandler:
         gObjReportValues.EmployeeId = vlngPKEmployee
 
         BuildSubReportSQL(strSQL, "qryReportPressureSealPayslipRefund")
+
+        ' Put back the original EmployeeId.
+        gObjReportValues.EmployeeId = lngHoldEmployeeId
+        gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
         rqt.LockType = ADODB.LockTypeEnum.adLockReadOnly
 
         If gobjVELRERIX.TorteTecSelectRecordset(strSQL, rqt, ADODB.LockTypeEnum.adLockReadOnly) Then
             If rqt.RecordCount > 0 Then ReturnBFNIEE = CDbl((rqt("SumofdblNIEERefund").Value))
-
-            ' Put back the original EmployeeId.
-            gObjReportValues.EmployeeId = lngHoldEmployeeId
-            gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
+            rqt.Close()
         End If
 
         Exit Function
@@ -459,14 +462,15 @@ ErrHandler:
         gObjReportValues.EmployeeId = vlngPKEmployee
 
         BuildSubReportSQL(strSQL, "qryReportPressureSealPayslipRefund")
+
+        ' Put back the original EmployeeId/TaxMonth.
+        gObjReportValues.EmployeeId = lngHoldEmployeeId
+        gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
         rqt.LockType = LockTypeEnum.adLockReadOnly
 
         If gobjVELRERIX.TorteTecSelectRecordset(strSQL, rqt, ADODB.LockTypeEnum.adLockReadOnly) Then
             If rqt.RecordCount > 0 Then ReturnBFNIER = CDbl(rqt.Fields("SumofdblNIERRefund").Value)
-
-            ' Put back the original EmployeeId/TaxMonth.
-            gObjReportValues.EmployeeId = lngHoldEmployeeId
-            gObjReportValues.TaxPeriodEnd = lngHoldTaxMonth ' (fixing the Gross Pay OpenEnded bug)
+            rqt.Close()
         End If
         Exit Function
 
