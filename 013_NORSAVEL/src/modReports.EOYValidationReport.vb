@@ -106,7 +106,7 @@ Partial Module modReports
                 lfrm.prgProgress.Value = 1
 
                 ' Only the alias is cleared. The form stays open through lfrmProgress until it is
-                ' hidden after validation.
+                ' closed after validation.
                 lfrm = Nothing
             End If
 
@@ -811,7 +811,7 @@ Partial Module modReports
                                 ' 0123L becomes 123L and 00T becomes 0T. A code of just 0 ends as
                                 ' an empty string. The change is saved with the forename tidy
                                 ' below.
-                                While Not (Not Left(lobjEmployee.CurTaxCode, 1) = "0" And Not UCase(lobjEmployee.CurTaxCode) = "0T")
+                                While Left(lobjEmployee.CurTaxCode, 1) = "0" And Not UCase(lobjEmployee.CurTaxCode) = "0T"
                                     lobjEmployee.CurTaxCode = Right(lobjEmployee.CurTaxCode, Len(lobjEmployee.CurTaxCode) - 1)
                                     lblnEmployeeChanged = True
                                 End While
@@ -1077,7 +1077,7 @@ Partial Module modReports
                             End If
 
                             If InStr(lobjEmployee.Address1, "#") > 0 Then
-                                lobjEmployee.Address1 = Replace(lobjEmployee.Address1, "`", "'")
+                                lobjEmployee.Address1 = Replace(lobjEmployee.Address1, "#", "")
                                 lblnChanged = True
                             End If
 
@@ -1206,12 +1206,12 @@ Partial Module modReports
                                     InsertEOYValidation(lobjEmployee, vlngPKCompany, "Invalid UK employee postcode. Non UK postcodes should be entered into address line 4.")
                                     lblnFound = False
                                 End If
-                                ' One save covers the staff number, the character replacements and
-                                ' the postcode tidy for this employee.
-                                If lblnChanged Then
-                                    lblnFound = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
-                                    lblnChanged = False
-                                End If
+                            End If
+                            ' One save covers the staff number, the character replacements and
+                            ' the postcode tidy for this employee.
+                            If lblnChanged Then
+                                lblnFound = gobjVELRERIX.TorteTecUpdateEntity("Employee", lobjEmployee)
+                                lblnChanged = False
                             End If
                             If lobjEmployee.NINumber <> "" Then
                                 If Not IsValidNINumber(lobjEmployee.NINumber) Then
@@ -1496,6 +1496,8 @@ B:
                             ' it returns False, none of the limits below are checked for this
                             ' employee.
                             If ReturnBands(lcurUAPBand, lcurETBand, lcurLELBand, lcur2LELBand) Then
+                                lblnFirstCompany = False
+                                lblnSecondCompany = False
                                 llngCounter = 0
                                 For Each lobjPNITemp In lobjPayNITins.CollectionObj
                                     llngCounter = llngCounter + 1
@@ -1519,9 +1521,8 @@ B:
                                                 ' the last per-code entry, and only while
                                                 ' lblnFirstCompany is still False. Any entry that
                                                 ' does not meet the ET-to-UAP condition sets
-                                                ' lblnFirstCompany True. Nothing in this method sets
-                                                ' it back to False, so once set it holds for every
-                                                ' later employee.
+                                                ' lblnFirstCompany True. It is set back to False for
+                                                ' each employee before the per-code loop.
                                                 If lobjEmployee.Director And llngCounter = lobjPayNITins.Count And Not lblnFirstCompany Then
                                                     lblnUpto2 = True
                                                 Else
@@ -1640,7 +1641,7 @@ B:
             End If
 
             If vblnShowProgressBar Then
-                lfrmProgress.Hide()
+                lfrmProgress.Close()
                 lfrmProgress = Nothing
             End If
 
@@ -1706,6 +1707,9 @@ B:
             End If
             ' Err.Raise throws a new exception built from the number, source and description. The
             ' caught exception object itself is not rethrown.
+            If lfrmProgress IsNot Nothing Then
+                lfrmProgress.Dispose()
+            End If
             Err.Raise(Err.Number, Err.Source, Err.Description)
         End Try
     End Function
