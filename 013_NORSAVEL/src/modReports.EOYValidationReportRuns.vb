@@ -211,7 +211,7 @@ Partial Module modReports
         End If
 
         If vblnShowProgressBar Then
-            frmProgress.Hide()
+            frmProgress.Close()
             frmProgress = Nothing
         End If
 
@@ -219,8 +219,9 @@ Partial Module modReports
 
         Exit Function
 ' Errors whose Source is "NORSAVEL" are re-tagged with this procedure's name, and all errors are
-' re-raised to the caller. The progress form is left open on this path.
+' re-raised to the caller. The progress form is closed on this path.
 ErrHandler:
+        If vblnShowProgressBar AndAlso frmProgress IsNot Nothing Then frmProgress.Close()
         With Err()
             If UCase(.Source) = "NORSAVEL" Then
                 .Source = PROCEDURE_NAME
@@ -571,6 +572,8 @@ ErrHandler:
                     strFlagField = "tblEmployee.blnP14P60Printed"
                 ' These reports deliberately set no printed flag.
                 Case 10, 11, 12, 20, 24, 27, 69, 82, 87, 91, 99, 146, 162, 168
+                    UpdatePrintedFlags = False
+                Case Else
                     UpdatePrintedFlags = False
             End Select
 
