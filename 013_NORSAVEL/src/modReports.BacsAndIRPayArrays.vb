@@ -249,7 +249,8 @@ Err_Handler:
                         & "tblReportIRRemittance.lngFKUser, " _
                         & "tblLUPayFrequency.strPayFrequency, " _
                         & "tblReportIRRemittance.lngPayPeriod," _
-                        & "tblReportIRRemittance.strPayPeriodDesc "
+                        & "tblReportIRRemittance.strPayPeriodDesc " _
+                        & " ORDER BY tblReportIRRemittance.lngFKCompany "
 
         oRs_.LockType = LockTypeEnum.adLockReadOnly
         If gobjVELRERIX.TorteTecSelectRecordset(strSQL, oRs_, LockTypeEnum.adLockReadOnly) Then
@@ -385,7 +386,7 @@ Err_Handler:
 
                     End If
                     If gobjGlobalData.CurrentConfiguration.AutoAdjustForStatutoryFunding = True Then
-                        dblNetTotalDue = Format("{0:C}", dblNetTotalDue)
+                        dblNetTotalDue = CDbl(Format(dblNetTotalDue, "0.00"))
                         BuildBacsArray(oRs_.Fields("lngFKCompany").Value, dblNetTotalDue, oRs_.Fields("dblSubContractorTax").Value)
 
                     Else
@@ -428,7 +429,7 @@ Err_Handler:
                                 End If
                             End If
 
-                            dblNetTotalDue = Format("{0:C}", dblNetTotalDue)
+                            dblNetTotalDue = CDbl(Format(dblNetTotalDue, "0.00"))
 
 
                             BuildBacsArray(oRs_.Fields("lngFKCompany").Value, dblNetTotalDue, oRs_.Fields("dblSubContractorTax").Value)
