@@ -120,6 +120,7 @@ Partial Module modReports
                 'Issue - how do we ensure we allocate all the PL within the data available,
                 'we do not need to account for period 12's Salaries (Reimb PL) because it has
                 'now been remitted,so NOT include Period 12 in the totals activity
+                lngComPayPeriod = 0
                 rstTotHMRCDueQTAC.MoveFirst()
                 ' Scans from the first row for this period's row. The first row with a matching
                 ' lngPayPeriod wins.
@@ -165,6 +166,7 @@ Partial Module modReports
             Next
         End If
 
+        If rstTotHMRCDueQTAC.State = ADODB.ObjectStateEnum.adStateOpen Then rstTotHMRCDueQTAC.Close()
         rstTotHMRCDueQTAC = Nothing
 
         Exit Sub
@@ -182,6 +184,7 @@ ErrorHandler:
         ' Errors end here with a message and are not passed to the caller, so periods already
         ' saved stay saved.
         DisplayErrorMessage(Err)
+        If rstTotHMRCDueQTAC IsNot Nothing AndAlso rstTotHMRCDueQTAC.State = ADODB.ObjectStateEnum.adStateOpen Then rstTotHMRCDueQTAC.Close()
 
     End Sub
 
