@@ -172,6 +172,8 @@ Partial Module modReports
 
         End With
 
+        PopulateContractorsWeekly = True
+
         Exit Function
 
 PopulateContractorsWeekly_Error:
