@@ -375,6 +375,13 @@ ReturnSavedPrinterValues_Error:
 
 PopulatePayslipDeducionTable_Error:
 
+        If Not mfrmProgress Is Nothing Then
+            mfrmProgress.Close()
+            mfrmProgress.Dispose()
+            mfrmProgress = Nothing
+        End If
+        If Not mcnnSQLQGold Is Nothing Then mcnnSQLQGold.Close()
+
         With Err
             If .Source = My.Application.Info.AssemblyName Then .Source = "modReports.PopulatePayslipDeducionTable"
             .Raise(Err.Number, .Source, Err.Description)
@@ -544,6 +551,13 @@ PopulatePayslipDeducionTable_Error:
         Exit Function
 
 PopulatePayslipPensionTable_Error:
+
+        If Not mfrmProgress Is Nothing Then
+            mfrmProgress.Close()
+            mfrmProgress.Dispose()
+            mfrmProgress = Nothing
+        End If
+        If Not mcnnSQLQGold Is Nothing Then mcnnSQLQGold.Close()
 
         With Err
             If .Source = My.Application.Info.AssemblyName Then .Source = "modReports.PopulatePayslipPensionTable"
