@@ -104,6 +104,8 @@ Partial Module modReports
             If drPayments.Item("lngFKPay") <> intLastCode And intLastCode <> 0 Then
                 objtempPayslipAdditions.RemainingAdditions = dblTotalAdditions
                 blnOK = gobjVELRERIX.TorteTecInsertEntity("TempPayslipAdditions", objtempPayslipAdditions, -1)
+                objtempPayslipAdditions = New VELRERIX.clsTempPayslipAdditions
+                dblTotalAdditions = 0
                 intRowNo = 1
             End If
 
@@ -398,9 +400,12 @@ Partial Module modReports
         frmProg.Close()
         frmProg = Nothing
 
+        PopulatePayslipAdditionTable = True
         Exit Function
 
 PROC_ERR:
+        If Not frmProg Is Nothing Then frmProg.Close()
+        If Not mcnnSQLQGold Is Nothing Then mcnnSQLQGold.Close()
         With Err()
             ' Errors raised inside this assembly are re-tagged with the procedure name, while
             ' errors from other sources keep their own source. The error is then raised again to
