@@ -320,9 +320,18 @@ Partial Module modReports
         frmProg.Dispose()
         frmProg.Close()
         frmProg = Nothing
+        PopulateP14P60Table = True
         Exit Function
 
 ErrHandler:
+        If Not mcnnSQLQGold Is Nothing Then
+            mcnnSQLQGold.Close()
+        End If
+        If Not frmProg Is Nothing Then
+            frmProg.Close()
+            frmProg.Dispose()
+            frmProg = Nothing
+        End If
         With Err()
             ' The source is replaced only for errors raised from this assembly, so errors from
             ' other components keep their own source.
