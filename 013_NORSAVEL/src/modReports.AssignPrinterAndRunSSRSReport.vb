@@ -22,7 +22,7 @@ Partial Module modReports
         Dim intDuplex As Integer
         Dim intPaper As Integer
         Dim intBin As Integer
-        Dim vblnReturn As Boolean
+        Dim vblnReturn As Boolean = True
         Dim lclsPrinters As VELRERIX.clsReports
         Dim liPaperSize As Integer
         Dim strPrinterName As String = ""
@@ -242,7 +242,7 @@ Partial Module modReports
             gObjReportValues.eDocPrinterPDFPro = False
         End If
         '-req2061
-        Return True
+        Return vblnReturn
 ErrorTrap:
         With Err()
             If .Source = My.Application.Info.AssemblyName Then
@@ -335,6 +335,7 @@ ErrorTrap:
                 SSRSParams102(12) = New Microsoft.Reporting.WinForms.ReportParameter("blnPrintSecurityPayslipBoxes", CStr(gobjGlobalData.CurrentCompany.PrintSecurityPayslipBoxes), False)
                 objreport.SetParameters(SSRSParams102)
         End Select
+        SetSSRSParams = True
         Exit Function
 ErrorTrap:
         With Err()
