@@ -268,6 +268,8 @@ Partial Module modReports
 
                     ' A failed initial run exits here and returns False.
                     If Not InitReport(dlgInitialRun, Nothing) Then
+                        gobjGlobalData.HideErrorMsg = vblnOldDummyReport
+                        gobjGlobalData.HideReports = False
                         Exit Function
                     Else
                         gobjGlobalData.HideErrorMsg = vblnOldDummyReport
@@ -300,6 +302,7 @@ Partial Module modReports
                     vblnOldDummyReport = gobjGlobalData.HideErrorMsg
                     gobjGlobalData.HideErrorMsg = True
                     InitReport(IOverChancery, Nothing)
+                    gobjGlobalData.HideErrorMsg = vblnOldDummyReport
                     gObjReportValues = IOverChancery
                     objReportValues2.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
                     If TopNode = "Emp" Then
@@ -626,7 +629,7 @@ Partial Module modReports
             ' In VB, comparing a String to Nothing is also true for "", so an empty message is
             ' skipped here before Length is read.
             If Not gobjGlobalData.PayslipMessage = Nothing Then
-                If gobjGlobalData.PayslipMessage.Length > 0 Then
+                If gobjGlobalData.PayslipMessage.Length > 0 AndAlso objFrmMain.Pay IsNot Nothing Then
                     objFrmMain.Pay.PayslipMessage = gobjGlobalData.PayslipMessage
 
                 End If
@@ -656,6 +659,7 @@ Partial Module modReports
                     Dim CurrentEmployeesString As String
                     Dim AllEmployeesProcessEPaid As New VELRERIX.clsEmployees
                     Dim CurrentEmployeeString As String
+                    Dim AllEmployeesString As String = ","
                     ' The RTI path reads the first table of the returned dataset, so the report
                     ' must return at least one table with an lngPKEmployee column.
                     Dim dtUserEmployees As DataTable = rdsDatset.Tables(0)
@@ -691,7 +695,8 @@ Partial Module modReports
 
                         ' vintRecordCount counts only the ids actually appended to the list, not
                         ' the dataset rows. The dataset can hold several rows per employee.
-                        If Not UserEmployeesString.Contains("," & CurrentEmployeesString) Then
+                        If Not AllEmployeesString.Contains("," & CurrentEmployeesString) Then
+                            AllEmployeesString = AllEmployeesString & CurrentEmployeesString
                             UserEmployeesString = UserEmployeesString & CurrentEmployeesString
                             vintRecordCount = vintRecordCount + 1
                         End If
@@ -700,7 +705,8 @@ Partial Module modReports
                         If vintRecordCount = 500 Then
                             selectString = UserEmployeesString.Substring(0, UserEmployeesString.Length - 1)
                             If Not gobjVELRERIX.TorteTecSelectEmployeesFromInClause(selectString, cSelected) Then
-
+                                vblnGo = False
+                                objReportValues2.RTIActionAfterPayslip = 0
                             Else
                             End If
                             vintRecordCount = 0
