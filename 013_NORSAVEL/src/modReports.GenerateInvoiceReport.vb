@@ -194,7 +194,11 @@ Partial Module modReports
                 ' contacts received it. A preview never changes the status.
                 If mblnProcessOK Then
                     If Not venmReportAction = GalneRen.Reports.Enums.ReportAction.PrintPreview Then
-                        mobjInvoice.SetInvoiceStatusToSent(vlngPKInvoice, CInt(gobjGlobalData.CurrentUser.PKUser), Date.Now, mlsMessageNonBLL)
+                        If Not mobjInvoice.SetInvoiceStatusToSent(vlngPKInvoice, CInt(gobjGlobalData.CurrentUser.PKUser), Date.Now, mlsMessageNonBLL) Then
+                            mblnProcessOK = False
+                            mlsMessageBLL.ConvertBLLMessageToSharedMessage(rlsMessage, mlsMessageNonBLL)
+                            mlsMessageNonBLL.Clear()
+                        End If
                     End If
                 End If
             End If
