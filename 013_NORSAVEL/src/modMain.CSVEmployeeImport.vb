@@ -327,9 +327,10 @@ Partial Module modMain
                             lstrToken = modGeneric.GetNextStr(lstrText, ",")
                             If lintColumn = 61 Then
                                 lstrClientRefNo = lstrToken
-                                ' An empty reference is logged at once under "Unknown Company".
-                                ' The field loop below is then skipped for the row, because it
-                                ' does not run when vblnCompRef is set and the reference is empty.
+                                ' An empty reference is logged and counted at once under "Unknown
+                                ' Company". The field loop below is then skipped for the row,
+                                ' because it does not run when vblnCompRef is set and the reference
+                                ' is empty.
                                 If lstrClientRefNo = "" Then
                                     lstrAnomalyDetail = "*********** Employee " & lstrEmployeeData & " - Company Ref Number not provided"
                                     lstrEmployeeData = ""
@@ -340,6 +341,9 @@ Partial Module modMain
                                         lstrStaffNo = ""
                                     End If
                                     lblnSuccess = InsertReportPayAnomalyRecord(lstrPeName, lstrStaffNo, lstrAnomalyDetail, "Unknown Company", "", "")
+                                    lintEmployeesInvalidCount += 1
+                                    lstrAnomalyDetail = ""
+                                    lblnAnomalyInserted = True
                                 End If
                             ElseIf lintColumn = 1 Then
                                 lstrEmployeeData = lstrToken
@@ -1104,7 +1108,6 @@ Partial Module modMain
                                                         lstrNIChangeMessage = ""
                                                         If ChangeAgeRelatedNICodes(lstrText, lintNewFKNICode, .DOB, 0, "", lstrNIChangeMessage, #1/1/1800#, False, #1/1/1800#) Then
                                                             .FKLUNICode = lintNewFKNICode
-                                                            lblnError = False
                                                             lblnAnomaly = False
                                                             lstrAnomalyDetail = lstrNIChangeMessage
                                                         End If
@@ -1873,7 +1876,6 @@ Partial Module modMain
                                                     If lstrText.Length = 0 Then
                                                         Exit Select
                                                     End If
-                                                    lstrAnomalyDetail = "New Tax Code"
                                                     If Len(lstrText) > 8 And Len(lstrText) <> 0 Then
                                                         .NewTaxCode = modGeneric.LeftString(lstrText, 8)
                                                         lblnAnomaly = True
@@ -2020,7 +2022,6 @@ Partial Module modMain
                                                 lstrAnomalyDetail = "Trading Name truncated to 56 characters."
                                                 lstrErrorDetails = lstrAnomalyDetail
                                             ElseIf Len(lstrText) > 0 Then
-                                                lstrAnomalyDetail = "Trading Name"
                                                 .TradingName = lstrText
                                             End If
 
@@ -2149,7 +2150,8 @@ Partial Module modMain
 
                                         ' More than one character sets "C" with an anomaly. A
                                         ' letter outside A to D is replaced by the company default
-                                        ' only when the stored value is also outside A to D. When
+                                        ' only when the stored value is also outside A to D;
+                                        ' otherwise the stored value stays. When
                                         ' the column is missing, new employees get the company
                                         ' default.
                                         Case 75
@@ -2163,7 +2165,7 @@ Partial Module modMain
                                                         lstrErrorDetails = lstrAnomalyDetail
                                                     ElseIf lstrText <> "A" And lstrText <> "B" And lstrText <> "C" And lstrText <> "D" And .NormalHoursWorked <> "A" And .NormalHoursWorked <> "B" And .NormalHoursWorked <> "C" And .NormalHoursWorked <> "D" Then
                                                         .NormalHoursWorked = lclsEmployer.NormalHoursWorked
-                                                    Else
+                                                    ElseIf lstrText = "A" Or lstrText = "B" Or lstrText = "C" Or lstrText = "D" Then
                                                         .NormalHoursWorked = lstrText
                                                     End If
                                                 End If
@@ -3029,6 +3031,7 @@ Partial Module modMain
                     lblnPayHistoryUpdated = False
                 Loop
             End With
+            lobjReader.Close()
         Next
 
         ' The totals cover all companies and passes, because the counters are never reset.
@@ -3051,8 +3054,9 @@ Partial Module modMain
             lintPos = InStr(1, lstrFilePath, lstrFileName)
             lstrFolder = Left(lstrFilePath, lintPos - 1)
             If vblnCompRef Then
-                lstrNewFileName = lstrFolder & " Employee Imported " & modGeneric.FormatString(CStr(Now), "dd-mm-yyyy mm-hh") & ".csv"
+                lstrNewFileName = " Employee Imported " & modGeneric.FormatString(CStr(Now), "dd-mm-yyyy mm-hh") & ".csv"
                 modGeneric.RemoveIllegalFileNameCharacters(lstrNewFileName)
+                lstrNewFileName = lstrFolder & lstrNewFileName
                 File.Copy(lstrFilePath, lstrNewFileName, True)
                 File.Delete(lstrFilePath)
             ElseIf Not lblnSearchAllCompanies Then
