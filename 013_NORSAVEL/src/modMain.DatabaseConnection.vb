@@ -162,9 +162,8 @@ Partial Module modMain
 
                     End If
 
-                    ' When the second attempt succeeds, the result of this call becomes the
-                    ' function's return value.
-                    lblnService = StartServiceIfStopped(ltstrInstanceName)
+                    ' The result of this call does not decide the function's return value.
+                    StartServiceIfStopped(ltstrInstanceName)
 
                 End If
 
@@ -319,7 +318,7 @@ Err_Handler:
 
                     End If
 
-                    lblnReturnValue = StartServiceIfStopped(ltstrInstanceName)
+                    StartServiceIfStopped(ltstrInstanceName)
 
                 End If
 
