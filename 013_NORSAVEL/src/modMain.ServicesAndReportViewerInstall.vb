@@ -79,8 +79,10 @@ Partial Module modMain
                 strErrMsg = My.Application.Info.DirectoryPath & "\ReportViewer.exe could not be run"
                 DisplayWarningMessage(strErrMsg)
             Else
-
+                InstallSQLServerReportViewer = True
             End If
+
+            objProcess.Dispose()
         Else
             strErrMsg = My.Application.Info.DirectoryPath & "\ReportViewer.exe could not be found"
             DisplayWarningMessage(strErrMsg)
@@ -107,6 +109,7 @@ ErrHand:
         'Added in TFS48 because this is not part of the GDS save process. 
         Dim strTableName As String
         Dim strErrMsg As String
+        Dim dtmPreviousArchived As Date
 
         On Error GoTo ErrHand
 
@@ -115,16 +118,19 @@ ErrHand:
 
         UpdateTheArchiveDate = gobjVELRERIX.TorteTecBeginTransaction
         If UpdateTheArchiveDate Then
-            ' The date is set in memory before the update, so it stays set if the update or commit
+            ' The date is set in memory before the update and put back if the update or commit
             ' fails.
+            dtmPreviousArchived = gobjGlobalData.CurrentConfiguration.DateLastArchived
             gobjGlobalData.CurrentConfiguration.DateLastArchived = Today
             UpdateTheArchiveDate = gobjVELRERIX.TorteTecUpdateEntity(strTableName, gobjGlobalData.CurrentConfiguration)
             If UpdateTheArchiveDate Then
                 If Not gobjVELRERIX.TorteTecCommitTransaction Then
                     strErrMsg = "Failed to commit transaction"
                     UpdateTheArchiveDate = False
+                    gobjGlobalData.CurrentConfiguration.DateLastArchived = dtmPreviousArchived
                 End If
             Else
+                gobjGlobalData.CurrentConfiguration.DateLastArchived = dtmPreviousArchived
                 ' The result is already False here, so a successful rollback still returns False.
                 If Not gobjVELRERIX.TorteTecRollbackTransaction Then
                     strErrMsg = "Failed to rollback the transaction"
