@@ -801,9 +801,7 @@ Partial Friend Class frmCompanyUpdate
                                             If mblnNewEmployee = True And .Gender = clsEmployee.Genders.Female _
                                             And mcolLUTitles.Item(1).Title = "Mr" Then
                                                 .FKLUTitle = mintLUTitleMrs
-                                            End If
-
-                                            If .Gender = clsEmployee.Genders.Female Then
+                                            ElseIf .Gender = clsEmployee.Genders.Female Then
                                                 If mcolLUTitles.Item(1).Title = "Mrs" Or mcolLUTitles.Item(1).Title = "Miss" _
                                                 Or mcolLUTitles.Item(1).Title = "Ms" Or mcolLUTitles.Item(1).Title = "Dr" _
                                                 Or mcolLUTitles.Item(1).Title = "Prof" Or mcolLUTitles.Item(1).Title = "Rev" _
