@@ -166,7 +166,7 @@ CleanUpAndExit:
         End If
 
         'If this is missing then set to 1
-        If vintPayPeriod = 0 Then
+        If vintPayPeriod = 0 And lstrPayFrequency <> "2-WEEKLY" Then
             vintPayPeriod = 1
         End If
 
@@ -226,7 +226,7 @@ CleanUpAndExit:
         End If
 
         'If this is missing then set to 1
-        If vintPayPeriod = 0 Then
+        If vintPayPeriod = 0 And lstrPayFrequency <> "2-WEEKLY" Then
             vintPayPeriod = 1
         End If
 
@@ -518,6 +518,8 @@ ErrLabel:
             rdtmPreviousPayReferenceEndDate = DateAdd(DateInterval.Month, -12, vdtmPayReferencePeriodEnd)
         End If
 
+        ReturnPreviousPayReferencePeriod = True
+
         GoTo CleanUpAndExit
 
 ErrLabel:
@@ -606,6 +608,7 @@ ErrLabel:
                 .Created = Now
                 .Modified = Now
             End With
+            BuildAutoEnrolHistoryCollection = True
         End If
 
         GoTo CleanUpAndExit
