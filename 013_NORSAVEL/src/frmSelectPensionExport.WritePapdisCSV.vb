@@ -208,6 +208,7 @@ Partial Public Class frmSelectPensionExport
 
 
                         lobjEmployeePensionFunds = New clsEmployeePensionFunds
+                        blnBeneficiaryExist = False
                         If gobjVELRERIX.TorteTecSelectEmployeePensionFunds(lobjEmployee.PKEmployee,
                                                                  lobjEmployeePensionFunds) Then
 
