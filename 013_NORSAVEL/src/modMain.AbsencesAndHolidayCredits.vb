@@ -64,7 +64,7 @@ PrinterValuesSavedForReport_Error:
             lngQualifyingDayStartValue = 2 ^ (lngCount - 1)
             lngQualifyingDayEndValue = 2 ^ lngCount
             'NB loop through using a value (lngCount) no less that 0, where 2 ^ lngCount = 1
-            If vlngBinaryQualifyingDays >= lngQualifyingDayStartValue And vlngBinaryQualifyingDays <= lngQualifyingDayEndValue Then
+            If vlngBinaryQualifyingDays > 0 And vlngBinaryQualifyingDays >= lngQualifyingDayStartValue And vlngBinaryQualifyingDays <= lngQualifyingDayEndValue Then
                 'binary qualifyingdays value that you are comparing with is sitting between the binary value being assessed and the previous one,
                 'therefore it qualifies that lngCount is a qualifying day
                 CalculateQualifyingDays = CalculateQualifyingDays + 1
@@ -368,8 +368,9 @@ ReturnPayDateFor4Weekly_Error:
         ' become a date in any year.
         If strHolidayStart = "29/02/" Then strHolidayStart = "28/02/"
         ' The anniversary is placed in the pay date's year, e.g. "15/06/" with pay date 01/06/2024
-        ' gives 15/06/2024.
+        ' gives 15/06/2024, or in the following year once that date has passed.
         datCountDown = strHolidayStart & Right(FormatString(frmMainInstance.Pay.PayDate, "dd/MM/yyyy"), 4)
+        If datCountDown < frmMainInstance.Pay.PayDate Then datCountDown = DateAdd(DateInterval.Year, 1, datCountDown)
 
         If objEmployee.HolidayGPPer > 0 Then
 
