@@ -468,15 +468,15 @@ Partial Module modRTI
                     txtTaxCode = rxdocGovTalk.createTextNode(vobjEmployee.CurTaxCode)
                 End If
 
-                If Not vobjEmployee.CumulativeTaxBasis Then
+                If Not vobjEmployee.CumulativeTaxBasis AndAlso eleTaxCode IsNot Nothing Then
                     eleTaxCode.setAttribute("BasisNonCumulative", "yes")
                 End If
 
                 ' When vblnCalculateEYUYTDFigures is set, the brought-forward figure is added to
                 ' get a year-to-date total. For example, BFTaxGrs 10000 + TaxGrs 2000 gives
-                ' 12000.00. This element and the loan and tax elements below are written only when
-                ' the current-period value is nonzero.
-                If vobjPay.TaxGrs <> 0 Then
+                ' 12000.00. This element and the loan and tax elements below are written when the
+                ' current-period value is nonzero or, in that mode, the brought-forward value is.
+                If vobjPay.TaxGrs <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFTaxGrs <> 0) Then
                     If vblnCalculateEYUYTDFigures Then ''For EYUs created against multiple payrolls.
                         dblTaxablePayTaxYear = vobjPay.BFTaxGrs + vobjPay.TaxGrs
                     Else ''If vblnCalculateEYUYTDFigures Then
@@ -487,7 +487,7 @@ Partial Module modRTI
                     txtTaxablePay = rxdocGovTalk.createTextNode(FormatString(CStr(dblTaxablePayTaxYear), "################0.00"))
                 End If
 
-                If vobjPay.SLoanDedn <> 0 Then
+                If vobjPay.SLoanDedn <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFSLoan <> 0) Then
                     If vblnCalculateEYUYTDFigures Then ''For EYUs created against multiple payrolls.
                         dblSLoanRecovered = vobjPay.BFSLoan + vobjPay.SLoanDedn
                     Else ''If vblnCalculateEYUYTDFigures Then
@@ -497,7 +497,7 @@ Partial Module modRTI
                     txtStudentLoanRecovered = rxdocGovTalk.createTextNode(FormatString(CStr(dblSLoanRecovered), "################0.00"))
                 End If
 
-                If vobjPay.Tax <> 0 Then
+                If vobjPay.Tax <> 0 OrElse (vblnCalculateEYUYTDFigures AndAlso vobjPay.BFTax <> 0) Then
                     If vblnCalculateEYUYTDFigures Then ''For EYUs created against multiple payrolls.
                         dblTaxPaidTaxYear = vobjPay.BFTax + vobjPay.Tax
                     Else ''If vblnCalculateEYUYTDFigures Then
