@@ -243,7 +243,7 @@ Partial Module modReports
                 vstrTotal = VB.Format(vdblTotalValue, "0.00")
                 vstrTotal = VB.Replace(vstrTotal, ".", "")
                 vstrTotal = VB.Right("00000000000" & vstrTotal, 11)
-                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
                 'printing details to the file
                 vstrHeader_1 = vstrServiceUser & vstrHSCode & "099" & vstrServiceUser _
                     & vstrHSCode & "0000" & vstrTotal _
@@ -252,7 +252,7 @@ Partial Module modReports
                 FileSystem.PrintLine(mlngFreefile, vstrHeader_1)
                 FileSystem.FileClose(mlngFreefile)
 
-                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
                 ' Widens the 11-digit total to 13 characters, e.g. "0000000123450".
                 vstrTotal = VB.Right("0000000000000" & vstrTotal, 13)
                 ' Credit count in 7 digits: 42 gives "0000042".
@@ -325,7 +325,7 @@ Partial Module modReports
                 vstrTotal = VB.Format(vdblTotalValue, "0.00")
                 vstrTotal = VB.Replace(vstrTotal, ".", "")
                 vstrTotal = VB.Right("00000000000" & vstrTotal, 11)
-                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
                 'printing details to the file
                 vstrHeader_1 = vstrServiceUser & vstrHSCode & "099" & vstrServiceUser _
                     & vstrHSCode & "0000" & vstrTotal _
@@ -334,7 +334,7 @@ Partial Module modReports
                 FileSystem.PrintLine(mlngFreefile, vstrHeader_1)
                 FileSystem.FileClose(mlngFreefile)
 
-                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
                 vstrTotal = VB.Right("0000000000000" & vstrTotal, 13)
                 vstrNumber = VB.Right("0000000" & vintNumberOfCredits, 7)
                 vstrHeader_2 = "UTL1" & vstrTotal & vstrTotal & "0000001" _
@@ -352,7 +352,7 @@ Partial Module modReports
                 vblnLloydsCanada = False
                 ' Build list of employees transferred to the prime account
                 BuildBACSFile(modEnums.qgBACSFormatEnum.qgLloydsCommercialBankingOnline, vrstSubReportData, vblnTemp, vblnIsCreditLine, vstrMessage, vdblTotalValue, vintNumberOfCredits, vstrServiceUser, vstrHSCode)
-                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName, OpenMode.Append)
+                FileSystem.FileOpen(mlngFreefile, gobjGlobalData.FilePath & gobjGlobalData.FileName.Replace("/", ""), OpenMode.Append)
                 'Print the footer row
                 vstrHeader_2 = "T"
                 FileSystem.PrintLine(mlngFreefile, vstrHeader_2)
