@@ -498,7 +498,7 @@ Public Function CreateDummyCompany(ByRef rlngPKCompany As Integer, vlngPKContact
         lcolReports = New clsReports
         CreateDummyCompany = gobjVELRERIX.TorteTecSelectEntities("Report", FIELDS_KEY_AND_DISPLAY_TEXT, lcolReports)
         ' Item(1) is read whether or not the select succeeded, so an empty Report table raises
-        ' here. The select result stored just above is replaced by the final True.
+        ' here. The select result stored just above is replaced by the insert's result below.
         .FKPayslipReport = lcolReports.Item(1).PKReport
 
         lcolTaxDistricts = New clsTaxDistricts
@@ -510,6 +510,7 @@ Public Function CreateDummyCompany(ByRef rlngPKCompany As Integer, vlngPKContact
     End With 'lobjCompany
     
     'save to database
+    CreateDummyCompany = False
     If gobjVELRERIX.TorteTecInsertEntity("Company", lobjCompany) Then
         'return PK to calling procedure
         lcolCompanys = New clsCompanys
@@ -517,12 +518,12 @@ Public Function CreateDummyCompany(ByRef rlngPKCompany As Integer, vlngPKContact
         ' on the newest Company row being the one just inserted.
         If gobjVELRERIX.TorteTecSelectEntityLatest("Company", FIELDS_KEY_ONLY, lcolCompanys) Then
             rlngPKCompany = lcolCompanys.Item(1).PKCompany
+            CreateDummyCompany = True
         End If
     End If
     
-    ' True is returned even when the insert or the key lookup failed; in that case rlngPKCompany
+    ' False is returned when the insert or the key lookup failed; in that case rlngPKCompany
     ' keeps the value it came in with.
-    CreateDummyCompany = True
     
     Exit Function
     
