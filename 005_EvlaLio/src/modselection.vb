@@ -765,6 +765,11 @@ Public Function DeleteDummyRecords(vlngPKPayNI As Integer, vlngPKPay As Integer,
     If gobjVELRERIX.TorteTecSelectEntity("Pay", vlngPKPay, lobjPay) Then
         DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("Pay", lobjPay.Item(1))
     End If
+    'delete EmployeeBF Record
+    lobjEmployeeBF = New clsEmployeeBFs
+    If gobjVELRERIX.TorteTecSelectEntity("EmployeeBF", vlngPKEmployeeBF, lobjEmployeeBF) Then
+        DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("EmployeeBF", lobjEmployeeBF.Item(1))
+    End If
     'delete Employee record
     lobjEmployee = New clsEmployees
     If gobjVELRERIX.TorteTecSelectEntity("Employee", vlngPKEmployee, lobjEmployee) Then
@@ -779,11 +784,6 @@ Public Function DeleteDummyRecords(vlngPKPayNI As Integer, vlngPKPay As Integer,
     lobjContact = New clsContacts
     If gobjVELRERIX.TorteTecSelectEntity("Contact", vlngPKContact, lobjContact) Then
         DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("Contact", lobjContact.Item(1))
-    End If
-    'delete EmployeeBF Record
-    lobjEmployeeBF = New clsEmployeeBFs
-    If gobjVELRERIX.TorteTecSelectEntity("EmployeeBF", vlngPKEmployeeBF, lobjEmployeeBF) Then
-        DeleteDummyRecords = gobjVELRERIX.TorteTecDeleteEntity("EmployeeBF", lobjEmployeeBF.Item(1))
     End If
     
     Exit Function
