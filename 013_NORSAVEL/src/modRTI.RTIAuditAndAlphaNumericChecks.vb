@@ -18,10 +18,9 @@ Partial Module modRTI
             Dim vobjPayFreqs As New clsLUPayFrequencys
             ' The period prefix comes from the log's own FKLUPayFrequency. If either lookup
             ' fails, the prefix stays empty and the periods print bare.
-            Dim vobjLogForFreq As New clsRTILogs
-            vblnOK = gobjVELRERIX.TorteTecSelectEntity("RTILog", vlngPKRTILog, vobjLogForFreq)
-            If vblnOK = True Then vblnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vobjLogForFreq(1).FKLUPayFrequency, vobjPayFreqs)
-            vobjLogForFreq = Nothing
+            Dim vobjRTILogs As New clsRTILogs
+            Dim vblnLogFound As Boolean = gobjVELRERIX.TorteTecSelectEntity("RTILog", vlngPKRTILog, vobjRTILogs)
+            If vblnLogFound Then vblnOK = gobjVELRERIX.TorteTecSelectEntity("LUPayFrequency", vobjRTILogs(1).FKLUPayFrequency, vobjPayFreqs)
             If vblnOK = True Then
 
                 ' Only the first letter of the frequency name is used. "Monthly" with periods 1 to
@@ -31,8 +30,7 @@ Partial Module modRTI
             End If
             vobjPayFreqs = Nothing
 
-            Dim vobjRTILogs As New clsRTILogs
-            vblnOK = gobjVELRERIX.TorteTecSelectEntity("RTILog", vlngPKRTILog, vobjRTILogs)
+            vblnOK = vblnLogFound
             If vblnOK = True Then
 
                 With vobjRTILogs(1)
