@@ -563,9 +563,8 @@ ErrLabel:
 
                 Dim dtmToday As Date = gObjReportValues.ProcessingDate
 
-                ' Days since 1 January of the processing date's own year, counted as
-                ' CDate2JulianThisYear counts them (1 January gives 0).
-                lngJul = dtmToday.DayOfYear - 1
+                ' Days since 1 January of the processing date's own year (1 January gives 0).
+                lngJul = Yearday(dtmToday) - 1
 
                 ' The year part is the processing date's year minus 2000 and is not padded. The day number
                 ' is padded to 3 digits.
