@@ -95,6 +95,7 @@ Partial Module modReports
             End If
         Catch mobjException As Exception
             MsgBox("UpdateEOYTotalsForSelectedPeriods " & mobjException.Message)
+            mblnReturnValue = False
         Finally
             UpdateEOYTotalsForSelectedPeriodsx = mblnReturnValue
         End Try
@@ -137,6 +138,7 @@ Partial Module modReports
             End If
         Catch mobjException As Exception
             MsgBox("UpdateEOYTotalsForSelectedPeriods " & mobjException.Message)
+            mblnReturnValue = False
         Finally
             UpdateEOYTotalsForSelectedPeriods = mblnReturnValue
         End Try
@@ -309,7 +311,8 @@ Partial Module modReports
                 Next
             End If
         Catch mobjException As Exception
-            MsgBox("UpdateEOYTotalsForSelectedPeriods " & mobjException.Message)
+            MsgBox("UpdateEOYTotalsStatutory " & mobjException.Message)
+            mblnReturnValue = False
         Finally
             UpdateEOYTotalsStatutory = mblnReturnValue
         End Try
