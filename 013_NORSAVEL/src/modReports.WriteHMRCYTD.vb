@@ -92,6 +92,7 @@ Partial Module modReports
 
                 Loop
             End If
+            rstTaxNI.Close()
             rstTaxNI = Nothing
             ' Subcontractor payments from the returns query count toward the tax and NI total.
             rdblTotalTaxandNI = rdblTAXNIValue + rdblAtypicalWorkerSubbies
@@ -135,7 +136,13 @@ Partial Module modReports
                 Do While Not rstHMRCMonthData.EOF
                     ' These end-of-year totals are returned on their own and do not feed the due
                     ' figures above.
-                    rdblPaymentsmadetoHMRC = (rdblPaymentsmadetoHMRC + rstHMRCMonthData.Fields("dblIRPayments").Value)
+                    ' As SetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns does, a payment already
+                    ' entered, or a zero or negative return, is left as it is.
+                    If vblnSetPaymentsMadeToHMRCEqualToHMRCCalculatedReturns And rstHMRCMonthData.Fields("dblIRPayments").Value = 0 And rstHMRCMonthData.Fields("dblCalculatedIRReturns").Value > 0 Then
+                        rdblPaymentsmadetoHMRC = (rdblPaymentsmadetoHMRC + rstHMRCMonthData.Fields("dblCalculatedIRReturns").Value)
+                    Else
+                        rdblPaymentsmadetoHMRC = (rdblPaymentsmadetoHMRC + rstHMRCMonthData.Fields("dblIRPayments").Value)
+                    End If
                     rdblCalculatedHMRCReturns = (rdblCalculatedHMRCReturns + rstHMRCMonthData.Fields("dblCalculatedIRReturns").Value)
                     rstHMRCMonthData.MoveNext()
 
@@ -151,6 +158,10 @@ Partial Module modReports
 
         Finally
 
+            If rstTaxNI IsNot Nothing AndAlso (rstTaxNI.State And ObjectStateEnum.adStateOpen) <> 0 Then rstTaxNI.Close()
+            If rstHMRCData IsNot Nothing AndAlso (rstHMRCData.State And ObjectStateEnum.adStateOpen) <> 0 Then rstHMRCData.Close()
+            If rstCISSubbies IsNot Nothing AndAlso (rstCISSubbies.State And ObjectStateEnum.adStateOpen) <> 0 Then rstCISSubbies.Close()
+            If rstHMRCMonthData IsNot Nothing AndAlso (rstHMRCMonthData.State And ObjectStateEnum.adStateOpen) <> 0 Then rstHMRCMonthData.Close()
             rstTaxNI = Nothing
             rstHMRCData = Nothing
             rstCISSubbies = Nothing
