@@ -161,7 +161,7 @@ Partial Module modReports
             lstrTaxWeekIndex = "55"
         ElseIf (CDate2Julian(vdtmDate) >= CDate2Julian(CDate("22/02/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("28/02/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
             lstrTaxWeekIndex = "56"
-        ElseIf (Not IsLeapYear(lintYear) And CDate2Julian(vdtmDate) >= CDate2Julian(CDate("01/03/" & Microsoft.VisualBasic.Left(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("05/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
+        ElseIf (Not IsLeapYear(lintYear) And CDate2Julian(vdtmDate) >= CDate2Julian(CDate("01/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("05/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
             lstrTaxWeekIndex = "58"
         ElseIf (Not IsLeapYear(lintYear) And CDate2Julian(vdtmDate) >= CDate2Julian(CDate("06/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("07/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
             lstrTaxWeekIndex = "59"
@@ -182,7 +182,7 @@ Partial Module modReports
             ' 29 February opens the step that runs to 6 March, so it shares bucket 58 with 1–5
             ' March.
             lstrTaxWeekIndex = "58"
-        ElseIf (lblnLeapYear And CDate2Julian(vdtmDate) >= CDate2Julian(CDate("01/03/" & Microsoft.VisualBasic.Left(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("05/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
+        ElseIf (lblnLeapYear And CDate2Julian(vdtmDate) >= CDate2Julian(CDate("01/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4))) And CDate2Julian(vdtmDate) <= CDate2Julian(CDate("05/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
             lstrTaxWeekIndex = "58"
         ElseIf (lblnLeapYear And CDate2Julian(vdtmDate) = CDate2Julian(CDate("06/03/" & Microsoft.VisualBasic.Right(PForm.cboTaxYear.Text, 4)))) Then
             ' 6 March is a single day here, between the month split and the step starting 7 March.
