@@ -357,11 +357,14 @@ ReturnTaxWeekFromIndex_Error:
         End If
 
 PopulateCompanyAECategory_Exit:
-        ' The normal path closes the progress window here. The error path jumps past this block.
+        ' The normal path closes the progress window here. The error path closes it in its handler.
         objfrmProgress.Hide()
         objfrmProgress.Close()
         objfrmProgress = Nothing
         'UPGRADE_NOTE: Object lrstPay may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        If Not lrstPay Is Nothing Then
+            If lrstPay.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstPay.Close()
+        End If
         lrstPay = Nothing
         'UPGRADE_NOTE: Object objPAYE may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         objPAYE = Nothing
@@ -385,6 +388,11 @@ PopulateCompanyAECategory_Exit:
         Exit Function
 PopulateCompanyAECategory_Error:
 
+        If Not objfrmProgress Is Nothing Then
+            objfrmProgress.Hide()
+            objfrmProgress.Close()
+            objfrmProgress = Nothing
+        End If
         With Err
             If UCase(.Source) = UCase("NORSAVEL") Then .Source = "modReports.PopulateCompanyAECategory"
             .Raise(Err.Number, .Source, Err.Description)
