@@ -279,7 +279,7 @@ Partial Module modReports
                         End If
                     Else
                         'the employee earnings are above the AE trigger point
-                        If lblnRebuild And lclsEmployees(1).AECategory = 0 Then
+                        If lblnRebuild Then
                             lclsEmployees(1).AECategory = 3
                         End If
 
