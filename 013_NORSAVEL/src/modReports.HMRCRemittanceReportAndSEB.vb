@@ -336,7 +336,7 @@ L0:
                 'Loop through the data, putting each bit of sorted data into a string
                 'and printing it to file.
 
-                .MoveFirst()
+                If Not (.BOF And .EOF) Then .MoveFirst()
 
                 ' Each record becomes one fixed-width line: 18 characters of name, 6 of sort code,
                 ' 8 of account number and 18 of company reference, then the amount, with no
@@ -434,6 +434,9 @@ L0:
             If .Source = My.Application.Info.AssemblyName Then
                 .Source = "modReports.BuildSEB"
             End If
+
+            'Close the file if it was opened before the error
+            If blnSuccessful Then FileClose(mlngFreefile)
 
             'Send the error to the error handler - Kill the app if we have to
             .Raise(Err.Number, .Source, Err.Description)
