@@ -315,9 +315,9 @@ ErrHandler:
 
                         .CompanyId = CInt(strTmpCompany)
                         .ReportId = 18
-                        ' The tax year comes from the first four characters of the fixed literal
-                        ' minus one. It does not depend on the year the user selected.
-                        .TaxYear = CStr(LeftString("2018-04-05", 4) - 1)
+                        ' The tax year is the first four characters of the year the user selected,
+                        ' the year it starts in.
+                        .TaxYear = LeftString(strVarholder, 4)
                         .TaxPeriodStart = 1
                         .TaxPeriodEnd = 12
                         .PayFrequency = "Monthly"
