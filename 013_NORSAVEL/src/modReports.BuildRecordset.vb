@@ -19,6 +19,8 @@ Partial Module modReports
         Dim intIRReportRemittance As Integer
         Dim intTaxPeriodEnd As Integer
         Dim intTaxPeriodStart As Integer
+        Dim intSelectedTaxPeriodStart As Integer
+        Dim intSelectedTaxPeriodEnd As Integer
         Dim blnContinue As Boolean
         Dim fblnWhereCompany As Boolean
         Dim sblnAbsence As Boolean
@@ -206,6 +208,8 @@ Partial Module modReports
             End If
 
             fblnWhereCompany = True
+            intSelectedTaxPeriodStart = gObjReportValues.TaxPeriodStart
+            intSelectedTaxPeriodEnd = gObjReportValues.TaxPeriodEnd
             ' Each pass builds remittance figures for one quarter or period, working backwards
             ' from the selected one. TaxPeriodStart and TaxPeriodEnd on the shared report values
             ' move with each pass.
@@ -226,7 +230,7 @@ Partial Module modReports
 
                 strTempMultipleComapanies = strMultipleCompanies
 
-                'Keep the original pay periods so that they can be restored afterwards
+                'Keep this pass's pay periods so that the next pass can step back from them
                 intTaxPeriodStart = gObjReportValues.TaxPeriodStart
                 intTaxPeriodEnd = gObjReportValues.TaxPeriodEnd
                 blnQuarterlyTaxReportFirst = gObjReportValues.QuarterlyTaxReportFirst
@@ -337,8 +341,8 @@ Partial Module modReports
             SaveIRPaymentsArray()
             gobjGlobalData.NOUpdateOfEOYTotals = False
 
-            gObjReportValues.TaxPeriodStart = intTaxPeriodStart
-            gObjReportValues.TaxPeriodEnd = intTaxPeriodEnd
+            gObjReportValues.TaxPeriodStart = intSelectedTaxPeriodStart
+            gObjReportValues.TaxPeriodEnd = intSelectedTaxPeriodEnd
             gObjReportValues.MultipleCompanies = strTempMultipleComapanies
 
             ' Quarterly remittance work ends here. Clearing blnContinue skips the SQL stage, so
@@ -652,7 +656,7 @@ Partial Module modReports
                     With objHold
                         .CompanyId = CInt(strCompany)
                         .ReportId = 18
-                        .TaxYear = LeftString("2018-04-05", 4) - 1
+                        .TaxYear = LeftString(strTaxYear, 4)
                         ' Every company is built over the full year, periods 1 to 12, whatever
                         ' range was selected. The selected range is restored afterwards.
                         .TaxPeriodStart = 1
@@ -796,8 +800,8 @@ Partial Module modReports
                             ' Each cheque number is saved to its pay record straight away, inside
                             ' the loop.
                             gobjVELRERIX.TorteTecUpdateEntity("Pay", objPay(1))
-                            mrstSubReportData.MoveNext()
                         End If
+                        mrstSubReportData.MoveNext()
 
                     End While
 
