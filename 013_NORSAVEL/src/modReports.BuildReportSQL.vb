@@ -176,7 +176,7 @@ Partial Module modReports
 
 		End If
 
-		Exit Function
+		Return True
 
 Err_Handler:
 
