@@ -370,7 +370,7 @@ Partial Module modReports
                 sReportCodes = "02,01,03,04,06,18,09,19,35"
             Case reportGlobalBACSSummary
                 If gObjReportValues.GlobalReport = True Then
-                    sReportCodes = sReportCodes + ",50,05"
+                    sReportCodes = "50,05"
                     If gobjGlobalData.Bureau Or gobjGlobalData.Specialist Then
                         sReportCodes = sReportCodes + ",70"
                     End If
