@@ -214,7 +214,7 @@ Partial Module modSQL
                         ' here. Its start uses month 12 of the first year and its end uses month 1
                         ' of the last year.
                         If .TaxPeriodStart = 9 Then
-                            dteStartDate = CStr(.TaxPeriodStart + 3) & "/05/" & Left(frmMDI.cboTaxYear.Text, 4)
+                            dteStartDate = CStr(.TaxPeriodStart + 3) & "/06/" & Left(frmMDI.cboTaxYear.Text, 4)
                         End If
                         If .TaxPeriodEnd = 9 Then
                             dteEndDate = CStr(.TaxPeriodEnd - 8) & "/05/" & Right(frmMDI.cboTaxYear.Text, 4)
@@ -766,6 +766,7 @@ Partial Module modSQL
                             blnResult = True
                         Else
                             If .TaxPeriodStart > 0 Then
+                                bcword = ""
                                 BuildSQLWhereCondition(CStr(.TaxPeriodStart), qgFieldValueType.qgNumberField, "GP.lngPayWm", rstrWhere, bcword, "")
                                 blnResult = True
                             End If
