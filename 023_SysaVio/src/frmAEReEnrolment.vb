@@ -468,7 +468,8 @@ Friend Class frmAEReEnrolment
         Try
             blnReturn = objCompany.IsCompanyHasEmployees(vlngPKCompay)
         Catch objException
-            _objMessage.DisplayExceptionError(objException)
+            ' The caller reports the error, so a failed lookup is never read as no employees.
+            Throw
         End Try
 
         Return blnReturn
