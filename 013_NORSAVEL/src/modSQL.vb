@@ -68,8 +68,8 @@ Partial Module modSQL
                 End If
             ElseIf vstrSpecialClause = "Len" Then
                 rstrSQLWhere = rstrSQLWhere & " (Len(" & vstrFieldName & ") = " _
-                    & vvntData & " OR isnull(" & vstrFieldName _
-                    & ") = true ) "
+                    & vvntData & " OR " & vstrFieldName _
+                    & " IS NULL ) "
             ElseIf vstrSpecialClause = "Not" Then
                 If vlngType = qgFieldValueType.qgDateField Then
                     rstrSQLWhere = rstrSQLWhere & "CAST(" & vstrFieldName & " AS DATETIME) <> ( CAST('" & _
@@ -229,7 +229,7 @@ Err_Handler:
         If vstrSQl <> "" Then
 
             num = InStr(vstrSQl, "FROM")
-            strSQLGroupBy = Mid$(vstrSQl, 7, num - 9)
+            strSQLGroupBy = Mid$(vstrSQl, 8, num - 9)
 
             SQlReturn = strSQLGroupBy
             GetGroupBySQl = True
