@@ -80,7 +80,7 @@ Partial Module modSQL
                 'NOTES: ADDED BRACKETS TO VSTRSPECIALCLAUSE VALUE  suspect this was for a reason
                 '       changed  ".."  FROM "NOT " TO "NOT" however
                 If vstrSpecialClause = "Len" Then ' Used to enable selecting of SC group requests that = 2 chars
-                    rstrSQLWhere = rstrSQLWhere & " (Len(" & vstrFieldName & ") = " & vvntData & " OR isnull(" & vstrFieldName & ") = true ) " ' or null value
+                    rstrSQLWhere = rstrSQLWhere & " (Len(" & vstrFieldName & ") = " & vvntData & " OR " & vstrFieldName & " IS NULL ) " ' or null value
                 Else
                     If vstrSpecialClause = "Not" Then
                         If vlngType = qgFieldValueType.qgDateField Then
@@ -262,7 +262,7 @@ ErrorHandler:
 
         If Not vstrSQl = vbNullString Then
             intTemp = InStr(vstrSQl, "FROM")
-            SQlReturn = Mid(vstrSQl, 7, intTemp - 9)
+            SQlReturn = Mid(vstrSQl, 8, intTemp - 9)
             GetGroupBySQl = True
         Else
             GetGroupBySQl = False
