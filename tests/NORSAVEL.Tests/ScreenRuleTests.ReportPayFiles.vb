@@ -56,4 +56,16 @@ Partial Public Class ScreenRuleTests
         Assert.Equal({"31/03/17,REF1,01234567,00,123456,Smith  J,07654321,00,654321,REF1,100.00,N"}, PaymentFileLines())
     End Sub
 
+    <Fact>
+    Public Sub SEBFile_ARunWithNoPaymentsWritesAnEmptyFile()
+        NewPaymentFile()
+        Directory.CreateDirectory(gobjGlobalData.FilePath)
+        ' The payment query answered with no rows.
+        Dim rstPayments As New ADODB.Recordset
+        GetType(ADODB.Recordset).GetMethod("Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rstPayments, {New Data.DataTable, Nothing})
+
+        Assert.True(CBool(RunReports("BuildSEB", VELRERIX.modEnums.qgBACSFormatEnum.qgSEB, rstPayments, True, False, False, 0, 0.0)))
+        Assert.Empty(PaymentFileLines())
+    End Sub
+
 End Class
