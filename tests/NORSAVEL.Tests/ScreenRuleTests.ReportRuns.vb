@@ -33,4 +33,26 @@ Partial Public Class ScreenRuleTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HMRCRemittance_Period9TakesPayDatesFrom6December()
+        ' Tax year 2017/2018, period 9 alone: 6 December 2017 to 5 January 2018, month first.
+        NORSAVEL.My.MyProject.Forms.frmMDI.cboTaxYear.Text = "2017/2018"
+        gObjReportValues = New clsReportValues With {.TaxPeriodStart = 9, .TaxPeriodEnd = 9, .CompanyId = 7}
+        Dim strWhere As String = ""
+
+        BuildWhereSQL(strWhere, "13", "")
+
+        Assert.Contains("BETWEEN CAST('12/06/2017'AS DATETIME)  and CAST('01/05/2018'AS DATETIME)", strWhere)
+    End Sub
+
+    <Fact>
+    Public Sub ReportFilter94_LeaversLeftOutAndOnlyAStartPeriodSelectsThatPeriod()
+        gObjReportValues = New clsReportValues With {.PayFrequency = "Weekly", .TaxPeriodStart = 5, .IncLeavers = False}
+        Dim strWhere As String = ""
+
+        BuildWhereSQL(strWhere, "94", "")
+
+        Assert.EndsWith("GP.lngPayWm = 5", strWhere)
+    End Sub
+
 End Class
