@@ -1013,8 +1013,8 @@ Partial Friend Class frmEmployeeChanges
             If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
                 .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             Else
-                'PortalRowStatus has no "not applicable" state (the first commit's NA, which held the
-                'row until a successful save), so a row not yet on the portal is marked to be created
+                'PortalRowStatus has no "not applicable" state to hold the row until a successful
+                'save, so a row not yet on the portal is marked to be created
                 .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate
             End If
 
