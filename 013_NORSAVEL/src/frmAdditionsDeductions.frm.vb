@@ -271,8 +271,8 @@ Partial Friend Class frmAdditionsDeductions
             Else
                 .ModificationDate = Now
                 ' Portal row status 1 moves to 2 on any update; other values are kept as they are.
-                If .enmPortalRowStatus = 1 Then
-                    .enmPortalRowStatus = 2
+                If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
             End If
 

@@ -430,8 +430,8 @@ ExitLabel:
                     'Employee and Pay should have same Pay Frequency, update employee here (not pays yet)
                     If robjEmployee.FKLUPayFrequency <> objPay1.FKLUPayFrequency Then
                         robjEmployee.FKLUPayFrequency = objPay1.FKLUPayFrequency
-                        If robjEmployee.enmPortalRowStatus = 1 Then
-                            robjEmployee.enmPortalRowStatus = 2
+                        If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         blnProcessed = gobjVELRERIX.TorteTecUpdateEntity("Employee", robjEmployee)
@@ -564,8 +564,8 @@ ExitLabel:
         End With
 
 
-        If robjEmployee.enmPortalRowStatus = 1 Then
-            robjEmployee.enmPortalRowStatus = 2
+        If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         blnProcessed = gobjVELRERIX.TorteTecUpdateEntity("Employee", robjEmployee)
@@ -676,8 +676,8 @@ ExitLabel:
                     'Employee and Pay should have same Pay Frequency, update employee here (not pays yet)
                     If vblnPayFreqChanged Then
                         robjEmployee.FKLUPayFrequency = objPay1.FKLUPayFrequency
-                        If robjEmployee.enmPortalRowStatus = 1 Then
-                            robjEmployee.enmPortalRowStatus = 2
+                        If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
                         blnProcessed = gobjVELRERIX.TorteTecUpdateEntity("Employee", robjEmployee)
                         gobjGlobalData.PayFrequency = CType(robjEmployee.FKLUPayFrequency, qgPayFrequencyEnum)
@@ -901,8 +901,8 @@ ExitLabel:
                 End With
 
 
-                If robjEmployee.enmPortalRowStatus = 1 Then
-                    robjEmployee.enmPortalRowStatus = 2
+                If robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    robjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
 
                 blnProcessed = gobjVELRERIX.TorteTecUpdateEntity("Employee", robjEmployee)
@@ -1427,8 +1427,8 @@ ExitLabel:
 
             .FPSSubmitted = vblnFPSSubmitted
 
-            If .enmPortalRowStatus = 1 Then
-                .enmPortalRowStatus = 2
+            If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
         End With
 

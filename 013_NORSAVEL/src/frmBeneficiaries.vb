@@ -1120,8 +1120,8 @@ ErrLabel:
             .NOWSchemeIndicator = Me.txtNOWSchemeIndicator.Text
             .NESTEmployerRef = Me.txtNESTEmployerRef.Text
             ' A portal row status of 1 becomes 2. Any other status is left unchanged.
-            If objBeneficiary.enmPortalRowStatus = 1 Then
-                objBeneficiary.enmPortalRowStatus = 2
+            If objBeneficiary.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                objBeneficiary.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
         End With
 

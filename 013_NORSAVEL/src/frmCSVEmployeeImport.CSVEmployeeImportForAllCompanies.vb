@@ -1934,8 +1934,8 @@ Partial Class frmCSVEmployeeImport
 
                     ' An enmPortalRowStatus of 1 is moved to 2 whenever this import saves the
                     ' employee.
-                    If objEmpComp.enmPortalRowStatus = 1 Then
-                        objEmpComp.enmPortalRowStatus = 2
+                    If objEmpComp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        objEmpComp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                     ' The employee is written once per row, after all fields. lngRecordsComplete
                     ' counts only successful writes, and pay history and previous employment are

@@ -646,8 +646,8 @@ ErrorHandler:
 
                     Dim blnResult As Boolean
 
-                    If objEmployee.enmPortalRowStatus = 1 Then
-                        objEmployee.enmPortalRowStatus = 2
+                    If objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        objEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                     blnResult = gobjVELRERIX.TorteTecUpdateEntity("employee", objEmployee)
 

@@ -611,8 +611,8 @@ Partial Friend Class frmCompany
                     ' A portal row status of 1 moves to 2 whenever the row is changed. Any other
                     ' status is left alone. The company record gets the same treatment further
                     ' down.
-                    If objEOYTotals.Item(1).enmPortalRowStatus = 1 Then
-                        objEOYTotals.Item(1).enmPortalRowStatus = 2
+                    If objEOYTotals.Item(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        objEOYTotals.Item(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                     ' The EOY row is written here at once, apart from the company record that the
                     ' caller saves.
@@ -1243,8 +1243,8 @@ Partial Friend Class frmCompany
             .CompanyEmailMessage = mstrCompanyEmailBody
 
 
-            If .enmPortalRowStatus = 1 Then
-                .enmPortalRowStatus = 2
+            If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             End If
 
             ' A repeated pattern stores 2 and the last day of the month stores 0. A numeric day

@@ -475,8 +475,8 @@ PROC_ERR:
                 'Bug fix 69143 EDI Changes new flags set
                 colEmployees.Item(1).HolCreditsChanged = True
                 colEmployees.Item(1).RecalcHolCredits = True
-                If colEmployees.Item(1).enmPortalRowStatus = 1 Then
-                    colEmployees.Item(1).enmPortalRowStatus = 2
+                If colEmployees.Item(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    colEmployees.Item(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
                 UpdateBFHolidayCredits = gobjVELRERIX.TorteTecUpdateEntity("Employee", colEmployees.Item(1))
             End If

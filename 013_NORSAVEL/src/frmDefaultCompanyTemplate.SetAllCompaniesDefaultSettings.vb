@@ -185,7 +185,7 @@ Partial Friend Class frmDefaultCompanyTemplate
                 GenerateDefaultTaxMonthsWithDifferentDates(CInt(mobjDefaultCompany.DayOfWeek + 1), CInt(mobjDefaultCompany.WeekNumberOfMonth), mobjDefaultCompany.FirstMonthlyPayPeriodEndDate, mobjCompany.PKCompany)
             End If
 
-            If mobjCompany.enmPortalRowStatus = 1 Then mobjCompany.enmPortalRowStatus = 2
+            If mobjCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then mobjCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
             ' Only updates that return True are counted. A failed update is skipped and the loop
             ' carries on.
             If gobjVELRERIX.TorteTecUpdateEntity("Company", mobjCompany) Then

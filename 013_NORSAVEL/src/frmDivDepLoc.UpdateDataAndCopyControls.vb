@@ -267,7 +267,7 @@ ErrLabel:
                     With objDivision
                         ' A portal status of 1 becomes 2 before validation and saving. Other
                         ' values are left unchanged.
-                        If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+                        If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End With
 
                     'Validate the Division
@@ -359,7 +359,7 @@ ErrLabel:
                     With objDepartment
                         ' A portal status of 1 becomes 2, the same rule used for divisions and
                         ' locations.
-                        If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+                        If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End With
 
                     'Validate the Department
@@ -439,7 +439,7 @@ ErrLabel:
                     'Get the current Location
                     objLocation = mobjLocation
                     With objLocation
-                        If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+                        If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End With
 
                     'Validate the Location
@@ -584,7 +584,7 @@ ErrLabel:
             .LogoLocation = Trim(txtDivisionLogo.Text)
             ' The portal status rule is applied here too, so an object that went through this copy
             ' and then UpdateDivisions gets the 1-to-2 change only once.
-            If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+            If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End With
 
         CopyControlsToDivisionObject = True
@@ -611,7 +611,7 @@ ErrLabel:
             .DepartmentName = Trim(txtDepartmentDescription.Text)
             .ShortCode = Trim(txtDepartmentShortCode.Text)
             .DepartmentGLCode = Trim(txtDepartmentGLCode.Text)
-            If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+            If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End With
 
         CopyControlsToDepartmentObject = True
@@ -638,7 +638,7 @@ ErrLabel:
             .LocationName = Trim(txtLocationDescription.Text)
             .ShortCode = Trim(txtLocationShortCode.Text)
             .LocationGLCode = Trim(txtLocationGLCode.Text)
-            If .enmPortalStatus = 1 Then .enmPortalStatus = 2
+            If .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then .enmPortalStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End With
 
         CopyControlsToLocationObject = True

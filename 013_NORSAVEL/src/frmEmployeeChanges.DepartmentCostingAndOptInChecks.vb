@@ -230,8 +230,8 @@ Partial Friend Class frmEmployeeChanges
 
         ' This applies after both branches. Only status 1 is moved to 2, and other values are left
         ' as they are.
-        If robjEmployeePensionFund.enmPortalRowStatus = 1 Then
-            robjEmployeePensionFund.enmPortalRowStatus = 2
+        If robjEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            robjEmployeePensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         Exit Function

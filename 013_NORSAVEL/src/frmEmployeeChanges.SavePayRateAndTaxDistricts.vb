@@ -233,7 +233,7 @@ L0:
 
             ' A portal row status of 1 becomes 2 before the update, and any other status is left
             ' unchanged.
-            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
             boolUpdateEmployee = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 
@@ -265,7 +265,7 @@ L0:
                         .Salary = objPayHistory.Salary
                         .StdHours = objPayHistory.StdHours
                     End With
-                    If mobjEmployee.enmPortalRowStatus = 1 Then mobjEmployee.enmPortalRowStatus = 2
+                    If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     boolUpdateEmployee = gobjVELRERIX.TorteTecUpdateEntity("Employee", mobjEmployee)
                 End If
             End If

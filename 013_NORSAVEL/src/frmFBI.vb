@@ -1615,8 +1615,8 @@ ErrorHandler:
                     ' when it is 1.
                     gobjGlobalData.CurrentCompany.SenderId = objFBIRegistration.SenderId
                     gobjGlobalData.CurrentCompany.AuthenicationValue = objFBIRegistration.AuthenicationValue
-                    If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
-                        gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
+                    If gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
                 End If
             Else
@@ -2128,8 +2128,8 @@ ErrorHandler:
                 ' The in-memory current company is kept in step with the committed credentials.
                 gobjGlobalData.CurrentCompany.SenderId = Trim(txtSenderID.Text)
                 gobjGlobalData.CurrentCompany.AuthenicationValue = Trim(txtPassword.Text)
-                If gobjGlobalData.CurrentCompany.enmPortalRowStatus = 1 Then
-                    gobjGlobalData.CurrentCompany.enmPortalRowStatus = 2
+                If gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                    gobjGlobalData.CurrentCompany.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 End If
             End If
         Else

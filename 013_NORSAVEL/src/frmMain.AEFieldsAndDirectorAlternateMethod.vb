@@ -55,8 +55,8 @@ Partial Friend Class frmMain
 		gobjGlobalData.CurrentEmployee.OptOutViaAPI = 0
 		' Portal row status 1 is moved to 2 before each Employee save; other values are left
 		' unchanged.
-		If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-			gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+		If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+			gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 		End If
 		If gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = False Then
 			DisplayWarningMessage("Failed to update Employee for Reenrolment.")
@@ -211,8 +211,8 @@ Err_EmployeeQualifiesForAE:
 			If mblnOptinNow = True Then
 				mblnOptinNow = False
 				gobjGlobalData.CurrentEmployee.ActiveAEPension = False
-				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 				End If
 				
 				ResetAEFields = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
@@ -228,8 +228,8 @@ Err_EmployeeQualifiesForAE:
 				If HasBeenCalculated Then
 					gobjGlobalData.CurrentEmployee.ActiveAEPension = False
 					
-					If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-						gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+					If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+						gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 					End If
 					ResetAEFields = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 				End If
@@ -246,8 +246,8 @@ Err_EmployeeQualifiesForAE:
 						End If
 					Next 
 				End If
-				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 				End If
 				ResetAEFields = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 			ElseIf mblnEnrollCancelled = True Then 
@@ -255,8 +255,8 @@ Err_EmployeeQualifiesForAE:
 				gobjGlobalData.CurrentEmployee.ActiveAEPension = True
 				ResetAEFields = gobjVELRERIX.TorteTecInsertEntity("AutoEnrolHistory", mobjAutoEnrolHistoryDeleted, -1)
 				
-				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 				End If
 				ResetAEFields = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 			ElseIf mblnOptOutNow = True And Not mcolEmployeePensionFunds Is Nothing Then 
@@ -281,8 +281,8 @@ Err_EmployeeQualifiesForAE:
 					Next 
 				End If
 				gobjGlobalData.CurrentEmployee.ActiveAEPension = True
-				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+				If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+					gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 				End If
 				ResetAEFields = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 				mblnOptOutNow = False
@@ -293,8 +293,8 @@ Err_EmployeeQualifiesForAE:
 				gobjGlobalData.CurrentEmployee.QualifyingEarnings = Math.Round(mdblQualifyingEarningsStored, 2, MidpointRounding.AwayFromZero)
 				gobjGlobalData.CurrentEmployee.AECategory = CLng(mlngAECategoryStored)
 			End If
-			If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-				gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+			If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+				gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 			End If
 			
 			' Each write overwrites the return value, so it reports only this final Employee

@@ -161,8 +161,8 @@ Partial Friend Class frmMain
                         gobjGlobalData.CurrentEmployee.FPSSubmitted = False
 
                         ' Status 1 becomes 2 before every Employee save in this routine.
-                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                         End If
 
@@ -233,8 +233,8 @@ Partial Friend Class frmMain
                                 .BFHolidayCreditsAdjustment = .CFHolidayCreditsAdjustment
                             End With
 
-                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                            If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                             End If
                             blnSuccess = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
@@ -269,8 +269,8 @@ Partial Friend Class frmMain
                                                     Dim apayrollstatusid As Integer
                                                     IdentifyLUPayrollStatusRecord("Left", objPayrollStatus, apayrollstatusid)
                                                     gobjGlobalData.CurrentEmployee.FKLUPayrollStatus = apayrollstatusid
-                                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-                                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                                                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                                                     End If
                                                     gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

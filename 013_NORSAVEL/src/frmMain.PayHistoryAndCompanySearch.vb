@@ -365,8 +365,8 @@ PopulateBasicPay_Error:
 
 
                 'If these are changed, set PortalStatus to changed
-                If (gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1) Then _
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                If (gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent) Then _
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                 lblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 
@@ -409,8 +409,8 @@ PopulateBasicPay_Error:
                 gobjGlobalData.CurrentEmployee.PayDate = lclsPayHistory.StartDate
                 gobjGlobalData.CurrentEmployee.CalculationType = lclsPayHistory.CalculationType
                 'If these are changed, set PortalStatus to changed
-                If (gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1) Then _
-                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                If (gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent) Then _
+                gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                 lblnOK = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
 
                 If Not vblnSuppressPayRateMsg Then

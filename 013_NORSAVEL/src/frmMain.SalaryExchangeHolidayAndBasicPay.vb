@@ -615,8 +615,8 @@ ErrLabel:
                         chkDirector.CheckState = System.Windows.Forms.CheckState.Unchecked
 
                         'CHANGE ROWSTATE
-                        If .enmPortalRowStatus = 1 Then
-                            .enmPortalRowStatus = 2
+                        If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                            .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                         End If
 
                         lblnUpdateData = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

@@ -782,8 +782,8 @@ Partial Friend Class frmMain
                     '       Start of pay
                     '   BFHolidayCreditsAccrued "Brought Forward" credits Accrued
                     '       Start of pay
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                        gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     End If
 
                     If Not gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) Then
@@ -913,8 +913,8 @@ Partial Friend Class frmMain
         gobjGlobalData.CurrentEmployee.LastTaxWM = mObjPay.TaxWM
         gobjGlobalData.CurrentEmployee.FPSSubmitted = False
 
-        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then
-            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+        If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+            gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
         End If
 
         ' The pay reference period uses the pay frequency set on the employee just above. It must
@@ -929,7 +929,7 @@ Partial Friend Class frmMain
         mObjPay.PRPEndDate = dtmPRPEndDate
 
         mObjPay.WPKPay = 0
-        mObjPay.enmPortalRowStatus = 0
+        mObjPay.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate
 
         ' The pension variable still holds the last row from the pension loop above, so it is
         ' Nothing only when there were no pay pension rows. The contribution status is

@@ -530,7 +530,7 @@ ErrLabel:
                     mecDirectorStartDate.Text = DateEmpty()
                     chkDirector.CheckState = CheckState.Unchecked
                     ' Only status 1 is moved to 2; any other status is left as it is.
-                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 1 Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = 2
+                    If gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then gobjGlobalData.CurrentEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                     ' The result becomes the save result, so a failed update returns False even
                     ' after "Yes".
                     CheckDirectorStartDate = gobjVELRERIX.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)

@@ -407,9 +407,9 @@ Partial Friend Class frmPensionMaintenance
 					
 					' A row already in portal status 1 is moved to 2 when modified, and other
 					' statuses are left as they are.
-					If lclsPensionFund.enmPortalRowStatus = 1 Then
+					If lclsPensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
 						
-						lclsPensionFund.enmPortalRowStatus = 2
+						lclsPensionFund.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 						
 					End If
 					

@@ -547,8 +547,8 @@ Partial Module modMain
                                         End If
                                         ' The same change of enmPortalRowStatus from 1 to 2 is
                                         ' made before every save of an employee in this function.
-                                        If .enmPortalRowStatus = 1 Then
-                                            .enmPortalRowStatus = 2
+                                        If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                            .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                         End If
                                         .QPayMode = True
                                     End With
@@ -2600,8 +2600,8 @@ Partial Module modMain
                                             End If
                                     End Select
 
-                                    If .enmPortalRowStatus = 1 Then
-                                        .enmPortalRowStatus = 2
+                                    If .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                        .enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                     End If
                                 End With
                             End If
@@ -2758,8 +2758,8 @@ Partial Module modMain
                                             If lclsEmp.ApprenticeshipEndDate < #1/1/1901# Then
                                                 lclsEmp.ApprenticeshipEndDate = #1/1/1800#
                                             End If
-                                            If lclsEmp.enmPortalRowStatus = 1 Then
-                                                lclsEmp.enmPortalRowStatus = 2
+                                            If lclsEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                                lclsEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                             End If
                                             ' The employee is saved again before the pension row
                                             ' is inserted.
@@ -2794,8 +2794,8 @@ Partial Module modMain
                                                 Else
                                                     lclsEmployees(1).WorkerPostponeDate = ldtmPostponementDate
                                                 End If
-                                                If lclsEmployees(1).enmPortalRowStatus = 1 Then
-                                                    lclsEmployees(1).enmPortalRowStatus = 2
+                                                If lclsEmployees(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                                    lclsEmployees(1).enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                                 End If
                                                 ' This saves the reloaded record, not lclsEmp.
                                                 gobjVELRERIX.TorteTecUpdateEntity("employee", lclsEmployees(1))
@@ -2869,8 +2869,8 @@ Partial Module modMain
                             If lclsEmp.ApprenticeshipEndDate < #1/1/1901# Then
                                 lclsEmp.ApprenticeshipEndDate = #1/1/1800#
                             End If
-                            If lclsEmp.enmPortalRowStatus = 1 Then
-                                lclsEmp.enmPortalRowStatus = 2
+                            If lclsEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                lclsEmp.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                             End If
 
                             ' After the employee is saved, the pay history entry starting exactly

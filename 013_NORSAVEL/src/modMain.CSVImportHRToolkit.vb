@@ -1187,7 +1187,7 @@ Partial Module modMain
                         'Update the Employee Record on the database
 
                         'Row status 1 = Newly submitted, set to 2 so as the changes are pushed to Client Portal DB
-                        If mobjEmployee.enmPortalRowStatus = 1 Then mobjEmployee.enmPortalRowStatus = 2
+                        If mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then mobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
 
                         ' After a successful update, the pay history row whose start date equals
                         ' the row's pay date is updated; if none matches, a new pay history row

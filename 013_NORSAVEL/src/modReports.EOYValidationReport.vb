@@ -1013,8 +1013,8 @@ Partial Module modReports
 
                                 ' Whenever the tidy changes the record, a status of 1 is moved to
                                 ' 2. Any other status is saved unchanged.
-                                If lobjEmployee.enmPortalRowStatus = 1 Then
-                                    lobjEmployee.enmPortalRowStatus = 2
+                                If lobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.Sent Then
+                                    lobjEmployee.enmPortalRowStatus = GalneRen.Portal.Enums.PortalRowStatus.SendAndUpdate
                                 End If
 
 
