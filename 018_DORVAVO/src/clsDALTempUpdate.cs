@@ -20,19 +20,17 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRow(int vintPK, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 // The result of GetConnectionString is overwritten later only when zero rows come
                 // back. A false here followed by a successful open would still return false.
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelect1TempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelect1TempUpdate";
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 cmd.Connection = connection;
                 connection.Open();
@@ -41,27 +39,27 @@ namespace DORVAVO
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 // This is reached only on success. An exception skips it, and the connection stays
                 // open until the pool or the garbage collector reclaims it.
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
+                blnSuccess = false;
                 // Throwing the caught variable resets the stack trace to this line. The overloads
                 // that use a bare throw keep the original trace.
-                throw exception;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 // The rows array is never read, so this call has no effect on the outcome.
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -70,38 +68,36 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRows(ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelectAllTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectAllTempUpdate";
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -110,41 +106,39 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRow(int vintPK)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spDelete1TempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spDelete1TempUpdate";
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 cmd.Connection = connection;
                 connection.Open();
                 // The count depends on NOCOUNT inside the procedure. If NOCOUNT is on, the count
                 // is -1, which is not 0, so this method returns true even when no row was deleted.
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -153,38 +147,36 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRows()
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spDeleteAllTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spDeleteAllTempUpdate";
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -193,18 +185,16 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(dstTempUpdate.tblTempUpdateRow vdrTempUpdate, ref int rintPKRowJustInserted)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             clsDALTempUpdateParameter parameter = new clsDALTempUpdateParameter();
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spInsertTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spInsertTempUpdate";
                 // Insert mode adds no key parameter, so the procedure must generate the key and
                 // select it as the first column of its first row.
                 parameter.SetParameter(ref cmd, vdrTempUpdate, clsEnum.enmSQLOperation.Insert);
@@ -216,17 +206,17 @@ namespace DORVAVO
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -236,15 +226,13 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(dstTempUpdate.tblTempUpdateRow vdrTempUpdate, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             clsDALTempUpdateParameter parameter = new clsDALTempUpdateParameter();
             try
             {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                cmdText = "spInsertTempUpdate";
-                cmd.CommandText = cmdText;
+                cmd.CommandText = "spInsertTempUpdate";
                 parameter.SetParameter(ref cmd, vdrTempUpdate, clsEnum.enmSQLOperation.Insert);
                 cmd.Connection = rcnn;
                 // A SqlCommand on a connection with a pending transaction must be given that
@@ -252,17 +240,17 @@ namespace DORVAVO
                 cmd.Transaction = rtrn;
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -271,40 +259,38 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateRow(dstTempUpdate.tblTempUpdateRow vdrTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             clsDALTempUpdateParameter parameter = new clsDALTempUpdateParameter();
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spUpdateTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spUpdateTempUpdate";
                 parameter.SetParameter(ref cmd, vdrTempUpdate, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -313,36 +299,34 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateRow(dstTempUpdate.tblTempUpdateRow vdrTempUpdate, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
-            int num = 0;
+            bool blnSuccess = true;
+            int intRowsAffected = 0;
             clsDALTempUpdateParameter parameter = new clsDALTempUpdateParameter();
             try
             {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                cmdText = "spUpdateTempUpdate";
-                cmd.CommandText = cmdText;
+                cmd.CommandText = "spUpdateTempUpdate";
                 parameter.SetParameter(ref cmd, vdrTempUpdate, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = rcnn;
                 cmd.Transaction = rtrn;
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -351,41 +335,39 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByWFKTempUpdate(long vlngWFK, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 // The procedure name ends ByTempUpdate, which selects on the self-referencing
                 // parent key and not the company key.
-                str = "spSelectByWFKForTempUpdateByTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectByWFKForTempUpdateByTempUpdate";
                 cmd.Parameters.Add("@lngWFK", SqlDbType.BigInt).Value = vlngWFK;
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -394,39 +376,37 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByWFKCompany(long vlngWFK, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelectByWFKForTempUpdateByCompany";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectByWFKForTempUpdateByCompany";
                 cmd.Parameters.Add("@lngWFK", SqlDbType.BigInt).Value = vlngWFK;
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -435,39 +415,37 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByEnumRowState(int venm, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelectByEnumForTempUpdateByRowState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectByEnumForTempUpdateByRowState";
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -476,39 +454,37 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByEnumUpdateState(int venm, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelectByEnumForTempUpdateByUpdateState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectByEnumForTempUpdateByUpdateState";
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -518,39 +494,37 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByEnumProcessState(int venm, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spSelectByEnumForTempUpdateByProcessState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spSelectByEnumForTempUpdateByProcessState";
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = venm;
                 cmd.Connection = connection;
                 connection.Open();
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
                 DataRow[] rows = rdtTempUpdate.GetErrors();
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -559,39 +533,37 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteByWFKTempUpdate(long vlngWFK)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spDeleteByWFKForTempUpdateByTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spDeleteByWFKForTempUpdateByTempUpdate";
                 cmd.Parameters.Add("@lngWFK", SqlDbType.BigInt).Value = vlngWFK;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -600,39 +572,37 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteByWFKCompany(long vlngWFK)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spDeleteByWFKForTempUpdateByCompany";
-                cmd.CommandText = str;
+                cmd.CommandText = "spDeleteByWFKForTempUpdateByCompany";
                 cmd.Parameters.Add("@lngWFK", SqlDbType.BigInt).Value = vlngWFK;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -640,17 +610,15 @@ namespace DORVAVO
         /// </summary>
         public bool SelectTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState lngenmTempUpdateProcessState, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxSelectTempUpdateRowsByenmProcessState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxSelectTempUpdateRowsByenmProcessState";
                 // The enum is boxed without an int cast. SqlClient converts it using the declared
                 // Int type, which works only while SyncProcessState is backed by int.
                 cmd.Parameters.Add("@lngenmTempUpdateProcessState", SqlDbType.Int).Value = lngenmTempUpdateProcessState;
@@ -659,21 +627,21 @@ namespace DORVAVO
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -682,17 +650,15 @@ namespace DORVAVO
         /// </summary>
         public bool SelectTempUpdateRowsByenmProcessStateAndWFKCompany(int lngWFKCompany, GalneRen.Payroll.Enums.SyncProcessState lngenmTempUpdateProcessState, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxSelectTempUpdateRowsByenmProcessStateAndWFKCompany";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxSelectTempUpdateRowsByenmProcessStateAndWFKCompany";
                 cmd.Parameters.Add("@lngenmTempUpdateProcessState", SqlDbType.Int).Value = lngenmTempUpdateProcessState;
                 cmd.Parameters.Add("@lngWFKCompany", SqlDbType.Int).Value = lngWFKCompany;
                 cmd.Connection = connection;
@@ -700,21 +666,21 @@ namespace DORVAVO
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -723,17 +689,15 @@ namespace DORVAVO
         /// </summary>
         public bool SelectTempUpdateRowsByenmProcessStateAndParent(string strParent, long lngParentWebPrimaryKey, GalneRen.Payroll.Enums.SyncProcessState lngenmTempUpdateProcessState, ref dstTempUpdate.tblTempUpdateDataTable rdtTempUpdate)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxSelectTempUpdateRowsByenmProcessStateAndParent";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxSelectTempUpdateRowsByenmProcessStateAndParent";
                 cmd.Parameters.Add("@lngenmTempUpdateProcessState", SqlDbType.Int).Value = lngenmTempUpdateProcessState;
                 // VarChar with no size lets SqlClient size the parameter from the string. A null
                 // strParent leaves the value null instead of DBNull, so the procedure may reject
@@ -747,21 +711,21 @@ namespace DORVAVO
                 rdtTempUpdate.Load(cmd.ExecuteReader());
                 if (rdtTempUpdate.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -770,40 +734,38 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateTempUpdateState(int vlngPKTempUpdate, GalneRen.Payroll.Enums.SyncState vlngenmTempUpdateState)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxUpdateTempUpdateState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxUpdateTempUpdateState";
                 cmd.Parameters.Add("@lngPKTempUpdate", SqlDbType.Int).Value = vlngPKTempUpdate;
                 cmd.Parameters.Add("@lngenmTempUpdateState", SqlDbType.Int).Value = (int)vlngenmTempUpdateState;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -812,40 +774,38 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateTempUpdateProcessState(int vlngPKTempUpdate, GalneRen.Payroll.Enums.SyncProcessState vlngenmTempUpdateProcessState)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxUpdateTempUpdateProcessState";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxUpdateTempUpdateProcessState";
                 cmd.Parameters.Add("@lngPKTempUpdate", SqlDbType.Int).Value = vlngPKTempUpdate;
                 cmd.Parameters.Add("@lngenmTempUpdateProcessState", SqlDbType.Int).Value = (int)vlngenmTempUpdateProcessState;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -854,40 +814,38 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateTempUpdateProcessStateByWFKTempUpdate(int vlngWFKTempUpdate, GalneRen.Payroll.Enums.SyncProcessState vlngenmTempUpdateProcessState)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                str = "spxUpdateTempUpdateProcessStateWFKTempUpdate";
-                cmd.CommandText = str;
+                cmd.CommandText = "spxUpdateTempUpdateProcessStateWFKTempUpdate";
                 cmd.Parameters.Add("@lngWFKTempUpdate", SqlDbType.Int).Value = vlngWFKTempUpdate;
                 cmd.Parameters.Add("@lngenmTempUpdateProcessState", SqlDbType.Int).Value = (int)vlngenmTempUpdateProcessState;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -896,42 +854,40 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateTempUpdateProcessStateFromStringOfPKs(string strListOfPKTempUpdate, GalneRen.Payroll.Enums.SyncProcessState vlngenmTempUpdateProcessState)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
-            int num = 0;
+            int intRowsAffected = 0;
             try
             {
-                flag = new clsConnection().GetConnectionString(ref connectionString);
+                blnSuccess = new clsConnection().GetConnectionString(ref connectionString);
                 SqlConnection connection = new SqlConnection(connectionString);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
-                cmdText = "spxUpdateTempUpdateProcessStateFromStringOfPKs";
-                cmd.CommandText = cmdText;
+                cmd.CommandText = "spxUpdateTempUpdateProcessStateFromStringOfPKs";
                 // An empty list reaches the procedure as is. If it splits the string into no keys,
                 // nothing is updated and the method returns false.
                 cmd.Parameters.Add("@strPKTempUpdate", SqlDbType.NVarChar).Value = strListOfPKTempUpdate;
                 cmd.Parameters.Add("@lngenmProcessState", SqlDbType.Int).Value = (int)vlngenmTempUpdateProcessState;
                 cmd.Connection = connection;
                 connection.Open();
-                num = cmd.ExecuteNonQuery();
-                if (num == 0)
+                intRowsAffected = cmd.ExecuteNonQuery();
+                if (intRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 connection.Close();
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
