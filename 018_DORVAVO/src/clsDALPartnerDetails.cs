@@ -19,7 +19,7 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRow(int vintPK, ref dstPartnerDetails.tblPartnerDetailsDataTable rdtPartnerDetails)
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			
@@ -29,7 +29,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -70,7 +70,7 @@ namespace DORVAVO
 				//check for rows if returned
 				if (rdtPartnerDetails.Rows.Count == 0)
 				{
-					flag = false;
+					blnSuccess = false;
 				}
 
 
@@ -78,15 +78,15 @@ namespace DORVAVO
 		
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
 
         /// <summary>
@@ -95,7 +95,7 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRows(ref dstPartnerDetails.tblPartnerDetailsDataTable rdtPartnerDetails)
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			
@@ -105,7 +105,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -137,23 +137,23 @@ namespace DORVAVO
 				//check for rows if returned
 				if (rdtPartnerDetails.Rows.Count == 0)
 				{
-					flag = false;
+					blnSuccess = false;
 				}
 
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
 
         /// <summary>
@@ -163,7 +163,7 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRow(int vintPK)
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			int intNumRowsEffected = 0;
@@ -174,7 +174,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -210,21 +210,21 @@ namespace DORVAVO
 				//check for rows deleted
 				if (intNumRowsEffected == 0)
 				{ 
-					flag = false;
+					blnSuccess = false;
 				}
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
 
         /// <summary>
@@ -233,7 +233,7 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRows()
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			int intNumRowsEffected = 0;
@@ -244,7 +244,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -279,21 +279,21 @@ namespace DORVAVO
 				
 				if (intNumRowsEffected == 0)
 				{ 
-					flag = false;
+					blnSuccess = false;
 				}
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
 
         /// <summary>
@@ -304,7 +304,7 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted)
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			clsDALPartnerDetailsParameter pDALPartnerDetailsParameter = new clsDALPartnerDetailsParameter();
@@ -315,7 +315,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -350,15 +350,15 @@ namespace DORVAVO
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
       
         /// <summary>
@@ -367,7 +367,7 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             string strSQLStatement = "";
             clsDALPartnerDetailsParameter pDALPartnerDetailsParameter = new clsDALPartnerDetailsParameter();
 
@@ -395,20 +395,20 @@ namespace DORVAVO
             }
             catch (SqlException sqlEx)
             {
-                flag = false;
+                blnSuccess = false;
                 throw sqlEx;
             }
             catch (Exception err)
             {
-                flag = false;
+                blnSuccess = false;
                 throw err;
             }
-            return flag;
+            return blnSuccess;
         }
         
         public bool UpdateRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails)
 		{
-			bool flag = true;
+			bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			int intNumRowsEffected = 0;
@@ -420,7 +420,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -459,21 +459,21 @@ namespace DORVAVO
 				//check for rows updated
 				if (intNumRowsEffected == 0)
 				{ 
-					flag = false;
+					blnSuccess = false;
 				}
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
 		}
            
         /// <summary>
@@ -482,7 +482,7 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             string strSQLStatement = "";
             int intNumRowsEffected = 0;
             clsDALPartnerDetailsParameter pDALPartnerDetailsParameter = new clsDALPartnerDetailsParameter();
@@ -509,20 +509,20 @@ namespace DORVAVO
                 //check for rows updated
                 if (intNumRowsEffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
             catch (SqlException sqlEx)
             {
-                flag = false;
+                blnSuccess = false;
                 throw sqlEx;
             }
             catch (Exception err)
             {
-                flag = false;
+                blnSuccess = false;
                 throw err;
             }
-            return flag;
+            return blnSuccess;
         }
 	 //Foreign Key				
      
@@ -530,7 +530,7 @@ namespace DORVAVO
         {
                // Loads all partner rows that belong to employee vintFK. False means the employee
                // has none, or the table was empty and still is.
-               bool flag = true;
+               bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			
@@ -540,7 +540,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -576,31 +576,31 @@ namespace DORVAVO
 				//check for rows if returned
 				if (rdtPartnerDetails.Rows.Count == 0)
 				{
-					flag = false;
+					blnSuccess = false;
 				}
 
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 
 				throw sqlEx;
 
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
         }
 
         public bool DeleteByFKEmployee(int vintFK)
         {
                		// Deletes every partner row that belongs to employee vintFK. False when the
                		// employee had no partner rows.
-               		bool flag = true;
+               		bool blnSuccess = true;
 			string strSQLStatement = "";
 			string strConnection = "";
 			int intNumRowsEffected = 0;
@@ -611,7 +611,7 @@ namespace DORVAVO
 
 				//get the connection details
 
-				flag = cnnn.GetConnectionString(ref strConnection);
+				blnSuccess = cnnn.GetConnectionString(ref strConnection);
 
 				//establish the connection
 
@@ -648,21 +648,21 @@ namespace DORVAVO
 				
 				if (intNumRowsEffected == 0)
 				{ 
-					flag = false;
+					blnSuccess = false;
 				}
 
 			}
 			catch (SqlException sqlEx)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw sqlEx;
 			}
 			catch (Exception err)
 			{
-				flag = false;
+				blnSuccess = false;
 				throw err;
 			}
-			return flag;	
+			return blnSuccess;	
         }
   }
 }
