@@ -14,7 +14,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectEmployeeAEPensionByFKEmployee (int vintFK, ref Datasets.Extended.dstxEmployeeAutoEnrolmentPension.vwEmployeeAutoEnrolmentPensionByEmployeeDataTable rdtEmployeeAEPension)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -22,7 +22,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -44,23 +44,23 @@ public class clsDALEmployeePensionFund
       // left empty in that case.
       if (rdtEmployeeAEPension.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -122,7 +122,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectEmployeeAEPensionByPensionFundAndUpliftState (int lngFKPensionFund, GalneRen.AutoEnrolment.Enums.AERateUpliftState lngenmAERateUpliftState, ref Datasets.Extended.dstxEmployeePensionFundByPensionFundAndUpliftState.spxSelectEmployeePensionFundByPensionFundAndUpliftStateDataTable rdtEmployeePensionFundByPensionFundAndUpliftState)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -130,7 +130,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -151,25 +151,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFundByPensionFundAndUpliftState.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFundByPensionFundAndUpliftState.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -178,7 +178,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectEmployeePensionFundByCompanyAndPensionFundAndPaymentSource (int lngFKPensionFund, int lngFKCompany, string strPaymentSourceName, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -186,7 +186,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -208,25 +208,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -234,7 +234,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectRow (int vintPK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -242,7 +242,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -260,25 +260,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -286,7 +286,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectRows (ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -294,7 +294,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -312,25 +312,25 @@ public class clsDALEmployeePensionFund
       // An empty table returns false here, the same as a lookup that found nothing.
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -339,7 +339,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteRow (int vintPK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -348,7 +348,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -368,23 +368,23 @@ public class clsDALEmployeePensionFund
       // returns true whether or not a row was removed.
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -393,7 +393,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteRows ()
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -402,7 +402,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -419,23 +419,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -444,7 +444,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool InsertRow (DORVAVO.Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow vdrEmployeePensionFund, ref int rintPKRowJustInserted)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -454,7 +454,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -480,16 +480,16 @@ public class clsDALEmployeePensionFund
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -499,7 +499,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool InsertRow (DORVAVO.Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow vdrEmployeePensionFund, ref int rintPKRowJustInserted, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
 
@@ -526,16 +526,16 @@ public class clsDALEmployeePensionFund
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -544,7 +544,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool UpdateRow (DORVAVO.Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow vdrEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -554,7 +554,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -575,23 +575,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -601,7 +601,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool UpdateRow (DORVAVO.Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundRow vdrEmployeePensionFund, ref System.Data.SqlClient.SqlConnection rcnn, ref System.Data.SqlClient.SqlTransaction rtrn)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     int intRetCode = 0;
@@ -625,21 +625,21 @@ public class clsDALEmployeePensionFund
       // A zero count here lets the caller decide whether to abandon the whole transaction.
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
     }
     catch (System.Data.SqlClient.SqlException)
     {
-      flag = false;
+      blnSuccess = false;
       throw;
     }
     catch (System.Exception)
     {
-      flag = false;
+      blnSuccess = false;
       throw;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -647,7 +647,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByFKEmployee (int vintFK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -655,7 +655,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -673,25 +673,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -699,7 +699,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByFKPensionFund (int vintFK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -707,7 +707,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -725,25 +725,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -751,7 +751,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByFKLUPensionSchemeType (int vintFK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -759,7 +759,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -777,25 +777,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -803,7 +803,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByFKAEGroup (int vintFK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -811,7 +811,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -829,25 +829,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -856,7 +856,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByFKPaymentSource (int vintFK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -864,7 +864,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -882,25 +882,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -909,7 +909,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByEnumPostponementState (int venm, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -917,7 +917,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -935,25 +935,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -961,7 +961,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByEnumPortalRowStatus (int venm, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -969,7 +969,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -987,25 +987,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1014,7 +1014,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByEnumAERateUpliftState (int venm, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1022,7 +1022,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1040,25 +1040,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1066,7 +1066,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool SelectByWPKEmployeePensionFund (int vlngWPK, ref Datasets.Standard.dstEmployeePensionFund.tblEmployeePensionFundDataTable rdtEmployeePensionFund)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1074,7 +1074,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1092,25 +1092,25 @@ public class clsDALEmployeePensionFund
 
       if (rdtEmployeePensionFund.Rows.Count == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
       System.Data.DataRow[] rowErrors = rdtEmployeePensionFund.GetErrors();
 
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1119,7 +1119,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteByFKEmployee (int vintFK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1128,7 +1128,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1146,23 +1146,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1171,7 +1171,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteByFKPensionFund (int vintFK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1180,7 +1180,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1198,23 +1198,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1222,7 +1222,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteByFKLUPensionSchemeType (int vintFK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1231,7 +1231,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1249,23 +1249,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1273,7 +1273,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteByFKAEGroup (int vintFK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1282,7 +1282,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1300,23 +1300,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
   /// <summary>
@@ -1325,7 +1325,7 @@ public class clsDALEmployeePensionFund
   /// </summary>
   public bool DeleteByFKPaymentSource (int vintFK)
   {
-    bool flag = true;
+    bool blnSuccess = true;
 
     string sProcedureName = "";
     string sConnString = "";
@@ -1334,7 +1334,7 @@ public class clsDALEmployeePensionFund
     try
     {
       clsConnection objclsConnection = new clsConnection ();
-      flag = objclsConnection.GetConnectionString (ref sConnString);
+      blnSuccess = objclsConnection.GetConnectionString (ref sConnString);
            
       System.Data.SqlClient.SqlConnection Conn = new System.Data.SqlClient.SqlConnection(sConnString);
       System.Data.SqlClient.SqlCommand OleDbCmd = new System.Data.SqlClient.SqlCommand ();
@@ -1352,23 +1352,23 @@ public class clsDALEmployeePensionFund
 
       if (intRetCode == 0)
       {
-        flag = false;
+        blnSuccess = false;
       }
 
       Conn.Close ();
     }
     catch (System.Data.SqlClient.SqlException exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
     catch (System.Exception exc)
     {
-      flag = false;
+      blnSuccess = false;
       throw exc;
     }
 
-    return flag;
+    return blnSuccess;
   }
 
 }
