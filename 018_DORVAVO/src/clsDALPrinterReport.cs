@@ -19,18 +19,16 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRow(int vintPK, ref DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportDataTable rdtPrinterReport)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelect1PrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelect1PrinterReport";
                 command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 command.Connection = selectConnection;
                 selectConnection.Open();
@@ -40,19 +38,19 @@ namespace DORVAVO
                 rdtPrinterReport.Load(command.ExecuteReader());
                 if (rdtPrinterReport.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -62,36 +60,34 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRows(ref DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportDataTable rdtPrinterReport)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelectAllPrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelectAllPrinterReport";
                 command.Connection = selectConnection;
                 selectConnection.Open();
                 rdtPrinterReport.Load(command.ExecuteReader());
                 if (rdtPrinterReport.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -101,38 +97,36 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRow(int vintPK)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDelete1PrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spDelete1PrinterReport";
                 command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -143,19 +137,17 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRows()
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDeleteAllPrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spDeleteAllPrinterReport";
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
                 // If the procedure suppresses row counts, ExecuteNonQuery returns -1 and the zero
@@ -163,38 +155,36 @@ namespace DORVAVO
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
 
         public bool InsertRow(DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportRow vdrPrinterReport, ref int rintPKRowJustInserted)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             DORVAVO.clsDALPrinterReportParameter clsDALPrinterReportParameter = new DORVAVO.clsDALPrinterReportParameter();
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection insertConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spInsertPrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spInsertPrinterReport";
                 clsDALPrinterReportParameter.SetParameter(ref command, vdrPrinterReport, DORVAVO.clsEnum.enmSQLOperation.Insert);
                 command.Connection = insertConnection;
                 insertConnection.Open();
@@ -203,16 +193,16 @@ namespace DORVAVO
                 // NullReferenceException.
                 rintPKRowJustInserted = (int)command.ExecuteScalar();
                 insertConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -223,15 +213,13 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportRow vdrPrinterReport, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             DORVAVO.clsDALPrinterReportParameter clsDALPrinterReportParameter = new DORVAVO.clsDALPrinterReportParameter();
             try
             {
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spInsertPrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spInsertPrinterReport";
                 clsDALPrinterReportParameter.SetParameter(ref command, vdrPrinterReport, DORVAVO.clsEnum.enmSQLOperation.Insert);
                 command.Connection = rcnn;
                 // A connection with a pending local transaction only runs commands whose
@@ -239,55 +227,53 @@ namespace DORVAVO
                 // InvalidOperationException.
                 command.Transaction = rtrn;
                 rintPKRowJustInserted = (int)command.ExecuteScalar();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
 
         public bool UpdateRow(DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportRow vdrPrinterReport)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             DORVAVO.clsDALPrinterReportParameter clsDALPrinterReportParameter = new DORVAVO.clsDALPrinterReportParameter();
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection updateConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spUpdatePrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spUpdatePrinterReport";
                 clsDALPrinterReportParameter.SetParameter(ref command, vdrPrinterReport, DORVAVO.clsEnum.enmSQLOperation.Update);
                 command.Connection = updateConnection;
                 updateConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 updateConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -298,34 +284,32 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateRow(DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportRow vdrPrinterReport, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             int numRowsAffected = 0;
             DORVAVO.clsDALPrinterReportParameter clsDALPrinterReportParameter = new DORVAVO.clsDALPrinterReportParameter();
             try
             {
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spUpdatePrinterReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spUpdatePrinterReport";
                 clsDALPrinterReportParameter.SetParameter(ref command, vdrPrinterReport, DORVAVO.clsEnum.enmSQLOperation.Update);
                 command.Connection = rcnn;
                 command.Transaction = rtrn;
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -336,18 +320,16 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByFKPrinter(int vintFK, ref DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportDataTable rdtPrinterReport)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelectByFKForPrinterReportByPrinter";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelectByFKForPrinterReportByPrinter";
                 // Here @lngFK carries a printer key, not a link key. The procedure decides which
                 // column it is matched against.
                 command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
@@ -357,19 +339,19 @@ namespace DORVAVO
                 rdtPrinterReport.Load(command.ExecuteReader());
                 if (rdtPrinterReport.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -380,37 +362,35 @@ namespace DORVAVO
         /// </summary>
         public bool SelectByFKReport(int vintFK, ref DORVAVO.Datasets.Standard.dstPrinterReport.tblPrinterReportDataTable rdtPrinterReport)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelectByFKForPrinterReportByReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelectByFKForPrinterReportByReport";
                 command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 command.Connection = selectConnection;
                 selectConnection.Open();
                 rdtPrinterReport.Load(command.ExecuteReader());
                 if (rdtPrinterReport.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -421,38 +401,36 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteByFKPrinter(int vintFK)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDeleteByFKForPrinterReportByPrinter";
-                command.CommandText = cmdText;
+                command.CommandText = "spDeleteByFKForPrinterReportByPrinter";
                 command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -462,38 +440,36 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteByFKReport(int vintFK)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDeleteByFKForPrinterReportByReport";
-                command.CommandText = cmdText;
+                command.CommandText = "spDeleteByFKForPrinterReportByReport";
                 command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
