@@ -21,18 +21,16 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRow(int vintPK, ref DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionDataTable rdtQPortalTransaction)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelect1QPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelect1QPortalTransaction";
                 command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 command.Connection = selectConnection;
                 selectConnection.Open();
@@ -41,19 +39,19 @@ namespace DORVAVO
                 rdtQPortalTransaction.Load(command.ExecuteReader());
                 if (rdtQPortalTransaction.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -63,36 +61,34 @@ namespace DORVAVO
         /// </summary>
         public bool SelectRows(ref DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionDataTable rdtQPortalTransaction)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection selectConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spSelectAllQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spSelectAllQPortalTransaction";
                 command.Connection = selectConnection;
                 selectConnection.Open();
                 rdtQPortalTransaction.Load(command.ExecuteReader());
                 if (rdtQPortalTransaction.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 selectConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -103,19 +99,17 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRow(int vintPK)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDelete1QPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spDelete1QPortalTransaction";
                 command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
@@ -124,19 +118,19 @@ namespace DORVAVO
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -147,56 +141,52 @@ namespace DORVAVO
         /// </summary>
         public bool DeleteRows()
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection deleteConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spDeleteAllQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spDeleteAllQPortalTransaction";
                 command.Connection = deleteConnection;
                 deleteConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 deleteConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
 
         public bool InsertRow(DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction, ref int rintPKRowJustInserted)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             DORVAVO.clsDALQPortalTransactionParameter clsDALQPortalTransactionParameter = new DORVAVO.clsDALQPortalTransactionParameter();
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection insertConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spInsertQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spInsertQPortalTransaction";
                 clsDALQPortalTransactionParameter.SetParameter(ref command, vdrQPortalTransaction, DORVAVO.clsEnum.enmSQLOperation.Insert);
                 command.Connection = insertConnection;
                 insertConnection.Open();
@@ -205,16 +195,16 @@ namespace DORVAVO
                 // InvalidCastException. No result row fails with NullReferenceException.
                 rintPKRowJustInserted = (int)command.ExecuteScalar();
                 insertConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -226,15 +216,13 @@ namespace DORVAVO
         /// </summary>
         public bool InsertRow(DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             DORVAVO.clsDALQPortalTransactionParameter clsDALQPortalTransactionParameter = new DORVAVO.clsDALQPortalTransactionParameter();
             try
             {
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spInsertQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spInsertQPortalTransaction";
                 clsDALQPortalTransactionParameter.SetParameter(ref command, vdrQPortalTransaction, DORVAVO.clsEnum.enmSQLOperation.Insert);
                 command.Connection = rcnn;
                 // SqlClient rejects a command on a connection with a pending local transaction
@@ -242,55 +230,53 @@ namespace DORVAVO
                 // InvalidOperationException.
                 command.Transaction = rtrn;
                 rintPKRowJustInserted = (int)command.ExecuteScalar();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
 
         public bool UpdateRow(DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             string connectionString = "";
             int numRowsAffected = 0;
             DORVAVO.clsDALQPortalTransactionParameter clsDALQPortalTransactionParameter = new DORVAVO.clsDALQPortalTransactionParameter();
             try
             {
                 clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
+                blnSuccess = connection.GetConnectionString(ref connectionString);
                 SqlConnection updateConnection = new SqlConnection(connectionString);
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spUpdateQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spUpdateQPortalTransaction";
                 clsDALQPortalTransactionParameter.SetParameter(ref command, vdrQPortalTransaction, DORVAVO.clsEnum.enmSQLOperation.Update);
                 command.Connection = updateConnection;
                 updateConnection.Open();
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
                 updateConnection.Close();
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
@@ -301,34 +287,32 @@ namespace DORVAVO
         /// </summary>
         public bool UpdateRow(DORVAVO.Datasets.Standard.dstQPortalTransaction.tblQPortalTransactionRow vdrQPortalTransaction, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string cmdText = "";
+            bool blnSuccess = true;
             int numRowsAffected = 0;
             DORVAVO.clsDALQPortalTransactionParameter clsDALQPortalTransactionParameter = new DORVAVO.clsDALQPortalTransactionParameter();
             try
             {
                 SqlCommand command = new SqlCommand();
                 command.CommandType = CommandType.StoredProcedure;
-                cmdText = "spUpdateQPortalTransaction";
-                command.CommandText = cmdText;
+                command.CommandText = "spUpdateQPortalTransaction";
                 clsDALQPortalTransactionParameter.SetParameter(ref command, vdrQPortalTransaction, DORVAVO.clsEnum.enmSQLOperation.Update);
                 command.Connection = rcnn;
                 command.Transaction = rtrn;
                 numRowsAffected = command.ExecuteNonQuery();
                 if (numRowsAffected == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                return flag;
+                return blnSuccess;
             }
             catch (SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
         }
