@@ -14,7 +14,7 @@ namespace DORVAVO
     {
         public bool SetParameter(ref SqlCommand rcmd, dstErrorLog.tblErrorLogRow vdrErrorLog, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnSuccess = true;
 
             try
             {
@@ -84,15 +84,15 @@ namespace DORVAVO
             catch (SqlException sqlEx)
             {
                 // The method returns true or throws. The handlers only rethrow.
-                flag = false;
+                blnSuccess = false;
                 throw sqlEx;
             }
             catch (Exception err)
             {
-                flag = false;
+                blnSuccess = false;
                 throw err;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
