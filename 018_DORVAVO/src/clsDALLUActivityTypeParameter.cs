@@ -15,7 +15,7 @@ namespace DORVAVO
     {
         public bool SetParameter(ref SqlCommand rcmd, dstLUActivityType.tblLUActivityTypeRow vdrLUActivityType, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnSuccess = true;
 
             try
             {
@@ -116,15 +116,15 @@ namespace DORVAVO
             catch (SqlException sqlEx)
             {
                 // Errors are rethrown, so a caller only ever sees true come back.
-                flag = false;
+                blnSuccess = false;
                 throw sqlEx;
             }
             catch (Exception err)
             {
-                flag = false;
+                blnSuccess = false;
                 throw err;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
