@@ -20,7 +20,7 @@ namespace DORVAVO
         /// </summary>
         public bool SetParameter(ref SqlCommand rcmd, dstNotificationUpdate.tblNotificationUpdateRow vdrNotificationUpdate, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnSuccess = true;
 
             try
             {
@@ -280,15 +280,15 @@ namespace DORVAVO
             {
                 // The method either returns true or throws. The false assignments in the handlers
                 // are never seen by a caller.
-                flag = false;
+                blnSuccess = false;
                 throw sqlEx;
             }
             catch (Exception err)
             {
-                flag = false;
+                blnSuccess = false;
                 throw err;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
