@@ -14,7 +14,7 @@ namespace DORVAVO
 
         public bool SetParameter(ref SqlCommand rcmd, DORVAVO.Datasets.Standard.dstPrinter.tblPrinterRow vdrPrinter, DORVAVO.clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 // Only updates get @lngPK; insert procedures create the key themselves.
@@ -50,15 +50,15 @@ namespace DORVAVO
             }
             catch (System.Data.SqlClient.SqlException e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
             catch (Exception e)
             {
-                flag = false;
+                blnSuccess = false;
                 throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
     }
