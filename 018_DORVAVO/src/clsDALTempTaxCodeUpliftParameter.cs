@@ -12,7 +12,7 @@ namespace DORVAVO
     {
         public bool SetParameter(ref SqlCommand rcmd, dstTempTaxCodeUplift.tblTempTaxCodeUpliftRow vdrTempTaxCodeUplift, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 if (venmSQLOperation == clsEnum.enmSQLOperation.Update)
@@ -66,17 +66,17 @@ namespace DORVAVO
                     rcmd.Parameters.Add("@strNewTaxCode", System.Data.SqlDbType.NVarChar).Value = vdrTempTaxCodeUplift.strNewTaxCode;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
