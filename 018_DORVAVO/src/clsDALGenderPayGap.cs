@@ -17,7 +17,6 @@ namespace DORVAVO
             {
               
             bool success = true;
-            string str = "";
             string strConnString = "";
             try
             {
@@ -30,9 +29,8 @@ namespace DORVAVO
                 {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
-                str = "spxSelectGenderPayGapEmployees";
 
-                cmdDB.CommandText = str;
+                cmdDB.CommandText = "spxSelectGenderPayGapEmployees";
                 cmdDB.Parameters.Add("@lngPKCompany", System.Data.SqlDbType.Int).Value = vlngPKCompany;
                 cmdDB.Parameters.Add("@dtmLastDayInTaxYear", System.Data.SqlDbType.DateTime).Value = vdtmLastDayInTaxYear;
                 cmdDB.Connection = conDB;
