@@ -23,25 +23,25 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayRow(int vintPK, ref DORVAVO.Datasets.Extended.dstxPortalPay.vwPortalPayDataTable rdtPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRow(vintPK, ref rdtPortalPay);
+                blnSuccess = pay.SelectRow(vintPK, ref rdtPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                // Rethrowing with throw exception resets the stack trace to this method, so
+                blnSuccess = false;
+                // Rethrowing with throw ex resets the stack trace to this method, so
                 // callers see the failure as starting here rather than in the data layer.
-                throw exception;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -49,29 +49,29 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayRows(ref DORVAVO.Datasets.Extended.dstxPortalPay.vwPortalPayDataTable rdtPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRows(ref rdtPortalPay);
+                blnSuccess = pay.SelectRows(ref rdtPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         // Get the PK for the record and use that to update the WPK
         public bool UpdatePayWPK(BRASAVEL.Classes.WebAPI.Responses.clsResult objResult, ref List<clsBLLMessage> lsBLLMessage)
         {
-            bool flag = false;
+            bool blnSuccess = false;
             dstPay.tblPayDataTable dtPay = new dstPay.tblPayDataTable();
             // This new row is never added to the table or used; the working row comes from the
             // lookup.
@@ -81,13 +81,13 @@ namespace BRASAVEL
 
             if (pay.GetPayRow(objResult.intLocalID, ref dtPay))
             {
-                flag = SetRecordAsSubmittedToPortal(objResult, dtPay, ref lsBLLMessage);
+                blnSuccess = SetRecordAsSubmittedToPortal(objResult, dtPay, ref lsBLLMessage);
             }
             else
             {
                 objTempWPKupdate.SaveToTempTableToProcessLater(objResult, "Pay", ref lsBLLMessage);
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -135,7 +135,7 @@ namespace BRASAVEL
         /// </summary>
         private bool UpdateAdditionDeductionWPK(BRASAVEL.Classes.WebAPI.Responses.clsResult objResult, ref List<clsBLLMessage> lsBLLMessage)
         {
-            bool flag = false;
+            bool blnSuccess = false;
             dstAdditionDeduction.tblAdditionDeductionDataTable dtAdditionDeduction = new dstAdditionDeduction.tblAdditionDeductionDataTable();
             dstAdditionDeduction.tblAdditionDeductionRow row = (dstAdditionDeduction.tblAdditionDeductionRow)dtAdditionDeduction.NewRow();
             clsAdditionDeduction additionDeduction = new clsAdditionDeduction();
@@ -143,13 +143,13 @@ namespace BRASAVEL
 
             if (additionDeduction.GetAdditionDeductionRow(objResult.intLocalID, ref dtAdditionDeduction))
             {
-                flag = SetRecordAsSubmittedToPortal(objResult, dtAdditionDeduction, ref lsBLLMessage);
+                blnSuccess = SetRecordAsSubmittedToPortal(objResult, dtAdditionDeduction, ref lsBLLMessage);
             }
             else
             {
                 objTempWPKupdate.SaveToTempTableToProcessLater(objResult, "AdditionDeduction", ref lsBLLMessage);
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -174,7 +174,7 @@ namespace BRASAVEL
         /// </summary>
         public bool SetPortalPayAsSubmitted(int vlngPKPay, long vlngWPKPay, long vlngWFKPortalRegistration, long vlngWFKEmployee, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsPay pay = new clsPay();
             dstPay.tblPayDataTable dt = new dstPay.tblPayDataTable();
             dstPay.tblPayRow row;
@@ -190,18 +190,18 @@ namespace BRASAVEL
                     row.lngWFKPortalRegistration = vlngWFKPortalRegistration;
                     row.lngWFKEmployee = vlngWFKEmployee;
                     row.lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
-                    flag = pay.SaveRow(row, ref rintPKRowJustInserted, ref rlsBLLMessage);
+                    blnSuccess = pay.SaveRow(row, ref rintPKRowJustInserted, ref rlsBLLMessage);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (Exception exception)
+            catch (Exception ex)
             {
-                throw exception;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -210,65 +210,65 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayPendingUpload(PortalRowStatus enmPortalRowStatus, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUpload(enmPortalRowStatus, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUpload(enmPortalRowStatus, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool GetPortalPayPendingUploadByEmployee(PortalRowStatus enmPortalRowStatus, int vintFKEmployee, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUploadByEmployee(enmPortalRowStatus, vintFKEmployee, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUploadByEmployee(enmPortalRowStatus, vintFKEmployee, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool GetPortalPayPendingUploadByCompany(PortalRowStatus enmPortalRowStatus, int vintFKCompany, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUploadByCompany(enmPortalRowStatus, vintFKCompany, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUploadByCompany(enmPortalRowStatus, vintFKCompany, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -277,44 +277,44 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayPendingUploadByCompanyAndTaxPeriod(PortalRowStatus enmPortalRowStatus, int intFKCompany, int intTaxPeriod, PayFrequency enmPayFrequency, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUploadByCompanyAndTaxPeriod(enmPortalRowStatus, intFKCompany, intTaxPeriod, enmPayFrequency, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUploadByCompanyAndTaxPeriod(enmPortalRowStatus, intFKCompany, intTaxPeriod, enmPayFrequency, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool GetPortalPayPendingUploadBySection(PortalRowStatus enmPortalRowStatus, int vintFKSection, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectPortalPayPendingUploadBySection(enmPortalRowStatus, vintFKSection, ref rdstxPortalPay);
+                blnSuccess = pay.SelectPortalPayPendingUploadBySection(enmPortalRowStatus, vintFKSection, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -323,44 +323,44 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayPendingUploadWhereParentSent(PortalRowStatus enmPortalRowStatus, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUploadWhereParentSent(enmPortalRowStatus, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUploadWhereParentSent(enmPortalRowStatus, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool GetPortalPayPendingUploadWhereParentSentByCompany(int lngPKCompany, PortalRowStatus enmPortalRowStatus, ref dstxPortalPay.vwPortalPayDataTable rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             try
             {
-                flag = pay.SelectRowsPendingUploadWhereParentSentByCompany(lngPKCompany, enmPortalRowStatus, ref rdstxPortalPay);
+                blnSuccess = pay.SelectRowsPendingUploadWhereParentSentByCompany(lngPKCompany, enmPortalRowStatus, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -371,7 +371,7 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayByCompany(int vlngPKCompany, ref DORVAVO.Datasets.Multitables.dstxPortalPay rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             clsEmployee employee = new clsEmployee();
             dstEmployee.tblEmployeeDataTable dt = new dstEmployee.tblEmployeeDataTable();
@@ -389,17 +389,17 @@ namespace BRASAVEL
                     }
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
 
         }
 
@@ -409,25 +409,25 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPortalPayByEmployee(int vlngFKEmployee, ref DORVAVO.Datasets.Multitables.dstxPortalPay rdstxPortalPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPortalPay pay = new clsDALPortalPay();
             clsEmployee employee = new clsEmployee();
             dstEmployee.tblEmployeeDataTable dt = new dstEmployee.tblEmployeeDataTable();
             try
             {
-                flag = pay.SelectPortalPayByEmployee(vlngFKEmployee, ref rdstxPortalPay);
+                blnSuccess = pay.SelectPortalPayByEmployee(vlngFKEmployee, ref rdstxPortalPay);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
 
         }
 
@@ -438,7 +438,7 @@ namespace BRASAVEL
         /// </summary>
         public bool TransferPortalPayValuesToPay(ref DORVAVO.Datasets.Multitables.dstxPortalPay.tblPortalPayRow rdrPayPortal, ref DORVAVO.Datasets.Standard.dstPay.tblPayRow rdrPay)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 if (rdrPayPortal.IsNull("lngWPKPay"))
@@ -476,17 +476,17 @@ namespace BRASAVEL
                     rdrPay.lngenmPortalRowStatus = rdrPayPortal.lngEnmPortalRowStatus;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -495,39 +495,39 @@ namespace BRASAVEL
         /// </summary>
         public bool SaveRow(DORVAVO.Datasets.Multitables.dstxPortalPay.tblPortalPayRow vdrPortalPay, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPay pay = new clsDALPay();
-            clsPay pay2 = new clsPay();
+            clsPay objPay = new clsPay();
             dstPay.tblPayDataTable dt = new dstPay.tblPayDataTable();
             dstPay.tblPayRow row = (dstPay.tblPayRow)dt.NewRow();
             clsBLLMessage item = new clsBLLMessage();
             try
             {
                 // The bool result is ignored; the row count decides what happens next.
-                pay2.GetPayRow(vdrPortalPay.lngPKPay, ref dt);
+                objPay.GetPayRow(vdrPortalPay.lngPKPay, ref dt);
 
                 if (dt.Rows.Count > 0)
                 {
                     row = (dstPay.tblPayRow)dt.Rows[0];
-                    flag = this.TransferPortalPayValuesToPay(ref vdrPortalPay, ref row);
+                    blnSuccess = this.TransferPortalPayValuesToPay(ref vdrPortalPay, ref row);
 
-                    if (flag)
+                    if (blnSuccess)
                     {
                         // The transfer may have replaced the key with 0 when the source key was
                         // null. In that case the row is inserted and the new key is returned
                         // through rintPKRowJustInserted.
                         if (row.lngPKPay > 0)
                         {
-                            flag = pay.UpdateRow(row);
+                            blnSuccess = pay.UpdateRow(row);
                         }
                         else
                         {
-                            flag = pay.InsertRow(row, ref rintPKRowJustInserted);
+                            blnSuccess = pay.InsertRow(row, ref rintPKRowJustInserted);
                         }
 
                         // A failed update or insert records one Critical message that names the
                         // pay key, so the batch can go on to other records.
-                        if (!flag)
+                        if (!blnSuccess)
                         {
                             item = new clsBLLMessage();
                             item.MessageTitle = "Failure";
@@ -549,7 +549,7 @@ namespace BRASAVEL
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                     item = new clsBLLMessage();
                     item.MessageTitle = "Failure";
                     item.MessageDescription = "Unable to locate Pay record.";
@@ -558,17 +558,17 @@ namespace BRASAVEL
                     rlsBLLMessage.Add(item);
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
