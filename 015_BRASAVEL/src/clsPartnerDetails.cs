@@ -14,44 +14,44 @@ namespace BRASAVEL
     {
         public bool GetPartnerDetailsRow(int vintPK, ref dstPartnerDetails.tblPartnerDetailsDataTable rdtPartnerDetails)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.SelectRow(vintPK, ref rdtPartnerDetails);
+                blnSuccess = details.SelectRow(vintPK, ref rdtPartnerDetails);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool GetPartnerDetailsRows(ref dstPartnerDetails.tblPartnerDetailsDataTable rdtPartnerDetails)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.SelectRows(ref rdtPartnerDetails);
+                blnSuccess = details.SelectRows(ref rdtPartnerDetails);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -59,23 +59,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeletePartnerDetailsRow(int vintPK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.DeleteRow(vintPK);
+                blnSuccess = details.DeleteRow(vintPK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -83,23 +83,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeletePartnerDetailsRows()
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.DeleteRows();
+                blnSuccess = details.DeleteRows();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -108,31 +108,31 @@ namespace BRASAVEL
         /// </summary>
         public bool InsertRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             clsPartnerDetailsValidate validate = new clsPartnerDetailsValidate();
             try
             {
                 if (validate.ValidatePartnerDetails(vdrPartnerDetails, ref rlsBLLMessage))
                 {
-                    flag = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted);
+                    blnSuccess = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -141,31 +141,31 @@ namespace BRASAVEL
         /// </summary>
         public bool InsertRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             clsPartnerDetailsValidate validate = new clsPartnerDetailsValidate();
             try
             {
                 if (validate.ValidatePartnerDetails(vdrPartnerDetails, ref rlsBLLMessage))
                 {
-                    flag = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -174,31 +174,31 @@ namespace BRASAVEL
         /// </summary>
         public bool UpdateRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             clsPartnerDetailsValidate validate = new clsPartnerDetailsValidate();
             try
             {
                 if (validate.ValidatePartnerDetails(vdrPartnerDetails, ref rlsBLLMessage))
                 {
-                    flag = details.UpdateRow(vdrPartnerDetails);
+                    blnSuccess = details.UpdateRow(vdrPartnerDetails);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -207,31 +207,31 @@ namespace BRASAVEL
         /// </summary>
         public bool UpdateRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             clsPartnerDetailsValidate validate = new clsPartnerDetailsValidate();
             try
             {
                 if (validate.ValidatePartnerDetails(vdrPartnerDetails, ref rlsBLLMessage))
                 {
-                    flag = details.UpdateRow(vdrPartnerDetails, ref rcnn, ref rtrn);
+                    blnSuccess = details.UpdateRow(vdrPartnerDetails, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -240,30 +240,30 @@ namespace BRASAVEL
         /// </summary>
         public bool SaveRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
                 if (vdrPartnerDetails.lngPKPartnerDetails > 0L)
                 {
-                    flag = details.UpdateRow(vdrPartnerDetails);
+                    blnSuccess = details.UpdateRow(vdrPartnerDetails);
                 }
                 else
                 {
-                    flag = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted);
+                    blnSuccess = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted);
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -272,74 +272,74 @@ namespace BRASAVEL
         /// </summary>
         public bool SaveRow(dstPartnerDetails.tblPartnerDetailsRow vdrPartnerDetails, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
                 if (vdrPartnerDetails.lngPKPartnerDetails > 0L)
                 {
-                    flag = details.UpdateRow(vdrPartnerDetails, ref rcnn, ref rtrn);
+                    blnSuccess = details.UpdateRow(vdrPartnerDetails, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = details.InsertRow(vdrPartnerDetails, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         // Get the partner details row based on the foreign key.
         public bool GetRowsByFKEmployee(int vintFK, ref dstPartnerDetails.tblPartnerDetailsDataTable rdtPartnerDetails)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.SelectByFKEmployee(vintFK, ref rdtPartnerDetails);
+                blnSuccess = details.SelectByFKEmployee(vintFK, ref rdtPartnerDetails);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         // Delete the partner details row based on the foreign key.
         public bool DeleteRowsByFKEmployee(int vintFK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPartnerDetails details = new clsDALPartnerDetails();
             try
             {
-                flag = details.DeleteByFKEmployee(vintFK);
+                blnSuccess = details.DeleteByFKEmployee(vintFK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
