@@ -19,7 +19,7 @@ namespace BRASAVEL
         /// </summary>
         public bool SetRowDefaults(ref dstPayAEO.tblPayAEORow rdrPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 rdrPayAEO.lngFKPay = 0;
@@ -38,17 +38,17 @@ namespace BRASAVEL
                 rdrPayAEO.dtmEndDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 rdrPayAEO.lngenmAEO = 0;
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -56,23 +56,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPayAEORow(int vintPK, ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectRow(vintPK, ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectRow(vintPK, ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -80,23 +80,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetPayAEORows(ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectRows(ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectRows(ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -104,23 +104,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeletePayAEORow(int vintPK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.DeleteRow(vintPK);
+                blnSuccess = ydalpayaeo.DeleteRow(vintPK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -128,23 +128,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeletePayAEORows()
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.DeleteRows();
+                blnSuccess = ydalpayaeo.DeleteRows();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -153,31 +153,31 @@ namespace BRASAVEL
         /// </summary>
         public bool InsertRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             clsPayAEOValidate ypayaeovalidate = new clsPayAEOValidate();
             try
             {
                 if (ypayaeovalidate.ValidatePayAEO(vdrPayAEO, ref rlsBLLMessage))
                 {
-                    flag = ydalpayaeo.InsertRow(vdrPayAEO, ref rintPKRowJustInserted);
+                    blnSuccess = ydalpayaeo.InsertRow(vdrPayAEO, ref rintPKRowJustInserted);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -186,31 +186,31 @@ namespace BRASAVEL
         /// </summary>
         public bool InsertRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             clsPayAEOValidate ypayaeovalidate = new clsPayAEOValidate();
             try
             {
                 if (ypayaeovalidate.ValidatePayAEO(vdrPayAEO, ref rlsBLLMessage))
                 {
-                    flag = ydalpayaeo.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = ydalpayaeo.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -218,31 +218,31 @@ namespace BRASAVEL
         /// </summary>
         public bool UpdateRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             clsPayAEOValidate ypayaeovalidate = new clsPayAEOValidate();
             try
             {
                 if (ypayaeovalidate.ValidatePayAEO(vdrPayAEO, ref rlsBLLMessage))
                 {
-                    flag = ydalpayaeo.UpdateRow(vdrPayAEO);
+                    blnSuccess = ydalpayaeo.UpdateRow(vdrPayAEO);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -250,31 +250,31 @@ namespace BRASAVEL
         /// </summary>
         public bool UpdateRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             clsPayAEOValidate ypayaeovalidate = new clsPayAEOValidate();
             try
             {
                 if (ypayaeovalidate.ValidatePayAEO(vdrPayAEO, ref rlsBLLMessage))
                 {
-                    flag = ydalpayaeo.UpdateRow(vdrPayAEO, ref rcnn, ref rtrn);
+                    blnSuccess = ydalpayaeo.UpdateRow(vdrPayAEO, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -283,28 +283,28 @@ namespace BRASAVEL
         /// </summary>
         public bool SaveRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 if (vdrPayAEO.lngPKPayAEO > 0)
                 {
                     // Returns straight away so the insert below is skipped for existing rows.
-                    flag = this.UpdateRow(vdrPayAEO, ref rlsBLLMessage);
-                    return flag;
+                    blnSuccess = this.UpdateRow(vdrPayAEO, ref rlsBLLMessage);
+                    return blnSuccess;
                 }
-                flag = this.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rlsBLLMessage);
+                blnSuccess = this.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rlsBLLMessage);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -313,27 +313,27 @@ namespace BRASAVEL
         /// </summary>
         public bool SaveRow(dstPayAEO.tblPayAEORow vdrPayAEO, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             try
             {
                 if (vdrPayAEO.lngPKPayAEO > 0)
                 {
-                    flag = this.UpdateRow(vdrPayAEO, ref rlsBLLMessage, ref rcnn, ref rtrn);
-                    return flag;
+                    blnSuccess = this.UpdateRow(vdrPayAEO, ref rlsBLLMessage, ref rcnn, ref rtrn);
+                    return blnSuccess;
                 }
-                flag = this.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
+                blnSuccess = this.InsertRow(vdrPayAEO, ref rintPKRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrn);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -341,23 +341,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetRowsByFKPay(int vintFK, ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectByFKPay(vintFK, ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectByFKPay(vintFK, ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -365,23 +365,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetRowsByFKLUAEO(int vintFK, ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectByFKLUAEO(vintFK, ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectByFKLUAEO(vintFK, ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -389,23 +389,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetRowsByFKEmployeeAEO(int vintFK, ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectByFKEmployeeAEO(vintFK, ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectByFKEmployeeAEO(vintFK, ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -414,23 +414,23 @@ namespace BRASAVEL
         /// </summary>
         public bool GetRowsByEnumAEO(int venm, ref dstPayAEO.tblPayAEODataTable rdtPayAEO)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.SelectByEnumAEO(venm, ref rdtPayAEO);
+                blnSuccess = ydalpayaeo.SelectByEnumAEO(venm, ref rdtPayAEO);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -439,23 +439,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeleteRowsByFKPay(int vintFK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.DeleteByFKPay(vintFK);
+                blnSuccess = ydalpayaeo.DeleteByFKPay(vintFK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -463,23 +463,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeleteRowsByFKLUAEO(int vintFK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.DeleteByFKLUAEO(vintFK);
+                blnSuccess = ydalpayaeo.DeleteByFKLUAEO(vintFK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -487,23 +487,23 @@ namespace BRASAVEL
         /// </summary>
         public bool DeleteRowsByFKEmployeeAEO(int vintFK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPayAEO ydalpayaeo = new clsDALPayAEO();
             try
             {
-                flag = ydalpayaeo.DeleteByFKEmployeeAEO(vintFK);
+                blnSuccess = ydalpayaeo.DeleteByFKEmployeeAEO(vintFK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
