@@ -18,25 +18,25 @@ namespace OBROTOR
         /// </summary>
         public bool GetPensionExportFieldRow(int vintPK, ref dstPensionExportField.tblPensionExportFieldDataTable rdtPensionExportField)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
-                flag = field.SelectRow(vintPK, ref rdtPensionExportField);
+                blnSuccess = field.SelectRow(vintPK, ref rdtPensionExportField);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                // Rethrowing with "throw exception" restarts the stack trace here. The flag set
+                blnSuccess = false;
+                // Rethrowing with "throw ex" restarts the stack trace here. The flag set
                 // just before it is never returned.
-                throw exception;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -44,23 +44,23 @@ namespace OBROTOR
         /// </summary>
         public bool GetPensionExportFieldRows(ref dstPensionExportField.tblPensionExportFieldDataTable rdtPensionExportField)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
-                flag = field.SelectRows(ref rdtPensionExportField);
+                blnSuccess = field.SelectRows(ref rdtPensionExportField);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -68,23 +68,23 @@ namespace OBROTOR
         /// </summary>
         public bool DeletePensionExportFieldRow(int vintPK)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
-                flag = field.DeleteRow(vintPK);
+                blnSuccess = field.DeleteRow(vintPK);
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -92,23 +92,23 @@ namespace OBROTOR
         /// </summary>
         public bool DeletePensionExportFieldRows()
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
-                flag = field.DeleteRows();
+                blnSuccess = field.DeleteRows();
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -117,7 +117,7 @@ namespace OBROTOR
         /// </summary>
         public bool InsertRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             clsPensionExportFieldValidate validate = new clsPensionExportFieldValidate();
             try
@@ -126,24 +126,24 @@ namespace OBROTOR
                 // left unchanged when validation fails.
                 if (validate.ValidatePensionExportField(vdrPensionExportField, ref rlsBLLMessage))
                 {
-                    flag = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted);
+                    blnSuccess = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -152,31 +152,31 @@ namespace OBROTOR
         /// </summary>
         public bool InsertRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             clsPensionExportFieldValidate validate = new clsPensionExportFieldValidate();
             try
             {
                 if (validate.ValidatePensionExportField(vdrPensionExportField, ref rlsBLLMessage))
                 {
-                    flag = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -184,31 +184,31 @@ namespace OBROTOR
         /// </summary>
         public bool UpdateRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             clsPensionExportFieldValidate validate = new clsPensionExportFieldValidate();
             try
             {
                 if (validate.ValidatePensionExportField(vdrPensionExportField, ref rlsBLLMessage))
                 {
-                    flag = field.UpdateRow(vdrPensionExportField);
+                    blnSuccess = field.UpdateRow(vdrPensionExportField);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -217,31 +217,31 @@ namespace OBROTOR
         /// </summary>
         public bool UpdateRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             clsPensionExportFieldValidate validate = new clsPensionExportFieldValidate();
             try
             {
                 if (validate.ValidatePensionExportField(vdrPensionExportField, ref rlsBLLMessage))
                 {
-                    flag = field.UpdateRow(vdrPensionExportField, ref rcnn, ref rtrn);
+                    blnSuccess = field.UpdateRow(vdrPensionExportField, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -250,7 +250,7 @@ namespace OBROTOR
         /// </summary>
         public bool SaveRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
@@ -258,24 +258,24 @@ namespace OBROTOR
                 // clsPensionExportFieldValidate, so rlsBLLMessage is left untouched.
                 if (vdrPensionExportField.lngPKPensionExportField > 0)
                 {
-                    flag = field.UpdateRow(vdrPensionExportField);
+                    blnSuccess = field.UpdateRow(vdrPensionExportField);
                 }
                 else
                 {
-                    flag = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted);
+                    blnSuccess = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted);
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -284,30 +284,30 @@ namespace OBROTOR
         /// </summary>
         public bool SaveRow(dstPensionExportField.tblPensionExportFieldRow vdrPensionExportField, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
+            bool blnSuccess = true;
             clsDALPensionExportField field = new clsDALPensionExportField();
             try
             {
                 if (vdrPensionExportField.lngPKPensionExportField > 0)
                 {
-                    flag = field.UpdateRow(vdrPensionExportField, ref rcnn, ref rtrn);
+                    blnSuccess = field.UpdateRow(vdrPensionExportField, ref rcnn, ref rtrn);
                 }
                 else
                 {
-                    flag = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
+                    blnSuccess = field.InsertRow(vdrPensionExportField, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException ex)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw ex;
             }
-            catch (Exception exception2)
+            catch (Exception ex)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw ex;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
