@@ -764,29 +764,29 @@ namespace OBROTOR
 
                    
 
-                    foreach (PropertyInfo item1 in propertyInfoArray)
+                    foreach (PropertyInfo objProperty in propertyInfoArray)
                     {
                         
                          // A true result means the property is copied; false skips it.
-                         if (GetExcludePropertyState(item1.Name, vblnInsert))
+                         if (GetExcludePropertyState(objProperty.Name, vblnInsert))
                          {
                             // Only this method skips properties that have no column of the same
                             // name. The row and table versions below require a matching column for
                             // every copied property.
-                            if (dt.Columns.Contains(item1.Name))
+                            if (dt.Columns.Contains(objProperty.Name))
                             {
                                 // convert a long to an integer in the code
-                                if (dt.Columns[item1.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(item1.Name).PropertyType == typeof(int))
+                                if (dt.Columns[objProperty.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(objProperty.Name).PropertyType == typeof(int))
                                 {
-                                    int testInteger = Convert.ToInt32(row[item1.Name]);
-                                    customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, testInteger, null);
+                                    int testInteger = Convert.ToInt32(row[objProperty.Name]);
+                                    customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, testInteger, null);
                                 }
                                 else
                                 {
                                     // The value is assigned as stored. A DBNull, or a type not
                                     // assignable to the property, throws ArgumentException. Every
                                     // copied property must have a public setter.
-                                    customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, row[item1.Name], null);
+                                    customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, row[objProperty.Name], null);
                                 }
 
                             }
@@ -820,20 +820,20 @@ namespace OBROTOR
                 //store the properties
                 propertyInfoArray = typ.GetProperties();
 
-                foreach (PropertyInfo item1 in propertyInfoArray)
+                foreach (PropertyInfo objProperty in propertyInfoArray)
                 {
-                    if (GetExcludePropertyState(item1.Name, vblnInsert))
+                    if (GetExcludePropertyState(objProperty.Name, vblnInsert))
                          {
                          
                         // convert a long to an integer in the code
-                        if (dr.Table.Columns[item1.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(item1.Name).PropertyType == typeof(int))
+                        if (dr.Table.Columns[objProperty.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(objProperty.Name).PropertyType == typeof(int))
                         {
-                            int testInteger = Convert.ToInt32(dr[item1.Name]);
-                            customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, testInteger, null);
+                            int testInteger = Convert.ToInt32(dr[objProperty.Name]);
+                            customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, testInteger, null);
                         }
                         else
                         {
-                            customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, dr[item1.Name], null);
+                            customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, dr[objProperty.Name], null);
                         }
                         
 
@@ -861,19 +861,19 @@ namespace OBROTOR
                 //store the properties
                 propertyInfoArray = typ.GetProperties();
 
-                foreach (PropertyInfo item1 in propertyInfoArray)
+                foreach (PropertyInfo objProperty in propertyInfoArray)
                 {
-                    if (GetExcludePropertyState(item1.Name, vblnInsert))
+                    if (GetExcludePropertyState(objProperty.Name, vblnInsert))
                          {
                         // convert a long to an integer in the code
-                        if (dt.Columns[item1.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(item1.Name).PropertyType == typeof(int))
+                        if (dt.Columns[objProperty.Name].DataType == typeof(long) && customItem1.GetType().GetProperty(objProperty.Name).PropertyType == typeof(int))
                          {
-                            int testInteger = Convert.ToInt32(dt.Rows[0][item1.Name]);
-                            customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, testInteger, null);
+                            int testInteger = Convert.ToInt32(dt.Rows[0][objProperty.Name]);
+                            customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, testInteger, null);
                          }
                         else
                          {
-                            customItem1.GetType().GetProperty(item1.Name).SetValue(customItem1, dt.Rows[0][item1.Name], null);
+                            customItem1.GetType().GetProperty(objProperty.Name).SetValue(customItem1, dt.Rows[0][objProperty.Name], null);
                          }
 
                         
