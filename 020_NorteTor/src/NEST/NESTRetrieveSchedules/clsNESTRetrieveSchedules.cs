@@ -48,8 +48,8 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
         /// </summary>
         public bool RetrieveSchedules(string vstrAuthEncString, DateTime vdtmFromDate, DateTime vdtmToDate, int vlngPKCompany, bool vblnUseExpectedDate, bool vblnSupressResponseTime, ref List<clsBLLMessage> rlsBLLError)
         {
-            bool flag = true;
-            string str = "";
+            bool blnSuccess = true;
+            string strUri = "";
             byte[] bytes = new byte[0];
             UTF8Encoding encoding = new UTF8Encoding();
             string xmlResponse = "";
@@ -57,7 +57,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
             string strNestStatus = "";
             List<int> lstIntTransactionValues = new List<int>();
             int intAcknowledgementId;
-            DateTime dateTime;
+            DateTime dtmExpectedCompletionTime;
             int lngPKNestTransaction = 0;
             NorteTor.NEST.clsNestHelper.clsNestHelper clsNestHelper = new NorteTor.NEST.clsNestHelper.clsNestHelper();
             // This local is always true, so vblnUseExpectedDate is never used by this method.
@@ -90,32 +90,32 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                 strCompanyName = objCompany.GetCompanyName(vlngPKCompany);
 
                 // Get the ACTUAL NEST API
-                flag = clsNestHelper.GetNESTURI(ref str);
+                blnSuccess = clsNestHelper.GetNESTURI(ref strUri);
 
-                str = str + "retrieve-schedules?";
+                strUri = strUri + "retrieve-schedules?";
                 
                 // If the employer reference is missing, no request is sent and false is returned;
                 // the lookup adds its own messages.
                 if (clsNestHelper.GetNESTEmployerReferenceNumber(ref empRef, vlngPKCompany, ref rlsBLLError))
                 {
-                    flag = true;
+                    blnSuccess = true;
                 }
                 else
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
 
-                if (flag == true)
+                if (blnSuccess == true)
                 {
-                    str = str + "emp_refno=" + empRef;
+                    strUri = strUri + "emp_refno=" + empRef;
                     // toDate is only added when fromDate is set, so a lone toDate is dropped.
                     // Dates are formatted as yyyy-MM-dd, for example 2013-09-03.
                     if (vdtmFromDate > clsDefaultColumnValues.dtm_DEFAULT_VALUE)
                     {
-                        str = str + "&fromDate=" + vdtmFromDate.ToString("yyyy-MM-dd");
+                        strUri = strUri + "&fromDate=" + vdtmFromDate.ToString("yyyy-MM-dd");
                         if (vdtmToDate > clsDefaultColumnValues.dtm_DEFAULT_VALUE)
                         {
-                            str = str + "&toDate=" + vdtmToDate.ToString("yyyy-MM-dd");
+                            strUri = strUri + "&toDate=" + vdtmToDate.ToString("yyyy-MM-dd");
                         }
                     }
 
@@ -123,8 +123,8 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                     xmlWriter = XmlWriter.Create(stringWriter);
                     xmlSerializerNamespaces = new XmlSerializerNamespaces();
 
-                    requestPost = (HttpWebRequest)WebRequest.Create(str);
-                    clsNestHelper.CreateRequest("GET", str, ref xmlRequest, ref requestPost, ref bytes, ref encoding, vstrAuthEncString);
+                    requestPost = (HttpWebRequest)WebRequest.Create(strUri);
+                    clsNestHelper.CreateRequest("GET", strUri, ref xmlRequest, ref requestPost, ref bytes, ref encoding, vstrAuthEncString);
 
                     // This sets the handler for the whole process, so it also affects every other
                     // HTTPS call. It accepts a certificate only when there are no policy errors.
@@ -141,7 +141,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                     using (webResponse = (HttpWebResponse)requestPost.GetResponse())
 
                     // Only "SUCCESS", "FAILED" and "acct_locked" are handled; any other header
-                    // value leaves flag as set by the employer-reference lookup (true), so the
+                    // value leaves blnSuccess as set by the employer-reference lookup (true), so the
                     // call reports success with nothing stored or logged.
                     if (webResponse.Headers["X-NEST-STATUS"] == "SUCCESS")
                     {
@@ -157,29 +157,29 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                                                                 , xmlRequest, ref rlsBLLError);
 
                         //Either wait till expected time to pool or exit
-                        dateTime = clsNestHelper.GetExpectedCompletionTimeFromResponse(webResponse);
+                        dtmExpectedCompletionTime = clsNestHelper.GetExpectedCompletionTimeFromResponse(webResponse);
 
                         // Two passes are made. The first waits for the time from the initiating
-                        // call and then asks GetStatus, which updates dateTime. The second waits
+                        // call and then asks GetStatus, which updates dtmExpectedCompletionTime. The second waits
                         // for the updated time and then fetches the result. If either time is too
                         // far ahead, the method returns true with an Info message, and
                         // PollRetrieveSchedules can finish the job later using the acknowledgement
                         // ID.
-                        if (clsNestHelper.IsDateTimeWithinOneMinute(dateTime, blnUseExpectedDate) == true)
+                        if (clsNestHelper.IsDateTimeWithinOneMinute(dtmExpectedCompletionTime, blnUseExpectedDate) == true)
                         {
                             //Wait till expected time to pool
-                            clsNestHelper.WaitTillExpectedCompletionTime(dateTime, blnUseExpectedDate);
+                            clsNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, blnUseExpectedDate);
 
                             intAcknowledgementId = Convert.ToInt32(webResponse.Headers["X-ACKID"]);
 
-                            clsNestHelper.GetStatus(intAcknowledgementId, lngTransactionType, ref rlsBLLError, ref xmlResponse2, ref dateTime, ref lngPKNestTransaction, vstrAuthEncString);
+                            clsNestHelper.GetStatus(intAcknowledgementId, lngTransactionType, ref rlsBLLError, ref xmlResponse2, ref dtmExpectedCompletionTime, ref lngPKNestTransaction, vstrAuthEncString);
 
                             //Check if we've got a respone from NEST yet
-                            if (clsNestHelper.IsDateTimeWithinOneMinute(dateTime, blnUseExpectedDate) == true)
+                            if (clsNestHelper.IsDateTimeWithinOneMinute(dtmExpectedCompletionTime, blnUseExpectedDate) == true)
                             {
 
                                 //Wait till expected time to pool
-                                clsNestHelper.WaitTillExpectedCompletionTime(dateTime, blnUseExpectedDate);
+                                clsNestHelper.WaitTillExpectedCompletionTime(dtmExpectedCompletionTime, blnUseExpectedDate);
 
                                 serializer = new XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveSchedulesResponse.RetrieveSchedulesResponse));
                                 //Get Schedules
@@ -192,32 +192,32 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                 {
 
                                     // write responses data to Pensions Data Tables
-                                    flag = ProcessRetrieveSchedulesResponse(objRetrieveSchedulesResponse, strNestStatus, intAcknowledgementId, lngPKNestTransaction, vlngPKCompany, xmlResponse, ref rlsBLLError);
+                                    blnSuccess = ProcessRetrieveSchedulesResponse(objRetrieveSchedulesResponse, strNestStatus, intAcknowledgementId, lngPKNestTransaction, vlngPKCompany, xmlResponse, ref rlsBLLError);
                                 }
                                 else
                                 {
-                                    flag = false;
+                                    blnSuccess = false;
                                 }
                             }
                             else
                             {
-                                flag = true;
+                                blnSuccess = true;
                                 //Return from method, expected completion to far into the future
                                 if (vblnSupressResponseTime == false)
                                 {
                                     // The completion time is shown in local time, for example
                                     // "03/09/2013 at 14:05".
-                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dateTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dateTime.ToLocalTime().ToString("HH:mm")
+                                    rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm")
                                                                       , clsEnum.enmMessageType.Information));
                                 }
                             }
                         }
                         else
                         {
-                            flag = true;
+                            blnSuccess = true;
                             if (vblnSupressResponseTime == false)
                             {
-                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dateTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dateTime.ToLocalTime().ToString("HH:mm")
+                                rlsBLLError.Add(new clsBLLMessage("Expected response time is " + dtmExpectedCompletionTime.ToLocalTime().ToString("dd/MM/yyyy") + " at " + dtmExpectedCompletionTime.ToLocalTime().ToString("HH:mm")
                                                                    , clsEnum.enmMessageType.Information));
                             }
                         }
@@ -234,7 +234,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                         // The response body is decoded as a RetrieveSchedulesResponse before it is
                         // passed on, because ProcessRetrieveSchedulesResponse casts it to that type.
                         serializer = new XmlSerializer(typeof(NorteTor.NEST.NESTRetrieveSchedulesResponse.RetrieveSchedulesResponse));
-                        flag = ProcessRetrieveSchedulesResponse(serializer.Deserialize(webResponse.GetResponseStream()), webResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(webResponse.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, xmlRequest, ref rlsBLLError);
+                        blnSuccess = ProcessRetrieveSchedulesResponse(serializer.Deserialize(webResponse.GetResponseStream()), webResponse.Headers["X-NEST-STATUS"], Convert.ToInt32(webResponse.Headers["X-ACKID"]), lngPKNestTransaction, vlngPKCompany, xmlRequest, ref rlsBLLError);
                     }
                     else if (webResponse.Headers["X-NEST-STATUS"] == "acct_locked")
                     {
@@ -243,7 +243,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                                                               , ref lngPKNestTransaction, 0
                                                                               , PayFrequency.PayFrequencyMonthly
                                                                               , xmlRequest, ref rlsBLLError);
-                        flag = false;
+                        blnSuccess = false;
 
                         rlsBLLError.Add(new clsBLLMessage("Account Locked - Please view NEST portal for further information.", clsEnum.enmMessageType.Error));
                     }
@@ -261,12 +261,12 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                     //Process simple error and abort;
                     clsNestHelper.ProcessErrorXML(exWeb, 2, vlngPKCompany, ref rlsBLLError);
 
-                    flag = false;
+                    blnSuccess = false;
                 }
                 else if (exWeb.Message == "Unable to connect to the remote server")
                 {
                     rlsBLLError.Add(new clsBLLMessage("Unable to connect to NEST. Please check your internet connection and firewall.", clsEnum.enmMessageType.Error));
-                    flag = false;
+                    blnSuccess = false;
                 }
                 else
                 {
@@ -282,7 +282,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                                                                       , ref rlsBLLError);
                     }
 
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
             catch (Exception ex)
@@ -290,7 +290,7 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                 throw ex;
             }
 
-            return flag;
+            return blnSuccess;
 
         }
 
@@ -343,18 +343,18 @@ namespace NorteTor.NEST.NESTRetrieveSchedules
                                 //Get Schedules
                                 object objRetrieveSchedulesResponse = new object();
                                 string strNestStatus = "";
-                                string response1 = "";
+                                string xmlResponse = "";
                                 blnSuccess = clsNestHelper.GetResponse(xmlResponse2, ref xmlResponse2
                                                             , ref objRetrieveSchedulesResponse, ref strNestStatus
                                                             , vstrAuthEncString
                                                             , serializer
                                                             , intNestTransactionId
-                                                            , ref response1, ref rlsBLLError);
+                                                            , ref xmlResponse, ref rlsBLLError);
 
                                 if (blnSuccess == true)
                                 {
                                     // write responses data to Pensions Data Tables
-                                    blnSuccess = ProcessRetrieveSchedulesResponse(objRetrieveSchedulesResponse, strNestStatus, vintAcknowledgementId, intNestTransactionId, vlngPKCompany, response1, ref rlsBLLError);
+                                    blnSuccess = ProcessRetrieveSchedulesResponse(objRetrieveSchedulesResponse, strNestStatus, vintAcknowledgementId, intNestTransactionId, vlngPKCompany, xmlResponse, ref rlsBLLError);
                                 }
                                 else
                                 {
