@@ -1754,7 +1754,7 @@ Partial Class frmCSVEmployeeImport
                                 Case 100 'Student Loan Plan Type
                                     strHold = Trim(strHold)
                                     If Trim(strHold) = "" And blnNewTaxCode Then
-                                        .enmStudentLoanPlanType = 0
+                                        .enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
                                     ElseIf IsNumeric(strHold) Then
                                         .enmStudentLoanPlanType = CLng(strHold)
                                     End If

@@ -1250,14 +1250,14 @@ Partial Friend Class frmCompany
             ' A repeated pattern stores 2 and the last day of the month stores 0. A numeric day
             ' below 31 stores 1. A day of 31 leaves the setting unchanged.
             If _optMonthRepeatedType_1.Checked Then
-                .enmMonthlyPayslipDateSetting = 2
+                .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth
             Else
                 If radLastDayOfMonth.Checked Then
-                    .enmMonthlyPayslipDateSetting = 0
+                    .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth
                 Else
                     If IsNumeric(txtDayNumber.Text) Then
                         If CLng(txtDayNumber.Text) < 31 Then
-                            .enmMonthlyPayslipDateSetting = 1
+                            .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth
                         End If
                     End If
                 End If

@@ -378,11 +378,11 @@ Partial Friend Class frmCompany
         ' week to exist for the tax year.
         blnResult = gobjVELRERIX.TorteTecSelectPeriodWeeksForTaxYear(llngTaxYear, larsPeriodWeeks)
 
-        If larsObj.enmMonthlyPayslipDateSetting = 1 Then
+        If larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth Then
             Me.optMonthRepeatedType(0).Checked = True
-        ElseIf larsObj.enmMonthlyPayslipDateSetting = 0 Then
+        ElseIf larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth Then
             Me.radLastDayOfMonth.Checked = True
-        ElseIf larsObj.enmMonthlyPayslipDateSetting = 2 Then
+        ElseIf larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth Then
             Me.optMonthRepeatedType(1).Checked = True
         End If
 
@@ -512,11 +512,11 @@ Partial Friend Class frmCompany
         Next llngCoMonthID
 
         'show the taxmonths in the layer areas and set up the latest picked numbers in the top area
-        If larsObj.enmMonthlyPayslipDateSetting = 1 Then
+        If larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth Then
             Call GenerateTaxMonthsWithSameDates(CInt(larsObj.DateOfEachMonth), larsObj.FirstMonthlyPayPeriodEndDate)
-        ElseIf larsObj.enmMonthlyPayslipDateSetting = 0 Then
+        ElseIf larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth Then
             Call GenerateTaxMonthsWithSameDates("31", larsObj.FirstMonthlyPayPeriodEndDate)
-        ElseIf larsObj.enmMonthlyPayslipDateSetting = 2 Then
+        ElseIf larsObj.enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth Then
             Call GenerateTaxMonthsWithDifferentDates(larsObj.DayOfWeek + 1, larsObj.WeekNumberOfMonth, larsObj.FirstMonthlyPayPeriodEndDate)
         End If
         ' The period combos are reset to the first period only after the periods have been

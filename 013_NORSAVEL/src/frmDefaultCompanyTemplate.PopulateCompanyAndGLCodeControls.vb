@@ -258,17 +258,17 @@ On Error GoTo PopulateCompanyControls_Error
 			' Setting 0 selects the last day of the month, 1 the first repeat option and 2 the
 			' second. Each branch clears the other two explicitly. Any other value leaves the
 			' three options as they were.
-			If .enmMonthlyPayslipDateSetting = 1 Then
+			If .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfMonth Then
 				optMonthRepeatedType(0).Checked = True
 				optMonthRepeatedType(1).Checked = False
 				radLastDayOfMonth.Checked = False
 			Else
-				If .enmMonthlyPayslipDateSetting = 0 Then
+				If .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.LastDayOfMonth Then
 					radLastDayOfMonth.Checked = True
 					optMonthRepeatedType(0).Checked = False
 					optMonthRepeatedType(1).Checked = False
 				Else
-					If .enmMonthlyPayslipDateSetting = 2 Then
+					If .enmMonthlyPayslipDateSetting = GalneRen.Payroll.Calendar.Enums.MonthlyPayslipDateSetting.DayOfSpecifiedWeekInMonth Then
 						optMonthRepeatedType(0).Checked = False
 						optMonthRepeatedType(1).Checked = True
 						radLastDayOfMonth.Checked = False

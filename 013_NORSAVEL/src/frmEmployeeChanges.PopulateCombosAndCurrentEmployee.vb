@@ -346,7 +346,7 @@ PopulateEmpCombos_ERR:
                         vcomCombo.Items.Add(New DataItem(-1, "(None)"))
                         For Each vudtPensionFund In vcolPensionFunds.CollectionObj
                             If vudtPensionFund.DefaultAEPension Then
-                                If vudtPensionFund.enmPensionSchemeStatus <> 1 Then
+                                If vudtPensionFund.enmPensionSchemeStatus <> qgPensionSchemeStatusEnum.qgPensionSchemeSTATUSClosed Then
                                     vcomCombo.Items.Add(New DataItem(vudtPensionFund.PKPensionFund, vudtPensionFund.PensionFundName))
                                 End If
                                 vblnOK = True

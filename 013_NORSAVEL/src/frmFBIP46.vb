@@ -746,7 +746,7 @@ ErrLabel:
                 blnEmpUpdate = True
             Else
                 .SLoan = False
-                gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = 0
+                gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
             End If
 
             ' save the change to include student load to the employee

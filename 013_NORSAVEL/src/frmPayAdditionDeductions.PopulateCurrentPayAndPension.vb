@@ -261,7 +261,7 @@ PopulateCurrentPension_Error:
 			If Not gobjGlobalData.CurrentEmployee.QPayMode Then
 				' An enum value of 1 selects optPlanType2, and any other value selects
 				' optPlanType1.
-				If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = 1 Then
+				If gobjGlobalData.CurrentEmployee.enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType2 Then
 					Me.optPlanType2.Checked = True
 				Else
 					Me.optPlanType1.Checked = True

@@ -536,14 +536,14 @@ ErrLabel:
       objLstBox = lstPensionFund
       For Each objPensionFund In mcolPensionFunds.CollectionObj
         ' Funds with status 1 are left out of the list.
-        If objPensionFund.enmPensionSchemeStatus <> 1 Then
+        If objPensionFund.enmPensionSchemeStatus <> qgPensionSchemeStatusEnum.qgPensionSchemeSTATUSClosed Then
           objLstBox.Items.Add(New DataItem(objPensionFund.PKPensionFund, objPensionFund.PensionFundName))
         End If
       Next objPensionFund
       ' They leave the collection too, so list row n stays collection item n + 1, which every
       ' lookup by the list index relies on.
       For lngIndex = mcolPensionFunds.Count To 1 Step -1
-        If mcolPensionFunds.Item(lngIndex).enmPensionSchemeStatus = 1 Then mcolPensionFunds.Remove(lngIndex)
+        If mcolPensionFunds.Item(lngIndex).enmPensionSchemeStatus = qgPensionSchemeStatusEnum.qgPensionSchemeSTATUSClosed Then mcolPensionFunds.Remove(lngIndex)
       Next lngIndex
 
       If objLstBox.Items.Count > 0 Then

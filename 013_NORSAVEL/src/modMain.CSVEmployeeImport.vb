@@ -2482,7 +2482,7 @@ Partial Module modMain
                                             If llngColumnCount >= 100 Then
                                                 lstrText = Trim(lstrText)
                                                 If Trim(lstrText) = "" And lblnCreate Then
-                                                    .enmStudentLoanPlanType = 0
+                                                    .enmStudentLoanPlanType = GalneRen.Payroll.Enums.StudentLoanPlanType.PlanType1
                                                 ElseIf IsNumeric(lstrText) Then
                                                     .enmStudentLoanPlanType = CLng(lstrText)
                                                 End If
