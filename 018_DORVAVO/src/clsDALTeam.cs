@@ -18,7 +18,6 @@ namespace DORVAVO
         public bool SelectRow(int vintPK, ref tblTeamDataTable rdtTeam)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -31,10 +30,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                // strErrorMessage holds the procedure name, so whatever reads it inside the try
-                // sees which procedure was being called.
-                strErrorMessage = "spSelect1Team";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spSelect1Team";
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -81,7 +77,6 @@ namespace DORVAVO
         public bool SelectRows(ref tblTeamDataTable rdtTeam)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -92,8 +87,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spSelectAllTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spSelectAllTeam";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 try
@@ -130,7 +124,6 @@ namespace DORVAVO
         public bool DeleteRow(int vintPK)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             try
@@ -141,8 +134,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spDelete1Team";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spDelete1Team";
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -181,7 +173,6 @@ namespace DORVAVO
         public bool DeleteRows()
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             try
@@ -192,8 +183,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spDeleteAllTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spDeleteAllTeam";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 try
@@ -229,7 +219,6 @@ namespace DORVAVO
         public bool InsertRow(tblTeamRow vdrTeam, ref int rintPKRowJustInserted)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             clsDALTeamParameter objDALTeamParameter = new clsDALTeamParameter();
             try
@@ -240,8 +229,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spInsertTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spInsertTeam";
                 // Insert adds no @lngPK, so the procedure is expected to create the key and return
                 // it as the first column of the first row.
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Insert);
@@ -278,14 +266,12 @@ namespace DORVAVO
         public bool InsertRow(tblTeamRow vdrTeam, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             clsDALTeamParameter objDALTeamParameter = new clsDALTeamParameter();
             try
             {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spInsertTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spInsertTeam";
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Insert);
                 objSQLCommand.Connection = rcnn;
                 // SqlClient requires a command on a connection with a pending transaction to carry
@@ -313,7 +299,6 @@ namespace DORVAVO
         public bool UpdateRow(tblTeamRow vdrTeam)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             clsDALTeamParameter objDALTeamParameter = new clsDALTeamParameter();
@@ -325,8 +310,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spUpdateTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spUpdateTeam";
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Update);
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -363,15 +347,13 @@ namespace DORVAVO
         public bool UpdateRow(tblTeamRow vdrTeam, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             int intRowsAffected = 0;
             clsDALTeamParameter objDALTeamParameter = new clsDALTeamParameter();
             try
             {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spUpdateTeam";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spUpdateTeam";
                 objDALTeamParameter.SetParameter(ref objSQLCommand, vdrTeam, clsEnum.enmSQLOperation.Update);
                 objSQLCommand.Connection = rcnn;
                 objSQLCommand.Transaction = rtrn;
@@ -403,7 +385,6 @@ namespace DORVAVO
         public bool SelectRowsOrderByTeamName(ref tblTeamDataTable rdtTeam)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -414,8 +395,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spxSelectAllTeamOrderByTeamName";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spxSelectAllTeamOrderByTeamName";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 try
