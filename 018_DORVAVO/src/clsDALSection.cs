@@ -16,7 +16,6 @@ namespace DORVAVO
         public bool SelectRow(int vintPK, ref tblSectionDataTable rdtSection)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -28,8 +27,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spSelect1Section";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spSelect1Section";
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -61,7 +59,6 @@ namespace DORVAVO
         public bool SelectRows(ref tblSectionDataTable rdtSection)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -73,8 +70,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spSelectAllSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spSelectAllSection";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 rdtSection.Load(objSQLCommand.ExecuteReader());
@@ -101,7 +97,6 @@ namespace DORVAVO
         public bool DeleteRow(int vintPK)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             try
@@ -113,8 +108,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spDelete1Section";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spDelete1Section";
                 objSQLCommand.Parameters.Add("@lngPK", System.Data.SqlDbType.Int).Value = vintPK;
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -147,7 +141,6 @@ namespace DORVAVO
         public bool DeleteRows()
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             try
@@ -159,8 +152,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spDeleteAllSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spDeleteAllSection";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 intRowsAffected = objSQLCommand.ExecuteNonQuery();
@@ -187,7 +179,6 @@ namespace DORVAVO
         public bool InsertRow(tblSectionRow vdrSection, ref int rintPKRowJustInserted)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             clsDALSectionParameter objDALSectionParameter = new clsDALSectionParameter();
             try
@@ -199,8 +190,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spInsertSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spInsertSection";
                 // Insert sends no key; the procedure must return the new int key as the scalar
                 // result.
                 objDALSectionParameter.SetParameter(ref objSQLCommand, vdrSection, clsEnum.enmSQLOperation.Insert);
@@ -232,14 +222,12 @@ namespace DORVAVO
         public bool InsertRow(tblSectionRow vdrSection, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         { 
             bool blnSuccess = true;
-            string strErrorMessage = "";
             clsDALSectionParameter objDALSectionParameter = new clsDALSectionParameter();
             try
             {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spInsertSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spInsertSection";
                 objDALSectionParameter.SetParameter(ref objSQLCommand, vdrSection, clsEnum.enmSQLOperation.Insert);
                 objSQLCommand.Connection = rcnn;
                 // A command on a connection with a pending transaction must be given that
@@ -263,7 +251,6 @@ namespace DORVAVO
         public bool UpdateRow(tblSectionRow vdrSection)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             int intRowsAffected = 0;
             clsDALSectionParameter objDALSectionParameter = new clsDALSectionParameter();
@@ -276,8 +263,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spUpdateSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spUpdateSection";
                 objDALSectionParameter.SetParameter(ref objSQLCommand, vdrSection, clsEnum.enmSQLOperation.Update);
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
@@ -308,15 +294,13 @@ namespace DORVAVO
         public bool UpdateRow(tblSectionRow vdrSection, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             int intRowsAffected = 0;
             clsDALSectionParameter objDALSectionParameter = new clsDALSectionParameter();
             try
             {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spUpdateSection";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spUpdateSection";
                 objDALSectionParameter.SetParameter(ref objSQLCommand, vdrSection, clsEnum.enmSQLOperation.Update);
                 objSQLCommand.Connection = rcnn;
                 objSQLCommand.Transaction = rtrn;
@@ -346,7 +330,6 @@ namespace DORVAVO
         public bool SelectRowsForKeyFields(ref vwSectionKeyFieldsDataTable rdtSection)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
 
             try
@@ -360,8 +343,7 @@ namespace DORVAVO
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
                 // The brackets quote the procedure name, which SQL Server accepts the same as the
                 // plain name.
-                strErrorMessage = "[spxSelectSectionKeyFieldsOrderBySection]";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "[spxSelectSectionKeyFieldsOrderBySection]";
                 objSQLCommand.Connection = objSQlConnection;
                 objSQlConnection.Open();
                 rdtSection.Load(objSQLCommand.ExecuteReader());
@@ -392,7 +374,6 @@ namespace DORVAVO
         public bool SelectFirstCompanyInSectionOrderByCompanyName(int intPKSection, ref tblCompanyRow rdrCompany)
         {
             bool blnSuccess = true;
-            string strErrorMessage = "";
             string strConnectionString = "";
             tblCompanyDataTable dtCompany = new tblCompanyDataTable();
 
@@ -405,8 +386,7 @@ namespace DORVAVO
 
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
-                strErrorMessage = "spxSelectFirstCompanyInSectionOrderByCompanyName";
-                objSQLCommand.CommandText = strErrorMessage;
+                objSQLCommand.CommandText = "spxSelectFirstCompanyInSectionOrderByCompanyName";
                 // The section key goes in as @lngFK, the foreign key the procedure filters
                 // companies on.
                 objSQLCommand.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = intPKSection;
