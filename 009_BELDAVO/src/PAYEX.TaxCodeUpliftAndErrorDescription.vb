@@ -557,7 +557,7 @@ AddValueToList_Error:
             ' Dropping the last digit divides the difference by ten: 11505 - 11005 = 500 gives
             ' "50". A zero difference leaves "" here, which the next line turns into "0". A fall
             ' gives a negative uplift such as "-50".
-            strUpLiftedTaxCode = CStr(strUpLiftedTaxCode).Substring(0, strUpLiftedTaxCode.Length - 1)
+            strUpLiftedTaxCode = strUpLiftedTaxCode.Substring(0, strUpLiftedTaxCode.Length - 1)
 
             If strUpLiftedTaxCode = "" Then strUpLiftedTaxCode = "0"
 
