@@ -808,12 +808,12 @@ Partial Public Class clsImportFromTempCompany
                                             objBankAccount = objBankAccounts.Item(1)
 
                                             If Len(strBankAccountNo) = 8 And Not strBankAccountNo = "" Then
-                                                objBankAccount.BankAccountNo = CStr(strBankAccountNo)
+                                                objBankAccount.BankAccountNo = strBankAccountNo
                                             End If
 
-                                            objBankAccount.BankAccountName = CStr(strBankAccountName)
-                                            objBankAccount.BOBSAutopayNo = CStr(strBACSAutopayNo)
-                                            objBankAccount.BSocRollNo = CStr(strBSOCRollNo)
+                                            objBankAccount.BankAccountName = strBankAccountName
+                                            objBankAccount.BOBSAutopayNo = strBACSAutopayNo
+                                            objBankAccount.BSocRollNo = strBSOCRollNo
 
                                             If intLuBankRef <> -1 Then
                                                 objBankAccount.FKLUBank = intLuBankRef
@@ -839,9 +839,9 @@ Partial Public Class clsImportFromTempCompany
                                     If blnNewCompany Then
                                         objBankAccount = New clsBankAccount
 
-                                        objBankAccount.BankAccountName = CStr(strBankAccountName)
-                                        objBankAccount.BOBSAutopayNo = CStr(strBACSAutopayNo)
-                                        objBankAccount.BSocRollNo = CStr(strBSOCRollNo)
+                                        objBankAccount.BankAccountName = strBankAccountName
+                                        objBankAccount.BOBSAutopayNo = strBACSAutopayNo
+                                        objBankAccount.BSocRollNo = strBSOCRollNo
 
                                         If intLuBankRef <> -1 Then
                                             objBankAccount.FKLUBank = intLuBankRef
@@ -871,12 +871,12 @@ Partial Public Class clsImportFromTempCompany
                                                 objBankAccount = objBankAccounts.Item(1)
 
                                                 If Len(strBankAccountNo) = 8 And Not strBankAccountNo = "" Then
-                                                    objBankAccount.BankAccountNo = CStr(strBankAccountNo)
+                                                    objBankAccount.BankAccountNo = strBankAccountNo
                                                 End If
 
-                                                objBankAccount.BankAccountName = CStr(strBankAccountName)
-                                                objBankAccount.BOBSAutopayNo = CStr(strBACSAutopayNo)
-                                                objBankAccount.BSocRollNo = CStr(strBSOCRollNo)
+                                                objBankAccount.BankAccountName = strBankAccountName
+                                                objBankAccount.BOBSAutopayNo = strBACSAutopayNo
+                                                objBankAccount.BSocRollNo = strBSOCRollNo
 
                                                 If intLuBankRef <> -1 Then
 
