@@ -271,7 +271,7 @@ EventExitSub:
                         ' The rule fires only when the caret is after the point with no selection
                         ' and four digits already follow the point: for "1.2345" the point is at 1
                         ' and the length is 6 = 1 + 5, so a fifth decimal is refused.
-                        If intPointPos > 0 And txtRateFactor.Text.ToString.Trim.Length = intPointPos + 5 And txtRateFactor.Text <> "0.00" Then
+                        If intPointPos > 0 And txtRateFactor.Text.Trim.Length = intPointPos + 5 And txtRateFactor.Text <> "0.00" Then
                             Dim strMessage As String = "Only 4 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             eventArgs.Handled = True
@@ -332,7 +332,7 @@ EventExitSub:
                         ' The rule fires only when the caret is after the point with no selection
                         ' and four digits already follow the point: for "2.5000" the point is at 1
                         ' and the length is 6 = 1 + 5, so a fifth decimal is refused.
-                        If intPointPos > 0 And txtRateHours.Text.ToString.Trim.Length = intPointPos + 5 And txtRateHours.Text <> "0.00" Then
+                        If intPointPos > 0 And txtRateHours.Text.Trim.Length = intPointPos + 5 And txtRateHours.Text <> "0.00" Then
                             Dim strMessage As String = "Only 4 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             eventArgs.Handled = True

@@ -221,7 +221,7 @@ PROC_ERR:
 		If lstGLCodeFormat.SelectedIndex >= 0 Then
 			strText = GetItemStringNET((CType(lstGLCodeFormat, Object)), (CType(lstGLCodeFormat, Object)).SelectedIndex)
 			strText = LeftString(strText, 11) & vbTab & txtCategoryLength.Text
-			lstGLCodeFormat.Text = CStr(strText)
+			lstGLCodeFormat.Text = strText
 			lstGLCodeFormat.Items(lstGLCodeFormat.SelectedIndex) = strText
 		End If
 		UpdateGLCodeFormatLength = True
@@ -696,7 +696,7 @@ PROC_EXIT:
 		If Len(txtHolidayGPPer.Text) > 0 Then
 			If CDbl(txtHolidayGPPer.Text) > 0 Then
 				strMsg = "Do you want all employees with the old percentage to be changed to the new percentage. "
-				intAnswer = MsgBox((CStr(strMsg)), CType(vbQuestion + vbYesNo, MsgBoxStyle), (gobjGlobalData.CurrentVariant.ApplicationTitle))
+				intAnswer = MsgBox((strMsg), CType(vbQuestion + vbYesNo, MsgBoxStyle), (gobjGlobalData.CurrentVariant.ApplicationTitle))
 				If intAnswer = vbYes Then
 					objEmployees = New clsEmployees
 					If gobjVELRERIX.TorteTecSelectEntityByFK("Employee", "Company", gobjGlobalData.CurrentCompany.PKCompany, objEmployees, "") Then

@@ -605,7 +605,7 @@ Err_Description:
                 lngDecimalPlace = txtAdditionAmount.Text.IndexOf(".")
                 If txtAdditionAmount.SelectionStart > lngDecimalPlace Then
                     If txtAdditionAmount.SelectedText.Length = 0 Then
-                        If lngDecimalPlace > 0 And txtAdditionAmount.Text.ToString.Trim.Length = lngDecimalPlace + 3 And txtAdditionAmount.Text <> "0.00" Then
+                        If lngDecimalPlace > 0 And txtAdditionAmount.Text.Trim.Length = lngDecimalPlace + 3 And txtAdditionAmount.Text <> "0.00" Then
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             eventArgs.Handled = True

@@ -188,7 +188,7 @@ EventExitSub:
 
                         ' The exemption for "0.00" lets a default zero be typed over. Without a
                         ' point decPos is -1, so decPos > 0 fails and no limit applies.
-                        If decPos > 0 And txtDeductionAmount.Text.ToString().Trim().Length = decPos + 3 And txtDeductionAmount.Text <> "0.00" Then
+                        If decPos > 0 And txtDeductionAmount.Text.Trim().Length = decPos + 3 And txtDeductionAmount.Text <> "0.00" Then
 
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
@@ -268,7 +268,7 @@ EventExitSub:
 
                         ' The same two-decimal rule as the deduction amount applies here. "0.00"
                         ' is exempt, and text without a point is not limited.
-                        If decPos > 0 And txtDeductionStartingAmount.Text.ToString().Trim().Length = decPos + 3 And txtDeductionStartingAmount.Text <> "0.00" Then
+                        If decPos > 0 And txtDeductionStartingAmount.Text.Trim().Length = decPos + 3 And txtDeductionStartingAmount.Text <> "0.00" Then
 
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)

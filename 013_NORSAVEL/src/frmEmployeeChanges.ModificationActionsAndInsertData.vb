@@ -671,7 +671,7 @@ ErrLabel:
 		End If
 		
 		If InsertData = False Then
-			If CStr(strMsg) <> "" Then
+			If strMsg <> "" Then
 				DisplayInformationMessage(strMsg)
 			End If
 		Else

@@ -171,7 +171,7 @@ txtStaffNumber_KeyPress_EXIT:
                         'Cannot enter further digits unless part of highlighted text
                         'Unless 0.00 was entered in which case disregard
                         If DecimalPosition >= 0 And _
-                        txtStandardHours.Text.ToString.Trim.Length = DecimalPosition + 3 And _
+                        txtStandardHours.Text.Trim.Length = DecimalPosition + 3 And _
                         txtStandardHours.Text <> "0.00" Then
                             Msg = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(Msg)

@@ -767,7 +767,7 @@ ExitLabel:
     End Sub
     Private Sub cboPayrollStatus_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPayrollStatus.Enter
         ' Keeps the status as it stood when the box gained focus, before any edit.
-        mstrPayrollstatus = CStr(cboPayrollStatus.Text)
+        mstrPayrollstatus = cboPayrollStatus.Text
     End Sub
     Private Sub cboPayrollStatus_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles cboPayrollStatus.Validating
         Dim Cancel As Boolean = eventArgs.Cancel

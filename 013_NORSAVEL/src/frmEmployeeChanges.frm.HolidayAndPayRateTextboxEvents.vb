@@ -470,7 +470,7 @@ Err_Renamed:
                 lngPosition = txtPayRate.Text.IndexOf(".")
                 If txtPayRate.SelectionStart > lngPosition Then
                     If txtPayRate.SelectedText.Length = 0 Then
-                        If lngPosition > 0 And Trim(txtPayRate.Text.ToString).Length = lngPosition + 3 And txtPayRate.Text <> "0.00" Then
+                        If lngPosition > 0 And Trim(txtPayRate.Text).Length = lngPosition + 3 And txtPayRate.Text <> "0.00" Then
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             eventArgs.Handled = True
@@ -620,7 +620,7 @@ Exit_Renamed:
                         ' Four-place limit on the hourly rate. For example "12.3456" has its point
                         ' at index 2 and length 7 = 2 + 5, so a fifth decimal digit is refused.
                         ' "0.00" is exempt.
-                        If lngPosition > 0 And Trim(txtRatePerHour.Text.ToString).Length = lngPosition + 5 And txtRatePerHour.Text <> "0.00" Then
+                        If lngPosition > 0 And Trim(txtRatePerHour.Text).Length = lngPosition + 5 And txtRatePerHour.Text <> "0.00" Then
                             strMessage = "Only 4 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             eventArgs.Handled = True

@@ -131,7 +131,7 @@ eh:
         Try
             ' All four boxes must be non-blank. Non-numeric IDs make CInt throw, and the Catch
             ' shows that error.
-            If txtServerName.Text.ToString.Trim <> "" And txtInstanceName.Text.ToString.Trim <> "" And txtSystemDatabaseID.Text.ToString.Trim <> "" And txtCompanyDatabaseID.Text.ToString.Trim <> "" Then
+            If txtServerName.Text.Trim <> "" And txtInstanceName.Text.Trim <> "" And txtSystemDatabaseID.Text.Trim <> "" And txtCompanyDatabaseID.Text.Trim <> "" Then
                 Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
                 objSystemDatabase = Nothing
 

@@ -570,7 +570,7 @@ ErrLabel:
                                     ' failed validation. The failure is written as an anomaly and
                                     ' the field is left out of the batch.
                                     If blnOK Then
-                                        InsertReportImportAnomaly(objTempBatchInput, strErrorMsg, CStr(strField), CStr(vcolColumnHeader.Item(intColumnCount)))
+                                        InsertReportImportAnomaly(objTempBatchInput, strErrorMsg, strField, CStr(vcolColumnHeader.Item(intColumnCount)))
                                         blnGoodImport = True
                                         blnImportResult = False
                                     Else
@@ -586,7 +586,7 @@ ErrLabel:
                             Else
                                 If PopulateTempBatchInput(objTempBatchInput, strField, objAddD, intColumnCount, blnOK, intLineNumber, objEmployeesForCompany, vcolColumnHeader, strErrorMsg, lngNextBatchNumber, lngPKEmplolyeeOriginal, blnSortCodeSet, blnBankAccountSet, blnNoValue) Then
                                     If blnOK Then
-                                        InsertReportImportAnomaly(objTempBatchInput, strErrorMsg, CStr(strField), CStr(vcolColumnHeader.Item(intColumnCount)))
+                                        InsertReportImportAnomaly(objTempBatchInput, strErrorMsg, strField, CStr(vcolColumnHeader.Item(intColumnCount)))
                                         blnGoodImport = True
                                         blnImportResult = False
                                     Else

@@ -282,7 +282,7 @@ ExitHere:
                         ' digits already follow the point, so another digit is refused. For
                         ' example, "12.34" has its point at index 2 and a length of 5. "0.00" is
                         ' exempt.
-                        If lngPointPosition > 0 And txtThisEmpTaxableGross.Text.ToString.Trim.Length = lngPointPosition + 3 And txtThisEmpTaxableGross.Text <> "0.00" Then
+                        If lngPointPosition > 0 And txtThisEmpTaxableGross.Text.Trim.Length = lngPointPosition + 3 And txtThisEmpTaxableGross.Text <> "0.00" Then
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             e.Handled = True
@@ -347,7 +347,7 @@ ExitHere:
                 lngPointPosition = txtThisEmpTaxPaid.Text.IndexOf(".")
                 If txtThisEmpTaxPaid.SelectionStart > lngPointPosition Then
                     If txtThisEmpTaxPaid.SelectedText.Length = 0 Then
-                        If lngPointPosition > 0 And txtThisEmpTaxPaid.Text.ToString.Trim.Length = lngPointPosition + 3 And txtThisEmpTaxPaid.Text <> "0.00" Then
+                        If lngPointPosition > 0 And txtThisEmpTaxPaid.Text.Trim.Length = lngPointPosition + 3 And txtThisEmpTaxPaid.Text <> "0.00" Then
                             strMessage = "Only 2 decimal places may be entered."
                             DisplayValidationMessage(strMessage)
                             e.Handled = True

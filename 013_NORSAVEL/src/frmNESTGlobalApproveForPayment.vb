@@ -182,7 +182,7 @@ Public Class frmNESTGlobalApproveForPayment
 
             ' The frequency is read from the combo's text, not its value, so the displayed
             ' description must match a known frequency.
-            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text.ToString, True, enmPayFrequency)
+            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text, True, enmPayFrequency)
             objSelection.enmPayFrequency = enmPayFrequency
             objSelection.intFKCompany = gobjGlobalData.CurrentCompany.PKCompany
 

@@ -198,7 +198,7 @@ Public Class frmNESTGlobalContributions
 
             ' Depends on cboPayFrequency already being filled, so Populate fills frequencies
             ' before periods, and the list is rebuilt whenever the frequency changes.
-            objPayFrequency.GetPayFrequencyEnumFromDescription(cboPayFrequency.Text.ToString, True, enmPayFrequency)
+            objPayFrequency.GetPayFrequencyEnumFromDescription(cboPayFrequency.Text, True, enmPayFrequency)
             objPayFrequencySelection.enmPayFrequency = enmPayFrequency
             ' The popular period is chosen for the current company, not for the companies selected
             ' in the list.

@@ -214,7 +214,7 @@ Public Class frmNESTGlobalEnrolWorkers
 
             ' The frequency is taken from the displayed text, so the tax period list follows
             ' whatever the frequency combo currently shows.
-            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text.ToString, True, enmPayFrequency)
+            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text, True, enmPayFrequency)
             objSelection.enmPayFrequency = enmPayFrequency
             ' The default period is chosen for the current company, not for the companies picked
             ' in the list.

@@ -110,7 +110,7 @@ Public Class frmNESTPayPeriodSubmission
             objCombo.cboControl = Me.cboPayPeriod
 
             ' The tax periods follow the frequency the combo shows.
-            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text.ToString, True, enmPayFrequency)
+            objPayFrequency.GetPayFrequencyEnumFromDescription(Me.cboPayFrequency.Text, True, enmPayFrequency)
             objSelection.enmPayFrequency = enmPayFrequency
             objSelection.intFKCompany = CInt(gobjGlobalData.CurrentCompany.PKCompany)
             Call objCombo.PopulatePayPeriods(objCombo, enmPayFrequency, Nothing)

@@ -125,7 +125,7 @@ ErrLabel:
 		lngTaxWM = frmEmployeeBF.cboTaxPeriod.Text 'lbltaxweek] or [cbotaxmonth]
 		' Frequency comes from the label wording. Anything not containing WEEK is treated as
 		' monthly.
-		If frmEmployeeBF.lblBFTaxWM.Text.ToString.ToUpper.Contains("WEEK") Then
+		If frmEmployeeBF.lblBFTaxWM.Text.ToUpper.Contains("WEEK") Then
 			strWeekMonth = "W"
 		Else
 			strWeekMonth = "M"
@@ -203,7 +203,7 @@ ErrLabel:
 
 		'get the tax week/month and week/ month vars from the screen
 		lngTaxWM = frmEmployeeBF.cboTaxPeriod.Text 'lbltaxweek] or [cbotaxmonth]
-		If frmEmployeeBF.lblBFTaxWM.Text.ToString.ToUpper.Contains("WEEK") Then
+		If frmEmployeeBF.lblBFTaxWM.Text.ToUpper.Contains("WEEK") Then
 			strWeekMonth = "W"
 		Else
 			strWeekMonth = "M"
@@ -531,7 +531,7 @@ ErrLabel:
 
 		'get the tax week/month and week/ month vars from the screen
 		lngTaxWM = frmEmployeeBF.cboTaxPeriod.Text 'lbltaxweek] or [cbotaxmonth]
-		If frmEmployeeBF.lblBFTaxWM.Text.ToString.ToUpper.Contains("WEEK") Then
+		If frmEmployeeBF.lblBFTaxWM.Text.ToUpper.Contains("WEEK") Then
 			strWeekMonth = "W"
 		Else
 			strWeekMonth = "M"

@@ -1529,8 +1529,8 @@ PopulateSections_Err:
         ' For the date-based frequencies the period stays 0 and the payslip dates are used
         ' instead. An empty box leaves its date at the Date default.
         If vstrPayFrequency = "Half-Yearly" Or vstrPayFrequency = "Annual" Or vstrPayFrequency = "Quarterly" Then
-            If CStr(Me.mecStartDate.Text) <> DateEmpty() Then vdtmStartDate = CDate(CStr(Me.mecStartDate.Text))
-            If CStr(Me.mecEndDate.Text) <> DateEmpty() Then vdtmEndDate = CDate(CStr(Me.mecEndDate.Text))
+            If Me.mecStartDate.Text <> DateEmpty() Then vdtmStartDate = CDate(Me.mecStartDate.Text)
+            If Me.mecEndDate.Text <> DateEmpty() Then vdtmEndDate = CDate(Me.mecEndDate.Text)
         End If
         If optCloseAll.Checked Then
             vlngAction = qgPayActionEnum.qgPayActionClose
@@ -1738,8 +1738,8 @@ RecalculateTotals_Err:
                 End If
             End With
 
-            If CStr(Me.mecStartDate.Text) <> DateEmpty() Then vdtmStartDate = CDate(CStr(Me.mecStartDate.Text))
-            If CStr(Me.mecEndDate.Text) <> DateEmpty() Then vdtmEndDate = CDate(CStr(Me.mecEndDate.Text))
+            If Me.mecStartDate.Text <> DateEmpty() Then vdtmStartDate = CDate(Me.mecStartDate.Text)
+            If Me.mecEndDate.Text <> DateEmpty() Then vdtmEndDate = CDate(Me.mecEndDate.Text)
         End If
 
         ' Only the period frequencies can reach -1 here, because the yearly branches above replace
@@ -1862,8 +1862,8 @@ cmdDeselect_All_Click_err:
                     End If
                 End With
 
-                If CStr(Me.mecStartDate.Text) <> DateEmpty() Then vdtmStartDate = CDate(CStr(Me.mecStartDate.Text))
-                If CStr(Me.mecEndDate.Text) <> DateEmpty() Then vdtmEndDate = CDate(CStr(Me.mecEndDate.Text))
+                If Me.mecStartDate.Text <> DateEmpty() Then vdtmStartDate = CDate(Me.mecStartDate.Text)
+                If Me.mecEndDate.Text <> DateEmpty() Then vdtmEndDate = CDate(Me.mecEndDate.Text)
 
                 PopulatePayPeriodCombo(vlngAction, vlngMostPopularPayPeriod)
 
@@ -1957,8 +1957,8 @@ opt4Weekly_Click_err:
                     End If
                 End With
 
-                If CStr(Me.mecStartDate.Text) <> DateEmpty() Then vdtmStartDate = CDate(CStr(Me.mecStartDate.Text))
-                If CStr(Me.mecEndDate.Text) <> DateEmpty() Then vdtmEndDate = CDate(CStr(Me.mecEndDate.Text))
+                If Me.mecStartDate.Text <> DateEmpty() Then vdtmStartDate = CDate(Me.mecStartDate.Text)
+                If Me.mecEndDate.Text <> DateEmpty() Then vdtmEndDate = CDate(Me.mecEndDate.Text)
 
                 ' With a yearly option checked, PopulatePayPeriodCombo leaves the combos as they
                 ' are and only sets the action option.
@@ -2058,8 +2058,8 @@ opt4Weekly_Click_err:
                     End If
                 End With
 
-                If CStr(Me.mecStartDate.Text) <> DateEmpty() Then vdtmStartDate = CDate(CStr(Me.mecStartDate.Text))
-                If CStr(Me.mecEndDate.Text) <> DateEmpty() Then vdtmEndDate = CDate(CStr(Me.mecEndDate.Text))
+                If Me.mecStartDate.Text <> DateEmpty() Then vdtmStartDate = CDate(Me.mecStartDate.Text)
+                If Me.mecEndDate.Text <> DateEmpty() Then vdtmEndDate = CDate(Me.mecEndDate.Text)
 
                 PopulatePayPeriodCombo(vlngAction, vlngMostPopularPayPeriod)
 

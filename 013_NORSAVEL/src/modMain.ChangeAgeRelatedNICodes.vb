@@ -75,7 +75,7 @@ Partial Module modMain
                             ' rlngFKLUNICodeNew is written only on a change. Otherwise the
                             ' caller's value is left as passed.
                             If blnNIChanged Then
-                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                                 rlngFKLUNICodeNew = lngFKLUNICode
                             End If
 
@@ -89,7 +89,7 @@ Partial Module modMain
                                 blnNIChanged = True
                             End If
                             If blnNIChanged Then
-                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                                 rlngFKLUNICodeNew = lngFKLUNICode
                             End If
 
@@ -105,21 +105,21 @@ Partial Module modMain
                             End If
 
                             If blnNIChanged Then
-                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                                 rlngFKLUNICodeNew = lngFKLUNICode
                             End If
                         Case "D"
                             ' D and L move only while the employee is under 21.
                             If Age(vdtmDOB, vdtmComparisonDate) < 21 Then
                                 strNICodeLetter = "I"
-                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                                 rlngFKLUNICodeNew = lngFKLUNICode
                                 blnNIChanged = True
                             End If
                         Case "L"
                             If Age(vdtmDOB, vdtmComparisonDate) < 21 Then
                                 strNICodeLetter = "K"
-                                IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                                IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                                 rlngFKLUNICodeNew = lngFKLUNICode
                                 blnNIChanged = True
                             End If
@@ -173,7 +173,7 @@ Partial Module modMain
                     Select Case Left(vstrCurrentNICodeLetter, 1)
                         Case "M"
                             strNICodeLetter = "A"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                            IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                             rlngFKLUNICodeNew = lngFKLUNICode
                             blnNIChanged = True
                             ' Sets the limit back to 21 so the message does not say 25 when
@@ -181,19 +181,19 @@ Partial Module modMain
                             strApprentAgeLimit = "21"
                         Case "Z"
                             strNICodeLetter = "J"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                            IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                             rlngFKLUNICodeNew = lngFKLUNICode
                             blnNIChanged = True
                             strApprentAgeLimit = "21"
                         Case "I"
                             strNICodeLetter = "D"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                            IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                             rlngFKLUNICodeNew = lngFKLUNICode
                             blnNIChanged = True
                             strApprentAgeLimit = "21"
                         Case "K"
                             strNICodeLetter = "L"
-                            IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                            IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
                             rlngFKLUNICodeNew = lngFKLUNICode
                             blnNIChanged = True
                             strApprentAgeLimit = "21"
@@ -233,7 +233,7 @@ Partial Module modMain
                             strNICodeLetter = "A"
                         End If
                         'PR Code Structure 1.08 start
-                        IdentifyLUNICodeRecord(CStr(strNICodeLetter), colLUNICodes, lngFKLUNICode)
+                        IdentifyLUNICodeRecord(strNICodeLetter, colLUNICodes, lngFKLUNICode)
 
                         rlngFKLUNICodeNew = lngFKLUNICode
                         'PR Code Structure 1.08 end

@@ -133,7 +133,7 @@ Public Class GenLifeTransaction
          Dim objRequest As System.Net.HttpWebRequest = System.Net.WebRequest.Create(strUrl)
 
          Dim objutf8 As New UTF8Encoding
-         Dim bodyBytes() As Byte = objutf8.GetBytes(CStr(strXMLString))
+         Dim bodyBytes() As Byte = objutf8.GetBytes(strXMLString)
 
          objRequest.Headers.Add("Authorization", "Bearer " + objGenLifeAuthenticationResponse.strAccessToken)
          objRequest.Method = "POST"
