@@ -41,6 +41,7 @@ Public Class GenLifeTransaction
       Dim objCompanys As New VELRERIX.clsCompanys
       Dim objGenLifeAuthenticationResponse As New GenLifeAuthenticationResponse
       Dim strUrl As String = ""
+      Dim strBody As String = ""
 
       If gobjVELRERIX.TorteTecSelectEntity("Company", vintPKCompany, objCompanys) Then
 
@@ -49,8 +50,9 @@ Public Class GenLifeTransaction
 
             strPortalUserName = objCompanys(1).PhoneNumber
 
-            strUrl = "https://test.genlifeuk.com/pensions-portal/oauth/token" + _
-                            "?grant_type=password" + _
+            ' The credentials go in the POST body, not the URL, so they are not logged with it.
+            strUrl = "https://test.genlifeuk.com/pensions-portal/oauth/token"
+            strBody = "grant_type=password" + _
                              "&client_id=YOUR_CLIENT_ID" + _
                              "&client_secret=YOUR_CLIENT_SECRET" + _
                              "&username=" + strPortalUserName + _
@@ -62,6 +64,13 @@ Public Class GenLifeTransaction
       End If
 
       Dim objRequest As System.Net.HttpWebRequest = System.Net.WebRequest.Create(strUrl)
+      objRequest.Method = "POST"
+      objRequest.ContentType = "application/x-www-form-urlencoded"
+      Dim bodyBytes() As Byte = Encoding.UTF8.GetBytes(strBody)
+      objRequest.ContentLength = bodyBytes.Length
+      Using objRequestStream As IO.Stream = objRequest.GetRequestStream()
+         objRequestStream.Write(bodyBytes, 0, bodyBytes.Length)
+      End Using
 
       Dim objResponse As System.Net.HttpWebResponse = objRequest.GetResponse()
 
