@@ -309,12 +309,17 @@ ErrorHandler:
         If Dir$(My.Application.Info.DirectoryPath & "\AutoEnrolmentControlCentre1718.exe") <> "" Then
             prcAECC = New Process
             prcAECC.StartInfo = New ProcessStartInfo(My.Application.Info.DirectoryPath & "\AutoEnrolmentControlCentre1718.exe")
-            ' The argument string is the user name, a comma, then the password. Spaces in the name
-            ' become "/", so a user "Jo Smith" is passed as "Jo/Smith," followed by the password.
-            prcAECC.StartInfo.Arguments = gobjGlobalData.CurrentUser.UserName.Replace(" ", "/") & "," & gobjGlobalData.CurrentUser.Password
+            ' The argument string is the user name and a comma; the password goes on the program's
+            ' standard input, not the command line. Spaces in the name become "/", so a user
+            ' "Jo Smith" is passed as "Jo/Smith,".
+            prcAECC.StartInfo.Arguments = gobjGlobalData.CurrentUser.UserName.Replace(" ", "/") & ","
+            prcAECC.StartInfo.UseShellExecute = False
+            prcAECC.StartInfo.RedirectStandardInput = True
 
 
             prcAECC.Start()
+            prcAECC.StandardInput.WriteLine(gobjGlobalData.CurrentUser.Password)
+            prcAECC.StandardInput.Close()
 
             ' Responding is read straight after Start, so it reflects only the new process at that
             ' moment. It does not tell whether the program finishes loading.
