@@ -37,6 +37,12 @@ namespace AutoEnrolmentControlCentre
                     String strTempUsername = strLoginDetails[0];
                     // An argument without a comma throws here, and the catch below reports it.
                     String strPassword = strLoginDetails[1];
+                    // With nothing after the comma, the password is read from standard input,
+                    // where the payroll client writes it.
+                    if (strPassword == "")
+                    {
+                        strPassword = Console.In.ReadLine() ?? "";
+                    }
                     
                     blnOperationOK = clsBLLUser.GetUserRowsByUsernameAndPassword(strTempUsername, strPassword, ref gdtUser);
 
