@@ -106,6 +106,14 @@ namespace AutoEnrolmentControlCentre.Tests
             mthMain.Invoke(null, new object[] { new[] { "Jo/Bloggs,secret" } });
             AssertDatabaseReported();
 
+            // The payroll client passes "user," and writes the password to standard input.
+            lstDialogs.Clear();
+            StringReader rdrInput = new StringReader("secret" + Environment.NewLine);
+            Console.SetIn(rdrInput);
+            mthMain.Invoke(null, new object[] { new[] { "Jo/Bloggs," } });
+            AssertDatabaseReported();
+            Assert.Equal(-1, rdrInput.Peek());
+
             lstDialogs.Clear();
             mthMain.Invoke(null, new object[] { new[] { "JoBloggs" } });
             Assert.Contains(lstDialogs, d => d.Contains("Index was outside the bounds"));
