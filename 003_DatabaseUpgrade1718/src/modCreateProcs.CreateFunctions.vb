@@ -2556,7 +2556,7 @@ SELECT tblLUNICode.strNICode, Sum(tblPayNI.dblUP2LELEarn) AS SumOfdblUP2LELEarn,
 FROM ((tblCompany RIGHT JOIN tblEmployee ON tblCompany.lngPKCompany = tblEmployee.lngFKCompany)   RIGHT JOIN (qryReportP14P60Pension() as PEN RIGHT JOIN tblPay ON PEN.lngFKPay = tblPay.lngPKPay) ON   tblEmployee.lngPKEmployee = tblPay.lngFKEmployee) INNER JOIN (tblPayNI LEFT 
 JOIN tblLUNICode ON   tblPayNI.lngFKLUNICode = tblLUNICode.lngPKLUNICode) ON tblPay.lngPKPay = tblPayNI.lngFKPay  WHERE (((tblPay.lngPayStatus)<>4))  
 GROUP BY tblLUNICode.strNICode, tblCompany.lngPKCompany, tblPay.lngFKEmployee, tblEmployee.blnQPayMode,   tblLUNICode.lngPKLUNICode, tblPayNI.lngFKLUNICode, Left([strNICode],1),  tblEmployee.lngFKDivision, tblEmployee.lngFKDepartment, tblEmployee.lngFKLocation
-HAVING tblEmployee.blnQPayMode = 1 AND tblPayNI.lngFKLUNICode <> 0 AND tblCompany.lngPKCompany = 1'"
+HAVING tblEmployee.blnQPayMode = 1 AND tblPayNI.lngFKLUNICode <> 0'"
 			strSQL += " END"
 			vcmd.CommandText = strSQL
 			vcmd.ExecuteNonQuery()
