@@ -897,7 +897,7 @@ Module modUpdateTables
             rcmd.ExecuteNonQuery()
 
             strAlterCommands = "if (select count(*) from tblReport where strReportName = 'Automated Payment List' ) = 0 " _
-                & " UPDATE tblReport SET lngEnumReportType = '2', blnAutomatedReport = '1', lngenmReportCategory = '3' "
+                & " UPDATE tblReport SET lngEnumReportType = '2', blnAutomatedReport = '1', lngenmReportCategory = '3' WHERE strReportName = 'Automated Payment List' "
 
             rcmd.CommandText = strAlterCommands
             rcmd.ExecuteNonQuery()
