@@ -1693,6 +1693,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		'
 		IdentifyEmployeeRecordByStaffNo = False
+		rblnLeaver = False
 		rlngFKEmployee = - 1
         ' Both copies start from the trimmed input. mstrWithLeadingZeros keeps the zeros as typed,
         ' so a stored number equal to the input exactly is found on the first pass whatever its
@@ -1762,9 +1763,7 @@ ErrorHandler:
 
                 End With
             Next
-            ' rblnLeaver is read here without being cleared on entry, so callers must pass it in
-            ' as False. A True passed in ends the search after the first length, and it is also
-            ' left as passed when nothing matches.
+            ' rblnLeaver is cleared on entry, so only a match made by this call ends the search.
             If rblnLeaver Or IdentifyEmployeeRecordByStaffNo Then
                 ' leaver has now been found
                 Exit For
