@@ -1467,6 +1467,7 @@ Public Function IdentifyEmployeeRecordByStaffNo(ByVal vstrStaffNO As String, ByV
 	Dim mstrName As String
 	Dim rcolEmployeesForCompany As clsEmployeesForCompany
 	rblnAns = False
+	rblnLeaver = False
 	rlngFKEmployee = -1
 	Dim rcolLUPayrollStatuss As New clsLUPayrollStatuss
 	Dim rlngLeftType As Integer
@@ -1522,8 +1523,7 @@ Public Function IdentifyEmployeeRecordByStaffNo(ByVal vstrStaffNO As String, ByV
 			End If
 			rcolEmployeesForCompany = Nothing
 		Next rlngCounter
-		' rblnLeaver is only written when a match is found, and this test reads it. The caller
-		' must pass it in as False, or the search stops after the first, unpadded pass.
+		' rblnLeaver is cleared on entry, so only a match made by this call ends the search.
 		If rblnLeaver Or rblnAns Then Exit For
 		mstrPadding = mstrPadding & "0"
 	Next rlngLen
