@@ -685,8 +685,6 @@ Partial Public Class PAYEX
             dblBand3EmployersNICRebate = vdblEarningsBetweenBand2AndBand3Thresholds * vdblEmployersRebateRate
             dblBand3EmployersNICRebate = HalfRound(dblBand3EmployersNICRebate)
         End If
-        dblBand3EmployersNICRebate = vdblEarningsBetweenBand2AndBand3Thresholds * vdblEmployersRebateRate
-        dblBand3EmployersNICRebate = HalfRound(dblBand3EmployersNICRebate)
 
         If TaxYear >= 2015 Then
             If vstrNICode = "I" Or vstrNICode = "K" Then
