@@ -275,16 +275,16 @@ NIC_ERR:
         If TaxYear <= 2015 Then
             ' Contracted out, salary related: both sides pay less up to the UAP and get a rebate
             ' below the thresholds.
-            SetNICRatesRow(3, dblEe - dblEeRebate, dblEe, dblEeAdd, dblEr, dblEr - dblErRebate, dblEr, dblEeRebate, dblErRebate) 'D
-            SetNICRatesRow(4, dblEeReduced, dblEeReduced, dblEeAdd, dblEr, dblEr - dblErRebate, dblEr, 0, dblErRebate)          'E
-            SetNICRatesRow(5, 0, 0, 0, dblEr, dblEr - dblErRebate, dblEr, 0, dblErRebate)                                      'C
-            SetNICRatesRow(11, dblEeAdd - dblEeRebate, dblEeAdd, dblEeAdd, dblEr, dblEr - dblErRebate, dblEr, dblEeRebate, dblErRebate) 'L
+            SetNICRatesRow(3, dblEe - dblEeRebate, dblEe, dblEeAdd, dblEr - dblErRebate, dblEr - dblErRebate, dblEr, dblEeRebate, dblErRebate) 'D
+            SetNICRatesRow(4, dblEeReduced, dblEeReduced, dblEeAdd, dblEr - dblErRebate, dblEr - dblErRebate, dblEr, 0, dblErRebate)          'E
+            SetNICRatesRow(5, 0, 0, 0, dblEr - dblErRebate, dblEr - dblErRebate, dblEr, 0, dblErRebate)                                      'C
+            SetNICRatesRow(11, dblEeAdd - dblEeRebate, dblEeAdd, dblEeAdd, dblEr - dblErRebate, dblEr - dblErRebate, dblEr, dblEeRebate, dblErRebate) 'L
         End If
         If TaxYear = 2011 Then
             ' Contracted out, money purchase: the employer's rebate is 1.4%.
-            SetNICRatesRow(6, dblEe - dblEeRebate, dblEe, dblEeAdd, dblEr, dblEr - 1.4, dblEr, dblEeRebate, 1.4)   'F
-            SetNICRatesRow(7, dblEeReduced, dblEeReduced, dblEeAdd, dblEr, dblEr - 1.4, dblEr, 0, 1.4)              'G
-            SetNICRatesRow(8, 0, 0, 0, dblEr, dblEr - 1.4, dblEr, 0, 1.4)                                           'S
+            SetNICRatesRow(6, dblEe - dblEeRebate, dblEe, dblEeAdd, dblEr - 1.4, dblEr - 1.4, dblEr, dblEeRebate, 1.4)   'F
+            SetNICRatesRow(7, dblEeReduced, dblEeReduced, dblEeAdd, dblEr - 1.4, dblEr - 1.4, dblEr, 0, 1.4)              'G
+            SetNICRatesRow(8, 0, 0, 0, dblEr - 1.4, dblEr - 1.4, dblEr, 0, 1.4)                                           'S
         End If
         If TaxYear >= 2015 Then
             ' Under 21: the employer pays nothing up to the UEL.
