@@ -302,16 +302,16 @@ eHandler:
 					If dblVLELplusX + (TableW / 2) < vdblEarnings Then '20/04/2004 changed greater-than to less-than
 						dblVLELplusX = dblCOMPEarnings + (TableW / 2)
 						If TaxYear > 2008 Then
-							If vdblEarnings >= NICBandM(3) Then dblVLELplusX = NICBandM(3)
+							If vdblEarnings >= NICBandW(3) Then dblVLELplusX = NICBandW(3)
 						Else
-							If vdblEarnings >= NICBandM(7) Then dblVLELplusX = NICBandM(7)
+							If vdblEarnings >= NICBandW(7) Then dblVLELplusX = NICBandW(7)
 						End If
 					Else
 						dblVLELplusX = dblCOMPEarnings + (TableW / 2)
 						If TaxYear > 2008 Then
-							If vdblEarnings >= NICBandM(3) Then dblVLELplusX = NICBandM(3)
+							If vdblEarnings >= NICBandW(3) Then dblVLELplusX = NICBandW(3)
 						Else
-							If vdblEarnings >= NICBandM(7) Then dblVLELplusX = NICBandM(7)
+							If vdblEarnings >= NICBandW(7) Then dblVLELplusX = NICBandW(7)
 						End If
 					End If
 				End If
