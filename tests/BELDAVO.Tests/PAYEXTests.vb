@@ -125,6 +125,27 @@ Public Class PAYEXTests
         Assert.Equal(2.42D, objPAYE.NIEeRebate)
         Assert.Equal(247.1D, objPAYE.NIEEPaid)
         Assert.Equal(239.63D, objPAYE.NIER - objPAYE.NIErRebate)
+        ' Each side of that: no employer rebate from the secondary to the primary threshold.
+        Assert.Equal(245.34D, objPAYE.NIER)
+        Assert.Equal(5.71D, objPAYE.NIErRebate)
+    End Sub
+
+    <Fact>
+    Public Sub COMP_TableEarningsCappedAtTheFrequencysUAP()
+        ' 2011/12, table method, COMP 1.6% employee and 1.4% employer above the LEL, pay over the
+        ' UAP. Weekly: (770 - 102) x 1.6% = 10.69 and x 1.4% = 9.35.
+        Dim objPAYE = NewPayee(2011, "W", "747L", 800D, "A", "T")
+        objPAYE.PensPay = 800D
+        objPAYE.COMP()
+        Assert.Equal(10.69D, objPAYE.EePens1)
+        Assert.Equal(9.35D, objPAYE.ErPens1)
+
+        ' Annual: (40,040 - 5,304) x 1.6% = 555.78 and x 1.4% = 486.30.
+        objPAYE = NewPayee(2011, "A", "747L", 50000D, "A", "T")
+        objPAYE.PensPay = 50000D
+        objPAYE.COMP()
+        Assert.Equal(555.78D, objPAYE.EePens1)
+        Assert.Equal(486.3D, objPAYE.ErPens1)
     End Sub
 
     <Fact>
