@@ -20,9 +20,7 @@ Partial Module modProcessing
 
 		On Error GoTo ErrHandler
 
-		' Under Option Strict Off this string is converted using the current culture, so the
-		' day/month order depends on the machine's regional settings.
-		Dim m_c_dtmJuStart As Date = "31/12/1951"
+		Dim m_c_dtmJuStart As Date = DateSerial(1951, 12, 31)
 
 		Return CInt(FormatString(CStr(MyDate.ToOADate - m_c_dtmJuStart.ToOADate), "000"))
 
