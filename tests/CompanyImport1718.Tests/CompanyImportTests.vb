@@ -191,6 +191,18 @@ Public Class CompanyImportTests
     End Sub
 
     <Fact>
+    Public Sub DayNumber_DoesNotDependOnTheMachinesDateOrder()
+        ' Regional settings that put the month before the day.
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Assert.Equal(1, CDate2Julian(#1/1/1952#))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = objCulture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CompanyCsv_PostponementOutsideTheOfferedChoicesTakesTheDefault()
         ' The company screen offers 2 to 12 two-weekly (even), 4, 8 or 12 four-weekly and 1 to 3 months.
         Dim strSource As String = MakeSourceFolder("ACME")
