@@ -394,7 +394,7 @@ Partial Module modProcessing
 				.DirectorDate = #1/1/1800#
 			Else
 				'UPGRADE_WARNING: Couldn't resolve default property of object vobjSourceEmployee.DirectorDate. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				If (CDate2Julian(vobjSourceEmployee.DirectorDate) < CDate2Julian("06/04/2017")) Or (CDate2Julian(vobjSourceEmployee.DirectorDate) > CDate2Julian("2018-04-05")) Then
+				If (CDate2Julian(vobjSourceEmployee.DirectorDate) < CDate2Julian(#4/6/2017#)) Or (CDate2Julian(vobjSourceEmployee.DirectorDate) > CDate2Julian("2018-04-05")) Then
 					' A director date outside the tax-year range in the comparison is stored as
 					' not defined.
 					.DirectorDate = DateNotDefined()
@@ -404,7 +404,7 @@ Partial Module modProcessing
 				End If
 			End If
 			'UPGRADE_WARNING: Couldn't resolve default property of object .DirectorDate. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			If (CDate2Julian(.DirectorDate) < CDate2Julian("06/04/2017")) Or (CDate2Julian(.DirectorDate) > CDate2Julian("2018-04-05")) Then
+			If (CDate2Julian(.DirectorDate) < CDate2Julian(#4/6/2017#)) Or (CDate2Julian(.DirectorDate) > CDate2Julian("2018-04-05")) Then
 				' This second check also catches the placeholder date set for a blank director
 				' date. It falls before the range, so a blank value ends up not defined too.
 				.DirectorDate = DateNotDefined()
