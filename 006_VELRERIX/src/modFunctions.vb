@@ -78,7 +78,7 @@ ErrorSection:
 
         On Error GoTo ErrorSection
 
-        datFrom = CDate("31/12/1951")
+        datFrom = DateSerial(1951, 12, 31)
 
         ' The OA date difference counts days after 31/12/1951, so 01/01/1952 gives 1 and
         ' 01/02/1952 gives 32. Format rounds any time-of-day fraction, and CInt drops the padded
