@@ -55,7 +55,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 
 		' Return day number relative to 31/12 of previous year
-		LastDayPreviousYear = CDate("31/12/1951")
+		LastDayPreviousYear = DateSerial(1951, 12, 31)
 		CDate2Julian = Format(MyDate.ToOADate - LastDayPreviousYear.ToOADate, "000")
 
 		Exit Function
