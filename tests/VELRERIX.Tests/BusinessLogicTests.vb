@@ -78,6 +78,17 @@ Public Class BusinessLogicTests
   End Sub
 
   <Fact>
+  Public Sub GivesTheDayNumberUnderMonthFirstRegionalSettings()
+    Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+    Try
+      Assert.Equal(1, CDate2Julian(#1/1/1952#))
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = objCulture
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub AFebruaryMonthPeriodEndsOnTheLastDayOfALeapYearFebruary()
     Dim objImport As New clsImportFromTempCompany
     Dim dtmStart As Date
