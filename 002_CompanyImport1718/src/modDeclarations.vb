@@ -139,7 +139,7 @@ Module modDeclarations
 		Dim BFGP As Decimal
 		Dim BFTax As Decimal
 		Dim BFRound As Decimal
-		Dim BFNICode() As String
+		<VBFixedArray(2), VBFixedString(1)> Dim BFNICode() As String
         ''' <summary>
         ''' VBFixedArray(2) gives 3 entries, indexes 0 to 2, in each of these brought-forward NI
         ''' arrays.
@@ -183,6 +183,7 @@ Module modDeclarations
 			ReDim Pay(8)
 			ReDim DednCode(8)
 			ReDim Dedn(8)
+			ReDim BFNICode(2)
 			ReDim BFNIGrs(2)
 			ReDim BFUP2LELEarn(2)
 			ReDim BFLEL2EeTEarn(2)
