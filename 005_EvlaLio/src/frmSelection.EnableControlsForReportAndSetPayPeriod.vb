@@ -199,6 +199,7 @@ EventExitSub:
                 Me.optPayFrequency(1).Checked = True
                 If vlngSetPayPeriod < 1 Then vlngSetPayPeriod = DEF_PAY_PERIOD
             Case "Monthly"
+                Me.optPayFrequency(4).Checked = True
                 If vlngSetPayPeriod < 1 Or vlngSetPayPeriod > 12 Then vlngSetPayPeriod = DEF_PAY_PERIOD
             Case "2-weekly"
                 Me.optPayFrequency(2).Checked = True
