@@ -272,6 +272,7 @@ EventExit:
                     intActualMonthNumber = 1
                 End If
             Case "Monthly"
+                optPayFrequency(4).Checked = True
                 If intActualMonthNumber < 1 Or intActualMonthNumber > 12 Then
                     intActualMonthNumber = 1
                 End If
