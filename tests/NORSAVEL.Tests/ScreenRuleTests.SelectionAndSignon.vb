@@ -59,4 +59,39 @@ Partial Public Class ScreenRuleTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Selection_AMonthlyPayPeriodChecksTheMonthlyFrequency()
+        ' The employee chosen in the main screen's tree was last paid in month 5, and the form still
+        ' shows the weekly frequency of an earlier choice.
+        Dim objReportValues As clsReportValues = gObjReportValues
+        Dim frmCompanies As frmMain = TryCast(Application.OpenForms("frmMain"), frmMain)
+        Dim blnOpened As Boolean = frmCompanies Is Nothing
+        If blnOpened Then
+            frmCompanies = New frmMain
+            frmCompanies.Show()
+        End If
+        Dim nodChosen As TreeNode = frmCompanies.tvwCompany.SelectedNode
+        Dim nodEmployee As TreeNode = frmCompanies.tvwCompany.Nodes.Add("Emp1", "Smith")
+        Dim frmSelect As New frmSelection
+        Try
+            gObjReportValues = New clsReportValues
+            gobjGlobalData.CurrentEmployee.LastPayWM = 5
+            frmCompanies.tvwCompany.SelectedNode = nodEmployee
+            frmSelect.optPayFrequency(1).Checked = True
+            Dim intPeriod As Integer
+
+            Assert.True(frmSelect.SetPayPeriod("Monthly", intPeriod, 0))
+
+            Assert.True(frmSelect.optPayFrequency(4).Checked)
+            Assert.False(frmSelect.optPayFrequency(1).Checked)
+            Assert.Equal(5, intPeriod)
+        Finally
+            frmCompanies.tvwCompany.SelectedNode = nodChosen
+            nodEmployee.Remove()
+            If blnOpened Then frmCompanies.Close()
+            gObjReportValues = objReportValues
+            frmSelect.Dispose()
+        End Try
+    End Sub
+
 End Class
