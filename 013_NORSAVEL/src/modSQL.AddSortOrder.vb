@@ -114,7 +114,7 @@ AddSubReportSortOrder_Error:
 
             Case qgReports.reportHolidayBalances, qgReports.reportLiverpool
                 'Employee Holiday Entitlement and Amendment Shot Test
-                rstrSQl = rstrSQl & " ORDER BY tblEmployee.PKEmployee"
+                rstrSQl = rstrSQl & " ORDER BY tblEmployee.lngPKEmployee"
 
             Case qgReports.reportCUSTBLSelectWhoToPay
                 'Select Who To Pay Companies Report
