@@ -364,24 +364,24 @@ namespace GalneRen.Generic
             return strReturn;
         }
 
+        /// <summary>
+        /// The new value is not written into the SQL: it stands as the parameter @NewValue, which
+        /// clsDALDynamicSQL.UpdateRow is given with it. Table, field and key names go in brackets.
+        /// </summary>
         public static string GetUpdateString(string strTableName, string strFieldName, string strNewValue, long lngPKPrimaryKey, string strDataType, string strKeyPrefix)
         {
             string strReturn = "";
-            string strDataPrefix = "";
-            string strDataSuffix = "";
 
             try
             {
-                strNewValue = EscapeApostrophes(strNewValue);
-                GetApostrophesForDataString(ref strDataPrefix, ref strDataSuffix, strDataType);
                 if (strTableName == "CompanySetting")
                 {
                     // CompanySetting table is a REC table so use same SQL as a CO table (can only update fields in CompanySetting not in general CompanyRegister so can do safely)
-                    strReturn = "Update tblCompany Set " + strFieldName + " = " + strDataPrefix + strNewValue + strDataSuffix + " Where " + strKeyPrefix + "Company = " + lngPKPrimaryKey;
+                    strReturn = "Update tblCompany Set " + QuoteName(strFieldName) + " = @NewValue Where " + QuoteName(strKeyPrefix + "Company") + " = " + lngPKPrimaryKey;
                 }
                 else
                 {
-                    strReturn = "Update " + strTableName + " Set " + strFieldName + " = " + strDataPrefix + strNewValue + strDataSuffix + " Where " + strKeyPrefix + strTableName.Substring(3) + " = " + lngPKPrimaryKey;
+                    strReturn = "Update " + QuoteName(strTableName) + " Set " + QuoteName(strFieldName) + " = @NewValue Where " + QuoteName(strKeyPrefix + strTableName.Substring(3)) + " = " + lngPKPrimaryKey;
                 }
             }
             catch (Exception ex)
@@ -392,6 +392,14 @@ namespace GalneRen.Generic
             return strReturn;
         }
 
+
+        /// <summary>
+        /// A SQL Server name in brackets, with any closing bracket in it doubled.
+        /// </summary>
+        public static string QuoteName(string strName)
+        {
+            return "[" + strName.Replace("]", "]]") + "]";
+        }
 
         public static string EscapeApostrophes(string strValue)
         {
