@@ -75,8 +75,9 @@ namespace DORVAVO
 
         /// <summary>
         /// Runs a statement that returns no rows. Returns false when zero rows are affected.
+        /// A strNewValue is given to the statement as the parameter @NewValue.
         /// </summary>
-        public bool UpdateRow(string strSQL)
+        public bool UpdateRow(string strSQL, string strNewValue = null)
         {
             Boolean blnTransaction = true;
             string strConnectionString = "";
@@ -95,6 +96,10 @@ namespace DORVAVO
                 cmd.CommandType = System.Data.CommandType.Text;
                 cmd.CommandText = strSQL;
                 cmd.Connection = cnn;
+                if (strNewValue != null)
+                {
+                    cmd.Parameters.AddWithValue("@NewValue", strNewValue);
+                }
 
                 try
                 {
