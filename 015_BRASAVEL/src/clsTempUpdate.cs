@@ -187,7 +187,7 @@ public class clsTempUpdate
                         
             strSQL = clsString.GetUpdateString(strTableName, strFieldName, strNewValue, intPK, drTempUpdate.strDataType, "lngWPK");
                         
-            if (vclsDALDynamicSQL.UpdateRow(strSQL) == false)
+            if (vclsDALDynamicSQL.UpdateRow(strSQL, strNewValue) == false)
             {
                 rlsBLLMessage.Add(new clsBLLMessage("Unable to update " + drTempUpdate.strTableName + "." + strFieldName + " with value " + strNewValue, clsEnum.enmMessageType.Critical));
                 returnValue = false;
@@ -259,13 +259,13 @@ public class clsTempUpdate
             {
 
                 strSQL = clsString.GetUpdateString(drTempUpdate.strTableName, strFieldName, strNewValue, drTempUpdate.lngWebPrimaryKey, drTempUpdate.strDataType, "lngFK");
-                returnValue = vclsDALDynamicSQL.UpdateRow(strSQL);
+                returnValue = vclsDALDynamicSQL.UpdateRow(strSQL, strNewValue);
             }
             else if (clsPayHistory.IsPayHistoryFieldLinkedToEmployee(drTempUpdate.strTableName, strFieldName))
             {
                 if (clsPayHistory.SavePayHistoryFromTempUpdateRecord(drTempUpdate, strFieldName, strNewValue, ref strSQL, ref rlsBLLMessage))
                 {
-                    returnValue = vclsDALDynamicSQL.UpdateRow(strSQL);
+                    returnValue = vclsDALDynamicSQL.UpdateRow(strSQL, strNewValue);
                 }
             }
 
