@@ -498,7 +498,7 @@ namespace BRASAVEL
                             // Only the first row found for that date is updated, keyed on its
                             // lngPK column.
                             strSQL = GalneRen.Generic.clsString.GetUpdateString("tblPayHistory", strFieldName, strNewValue, (long)dtPayHistory[0].lngPKPayHistory, drTempUpdate.strDataType, "lngPK");
-                            if (!clsDALDynamicSQL.UpdateRow(strSQL))
+                            if (!clsDALDynamicSQL.UpdateRow(strSQL, strNewValue))
                             {
                                 rlsBLLMessage.Add(new clsBLLMessage("Unable to update " + drTempUpdate.strTableName + "." + strFieldName + " with value " + strNewValue, clsEnum.enmMessageType.Critical));
                             }
