@@ -258,30 +258,32 @@ namespace DraleRix.Generic
         }
 
         /// <summary>
-        /// Builds SQL by concatenation. Only the value has its apostrophes doubled, while table,
-        /// field and key prefix go in raw. The key column is strKeyPrefix plus the table name
-        /// without its first three characters, for example "tblEmployee" with "PK" gives
-        /// "PKEmployee".
+        /// Builds the SQL with the new value as the parameter @NewValue, which
+        /// clsDALDynamicSQL.UpdateRow is given with it; table, field and key names go in brackets.
+        /// The key column is strKeyPrefix plus the table name without its first three characters,
+        /// for example "tblEmployee" with "PK" gives "PKEmployee".
         /// </summary>
         public static string GetUpdateString(string strTableName, string strFieldName, string strNewValue, long lngPKPrimaryKey, string strDataType, string strKeyPrefix)
         {
             string strUpdate = "";
-            string strPrefix = "";
-            string strSuffix = "";
 
             try
             {
-                //Value is of string type, need to escape any apostrophes
-                strNewValue = EscapeApostrophes(strNewValue);
-                //Determine if string should be enclosed in apostrophes or not
-                GetApostrophesForDataString(ref strPrefix, ref strSuffix, strDataType);
-                strUpdate = "Update " + strTableName + " Set " + strFieldName + " = " + strPrefix + strNewValue + strSuffix + " Where " + strKeyPrefix + strTableName.Substring(3) + " = " + lngPKPrimaryKey;
+                strUpdate = "Update " + QuoteName(strTableName) + " Set " + QuoteName(strFieldName) + " = @NewValue Where " + QuoteName(strKeyPrefix + strTableName.Substring(3)) + " = " + lngPKPrimaryKey;
             }
             catch (Exception exc)
             {
                 throw exc;
             }
             return strUpdate;
+        }
+
+        /// <summary>
+        /// A SQL Server name in brackets, with any closing bracket in it doubled.
+        /// </summary>
+        public static string QuoteName(string strName)
+        {
+            return "[" + strName.Replace("]", "]]") + "]";
         }
 
         public static string EscapeApostrophes(string strValue)
