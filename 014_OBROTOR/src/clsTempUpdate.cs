@@ -620,7 +620,7 @@ namespace OBROTOR
                     strFieldName, strNewValue, drTempUpdate.lngWebPrimaryKey, drTempUpdate.strDataType, "lngWPK");
 
                 //Update table with sql
-                if (!dynSql.UpdateRow(strSql))
+                if (!dynSql.UpdateRow(strSql, strNewValue))
                 {
                     rlsBLLMessage.Add(new clsBLLMessage("Unable to update " + drTempUpdate.strTableName +
                         "." + strFieldName + " with value " + strNewValue, clsEnum.enmMessageType.Critical));
@@ -671,7 +671,7 @@ namespace OBROTOR
                         strFieldName, strNewValue, drTempUpdate.lngWebPrimaryKey, drTempUpdate.strDataType, "lngFK");
 
                     //Update table with sql
-                    blnReturn = dynSql.UpdateRow(strSql);
+                    blnReturn = dynSql.UpdateRow(strSql, strNewValue);
                 }
 
                 //If a field is linked to an employee that won't affect their pay going forward then we need to
@@ -682,7 +682,7 @@ namespace OBROTOR
                         strFieldName, strNewValue, ref strSql, ref rlsBLLMessage))
                     {
                         //Update table with sql
-                        blnReturn = dynSql.UpdateRow(strSql);
+                        blnReturn = dynSql.UpdateRow(strSql, strNewValue);
                     }
                 }
 
