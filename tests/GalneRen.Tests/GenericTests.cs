@@ -151,8 +151,11 @@ namespace GalneRen.Tests
         [Fact]
         public void CompanySettingUpdateIsKeyedOnTheCompany()
         {
-            Assert.Equal("Update tblCompany Set strName = 'A' Where lngWPKCompany = 7",
+            Assert.Equal("Update tblCompany Set [strName] = @NewValue Where [lngWPKCompany] = 7",
                 clsString.GetUpdateString("CompanySetting", "strName", "A", 7, "System.String", "lngWPK"));
+            // A number, as any value, goes in as the parameter, not into the SQL text.
+            Assert.Equal("Update [tblEmployee] Set [lngFKLUTitle] = @NewValue Where [lngWPKEmployee] = 9",
+                clsString.GetUpdateString("tblEmployee", "lngFKLUTitle", "3", 9, "System.Int32", "lngWPK"));
         }
 
         [Fact]
