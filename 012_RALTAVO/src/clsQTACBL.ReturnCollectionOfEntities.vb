@@ -143,7 +143,7 @@ Partial Public Class clsQTACBL
             Case "reportmessage" : ReturnCollectionOfEntities = CopyRstToCollForReportMessage(rstTorteTec, rcolEntities)
             Case "reportmessagelink" : ReturnCollectionOfEntities = CopyRstToCollForReportMessageLink(rstTorteTec, rcolEntities)
             Case "reportpayanomaly" : ReturnCollectionOfEntities = CopyRstToCollForReportPayAnomaly(rstTorteTec, rcolEntities)
-            Case "rtidetails" : ReturnCollectionOfEntities = CopyRstToCollForReportPayAnomaly(rstTorteTec, rcolEntities)
+            Case "rtidetails" : ReturnCollectionOfEntities = CopyRstToCollForRTIDetails(rstTorteTec, rcolEntities)
             Case "rtilog" : ReturnCollectionOfEntities = CopyRstToCollForRTILog(rstTorteTec, rcolEntities)
             Case "section" : ReturnCollectionOfEntities = CopyRstToCollForSection(rstTorteTec, rcolEntities)
             Case "submission" : ReturnCollectionOfEntities = CopyRstToCollForSubmission(rstTorteTec, rcolEntities)
