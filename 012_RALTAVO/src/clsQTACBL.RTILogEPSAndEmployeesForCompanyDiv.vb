@@ -376,7 +376,7 @@ PROC_ERR:
   '================================================================================
   Public Function ConvertDateToXMLDateString(dtmDateToConvert As Date) As String
 
-    'PURPOSE: Convert the passed in date from dd/MM/yyyy format to yyyy-MM-dd format ready for use in the iRIS XML file
+    'PURPOSE: Convert the passed in date to yyyy-MM-dd format ready for use in the iRIS XML file
 
     '08Apr14 Copied From HMRC_IRMark_Generator_VB_2012
     '24Apr14 Add error handling 
@@ -384,12 +384,9 @@ PROC_ERR:
     Dim strDateString As String = ""
 
     Try
-      ' This relies on Date.ToString producing dd/MM/yyyy under the current culture. For example,
-      ' "25/04/2014 00:00:00" gives "2014" + "-" + "04" + "-" + "25" = "2014-04-25". Any other
-      ' culture format yields a wrong string or an exception.
-      strDateString = dtmDateToConvert.ToString.Substring(6, 4) & "-" & _
-                      dtmDateToConvert.ToString.Substring(3, 2) & "-" & _
-                      dtmDateToConvert.ToString.Substring(0, 2)
+      ' The format is fixed and culture-free, so 25 April 2014 gives "2014-04-25" whatever the
+      ' machine's regional settings.
+      strDateString = dtmDateToConvert.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
     Catch ex As Exception
 
       ' On failure a message box is shown and, through Finally, an empty string is returned.
