@@ -67,6 +67,25 @@ Public Class BusinessLogicTests
   End Sub
 
   <Fact>
+  Public Sub CopiesRTIDetailsRowsIntoRTIDetailsEntities()
+    Dim objBL As New clsQTACBL
+    Dim tblRows As New Data.DataTable
+    Dim rstRows As New ADODB.Recordset
+    Dim colRTIDetails As Object = New clsRTIDetailss
+
+    tblRows.Columns.Add("lngPKRTIDetails", GetType(Integer))
+    tblRows.Columns.Add("lngFKRTILog", GetType(Integer))
+    tblRows.Columns.Add("strCompanyNames", GetType(String))
+    tblRows.Rows.Add(5, 9, "Acme Ltd")
+    GetType(ADODB.Recordset).GetMethod("Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rstRows, {tblRows, Nothing})
+
+    Assert.True(objBL.ReturnCollectionOfEntities("RTIDetails", rstRows, colRTIDetails))
+    Assert.Equal(1, CInt(colRTIDetails.Count))
+    Assert.Equal(9L, CLng(colRTIDetails.Item(1).FKRTILog))
+    Assert.Equal("Acme Ltd", colRTIDetails.Item(1).CompanyNames)
+  End Sub
+
+  <Fact>
   Public Sub ASelectWithoutAReachableServerRaisesThroughTheHandler()
     Dim objBL As New clsQTACBL
     Dim colCompanys As New clsCompanys
