@@ -108,6 +108,17 @@ Public Class BusinessLogicTests
   End Sub
 
   <Fact>
+  Public Sub GivesTheXMLDateUnderMonthFirstRegionalSettings()
+    Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+    Try
+      Assert.Equal("2014-04-25", New clsQTACBL().ConvertDateToXMLDateString(#4/25/2014#))
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = objCulture
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub AFebruaryMonthPeriodEndsOnTheLastDayOfALeapYearFebruary()
     Dim objImport As New clsImportFromTempCompany
     Dim dtmStart As Date
