@@ -78,7 +78,8 @@ Partial Public Class clsImportFromTempCompany
                         strAddress1 = CType(rsTemp.Fields("strAddress1").Value, String)
                         ' Fields are joined with bare commas and no quoting, so a comma inside an
                         ' address would split it into an extra column. That would push every later
-                        ' value under the wrong header.
+                        ' value under the wrong header. The other text values lose their commas as
+                        ' they are joined below, in both passes.
                         strAddress1 = strAddress1.Replace(",", "")
                     End If
 
@@ -107,31 +108,31 @@ Partial Public Class clsImportFromTempCompany
                     ' lngNICMethod leaves lngCalculationType empty. The ",,," after the roll
                     ' number leaves BOBSAutopayNo and PayFrequency empty before ClientNumber.
                     strData = strTemp & vbCrLf & _
-                        rsTemp.Fields("strCompanyName").Value & "," & _
+                        Replace(rsTemp.Fields("strCompanyName").Value & "", ",", "") & "," & _
                         strAddress1 & "," & _
                         strAddress2 & "," & _
                         strAddress3 & "," & _
                         strAddress4 & "," & _
-                        rsTemp.Fields("strPostcode").Value & "," & _
-                        rsTemp.Fields("strCountry").Value & "," & _
-                        rsTemp.Fields("strPhoneNumber").Value & "," & _
-                        rsTemp.Fields("strTaxDistrict").Value & "," & _
-                        rsTemp.Fields("strTaxRef").Value & "," & _
-                        rsTemp.Fields("strTaxDistrictName").Value & "," & _
+                        Replace(rsTemp.Fields("strPostcode").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strCountry").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strPhoneNumber").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strTaxDistrict").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strTaxRef").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strTaxDistrictName").Value & "", ",", "") & "," & _
                         rsTemp.Fields("lngNICMethod").Value & ",," & _
-                        rsTemp.Fields("strBankName").Value & "," & _
-                        rsTemp.Fields("strBankSortCode").Value & "," & _
-                        rsTemp.Fields("strBankBranch").Value & "," & _
-                        rsTemp.Fields("strBankAccountNo").Value & "," & _
-                        rsTemp.Fields("strBankAccountName").Value & "," & _
-                        rsTemp.Fields("strBuildingSocietyRollNo").Value & ",,,"
+                        Replace(rsTemp.Fields("strBankName").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strBankSortCode").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strBankBranch").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strBankAccountNo").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strBankAccountName").Value & "", ",", "") & "," & _
+                        Replace(rsTemp.Fields("strBuildingSocietyRollNo").Value & "", ",", "") & ",,,"
                     '31/03/2008 roll no for time being
                     '28/03/2008 Tax Code, Taxbasis, Period/Month and Other Code periods & Amount should be blank
                     strData = strData & _
-                            rsTemp.Fields("strClientNumber").Value & "," & _
-                            rsTemp.Fields("strSection").Value & ",," & _
-                            rsTemp.Fields("strAccountsOfficeRef").Value & ",,, " & _
-                            rsTemp.Fields("strUserDefinedLable1").Value & ",,,,,"
+                            Replace(rsTemp.Fields("strClientNumber").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strSection").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strAccountsOfficeRef").Value & "", ",", "") & ",,, " & _
+                            Replace(rsTemp.Fields("strUserDefinedLable1").Value & "", ",", "") & ",,,,,"
 
 
                     'DD - 10021 changes
@@ -139,11 +140,11 @@ Partial Public Class clsImportFromTempCompany
                     'UserName or Password Should display in the Visible Section as it Breaks the CSV Format
                     'Next from the UI is RTI Section so those values are exported like below. Crud Work :-(
                     ' ECON,ECONSuffix,PaySlipType,COTAXUTR,SAUTR,FBIUserId,FBIPassword
-                    strData = strData & rsTemp.Fields("strECON").Value & "," & _
-                            rsTemp.Fields("strECONSuffix").Value & ",," & _
-                            rsTemp.Fields("strCoTaxUTR").Value & "," & _
-                            "" & "," & rsTemp.Fields("strFBIUserID").Value & "," & _
-                            rsTemp.Fields("strFBIPassword").Value & ","
+                    strData = strData & Replace(rsTemp.Fields("strECON").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strECONSuffix").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strCoTaxUTR").Value & "", ",", "") & "," & _
+                            "" & "," & Replace(rsTemp.Fields("strFBIUserID").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strFBIPassword").Value & "", ",", "") & ","
 
                     strClientNumber = rsTemp.Fields("strClientNumber").Value & ""
 
@@ -230,81 +231,81 @@ Partial Public Class clsImportFromTempCompany
                     ' EmailPassword and SLoan. To add or move a value, change the header and the
                     ' comma runs together, or every later column shifts.
                     strData = strTemp & vbCrLf & _
-                            rsTemp.Fields("strStaffNo").Value & "," & _
-                            rsTemp.Fields("strTitle").Value & "," & _
-                            rsTemp.Fields("strSurname").Value & "," & _
-                            rsTemp.Fields("strForenames").Value & ",," & _
-                            rsTemp.Fields("strGender").Value & "," & _
-                            rsTemp.Fields("strEmailAddress").Value & "," & _
+                            Replace(rsTemp.Fields("strStaffNo").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strTitle").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strSurname").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strForenames").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strGender").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strEmailAddress").Value & "", ",", "") & "," & _
                             strAddress1 & "," & _
                             strAddress2 & "," & _
                             strAddress3 & "," & _
                             strAddress4 & "," & _
-                            rsTemp.Fields("strPostcode").Value & "," & _
-                            rsTemp.Fields("strPhoneNumber").Value & "," & _
+                            Replace(rsTemp.Fields("strPostcode").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strPhoneNumber").Value & "", ",", "") & "," & _
                             rsTemp.Fields("lngMaritalStatus").Value & "," & _
                             rsTemp.Fields("dtmDOB").Value & "," & _
                             rsTemp.Fields("dtmJoinDate").Value & "," & _
                             rsTemp.Fields("dtmLeaveDate").Value & "," & _
-                            rsTemp.Fields("strDirector").Value & "," & _
+                            Replace(rsTemp.Fields("strDirector").Value & "", ",", "") & "," & _
                             rsTemp.Fields("dtmDirectorDate").Value & "," & _
-                            rsTemp.Fields("strCurrentTaxCode").Value & "," & _
-                            rsTemp.Fields("strCumulativeTaxBasis").Value & ",," & _
-                            rsTemp.Fields("strNINumber").Value & "," & _
-                            rsTemp.Fields("strNICode").Value & "," & _
+                            Replace(rsTemp.Fields("strCurrentTaxCode").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strCumulativeTaxBasis").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strNINumber").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strNICode").Value & "", ",", "") & "," & _
                             rsTemp.Fields("dblPayRate").Value & "," & _
-                            rsTemp.Fields("strSalaried").Value & "," & _
+                            Replace(rsTemp.Fields("strSalaried").Value & "", ",", "") & "," & _
                             rsTemp.Fields("dblSalary").Value & "," & _
                             rsTemp.Fields("dtmPayDate").Value & "," & _
                             rsTemp.Fields("dblStdHours").Value & ",," & _
-                            rsTemp.Fields("strHolidayHours").Value & "," & _
+                            Replace(rsTemp.Fields("strHolidayHours").Value & "", ",", "") & "," & _
                             rsTemp.Fields("dblHolsAllowance").Value & "," & _
                             rsTemp.Fields("dblHolsTaken").Value & "," & _
                             rsTemp.Fields("dblP45GP").Value & "," & _
                             rsTemp.Fields("dblP45Tax").Value & "," & _
-                            rsTemp.Fields("strIRPRNumber").Value & "," & _
-                            rsTemp.Fields("strBankName").Value & "," & _
-                            rsTemp.Fields("strBankSortCode").Value & "," & _
-                            rsTemp.Fields("strBankBranch").Value & "," & _
-                            rsTemp.Fields("strBankAccountNo").Value & "," & _
-                            rsTemp.Fields("strBankAccountName").Value & "," & _
-                            rsTemp.Fields("strBuildingSocietyRollNo").Value & ",," & _
-                            rsTemp.Fields("strDepartmentName").Value & "," & _
-                            rsTemp.Fields("strDivisionName").Value & "," & _
-                            rsTemp.Fields("strLocationName").Value & "," & _
-                            rsTemp.Fields("strPayrollStatus").Value & "," & _
+                            Replace(rsTemp.Fields("strIRPRNumber").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBankName").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBankSortCode").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBankBranch").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBankAccountNo").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBankAccountName").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strBuildingSocietyRollNo").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strDepartmentName").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strDivisionName").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strLocationName").Value & "", ",", "") & "," & _
+                            Replace(rsTemp.Fields("strPayrollStatus").Value & "", ",", "") & "," & _
                             rsTemp.Fields("lngPayMethod").Value & "," & _
-                            rsTemp.Fields("strPayFrequency").Value & ",," & _
-                            rsTemp.Fields("strUserDefinedFlag1").Value & ",,,,,,,,,," & _
-                            rsTemp.Fields("strClientNumber").Value & ",,"
+                            Replace(rsTemp.Fields("strPayFrequency").Value & "", ",", "") & ",," & _
+                            Replace(rsTemp.Fields("strUserDefinedFlag1").Value & "", ",", "") & ",,,,,,,,,," & _
+                            Replace(rsTemp.Fields("strClientNumber").Value & "", ",", "") & ",,"
 
                     '---- Subcontractor
 
-                    strData = strData & rsTemp.Fields("strSubContractor").Value & "," & _
+                    strData = strData & Replace(rsTemp.Fields("strSubContractor").Value & "", ",", "") & "," & _
                               rsTemp.Fields("lngBusinessType").Value & "," & _
                               rsTemp.Fields("dblSubContractorUTR").Value & "," & _
-                              rsTemp.Fields("strVerificationNo").Value & "," & _
-                              rsTemp.Fields("strTradingName").Value & "," & _
-                              rsTemp.Fields("strCompanyRegNo").Value & "," & _
+                              Replace(rsTemp.Fields("strVerificationNo").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strTradingName").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strCompanyRegNo").Value & "", ",", "") & "," & _
                               rsTemp.Fields("dblPartenrshipUTR").Value & "," & _
-                              rsTemp.Fields("strPartnershipName").Value & "," & _
-                              rsTemp.Fields("strP46Option").Value & "," & _
-                              rsTemp.Fields("strPassportNo").Value & "," & _
-                              rsTemp.Fields("strForeignCountry").Value & "," & _
-                              rsTemp.Fields("strIrregularPayment").Value & "," & _
-                              rsTemp.Fields("strNormalHoursWorked").Value & "," & _
+                              Replace(rsTemp.Fields("strPartnershipName").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP46Option").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strPassportNo").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strForeignCountry").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strIrregularPayment").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strNormalHoursWorked").Value & "", ",", "") & "," & _
                               rsTemp.Fields("dblHolidayCredits").Value & "," & _
                               rsTemp.Fields("dblHolidayGPPer").Value & "," & _
                               rsTemp.Fields("lngP45TaxDistrict").Value & "," & _
                               rsTemp.Fields("dtmP45DateLeft").Value & "," & _
-                              rsTemp.Fields("strP45TaxCode").Value & "," & _
-                              rsTemp.Fields("strP45EmpCumTaxBasis").Value & "," & _
-                              rsTemp.Fields("strP45EmpSloan").Value & "," & _
-                              rsTemp.Fields("strP45TaxRef").Value & "," & _
-                              rsTemp.Fields("strP45Weekly").Value & "," & _
-                              rsTemp.Fields("strP45NoPayUntilApril").Value & "," & _
+                              Replace(rsTemp.Fields("strP45TaxCode").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP45EmpCumTaxBasis").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP45EmpSloan").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP45TaxRef").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP45Weekly").Value & "", ",", "") & "," & _
+                              Replace(rsTemp.Fields("strP45NoPayUntilApril").Value & "", ",", "") & "," & _
                               rsTemp.Fields("lngP45LatsPayPeriod").Value & "," & _
-                              rsTemp.Fields("strVATNumber").Value & ","
+                              Replace(rsTemp.Fields("strVATNumber").Value & "", ",", "") & ","
 
                     ' objTempConfiguration(1) is the same configuration item for every employee.
                     ' It is loaded once before this loop.
