@@ -792,7 +792,7 @@ Public Class frmBenefitInKindCar
                         cboFuelType.Text = "All other"
 
                         If PKEmployeeBenefitInKind > 0 Then
-                            objclsEmployeeCarBenefitInKind.DeleteEmployeeCarBenefitInKindRow(mlngPKEmployeeBenefitInKind)
+                            objclsEmployeeBenefitInKind.DeleteEmployeeBenefitInKindRow(mlngPKEmployeeBenefitInKind)
                         End If
 
                     End If
