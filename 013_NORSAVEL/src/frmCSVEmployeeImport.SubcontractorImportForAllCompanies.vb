@@ -443,7 +443,7 @@ ErrorHandler:
 
                                             If IsNumericNet(Trim(strComparison)) Then
 
-                                                .SubContractorUTR = CDbl(strComparison)
+                                                .PartnershipUTR = CDbl(strComparison)
 
                                             Else
 
