@@ -397,9 +397,8 @@ Partial Friend Class frmCSVEmployeeImport
 
                                         End If
 
-                                    ' The partnership UTR goes into the same SubContractorUTR
-                                    ' property as field 4. A non-blank value here replaces the
-                                    ' one set from field 4.
+                                    ' The partnership UTR goes into its own PartnershipUTR
+                                    ' property, apart from the subcontractor UTR of field 4.
                                     Case 6 'PartnershipUTR
 
                                         If Len(Trim(strFieldContents)) > 10 Then
@@ -410,7 +409,7 @@ Partial Friend Class frmCSVEmployeeImport
                                         Else
                                             If blnNewCompanyAddedToTheDatabase Or Len(Trim(strFieldContents)) > 0 Then
                                                 If IsNumericNet(Trim(strFieldContents)) Then
-                                                    .SubContractorUTR = strFieldContents
+                                                    .PartnershipUTR = strFieldContents
                                                 Else
                                                     blnFlaggedAnErrorField = True
                                                     blnFileHasAnError = True
