@@ -521,10 +521,10 @@ Partial Friend Class frmCSVEmployeeImport
                     If objjP46Dec(1).Declaration1 = True Then
                         strP46Option = "A"
                     Else
-                        If objjP46Dec(1).Declaration1 = True Then
+                        If objjP46Dec(1).Declaration2 = True Then
                             strP46Option = "B"
                         Else
-                            If objjP46Dec(1).Declaration1 = True Then
+                            If objjP46Dec(1).Declaration3 = True Then
                                 strP46Option = "C"
                             End If
                         End If
