@@ -219,18 +219,19 @@ Partial Friend Class frmCompany
 
                                 'set EE BF figures
                                 PayNIs = New clsPayNIs
+                                ' The NI totals are reset once per employee, so an employee with
+                                ' no PayNI rows gets zero totals, not the previous employee's.
+                                iEE = 0
+                                iER = 0
+                                iEeRebate = 0
+                                iErRebate = 0
+                                iNITotal = 0
                                 If gobjVELRERIX.TorteTecSelectLatestPayNIsForEmployee(Pay.FKEmployee, PayNIs) Then
 
                                     ' NICodeOrder numbers the rows 1, 2, 3 in the order they come
-                                    ' back. The totals and the values carried from the previous
-                                    ' row are reset once per employee.
+                                    ' back. The values carried from the previous row are reset
+                                    ' once per employee.
                                     iCurrentPayNICodeOrder = 1
-
-                                    iEE = 0
-                                    iER = 0
-                                    iEeRebate = 0
-                                    iErRebate = 0
-                                    iNITotal = 0
 
                                     iOLDNIGross = 0
                                     iOLDEE = 0
