@@ -975,6 +975,7 @@ ExitLabel:
                 ' selected period number goes through as the pay period.
                 If ReturnPreviousPeriodParams(lngPKPay, lngPayPeriodFirstTaxWm, blnFirstPeriod, lngPreviousPayPeriod) Then
                     If cboBackTaxWM.SelectedIndex > 0 Then
+                        intListIndex = cboBackTaxWM.SelectedIndex
                         If LeftString(cboBackTaxWM.Items.Item(intListIndex).ToString, 1) <> mstrCurrentPayFreq Then
                             blnPayFreqChanged = True
                             DisplayWarningMessage("The starting tax period used a different pay frequency" & vbNewLine & "from the current pay frequency - check pay rates" & vbNewLine & "and payments before starting the back processing" & vbNewLine & "for this employee")
