@@ -892,6 +892,7 @@ Partial Friend Class frmCompany
         lobjCompanyWeek = Nothing
         lobjCompanyMonth = Nothing
         Me.Populated = True
+        SetDefaultValues = True
 
         Exit Function
 
