@@ -543,7 +543,7 @@ Partial Public Class frmCreatePensionExport
                 datareader3 = command3.ExecuteReader()
                 If datareader3.HasRows Then
                     Do While datareader3.Read()
-
+                        lstrTrailer = ""
                         For intloop3 = 0 To datareader3.FieldCount - 1
                             lstrFieldName = datareader3.GetValue(intloop3).ToString.Trim
                             ' Only a trailer value that is exactly #RowCount# is replaced.
@@ -569,11 +569,13 @@ Partial Public Class frmCreatePensionExport
             End If
 
             objFile.Close()
+            lblnResult = True
 
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         Finally
-            DisplayInformationMessage("The file: " & vstrFile & " has been successfully created.")
+            objFile.Close()
+            If lblnResult Then DisplayInformationMessage("The file: " & vstrFile & " has been successfully created.")
             WriteTestFile = lblnResult
         End Try
 
@@ -623,7 +625,7 @@ Partial Public Class frmCreatePensionExport
             End If
 
             If mstrSQLDetail.Trim.Length > 0 Then
-                strSQLDetail = mstrSQLDetail & " " & GetSQLFromClause() & " " & GetSQLWhereClause()
+                strSQLDetail = mstrSQLDetail & " " & GetSQLFromClause() & " " & GetSQLWhereClause() & mstrOrderBy
             End If
 
             If mstrSQLTrailer.Trim.Length > 0 Then
