@@ -201,14 +201,14 @@ Friend Class frmEmpEmailPassword
     ' Procedure : EnableControls
     ' Date      : 18/12/09
     ' SDIT      : 708
-    ' Purpose   : Allow set if passwords match.
+    ' Purpose   : Allow set if passwords match and are not blank.
     '---------------------------------------------------------------------------------------
     '
     Private Sub EnableControls()
         ' Errors are raised again to the KeyUp or Validating handler that called this.
         On Error GoTo ErrLabel
         '
-        If Me.txtPassword.Text = Me.txtRetypePassword.Text Then
+        If Me.txtPassword.Text = Me.txtRetypePassword.Text And Me.txtPassword.Text <> "" Then
             Me.cmdSetPassword.Enabled = True
         Else
             Me.cmdSetPassword.Enabled = False
