@@ -435,9 +435,10 @@ PROC_ERR:
 
 	Private Sub txtDayNumber_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtDayNumber.Validating
 		Dim Cancel As Boolean = eventArgs.Cancel
-		' Empty is accepted. Any day below 6, including 0, is rejected.
+		' Empty is accepted. Any day below 6, including 0, is rejected, and so is text that does not
+		' start with a number, which Val reads as 0.
 		If Len(txtDayNumber.Text) > 0 Then
-			If CInt(txtDayNumber.Text) < 6 Then
+			If Val(txtDayNumber.Text) < 6 Then
 				DisplayValidationMessage("You can not Generate Months for days 1 to 5.")
 				Cancel = True
 			End If
