@@ -43,4 +43,21 @@ Partial Public Class ScreenRuleTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CreatePensionExport_ATestFileThatFailsLeavesTheFileFree()
+        ' A header query that cannot run (there is no database here).
+        Dim strName As String = Path.Combine(Path.GetTempPath(), "TestExport" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim frmExport As New frmCreatePensionExport
+        Try
+            Assert.False(CBool(Run(frmExport, "WriteTestFile", strName, "SELECT 1", "", "", ",")))
+
+            ' Create may be clicked again, and the file opened: nothing holds it open.
+            Using fsFile As New FileStream(strName, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+        Finally
+            frmExport.Dispose()
+            File.Delete(strName)
+        End Try
+    End Sub
+
 End Class
