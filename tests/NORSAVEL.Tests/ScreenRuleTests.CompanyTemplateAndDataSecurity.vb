@@ -4,8 +4,8 @@ Imports NORSAVEL
 Imports Xunit
 
 ''' <summary>
-''' The default company template's period boxes, the data security password run's error list and
-''' the DEO export, as far as they work without SQL Server.
+''' The default company template's period boxes and the company screen's day number box, the data
+''' security password run's error list and the DEO export, as far as they work without SQL Server.
 ''' </summary>
 Partial Public Class ScreenRuleTests
 
@@ -41,6 +41,18 @@ Partial Public Class ScreenRuleTests
         frmTemplate.txtDayNumber.Text = ""
 
         Run(frmTemplate, "txtDayNumber_Validating", frmTemplate.txtDayNumber, New CancelEventArgs)
+    End Sub
+
+    <Fact>
+    Public Sub Company_LeavingADayNumberBoxHoldingPastedTextIsRefused()
+        Using frmCo As New frmCompany
+            frmCo.txtDayNumber.Text = "ab"
+            Dim objCancel As New CancelEventArgs
+
+            Run(frmCo, "txtDayNumber_Validating", frmCo.txtDayNumber, objCancel)
+
+            Assert.True(objCancel.Cancel)
+        End Using
     End Sub
 
     <Fact>
