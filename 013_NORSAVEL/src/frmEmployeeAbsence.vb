@@ -1650,7 +1650,7 @@ Friend Class frmEmployeeAbsence
 
                 'Update the expected make up properties if required ,ie if the expected date has changed
                 If objPaternity.ReturnQualifyingWeek(.dtmExpectedDate, dtmQualifyingWeek) Then
-                    If objPaternity.ReturnLELFromQualifyingWeek(.dtmExpectedDate, dblLEL) Then
+                    If objPaternity.ReturnLELFromQualifyingWeek(dtmQualifyingWeek, dblLEL) Then
 
                         .dblLEL = dblLEL
 
