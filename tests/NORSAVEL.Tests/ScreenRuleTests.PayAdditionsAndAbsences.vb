@@ -33,4 +33,21 @@ Partial Public Class ScreenRuleTests
         frmPay.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub EmployeeAbsence_PaternityPayStoresTheLowerEarningsLimitOfTheQualifyingWeek()
+        ' Baby due Thursday 1 June 2017: the qualifying week ends on Saturday 18 February 2017, in
+        ' 2016-17, whose weekly lower earnings limit is 112.00 (2017-18's is 113.00).
+        Dim frmAbsence As New frmEmployeeAbsence
+        frmAbsence.dtpExpectedDate.Value = #6/1/2017#
+        ' The picker gives its date as text once it has a window, as it has on screen.
+        Assert.NotEqual(IntPtr.Zero, frmAbsence.dtpExpectedDate.Handle)
+        frmAbsence.StatutoryAdvanced = New BRASAVEL.clsStatutoryAdvanced
+        Dim rdrSPP As DORVAVO.Datasets.Standard.dstEmployeeSPP.tblEmployeeSPPRow = New DORVAVO.Datasets.Standard.dstEmployeeSPP().tblEmployeeSPP.NewtblEmployeeSPPRow()
+
+        Run(frmAbsence, "CopyControlsToEmployeePaternityPay", rdrSPP, False)
+
+        Assert.Equal(112.0, rdrSPP.dblLEL)
+        frmAbsence.Dispose()
+    End Sub
+
 End Class
