@@ -238,9 +238,8 @@ ErrLabel:
                 InsertDepartmentCosting = False
             End If
         Else
-            ' This branch runs when reading the existing costings fails. No costing is inserted
-            ' and the function still returns True.
-            InsertDepartmentCosting = True
+            ' This branch runs when the first costing record fails to insert.
+            InsertDepartmentCosting = False
         End If
 
         Exit Function
