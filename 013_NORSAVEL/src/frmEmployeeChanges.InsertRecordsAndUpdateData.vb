@@ -8,7 +8,7 @@ Partial Friend Class frmEmployeeChanges
 	
 	''' <summary>
 	''' Inserts every deduction held in mcolEmployeeDeductions for the given employee. It returns
-	''' True only when the collection is non-empty and every insert succeeded.
+	''' True when every insert succeeded, and also when the collection is empty.
 	''' </summary>
 	Private Function InsertEmployeeDeductions(ByVal vlngFKEmployee As Integer) As Boolean
 
