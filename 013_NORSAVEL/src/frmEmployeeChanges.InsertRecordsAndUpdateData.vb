@@ -8,7 +8,7 @@ Partial Friend Class frmEmployeeChanges
 	
 	''' <summary>
 	''' Inserts every deduction held in mcolEmployeeDeductions for the given employee. It returns
-	''' True only when the collection is non-empty and every insert succeeded.
+	''' True when every insert succeeded, and also when the collection is empty.
 	''' </summary>
 	Private Function InsertEmployeeDeductions(ByVal vlngFKEmployee As Integer) As Boolean
 
@@ -238,9 +238,8 @@ ErrLabel:
                 InsertDepartmentCosting = False
             End If
         Else
-            ' This branch runs when reading the existing costings fails. No costing is inserted
-            ' and the function still returns True.
-            InsertDepartmentCosting = True
+            ' This branch runs when the first costing record fails to insert.
+            InsertDepartmentCosting = False
         End If
 
         Exit Function
